@@ -1,0 +1,28 @@
+Option Explicit On
+
+Imports System.Data.SqlClient
+
+Public Class C_Dalbeza
+#Region "Declare Variables"
+    Public TotalAbsent As Double
+    Public TotalDec As Double
+    Public tmpDay(32) As String
+    Public Sp1 As Double
+    Private ds_Table As New DataSet
+    Private da_Table As New Mydata(ModulClass.adoConn, "", "")
+    Private SKIM_Position_incom() As DataRow
+    Public Ck_Position As Boolean
+#End Region
+    Public Sub LoadTAP_Position_Dalbeza()
+        Try
+            ' On first call the table does not exist yet and Clear fails; ignoring that lets the
+            ' load proceed.
+            ds_Table.Tables("TAP_Position_Dalbeza").Clear()
+        Catch ex As Exception
+
+        End Try
+        ' Loads only the logged-in company's rows.
+        sqlStr = "SELECT   *  FROM TAP_Position_Dalbeza Where ID_Company=" & LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, sqlStr, "TAP_Position_Dalbeza", False)
+    End Sub
+End Class

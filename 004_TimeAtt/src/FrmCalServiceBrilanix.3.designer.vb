@@ -1,0 +1,52 @@
+Partial Class FrmCalServiceBrilanix
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents txtST As System.Windows.Forms.TextBox
+    Friend WithEvents txtFA As System.Windows.Forms.TextBox
+    Friend WithEvents txtCX As System.Windows.Forms.TextBox
+    Friend WithEvents txtCO As System.Windows.Forms.TextBox
+    Friend WithEvents LSN As System.Windows.Forms.Label
+    Friend WithEvents txtSN As System.Windows.Forms.TextBox
+    Friend WithEvents LSD As System.Windows.Forms.Label
+    Friend WithEvents TXTSD As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents MCO As System.Windows.Forms.TextBox
+    Friend WithEvents MCX As System.Windows.Forms.TextBox
+    Friend WithEvents MFA As System.Windows.Forms.TextBox
+    Friend WithEvents MST As System.Windows.Forms.TextBox
+    Friend WithEvents MSN As System.Windows.Forms.TextBox
+    Friend WithEvents MSD As System.Windows.Forms.TextBox
+    Friend WithEvents DSD As System.Windows.Forms.TextBox
+    Friend WithEvents DSN As System.Windows.Forms.TextBox
+    Friend WithEvents DST As System.Windows.Forms.TextBox
+    Friend WithEvents DFA As System.Windows.Forms.TextBox
+    Friend WithEvents DCX As System.Windows.Forms.TextBox
+    Friend WithEvents DCO As System.Windows.Forms.TextBox
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,79 @@
+Partial Class FrmReport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents MccMonthI1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents ccI1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents cbI1 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtCh As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents CalendarCombo2 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents ckL1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckL2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckL3 As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents MultiColumnCombo1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents mcc_Shifttemplate As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtckOTALL As System.Windows.Forms.TextBox
+    Friend WithEvents bbM As System.Windows.Forms.Button
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents CalendarCombo1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Z2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Z1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Z4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Z3 As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox11 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents CmJobOT As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents GroupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents st3 As System.Windows.Forms.RadioButton
+    Friend WithEvents St2 As System.Windows.Forms.RadioButton
+    Friend WithEvents st1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Friend WithEvents CalendarCombo4 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ckM As System.Windows.Forms.CheckBox
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox22 As System.Windows.Forms.GroupBox
+    Friend WithEvents skiCmjob1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents skiCmjob2 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox23 As System.Windows.Forms.GroupBox
+    Friend WithEvents RL1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RL3 As System.Windows.Forms.RadioButton
+
+End Class

@@ -1,0 +1,974 @@
+Partial Class frmAddevaPLCPL
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim GridEXLayout1 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout2 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout3 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout4 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout5 As Janus.Windows.GridEX.GridEXLayout
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAddevaPLCPL))
+        Dim GridEXLayout6 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout7 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout8 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout9 As Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout1 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout2 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout3 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout4 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout5 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout6 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout7 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout8 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout9 = New Janus.Windows.GridEX.GridEXLayout
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImgView = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.CheckBox4 = New System.Windows.Forms.CheckBox
+        Me.CheckBox3 = New System.Windows.Forms.CheckBox
+        Me.mcc_SelectGroup = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.rdb_Cm1 = New System.Windows.Forms.RadioButton
+        Me.rdb_IDEmp = New System.Windows.Forms.RadioButton
+        Me.rdb_All = New System.Windows.Forms.RadioButton
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.tlbMenubar = New Tiger.ToolBar
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton6 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton7 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton8 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton9 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton10 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton13 = New System.Windows.Forms.ToolBarButton
+        Me.StatusBar1 = New NETXP.Controls.Bars.StatusBar
+        Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel4 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel5 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel3 = New System.Windows.Forms.StatusBarPanel
+        Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.TextBox5 = New System.Windows.Forms.TextBox
+        Me.ccmMonth = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.Txtno = New System.Windows.Forms.TextBox
+        Me.cmbYear = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.Ch3 = New System.Windows.Forms.CheckBox
+        Me.Ch2 = New System.Windows.Forms.CheckBox
+        Me.Ch1 = New System.Windows.Forms.CheckBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.CheckBox2 = New System.Windows.Forms.CheckBox
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox
+        Me.TextBox3 = New System.Windows.Forms.TextBox
+        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.GroupBox15 = New System.Windows.Forms.GroupBox
+        Me.TextBox4 = New System.Windows.Forms.TextBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.GridEX1 = New Janus.Windows.GridEX.GridEX
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.GToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GroupByผToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GroupByผประเมนToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GroupByผถกประเมนToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ClearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.Button31 = New System.Windows.Forms.Button
+        Me.Button32 = New System.Windows.Forms.Button
+        Me.Button33 = New System.Windows.Forms.Button
+        Me.CheckBox5 = New System.Windows.Forms.CheckBox
+        Me.GridEX4 = New Janus.Windows.GridEX.GridEX
+        Me.ContextMenu2 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.MenuItem18 = New System.Windows.Forms.MenuItem
+        Me.MenuItem19 = New System.Windows.Forms.MenuItem
+        Me.MenuItem22 = New System.Windows.Forms.MenuItem
+        Me.MenuItem17 = New System.Windows.Forms.MenuItem
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.XpGradientPanel1.SuspendLayout()
+        Me.GroupBox4.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox15.SuspendLayout()
+        CType(Me.GridEX1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ContextMenuStrip1.SuspendLayout()
+        CType(Me.GridEX4, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        Me.ImageList1.Images.SetKeyName(7, "")
+        Me.ImageList1.Images.SetKeyName(8, "")
+        Me.ImageList1.Images.SetKeyName(9, "")
+        Me.ImageList1.Images.SetKeyName(10, "")
+        Me.ImageList1.Images.SetKeyName(11, "")
+        Me.ImageList1.Images.SetKeyName(12, "")
+        '
+        'ImgView
+        '
+        Me.ImgView.ImageStream = CType(resources.GetObject("ImgView.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgView.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgView.Images.SetKeyName(0, "")
+        Me.ImgView.Images.SetKeyName(1, "")
+        Me.ImgView.Images.SetKeyName(2, "")
+        Me.ImgView.Images.SetKeyName(3, "")
+        Me.ImgView.Images.SetKeyName(4, "")
+        Me.ImgView.Images.SetKeyName(5, "")
+        '
+        'ImageList2
+        '
+        Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList2.Images.SetKeyName(0, "")
+        Me.ImageList2.Images.SetKeyName(1, "")
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox1.Controls.Add(Me.CheckBox4)
+        Me.GroupBox1.Controls.Add(Me.CheckBox3)
+        Me.GroupBox1.Controls.Add(Me.mcc_SelectGroup)
+        Me.GroupBox1.Controls.Add(Me.mccE_Cm1)
+        Me.GroupBox1.Controls.Add(Me.mccS_Cm1)
+        Me.GroupBox1.Controls.Add(Me.mccE_Emp)
+        Me.GroupBox1.Controls.Add(Me.mccS_Emp)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.rdb_Cm1)
+        Me.GroupBox1.Controls.Add(Me.rdb_IDEmp)
+        Me.GroupBox1.Controls.Add(Me.rdb_All)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 50)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(432, 125)
+        Me.GroupBox1.TabIndex = 21
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "ค้นหาขอบเขต (ผู้ถูกประเมิน)"
+        '
+        'CheckBox4
+        '
+        Me.CheckBox4.AutoSize = True
+        Me.CheckBox4.Checked = True
+        Me.CheckBox4.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox4.Location = New System.Drawing.Point(280, 16)
+        Me.CheckBox4.Name = "CheckBox4"
+        Me.CheckBox4.Size = New System.Drawing.Size(157, 17)
+        Me.CheckBox4.TabIndex = 31
+        Me.CheckBox4.Text = "ตัดพนักงานขั้นสุดท้ายลาออก"
+        Me.CheckBox4.UseVisualStyleBackColor = True
+        '
+        'CheckBox3
+        '
+        Me.CheckBox3.AutoSize = True
+        Me.CheckBox3.Checked = True
+        Me.CheckBox3.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox3.Location = New System.Drawing.Point(104, 16)
+        Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.Size = New System.Drawing.Size(111, 17)
+        Me.CheckBox3.TabIndex = 30
+        Me.CheckBox3.Text = "ตัดพนักงานลาออก"
+        Me.CheckBox3.UseVisualStyleBackColor = True
+        '
+        'mcc_SelectGroup
+        '
+        Me.mcc_SelectGroup.BackColor = System.Drawing.SystemColors.Window
+        Me.mcc_SelectGroup.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout1.LayoutString = resources.GetString("GridEXLayout1.LayoutString")
+        Me.mcc_SelectGroup.DesignTimeLayout = GridEXLayout1
+        Me.mcc_SelectGroup.DisplayMember = "P_Name"
+        Me.mcc_SelectGroup.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mcc_SelectGroup.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.mcc_SelectGroup.Location = New System.Drawing.Point(104, 61)
+        Me.mcc_SelectGroup.Name = "mcc_SelectGroup"
+        Me.mcc_SelectGroup.Size = New System.Drawing.Size(144, 20)
+        Me.mcc_SelectGroup.TabIndex = 28
+        Me.mcc_SelectGroup.ValueMember = "ID"
+        '
+        'mccE_Cm1
+        '
+        Me.mccE_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout2.LayoutString = resources.GetString("GridEXLayout2.LayoutString")
+        Me.mccE_Cm1.DesignTimeLayout = GridEXLayout2
+        Me.mccE_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccE_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.mccE_Cm1.Location = New System.Drawing.Point(280, 84)
+        Me.mccE_Cm1.Name = "mccE_Cm1"
+        Me.mccE_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Cm1.TabIndex = 27
+        Me.mccE_Cm1.ValueMember = "ID"
+        '
+        'mccS_Cm1
+        '
+        Me.mccS_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout3.LayoutString = resources.GetString("GridEXLayout3.LayoutString")
+        Me.mccS_Cm1.DesignTimeLayout = GridEXLayout3
+        Me.mccS_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccS_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.mccS_Cm1.Location = New System.Drawing.Point(104, 84)
+        Me.mccS_Cm1.Name = "mccS_Cm1"
+        Me.mccS_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Cm1.TabIndex = 26
+        Me.mccS_Cm1.ValueMember = "ID"
+        '
+        'mccE_Emp
+        '
+        Me.mccE_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout4.LayoutString = resources.GetString("GridEXLayout4.LayoutString")
+        Me.mccE_Emp.DesignTimeLayout = GridEXLayout4
+        Me.mccE_Emp.DisplayMember = "PersonCode"
+        Me.mccE_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.mccE_Emp.Location = New System.Drawing.Point(280, 39)
+        Me.mccE_Emp.Name = "mccE_Emp"
+        Me.mccE_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Emp.TabIndex = 24
+        Me.mccE_Emp.ValueMember = "PersonID"
+        '
+        'mccS_Emp
+        '
+        Me.mccS_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout5.LayoutString = resources.GetString("GridEXLayout5.LayoutString")
+        Me.mccS_Emp.DesignTimeLayout = GridEXLayout5
+        Me.mccS_Emp.DisplayMember = "PersonCode"
+        Me.mccS_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.mccS_Emp.Location = New System.Drawing.Point(104, 38)
+        Me.mccS_Emp.Name = "mccS_Emp"
+        Me.mccS_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Emp.TabIndex = 23
+        Me.mccS_Emp.ValueMember = "PersonID"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(248, 39)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(32, 20)
+        Me.Label3.TabIndex = 20
+        Me.Label3.Text = "ถึง"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(248, 88)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(32, 20)
+        Me.Label2.TabIndex = 19
+        Me.Label2.Text = "ถึง"
+        '
+        'rdb_Cm1
+        '
+        Me.rdb_Cm1.Location = New System.Drawing.Point(6, 64)
+        Me.rdb_Cm1.Name = "rdb_Cm1"
+        Me.rdb_Cm1.Size = New System.Drawing.Size(114, 20)
+        Me.rdb_Cm1.TabIndex = 11
+        Me.rdb_Cm1.Text = "เลือกกลุ่มข้อมูล"
+        '
+        'rdb_IDEmp
+        '
+        Me.rdb_IDEmp.Location = New System.Drawing.Point(7, 39)
+        Me.rdb_IDEmp.Name = "rdb_IDEmp"
+        Me.rdb_IDEmp.Size = New System.Drawing.Size(98, 16)
+        Me.rdb_IDEmp.TabIndex = 9
+        Me.rdb_IDEmp.Text = "รหัสพนักงาน"
+        '
+        'rdb_All
+        '
+        Me.rdb_All.Checked = True
+        Me.rdb_All.Location = New System.Drawing.Point(6, 16)
+        Me.rdb_All.Name = "rdb_All"
+        Me.rdb_All.Size = New System.Drawing.Size(98, 20)
+        Me.rdb_All.TabIndex = 8
+        Me.rdb_All.TabStop = True
+        Me.rdb_All.Text = "ทั้งหมด"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(22, 88)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(82, 16)
+        Me.Label1.TabIndex = 29
+        Me.Label1.Text = "เลือกข้อมูล"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'tlbMenubar
+        '
+        Me.tlbMenubar.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ToolBarButton3, Me.ToolBarButton4, Me.ToolBarButton5, Me.ToolBarButton6, Me.ToolBarButton7, Me.ToolBarButton8, Me.ToolBarButton9, Me.ToolBarButton10, Me.ToolBarButton11, Me.ToolBarButton12, Me.ToolBarButton13})
+        Me.tlbMenubar.ButtonSize = New System.Drawing.Size(36, 49)
+        Me.tlbMenubar.DisFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.DisFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.DropDownArrows = True
+        Me.tlbMenubar.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.tlbMenubar.FontColor = System.Drawing.Color.Black
+        Me.tlbMenubar.Form = Nothing
+        Me.tlbMenubar.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.ImageList = Me.ImageList1
+        Me.tlbMenubar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbMenubar.Name = "tlbMenubar"
+        Me.tlbMenubar.OverBorderColor = System.Drawing.Color.RosyBrown
+        Me.tlbMenubar.OverBorderCurve = CType(15, Byte)
+        Me.tlbMenubar.OverBorderSize = CType(1, Byte)
+        Me.tlbMenubar.OverEndColor = System.Drawing.Color.DarkGreen
+        Me.tlbMenubar.OverFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.OverFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.OverGradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.OverStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.SepEndColor = System.Drawing.Color.DarkBlue
+        Me.tlbMenubar.SepSize = CType(3, Byte)
+        Me.tlbMenubar.SepStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.ShowToolTips = True
+        Me.tlbMenubar.Size = New System.Drawing.Size(784, 53)
+        Me.tlbMenubar.StartColor = System.Drawing.Color.White
+        Me.tlbMenubar.TabIndex = 22
+        Me.tlbMenubar.TextFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.ImageIndex = 0
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Tag = "1"
+        Me.ToolBarButton1.Text = " เพิ่ม"
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.ImageIndex = 1
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Tag = "2"
+        Me.ToolBarButton2.Text = "แก้ไข"
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.ImageIndex = 2
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Tag = "3"
+        Me.ToolBarButton3.Text = "   ลบ"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.ImageIndex = 3
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Tag = "4"
+        Me.ToolBarButton4.Text = "บันทึก"
+        '
+        'ToolBarButton5
+        '
+        Me.ToolBarButton5.ImageIndex = 4
+        Me.ToolBarButton5.Name = "ToolBarButton5"
+        Me.ToolBarButton5.Tag = "5"
+        Me.ToolBarButton5.Text = "ยกเลิก"
+        '
+        'ToolBarButton6
+        '
+        Me.ToolBarButton6.ImageIndex = 5
+        Me.ToolBarButton6.Name = "ToolBarButton6"
+        Me.ToolBarButton6.Tag = "6"
+        Me.ToolBarButton6.Text = "  แรก"
+        '
+        'ToolBarButton7
+        '
+        Me.ToolBarButton7.ImageIndex = 6
+        Me.ToolBarButton7.Name = "ToolBarButton7"
+        Me.ToolBarButton7.Tag = "7"
+        Me.ToolBarButton7.Text = "  ก่อน"
+        '
+        'ToolBarButton8
+        '
+        Me.ToolBarButton8.ImageIndex = 7
+        Me.ToolBarButton8.Name = "ToolBarButton8"
+        Me.ToolBarButton8.Tag = "8"
+        Me.ToolBarButton8.Text = " ต่อไป"
+        '
+        'ToolBarButton9
+        '
+        Me.ToolBarButton9.ImageIndex = 8
+        Me.ToolBarButton9.Name = "ToolBarButton9"
+        Me.ToolBarButton9.Tag = "9"
+        Me.ToolBarButton9.Text = "สุดท้าย"
+        '
+        'ToolBarButton10
+        '
+        Me.ToolBarButton10.ImageIndex = 9
+        Me.ToolBarButton10.Name = "ToolBarButton10"
+        Me.ToolBarButton10.Tag = "10"
+        Me.ToolBarButton10.Text = " ค้นหา"
+        '
+        'ToolBarButton11
+        '
+        Me.ToolBarButton11.Name = "ToolBarButton11"
+        Me.ToolBarButton11.Tag = "11"
+        '
+        'ToolBarButton12
+        '
+        Me.ToolBarButton12.Name = "ToolBarButton12"
+        Me.ToolBarButton12.Tag = "12"
+        '
+        'ToolBarButton13
+        '
+        Me.ToolBarButton13.ImageIndex = 12
+        Me.ToolBarButton13.Name = "ToolBarButton13"
+        Me.ToolBarButton13.Tag = "13"
+        Me.ToolBarButton13.Text = "   ออก"
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Location = New System.Drawing.Point(0, 488)
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusBarPanel1, Me.StatusBarPanel2, Me.StatusBarPanel4, Me.StatusBarPanel5, Me.StatusBarPanel3})
+        Me.StatusBar1.ShowPanels = True
+        Me.StatusBar1.Size = New System.Drawing.Size(784, 24)
+        Me.StatusBar1.TabIndex = 32
+        Me.StatusBar1.Text = "StatusBar1"
+        '
+        'StatusBarPanel1
+        '
+        Me.StatusBarPanel1.Name = "StatusBarPanel1"
+        Me.StatusBarPanel1.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel1.Width = 150
+        '
+        'StatusBarPanel2
+        '
+        Me.StatusBarPanel2.Name = "StatusBarPanel2"
+        Me.StatusBarPanel2.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        '
+        'StatusBarPanel4
+        '
+        Me.StatusBarPanel4.Icon = CType(resources.GetObject("StatusBarPanel4.Icon"), System.Drawing.Icon)
+        Me.StatusBarPanel4.Name = "StatusBarPanel4"
+        Me.StatusBarPanel4.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel4.Width = 30
+        '
+        'StatusBarPanel5
+        '
+        Me.StatusBarPanel5.Name = "StatusBarPanel5"
+        Me.StatusBarPanel5.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel5.Width = 50
+        '
+        'StatusBarPanel3
+        '
+        Me.StatusBarPanel3.Name = "StatusBarPanel3"
+        Me.StatusBarPanel3.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel3.Width = 300
+        '
+        'XpGradientPanel1
+        '
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox4)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox2)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox3)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox1)
+        Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.XpGradientPanel1.Name = "XpGradientPanel1"
+        Me.XpGradientPanel1.Size = New System.Drawing.Size(784, 512)
+        Me.XpGradientPanel1.StartColor = System.Drawing.Color.White
+        Me.XpGradientPanel1.TabIndex = 33
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox4.Controls.Add(Me.Button2)
+        Me.GroupBox4.Controls.Add(Me.TextBox5)
+        Me.GroupBox4.Controls.Add(Me.ccmMonth)
+        Me.GroupBox4.Controls.Add(Me.Txtno)
+        Me.GroupBox4.Controls.Add(Me.cmbYear)
+        Me.GroupBox4.Controls.Add(Me.Label8)
+        Me.GroupBox4.Controls.Add(Me.Label14)
+        Me.GroupBox4.Controls.Add(Me.Ch3)
+        Me.GroupBox4.Controls.Add(Me.Ch2)
+        Me.GroupBox4.Controls.Add(Me.Ch1)
+        Me.GroupBox4.Controls.Add(Me.Label13)
+        Me.GroupBox4.Location = New System.Drawing.Point(446, 50)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(323, 125)
+        Me.GroupBox4.TabIndex = 32
+        Me.GroupBox4.TabStop = False
+        Me.GroupBox4.Text = "สิทธิ์กดถอยหลังเพื่อทำการเเก้ไข"
+        '
+        'TextBox5
+        '
+        Me.TextBox5.Location = New System.Drawing.Point(171, 9)
+        Me.TextBox5.Name = "TextBox5"
+        Me.TextBox5.Size = New System.Drawing.Size(144, 20)
+        Me.TextBox5.TabIndex = 480
+        '
+        'ccmMonth
+        '
+        Me.ccmMonth.BackColor = System.Drawing.SystemColors.Window
+        Me.ccmMonth.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout6.LayoutString = resources.GetString("GridEXLayout6.LayoutString")
+        Me.ccmMonth.DesignTimeLayout = GridEXLayout6
+        Me.ccmMonth.DisplayMember = "mon_nameT"
+        Me.ccmMonth.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.ccmMonth.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.ccmMonth.Location = New System.Drawing.Point(77, 13)
+        Me.ccmMonth.Name = "ccmMonth"
+        Me.ccmMonth.Size = New System.Drawing.Size(88, 20)
+        Me.ccmMonth.TabIndex = 438
+        Me.ccmMonth.ValueMember = "mon_id"
+        '
+        'Txtno
+        '
+        Me.Txtno.Location = New System.Drawing.Point(78, 81)
+        Me.Txtno.Name = "Txtno"
+        Me.Txtno.Size = New System.Drawing.Size(48, 20)
+        Me.Txtno.TabIndex = 436
+        Me.Txtno.Text = "1"
+        Me.Txtno.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'cmbYear
+        '
+        Me.cmbYear.BackColor = System.Drawing.SystemColors.Window
+        Me.cmbYear.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout7.LayoutString = resources.GetString("GridEXLayout7.LayoutString")
+        Me.cmbYear.DesignTimeLayout = GridEXLayout7
+        Me.cmbYear.DisplayMember = "yea_nameT"
+        Me.cmbYear.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cmbYear.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Near
+        Me.cmbYear.Location = New System.Drawing.Point(77, 47)
+        Me.cmbYear.Name = "cmbYear"
+        Me.cmbYear.Size = New System.Drawing.Size(88, 20)
+        Me.cmbYear.TabIndex = 437
+        Me.cmbYear.ValueMember = "yea_id"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(22, 52)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(52, 13)
+        Me.Label8.TabIndex = 435
+        Me.Label8.Text = "ปีประเมิน"
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Location = New System.Drawing.Point(5, 87)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(70, 13)
+        Me.Label14.TabIndex = 434
+        Me.Label14.Text = "ครั้งที่ประเมิน"
+        '
+        'Ch3
+        '
+        Me.Ch3.AutoSize = True
+        Me.Ch3.Checked = True
+        Me.Ch3.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.Ch3.Location = New System.Drawing.Point(227, 86)
+        Me.Ch3.Name = "Ch3"
+        Me.Ch3.Size = New System.Drawing.Size(84, 17)
+        Me.Ch3.TabIndex = 32
+        Me.Ch3.Text = "ปลดลำดับที่3"
+        Me.Ch3.UseVisualStyleBackColor = True
+        '
+        'Ch2
+        '
+        Me.Ch2.AutoSize = True
+        Me.Ch2.Checked = True
+        Me.Ch2.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.Ch2.Location = New System.Drawing.Point(227, 61)
+        Me.Ch2.Name = "Ch2"
+        Me.Ch2.Size = New System.Drawing.Size(84, 17)
+        Me.Ch2.TabIndex = 31
+        Me.Ch2.Text = "ปลดลำดับที่2"
+        Me.Ch2.UseVisualStyleBackColor = True
+        '
+        'Ch1
+        '
+        Me.Ch1.AutoSize = True
+        Me.Ch1.Checked = True
+        Me.Ch1.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.Ch1.Location = New System.Drawing.Point(227, 38)
+        Me.Ch1.Name = "Ch1"
+        Me.Ch1.Size = New System.Drawing.Size(84, 17)
+        Me.Ch1.TabIndex = 30
+        Me.Ch1.Text = "ปลดลำดับที่1"
+        Me.Ch1.UseVisualStyleBackColor = True
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(5, 20)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(71, 13)
+        Me.Label13.TabIndex = 433
+        Me.Label13.Text = "เดือนประเมิน"
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox2.Controls.Add(Me.CheckBox2)
+        Me.GroupBox2.Controls.Add(Me.CheckBox1)
+        Me.GroupBox2.Controls.Add(Me.TextBox3)
+        Me.GroupBox2.Controls.Add(Me.TextBox2)
+        Me.GroupBox2.Controls.Add(Me.TextBox1)
+        Me.GroupBox2.Controls.Add(Me.Label6)
+        Me.GroupBox2.Controls.Add(Me.Label5)
+        Me.GroupBox2.Controls.Add(Me.Label4)
+        Me.GroupBox2.Location = New System.Drawing.Point(450, 50)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(325, 125)
+        Me.GroupBox2.TabIndex = 22
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "ผู้ดูผลการประเมิน"
+        Me.GroupBox2.Visible = False
+        '
+        'CheckBox2
+        '
+        Me.CheckBox2.AutoSize = True
+        Me.CheckBox2.Location = New System.Drawing.Point(105, 84)
+        Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Size = New System.Drawing.Size(115, 17)
+        Me.CheckBox2.TabIndex = 7
+        Me.CheckBox2.Text = "Copy เฉพาะที่เลือก"
+        Me.CheckBox2.UseVisualStyleBackColor = True
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1.AutoSize = True
+        Me.CheckBox1.Location = New System.Drawing.Point(105, 42)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(95, 17)
+        Me.CheckBox1.TabIndex = 6
+        Me.CheckBox1.Text = "Copy ทั้งแผนก"
+        Me.CheckBox1.UseVisualStyleBackColor = True
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(218, 100)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.Size = New System.Drawing.Size(100, 20)
+        Me.TextBox3.TabIndex = 5
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(218, 61)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(100, 20)
+        Me.TextBox2.TabIndex = 4
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(219, 19)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(100, 20)
+        Me.TextBox1.TabIndex = 3
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.ForeColor = System.Drawing.Color.Blue
+        Me.Label6.Location = New System.Drawing.Point(3, 109)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(96, 13)
+        Me.Label6.TabIndex = 2
+        Me.Label6.Text = "ผู้ดูผลการประเมิน3"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.ForeColor = System.Drawing.Color.Blue
+        Me.Label5.Location = New System.Drawing.Point(4, 65)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(96, 13)
+        Me.Label5.TabIndex = 1
+        Me.Label5.Text = "ผู้ดูผลการประเมิน2"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.ForeColor = System.Drawing.Color.Blue
+        Me.Label4.Location = New System.Drawing.Point(3, 23)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(96, 13)
+        Me.Label4.TabIndex = 0
+        Me.Label4.Text = "ผู้ดูผลการประเมิน1"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox3.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox3.Controls.Add(Me.GroupBox15)
+        Me.GroupBox3.Controls.Add(Me.CheckBox5)
+        Me.GroupBox3.Controls.Add(Me.GridEX4)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 176)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(768, 312)
+        Me.GroupBox3.TabIndex = 10
+        Me.GroupBox3.TabStop = False
+        '
+        'GroupBox15
+        '
+        Me.GroupBox15.Controls.Add(Me.TextBox4)
+        Me.GroupBox15.Controls.Add(Me.Button1)
+        Me.GroupBox15.Controls.Add(Me.Label7)
+        Me.GroupBox15.Controls.Add(Me.GridEX1)
+        Me.GroupBox15.Controls.Add(Me.Button31)
+        Me.GroupBox15.Controls.Add(Me.Button32)
+        Me.GroupBox15.Controls.Add(Me.Button33)
+        Me.GroupBox15.Location = New System.Drawing.Point(25, 19)
+        Me.GroupBox15.Name = "GroupBox15"
+        Me.GroupBox15.Size = New System.Drawing.Size(789, 271)
+        Me.GroupBox15.TabIndex = 478
+        Me.GroupBox15.TabStop = False
+        Me.GroupBox15.Text = "รายชื่อผู้ถูกประเมินที่เกี่ยวข้องกับผู้ประเมินท่านนี้"
+        Me.GroupBox15.Visible = False
+        '
+        'TextBox4
+        '
+        Me.TextBox4.Location = New System.Drawing.Point(255, 19)
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.Size = New System.Drawing.Size(144, 20)
+        Me.TextBox4.TabIndex = 479
+        '
+        'Button1
+        '
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button1.Location = New System.Drawing.Point(470, 19)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(72, 23)
+        Me.Button1.TabIndex = 478
+        Me.Button1.Text = "เปลี่ยน"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.ForeColor = System.Drawing.Color.Blue
+        Me.Label7.Location = New System.Drawing.Point(12, 23)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(120, 13)
+        Me.Label7.TabIndex = 476
+        Me.Label7.Text = "ผู้ประเมินที่ย้ายมาแทนที่"
+        '
+        'GridEX1
+        '
+        Me.GridEX1.AlternatingColors = True
+        Me.GridEX1.AlternatingRowFormatStyle.BackColor = System.Drawing.SystemColors.InactiveCaption
+        Me.GridEX1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GridEX1.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.GridEX1.Cursor = System.Windows.Forms.Cursors.Default
+        GridEXLayout8.LayoutString = resources.GetString("GridEXLayout8.LayoutString")
+        Me.GridEX1.DesignTimeLayout = GridEXLayout8
+        Me.GridEX1.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.GridEX1.EmptyRows = True
+        Me.GridEX1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.GridEX1.GroupByBoxVisible = False
+        Me.GridEX1.Location = New System.Drawing.Point(11, 48)
+        Me.GridEX1.Name = "GridEX1"
+        Me.GridEX1.RecordNavigator = True
+        Me.GridEX1.Size = New System.Drawing.Size(743, 216)
+        Me.GridEX1.TabIndex = 475
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GToolStripMenuItem, Me.GroupByผToolStripMenuItem, Me.GroupByผประเมนToolStripMenuItem, Me.GroupByผถกประเมนToolStripMenuItem, Me.ClearToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(185, 114)
+        '
+        'GToolStripMenuItem
+        '
+        Me.GToolStripMenuItem.Name = "GToolStripMenuItem"
+        Me.GToolStripMenuItem.Size = New System.Drawing.Size(184, 22)
+        Me.GToolStripMenuItem.Text = "Group by หัวข้อประเมิน"
+        '
+        'GroupByผToolStripMenuItem
+        '
+        Me.GroupByผToolStripMenuItem.Name = "GroupByผToolStripMenuItem"
+        Me.GroupByผToolStripMenuItem.Size = New System.Drawing.Size(184, 22)
+        Me.GroupByผToolStripMenuItem.Text = "Group by แผนก"
+        '
+        'GroupByผประเมนToolStripMenuItem
+        '
+        Me.GroupByผประเมนToolStripMenuItem.Name = "GroupByผประเมนToolStripMenuItem"
+        Me.GroupByผประเมนToolStripMenuItem.Size = New System.Drawing.Size(184, 22)
+        Me.GroupByผประเมนToolStripMenuItem.Text = "Group by ผู้ประเมิน"
+        '
+        'GroupByผถกประเมนToolStripMenuItem
+        '
+        Me.GroupByผถกประเมนToolStripMenuItem.Name = "GroupByผถกประเมนToolStripMenuItem"
+        Me.GroupByผถกประเมนToolStripMenuItem.Size = New System.Drawing.Size(184, 22)
+        Me.GroupByผถกประเมนToolStripMenuItem.Text = "Group by ผู้ถูกประเมิน"
+        '
+        'ClearToolStripMenuItem
+        '
+        Me.ClearToolStripMenuItem.Name = "ClearToolStripMenuItem"
+        Me.ClearToolStripMenuItem.Size = New System.Drawing.Size(184, 22)
+        Me.ClearToolStripMenuItem.Text = "Clear"
+        '
+        'Button31
+        '
+        Me.Button31.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button31.Location = New System.Drawing.Point(744, 9)
+        Me.Button31.Name = "Button31"
+        Me.Button31.Size = New System.Drawing.Size(39, 17)
+        Me.Button31.TabIndex = 442
+        Me.Button31.Text = "ปิด"
+        '
+        'Button32
+        '
+        Me.Button32.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button32.Location = New System.Drawing.Point(932, 19)
+        Me.Button32.Name = "Button32"
+        Me.Button32.Size = New System.Drawing.Size(33, 27)
+        Me.Button32.TabIndex = 51
+        Me.Button32.Text = "ปิด"
+        '
+        'Button33
+        '
+        Me.Button33.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button33.Location = New System.Drawing.Point(640, 19)
+        Me.Button33.Name = "Button33"
+        Me.Button33.Size = New System.Drawing.Size(72, 23)
+        Me.Button33.TabIndex = 433
+        Me.Button33.Text = "ปิด"
+        '
+        'CheckBox5
+        '
+        Me.CheckBox5.AutoSize = True
+        Me.CheckBox5.Location = New System.Drawing.Point(461, 287)
+        Me.CheckBox5.Name = "CheckBox5"
+        Me.CheckBox5.Size = New System.Drawing.Size(303, 17)
+        Me.CheckBox5.TabIndex = 475
+        Me.CheckBox5.Text = "ย้ายแทนที่(ผู้ประเมินลำดับสุดท้ายรวมถึงการประเมินทั้งหมด)"
+        Me.CheckBox5.UseVisualStyleBackColor = True
+        Me.CheckBox5.Visible = False
+        '
+        'GridEX4
+        '
+        Me.GridEX4.AlternatingColors = True
+        Me.GridEX4.AlternatingRowFormatStyle.BackColor = System.Drawing.SystemColors.InactiveCaption
+        Me.GridEX4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GridEX4.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.GridEX4.Cursor = System.Windows.Forms.Cursors.Default
+        GridEXLayout9.LayoutString = resources.GetString("GridEXLayout9.LayoutString")
+        Me.GridEX4.DesignTimeLayout = GridEXLayout9
+        Me.GridEX4.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.GridEX4.EmptyRows = True
+        Me.GridEX4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.GridEX4.GroupByBoxVisible = False
+        Me.GridEX4.Location = New System.Drawing.Point(13, 14)
+        Me.GridEX4.Name = "GridEX4"
+        Me.GridEX4.RecordNavigator = True
+        Me.GridEX4.Size = New System.Drawing.Size(743, 267)
+        Me.GridEX4.TabIndex = 474
+        '
+        'ContextMenu2
+        '
+        Me.ContextMenu2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem6, Me.MenuItem18, Me.MenuItem19, Me.MenuItem22, Me.MenuItem17})
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 0
+        Me.MenuItem6.Text = "Clear"
+        '
+        'MenuItem18
+        '
+        Me.MenuItem18.Index = 1
+        Me.MenuItem18.Text = "Group by วันที่เริ่มอบรม"
+        '
+        'MenuItem19
+        '
+        Me.MenuItem19.Index = 2
+        Me.MenuItem19.Text = "Group by ตามการป้อนข้อมูลล่าสุด"
+        '
+        'MenuItem22
+        '
+        Me.MenuItem22.Index = 3
+        Me.MenuItem22.Text = "Group by รหัสหลักสูตร"
+        '
+        'MenuItem17
+        '
+        Me.MenuItem17.Index = 4
+        Me.MenuItem17.Text = "กำหนดการประเมินคะแนน"
+        '
+        'Button2
+        '
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button2.Location = New System.Drawing.Point(144, 96)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(72, 23)
+        Me.Button2.TabIndex = 480
+        Me.Button2.Text = "ยืนยัน"
+        '
+        'frmAddevaPLCPL
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ClientSize = New System.Drawing.Size(784, 512)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.tlbMenubar)
+        Me.Controls.Add(Me.XpGradientPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmAddevaPLCPL"
+        Me.Text = "frmAddevaPL"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.XpGradientPanel1.ResumeLayout(False)
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox4.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.GroupBox15.ResumeLayout(False)
+        Me.GroupBox15.PerformLayout()
+        CType(Me.GridEX1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        CType(Me.GridEX4, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

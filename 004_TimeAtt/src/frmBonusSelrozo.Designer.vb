@@ -1,0 +1,52 @@
+Partial Class frmBonusSelrozo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents img As System.Windows.Forms.ImageList
+    Friend WithEvents ImgView As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ccb2 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccb1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents mccMonth As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents ccmYear As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccmPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents xgp1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents XtraProgressBar1 As GotXtraCC.XtraProgressBar
+    Friend WithEvents ProgressBar_Wait1 As WindowsApplication2.ProgressBar_Wait
+    Friend WithEvents xgp2 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents XpGradientPanel2 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSetLeaveindexNo As System.Windows.Forms.Button
+    Friend WithEvents GridEX_ConfigBonusSelrozo As Janus.Windows.GridEX.GridEX
+    Friend WithEvents nudPayRateTemporary As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudPayRateStd As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudWorkLife As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GridEX_Position As Janus.Windows.GridEX.GridEX
+    Friend WithEvents btnSaveConfigBonus As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents CmbAGE As Janus.Windows.CalendarCombo.CalendarCombo
+End Class

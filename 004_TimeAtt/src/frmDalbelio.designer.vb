@@ -1,0 +1,858 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmDalbelio
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDalbelio))
+        Dim GridEXLayout8 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout9 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout10 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout11 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout12 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout13 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout1 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Me.tlbMenubar = New Tiger.ToolBar
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton6 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton7 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton8 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton9 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton10 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton13 = New System.Windows.Forms.ToolBarButton
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.StatusBar1 = New NETXP.Controls.Bars.StatusBar
+        Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel4 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel5 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel3 = New System.Windows.Forms.StatusBarPanel
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.xgp1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.XtraProgressBar1 = New GotXtraCC.XtraProgressBar
+        Me.ProgressBar_Wait1 = New WindowsApplication2.ProgressBar_Wait
+        Me.xgp2 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.gexPerson = New Janus.Windows.GridEX.GridEX
+        Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.mcc_SelectGroup = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.rdb_Cm1 = New System.Windows.Forms.RadioButton
+        Me.rdb_IDEmp = New System.Windows.Forms.RadioButton
+        Me.rdb_All = New System.Windows.Forms.RadioButton
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Button4 = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.mccMonth = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.ccmYear = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.ccmPeriod = New System.Windows.Forms.ComboBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.ccb1 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.ccb2 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.img = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImgView = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel1.SuspendLayout()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.XpGradientPanel1.SuspendLayout()
+        Me.xgp1.SuspendLayout()
+        CType(Me.gexPerson, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'tlbMenubar
+        '
+        Me.tlbMenubar.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ToolBarButton3, Me.ToolBarButton4, Me.ToolBarButton5, Me.ToolBarButton6, Me.ToolBarButton7, Me.ToolBarButton8, Me.ToolBarButton9, Me.ToolBarButton10, Me.ToolBarButton11, Me.ToolBarButton12, Me.ToolBarButton13})
+        Me.tlbMenubar.ButtonSize = New System.Drawing.Size(36, 49)
+        Me.tlbMenubar.DisFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.DisFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.DropDownArrows = True
+        Me.tlbMenubar.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.tlbMenubar.FontColor = System.Drawing.Color.Black
+        Me.tlbMenubar.Form = Nothing
+        Me.tlbMenubar.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.ImageList = Me.ImageList1
+        Me.tlbMenubar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbMenubar.Name = "tlbMenubar"
+        Me.tlbMenubar.OverBorderColor = System.Drawing.Color.RosyBrown
+        Me.tlbMenubar.OverBorderCurve = CType(15, Byte)
+        Me.tlbMenubar.OverBorderSize = CType(1, Byte)
+        Me.tlbMenubar.OverEndColor = System.Drawing.Color.DarkGreen
+        Me.tlbMenubar.OverFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.OverFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.OverGradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.OverStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.SepEndColor = System.Drawing.Color.DarkBlue
+        Me.tlbMenubar.SepSize = CType(3, Byte)
+        Me.tlbMenubar.SepStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.ShowToolTips = True
+        Me.tlbMenubar.Size = New System.Drawing.Size(784, 53)
+        Me.tlbMenubar.StartColor = System.Drawing.Color.White
+        Me.tlbMenubar.TabIndex = 19
+        Me.tlbMenubar.TextFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.ImageIndex = 0
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Tag = "1"
+        Me.ToolBarButton1.Text = " เพิ่ม"
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.ImageIndex = 1
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Tag = "2"
+        Me.ToolBarButton2.Text = "แก้ไข"
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.ImageIndex = 2
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Tag = "3"
+        Me.ToolBarButton3.Text = "   ลบ"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.ImageIndex = 3
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Tag = "4"
+        Me.ToolBarButton4.Text = "บันทึก"
+        '
+        'ToolBarButton5
+        '
+        Me.ToolBarButton5.ImageIndex = 4
+        Me.ToolBarButton5.Name = "ToolBarButton5"
+        Me.ToolBarButton5.Tag = "5"
+        Me.ToolBarButton5.Text = "ยกเลิก"
+        '
+        'ToolBarButton6
+        '
+        Me.ToolBarButton6.ImageIndex = 5
+        Me.ToolBarButton6.Name = "ToolBarButton6"
+        Me.ToolBarButton6.Tag = "6"
+        Me.ToolBarButton6.Text = "  แรก"
+        '
+        'ToolBarButton7
+        '
+        Me.ToolBarButton7.ImageIndex = 6
+        Me.ToolBarButton7.Name = "ToolBarButton7"
+        Me.ToolBarButton7.Tag = "7"
+        Me.ToolBarButton7.Text = "  ก่อน"
+        '
+        'ToolBarButton8
+        '
+        Me.ToolBarButton8.ImageIndex = 7
+        Me.ToolBarButton8.Name = "ToolBarButton8"
+        Me.ToolBarButton8.Tag = "8"
+        Me.ToolBarButton8.Text = " ต่อไป"
+        '
+        'ToolBarButton9
+        '
+        Me.ToolBarButton9.ImageIndex = 8
+        Me.ToolBarButton9.Name = "ToolBarButton9"
+        Me.ToolBarButton9.Tag = "9"
+        Me.ToolBarButton9.Text = "สุดท้าย"
+        '
+        'ToolBarButton10
+        '
+        Me.ToolBarButton10.ImageIndex = 9
+        Me.ToolBarButton10.Name = "ToolBarButton10"
+        Me.ToolBarButton10.Tag = "10"
+        Me.ToolBarButton10.Text = " ค้นหา"
+        '
+        'ToolBarButton11
+        '
+        Me.ToolBarButton11.Name = "ToolBarButton11"
+        Me.ToolBarButton11.Tag = "11"
+        '
+        'ToolBarButton12
+        '
+        Me.ToolBarButton12.Name = "ToolBarButton12"
+        Me.ToolBarButton12.Tag = "12"
+        '
+        'ToolBarButton13
+        '
+        Me.ToolBarButton13.ImageIndex = 12
+        Me.ToolBarButton13.Name = "ToolBarButton13"
+        Me.ToolBarButton13.Tag = "13"
+        Me.ToolBarButton13.Text = "   ออก"
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        Me.ImageList1.Images.SetKeyName(7, "")
+        Me.ImageList1.Images.SetKeyName(8, "")
+        Me.ImageList1.Images.SetKeyName(9, "")
+        Me.ImageList1.Images.SetKeyName(10, "")
+        Me.ImageList1.Images.SetKeyName(11, "")
+        Me.ImageList1.Images.SetKeyName(12, "")
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Location = New System.Drawing.Point(0, 488)
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusBarPanel1, Me.StatusBarPanel2, Me.StatusBarPanel4, Me.StatusBarPanel5, Me.StatusBarPanel3})
+        Me.StatusBar1.ShowPanels = True
+        Me.StatusBar1.Size = New System.Drawing.Size(784, 24)
+        Me.StatusBar1.TabIndex = 33
+        Me.StatusBar1.Text = "StatusBar1"
+        '
+        'StatusBarPanel1
+        '
+        Me.StatusBarPanel1.Name = "StatusBarPanel1"
+        Me.StatusBarPanel1.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel1.Width = 150
+        '
+        'StatusBarPanel2
+        '
+        Me.StatusBarPanel2.Name = "StatusBarPanel2"
+        Me.StatusBarPanel2.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        '
+        'StatusBarPanel4
+        '
+        Me.StatusBarPanel4.Name = "StatusBarPanel4"
+        Me.StatusBarPanel4.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel4.Width = 30
+        '
+        'StatusBarPanel5
+        '
+        Me.StatusBarPanel5.Name = "StatusBarPanel5"
+        Me.StatusBarPanel5.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel5.Width = 50
+        '
+        'StatusBarPanel3
+        '
+        Me.StatusBarPanel3.Name = "StatusBarPanel3"
+        Me.StatusBarPanel3.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel3.Width = 300
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.TabControl1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 53)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(784, 435)
+        Me.Panel1.TabIndex = 34
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl1.Location = New System.Drawing.Point(0, 0)
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(784, 435)
+        Me.TabControl1.TabIndex = 0
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Controls.Add(Me.XpGradientPanel1)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 22)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Size = New System.Drawing.Size(776, 409)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "คำนวนเงินวันอาทิตย์"
+        Me.TabPage1.UseVisualStyleBackColor = True
+        '
+        'XpGradientPanel1
+        '
+        Me.XpGradientPanel1.Controls.Add(Me.xgp1)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp2)
+        Me.XpGradientPanel1.Controls.Add(Me.gexPerson)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox3)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox1)
+        Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.XpGradientPanel1.Name = "XpGradientPanel1"
+        Me.XpGradientPanel1.Size = New System.Drawing.Size(776, 409)
+        Me.XpGradientPanel1.StartColor = System.Drawing.Color.White
+        Me.XpGradientPanel1.TabIndex = 0
+        '
+        'xgp1
+        '
+        Me.xgp1.BackColor = System.Drawing.Color.Transparent
+        Me.xgp1.Controls.Add(Me.XtraProgressBar1)
+        Me.xgp1.Controls.Add(Me.ProgressBar_Wait1)
+        Me.xgp1.EndColor = System.Drawing.Color.LavenderBlush
+        Me.xgp1.Location = New System.Drawing.Point(216, 112)
+        Me.xgp1.Name = "xgp1"
+        Me.xgp1.Size = New System.Drawing.Size(368, 112)
+        Me.xgp1.StartColor = System.Drawing.Color.White
+        Me.xgp1.TabIndex = 32
+        Me.xgp1.Visible = False
+        '
+        'XtraProgressBar1
+        '
+        Me.XtraProgressBar1.BackColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BackColor2 = System.Drawing.Color.DeepSkyBlue
+        Me.XtraProgressBar1.BarColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BarColor2 = System.Drawing.Color.HotPink
+        Me.XtraProgressBar1.Location = New System.Drawing.Point(16, 40)
+        Me.XtraProgressBar1.Name = "XtraProgressBar1"
+        Me.XtraProgressBar1.Size = New System.Drawing.Size(336, 32)
+        Me.XtraProgressBar1.TabIndex = 0
+        '
+        'ProgressBar_Wait1
+        '
+        Me.ProgressBar_Wait1.Location = New System.Drawing.Point(8, 23)
+        Me.ProgressBar_Wait1.Name = "ProgressBar_Wait1"
+        Me.ProgressBar_Wait1.Size = New System.Drawing.Size(352, 64)
+        Me.ProgressBar_Wait1.TabIndex = 1
+        Me.ProgressBar_Wait1.Text = "ProgressBar_Wait1"
+        '
+        'xgp2
+        '
+        Me.xgp2.BackColor = System.Drawing.Color.Transparent
+        Me.xgp2.EndColor = System.Drawing.Color.Black
+        Me.xgp2.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.xgp2.Location = New System.Drawing.Point(240, 136)
+        Me.xgp2.Name = "xgp2"
+        Me.xgp2.Size = New System.Drawing.Size(360, 112)
+        Me.xgp2.StartColor = System.Drawing.Color.Black
+        Me.xgp2.TabIndex = 33
+        Me.xgp2.Visible = False
+        '
+        'gexPerson
+        '
+        Me.gexPerson.AlternatingRowFormatStyle.BackColor = System.Drawing.SystemColors.InactiveCaptionText
+        Me.gexPerson.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gexPerson.BackColor = System.Drawing.Color.Honeydew
+        Me.gexPerson.ContextMenu = Me.ContextMenu1
+        Me.gexPerson.Cursor = System.Windows.Forms.Cursors.Default
+        GridEXLayout8.LayoutString = resources.GetString("GridEXLayout8.LayoutString")
+        Me.gexPerson.DesignTimeLayout = GridEXLayout8
+        Me.gexPerson.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.gexPerson.EmptyRows = True
+        Me.gexPerson.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.gexPerson.GridLineColor = System.Drawing.Color.Goldenrod
+        Me.gexPerson.GridLineStyle = Janus.Windows.GridEX.GridLineStyle.Solid
+        Me.gexPerson.GroupByBoxVisible = False
+        Me.gexPerson.Location = New System.Drawing.Point(280, 12)
+        Me.gexPerson.Name = "gexPerson"
+        Me.gexPerson.RecordNavigator = True
+        Me.gexPerson.RowFormatStyle.BackColor = System.Drawing.Color.Honeydew
+        Me.gexPerson.Size = New System.Drawing.Size(488, 390)
+        Me.gexPerson.TabIndex = 21
+        '
+        'ContextMenu1
+        '
+        Me.ContextMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem2})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.Text = "ตรวจสอบข้อมูล"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 1
+        Me.MenuItem2.Text = "กำหนดวันที่ตรวจสอบ"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox3.Controls.Add(Me.mcc_SelectGroup)
+        Me.GroupBox3.Controls.Add(Me.mccE_Cm1)
+        Me.GroupBox3.Controls.Add(Me.mccS_Cm1)
+        Me.GroupBox3.Controls.Add(Me.mccE_Emp)
+        Me.GroupBox3.Controls.Add(Me.mccS_Emp)
+        Me.GroupBox3.Controls.Add(Me.Label3)
+        Me.GroupBox3.Controls.Add(Me.Label2)
+        Me.GroupBox3.Controls.Add(Me.rdb_Cm1)
+        Me.GroupBox3.Controls.Add(Me.rdb_IDEmp)
+        Me.GroupBox3.Controls.Add(Me.rdb_All)
+        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 8)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(264, 168)
+        Me.GroupBox3.TabIndex = 13
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "ขอบเขต"
+        '
+        'mcc_SelectGroup
+        '
+        Me.mcc_SelectGroup.BackColor = System.Drawing.SystemColors.Window
+        Me.mcc_SelectGroup.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout9.LayoutString = resources.GetString("GridEXLayout9.LayoutString")
+        Me.mcc_SelectGroup.DesignTimeLayout = GridEXLayout9
+        Me.mcc_SelectGroup.DisplayMember = "P_Name"
+        Me.mcc_SelectGroup.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mcc_SelectGroup.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mcc_SelectGroup.Location = New System.Drawing.Point(104, 88)
+        Me.mcc_SelectGroup.Name = "mcc_SelectGroup"
+        Me.mcc_SelectGroup.Size = New System.Drawing.Size(144, 20)
+        Me.mcc_SelectGroup.TabIndex = 28
+        Me.mcc_SelectGroup.ValueMember = "ID"
+        '
+        'mccE_Cm1
+        '
+        Me.mccE_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout10.LayoutString = resources.GetString("GridEXLayout10.LayoutString")
+        Me.mccE_Cm1.DesignTimeLayout = GridEXLayout10
+        Me.mccE_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccE_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccE_Cm1.Location = New System.Drawing.Point(104, 136)
+        Me.mccE_Cm1.Name = "mccE_Cm1"
+        Me.mccE_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Cm1.TabIndex = 27
+        Me.mccE_Cm1.ValueMember = "ID"
+        '
+        'mccS_Cm1
+        '
+        Me.mccS_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout11.LayoutString = resources.GetString("GridEXLayout11.LayoutString")
+        Me.mccS_Cm1.DesignTimeLayout = GridEXLayout11
+        Me.mccS_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccS_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccS_Cm1.Location = New System.Drawing.Point(104, 112)
+        Me.mccS_Cm1.Name = "mccS_Cm1"
+        Me.mccS_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Cm1.TabIndex = 26
+        Me.mccS_Cm1.ValueMember = "ID"
+        '
+        'mccE_Emp
+        '
+        Me.mccE_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout12.LayoutString = resources.GetString("GridEXLayout12.LayoutString")
+        Me.mccE_Emp.DesignTimeLayout = GridEXLayout12
+        Me.mccE_Emp.DisplayMember = "PersonCode"
+        Me.mccE_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccE_Emp.Location = New System.Drawing.Point(104, 64)
+        Me.mccE_Emp.Name = "mccE_Emp"
+        Me.mccE_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Emp.TabIndex = 24
+        Me.mccE_Emp.ValueMember = "PersonID"
+        '
+        'mccS_Emp
+        '
+        Me.mccS_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout13.LayoutString = resources.GetString("GridEXLayout13.LayoutString")
+        Me.mccS_Emp.DesignTimeLayout = GridEXLayout13
+        Me.mccS_Emp.DisplayMember = "PersonCode"
+        Me.mccS_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccS_Emp.Location = New System.Drawing.Point(104, 38)
+        Me.mccS_Emp.Name = "mccS_Emp"
+        Me.mccS_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Emp.TabIndex = 23
+        Me.mccS_Emp.ValueMember = "PersonID"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(73, 64)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(23, 20)
+        Me.Label3.TabIndex = 20
+        Me.Label3.Text = "ถึง"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(76, 136)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(20, 20)
+        Me.Label2.TabIndex = 19
+        Me.Label2.Text = "ถึง"
+        '
+        'rdb_Cm1
+        '
+        Me.rdb_Cm1.Location = New System.Drawing.Point(16, 88)
+        Me.rdb_Cm1.Name = "rdb_Cm1"
+        Me.rdb_Cm1.Size = New System.Drawing.Size(88, 20)
+        Me.rdb_Cm1.TabIndex = 11
+        Me.rdb_Cm1.Text = "เลือกกลุ่มข้อมูล"
+        '
+        'rdb_IDEmp
+        '
+        Me.rdb_IDEmp.Location = New System.Drawing.Point(16, 39)
+        Me.rdb_IDEmp.Name = "rdb_IDEmp"
+        Me.rdb_IDEmp.Size = New System.Drawing.Size(104, 16)
+        Me.rdb_IDEmp.TabIndex = 9
+        Me.rdb_IDEmp.Text = "รหัสพนักงาน"
+        '
+        'rdb_All
+        '
+        Me.rdb_All.Location = New System.Drawing.Point(16, 16)
+        Me.rdb_All.Name = "rdb_All"
+        Me.rdb_All.Size = New System.Drawing.Size(104, 20)
+        Me.rdb_All.TabIndex = 8
+        Me.rdb_All.Text = "ทั้งหมด"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(32, 112)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(56, 16)
+        Me.Label1.TabIndex = 29
+        Me.Label1.Text = "เลือกข้อมูล"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox1.Controls.Add(Me.Button4)
+        Me.GroupBox1.Controls.Add(Me.Button2)
+        Me.GroupBox1.Controls.Add(Me.mccMonth)
+        Me.GroupBox1.Controls.Add(Me.ccmYear)
+        Me.GroupBox1.Controls.Add(Me.ccmPeriod)
+        Me.GroupBox1.Controls.Add(Me.Label10)
+        Me.GroupBox1.Controls.Add(Me.Button3)
+        Me.GroupBox1.Controls.Add(Me.Label11)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.Button1)
+        Me.GroupBox1.Controls.Add(Me.ccb1)
+        Me.GroupBox1.Controls.Add(Me.Label12)
+        Me.GroupBox1.Controls.Add(Me.ccb2)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 176)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(264, 224)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'Button4
+        '
+        Me.Button4.BackColor = System.Drawing.Color.Transparent
+        Me.Button4.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button4.Location = New System.Drawing.Point(24, 168)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(104, 48)
+        Me.Button4.TabIndex = 55
+        Me.Button4.Text = "Excel"
+        Me.Button4.UseVisualStyleBackColor = False
+        '
+        'Button2
+        '
+        Me.Button2.BackColor = System.Drawing.Color.Transparent
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button2.Location = New System.Drawing.Point(24, 114)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(104, 48)
+        Me.Button2.TabIndex = 54
+        Me.Button2.Text = "ตั้งค่าพนักงาน"
+        Me.Button2.UseVisualStyleBackColor = False
+        '
+        'mccMonth
+        '
+        Me.mccMonth.BackColor = System.Drawing.SystemColors.Window
+        Me.mccMonth.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout1.LayoutString = resources.GetString("GridEXLayout1.LayoutString")
+        Me.mccMonth.DesignTimeLayout = GridEXLayout1
+        Me.mccMonth.DisplayMember = "M_Name"
+        Me.mccMonth.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccMonth.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccMonth.Location = New System.Drawing.Point(96, 32)
+        Me.mccMonth.Name = "mccMonth"
+        Me.mccMonth.Size = New System.Drawing.Size(88, 20)
+        Me.mccMonth.TabIndex = 49
+        Me.mccMonth.ValueMember = "ID"
+        '
+        'ccmYear
+        '
+        Me.ccmYear.BindableValue = New Date(2004, 12, 13, 0, 0, 0, 0)
+        Me.ccmYear.CustomFormat = "yyyy"
+        Me.ccmYear.DateFormat = Janus.Windows.CalendarCombo.DateFormat.Custom
+        '
+        '
+        '
+        Me.ccmYear.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccmYear.DropDownCalendar.Name = ""
+        Me.ccmYear.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccmYear.DropDownCalendar.TabIndex = 0
+        Me.ccmYear.Location = New System.Drawing.Point(24, 32)
+        Me.ccmYear.Name = "ccmYear"
+        Me.ccmYear.ShowDropDown = False
+        Me.ccmYear.ShowUpDown = True
+        Me.ccmYear.Size = New System.Drawing.Size(64, 20)
+        Me.ccmYear.TabIndex = 48
+        Me.ccmYear.Value = New Date(2004, 12, 13, 0, 0, 0, 0)
+        '
+        'ccmPeriod
+        '
+        Me.ccmPeriod.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6"})
+        Me.ccmPeriod.Location = New System.Drawing.Point(192, 32)
+        Me.ccmPeriod.Name = "ccmPeriod"
+        Me.ccmPeriod.Size = New System.Drawing.Size(56, 21)
+        Me.ccmPeriod.TabIndex = 53
+        '
+        'Label10
+        '
+        Me.Label10.Location = New System.Drawing.Point(96, 16)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(40, 16)
+        Me.Label10.TabIndex = 51
+        Me.Label10.Text = "เดือน"
+        Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Button3
+        '
+        Me.Button3.BackColor = System.Drawing.Color.Transparent
+        Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button3.Location = New System.Drawing.Point(144, 168)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(104, 48)
+        Me.Button3.TabIndex = 22
+        Me.Button3.Text = "โอนเข้ารายการได้  (ส่งเงินเดือน)"
+        Me.Button3.UseVisualStyleBackColor = False
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(32, 16)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(24, 16)
+        Me.Label11.TabIndex = 50
+        Me.Label11.Text = "ปี"
+        Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(200, 16)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(40, 16)
+        Me.Label5.TabIndex = 52
+        Me.Label5.Text = "งวด"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(8, 64)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(96, 24)
+        Me.Label4.TabIndex = 47
+        Me.Label4.Text = "เลือกวันที่คำนวน"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.Transparent
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button1.Location = New System.Drawing.Point(144, 114)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(104, 48)
+        Me.Button1.TabIndex = 44
+        Me.Button1.Text = "ประมวลผลเงิน "
+        Me.Button1.UseVisualStyleBackColor = False
+        '
+        'ccb1
+        '
+        Me.ccb1.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb1.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb1.DropDownCalendar.Name = ""
+        Me.ccb1.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb1.DropDownCalendar.TabIndex = 0
+        Me.ccb1.Location = New System.Drawing.Point(104, 64)
+        Me.ccb1.Name = "ccb1"
+        Me.ccb1.Size = New System.Drawing.Size(144, 20)
+        Me.ccb1.TabIndex = 0
+        Me.ccb1.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(55, 88)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(41, 20)
+        Me.Label12.TabIndex = 39
+        Me.Label12.Text = "ถึง"
+        '
+        'ccb2
+        '
+        Me.ccb2.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb2.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb2.DropDownCalendar.Name = ""
+        Me.ccb2.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb2.DropDownCalendar.TabIndex = 0
+        Me.ccb2.Location = New System.Drawing.Point(104, 88)
+        Me.ccb2.Name = "ccb2"
+        Me.ccb2.Size = New System.Drawing.Size(144, 20)
+        Me.ccb2.TabIndex = 1
+        Me.ccb2.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'img
+        '
+        Me.img.ImageStream = CType(resources.GetObject("img.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.img.TransparentColor = System.Drawing.Color.Transparent
+        Me.img.Images.SetKeyName(0, "")
+        Me.img.Images.SetKeyName(1, "")
+        Me.img.Images.SetKeyName(2, "")
+        Me.img.Images.SetKeyName(3, "")
+        Me.img.Images.SetKeyName(4, "")
+        Me.img.Images.SetKeyName(5, "")
+        '
+        'ImgView
+        '
+        Me.ImgView.ImageStream = CType(resources.GetObject("ImgView.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgView.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgView.Images.SetKeyName(0, "")
+        Me.ImgView.Images.SetKeyName(1, "")
+        Me.ImgView.Images.SetKeyName(2, "")
+        Me.ImgView.Images.SetKeyName(3, "")
+        Me.ImgView.Images.SetKeyName(4, "")
+        Me.ImgView.Images.SetKeyName(5, "")
+        '
+        'ImageList2
+        '
+        Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList2.Images.SetKeyName(0, "")
+        '
+        'frmDalbelio
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(784, 512)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.tlbMenubar)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmDalbelio"
+        Me.Text = "frmDiligent"
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel1.ResumeLayout(False)
+        Me.TabControl1.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.XpGradientPanel1.ResumeLayout(False)
+        Me.xgp1.ResumeLayout(False)
+        CType(Me.gexPerson, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents tlbMenubar As Tiger.ToolBar
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton6 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton7 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton8 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton10 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton12 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton13 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents StatusBar1 As NETXP.Controls.Bars.StatusBar
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel2 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel4 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel5 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel3 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents mcc_SelectGroup As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mccE_Cm1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mccS_Cm1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mccE_Emp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mccS_Emp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents rdb_Cm1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdb_IDEmp As System.Windows.Forms.RadioButton
+    Friend WithEvents rdb_All As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents gexPerson As Janus.Windows.GridEX.GridEX
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents img As System.Windows.Forms.ImageList
+    Friend WithEvents ImgView As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ccb2 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccb1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents mccMonth As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents ccmYear As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccmPeriod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents xgp1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents XtraProgressBar1 As GotXtraCC.XtraProgressBar
+    Friend WithEvents ProgressBar_Wait1 As WindowsApplication2.ProgressBar_Wait
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents xgp2 As mdobler.XPCommonControls.XPGradientPanel
+End Class

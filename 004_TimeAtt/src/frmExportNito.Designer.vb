@@ -1,0 +1,369 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmExportNito
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ImgView As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents img As System.Windows.Forms.ImageList
+    Friend WithEvents gexTree As Janus.Windows.GridEX.GridEX
+    Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents gexTime As Janus.Windows.GridEX.GridEX
+    Friend WithEvents xgp1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents XtraProgressBar1 As GotXtraCC.XtraProgressBar
+    Friend WithEvents ProgressBar_Wait1 As WindowsApplication2.ProgressBar_Wait
+    Friend WithEvents xgp2 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ccb1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccb2 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim GridEXLayout1 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmExportNito))
+        Dim GridEXLayout2 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
+        Me.gexTree = New Janus.Windows.GridEX.GridEX
+        Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.MenuItem9 = New System.Windows.Forms.MenuItem
+        Me.img = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImgView = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
+        Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.ccb2 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.ccb1 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.xgp1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.XtraProgressBar1 = New GotXtraCC.XtraProgressBar
+        Me.ProgressBar_Wait1 = New WindowsApplication2.ProgressBar_Wait
+        Me.xgp2 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.gexTime = New Janus.Windows.GridEX.GridEX
+        Me.Button1 = New System.Windows.Forms.Button
+        CType(Me.gexTree, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.XpGradientPanel1.SuspendLayout()
+        Me.xgp1.SuspendLayout()
+        CType(Me.gexTime, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'gexTree
+        '
+        Me.gexTree.AllowEdit = Janus.Windows.GridEX.InheritableBoolean.[False]
+        Me.gexTree.AlternatingRowFormatStyle.BackColor = System.Drawing.Color.Ivory
+        Me.gexTree.BackColor = System.Drawing.Color.Honeydew
+        Me.gexTree.ContextMenu = Me.ContextMenu1
+        Me.gexTree.Cursor = System.Windows.Forms.Cursors.Default
+        Me.gexTree.DataMember = "PNT_Person"
+        GridEXLayout1.LayoutString = resources.GetString("GridEXLayout1.LayoutString")
+        Me.gexTree.DesignTimeLayout = GridEXLayout1
+        Me.gexTree.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.gexTree.ExternalImageList = Me.img
+        Me.gexTree.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!)
+        Me.gexTree.GridLines = Janus.Windows.GridEX.GridLines.Horizontal
+        Me.gexTree.GroupByBoxVisible = False
+        Me.gexTree.GroupMode = Janus.Windows.GridEX.GroupMode.Collapsed
+        Me.gexTree.GroupRowFormatStyle.BackColor = System.Drawing.Color.LightBlue
+        Me.gexTree.Location = New System.Drawing.Point(16, 80)
+        Me.gexTree.Name = "gexTree"
+        Me.gexTree.RecordNavigator = True
+        Me.gexTree.RecordNavigatorText = " | "
+        Me.gexTree.RowFormatStyle.BackColor = System.Drawing.Color.Honeydew
+        Me.gexTree.RowFormatStyle.BackColorGradient = System.Drawing.Color.White
+        Me.gexTree.Size = New System.Drawing.Size(128, 264)
+        Me.gexTree.TabIndex = 1
+        '
+        'ContextMenu1
+        '
+        Me.ContextMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem2, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.MenuItem7, Me.MenuItem8, Me.MenuItem9})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.Text = "ยกเลิก"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 1
+        Me.MenuItem2.Text = "ตำแหน่ง"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 2
+        Me.MenuItem3.Text = "By CMB1"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 3
+        Me.MenuItem4.Text = "By CMB2"
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 4
+        Me.MenuItem5.Text = "By CMB3"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 5
+        Me.MenuItem6.Text = "By CMB4"
+        '
+        'MenuItem7
+        '
+        Me.MenuItem7.Index = 6
+        Me.MenuItem7.Text = "By CMB5"
+        '
+        'MenuItem8
+        '
+        Me.MenuItem8.Index = 7
+        Me.MenuItem8.Text = "By CMB6"
+        '
+        'MenuItem9
+        '
+        Me.MenuItem9.Index = 8
+        Me.MenuItem9.Text = "Show Table"
+        '
+        'img
+        '
+        Me.img.ImageStream = CType(resources.GetObject("img.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.img.TransparentColor = System.Drawing.Color.Transparent
+        Me.img.Images.SetKeyName(0, "")
+        Me.img.Images.SetKeyName(1, "")
+        Me.img.Images.SetKeyName(2, "")
+        Me.img.Images.SetKeyName(3, "")
+        Me.img.Images.SetKeyName(4, "")
+        Me.img.Images.SetKeyName(5, "")
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        Me.ImageList1.Images.SetKeyName(7, "")
+        Me.ImageList1.Images.SetKeyName(8, "")
+        Me.ImageList1.Images.SetKeyName(9, "")
+        Me.ImageList1.Images.SetKeyName(10, "")
+        Me.ImageList1.Images.SetKeyName(11, "")
+        Me.ImageList1.Images.SetKeyName(12, "")
+        '
+        'ImgView
+        '
+        Me.ImgView.ImageStream = CType(resources.GetObject("ImgView.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgView.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgView.Images.SetKeyName(0, "")
+        Me.ImgView.Images.SetKeyName(1, "")
+        Me.ImgView.Images.SetKeyName(2, "")
+        Me.ImgView.Images.SetKeyName(3, "")
+        Me.ImgView.Images.SetKeyName(4, "")
+        Me.ImgView.Images.SetKeyName(5, "")
+        '
+        'ImageList2
+        '
+        Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList2.Images.SetKeyName(0, "")
+        '
+        'XpGradientPanel1
+        '
+        Me.XpGradientPanel1.Controls.Add(Me.Label4)
+        Me.XpGradientPanel1.Controls.Add(Me.ccb2)
+        Me.XpGradientPanel1.Controls.Add(Me.ccb1)
+        Me.XpGradientPanel1.Controls.Add(Me.Button3)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp1)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp2)
+        Me.XpGradientPanel1.Controls.Add(Me.gexTime)
+        Me.XpGradientPanel1.Controls.Add(Me.Button1)
+        Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.XpGradientPanel1.Name = "XpGradientPanel1"
+        Me.XpGradientPanel1.Size = New System.Drawing.Size(1099, 485)
+        Me.XpGradientPanel1.StartColor = System.Drawing.Color.White
+        Me.XpGradientPanel1.TabIndex = 33
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Location = New System.Drawing.Point(21, 25)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(52, 13)
+        Me.Label4.TabIndex = 47
+        Me.Label4.Text = "เลือกวันที่"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'ccb2
+        '
+        Me.ccb2.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb2.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb2.DropDownCalendar.Name = ""
+        Me.ccb2.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb2.DropDownCalendar.TabIndex = 0
+        Me.ccb2.Location = New System.Drawing.Point(220, 18)
+        Me.ccb2.Name = "ccb2"
+        Me.ccb2.Size = New System.Drawing.Size(125, 20)
+        Me.ccb2.TabIndex = 1
+        Me.ccb2.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'ccb1
+        '
+        Me.ccb1.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb1.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb1.DropDownCalendar.Name = ""
+        Me.ccb1.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb1.DropDownCalendar.TabIndex = 0
+        Me.ccb1.Location = New System.Drawing.Point(94, 18)
+        Me.ccb1.Name = "ccb1"
+        Me.ccb1.Size = New System.Drawing.Size(120, 20)
+        Me.ccb1.TabIndex = 0
+        Me.ccb1.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(455, 8)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(98, 31)
+        Me.Button3.TabIndex = 130
+        Me.Button3.Text = "Export"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'xgp1
+        '
+        Me.xgp1.BackColor = System.Drawing.Color.Transparent
+        Me.xgp1.Controls.Add(Me.XtraProgressBar1)
+        Me.xgp1.Controls.Add(Me.ProgressBar_Wait1)
+        Me.xgp1.EndColor = System.Drawing.Color.LavenderBlush
+        Me.xgp1.Location = New System.Drawing.Point(302, 179)
+        Me.xgp1.Name = "xgp1"
+        Me.xgp1.Size = New System.Drawing.Size(368, 112)
+        Me.xgp1.StartColor = System.Drawing.Color.White
+        Me.xgp1.TabIndex = 127
+        Me.xgp1.Visible = False
+        '
+        'XtraProgressBar1
+        '
+        Me.XtraProgressBar1.BackColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BackColor2 = System.Drawing.Color.DeepSkyBlue
+        Me.XtraProgressBar1.BarColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BarColor2 = System.Drawing.Color.HotPink
+        Me.XtraProgressBar1.Location = New System.Drawing.Point(16, 40)
+        Me.XtraProgressBar1.Name = "XtraProgressBar1"
+        Me.XtraProgressBar1.Size = New System.Drawing.Size(336, 32)
+        Me.XtraProgressBar1.TabIndex = 0
+        '
+        'ProgressBar_Wait1
+        '
+        Me.ProgressBar_Wait1.Location = New System.Drawing.Point(8, 23)
+        Me.ProgressBar_Wait1.Name = "ProgressBar_Wait1"
+        Me.ProgressBar_Wait1.Size = New System.Drawing.Size(352, 64)
+        Me.ProgressBar_Wait1.TabIndex = 1
+        Me.ProgressBar_Wait1.Text = "ProgressBar_Wait1"
+        '
+        'xgp2
+        '
+        Me.xgp2.BackColor = System.Drawing.Color.Transparent
+        Me.xgp2.EndColor = System.Drawing.Color.Black
+        Me.xgp2.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.xgp2.Location = New System.Drawing.Point(326, 198)
+        Me.xgp2.Name = "xgp2"
+        Me.xgp2.Size = New System.Drawing.Size(360, 112)
+        Me.xgp2.StartColor = System.Drawing.Color.Black
+        Me.xgp2.TabIndex = 128
+        Me.xgp2.Visible = False
+        '
+        'gexTime
+        '
+        Me.gexTime.AlternatingRowFormatStyle.BackColor = System.Drawing.SystemColors.InactiveCaptionText
+        Me.gexTime.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gexTime.Cursor = System.Windows.Forms.Cursors.Default
+        GridEXLayout2.LayoutString = resources.GetString("GridEXLayout2.LayoutString")
+        Me.gexTime.DesignTimeLayout = GridEXLayout2
+        Me.gexTime.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.gexTime.EmptyRows = True
+        Me.gexTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.gexTime.GridLineColor = System.Drawing.Color.Goldenrod
+        Me.gexTime.GridLineStyle = Janus.Windows.GridEX.GridLineStyle.Solid
+        Me.gexTime.Location = New System.Drawing.Point(12, 45)
+        Me.gexTime.Name = "gexTime"
+        Me.gexTime.RecordNavigator = True
+        Me.gexTime.Size = New System.Drawing.Size(1076, 432)
+        Me.gexTime.TabIndex = 126
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(351, 8)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(98, 31)
+        Me.Button1.TabIndex = 125
+        Me.Button1.Text = "แสดง"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'frmExportNito
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ClientSize = New System.Drawing.Size(1099, 485)
+        Me.Controls.Add(Me.XpGradientPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Name = "frmExportNito"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Export Time"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        CType(Me.gexTree, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.XpGradientPanel1.ResumeLayout(False)
+        Me.XpGradientPanel1.PerformLayout()
+        Me.xgp1.ResumeLayout(False)
+        CType(Me.gexTime, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,226 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmImportWingSpan
+    Inherits System.Windows.Forms.Form
+
+    Dim tmpData(40) As String
+
+    Public Sub New()
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.xgp1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.XtraProgressBar1 = New GotXtraCC.XtraProgressBar
+        Me.ProgressBar_Wait1 = New WindowsApplication2.ProgressBar_Wait
+        Me.xgp2 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Button6 = New System.Windows.Forms.Button
+        Me.Button5 = New System.Windows.Forms.Button
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.Button4 = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Button7 = New System.Windows.Forms.Button
+        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
+        Me.XpGradientPanel1.SuspendLayout()
+        Me.xgp1.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'XpGradientPanel1
+        '
+        Me.XpGradientPanel1.Controls.Add(Me.xgp1)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp2)
+        Me.XpGradientPanel1.Controls.Add(Me.Button1)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox1)
+        Me.XpGradientPanel1.Controls.Add(Me.Button4)
+        Me.XpGradientPanel1.Controls.Add(Me.Button2)
+        Me.XpGradientPanel1.Controls.Add(Me.Button7)
+        Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.XpGradientPanel1.Name = "XpGradientPanel1"
+        Me.XpGradientPanel1.Size = New System.Drawing.Size(455, 189)
+        Me.XpGradientPanel1.StartColor = System.Drawing.Color.White
+        Me.XpGradientPanel1.TabIndex = 452
+        '
+        'xgp1
+        '
+        Me.xgp1.BackColor = System.Drawing.Color.Transparent
+        Me.xgp1.Controls.Add(Me.XtraProgressBar1)
+        Me.xgp1.Controls.Add(Me.ProgressBar_Wait1)
+        Me.xgp1.EndColor = System.Drawing.Color.LavenderBlush
+        Me.xgp1.Location = New System.Drawing.Point(27, 47)
+        Me.xgp1.Name = "xgp1"
+        Me.xgp1.Size = New System.Drawing.Size(376, 112)
+        Me.xgp1.StartColor = System.Drawing.Color.White
+        Me.xgp1.TabIndex = 452
+        Me.xgp1.Visible = False
+        '
+        'XtraProgressBar1
+        '
+        Me.XtraProgressBar1.BackColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BackColor2 = System.Drawing.Color.DeepSkyBlue
+        Me.XtraProgressBar1.BarColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BarColor2 = System.Drawing.Color.HotPink
+        Me.XtraProgressBar1.Location = New System.Drawing.Point(16, 40)
+        Me.XtraProgressBar1.Name = "XtraProgressBar1"
+        Me.XtraProgressBar1.Size = New System.Drawing.Size(336, 32)
+        Me.XtraProgressBar1.TabIndex = 0
+        Me.XtraProgressBar1.TextBegin = "wait ... "
+        '
+        'ProgressBar_Wait1
+        '
+        Me.ProgressBar_Wait1.Location = New System.Drawing.Point(8, 23)
+        Me.ProgressBar_Wait1.Name = "ProgressBar_Wait1"
+        Me.ProgressBar_Wait1.Size = New System.Drawing.Size(352, 64)
+        Me.ProgressBar_Wait1.TabIndex = 1
+        Me.ProgressBar_Wait1.Text = "ProgressBar_Wait1"
+        '
+        'xgp2
+        '
+        Me.xgp2.BackColor = System.Drawing.Color.Transparent
+        Me.xgp2.EndColor = System.Drawing.Color.Black
+        Me.xgp2.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.xgp2.Location = New System.Drawing.Point(42, 43)
+        Me.xgp2.Name = "xgp2"
+        Me.xgp2.Size = New System.Drawing.Size(374, 112)
+        Me.xgp2.StartColor = System.Drawing.Color.Black
+        Me.xgp2.TabIndex = 453
+        Me.xgp2.Visible = False
+        '
+        'Button1
+        '
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button1.Location = New System.Drawing.Point(354, 1)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(96, 40)
+        Me.Button1.TabIndex = 451
+        Me.Button1.Text = "ซ่อนเก่า 1. WorkSched"
+        Me.Button1.Visible = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox1.Controls.Add(Me.Button6)
+        Me.GroupBox1.Controls.Add(Me.Button5)
+        Me.GroupBox1.Controls.Add(Me.Button3)
+        Me.GroupBox1.Location = New System.Drawing.Point(27, 3)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(392, 100)
+        Me.GroupBox1.TabIndex = 459
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "กะงาน"
+        '
+        'Button6
+        '
+        Me.Button6.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button6.Location = New System.Drawing.Point(148, 29)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(96, 51)
+        Me.Button6.TabIndex = 458
+        Me.Button6.Text = "SchedAssign"
+        Me.Button6.UseVisualStyleBackColor = True
+        '
+        'Button5
+        '
+        Me.Button5.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button5.Location = New System.Drawing.Point(31, 29)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(96, 53)
+        Me.Button5.TabIndex = 457
+        Me.Button5.Text = "WorkSched"
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'Button3
+        '
+        Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button3.Location = New System.Drawing.Point(265, 29)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(96, 53)
+        Me.Button3.TabIndex = 455
+        Me.Button3.Text = "Reshedule"
+        '
+        'Button4
+        '
+        Me.Button4.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button4.Location = New System.Drawing.Point(175, 127)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(96, 40)
+        Me.Button4.TabIndex = 456
+        Me.Button4.Text = "Absent"
+        '
+        'Button2
+        '
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button2.Location = New System.Drawing.Point(58, 127)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(96, 40)
+        Me.Button2.TabIndex = 454
+        Me.Button2.Text = "OverTime"
+        '
+        'Button7
+        '
+        Me.Button7.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button7.Location = New System.Drawing.Point(292, 127)
+        Me.Button7.Name = "Button7"
+        Me.Button7.Size = New System.Drawing.Size(96, 40)
+        Me.Button7.TabIndex = 460
+        Me.Button7.Text = "Clear ""OFF"""
+        '
+        'frmImportWingSpan
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(455, 189)
+        Me.Controls.Add(Me.XpGradientPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Name = "frmImportWingSpan"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "นำข้อมูล การทำงานเข้าระบบจาก TAS"
+        Me.XpGradientPanel1.ResumeLayout(False)
+        Me.xgp1.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents xgp1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents XtraProgressBar1 As GotXtraCC.XtraProgressBar
+    Friend WithEvents ProgressBar_Wait1 As WindowsApplication2.ProgressBar_Wait
+    Friend WithEvents xgp2 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,255 @@
+Partial Public Class frmIxreZo
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Rebuilds the diligence allowance rows for the selected period, year and month. Old rows are
+    ''' deleted first, then one row is inserted per person from TAP_DataTime, with the progress bar
+    ''' advanced along the way.
+    ''' </summary>
+    Public Sub CallSaHAThai()
+        Dim obj_day(2) As DateTime   'date 1  , 2 ตัว
+        Dim a_Work() As Double
+        Dim max_cl(), i, j As Long
+        Dim w, strSelect, sql As String
+        Dim Salary, WDay, AbsenSA, Total As Double
+        Dim Rd, Cm As DataRow
+        Dim ck As Integer
+        Dim str As String
+
+        ReDim max_cl(2)
+        ReDim a_Work(11)
+        str = ""
+        obj_day(1) = ccb1.Value
+        obj_day(2) = ccb2.Value
+        Try
+            ' The Clear sits in a Try because the table does not exist before the first run. When
+            ' that fails, Reset() is skipped as well.
+            ds_Table.Tables("Person").Clear()
+            Reset()
+        Catch ex As Exception
+        End Try
+        ' Only people whose Ck_DiligentChi is 0 or null are processed. The next line reuses this
+        ' string as the WHERE clause of the person query.
+        sqlStr = LoginTime.L_Wh & " and ( TAP_DataTime.Ck_DiligentChi=0 or  TAP_DataTime.Ck_DiligentChi is null ) "
+        sqlStr = LoginTime.sqlPersonName & " , PNT_Person.StartDate" & LoginTime.sqlForm & " INNER JOIN  TAP_DataTime ON  PNT_Person.PersonID =  TAP_DataTime.PersonID " & sqlStr & "  Order by PNT_Person.PersonCode "
+        da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        max_cl(0) = 0
+        max_cl(1) = 0
+        max_cl(2) = 0
+        Me.XtraProgressBar1.BarValue = 0
+        max_cl(0) = ds_Table.Tables("Person").Rows.Count
+        cExecute = New connExecute("")
+        Try
+            ' The ? placeholders are filled in the order the values are added: period, year, month
+            ' here. If the delete fails it is rolled back and the loop still runs.
+            cmdsqlStr = "Delete TAP_DataChie  Where  Period_ =? and   Year_=? and Month_ =?  "
+            cExecute.BeginTransaction()     'เริ่มทำรายการ
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "I", Val(ccmPeriod.Text & ""))
+            cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+            cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+        End Try
+        w = ""
+        For Each Rd In ds_Table.Tables("Person").Rows   'รายการที่ ประมวลผล
+            str = ""
+            max_cl(1) = max_cl(1) + 1
+            'CkBar
+            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                ' This is a whole percentage of persons done. For example, the 3rd of 12 gives
+                ' Int(3 / 12 * 100) = 25.
+                XtraProgressBar1.BarValue = Int(max_cl(1) / max_cl(0) * 100)
+                XtraProgressBar1.TextBegin = Rd("NName") & "... "
+                XtraProgressBar1.BarPerformStep(False)
+            End If
+            ' Years of service run to the end of the period. For example, 730 days gives 730 / 365
+            ' = 2.0, and Cal_Age turns this into the base amount.
+            WDay = DateDiff(DateInterval.Day, Rd("StartDate"), ccb2.Value.Date) / 365   'อายุงาน
+
+            'Age 
+            Salary = Cal_Age(WDay)
+            a_Work(1) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+
+            Try
+                ' ckLeave is emptied before every query so that only that query's rows are read.
+                ds_Table.Tables("ckLeave").Clear()
+            Catch ex As Exception
+
+            End Try
+            a_Work(1) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+            w = " and (C_Late=1 )  and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(obj_day(1)) & "' and '" & M_Num.ConvertDate(obj_day(2)) & "') "
+            sqlStr = "SELECT sum(Late_TimeIn) as L1 ,sum(C_Late) as C1 From TAM_TimeDay Where Personid=" & Rd("personID") & w
+            da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                ' A sum over no matching days gives a null, and Val of the empty text gives 0, so
+                ' the count stays 0.
+                If Val(ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
+                    a_Work(1) = Val(ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                End If
+            End If
+            a_Work(2) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+            Try
+                ds_Table.Tables("ckLeave").Clear()
+            Catch ex As Exception
+
+            End Try
+            a_Work(2) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+            w = " and (C_Beforce=1 )  and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(obj_day(1)) & "' and '" & M_Num.ConvertDate(obj_day(2)) & "')  "
+            sqlStr = "SELECT sum(Beforce_TimeOut) as L1 ,sum(C_Beforce) as C1 From TAM_TimeDay Where Personid=" & Rd("personID") & w
+            da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                If Val(ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
+                    a_Work(2) = Val(ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                End If
+            End If
+            Try
+                ds_Table.Tables("ckLeave").Clear()
+            Catch ex As Exception
+
+            End Try
+            ' Each absence day adds its day of month to the note, for example label(03,15).
+            w = " and (C_DayAbs_D>0 )  and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(obj_day(1)) & "' and '" & M_Num.ConvertDate(obj_day(2)) & "') "
+            sqlStr = "SELECT WorkDay , C_DayAbs_D  From TAM_TimeDay Where Personid=" & Rd("personID") & w
+            da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+            a_Work(3) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+            strSelect = ""
+            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                For Each Cm In ds_Table.Tables("ckLeave").Rows     'คำนวณ จน จบ
+                    a_Work(3) = a_Work(3) + Val(Cm("C_DayAbs_D") & "")
+                    If strSelect = "" Then
+                        strSelect = strSelect & Format(Cm("WorkDay"), "dd")
+                    Else
+                        strSelect = strSelect & "," & Format(Cm("WorkDay"), "dd")
+                    End If
+                Next
+                If strSelect <> "" Then
+                    str = str & "ขาดงาน(" & strSelect & ")"
+                End If
+            End If
+            a_Work(4) = 0   'ให้ค่า เริ่มต้น ที่ไม่มี
+            ' Leave columns 2 to 20 are checked. Each type with days adds its LoginTime.Leave name
+            ' and dates, separated by commas.
+            For ck = 2 To 20
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
+
+                End Try
+                w = "  and (LeaveI" & ck & " > 0 or LeaveD" & ck & " > 0 )  and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(obj_day(1)) & "' and '" & M_Num.ConvertDate(obj_day(2)) & "') "
+                sqlStr = "SELECT WorkDay , LeaveI" & ck & "  + LeaveD" & ck & " as L     From TAM_TimeDay Where Personid=" & Rd("personID") & w
+                da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+                strSelect = ""
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                    For Each Cm In ds_Table.Tables("ckLeave").Rows     'คำนวณ จน จบ
+                        a_Work(4) = a_Work(4) + Val(Cm("L") & "")
+                        If strSelect = "" Then
+                            strSelect = strSelect & Format(Cm("WorkDay"), "dd")
+                        Else
+                            strSelect = strSelect & "," & Format(Cm("WorkDay"), "dd")
+                        End If
+                    Next
+                    If strSelect <> "" Then
+                        If str = "" Then       'เช็ค หากว่าง
+                            str = str & LoginTime.Leave(ck) & "(" & strSelect & ")"
+                        Else
+                            str = str & "," & LoginTime.Leave(ck) & "(" & strSelect & ")"
+                        End If
+                    End If
+                End If
+            Next
+            ' The deduction percent is (late count + early count) × SH1. If absence plus leave,
+            ' divided by 60, is from SH2 up to but not including SH5, SH4 is added; at SH5 or
+            ' more, SH6 is added instead. For example, 3 × 5 = 15, and 540 / 60 = 9 lies in [8,
+            ' 16), so +10 gives 25.
+            AbsenSA = (a_Work(1) + a_Work(2)) * Val(SH1.Text)
+            If (a_Work(4) + a_Work(3)) / 60 >= Val(SH2.Text) And (a_Work(4) + a_Work(3)) / 60 < Val(SH5.Text) Then
+                AbsenSA = AbsenSA + Val(SH4.Text)
+            End If
+            If (a_Work(4) + a_Work(3)) / 60 >= Val(SH5.Text) Then
+                AbsenSA = AbsenSA + Val(SH6.Text)
+            End If
+            ' The cap keeps De_Money at or below Money_.
+            If AbsenSA > 100 Then
+                AbsenSA = 100
+            End If
+            ' Each person is committed in a separate transaction. An exception in a later person
+            ' leaves earlier rows saved.
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()     'เริ่มทำรายการ
+
+            cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_, Late , Early , Money_, Avg_ ,De_Money,fABsent,Note_,fL1,FL2,Total_) " & _
+                " VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?) "
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "NM", Rd("Personid"))
+            cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+            cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+            cExecute.sqlParameter_Value("@p4", "I", Val(ccmPeriod.Text & ""))
+
+            ' Zero values are stored as NULL instead of 0. Note_ and Total_ are always written.
+            If Val(a_Work(1)) = 0 Then
+                cExecute.sqlParameter_Value("@p5", "I", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p5", "I", a_Work(1))
+            End If
+
+            If Val(a_Work(2)) = 0 Then
+                cExecute.sqlParameter_Value("@p6", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p6", "I", a_Work(2))
+            End If
+            If Salary = 0 Then
+                cExecute.sqlParameter_Value("@p7", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p7", "F", Salary)
+            End If
+            If WDay = 0 Then
+                cExecute.sqlParameter_Value("@p8", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p8", "F", Format(WDay, CkDigi))
+            End If
+            If AbsenSA = 0 Then
+                cExecute.sqlParameter_Value("@p9", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p9", "F", Format(AbsenSA, CkDigi))
+            End If
+            If Val(a_Work(3)) = 0 Then
+                cExecute.sqlParameter_Value("@p10", "F", DBNull.Value)
+            Else
+                ' Absence and leave are stored divided by 60, the same scale the thresholds were
+                ' compared on.
+                cExecute.sqlParameter_Value("@p10", "F", Format(a_Work(3) / 60, CkDigi))
+            End If
+
+            cExecute.sqlParameter_Value("@p11", "NV", str)
+            If Val(a_Work(4)) = 0 Then
+                cExecute.sqlParameter_Value("@p12", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p12", "F", Format(a_Work(4) / 60, CkDigi))
+            End If
+            ' Deduction = amount × percent / 100. For example, 500 × 25 / 100 = 125, leaving
+            ' Total_ = 375.
+            a_Work(5) = Salary * (AbsenSA / 100)
+            If Val(a_Work(5)) = 0 Then
+                cExecute.sqlParameter_Value("@p13", "F", DBNull.Value)
+            Else
+                cExecute.sqlParameter_Value("@p13", "F", Format(a_Work(5), CkDigi))
+            End If
+            a_Work(6) = Salary - Val(a_Work(5) & "")
+            cExecute.sqlParameter_Value("@p14", "F", Format(a_Work(6), CkDigi))
+            cExecute.Transaction()  'ดำเนิน
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()       'บันทึก
+            cExecute = Nothing
+            ' This lets the form repaint the progress bar between persons, and pending user input
+            ' is handled here too.
+            Application.DoEvents()
+        Next
+        MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmJob
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmLeaveForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents gexTree As Janus.Windows.GridEX.GridEX
+    Friend WithEvents ckShow As System.Windows.Forms.CheckBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents lblName As System.Windows.Forms.TextBox
+    Friend WithEvents mccTp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents CkShiftOrder1 As System.Windows.Forms.RadioButton
+    Friend WithEvents CkShiftOrder2 As System.Windows.Forms.RadioButton
+    Friend WithEvents ckDoc_Sick As System.Windows.Forms.CheckBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents L1 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents T6 As System.Windows.Forms.Label
+    Friend WithEvents L6 As System.Windows.Forms.Label
+    Friend WithEvents T5 As System.Windows.Forms.Label
+    Friend WithEvents L5 As System.Windows.Forms.Label
+    Friend WithEvents T4 As System.Windows.Forms.Label
+    Friend WithEvents L4 As System.Windows.Forms.Label
+    Friend WithEvents T3 As System.Windows.Forms.Label
+    Friend WithEvents L3 As System.Windows.Forms.Label
+    Friend WithEvents T2 As System.Windows.Forms.Label
+    Friend WithEvents L2 As System.Windows.Forms.Label
+    Friend WithEvents T1 As System.Windows.Forms.Label
+    Friend WithEvents T7 As System.Windows.Forms.Label
+    Friend WithEvents L7 As System.Windows.Forms.Label
+    Friend WithEvents T8 As System.Windows.Forms.Label
+    Friend WithEvents L8 As System.Windows.Forms.Label
+    Friend WithEvents ck_Leaveregulations As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents doc_sick_filename As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Mcctype2 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents Mcctype1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ckType2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckType1 As System.Windows.Forms.CheckBox
+    Friend WithEvents img As System.Windows.Forms.ImageList
+End Class

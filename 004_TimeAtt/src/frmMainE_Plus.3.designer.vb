@@ -1,0 +1,55 @@
+Public Partial Class frmMainE_Plus
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TA5_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA1_6_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR1_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR1_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR1_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR3_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR3_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR5_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR6_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR6_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR6_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR8_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR6_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR8_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR8_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR8_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_3 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmMainTelrovik
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TAR10_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR15_10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR_ZaltaDex As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MNMileria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MN_LandaVel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR2_12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR9_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR4_14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TAR10_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA2_9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_4_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TA4_4_4 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmMain_SyriLio
+    Inherits System.Windows.Forms.Form
+
+End Class

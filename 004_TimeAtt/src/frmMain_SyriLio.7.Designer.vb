@@ -1,0 +1,50 @@
+Partial Class frmMain_SyriLio
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AppearanceControl1 As TigerMenu.AppearanceControl
+    Friend WithEvents CustomizableMenuStrip1 As TigerMenu.CustomizableMenuStrip
+    Friend WithEvents CommandBarButtonItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem28 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem69 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem30 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem117 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem262 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem270 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem277 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem295 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem314 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem366 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem391 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem425 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem439 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem440 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem450 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem219 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem220 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem254 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem280 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem300 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem379 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem99 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem163 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem98 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem122 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem137 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem263 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem252 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem380 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandBarButtonItem15 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,54 @@
+Partial Class FrmSummer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Txt_12_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_12_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Txt_12_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_CutOT12_D2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_CutOT12_D1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents txN11 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_12 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_11 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_10 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_9 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_8 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_7 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_6 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_5 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_4 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_11_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Txt_11_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_CutOT11_D2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_CutOT11_D1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents ccb_S1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ccb_S2 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents ccmYear As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents CCmMonth As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Beltalio_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Beltalio_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Beltalio_2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+End Class

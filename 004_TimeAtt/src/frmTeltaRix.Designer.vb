@@ -1,0 +1,835 @@
+Partial Class frmTeltaRix
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim GridEXLayout1 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout2 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout3 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout4 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout5 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout6 As Janus.Windows.GridEX.GridEXLayout
+        Dim GridEXLayout7 As Janus.Windows.GridEX.GridEXLayout
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTeltaRix))
+        GridEXLayout1 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout2 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout3 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout4 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout5 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout6 = New Janus.Windows.GridEX.GridEXLayout
+        GridEXLayout7 = New Janus.Windows.GridEX.GridEXLayout
+        Me.tlbMenubar = New Tiger.ToolBar
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton6 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton7 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton8 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton9 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton10 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton13 = New System.Windows.Forms.ToolBarButton
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.StatusBar1 = New NETXP.Controls.Bars.StatusBar
+        Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel4 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel5 = New System.Windows.Forms.StatusBarPanel
+        Me.StatusBarPanel3 = New System.Windows.Forms.StatusBarPanel
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.txtSatMax = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.LinkLabel3 = New System.Windows.Forms.LinkLabel
+        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.LinkLabel2 = New System.Windows.Forms.LinkLabel
+        Me.txtHoliday = New System.Windows.Forms.TextBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.txtWorkDay = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
+        Me.ccb1 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.ccb2 = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.mccMonth = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.ccmYear = New Janus.Windows.CalendarCombo.CalendarCombo
+        Me.ccmPeriod = New System.Windows.Forms.ComboBox
+        Me.xgp1 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.XtraProgressBar1 = New GotXtraCC.XtraProgressBar
+        Me.ProgressBar_Wait1 = New WindowsApplication2.ProgressBar_Wait
+        Me.xgp2 = New mdobler.XPCommonControls.XPGradientPanel
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.gexPerson = New Janus.Windows.GridEX.GridEX
+        Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.txtEmp = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.mcc_SelectGroup = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Cm1 = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccE_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.mccS_Emp = New Janus.Windows.GridEX.EditControls.MultiColumnCombo
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.rdb_Cm1 = New System.Windows.Forms.RadioButton
+        Me.rdb_IDEmp = New System.Windows.Forms.RadioButton
+        Me.rdb_All = New System.Windows.Forms.RadioButton
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.img = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImgView = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel1.SuspendLayout()
+        Me.XpGradientPanel1.SuspendLayout()
+        Me.xgp1.SuspendLayout()
+        CType(Me.gexPerson, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'tlbMenubar
+        '
+        Me.tlbMenubar.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ToolBarButton3, Me.ToolBarButton4, Me.ToolBarButton5, Me.ToolBarButton6, Me.ToolBarButton7, Me.ToolBarButton8, Me.ToolBarButton9, Me.ToolBarButton10, Me.ToolBarButton11, Me.ToolBarButton12, Me.ToolBarButton13})
+        Me.tlbMenubar.ButtonSize = New System.Drawing.Size(36, 49)
+        Me.tlbMenubar.DisFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.DisFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.DropDownArrows = True
+        Me.tlbMenubar.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.tlbMenubar.FontColor = System.Drawing.Color.Black
+        Me.tlbMenubar.Form = Nothing
+        Me.tlbMenubar.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.ImageList = Me.ImageList1
+        Me.tlbMenubar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbMenubar.Name = "tlbMenubar"
+        Me.tlbMenubar.OverBorderColor = System.Drawing.Color.RosyBrown
+        Me.tlbMenubar.OverBorderCurve = CType(15, Byte)
+        Me.tlbMenubar.OverBorderSize = CType(1, Byte)
+        Me.tlbMenubar.OverEndColor = System.Drawing.Color.DarkGreen
+        Me.tlbMenubar.OverFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.tlbMenubar.OverFontColor = System.Drawing.Color.Red
+        Me.tlbMenubar.OverGradient = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.tlbMenubar.OverStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.SepEndColor = System.Drawing.Color.DarkBlue
+        Me.tlbMenubar.SepSize = CType(3, Byte)
+        Me.tlbMenubar.SepStartColor = System.Drawing.Color.White
+        Me.tlbMenubar.ShowToolTips = True
+        Me.tlbMenubar.Size = New System.Drawing.Size(972, 53)
+        Me.tlbMenubar.StartColor = System.Drawing.Color.White
+        Me.tlbMenubar.TabIndex = 19
+        Me.tlbMenubar.TextFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.ImageIndex = 0
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Tag = "1"
+        Me.ToolBarButton1.Text = " เพิ่ม"
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.ImageIndex = 1
+        Me.ToolBarButton2.Name = "ToolBarButton2"
+        Me.ToolBarButton2.Tag = "2"
+        Me.ToolBarButton2.Text = "แก้ไข"
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.ImageIndex = 2
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Tag = "3"
+        Me.ToolBarButton3.Text = "   ลบ"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.ImageIndex = 3
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Tag = "4"
+        Me.ToolBarButton4.Text = "บันทึก"
+        '
+        'ToolBarButton5
+        '
+        Me.ToolBarButton5.ImageIndex = 4
+        Me.ToolBarButton5.Name = "ToolBarButton5"
+        Me.ToolBarButton5.Tag = "5"
+        Me.ToolBarButton5.Text = "ยกเลิก"
+        '
+        'ToolBarButton6
+        '
+        Me.ToolBarButton6.ImageIndex = 5
+        Me.ToolBarButton6.Name = "ToolBarButton6"
+        Me.ToolBarButton6.Tag = "6"
+        Me.ToolBarButton6.Text = "  แรก"
+        '
+        'ToolBarButton7
+        '
+        Me.ToolBarButton7.ImageIndex = 6
+        Me.ToolBarButton7.Name = "ToolBarButton7"
+        Me.ToolBarButton7.Tag = "7"
+        Me.ToolBarButton7.Text = "  ก่อน"
+        '
+        'ToolBarButton8
+        '
+        Me.ToolBarButton8.ImageIndex = 7
+        Me.ToolBarButton8.Name = "ToolBarButton8"
+        Me.ToolBarButton8.Tag = "8"
+        Me.ToolBarButton8.Text = " ต่อไป"
+        '
+        'ToolBarButton9
+        '
+        Me.ToolBarButton9.ImageIndex = 8
+        Me.ToolBarButton9.Name = "ToolBarButton9"
+        Me.ToolBarButton9.Tag = "9"
+        Me.ToolBarButton9.Text = "สุดท้าย"
+        '
+        'ToolBarButton10
+        '
+        Me.ToolBarButton10.ImageIndex = 9
+        Me.ToolBarButton10.Name = "ToolBarButton10"
+        Me.ToolBarButton10.Tag = "10"
+        Me.ToolBarButton10.Text = " ค้นหา"
+        '
+        'ToolBarButton11
+        '
+        Me.ToolBarButton11.Name = "ToolBarButton11"
+        Me.ToolBarButton11.Tag = "11"
+        '
+        'ToolBarButton12
+        '
+        Me.ToolBarButton12.Name = "ToolBarButton12"
+        Me.ToolBarButton12.Tag = "12"
+        '
+        'ToolBarButton13
+        '
+        Me.ToolBarButton13.ImageIndex = 12
+        Me.ToolBarButton13.Name = "ToolBarButton13"
+        Me.ToolBarButton13.Tag = "13"
+        Me.ToolBarButton13.Text = "   ออก"
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        Me.ImageList1.Images.SetKeyName(7, "")
+        Me.ImageList1.Images.SetKeyName(8, "")
+        Me.ImageList1.Images.SetKeyName(9, "")
+        Me.ImageList1.Images.SetKeyName(10, "")
+        Me.ImageList1.Images.SetKeyName(11, "")
+        Me.ImageList1.Images.SetKeyName(12, "")
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Location = New System.Drawing.Point(0, 488)
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusBarPanel1, Me.StatusBarPanel2, Me.StatusBarPanel4, Me.StatusBarPanel5, Me.StatusBarPanel3})
+        Me.StatusBar1.ShowPanels = True
+        Me.StatusBar1.Size = New System.Drawing.Size(972, 24)
+        Me.StatusBar1.TabIndex = 33
+        Me.StatusBar1.Text = "StatusBar1"
+        '
+        'StatusBarPanel1
+        '
+        Me.StatusBarPanel1.Name = "StatusBarPanel1"
+        Me.StatusBarPanel1.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel1.Width = 150
+        '
+        'StatusBarPanel2
+        '
+        Me.StatusBarPanel2.Name = "StatusBarPanel2"
+        Me.StatusBarPanel2.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        '
+        'StatusBarPanel4
+        '
+        Me.StatusBarPanel4.Name = "StatusBarPanel4"
+        Me.StatusBarPanel4.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel4.Width = 30
+        '
+        'StatusBarPanel5
+        '
+        Me.StatusBarPanel5.Name = "StatusBarPanel5"
+        Me.StatusBarPanel5.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel5.Width = 50
+        '
+        'StatusBarPanel3
+        '
+        Me.StatusBarPanel3.Name = "StatusBarPanel3"
+        Me.StatusBarPanel3.Style = System.Windows.Forms.StatusBarPanelStyle.OwnerDraw
+        Me.StatusBarPanel3.Width = 300
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.XpGradientPanel1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 53)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(972, 435)
+        Me.Panel1.TabIndex = 34
+        '
+        'XpGradientPanel1
+        '
+        Me.XpGradientPanel1.Controls.Add(Me.txtSatMax)
+        Me.XpGradientPanel1.Controls.Add(Me.Label7)
+        Me.XpGradientPanel1.Controls.Add(Me.LinkLabel3)
+        Me.XpGradientPanel1.Controls.Add(Me.ListBox1)
+        Me.XpGradientPanel1.Controls.Add(Me.LinkLabel2)
+        Me.XpGradientPanel1.Controls.Add(Me.txtHoliday)
+        Me.XpGradientPanel1.Controls.Add(Me.Label6)
+        Me.XpGradientPanel1.Controls.Add(Me.txtWorkDay)
+        Me.XpGradientPanel1.Controls.Add(Me.Label5)
+        Me.XpGradientPanel1.Controls.Add(Me.LinkLabel1)
+        Me.XpGradientPanel1.Controls.Add(Me.ccb1)
+        Me.XpGradientPanel1.Controls.Add(Me.ccb2)
+        Me.XpGradientPanel1.Controls.Add(Me.Label4)
+        Me.XpGradientPanel1.Controls.Add(Me.mccMonth)
+        Me.XpGradientPanel1.Controls.Add(Me.ccmYear)
+        Me.XpGradientPanel1.Controls.Add(Me.ccmPeriod)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp1)
+        Me.XpGradientPanel1.Controls.Add(Me.xgp2)
+        Me.XpGradientPanel1.Controls.Add(Me.Label11)
+        Me.XpGradientPanel1.Controls.Add(Me.gexPerson)
+        Me.XpGradientPanel1.Controls.Add(Me.GroupBox3)
+        Me.XpGradientPanel1.Controls.Add(Me.Button3)
+        Me.XpGradientPanel1.Controls.Add(Me.Button1)
+        Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
+        Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.XpGradientPanel1.Name = "XpGradientPanel1"
+        Me.XpGradientPanel1.Size = New System.Drawing.Size(972, 435)
+        Me.XpGradientPanel1.StartColor = System.Drawing.Color.White
+        Me.XpGradientPanel1.TabIndex = 0
+        '
+        'txtSatMax
+        '
+        Me.txtSatMax.Location = New System.Drawing.Point(570, 101)
+        Me.txtSatMax.Name = "txtSatMax"
+        Me.txtSatMax.Size = New System.Drawing.Size(33, 20)
+        Me.txtSatMax.TabIndex = 438
+        '
+        'Label7
+        '
+        Me.Label7.BackColor = System.Drawing.Color.Transparent
+        Me.Label7.Location = New System.Drawing.Point(468, 103)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(96, 16)
+        Me.Label7.TabIndex = 439
+        Me.Label7.Text = "Saturday"
+        Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'LinkLabel3
+        '
+        Me.LinkLabel3.AutoSize = True
+        Me.LinkLabel3.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabel3.Location = New System.Drawing.Point(687, 105)
+        Me.LinkLabel3.Name = "LinkLabel3"
+        Me.LinkLabel3.Size = New System.Drawing.Size(31, 13)
+        Me.LinkLabel3.TabIndex = 437
+        Me.LinkLabel3.TabStop = True
+        Me.LinkLabel3.Text = "note:"
+        '
+        'ListBox1
+        '
+        Me.ListBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.ListBox1.ForeColor = System.Drawing.Color.Red
+        Me.ListBox1.FormattingEnabled = True
+        Me.ListBox1.Location = New System.Drawing.Point(690, 124)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Size = New System.Drawing.Size(310, 275)
+        Me.ListBox1.TabIndex = 436
+        '
+        'LinkLabel2
+        '
+        Me.LinkLabel2.AutoSize = True
+        Me.LinkLabel2.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabel2.Location = New System.Drawing.Point(687, 62)
+        Me.LinkLabel2.Name = "LinkLabel2"
+        Me.LinkLabel2.Size = New System.Drawing.Size(91, 13)
+        Me.LinkLabel2.TabIndex = 435
+        Me.LinkLabel2.TabStop = True
+        Me.LinkLabel2.Text = "Setting employee "
+        '
+        'txtHoliday
+        '
+        Me.txtHoliday.Location = New System.Drawing.Point(570, 78)
+        Me.txtHoliday.Name = "txtHoliday"
+        Me.txtHoliday.Size = New System.Drawing.Size(33, 20)
+        Me.txtHoliday.TabIndex = 433
+        Me.txtHoliday.Text = "4"
+        '
+        'Label6
+        '
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.Location = New System.Drawing.Point(468, 82)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(96, 16)
+        Me.Label6.TabIndex = 434
+        Me.Label6.Text = "Holiday/Month"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtWorkDay
+        '
+        Me.txtWorkDay.Location = New System.Drawing.Point(570, 55)
+        Me.txtWorkDay.Name = "txtWorkDay"
+        Me.txtWorkDay.Size = New System.Drawing.Size(33, 20)
+        Me.txtWorkDay.TabIndex = 431
+        Me.txtWorkDay.Text = "26"
+        '
+        'Label5
+        '
+        Me.Label5.BackColor = System.Drawing.Color.Transparent
+        Me.Label5.Location = New System.Drawing.Point(468, 60)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(96, 16)
+        Me.Label5.TabIndex = 432
+        Me.Label5.Text = "Working/Month"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.AutoSize = True
+        Me.LinkLabel1.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabel1.Location = New System.Drawing.Point(687, 87)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(66, 13)
+        Me.LinkLabel1.TabIndex = 56
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "Export Excel"
+        '
+        'ccb1
+        '
+        Me.ccb1.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb1.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb1.DropDownCalendar.Name = ""
+        Me.ccb1.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb1.DropDownCalendar.TabIndex = 0
+        Me.ccb1.Location = New System.Drawing.Point(570, 32)
+        Me.ccb1.Name = "ccb1"
+        Me.ccb1.Size = New System.Drawing.Size(114, 20)
+        Me.ccb1.TabIndex = 0
+        Me.ccb1.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'ccb2
+        '
+        Me.ccb2.BindableValue = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        '
+        '
+        Me.ccb2.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccb2.DropDownCalendar.Name = ""
+        Me.ccb2.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccb2.DropDownCalendar.TabIndex = 0
+        Me.ccb2.Location = New System.Drawing.Point(690, 32)
+        Me.ccb2.Name = "ccb2"
+        Me.ccb2.Size = New System.Drawing.Size(114, 20)
+        Me.ccb2.TabIndex = 1
+        Me.ccb2.Value = New Date(2004, 12, 2, 0, 0, 0, 0)
+        '
+        'Label4
+        '
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Location = New System.Drawing.Point(467, 30)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(96, 24)
+        Me.Label4.TabIndex = 47
+        Me.Label4.Text = "Between"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'mccMonth
+        '
+        Me.mccMonth.BackColor = System.Drawing.SystemColors.Window
+        Me.mccMonth.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout1.LayoutString = resources.GetString("GridEXLayout1.LayoutString")
+        Me.mccMonth.DesignTimeLayout = GridEXLayout1
+        Me.mccMonth.DisplayMember = "M_Name"
+        Me.mccMonth.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccMonth.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccMonth.Location = New System.Drawing.Point(638, 8)
+        Me.mccMonth.Name = "mccMonth"
+        Me.mccMonth.Size = New System.Drawing.Size(104, 20)
+        Me.mccMonth.TabIndex = 49
+        Me.mccMonth.ValueMember = "ID"
+        '
+        'ccmYear
+        '
+        Me.ccmYear.BindableValue = New Date(2004, 12, 13, 0, 0, 0, 0)
+        Me.ccmYear.CustomFormat = "yyyy"
+        Me.ccmYear.DateFormat = Janus.Windows.CalendarCombo.DateFormat.Custom
+        '
+        '
+        '
+        Me.ccmYear.DropDownCalendar.Location = New System.Drawing.Point(0, 0)
+        Me.ccmYear.DropDownCalendar.Name = ""
+        Me.ccmYear.DropDownCalendar.Size = New System.Drawing.Size(166, 169)
+        Me.ccmYear.DropDownCalendar.TabIndex = 0
+        Me.ccmYear.Location = New System.Drawing.Point(570, 8)
+        Me.ccmYear.Name = "ccmYear"
+        Me.ccmYear.ShowDropDown = False
+        Me.ccmYear.ShowUpDown = True
+        Me.ccmYear.Size = New System.Drawing.Size(64, 20)
+        Me.ccmYear.TabIndex = 48
+        Me.ccmYear.Value = New Date(2004, 12, 13, 0, 0, 0, 0)
+        '
+        'ccmPeriod
+        '
+        Me.ccmPeriod.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6"})
+        Me.ccmPeriod.Location = New System.Drawing.Point(748, 8)
+        Me.ccmPeriod.Name = "ccmPeriod"
+        Me.ccmPeriod.Size = New System.Drawing.Size(56, 21)
+        Me.ccmPeriod.TabIndex = 53
+        '
+        'xgp1
+        '
+        Me.xgp1.BackColor = System.Drawing.Color.Transparent
+        Me.xgp1.Controls.Add(Me.XtraProgressBar1)
+        Me.xgp1.Controls.Add(Me.ProgressBar_Wait1)
+        Me.xgp1.EndColor = System.Drawing.Color.LavenderBlush
+        Me.xgp1.Location = New System.Drawing.Point(281, 192)
+        Me.xgp1.Name = "xgp1"
+        Me.xgp1.Size = New System.Drawing.Size(368, 112)
+        Me.xgp1.StartColor = System.Drawing.Color.White
+        Me.xgp1.TabIndex = 32
+        Me.xgp1.Visible = False
+        '
+        'XtraProgressBar1
+        '
+        Me.XtraProgressBar1.BackColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BackColor2 = System.Drawing.Color.DeepSkyBlue
+        Me.XtraProgressBar1.BarColor1 = System.Drawing.Color.White
+        Me.XtraProgressBar1.BarColor2 = System.Drawing.Color.HotPink
+        Me.XtraProgressBar1.Location = New System.Drawing.Point(16, 40)
+        Me.XtraProgressBar1.Name = "XtraProgressBar1"
+        Me.XtraProgressBar1.Size = New System.Drawing.Size(336, 32)
+        Me.XtraProgressBar1.TabIndex = 0
+        '
+        'ProgressBar_Wait1
+        '
+        Me.ProgressBar_Wait1.Location = New System.Drawing.Point(8, 23)
+        Me.ProgressBar_Wait1.Name = "ProgressBar_Wait1"
+        Me.ProgressBar_Wait1.Size = New System.Drawing.Size(352, 64)
+        Me.ProgressBar_Wait1.TabIndex = 1
+        Me.ProgressBar_Wait1.Text = "ProgressBar_Wait1"
+        '
+        'xgp2
+        '
+        Me.xgp2.BackColor = System.Drawing.Color.Transparent
+        Me.xgp2.EndColor = System.Drawing.Color.Black
+        Me.xgp2.Gradient = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.xgp2.Location = New System.Drawing.Point(305, 216)
+        Me.xgp2.Name = "xgp2"
+        Me.xgp2.Size = New System.Drawing.Size(360, 112)
+        Me.xgp2.StartColor = System.Drawing.Color.Black
+        Me.xgp2.TabIndex = 33
+        Me.xgp2.Visible = False
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.BackColor = System.Drawing.Color.Transparent
+        Me.Label11.Location = New System.Drawing.Point(467, 8)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(99, 13)
+        Me.Label11.TabIndex = 50
+        Me.Label11.Text = "Year/Month/Period"
+        Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'gexPerson
+        '
+        Me.gexPerson.AlternatingRowFormatStyle.BackColor = System.Drawing.SystemColors.InactiveCaptionText
+        Me.gexPerson.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gexPerson.BackColor = System.Drawing.Color.Honeydew
+        Me.gexPerson.ContextMenu = Me.ContextMenu1
+        Me.gexPerson.Cursor = System.Windows.Forms.Cursors.Default
+        GridEXLayout2.LayoutString = resources.GetString("GridEXLayout2.LayoutString")
+        Me.gexPerson.DesignTimeLayout = GridEXLayout2
+        Me.gexPerson.EditorsControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        Me.gexPerson.EmptyRows = True
+        Me.gexPerson.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.gexPerson.GridLineColor = System.Drawing.Color.Goldenrod
+        Me.gexPerson.GridLineStyle = Janus.Windows.GridEX.GridLineStyle.None
+        Me.gexPerson.GroupByBoxVisible = False
+        Me.gexPerson.Location = New System.Drawing.Point(3, 123)
+        Me.gexPerson.Name = "gexPerson"
+        Me.gexPerson.RecordNavigator = True
+        Me.gexPerson.RowFormatStyle.BackColor = System.Drawing.Color.Honeydew
+        Me.gexPerson.Size = New System.Drawing.Size(961, 305)
+        Me.gexPerson.TabIndex = 21
+        '
+        'ContextMenu1
+        '
+        Me.ContextMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem2})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.Text = "ตรวจสอบข้อมูล"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 1
+        Me.MenuItem2.Text = "กำหนดวันที่ตรวจสอบ"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox3.Controls.Add(Me.txtEmp)
+        Me.GroupBox3.Controls.Add(Me.Label13)
+        Me.GroupBox3.Controls.Add(Me.mcc_SelectGroup)
+        Me.GroupBox3.Controls.Add(Me.mccE_Cm1)
+        Me.GroupBox3.Controls.Add(Me.mccS_Cm1)
+        Me.GroupBox3.Controls.Add(Me.mccE_Emp)
+        Me.GroupBox3.Controls.Add(Me.mccS_Emp)
+        Me.GroupBox3.Controls.Add(Me.Label3)
+        Me.GroupBox3.Controls.Add(Me.Label2)
+        Me.GroupBox3.Controls.Add(Me.rdb_Cm1)
+        Me.GroupBox3.Controls.Add(Me.rdb_IDEmp)
+        Me.GroupBox3.Controls.Add(Me.rdb_All)
+        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 0)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(439, 116)
+        Me.GroupBox3.TabIndex = 13
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "ขอบเขต"
+        '
+        'txtEmp
+        '
+        Me.txtEmp.Location = New System.Drawing.Point(186, 12)
+        Me.txtEmp.Name = "txtEmp"
+        Me.txtEmp.Size = New System.Drawing.Size(241, 20)
+        Me.txtEmp.TabIndex = 429
+        '
+        'Label13
+        '
+        Me.Label13.Location = New System.Drawing.Point(101, 16)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(96, 16)
+        Me.Label13.TabIndex = 430
+        Me.Label13.Text = "Ex: 1234,456...."
+        Me.Label13.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'mcc_SelectGroup
+        '
+        Me.mcc_SelectGroup.BackColor = System.Drawing.SystemColors.Window
+        Me.mcc_SelectGroup.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout3.LayoutString = resources.GetString("GridEXLayout3.LayoutString")
+        Me.mcc_SelectGroup.DesignTimeLayout = GridEXLayout3
+        Me.mcc_SelectGroup.DisplayMember = "P_Name"
+        Me.mcc_SelectGroup.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mcc_SelectGroup.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mcc_SelectGroup.Location = New System.Drawing.Point(104, 61)
+        Me.mcc_SelectGroup.Name = "mcc_SelectGroup"
+        Me.mcc_SelectGroup.Size = New System.Drawing.Size(144, 20)
+        Me.mcc_SelectGroup.TabIndex = 28
+        Me.mcc_SelectGroup.ValueMember = "ID"
+        '
+        'mccE_Cm1
+        '
+        Me.mccE_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout4.LayoutString = resources.GetString("GridEXLayout4.LayoutString")
+        Me.mccE_Cm1.DesignTimeLayout = GridEXLayout4
+        Me.mccE_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccE_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccE_Cm1.Location = New System.Drawing.Point(283, 85)
+        Me.mccE_Cm1.Name = "mccE_Cm1"
+        Me.mccE_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Cm1.TabIndex = 27
+        Me.mccE_Cm1.ValueMember = "ID"
+        '
+        'mccS_Cm1
+        '
+        Me.mccS_Cm1.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Cm1.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout5.LayoutString = resources.GetString("GridEXLayout5.LayoutString")
+        Me.mccS_Cm1.DesignTimeLayout = GridEXLayout5
+        Me.mccS_Cm1.DisplayMember = "CmCode_Name"
+        Me.mccS_Cm1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Cm1.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccS_Cm1.Location = New System.Drawing.Point(104, 85)
+        Me.mccS_Cm1.Name = "mccS_Cm1"
+        Me.mccS_Cm1.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Cm1.TabIndex = 26
+        Me.mccS_Cm1.ValueMember = "ID"
+        '
+        'mccE_Emp
+        '
+        Me.mccE_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccE_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout6.LayoutString = resources.GetString("GridEXLayout6.LayoutString")
+        Me.mccE_Emp.DesignTimeLayout = GridEXLayout6
+        Me.mccE_Emp.DisplayMember = "PersonCode"
+        Me.mccE_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccE_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccE_Emp.Location = New System.Drawing.Point(283, 39)
+        Me.mccE_Emp.Name = "mccE_Emp"
+        Me.mccE_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccE_Emp.TabIndex = 24
+        Me.mccE_Emp.ValueMember = "PersonID"
+        '
+        'mccS_Emp
+        '
+        Me.mccS_Emp.BackColor = System.Drawing.SystemColors.Window
+        Me.mccS_Emp.ControlStyle.ButtonAppearance = Janus.Windows.GridEX.ButtonAppearance.Regular
+        GridEXLayout7.LayoutString = resources.GetString("GridEXLayout7.LayoutString")
+        Me.mccS_Emp.DesignTimeLayout = GridEXLayout7
+        Me.mccS_Emp.DisplayMember = "PersonCode"
+        Me.mccS_Emp.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.mccS_Emp.ImageVerticalAlignment = Janus.Windows.GridEX.ImageVerticalAlignment.Center
+        Me.mccS_Emp.Location = New System.Drawing.Point(104, 38)
+        Me.mccS_Emp.Name = "mccS_Emp"
+        Me.mccS_Emp.Size = New System.Drawing.Size(144, 20)
+        Me.mccS_Emp.TabIndex = 23
+        Me.mccS_Emp.ValueMember = "PersonID"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(252, 39)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(23, 20)
+        Me.Label3.TabIndex = 20
+        Me.Label3.Text = "ถึง"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(255, 85)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(20, 20)
+        Me.Label2.TabIndex = 19
+        Me.Label2.Text = "ถึง"
+        '
+        'rdb_Cm1
+        '
+        Me.rdb_Cm1.Location = New System.Drawing.Point(7, 61)
+        Me.rdb_Cm1.Name = "rdb_Cm1"
+        Me.rdb_Cm1.Size = New System.Drawing.Size(88, 20)
+        Me.rdb_Cm1.TabIndex = 11
+        Me.rdb_Cm1.Text = "เลือกกลุ่มข้อมูล"
+        '
+        'rdb_IDEmp
+        '
+        Me.rdb_IDEmp.Location = New System.Drawing.Point(7, 39)
+        Me.rdb_IDEmp.Name = "rdb_IDEmp"
+        Me.rdb_IDEmp.Size = New System.Drawing.Size(104, 16)
+        Me.rdb_IDEmp.TabIndex = 9
+        Me.rdb_IDEmp.Text = "รหัสพนักงาน"
+        '
+        'rdb_All
+        '
+        Me.rdb_All.Location = New System.Drawing.Point(7, 16)
+        Me.rdb_All.Name = "rdb_All"
+        Me.rdb_All.Size = New System.Drawing.Size(104, 20)
+        Me.rdb_All.TabIndex = 8
+        Me.rdb_All.Text = "ทั้งหมด"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(13, 88)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(56, 13)
+        Me.Label1.TabIndex = 29
+        Me.Label1.Text = "เลือกข้อมูล"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Button3
+        '
+        Me.Button3.BackColor = System.Drawing.Color.Transparent
+        Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button3.Location = New System.Drawing.Point(810, 60)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(104, 48)
+        Me.Button3.TabIndex = 22
+        Me.Button3.Text = "Tranfer to Payroll"
+        Me.Button3.UseVisualStyleBackColor = False
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.Transparent
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button1.Location = New System.Drawing.Point(810, 7)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(104, 48)
+        Me.Button1.TabIndex = 44
+        Me.Button1.Text = "Process Salary"
+        Me.Button1.UseVisualStyleBackColor = False
+        '
+        'img
+        '
+        Me.img.ImageStream = CType(resources.GetObject("img.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.img.TransparentColor = System.Drawing.Color.Transparent
+        Me.img.Images.SetKeyName(0, "")
+        Me.img.Images.SetKeyName(1, "")
+        Me.img.Images.SetKeyName(2, "")
+        Me.img.Images.SetKeyName(3, "")
+        Me.img.Images.SetKeyName(4, "")
+        Me.img.Images.SetKeyName(5, "")
+        '
+        'ImgView
+        '
+        Me.ImgView.ImageStream = CType(resources.GetObject("ImgView.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgView.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgView.Images.SetKeyName(0, "")
+        Me.ImgView.Images.SetKeyName(1, "")
+        Me.ImgView.Images.SetKeyName(2, "")
+        Me.ImgView.Images.SetKeyName(3, "")
+        Me.ImgView.Images.SetKeyName(4, "")
+        Me.ImgView.Images.SetKeyName(5, "")
+        '
+        'ImageList2
+        '
+        Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList2.Images.SetKeyName(0, "")
+        '
+        'frmTeltaRix
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(972, 512)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.tlbMenubar)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmTeltaRix"
+        Me.Text = "frmDiligent"
+        CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusBarPanel3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel1.ResumeLayout(False)
+        Me.XpGradientPanel1.ResumeLayout(False)
+        Me.XpGradientPanel1.PerformLayout()
+        Me.xgp1.ResumeLayout(False)
+        CType(Me.gexPerson, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

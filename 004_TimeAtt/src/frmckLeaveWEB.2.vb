@@ -1,0 +1,228 @@
+Partial Public Class frmckLeaveWEB
+    Inherits System.Windows.Forms.Form
+
+    Sub Load_Leav(ByVal ID_Leave, ByVal Lavel_Leave, ByVal typeEmp)
+
+        Dim dt As New DataSet, kk As Integer
+        Dim T_Leave() As String
+        Dim Mydata As Mydata = New Mydata(adoConn)
+        Dim rowT As DataRow
+        Dim Year_Leave_Person As String
+        If Trim(ID_Leave & "") = "" Then
+            Exit Sub
+        End If
+        Try
+            dt.Tables("T").Clear()
+        Catch ex As Exception
+        End Try
+
+        sqlStr = "SELECT   TAP_DataTime.Year_Leave4, TAP_DataTime.OTSum_Year,  PNT_Person.TypeProcessSalary,TAP_DataTime.Move_Annal_D , TAP_DataTime.Move_Annal_H,TAP_DataTime.Move_Annal_M,TAP_DataTime.New_Annal_D,TAP_DataTime.New_Annal_H,TAP_DataTime.New_Annal_M " & _
+    " , PNT_Person.StartDate ,   PNT_Person.PassDate ,TAP_DataTime.User_Annal_M, TAP_DataTime.User_Annal_H " & _
+                    "   ,TAP_DataTime.New_Annal_AVG , TAP_DataTime.HperUser  " & _
+    " FROM PNT_Person INNER JOIN TAP_DataTime ON PNT_Person.PersonID =  TAP_DataTime.PersonID " & _
+                         " Where  PNT_Person.PersonID = " & Val(tmpID)
+        Mydata.GetDataset(dt, sqlStr, "T")
+
+
+        If dt.Tables("T").Rows.Count > 0 Then
+            rowT = dt.Tables("T").Rows(0)
+            ' Balances below are kept in minutes, so HP is the number of minutes in one leave day.
+            ' Monthly-paid staff take LoginTime.HP_M and the others HP_D.
+            If rowT("TypeProcessSalary") = "M" Then
+
+                HP = LoginTime.HP_M
+            Else
+                HP = LoginTime.HP_D
+            End If
+            Try
+                ' HperUser is read as "h:mm" and overrides the default day length. For example,
+                ' "7:30" gives 7*60+30 = 450 minutes. If the value cannot be parsed, the default
+                ' stays.
+                If rowT("HperUser") & "" <> "" Then
+                    Dim Lt() As String = Split(rowT("HperUser"), ":")
+                    HP = Val(Lt(0)) * 60 + Val(Lt(1))
+                End If
+            Catch ex As Exception
+            End Try
+
+        Else
+            ' With no row, a day counts as one minute and rowT stays unset, so the branches below
+            ' that read rowT expect a row to have been found.
+            HP = 1
+        End If
+
+        If ID_Leave <> 1 Then
+
+            Try
+                dt.Tables("LoadLeave").Clear()
+            Catch ex As Exception
+            End Try
+            sqlStr = " SELECT  TAM_ConfigLeave.* FROM TAM_ConfigLeave "
+            sqlStr += " where Leave_Level =" & Val(Lavel_Leave & "") & " and ID_Company=" & LoginTime.ID_Company
+            sqlStr += " and ID_Leave =" & Val(ID_Leave & "")
+            Mydata.GetDataset(dt, sqlStr, "LoadLeave")
+
+            ' If no config row matches, Leave_N(1) and LeaveL1 keep the values from the previous
+            ' call.
+            If dt.Tables("LoadLeave").Rows.Count > 0 Then
+
+                If (LoginTime.Type_Leave4_20TR = 1 And ID_Leave = 4) Then
+                    ' Converts days, hours and minutes to minutes. For example, with HP=480, 2
+                    ' days 3 hours 15 minutes gives 960+180+15 = 1155.
+                    kk = Val(dt.Tables("LoadLeave").Rows(0)("LeaveD") & "") * HP + Val(dt.Tables("LoadLeave").Rows(0)("LeaveH") & "") * 60 + Val(dt.Tables("LoadLeave").Rows(0)("LeaveM") & "")
+
+                    Try
+                        ' Year_Leave4 is read as "d - h:mm". It is converted with the salary-type
+                        ' day length, not the HperUser one. Any parse error skips this addition.
+                        If rowT("Year_Leave4") & "" <> "" Then
+                            Dim T As String = CStr(rowT("Year_Leave4") & "").Trim
+                            T_Leave = T.Split("-")
+                            Dim T1 As String = T_Leave(1).Trim
+                            Dim T_Leave1() As String
+                            T_Leave1 = T1.Split(":")
+                            If rowT("TypeProcessSalary") & "" = "M" Then
+                                kk += Val(T_Leave(0)) * LoginTime.HP_M + Val(T_Leave1(0)) * 60 + T_Leave1(1)
+                            Else
+                                kk += Val(T_Leave(0)) * LoginTime.HP_D + Val(T_Leave1(0)) * 60 + T_Leave1(1)
+                            End If
+                        End If
+                    Catch ex As Exception
+                    End Try
+                    LeaveL1 = kk
+                    ' VB's \ and Mod truncate toward zero, so the value is made positive before
+                    ' formatting. This shows "-2 day 3:15" instead of mixed signs.
+                    If kk < 0 Then
+                        kk = kk * (-1)
+                        Leave_N(1) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    Else
+                        ' With 1155 minutes and HP=480, this gives 1155\480 = 2 days and 195
+                        ' minutes left over, shown as 3:15.
+                        Leave_N(1) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    End If
+
+
+                Else
+                    Leave_N(1) = dt.Tables("LoadLeave").Rows(0)("LeaveD") & " " & TMsg.วัน & " " & Val(dt.Tables("LoadLeave").Rows(0)("LeaveH") & "") & ":" & Val(dt.Tables("LoadLeave").Rows(0)("LeaveM") & "")
+
+                    LeaveL1 = Val(dt.Tables("LoadLeave").Rows(0)("LeaveD") & "") * HP + Val(dt.Tables("LoadLeave").Rows(0)("LeaveH") & "") * 60 + Val(dt.Tables("LoadLeave").Rows(0)("LeaveM") & "")
+                End If
+            End If
+        Else
+
+
+            Select Case LoginTime.TypeProcess
+                Case E_TypeProcess.SummerGarvator  'สูตรซัมเมอร์ญี่ปุ่น
+                    kk = CalSummerGarvator(Val(rowT("New_Annal_D")), HP, Val(tmpID), rowT("StartDate"))   'มา  + ค่า  
+                    kk += Val(rowT("Move_Annal_D")) * HP + Val(rowT("Move_Annal_H")) * 60 + Val(rowT("Move_Annal_M"))
+                    kk += CInt(60 * Val(rowT("User_Annal_H") & "")) + Val(rowT("User_Annal_M") & "")
+
+                    LeaveL1 = kk
+                    If kk < 0 Then
+                        kk = kk * (-1)
+                        Leave_N(1) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    Else
+                        Leave_N(1) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    End If
+
+                Case E_TypeProcess.SummerTH_TY
+                    ' Staff hired in the current year go through the first-year path (flag 0, no
+                    ' average). Everyone else passes flag 1 with New_Annal_AVG.
+                    If CDate(rowT("StartDate")).Year = Now.Year Then
+                        kk = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
+
+                    Else
+                        kk = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, Val(rowT("New_Annal_AVG") & ""))
+                    End If
+
+                    kk = kk + (Val(rowT("Move_Annal_D") & "") * HP) + (Val(rowT("Move_Annal_H") & "") * 60) + Val(rowT("Move_Annal_M") & "")
+                    kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+
+                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = kk
+                Case E_TypeProcess.SummerCyrirel, E_TypeProcess.SummerJapanese
+                    If CDate(rowT("StartDate")).Year = Now.Year Then
+                        kk = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
+
+                    Else
+                        kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                        kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                        kk = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, kk)
+                    End If
+                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = kk
+                Case E_TypeProcess.BELNOTO_Summer
+                    If CDate(rowT("StartDate")).Year = Now.Year Then
+                        kk = CalSummer_Bang(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT)
+
+                    Else
+                        kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                        kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+
+                    End If
+                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = kk
+                Case E_TypeProcess.SummerVN1
+                    ' This formula counts only the carried-over balance, not New_Annal.
+                    kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = kk
+                Case Else
+
+                    kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                    kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = kk
+
+            End Select
+        End If
+
+        Dim Tpday(2) As Date
+        Try
+            sqlStr = "SELECT  DateLeave1_M, DateLeaveOther_M, SumLeave1,SumleaveOther,Year_SumHistory  FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company & "  "
+            Mydata.GetDataset(dt, sqlStr, "L")
+
+            If dt.Tables("L").Rows.Count > 0 Then
+                ' Tpday(1) is the cut-off for annual leave (ID 1) and Tpday(2) is the cut-off for
+                ' every other leave type.
+                Tpday(1) = CDate(dt.Tables("L").Rows(0)("SumLeave1"))
+                Tpday(2) = CDate(dt.Tables("L").Rows(0)("SumleaveOther"))
+                Year_Leave_Person = dt.Tables("L").Rows(0)("Year_SumHistory") & ""
+                If LoginTime.TypeProcess = E_TypeProcess.SummerJP Then
+                    ' Monthly staff under SummerJP use their own cut-off dates when those parse.
+                    ' Otherwise the company-wide dates stay.
+                    If typeEmp = "M" Then
+                        Try
+                            Tpday(1) = CDate(dt.Tables("L").Rows(0)("DateLeave1_M"))
+                            Tpday(2) = CDate(dt.Tables("L").Rows(0)("DateLeaveOther_M"))
+                        Catch EX As Exception
+                        End Try
+                    End If
+                End If
+
+
+            End If
+        Catch ex As Exception
+            ' If the settings cannot be read, leave is counted from today and Year_Leave_Person is
+            ' "0".
+            Tpday(1) = Now
+            Tpday(2) = Now
+            Year_Leave_Person = "0"
+        End Try
+
+
+        If ID_Leave = 21 Then
+            ' Leave type 21 drops any balance worked out above. It is recomputed from OTSum_Year
+            ' and the other-leave cut-off date.
+            LeaveL1 = Cal_L21(Tpday(2), Val(tmpID), rowT("OTSum_Year") & "")
+            Leave_N(1) = (LeaveL1 \ HP) & " " & TMsg.วัน & " " & ((LeaveL1 Mod HP) \ 60) & ":" & ((LeaveL1 Mod HP) Mod 60)
+        End If
+        If ID_Leave = 1 Then
+            Cal_Leave(Year_Leave_Person, Tpday(1), ID_Leave)
+        Else
+
+            Cal_Leave(Year_Leave_Person, Tpday(2), ID_Leave)
+        End If
+
+    End Sub
+
+End Class
