@@ -20,7 +20,19 @@ Public Class DayCell
     Private g_mfont As Font
     Private g_brush As SolidBrush
 
-    Private m_dcfont As Object
+    ''' <summary>
+    ''' A white cell for the given day with a thin grey outline and black text.
+    ''' </summary>
+    Public Sub New(ByVal cellDate As DateTime)
+        _cellDate = cellDate
+        _fillColor = Color.White
+        _textColor = Color.Black
+        _lineColor = Color.Gray
+        _lineWidth = 1
+        mPen = New Pen(_lineColor, _lineWidth)
+        g_brush = New SolidBrush(_textColor)
+        g_mfont = New Font("Microsoft Sans Serif", 8)
+    End Sub
 
     Public Property FontColor() As SolidBrush
         Get
@@ -230,14 +242,14 @@ Public Class DayCell
         Select Case Text
             Case String.Empty
             Case Else
-                g.DrawString(_text, CType(m_dcfont, Font), g_brush, Me.X + 1, Me.Y)
+                g.DrawString(_text, g_mfont, g_brush, Me.X + 1, Me.Y)
         End Select
         ' An empty remark also matches Nothing here and is not drawn.
         Select Case m_remark
             Case Nothing
             Case Else
                 ' The remark is drawn 15 pixels below the caption, on its own line.
-                g.DrawString(m_remark, CType(m_dcfont, Font), g_brush, Me.X + 1, Me.Y + 15)
+                g.DrawString(m_remark, g_mfont, g_brush, Me.X + 1, Me.Y + 15)
         End Select
         g.DrawRectangle(mPen, rect)
         g.EndContainer(gContainer)

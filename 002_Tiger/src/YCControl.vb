@@ -554,6 +554,66 @@ Public Property DataSource() As DataSet
 		End If
 	End Sub
 
+	''' <summary>
+	''' Year view: day numbers 1 to 31 across the top, month names down the left, and each cell at
+	''' the column of its day and the row of its month. The positions set here are the ones
+	''' HitTest uses for clicks.
+	''' </summary>
+	Private Sub DrawControl(ByVal g As Graphics, ByVal font As Font)
+		x0 = TableOffset_X()
+		y0 = TableOffset_Y()
+		cw = CellWidth()
+		ch = CellHeight()
+		If cw <= CELL_SPACING OrElse ch <= CELL_SPACING Then Exit Sub
+
+		For cx = 0 To 30
+			g.DrawString(CStr(cx + 1), g_mfontCl, g_brushCl, x0 + cx * cw, TableHeaderOffset_Y())
+		Next
+		For cy = 0 To 11
+			g.DrawString(month_arr(cy), g_mfontCo, g_brushCo, MonthColumnOffset_X(), y0 + cy * ch)
+		Next
+
+		For Each dc As DayCell In _yearTable
+			dt = dc.CellDate
+			dc.X = x0 + (dt.Day - 1) * cw
+			dc.Y = y0 + (dt.Month - 1) * ch
+			dc.Width = cw - CELL_SPACING
+			dc.Height = ch - CELL_SPACING
+			dc.Font = font
+			dc.Draw(g)
+		Next
+	End Sub
+
+	''' <summary>
+	''' Month view: weekday names across the top, Sunday first, and the days of the month in seven
+	''' columns, the first day under its own weekday, up to six rows.
+	''' </summary>
+	Private Sub DrawCalendar(ByVal g As Graphics, ByVal font As Font)
+		x0 = TableOffset_X()
+		y0 = TableOffset_Y()
+		cw = CellWidth()
+		ch = CellHeight()
+		If cw <= CELL_SPACING OrElse ch <= CELL_SPACING OrElse _yearTable.Count = 0 Then Exit Sub
+
+		For cx = 0 To 6
+			g.DrawString(day_arr(cx), g_mfontCl, g_brushCl, New RectangleF(x0 + cx * cw, TableHeaderOffset_Y(), cw, 18))
+		Next
+		dt = _yearTable.GetCell(0).CellDate
+		g.DrawString(month_arr(dt.Month - 1), g_mfontCo, g_brushCo, MonthColumnOffset_X(), y0)
+
+		Dim first As Integer = CInt(dt.DayOfWeek)
+		For Each dc As DayCell In _yearTable
+			Dim pos As Integer = first + dc.CellDate.Day - 1
+			dc.X = x0 + (pos Mod 7) * cw
+			dc.Y = y0 + (pos \ 7) * ch
+			dc.Width = cw - CELL_SPACING
+			dc.Height = ch - CELL_SPACING
+			' Before any year-view paint there is no chosen font, so the cell keeps its own.
+			If font IsNot Nothing Then dc.Font = font
+			dc.DrawMonth(g)
+		Next
+	End Sub
+
 #End Region
 
 
