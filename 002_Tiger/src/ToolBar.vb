@@ -34,11 +34,8 @@ Public Class ToolBar
 
     Public Sub New()
         MyBase.New()
-        ' Without UserPaint the base draws nothing itself and OnPaint below paints the whole bar.
-        SetStyle(ControlStyles.UserPaint, False)
-        SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
-        Appearance = ToolBarAppearance.Flat
-        TextAlign = ToolBarTextAlign.Underneath
+        ' With UserPaint the paint message reaches OnPaint below, which covers the whole bar.
+        SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
     End Sub
 
 #Region " Properties "
