@@ -15,13 +15,6 @@ Partial Public Class C_ProcessTimeDayNew
     Dim ds_ck As New DataSet
     Dim da_ck As New Mydata(ModulClass.adoConn, "", "")
 
-    Dim CutOTD(12)() As String
-    Dim CutOT2D(12)() As String
-    Dim CutLateD(8)() As String
-    Dim CutLate2D(8)() As String
-    Dim CutBeforceD(8)() As String
-    Dim CutOT_A(12)() As String
-    Dim CutOT_B(12)() As String
     Public L_Leave(30) As String
     Public ErrTxt As New System.Text.StringBuilder
     Public cktmpds_Table1 As New DataSet

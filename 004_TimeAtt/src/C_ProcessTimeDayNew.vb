@@ -35,13 +35,6 @@ Partial Public Class C_ProcessTimeDayNew
         End Set
     End Property
 
-    Dim CutOTD()() As String
-    Dim CutOT2D()() As String
-    Dim CutLateD()() As String
-    Dim CutLate2D()() As String
-    Dim CutBeforceD()() As String
-    Dim CutOT_A()() As String
-    Dim CutOT_B()() As String
     Dim SB1() As String
     Dim SB2() As String
     Dim SB3() As String

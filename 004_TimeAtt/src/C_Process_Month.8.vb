@@ -4,8 +4,6 @@ Imports System.Data
 
 Partial Public Class C_Process_Month
 
-    Private CutOTP()() As String 'ข้อมูลบรรทัดสุดท้าย
-
     ''' <summary>
     ''' Fills _PeriodID with this person's overtime minutes and allowance totals for Tdate1..Tdate2
     ''' from TAM_TimeDay, plus carry-over from the previous period when that applies. Totals are

@@ -226,13 +226,5 @@ Partial Public Class FrmSenTopayroll
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles single quotes so a value fits inside a quoted SQL literal, for example a'b becomes
-    ''' a''b. A Nothing value becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 #End Region
 End Class

@@ -183,12 +183,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
 
-    ''' <summary>
-    ''' Single quotes are doubled so the value stays inside a quoted SQL literal; for example a'b
-    ''' becomes a''b. A value of Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 End Class

@@ -181,12 +181,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
 
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal, for example O'Neil
-    ''' becomes O''Neil. A Nothing value becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
 End Class

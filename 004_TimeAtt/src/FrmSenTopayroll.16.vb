@@ -187,13 +187,5 @@ Partial Public Class FrmSenTopayroll
         Next
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so that a value can sit inside a quoted SQL literal, e.g. O'Neil
-    ''' becomes O''Neil.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
 #End Region
 End Class

@@ -155,12 +155,4 @@ Partial Public Class FrmSenTopayroll
         Next
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the value stays inside a quoted SQL literal. Nothing and DBNull
-    ''' become an empty string.
-    ''' </summary>
-    Private Shared Function SqlLiteral(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
 End Class

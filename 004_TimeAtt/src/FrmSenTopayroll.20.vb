@@ -169,12 +169,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
 
-    ''' <summary>
-    ''' Doubling single quotes keeps the value inside a quoted SQL literal. Nothing becomes an empty
-    ''' string.
-    ''' </summary>
-    Private Shared Function SqlLiteral(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 End Class

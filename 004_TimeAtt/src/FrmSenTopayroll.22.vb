@@ -185,12 +185,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
 
-    ''' <summary>
-    ''' Doubles single quotes so text stays inside its SQL literal, for example a'b becomes a''b.
-    ''' Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 End Class

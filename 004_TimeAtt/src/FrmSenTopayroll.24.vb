@@ -218,13 +218,5 @@ Partial Public Class FrmSenTopayroll
 
     End Sub
 
-    ''' <summary>
-    ''' Convert.ToString turns Nothing or DBNull into an empty string, so a missing value matches an
-    ''' empty column rather than failing.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 #End Region
 End Class

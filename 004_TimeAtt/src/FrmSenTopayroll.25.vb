@@ -116,38 +116,38 @@ Partial Public Class FrmSenTopayroll
         ' use ccmYear1, ccmPeriod1 and mccMonth1, so the source and target periods can differ.
         sqlStr = M_Declared.LoginTime.sqlPersonName & ",B_Diligent  " & M_Declared.LoginTime.sqlForm & " INNER JOIN " & "  PNM_Level  ON PNT_Person.LevelID = PNM_Level.LevelID    INNER JOIN " & _
                           " PNM_EmpType ON dbo.PNT_Person.EmpTypeID = dbo.PNM_EmpType.EmpTypeID   INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-       " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+       " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         ' Each case aliases a different source column as B_Diligent, so the write loops below need
         ' no per-case code. Case 23 reads the same column as case 14.
         If Case_ = 11 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", SP_Brilanix as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-      " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+      " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 13 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", ElnoZo_Sp1  as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 14 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", ElnoZo_Sp2 as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 15 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", ElnoZo_Sp3  as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 16 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", ElnoZo_Sp4  as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 17 Then
             ' This join matches only on the month text and OrderShift '1'; year and period are not
             ' part of it.
             sqlStr = M_Declared.LoginTime.sqlPersonName & ",Food_  as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " tmp_ZenvolorFood ON (PNT_Person.PersonID = " & " tmp_ZenvolorFood.PersonID and " & "  tmp_ZenvolorFood.M_=" & SqlLiteral(mccMonth.Text) & " and OrderShift='1')" & M_Declared.LoginTime.L_Wh & "  " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " tmp_ZenvolorFood ON (PNT_Person.PersonID = " & " tmp_ZenvolorFood.PersonID and " & "  tmp_ZenvolorFood.M_=" & SqlQuoted(mccMonth.Text) & " and OrderShift='1')" & M_Declared.LoginTime.L_Wh & "  " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         If Case_ = 23 Then
             sqlStr = M_Declared.LoginTime.sqlPersonName & ", ElnoZo_Sp2 as  B_Diligent  " & M_Declared.LoginTime.sqlForm & "  INNER JOIN " & " PRT_DataPay ON " & " PNT_Person.PersonID = " & " PRT_DataPay.PersonID" & _
-    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlLiteral(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
+    " INNER JOIN " & " TAP_Diligent ON (PNT_Person.PersonID = " & " TAP_Diligent.PersonID and TAP_Diligent.Diligent_Year=" & ccmYear.Value.Year & " and TAP_Diligent.Diligent_Period=" & SqlQuoted(ccmPeriod.Text) & " and TAP_Diligent.Diligent_Month=" & mccMonth.Value & ")" & M_Declared.LoginTime.L_Wh & " " & " " & Wh & "    Order by PNT_Person.PersonCode"
         End If
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
         ' Period and month are stored as two-character text, for example period "1" becomes "01"
@@ -169,7 +169,7 @@ Partial Public Class FrmSenTopayroll
                         Reset()
                     Catch ex As Exception
                     End Try
-                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & cPeriod & "'  and AmountMonth='" & cmonth & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto=" & SqlLiteral(R("IncomeAuto")) & " and personID=" & rp("PersonID")
+                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & cPeriod & "'  and AmountMonth='" & cmonth & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto=" & SqlQuoted(R("IncomeAuto")) & " and personID=" & rp("PersonID")
                     da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
                     ' An existing row is updated, otherwise a new one is inserted. If several rows
                     ' match the keys, the update changes all of them.
@@ -240,7 +240,7 @@ Partial Public Class FrmSenTopayroll
                         Reset()
                     Catch ex As Exception
                     End Try
-                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & cPeriod & "'  and AmountMonth='" & cmonth & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto=" & SqlLiteral(R("IncomeAuto")) & " and personID=" & rp("PersonID")
+                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & cPeriod & "'  and AmountMonth='" & cmonth & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto=" & SqlQuoted(R("IncomeAuto")) & " and personID=" & rp("PersonID")
                     da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
                     If ds_Table.Tables("ck").Rows.Count > 0 Then
 
@@ -293,7 +293,7 @@ Partial Public Class FrmSenTopayroll
     ''' Wraps a value in single quotes and doubles any quote inside, so O'Neil becomes 'O''Neil'.
     ''' Nothing or DBNull gives ''.
     ''' </summary>
-    Private Shared Function SqlLiteral(ByVal value As Object) As String
+    Private Shared Function SqlQuoted(ByVal value As Object) As String
         Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
     End Function
 End Class

@@ -172,13 +172,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
 
-    ''' <summary>
-    ''' Doubles each single quote so a value can sit inside a quoted literal, for example O'Neil
-    ''' becomes O''Neil. Convert.ToString turns Nothing into an empty string. Year and PersonID are
-    ''' concatenated without this call.
-    ''' </summary>
-    Private Shared Function SqlLiteral(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 End Class

@@ -1,14 +1,6 @@
 Partial Public Class FrmSenTopayroll
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Doubles single quotes so a value placed inside a quoted SQL literal cannot end the literal
-    ''' early. A Nothing value becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
     Private Sub SaveRefund()
         ' Answering No leaves before any table is cleared, read or written.
         If MessageBox.Show(TMsg.คุณต้องการที่จะโอน & New_DaTA & " " & TMsg.ปี & " " & CInt(ccmYear1.Value.Year) & " " & TMsg.ส่งระบบเงินเดือนใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub

@@ -235,12 +235,4 @@ Partial Public Class FrmSenTopayroll
 
     End Sub
 
-    ''' <summary>
-    ''' Single quotes are doubled for use inside a quoted SQL literal, so a'b becomes a''b. Nothing
-    ''' becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
 End Class

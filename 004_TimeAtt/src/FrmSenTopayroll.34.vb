@@ -192,12 +192,4 @@ Partial Public Class FrmSenTopayroll
 
     End Sub
 
-    ''' <summary>
-    ''' This doubles single quotes for text placed inside '...' in SQL, so a'b becomes a''b. Nothing
-    ''' becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return CStr(value & "").Replace("'", "''")
-    End Function
-
 End Class

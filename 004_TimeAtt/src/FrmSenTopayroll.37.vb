@@ -179,12 +179,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
 
     End Sub
-
-    ''' <summary>
-    ''' Doubling single quotes keeps the value inside its quoted SQL literal, for example O'Neil
-    ''' becomes O''Neil. A null value gives an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
 End Class

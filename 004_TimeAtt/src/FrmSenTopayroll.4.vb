@@ -184,13 +184,4 @@ Partial Public Class FrmSenTopayroll
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
     End Sub
 
-    ''' <summary>
-    ''' Doubles single quotes so that text placed inside a quoted SQL literal stays one literal.
-    ''' Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -162,13 +162,4 @@ Partial Public Class FrmSenTopayroll
 
     End Sub
 
-    ''' <summary>
-    ''' Doubles single quotes so a value stays inside its quoted SQL literal, so a'b becomes a''b.
-    ''' Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

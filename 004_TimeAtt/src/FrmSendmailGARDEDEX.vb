@@ -82,4 +82,5 @@ Partial Public Class FrmSendmailGARDEDEX
     Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
     Friend WithEvents Button6 As System.Windows.Forms.Button
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
 End Class

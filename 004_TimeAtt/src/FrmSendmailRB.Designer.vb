@@ -1098,4 +1098,5 @@ Partial Class FrmSendmailRB
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Button7 As System.Windows.Forms.Button
 End Class

@@ -848,4 +848,5 @@ Partial Class FrmreportEva
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Button3 As System.Windows.Forms.Button
 End Class

@@ -8,7 +8,6 @@ Imports System.Net.Mail
 Imports TimeAtt.clsmain
 Imports Ionic.Zip
 Imports System.Net.NetworkInformation
-Imports System.Threading.ThreadStart
 Imports System.Net.Mail.MailMessage
 Imports System.Web
 Imports System.DirectoryServices.DirectoryEntry

@@ -58,7 +58,7 @@ Partial Public Class frmAddevaPL_FnCP
         EvadataCP()
 
     End Sub
-Public Function GetCmb1(ByVal dsName As DataSet, ByVal daName) As DataSet
+Public Function GetCmb1(ByVal dsName As DataSet, ByVal daName As Object) As DataSet
         Dim strSQL As String
         Try
             dsName.Tables("Cmb1").Clear()

@@ -1253,4 +1253,6 @@ Partial Class frmAddevaPL_FnPHL
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
 End Class

@@ -899,4 +899,5 @@ Partial Class frmCalService
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Button6 As System.Windows.Forms.Button
 End Class

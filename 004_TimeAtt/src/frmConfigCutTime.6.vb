@@ -4,7 +4,6 @@ Imports System.Data.SqlClient
 Imports DTO
 Imports DAL
 Imports System.Data.OleDb
-Imports Interop.ZKFPEngXControl
 Imports System.Management
 Partial Public Class frmConfigCutTime
     Inherits System.Windows.Forms.Form

@@ -45,4 +45,6 @@ Partial Class frmMain_SyriLio
     Friend WithEvents TMZenberix2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MTImportOTLeave As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem27 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMSaimlanvobex1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMSaimlanvobex2 As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -206,7 +206,7 @@ Partial Public Class frmMain_SyriLio
         '
         'MTWorkcenter1
         '
-        Me.MTWorkcenter1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CommandBarButtonItem362, Me.CommandBarButtonItem363, Me.CommandBarButtonItem364, Me.MTWorkcenter2, Me.MTWorkcenter3, Me.STAToolStripMenuItem, Me.MTWorkcenter4, Me.NTM1, Me.MakeTimeinoutShow, Me.MT_Audit1, Me.NTM3, Me.MT_Audit2, Me.MT_Audit3, Me.mnuCh1, Me.mnuCh2, Me.NTM2, Me.saingo1, Me.MT_Audit4, Me.MT_Audit5, Me.MT_CenRaldavan, Me.MakeTimeToNewComapnyToolStripMenuItem})
+        Me.MTWorkcenter1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CommandBarButtonItem362, Me.CommandBarButtonItem363, Me.CommandBarButtonItem364, Me.MTWorkcenter2, Me.MTWorkcenter3, Me.STAToolStripMenuItem, Me.MTWorkcenter4, Me.NTM1, Me.MakeTimeinoutShow, Me.MT_Audit1, Me.NTM3, Me.MT_Audit2, Me.MT_Audit3, Me.mnuCh1, Me.mnuCh2, Me.NTM2, Me.saingo1, Me.MT_Audit4, Me.MT_Audit5, Me.MT_CenRaldavan, Me.MakeTimeToNewComapnyToolStripMenuItem, Me.TMSaimlanvobex1, Me.TMSaimlanvobex2})
         Me.MTWorkcenter1.Image = CType(resources.GetObject("MTWorkcenter1.Image"), System.Drawing.Image)
         Me.MTWorkcenter1.Name = "MTWorkcenter1"
         Me.MTWorkcenter1.Size = New System.Drawing.Size(296, 22)
@@ -386,6 +386,18 @@ Partial Public Class frmMain_SyriLio
         Me.MakeTimeToNewComapnyToolStripMenuItem.Size = New System.Drawing.Size(304, 22)
         Me.MakeTimeToNewComapnyToolStripMenuItem.Text = "Make Time To New Company"
         Me.MakeTimeToNewComapnyToolStripMenuItem.Visible = False
+        '
+        'TMSaimlanvobex1
+        '
+        Me.TMSaimlanvobex1.Name = "TMSaimlanvobex1"
+        Me.TMSaimlanvobex1.Size = New System.Drawing.Size(304, 22)
+        Me.TMSaimlanvobex1.Text = "Lanvobex 1"
+        '
+        'TMSaimlanvobex2
+        '
+        Me.TMSaimlanvobex2.Name = "TMSaimlanvobex2"
+        Me.TMSaimlanvobex2.Size = New System.Drawing.Size(304, 22)
+        Me.TMSaimlanvobex2.Text = "Lanvobex 2"
         '
         'CommandBarButtonItem357
         '

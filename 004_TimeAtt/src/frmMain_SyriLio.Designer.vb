@@ -193,6 +193,8 @@ Partial Class frmMain_SyriLio
         Me.MT_Audit5 = New System.Windows.Forms.ToolStripMenuItem
         Me.MT_CenRaldavan = New System.Windows.Forms.ToolStripMenuItem
         Me.MakeTimeToNewComapnyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.TMSaimlanvobex1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.TMSaimlanvobex2 = New System.Windows.Forms.ToolStripMenuItem
         Me.CommandBarButtonItem357 = New System.Windows.Forms.ToolStripMenuItem
         Me.CommandBarButtonItem358 = New System.Windows.Forms.ToolStripMenuItem
         Me.CommandBarButtonItem359 = New System.Windows.Forms.ToolStripMenuItem

@@ -4,8 +4,6 @@ Imports System.Threading
 Partial Public Class frmProcessAUTO
     Inherits System.Windows.Forms.Form
 
-    Private CKp As Boolean
-
     Private Sub frmProcessAUTO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LastTime = Now
         Try

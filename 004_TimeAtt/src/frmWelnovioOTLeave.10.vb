@@ -4,11 +4,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
-    Dim ไม่อนุมัติ, รอหัวหน้าอนุมัติ, รอบุคคลอนุมัติ As String
-    ''' <summary>
-    ''' Label prefixes placed before each approver's name in the check message.
-    ''' </summary>
-    Dim คนอนุมัติที่1, คนอนุมัติที่2, คนอนุมัติที่3, คนอนุมัติที่4, คนอนุมัติที่5, คนอนุมัติที่6 As String
 
     Public Function TAP_IncomeSpecial_FENVEBEX(xID As String, I As Integer) As String
         Dim sql, sqlwhere, xxx, xcmb As String

@@ -1,9 +1,6 @@
 Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
-    Private ไม่อนุมัติ As String
-    Private รอหัวหน้าอนุมัติ As String
-    Private รอบุคคลอนุมัติ As String
 
 
     ''' <summary>

@@ -1,33 +1,6 @@
 Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These status and approver texts are assigned in LoadLang only under the English branch.
-    ''' </summary>
-    Private รอคนอนุมัติคนที่1 As String
-    Private รอคนอนุมัติคนที่2 As String
-    Private รอคนอนุมัติคนที่3 As String
-    Private รอคนอนุมัติคนที่4 As String
-    Private รอคนอนุมัติคนที่5 As String
-    Private รอคนอนุมัติคนที่6 As String
-    ''' <summary>
-    ''' Final-state and stage texts for approved, not approved, waiting for the head and waiting for
-    ''' HR, filled alongside the six waiting texts.
-    ''' </summary>
-    Private อนุมัติแล้ว As String
-    Private ไม่อนุมัติ As String
-    Private รอหัวหน้าอนุมัติ As String
-    Private รอบุคคลอนุมัติ As String
-    ''' <summary>
-    ''' In the English branch each approver text ends in two spaces; anything that joins or compares
-    ''' these strings gets those spaces as part of the value.
-    ''' </summary>
-    Private คนอนุมัติที่1 As String
-    Private คนอนุมัติที่2 As String
-    Private คนอนุมัติที่3 As String
-    Private คนอนุมัติที่4 As String
-    Private คนอนุมัติที่5 As String
-    Private คนอนุมัติที่6 As String
 #Region "language"
     ''' <summary>
     ''' Sets captions and status texts only when Lang is "E"; for any other value this method

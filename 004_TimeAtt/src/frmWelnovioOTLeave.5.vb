@@ -1,16 +1,6 @@
 Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These labels are set elsewhere; the form text shows the state of a request in the current
-    ''' language.
-    ''' </summary>
-    Dim ไม่อนุมัติ, รอหัวหน้าอนุมัติ, รอบุคคลอนุมัติ As String
-    ''' <summary>
-    ''' Each label is put before one approver's name, in order, in the approval message built by
-    ''' TAP_LeaveFormByIdLeave.
-    ''' </summary>
-    Dim คนอนุมัติที่1, คนอนุมัติที่2, คนอนุมัติที่3, คนอนุมัติที่4, คนอนุมัติที่5, คนอนุมัติที่6 As String
 #Region "Load"
     Sub Load_DataSelect()
         Try

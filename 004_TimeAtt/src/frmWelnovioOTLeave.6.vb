@@ -3,15 +3,6 @@ Imports System.Data.DataSet
 Partial Public Class frmWelnovioOTLeave
     Inherits Form
 
-    Dim ไม่อนุมัติ As String
-    Dim รอหัวหน้าอนุมัติ As String
-    Dim รอบุคคลอนุมัติ As String
-    Dim คนอนุมัติที่1 As String
-    Dim คนอนุมัติที่2 As String
-    Dim คนอนุมัติที่3 As String
-    Dim คนอนุมัติที่4 As String
-    Dim คนอนุมัติที่5 As String
-    Dim คนอนุมัติที่6 As String
 
 
     '--------------------------------------OT พิเศษ------------------------------------------------

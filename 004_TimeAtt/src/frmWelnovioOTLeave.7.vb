@@ -5,15 +5,6 @@ Imports System.IO.File
 Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
-    Private ไม่อนุมัติ As String
-    Private รอหัวหน้าอนุมัติ As String
-    Private รอบุคคลอนุมัติ As String
-    Private คนอนุมัติที่1 As String
-    Private คนอนุมัติที่2 As String
-    Private คนอนุมัติที่3 As String
-    Private คนอนุมัติที่4 As String
-    Private คนอนุมัติที่5 As String
-    Private คนอนุมัติที่6 As String
 
     '/////////////////////////  Select Check  การอนุมัติ  ทำงานล่วงเวลาปกติ ////////////////////////
     Function TAP_OTNormalByIdOTNormal(ByVal xID As String, ByVal I As Integer) As String

@@ -3,16 +3,6 @@ Partial Public Class frmWelnovioOTLeave
 
 
 
-    Dim ไม่อนุมัติ As String
-    Dim รอหัวหน้าอนุมัติ As String
-    Dim รอบุคคลอนุมัติ As String
-
-    Dim คนอนุมัติที่1 As String
-    Dim คนอนุมัติที่2 As String
-    Dim คนอนุมัติที่3 As String
-    Dim คนอนุมัติที่4 As String
-    Dim คนอนุมัติที่5 As String
-    Dim คนอนุมัติที่6 As String
 
     ''' <summary>
     ''' Finds the approvers of the holiday-change request xID. I = 0 shows all six in a message box,
