@@ -17,8 +17,8 @@ Public Module System
           Dim Green As Integer
           Dim Blue As Integer
 
-          For x = 1 To Image8bit.Width - 1
-              For y = 1 To Image8bit.Height - 1
+          For x = 0 To Image8bit.Width - 1
+              For y = 0 To Image8bit.Height - 1
                   Try
                       Red = Image8bit.GetPixel(x, y).R
                       Green = Image8bit.GetPixel(x, y).G

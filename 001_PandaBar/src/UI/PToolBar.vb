@@ -264,7 +264,10 @@ Public Class PToolBar
 		Dim LayerRemoved As Integer = 0
 		Dim Exists As Boolean = False
 
-		For I As Integer = 1 To m_Layers
+		' Rows are checked from the bottom, so the rows shifted up after a removal are ones
+		' already checked.
+		For I As Integer = m_Layers To 1 Step -1
+			Exists = False
 			For Each Band As PToolBarBand In m_Bands
 				If Band.Layer = I Then
 					Exists = True
