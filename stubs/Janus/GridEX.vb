@@ -216,6 +216,7 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
         Public Property TextAlignment As TextAlignment
+        Public Property HeaderAlignment As TextAlignment
         Public Property CellStyle As New GridEXFormatStyle
         Public Property AggregateFunction As AggregateFunction
         Public Property TotalFormatString As String
@@ -462,7 +463,12 @@ Namespace Janus.Windows.GridEX
                 Grid.Grid.Invalidate()
             End Set
         End Property
-        Public Function GetRecordCount() As Integer
+        Public ReadOnly Property Table As GridEXTable
+            Get
+                Return Grid.RootTable
+            End Get
+        End Property
+        Public Function GetRecordCount(Optional table As GridEXTable = Nothing) As Integer
             Return If(RowType = RowType.Record, 1, Grid.RowCount)
         End Function
     End Class
@@ -912,6 +918,7 @@ Namespace Janus.Windows.GridEX
             g.Visible = c.Visible
             If c.Width > 0 Then g.Width = c.Width
             g.DefaultCellStyle.Format = c.FormatString
+            If c.HeaderAlignment <> TextAlignment.Empty Then g.HeaderCell.Style.Alignment = CType(Choose(c.HeaderAlignment, DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleRight), DataGridViewContentAlignment)
             g.ReadOnly = c.EditType = EditType.NoEdit OrElse (g.DataPropertyName = "" AndAlso Not c.ActAsSelector)
             g.SortMode = If(c.AllowSort AndAlso AutomaticSort AndAlso Not c.ActAsSelector, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
         End Sub
@@ -1167,6 +1174,15 @@ Namespace Janus.Windows.GridEX
             Dim cm As CurrencyManager = Manager()
             If cm IsNot Nothing AndAlso cm.Count > 0 AndAlso cm.Position >= 0 Then cm.RemoveAt(cm.Position)
         End Sub
+        ''' <summary>Index of the current column in the root table.</summary>
+        Public Property Col As Integer
+            Get
+                Return If(CurrentColumn Is Nothing, -1, CurrentColumn.Index)
+            End Get
+            Set(v As Integer)
+                CurrentColumn = RootTable.Columns(v)
+            End Set
+        End Property
         Public Property CurrentColumn As GridEXColumn
             Get
                 Return If(Grid.CurrentCell Is Nothing, Nothing, ColOf(Grid.CurrentCell.ColumnIndex))
