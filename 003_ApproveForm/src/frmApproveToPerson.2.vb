@@ -14,7 +14,6 @@ Partial Public Class frmApproveToPerson
     Friend WithEvents mcc_approveotgroup As Janus.Windows.GridEX.EditControls.MultiColumnCombo
     Friend WithEvents gexLeaveForm As Janus.Windows.GridEX.GridEX
 
-    Public Property m_OtLeave As String
     Public Property iCmb As Integer
 
     Private Sub LoadData()

@@ -22,7 +22,7 @@ Partial Public Class frmApproveToPerson
 
 #End Region
 
-    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         Select Case e.Button.Tag
             Case 1
                 _ClickAdd()
@@ -143,7 +143,7 @@ Partial Public Class frmApproveToPerson
         End Select
     End Sub
 
-    Private Sub frmsetShift_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmsetShift_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Sys.Ck_TypeProgram_Telrovik = 2 Then
             tlbMenubar.EndColor = Color.FromArgb(235, 192, 231)
             tlbMenubar.OverEndColor = Color.FromArgb(194, 62, 182)
@@ -335,7 +335,7 @@ Partial Public Class frmApproveToPerson
         End If
     End Sub
 
-    Private Sub frmsetShift_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmsetShift_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Enter (13) is turned into Tab so the form moves to the next field. Marking it handled
         ' stops the default Enter processing.
         If Asc(e.KeyChar) = 13 Then

@@ -317,7 +317,7 @@ Partial Public Class frmApproveToPerson
 
                 '---------------
                 'norrarix engin
-                If Sys.TypeCaseProcess = TypeCaseProcess.คูโบต้าเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
+                If Sys.TypeCaseProcess = TypeCaseProcess.telrevexเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
                     ' The email column exists on TAM_ApproveGroup, so it is written only for ot
                     ' groups. Deleted groups are skipped.
                     If Not Me.ds_DataLoad.Tables("TAM_Approvegroup").Rows(0).RowState = DataRowState.Deleted Then

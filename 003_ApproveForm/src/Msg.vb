@@ -2,7 +2,7 @@
 ''' Every user-facing text is a public instance field whose Thai initializer is the default. C_TorE,
 ''' in the other declaration of Msg, overwrites the fields of the same instance with English.
 ''' </summary>
-Public Class Msg
+Partial Public Class Msg
     Public สายโอทีวันหยุด As String = "สายโอทีวันหยุด"
     Public ไม่สามารถเข้าระบบได้ As String = "ไม่สามารถเข้าระบบได้"
     Public ลาพักร้อน_ตารางเวร As String = "ลาพักร้อน(ตารางเวร)"
@@ -27,6 +27,8 @@ Public Class Msg
     Public คุณต้องการที่จะโอน As String = "คุณต้องการที่จะโอน"
     Public ส่งระบบเงินเดือนใช่หรือไม่ As String = "ส่งระบบเงินเดือนใช่หรือไม่"
     Public มีข้อมูลซ้ำ As String = "มีข้อมูลซ้ำ"
+    Public รหัสนี้มีอยู่แล้ว As String = "รหัสนี้มีอยู่แล้ว"
+    Public DataInUse As String = "ข้อมูลนี้ถูกใช้งานอยู่ ลบไม่ได้"
     Public การติดตั้งค่า As String = "การติดตั้งค่า"
     Public เสร็จเรียบร้อย As String = "เสร็จเรียบร้อย"
     Public บันทึกเสร็จเรียบร้อย As String = "บันทึกเสร็จเรียบร้อย"

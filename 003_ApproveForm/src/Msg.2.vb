@@ -54,6 +54,8 @@ Partial Public Class Msg
         คุณต้องการที่จะโอน = "Do you want to transfer?"
         ส่งระบบเงินเดือนใช่หรือไม่ = "Send Payroll System Y/N"
         มีข้อมูลซ้ำ = "Repeatedl Data"
+        รหัสนี้มีอยู่แล้ว = "This code already exists"
+        DataInUse = "This data is in use and cannot be deleted"
         เสร็จเรียบร้อย = "Completed."
         บันทึกเสร็จเรียบร้อย = "Save Completed."
         ข้อความ = "Contents"
@@ -367,5 +369,32 @@ Partial Public Class Msg
         ทุกกรณีที่คิดเป็นขาดงาน = "Absent(All case)"
         วินาที = "second"
         สาย_สายพัก = "Late+Baforce(Break)"
+    End Sub
+
+    ''' <summary>
+    ''' Puts the English text on the given controls and everything inside them: a control whose
+    ''' text is one of the Thai messages gets the English of that message.
+    ''' </summary>
+    Public Sub SetCtrl(ByVal ParamArray ctrls() As Control)
+        Dim th As New Msg
+        Dim en As New Msg
+        en.C_TorE()
+        Dim map As New Dictionary(Of String, String)
+        For Each f As Reflection.FieldInfo In GetType(Msg).GetFields()
+            If f.FieldType Is GetType(String) AndAlso CStr(f.GetValue(th)) <> "" AndAlso Not map.ContainsKey(CStr(f.GetValue(th))) Then
+                map.Add(CStr(f.GetValue(th)), CStr(f.GetValue(en)))
+            End If
+        Next
+        For Each c As Control In ctrls
+            SetText(c, map)
+        Next
+    End Sub
+
+    Private Shared Sub SetText(ByVal c As Control, ByVal map As Dictionary(Of String, String))
+        Dim en As String = Nothing
+        If c.Text IsNot Nothing AndAlso map.TryGetValue(c.Text.Trim, en) Then c.Text = en
+        For Each child As Control In c.Controls
+            SetText(child, map)
+        Next
     End Sub
 End Class
