@@ -19,7 +19,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Event InitReport As EventHandler
 
         ''' <summary>The report file last loaded.</summary>
-        Public ReadOnly Property FileName As String
+        Friend ReadOnly Property FileName As String
             Get
                 Return _fileName
             End Get
@@ -54,7 +54,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         ''' <summary>What the document holds, line by line, as the viewer and an export show it.</summary>
-        Public Function Describe() As List(Of String)
+        Friend Function Describe() As List(Of String)
             Dim lines As New List(Of String)
             lines.Add("Report: " & If(_fileName = "", "(no report file loaded)", _fileName))
             For Each f As FormulaFieldDefinition In _dataDefinition.FormulaFields
@@ -154,8 +154,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class Table
         Public ReadOnly Property Name As String
-        Public Property DataSource As DataTable
-        Public Property LogOnInfo As TableLogOnInfo
+        Friend Property DataSource As DataTable
+        Friend Property LogOnInfo As TableLogOnInfo
 
         Public Sub New(ByVal name As String)
             Me.Name = name
