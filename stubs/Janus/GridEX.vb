@@ -47,7 +47,9 @@ Namespace Janus.Windows.GridEX
         Default Public ReadOnly Property Item(index As Integer) As T
             Get
                 While L.Count <= index
-                    Add(Make(Nothing))
+                    Dim x As T = Make(Nothing)
+                    If x Is Nothing Then Throw New ArgumentOutOfRangeException("index")
+                    Add(x)
                 End While
                 Return L(index)
             End Get
@@ -57,7 +59,7 @@ Namespace Janus.Windows.GridEX
                 Dim i As Integer = IndexOf(key)
                 If i >= 0 Then Return L(i)
                 Dim x As T = Make(key)
-                Add(x)
+                If x IsNot Nothing Then Add(x)
                 Return x
             End Get
         End Property
@@ -133,6 +135,7 @@ Namespace Janus.Windows.GridEX
         Implements IKeyed
         Friend Table As GridEXTable
         Friend GridCol As DataGridViewColumn
+        Friend Auto As Boolean
         Private _key, _member, _caption, _format As String
         Private _visible As Boolean = True
         Private _width As Integer = 100
@@ -236,16 +239,21 @@ Namespace Janus.Windows.GridEX
         End Sub
     End Class
 
+    ''' <summary>Columns by index or key; a key not held gives Nothing.</summary>
     Public Class GridEXColumnCollection
         Inherits GridEXItems(Of GridEXColumn)
         Friend Table As GridEXTable
+        ''' <summary>Adds a column; a column of that key taken from the data alone gives way, one set up before is a duplicate.</summary>
         Public Overloads Function Add(key As String) As GridEXColumn
+            Dim i As Integer = IndexOf(key)
+            If i >= 0 AndAlso Not L(i).Auto Then Throw New ArgumentException("A column with key " & key & " already exists.")
+            If i >= 0 Then L.RemoveAt(i)
             Dim c As New GridEXColumn(key)
             Add(c)
             Return c
         End Function
         Protected Overrides Function Make(key As String) As GridEXColumn
-            Return New GridEXColumn(key)
+            Return Nothing
         End Function
         Protected Overrides Sub Attach(x As GridEXColumn)
             x.Table = Table
@@ -581,7 +589,7 @@ Namespace Janus.Windows.GridEX
         Private _lastRow As Integer = -2
         Private _fixedColumns As Boolean
         Private _rowsShown As New Dictionary(Of Integer, GridEXRow)
-        Private _rowState As String
+        Private _rowEdited As Boolean
         Private _custom As Control, _customCol As GridEXColumn
 
         Public Event FormattingRow As EventHandler(Of RowLoadEventArgs)
@@ -620,16 +628,18 @@ Namespace Janus.Windows.GridEX
             AddHandler Grid.CurrentCellChanged, AddressOf OnCurrentChanged
             AddHandler Grid.RowPrePaint, AddressOf OnRowPrePaint
             AddHandler Grid.CellFormatting, AddressOf OnCellFormatting
+            AddHandler Grid.CellPainting, AddressOf OnCellPainting
             AddHandler Grid.CellValueChanged, Sub(s, e) If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(ColOf(e.ColumnIndex)))
             AddHandler Grid.CurrentCellDirtyStateChanged, Sub(s, e) If Grid.IsCurrentCellDirty AndAlso TypeOf Grid.CurrentCell Is DataGridViewCheckBoxCell Then Grid.CommitEdit(DataGridViewDataErrorContexts.Commit)
             AddHandler Grid.CellBeginEdit, AddressOf OnCellBeginEdit
             AddHandler Grid.CellValidating, AddressOf OnCellValidating
+            AddHandler Grid.RowEnter, Sub(s, e) _rowEdited = False
             AddHandler Grid.CellEndEdit, Sub(s, e)
+                                             _rowEdited = True
                                              RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(ColOf(e.ColumnIndex)))
                                              RaiseEvent CellEdited(Me, New ColumnActionEventArgs(ColOf(e.ColumnIndex)))
                                          End Sub
-            AddHandler Grid.RowValidating, AddressOf OnRowValidating
-            AddHandler Grid.RowValidated, AddressOf OnRowValidated
+            AddHandler Grid.RowLeave, AddressOf OnRowLeave
             AddHandler Grid.CellContentClick, AddressOf OnCellContentClick
             AddHandler Grid.DataError, Sub(s, e)
                                            e.ThrowException = False
@@ -867,7 +877,7 @@ Namespace Janus.Windows.GridEX
 
         Friend Function ColumnOf(column As Object) As GridEXColumn
             If TypeOf column Is GridEXColumn Then Return CType(column, GridEXColumn)
-            If TypeOf column Is String Then Return RootTable.Columns(CStr(column))
+            If TypeOf column Is String Then Return If(RootTable.Columns(CStr(column)), New GridEXColumn(CStr(column)))
             Return RootTable.Columns(CInt(column))
         End Function
         Private Function ColOf(gridIndex As Integer) As GridEXColumn
@@ -941,7 +951,7 @@ Namespace Janus.Windows.GridEX
             If props Is Nothing Then Return
             For Each p As PropertyDescriptor In props
                 If GetType(IList).IsAssignableFrom(p.PropertyType) OrElse RootTable.Columns.L.Exists(Function(x) String.Equals(x.DataMember, p.Name, StringComparison.OrdinalIgnoreCase)) Then Continue For
-                Dim c As New GridEXColumn(p.Name)
+                Dim c As New GridEXColumn(p.Name) With {.Auto = True}
                 If p.PropertyType Is GetType(Boolean) Then c.ColumnType = ColumnType.CheckBox
                 RootTable.Columns.L.Add(c) : c.Table = RootTable
             Next
@@ -1231,6 +1241,17 @@ Namespace Janus.Windows.GridEX
             If cell._text IsNot Nothing Then e.Value = cell._text : e.FormattingApplied = True
         End Sub
 
+        ''' <summary>A cell given an ImageIndex in FormattingRow shows that image of ExternalImageList before its text.</summary>
+        Private Sub OnCellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+            Dim r As GridEXRow = Nothing
+            If ExternalImageList Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not _rowsShown.TryGetValue(e.RowIndex, r) Then Return
+            Dim c As GridEXColumn = ColOf(e.ColumnIndex)
+            If c Is Nothing OrElse r.Cells(c).ImageIndex < 0 OrElse r.Cells(c).ImageIndex >= ExternalImageList.Images.Count Then Return
+            e.Paint(e.CellBounds, DataGridViewPaintParts.All)
+            e.Graphics.DrawImage(ExternalImageList.Images(r.Cells(c).ImageIndex), e.CellBounds.Left + 2, e.CellBounds.Top + (e.CellBounds.Height - ExternalImageList.ImageSize.Height) \ 2)
+            e.Handled = True
+        End Sub
+
         Private Sub OnCellContentClick(sender As Object, e As DataGridViewCellEventArgs)
             Dim c As GridEXColumn = ColOf(e.ColumnIndex)
             If c Is Nothing OrElse e.RowIndex < 0 Then Return
@@ -1277,26 +1298,21 @@ Namespace Janus.Windows.GridEX
             If a.Cancel Then e.Cancel = True
         End Sub
 
-        Private Sub OnRowValidating(sender As Object, e As DataGridViewCellCancelEventArgs)
+        ''' <summary>Leaving an edited row: AddingRecord or UpdatingRecord (Cancel drops the edit), then the row is written
+        ''' and RecordAdded or RecordUpdated follows.</summary>
+        Private Sub OnRowLeave(sender As Object, e As DataGridViewCellEventArgs)
+            If Grid.IsCurrentCellInEditMode Then Grid.EndEdit()
             Dim l As IList = List()
-            _rowState = Nothing
-            If l Is Nothing OrElse e.RowIndex >= l.Count Then Return
+            If Not _rowEdited OrElse l Is Nothing OrElse e.RowIndex >= l.Count Then Return
+            _rowEdited = False
             Dim v As DataRowView = TryCast(l(e.RowIndex), DataRowView)
-            If v Is Nothing OrElse Not (v.IsNew OrElse v.IsEdit OrElse Grid.IsCurrentRowDirty) Then Return
+            If v Is Nothing Then Return
+            Dim added As Boolean = v.IsNew
             Dim a As New CancelEventArgs
-            If v.IsNew Then
-                RaiseEvent AddingRecord(Me, a) : _rowState = "added"
-            Else
-                RaiseEvent UpdatingRecord(Me, a) : _rowState = "updated"
-            End If
-            If a.Cancel Then e.Cancel = True : _rowState = Nothing
-        End Sub
-        Private Sub OnRowValidated(sender As Object, e As DataGridViewCellEventArgs)
-            Dim s As String = _rowState
-            _rowState = Nothing
-            If s Is Nothing Then Return
-            Manager()?.EndCurrentEdit()
-            If s = "added" Then RaiseEvent RecordAdded(Me, EventArgs.Empty) Else RaiseEvent RecordUpdated(Me, EventArgs.Empty)
+            If added Then RaiseEvent AddingRecord(Me, a) Else RaiseEvent UpdatingRecord(Me, a)
+            If a.Cancel Then v.CancelEdit() : Return
+            v.EndEdit()
+            If added Then RaiseEvent RecordAdded(Me, EventArgs.Empty) Else RaiseEvent RecordUpdated(Me, EventArgs.Empty)
         End Sub
 
         Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs)
