@@ -252,6 +252,11 @@ Namespace Janus.Windows.GridEX
             Add(c)
             Return c
         End Function
+        Public Overloads Function Add() As GridEXColumn
+            Dim c As New GridEXColumn
+            Add(c)
+            Return c
+        End Function
         Protected Overrides Function Make(key As String) As GridEXColumn
             Return Nothing
         End Function
