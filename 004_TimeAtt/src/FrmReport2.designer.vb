@@ -1,6 +1,71 @@
 Imports AxCrystal
 Partial Class FrmReport2
     Inherits System.Windows.Forms.Form
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents MccCar As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents MccMonthI1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents ProgressBar_Wait1 As WindowsApplication2.ProgressBar_Wait
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents To1 As System.Windows.Forms.TextBox
+    Friend WithEvents To2 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents cbI1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ccI1 As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ccbYear As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents ckEmp As System.Windows.Forms.CheckBox
+    Friend WithEvents ckL1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckL2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckL3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckM As System.Windows.Forms.CheckBox
+    Friend WithEvents ckShowOT As System.Windows.Forms.CheckBox
+    Friend WithEvents ck_Detail As System.Windows.Forms.CheckBox
+    Friend WithEvents cknewp1 As System.Windows.Forms.CheckBox
+    Friend WithEvents cknewp2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cknewp3 As System.Windows.Forms.CheckBox
+    Friend WithEvents components As System.ComponentModel.Container
+    Friend WithEvents gexEmptype As Janus.Windows.GridEX.GridEX
+    Friend WithEvents gexLoanDetail As Janus.Windows.GridEX.GridEX
+    Friend WithEvents gexTableL As Janus.Windows.GridEX.GridEX
+    Friend WithEvents mccDayorNight As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mcc_GroupReport As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents rdoTorE As System.Windows.Forms.RadioButton
+    Friend WithEvents txtReportName As System.Windows.Forms.TextBox
+    Friend WithEvents txtckOTALL As System.Windows.Forms.TextBox
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

@@ -1,5 +1,47 @@
 Partial Class frmOTNormal
     Inherits System.Windows.Forms.Form
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImgView As System.Windows.Forms.ImageList
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents StatusBar1 As NETXP.Controls.Bars.StatusBar
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel3 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel4 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusBarPanel5 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton10 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton12 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton13 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton6 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton7 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton8 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
+    Friend WithEvents btt1 As System.Windows.Forms.Button
+    Friend WithEvents btt2 As System.Windows.Forms.Button
+    Friend WithEvents btt3 As System.Windows.Forms.Button
+    Friend WithEvents btt4 As System.Windows.Forms.Button
+    Friend WithEvents components As System.ComponentModel.Container
+    Friend WithEvents mcc_Job As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mcc_TypeOT As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents mkeOT_TimeE As Janus.Windows.GridEX.EditControls.MaskEdit
+    Friend WithEvents mkeOT_TimeS As Janus.Windows.GridEX.EditControls.MaskEdit
+    Friend WithEvents mkeOT_TimeTotal As Janus.Windows.GridEX.EditControls.MaskEdit
+    Friend WithEvents txtOTMoney As System.Windows.Forms.TextBox
+    Friend WithEvents txtOT_comment As System.Windows.Forms.TextBox
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

@@ -13,6 +13,7 @@ Imports Microsoft.Office
 
 Partial Public Class frmTeltaRix
     Inherits System.Windows.Forms.Form
+    Friend WithEvents Companysetup As Company_setup
 
     ''' <summary>
     ''' Recalculates every row of the Person table for the chosen period and replaces each person's
