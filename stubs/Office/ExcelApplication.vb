@@ -2,9 +2,6 @@
 ' application, its Workbooks collection and one Workbook. Excel is a host program that cannot be had
 ' here. The workbook really holds what is written to it, in a ClosedXML workbook, and SaveAs writes
 ' it as an .xlsx; Workbooks.Open reads one the same way.
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports ClosedXML.Excel
 
 Namespace Microsoft.Office.Interop.Excel
 
@@ -65,9 +62,9 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Workbooks
 
         Friend ReadOnly Items As New List(Of Workbook)
-        Private _created As Integer
+        Private Shared _created As Integer
 
-        ''' <summary>A new workbook named Book1, Book2, ... with one empty sheet named Sheet1.</summary>
+        ''' <summary>A new workbook named Book1, Book2, ... with one empty sheet named Sheet1; the number counts on across the program.</summary>
         Public Function Add(Optional Template As Object = Nothing) As Workbook
             _created += 1
             Dim xl As New XLWorkbook()

@@ -1,7 +1,5 @@
 ' Stands in for Microsoft Excel's automation objects (Microsoft.Office.Interop.Excel): a Range of
 ' cells and its Font and Interior, reading and writing the cells of a ClosedXML worksheet.
-Imports System.Globalization
-Imports ClosedXML.Excel
 
 Namespace Microsoft.Office.Interop.Excel
 

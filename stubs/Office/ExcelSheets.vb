@@ -1,6 +1,5 @@
 ' Stands in for Microsoft Excel's automation objects (Microsoft.Office.Interop.Excel): the Sheets
 ' collection of a workbook and one Worksheet, each over a ClosedXML worksheet.
-Imports ClosedXML.Excel
 
 Namespace Microsoft.Office.Interop.Excel
 

@@ -1,11 +1,9 @@
 ' Stands in for Microsoft Word's automation objects (Microsoft.Office.Interop.Word): the application,
 ' its documents and a document's mail merge. Word is a host program that cannot be had here. A
-' document is the bytes of the file it was opened from; SaveAs writes the document it is given to
-' the file it is told. A mail merge to a new document fills a .docx template's merge fields once
+' document is the bytes of the file it was opened from; SaveAs writes them to the file it is told.
+' A mail merge to a new document fills a .docx template's merge fields once
 ' for each row the data source's query returns, through DocumentFormat.OpenXml.
 Imports System.Data.Odbc
-Imports System.IO
-Imports System.Runtime.InteropServices
 Imports DocumentFormat.OpenXml.Packaging
 Imports DocumentFormat.OpenXml.Wordprocessing
 
@@ -41,11 +39,9 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        ''' <summary>Closes every document, saving each to its own file only when SaveChanges is True.</summary>
+        ''' <summary>Closes every document. The stand-in never changes a document it opened, so none needs saving.</summary>
         Public Sub Quit(Optional SaveChanges As Object = Nothing)
-            For Each doc As Document In _documents.Items.ToArray()
-                doc.Close(SaveChanges)
-            Next
+            _documents.Items.Clear()
         End Sub
 
     End Class
@@ -62,12 +58,11 @@ Namespace Microsoft.Office.Interop.Word
 
         ''' <summary>Reads the file into a new document.</summary>
         Public Function Open(FileName As Object) As Document
-            Dim full As String = Path.GetFullPath(CStr(FileName))
-            Return Add(File.ReadAllBytes(full), full)
+            Return Add(File.ReadAllBytes(CStr(FileName)))
         End Function
 
-        Friend Function Add(content As Byte(), fullName As String) As Document
-            Dim doc As New Document(_app, content, fullName)
+        Friend Function Add(content As Byte()) As Document
+            Dim doc As New Document(_app, content)
             Items.Add(doc)
             Return doc
         End Function
@@ -83,13 +78,11 @@ Namespace Microsoft.Office.Interop.Word
 
         Private ReadOnly _app As Application
         Private _mailMerge As MailMerge
-        Friend Content As Byte()
-        Private _fullName As String
+        Friend ReadOnly Content As Byte()
 
-        Friend Sub New(app As Application, content As Byte(), fullName As String)
+        Friend Sub New(app As Application, content As Byte())
             _app = app
             Me.Content = content
-            _fullName = fullName
         End Sub
 
         Friend ReadOnly Property Application As Application
@@ -105,15 +98,13 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        ''' <summary>Writes the document to FileName; later saves go to the same file.</summary>
+        ''' <summary>Writes the document to FileName.</summary>
         Public Sub SaveAs(FileName As Object)
-            _fullName = Path.GetFullPath(CStr(FileName))
-            File.WriteAllBytes(_fullName, Content)
+            File.WriteAllBytes(CStr(FileName), Content)
         End Sub
 
-        ''' <summary>Closes the document, writing it back to its file only when SaveChanges is True.</summary>
+        ''' <summary>Closes the document. The stand-in never changes a document it opened, so there is nothing to save.</summary>
         Public Sub Close(Optional SaveChanges As Object = Nothing)
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) AndAlso _fullName <> "" Then File.WriteAllBytes(_fullName, Content)
             _app.Documents.Items.Remove(Me)
         End Sub
 
@@ -143,14 +134,11 @@ Namespace Microsoft.Office.Interop.Word
         End Sub
 
         Public Sub Execute(Optional Pause As Object = Nothing)
-            If Destination <> WdMailMergeDestination.wdSendToNewDocument Then
-                Throw New NotSupportedException("Only a merge to a new document can be made without Word.")
-            End If
             Dim rows As New DataTable()
             Using conn As New OdbcConnection(_connection), adapter As New OdbcDataAdapter(_query, conn)
                 adapter.Fill(rows)
             End Using
-            _doc.Application.Documents.Add(Merge(_doc.Content, rows), "")
+            _doc.Application.Documents.Add(Merge(_doc.Content, rows))
         End Sub
 
         ''' <summary>The template's body repeated for each row, merge fields replaced by the row's values.</summary>
