@@ -228,7 +228,16 @@ Namespace Janus.Windows.GridEX
         Public Property DropDown As GridEXDropDown
         Public Property ButtonStyle As ButtonStyle
         Public Property DefaultValue As Object
+        ''' <summary>The column shows a check box per row for GetCheckedRows.</summary>
         Public Property ActAsSelector As Boolean
+            Get
+                Return _selector
+            End Get
+            Set(v As Boolean)
+                _selector = v : If Table IsNot Nothing AndAlso Table.Grid IsNot Nothing Then Table.Grid.BuildColumns()
+            End Set
+        End Property
+        Private _selector As Boolean
         Public ReadOnly Property Index As Integer
             Get
                 Return If(Table Is Nothing, -1, Table.Columns.L.IndexOf(Me))
@@ -634,7 +643,7 @@ Namespace Janus.Windows.GridEX
             AddHandler Grid.RowPrePaint, AddressOf OnRowPrePaint
             AddHandler Grid.CellFormatting, AddressOf OnCellFormatting
             AddHandler Grid.CellPainting, AddressOf OnCellPainting
-            AddHandler Grid.CellValueChanged, Sub(s, e) If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(ColOf(e.ColumnIndex)))
+            AddHandler Grid.CellValueChanged, Sub(s, e) If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso Not ColOf(e.ColumnIndex).ActAsSelector Then RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(ColOf(e.ColumnIndex)))
             AddHandler Grid.CurrentCellDirtyStateChanged, Sub(s, e) If Grid.IsCurrentCellDirty AndAlso TypeOf Grid.CurrentCell Is DataGridViewCheckBoxCell Then Grid.CommitEdit(DataGridViewDataErrorContexts.Commit)
             AddHandler Grid.CellBeginEdit, AddressOf OnCellBeginEdit
             AddHandler Grid.CellValidating, AddressOf OnCellValidating
@@ -934,7 +943,7 @@ Namespace Janus.Windows.GridEX
             If c.Width > 0 Then g.Width = c.Width
             g.DefaultCellStyle.Format = c.FormatString
             If c.HeaderAlignment <> TextAlignment.Empty Then g.HeaderCell.Style.Alignment = CType(Choose(c.HeaderAlignment, DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleRight), DataGridViewContentAlignment)
-            g.ReadOnly = c.EditType = EditType.NoEdit OrElse (g.DataPropertyName = "" AndAlso Not c.ActAsSelector)
+            g.ReadOnly = c.EditType = EditType.NoEdit OrElse g.DataPropertyName = ""
             g.SortMode = If(c.AllowSort AndAlso AutomaticSort AndAlso Not c.ActAsSelector, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
         End Sub
 
@@ -1027,6 +1036,17 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
             MyBase.OnBindingContextChanged(e)
             If _ds IsNot Nothing AndAlso BindingContext IsNot Nothing AndAlso Grid.DataSource Is Nothing Then Bind()
+        End Sub
+
+        ''' <summary>Binds the grid again when its rows no longer match the list (Mono's grid adds a row twice after AddNew).</summary>
+        Private Sub Resync()
+            If Grid.DataSource Is Nothing OrElse Grid.Rows.Count = RowCount + If(Grid.AllowUserToAddRows, 1, 0) Then Return
+            Grid.DataSource = Nothing
+            Grid.DataMember = _dm
+            Grid.DataSource = _ds
+        End Sub
+        Private Sub ResyncLater()
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Resync)) Else Resync()
         End Sub
 
         Friend Sub ApplySort()
@@ -1131,10 +1151,12 @@ Namespace Janus.Windows.GridEX
         Public Function UpdateData() As Boolean
             Grid.EndEdit()
             Manager()?.EndCurrentEdit()
+            Resync()
             Return True
         End Function
         Public Sub Refetch()
             Manager()?.Refresh()
+            Resync()
             Grid.Invalidate()
         End Sub
         Public Function GetTotal(column As GridEXColumn, fn As AggregateFunction) As Object
@@ -1188,6 +1210,7 @@ Namespace Janus.Windows.GridEX
         Public Sub Delete()
             Dim cm As CurrencyManager = Manager()
             If cm IsNot Nothing AndAlso cm.Count > 0 AndAlso cm.Position >= 0 Then cm.RemoveAt(cm.Position)
+            Resync()
         End Sub
         ''' <summary>Index of the current column in the root table.</summary>
         Public Property Col As Integer
@@ -1221,6 +1244,9 @@ Namespace Janus.Windows.GridEX
             If l Is Nothing OrElse e.RowIndex >= l.Count Then Return
             Dim r As New GridEXRow(Me, e.RowIndex, l(e.RowIndex))
             _rowsShown(e.RowIndex) = r
+            For Each c As GridEXColumn In RootTable.Columns
+                If c.ActAsSelector AndAlso c.GridCol IsNot Nothing AndAlso Not Object.Equals(Grid(c.GridCol.Index, e.RowIndex).Value, r.IsChecked) Then Grid(c.GridCol.Index, e.RowIndex).Value = r.IsChecked
+            Next
             RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
         End Sub
 
@@ -1230,7 +1256,7 @@ Namespace Janus.Windows.GridEX
             Dim r As GridEXRow = Nothing
             If Not _rowsShown.TryGetValue(e.RowIndex, r) Then r = GetRow(e.RowIndex)
             If r Is Nothing OrElse c Is Nothing Then Return
-            If c.ActAsSelector Then e.Value = r.IsChecked : e.FormattingApplied = True : Return
+            If c.ActAsSelector Then Return
             RowFormatStyle.ApplyTo(e.CellStyle, Font)
             If AlternatingColors AndAlso e.RowIndex Mod 2 = 1 Then AlternatingRowFormatStyle.ApplyTo(e.CellStyle, Font)
             c.CellStyle.ApplyTo(e.CellStyle, Font)
@@ -1317,6 +1343,7 @@ Namespace Janus.Windows.GridEX
             If added Then RaiseEvent AddingRecord(Me, a) Else RaiseEvent UpdatingRecord(Me, a)
             If a.Cancel Then v.CancelEdit() : Return
             v.EndEdit()
+            ResyncLater()
             If added Then RaiseEvent RecordAdded(Me, EventArgs.Empty) Else RaiseEvent RecordUpdated(Me, EventArgs.Empty)
         End Sub
 
