@@ -15,7 +15,7 @@ Module MClsCklogin
     Private Const LoginKey As String = "Software\Tiger\Login\"
 
     ''' <summary>
-    ''' The login Prog published: user, password and company, each ended by a carriage return
+    ''' The login Prog published: user, password and company separated by carriage returns
     ''' (ModulBut splits on it); "" when none.
     ''' </summary>
     Public Function Read_Login(ByVal Prog As String) As String
