@@ -225,7 +225,16 @@ Namespace Janus.Windows.GridEX
         Public Property TotalFormatString As String
         Public Property Selectable As Boolean = True
         Public Property AllowSort As Boolean = True
+        ''' <summary>The list whose DisplayMember the column shows for its value (a combo in the grid).</summary>
         Public Property DropDown As GridEXDropDown
+            Get
+                Return _dropDown
+            End Get
+            Set(v As GridEXDropDown)
+                _dropDown = v : If Table IsNot Nothing AndAlso Table.Grid IsNot Nothing Then Table.Grid.BuildColumns()
+            End Set
+        End Property
+        Private _dropDown As GridEXDropDown
         Public Property ButtonStyle As ButtonStyle
         Public Property DefaultValue As Object
         ''' <summary>The column shows a check box per row for GetCheckedRows.</summary>
@@ -659,10 +668,9 @@ Namespace Janus.Windows.GridEX
                                            e.ThrowException = False
                                            Dim a As New ErrorEventArgs(e.Exception)
                                            RaiseEvent [Error](Me, a)
-                                           If a.DisplayErrorMessage AndAlso InvalidValueAction = InvalidValueAction.DisplayErrorMessage Then MessageBox.Show(e.Exception.Message)
+                                           If a.DisplayErrorMessage AndAlso InvalidValueAction = InvalidValueAction.DisplayErrorMessage AndAlso (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then MessageBox.Show(e.Exception.Message)
                                            If e.Context And DataGridViewDataErrorContexts.Commit Then Grid.CancelEdit()
                                        End Sub
-            AddHandler Grid.EditingControlShowing, AddressOf OnEditingControlShowing
             AddHandler Grid.KeyDown, AddressOf OnGridKeyDown
             AddHandler Grid.KeyUp, Sub(s, e) OnKeyUp(e)
             AddHandler Grid.KeyPress, Sub(s, e) OnKeyPress(e)
@@ -887,7 +895,7 @@ Namespace Janus.Windows.GridEX
                 Return If(CInt(index) = 0, RootTable, RootTable.ChildTables(CInt(index) - 1))
             End Get
         End Property
-        Public ReadOnly Property DropDowns As New GridEXItems(Of GridEXDropDown)
+        Public ReadOnly Property DropDowns As New GridEXDropDownCollection With {.Grid = Me}
 
         Friend Function ColumnOf(column As Object) As GridEXColumn
             If TypeOf column Is GridEXColumn Then Return CType(column, GridEXColumn)
@@ -914,13 +922,6 @@ Namespace Janus.Windows.GridEX
                         g = New DataGridViewLinkColumn
                     ElseIf c.ButtonStyle <> ButtonStyle.NoButton Then
                         g = New DataGridViewButtonColumn
-                    ElseIf c.DropDown IsNot Nothing AndAlso (c.EditType = EditType.Combo OrElse c.EditType = EditType.DropDownList) Then
-                        Dim cb As New DataGridViewComboBoxColumn
-                        cb.DataSource = c.DropDown.List()
-                        cb.ValueMember = c.DropDown.ValueMember
-                        cb.DisplayMember = If(c.DropDown.DisplayMember, c.DropDown.ValueMember)
-                        cb.DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing
-                        g = cb
                     Else
                         g = New DataGridViewTextBoxColumn
                     End If
@@ -1032,6 +1033,9 @@ Namespace Janus.Windows.GridEX
             End If
             ApplySort()
             OnCurrentChanged(Me, EventArgs.Empty)
+            Bound()
+        End Sub
+        Protected Overridable Sub Bound()
         End Sub
         Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
             MyBase.OnBindingContextChanged(e)
@@ -1269,7 +1273,11 @@ Namespace Janus.Windows.GridEX
             r.RowStyle?.ApplyTo(e.CellStyle, Font)
             Dim cell As GridEXCell = r.Cells(c)
             cell.FormatStyle?.ApplyTo(e.CellStyle, Font)
-            If cell._text IsNot Nothing Then e.Value = cell._text : e.FormattingApplied = True
+            If cell._text IsNot Nothing Then
+                e.Value = cell._text : e.FormattingApplied = True
+            ElseIf c.DropDown IsNot Nothing Then
+                e.Value = c.DropDown.DisplayOf(e.Value) : e.FormattingApplied = True
+            End If
         End Sub
 
         ''' <summary>A cell given an ImageIndex in FormattingRow shows that image of ExternalImageList before its text.</summary>
@@ -1301,6 +1309,11 @@ Namespace Janus.Windows.GridEX
             Dim a As New EditingCellEventArgs(c, Grid(e.ColumnIndex, e.RowIndex).Value)
             RaiseEvent EditingCell(Me, a)
             If a.Cancel Then e.Cancel = True : Return
+            If c IsNot Nothing AndAlso c.DropDown IsNot Nothing Then
+                e.Cancel = True
+                ShowDropDown(c, e.RowIndex)
+                Return
+            End If
             If c IsNot Nothing AndAlso c.EditType = EditType.Custom Then
                 Dim ce As New InitCustomEditEventArgs(c, a.Value)
                 RaiseEvent InitCustomEdit(Me, ce)
@@ -1313,6 +1326,38 @@ Namespace Janus.Windows.GridEX
                 AddHandler _custom.Leave, AddressOf OnCustomLeave
             End If
         End Sub
+        ''' <summary>A column with a DropDown is edited in a combo over the cell; the picked row's ValueMember goes to the cell.</summary>
+        Private Sub ShowDropDown(c As GridEXColumn, rowIndex As Integer)
+            If _combo Is Nothing Then
+                _combo = New EditControls.MultiColumnCombo With {.Visible = False, .DropDownStyle = ComboBoxStyle.DropDownList}
+                Controls.Add(_combo)
+                AddHandler _combo.CloseUp, AddressOf OnComboCloseUp
+            End If
+            _comboCol = c
+            _combo.DisplayMember = c.DropDown.DisplayMember : _combo.ValueMember = c.DropDown.ValueMember
+            _combo.DropDownList.Columns.L.Clear()
+            _combo.DropDownList.Columns.AddRange(c.DropDown.Columns.L.Select(Function(x) New GridEXColumn(x.Key) With {.DataMember = x.DataMember, .Width = x.Width, .Visible = x.Visible}).ToArray())
+            _combo.SetDataBinding(c.DropDown.DataSource, c.DropDown.DataMember)
+            _combo.Value = Grid(c.GridCol.Index, rowIndex).Value
+            _combo.Bounds = Grid.RectangleToScreen(Grid.GetCellDisplayRectangle(c.GridCol.Index, rowIndex, False)).ToClient(Me)
+            _combo.Visible = True : _combo.BringToFront() : _combo.Focus()
+            RaiseEvent DropDown(Me, New ColumnActionEventArgs(c))
+            _combo.DroppedDown = True
+        End Sub
+        Private _combo As EditControls.MultiColumnCombo, _comboCol As GridEXColumn
+        Private Sub OnComboCloseUp(sender As Object, e As EventArgs)
+            If Not _combo.Visible Then Return
+            _combo.Visible = False
+            If _combo.SelectedIndex >= 0 AndAlso Not Object.Equals(_combo.Value, GetValue(_comboCol)) Then
+                SetValue(_comboCol, _combo.Value)
+                _rowEdited = True
+                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(_comboCol))
+                RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(_comboCol))
+            End If
+            RaiseEvent DropDownHide(Me, New DropDownHideEventArgs(_comboCol))
+            Grid.Focus()
+        End Sub
+
         Private Sub OnCustomLeave(sender As Object, e As EventArgs)
             Dim ctl As Control = _custom
             RemoveHandler ctl.Leave, AddressOf OnCustomLeave
@@ -1356,22 +1401,15 @@ Namespace Janus.Windows.GridEX
             OnKeyDown(e)
         End Sub
 
-        Private Sub OnEditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs)
-            Dim cb As ComboBox = TryCast(e.Control, ComboBox)
-            If cb Is Nothing Then Return
-            Dim c As GridEXColumn = ColOf(Grid.CurrentCell.ColumnIndex)
-            RemoveHandler cb.DropDown, AddressOf OnEditorDropDown
-            RemoveHandler cb.DropDownClosed, AddressOf OnEditorDropDownClosed
-            AddHandler cb.DropDown, AddressOf OnEditorDropDown
-            AddHandler cb.DropDownClosed, AddressOf OnEditorDropDownClosed
-        End Sub
-        Private Sub OnEditorDropDown(sender As Object, e As EventArgs)
-            RaiseEvent DropDown(Me, New ColumnActionEventArgs(CurrentColumn))
-        End Sub
-        Private Sub OnEditorDropDownClosed(sender As Object, e As EventArgs)
-            RaiseEvent DropDownHide(Me, New DropDownHideEventArgs(CurrentColumn))
-        End Sub
 #End Region
+    End Class
+
+    Public Class GridEXDropDownCollection
+        Inherits GridEXItems(Of GridEXDropDown)
+        Friend Grid As GridEX
+        Protected Overrides Sub Attach(x As GridEXDropDown)
+            x.Owner = Grid
+        End Sub
     End Class
 
     ''' <summary>A list of rows a column or a combo picks from; not shown by itself.</summary>
@@ -1379,6 +1417,10 @@ Namespace Janus.Windows.GridEX
         Inherits GridEX
         Implements IKeyed
         Friend Combo As EditControls.MultiColumnCombo
+        Friend Owner As GridEX
+        Protected Overrides Sub Bound()
+            If Owner IsNot Nothing AndAlso Owner.RootTable.Columns.L.Exists(Function(c) c.DropDown Is Me) Then Owner.BuildColumns()
+        End Sub
         Private _display, _value As String
         Public Property Key As String
         Friend ReadOnly Property ItemKey As String Implements IKeyed.ItemKey
@@ -1407,6 +1449,15 @@ Namespace Janus.Windows.GridEX
                 If Combo Is Nothing Then _value = v Else Combo.ValueMember = v
             End Set
         End Property
+        ''' <summary>DisplayMember of the row whose ValueMember holds value (the value itself when none does).</summary>
+        Friend Function DisplayOf(value As Object) As Object
+            Dim l As IList = List()
+            If l Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return value
+            For Each it As Object In l
+                If GridEXFormatCondition.Compare(ReadField(it, ValueMember), ConditionOperator.Equal, value) Then Return ReadField(it, If(DisplayMember, ValueMember))
+            Next
+            Return value
+        End Function
         ''' <summary>For a combo's list, the current row is the picked one.</summary>
         Public Overrides Function GetRow() As GridEXRow
             If Combo Is Nothing Then Return MyBase.GetRow()
