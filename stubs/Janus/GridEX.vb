@@ -703,8 +703,36 @@ Namespace Janus.Windows.GridEX
         Public Property EmptyRows As Boolean
         Public Property GridLineStyle As GridLineStyle
         Public Property GroupByBoxVisible As Boolean
+        ''' <summary>A bar under the grid: first, previous, "Record n of m", next, last.</summary>
         Public Property RecordNavigator As Boolean
-        Public Property RecordNavigatorText As String
+            Get
+                Return _nav IsNot Nothing
+            End Get
+            Set(v As Boolean)
+                If v = (_nav IsNot Nothing) Then Return
+                If Not v Then
+                    Controls.Remove(_nav) : _nav = Nothing : Return
+                End If
+                _nav = New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 26, .WrapContents = False}
+                For Each b As String In {"|<", "<", "", ">", ">|"}
+                    Dim k As String = b
+                    Dim c As Control = If(b = "", CType(New Label With {.AutoSize = True, .Padding = New Padding(4)}, Control), New Button With {.Text = b, .Width = 34, .Height = 22, .Margin = New Padding(1), .Padding = Padding.Empty})
+                    AddHandler c.Click, Sub()
+                                            If k = "|<" Then MoveFirst() Else If k = "<" Then MovePrevious() Else If k = ">" Then MoveNext() Else If k = ">|" Then MoveLast()
+                                        End Sub
+                    _nav.Controls.Add(c)
+                Next
+                Controls.Add(_nav)
+                ShowPosition()
+            End Set
+        End Property
+        Private _nav As FlowLayoutPanel
+        Public Property RecordNavigatorText As String = "Record:|of"
+        Private Sub ShowPosition()
+            If _nav Is Nothing Then Return
+            Dim t() As String = (RecordNavigatorText & "|").Split("|"c)
+            _nav.Controls(2).Text = String.Format("{0} {1} {2} {3}", t(0), Row + 1, t(1), RowCount).Trim()
+        End Sub
         Public Shadows Property BorderStyle As BorderStyle
         Public Property FlatBorderColor As Color
         Public Property FlatBorderInHeaders As InheritableBoolean
@@ -1238,6 +1266,7 @@ Namespace Janus.Windows.GridEX
 #Region "Grid events"
         Private Sub OnCurrentChanged(sender As Object, e As EventArgs)
             Dim r As Integer = Row
+            ShowPosition()
             If r = _lastRow Then Return
             _lastRow = r
             RaiseEvent SelectionChanged(Me, EventArgs.Empty)
