@@ -425,6 +425,7 @@ Namespace Janus.Windows.GridEX
             Get
                 If _text IsNot Nothing Then Return _text
                 Dim v As Object = Value
+                If Column.DropDown IsNot Nothing Then v = Column.DropDown.DisplayOf(v)
                 If IsDBNull(v) OrElse v Is Nothing Then Return ""
                 If Column.FormatString <> "" AndAlso TypeOf v Is IFormattable Then Return CType(v, IFormattable).ToString(Column.FormatString, Nothing)
                 Return v.ToString()
@@ -1528,7 +1529,7 @@ Namespace Janus.Windows.GridEX
             Dim m As Rectangle = e.MarginBounds
             Dim f As Font = If(GridEX?.Font, SystemFonts.DefaultFont)
             Dim h As Single = f.GetHeight(e.Graphics) + 2
-            Dim cols = If(GridEX Is Nothing, New List(Of GridEXColumn), GridEX.RootTable.Columns.L.Where(Function(c) c.Visible).ToList())
+            Dim cols = If(GridEX Is Nothing, New List(Of GridEXColumn), GridEX.RootTable.Columns.L.Where(Function(c) c.Visible AndAlso Not c.ActAsSelector).ToList())
             Dim total As Single = Math.Max(1, cols.Sum(Function(c) c.Width))
             Dim scale As Single = If(FitColumns <> FitColumnsMode.NoFit OrElse total > m.Width, m.Width / total, 1)
             Dim y As Single = m.Top
