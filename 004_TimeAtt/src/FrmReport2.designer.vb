@@ -1,4 +1,5 @@
 Imports AxCrystal
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmReport2
     Inherits System.Windows.Forms.Form
     Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -261,4 +261,14 @@ Partial Public Class FrmSendmailGARDEDEX
 
         frm.ShowDialog()
     End Sub
+    Private Sub getmev()
+        sqlStr = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
+        Try
+            ds.Tables("N").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sqlStr, "N", False)
+        MultiColumnCombo1.SetDataBinding(ds, "N")
+        MultiColumnCombo2.SetDataBinding(ds, "N")
+    End Sub
 End Class

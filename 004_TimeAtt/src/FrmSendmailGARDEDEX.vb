@@ -26,6 +26,11 @@ Partial Public Class FrmSendmailGARDEDEX
     ''' Starts empty rather than Nothing so string operations work before it is assigned.
     ''' </summary>
     Dim autoname As String = ""
+    ''' <summary>Process types this form tests, as its siblings FrmSendmailNC and FrmSendmailfnNC do by number.</summary>
+    Private Enum TypeN
+        GARDEDEX = 65
+        Standard = 89
+    End Enum
 #End Region
 
     Public Sub New()

@@ -6,7 +6,6 @@ Imports Microsoft.Office.Interop
 Imports System.Text
 Imports System.Management
 Imports System.Security.Cryptography
-Imports System.String
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.ComponentModel
 Imports System.Data.SqlClient 'ใช้เชื่อม ADO.NET' ใช้เชื่อม ADO.NET
@@ -520,5 +519,28 @@ Partial Public Class FrmSendmailNC
         numPort.Text = Val(ds_Table.Tables("TAM_SETUPCompany").Rows(0).Item("smtpPort") & "")
     End Sub
 
+
+    Private Sub getmev()
+        sqlStr = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
+        Try
+            ds.Tables("N").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sqlStr, "N", False)
+        MultiColumnCombo1.SetDataBinding(ds, "N")
+        MultiColumnCombo2.SetDataBinding(ds, "N")
+    End Sub
+
+    Private Sub year()
+        sqlStr = "select distinct yea_id ,yea_nameT from EVM_Year order by yea_nameT desc "
+        da.GetDataset(ds, sqlStr, "year1", False)
+        cmbYear.SetDataBinding(ds, "year1")
+    End Sub
+
+    Private Sub mon()
+        sqlStr = "select distinct mon_id ,mon_nameT from EVM_month order by mon_nameT desc "
+        da.GetDataset(ds, sqlStr, "mon", False)
+        ccmMonth.SetDataBinding(ds, "mon")
+    End Sub
 
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmSendmailRB
     Inherits System.Windows.Forms.Form
 
@@ -1096,6 +1097,16 @@ Partial Class FrmSendmailRB
         Me.GroupBox1.ResumeLayout(False)
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+        AddHandler Me.Button2.Click, AddressOf Me.Button2_Click
+        AddHandler Me.Button3.Click, AddressOf Me.Button3_Click
+        AddHandler Me.Button4.Click, AddressOf Me.Button4_Click_1
+        AddHandler Me.BSave.Click, AddressOf Me.BSave_Click
+        AddHandler Me.btnBrowse.Click, AddressOf Me.btnBrowse_Click
+        AddHandler Me.mccE_Emp.Click, AddressOf Me.mccE_Emp_Click
+        AddHandler Me.mccS_Emp.Click, AddressOf Me.mccS_Emp_Click
+        AddHandler Me.mcc_SelectGroup.CloseUp, AddressOf Me.mcc_SelectGroup_CloseUp
+        AddHandler Me.txtFrom.Validating, AddressOf Me.emailAddresses_Validating
+        AddHandler Me.txtFrom.Validated, AddressOf Me.emailAddresses_Validated
 
     End Sub
     Friend WithEvents BSave As System.Windows.Forms.Button

@@ -4,16 +4,16 @@ Imports System.Net.Mail
 Partial Public Class FrmSendmailRB
     Inherits System.Windows.Forms.Form
 
-    Dim WM_SYSCOMMAND As Integer
-    Dim SC_CLOSE As Integer
-    Dim LoadTableMaster As ConnLoadTableMaster
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
-    Dim GetMasterData As GetMasterData
-    Dim ds As DataSet
-    Dim da As Mydata
+    Dim WM_SYSCOMMAND As Integer = &H112
+    Dim SC_CLOSE As Integer = &HF060
+    Dim LoadTableMaster As New ConnLoadTableMaster
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
+    Dim GetMasterData As New GetMasterData
+    Dim ds As New DataSet
+    Dim da As New Mydata(ModulClass.adoConn, "", "")
     Dim ckcomboEmp As Boolean
-    Dim autoname As String
+    Dim autoname As String = ""
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents T2 As System.Windows.Forms.RadioButton

@@ -33,8 +33,16 @@ Partial Public Class FrmSendmailfnNC
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents erpEmailAddresses As System.Windows.Forms.ErrorProvider
 
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
+    Dim WM_SYSCOMMAND As Integer = &H112
+    Dim SC_CLOSE As Integer = &HF060
+    Dim LoadTableMaster As New ConnLoadTableMaster
+    Dim GetMasterData As New GetMasterData
+    Dim ckcomboEmp As Boolean
+    Dim Casefn As String = ""
+    Dim h1, h2, h3, h4, h5 As Integer
+    Dim t0 As String = ""
     Dim autoname As String
     Dim _useWebservice
 

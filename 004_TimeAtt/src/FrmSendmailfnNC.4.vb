@@ -12,8 +12,8 @@ Partial Public Class FrmSendmailfnNC
     Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
 
-    Private ds As DataSet
-    Private da As Mydata
+    Private ds As New DataSet
+    Private da As New Mydata(ModulClass.adoConn, "", "")
     ''' <summary>
     ''' Builds the pending-evaluation query from the checkboxes and the chosen month, year and
     ''' round. It fills the reminder subject, reloads the "Person" table and binds it to GridEX4.
@@ -289,5 +289,15 @@ Partial Public Class FrmSendmailfnNC
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frm As New FrmSetemailRB
         frm.ShowDialog()
+    End Sub
+    Private Sub getmev()
+        sqlStr = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
+        Try
+            ds.Tables("N").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sqlStr, "N", False)
+        MultiColumnCombo1.SetDataBinding(ds, "N")
+        MultiColumnCombo2.SetDataBinding(ds, "N")
     End Sub
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmSendmailfnNC
     Inherits System.Windows.Forms.Form
     Friend WithEvents BSave As System.Windows.Forms.Button
@@ -1354,6 +1355,18 @@ Partial Class FrmSendmailfnNC
         Me.GroupBox1.ResumeLayout(False)
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+        AddHandler Me.Button1.Click, AddressOf Me.Button1_Click
+        AddHandler Me.Button2.Click, AddressOf Me.Button2_Click
+        AddHandler Me.Button3.Click, AddressOf Me.Button3_Click_1
+        AddHandler Me.Button4.Click, AddressOf Me.Button4_Click_2
+        AddHandler Me.Button5.Click, AddressOf Me.Button5_Click
+        AddHandler Me.BSave.Click, AddressOf Me.BSave_Click
+        AddHandler Me.btnBrowse.Click, AddressOf Me.btnBrowse_Click
+        AddHandler Me.mccE_Emp.Click, AddressOf Me.mccE_Emp_Click
+        AddHandler Me.mccS_Emp.Click, AddressOf Me.mccS_Emp_Click
+        AddHandler Me.mcc_SelectGroup.CloseUp, AddressOf Me.mcc_SelectGroup_CloseUp
+        AddHandler Me.txtFrom.Validating, AddressOf Me.emailAddresses_Validating
+        AddHandler Me.txtFrom.Validated, AddressOf Me.emailAddresses_Validated
 
     End Sub
 

@@ -69,7 +69,7 @@ Partial Public Class FrmSendmailfnNC
             erpEmailAddresses.SetError(txt, ex.Message)
         End Try
     End Sub
-    Private Sub FrmSendmailNC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmSendmailNC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadConfig()
         ' The employee combos are bound only when first clicked, through SetEmp, so the form loads
         ' without filling them.

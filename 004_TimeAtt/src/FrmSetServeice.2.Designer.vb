@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmSetServeice
     Inherits System.Windows.Forms.Form
     Friend WithEvents Abs1 As System.Windows.Forms.TextBox

@@ -4,6 +4,7 @@ Partial Public Class FrmSetServeice
     Friend WithEvents TextBox22 As System.Windows.Forms.TextBox
 
     Dim ds_Table As DataSet
+    Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
         ' Pushes any cell still being edited into the DataSet, so that edit counts as a modified

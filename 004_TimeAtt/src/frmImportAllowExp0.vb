@@ -5,6 +5,7 @@ Partial Public Class frmImportAllowExp0
     Inherits System.Windows.Forms.Form
 
     Public ds_table As DataSet
+    Dim da_table As New Mydata(ModulClass.adoConn, "", "")
     Private da As Mydata, datc As Mydata, daAmount As Mydata
     Private ds As DataSet
     Private cExecute As connExecute

@@ -19,6 +19,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     Dim da As Mydata
     Dim daAmount As Mydata
     Dim ds As DataSet
+    Dim ds_table As New DataSet
     Dim dr As DataRow
     Public sql As String
 

@@ -166,4 +166,26 @@ Partial Public Class FrmSendmailRB
         End If
     End Sub
 
+    Private Sub getmev()
+        sqlStr = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
+        Try
+            ds.Tables("N").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sqlStr, "N", False)
+        MultiColumnCombo1.SetDataBinding(ds, "N")
+        MultiColumnCombo2.SetDataBinding(ds, "N")
+    End Sub
+
+    Private Sub year()
+        sqlStr = "select distinct yea_id ,yea_nameT from EVM_Year order by yea_nameT desc "
+        da.GetDataset(ds, sqlStr, "year1", False)
+        cmbYear.SetDataBinding(ds, "year1")
+    End Sub
+
+    Private Sub mon()
+        sqlStr = "select distinct mon_id ,mon_nameT from EVM_month order by mon_nameT desc "
+        da.GetDataset(ds, sqlStr, "mon", False)
+        ccmMonth.SetDataBinding(ds, "mon")
+    End Sub
 End Class

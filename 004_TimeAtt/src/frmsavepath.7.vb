@@ -6,6 +6,7 @@ Partial Public Class FrmSavepath
     Inherits System.Windows.Forms.Form
 
     Public ds_table As DataSet
+    Dim da_table As New Mydata(ModulClass.adoConn, "", "")
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         If ccmMonth.Text = "" Then
