@@ -77,14 +77,36 @@ Namespace Janus.Windows.GridEX.EditControls
         Public Sub SetDataBinding(dataSource As Object, dataMember As String)
             _ds = dataSource : _dm = If(dataMember, "")
             DropDownList.SetDataBinding(dataSource, dataMember)
-            _list = Nothing
-            If dataSource IsNot Nothing Then
-                Try
-                    Dim ctx As New BindingContext
-                    _list = CType(ctx(dataSource, _dm), CurrencyManager).List
-                Catch ex As ArgumentException
-                End Try
-            End If
+            If _bound IsNot Nothing Then RemoveHandler _bound.ListChanged, AddressOf OnListChanged
+            _list = DropDownList.List()
+            _bound = TryCast(_list, IBindingList)
+            If _bound IsNot Nothing Then AddHandler _bound.ListChanged, AddressOf OnListChanged
+            _stale = False
+            Fill()
+        End Sub
+        Private _bound As IBindingList
+
+        ''' <summary>The list's rows changed (a reload, rows added or removed): the items follow once, keeping the value.</summary>
+        Private Sub OnListChanged(sender As Object, e As ListChangedEventArgs)
+            If e.ListChangedType = ListChangedType.ItemChanged Then Invalidate() : Return
+            If _stale Then Return
+            _stale = True
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Refill))
+        End Sub
+        Private _stale As Boolean
+        Private Sub Refill()
+            If _stale Then _stale = False : Fill()
+        End Sub
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            Refill()
+        End Sub
+        Protected Overrides Sub OnDropDown(e As EventArgs)
+            Refill()
+            MyBase.OnDropDown(e)
+        End Sub
+
+        Private Sub Fill()
             Dim keep As Object = _value
             _setting = True
             BeginUpdate()
@@ -115,10 +137,12 @@ Namespace Janus.Windows.GridEX.EditControls
         ''' <summary>The ValueMember of the picked row; setting it picks the row holding that value (none: empty).</summary>
         Public Property Value As Object
             Get
+                Refill()
                 If SelectedIndex >= 0 Then Return ValueOf(SelectedItem)
                 Return _value
             End Get
             Set(v As Object)
+                Refill()
                 _value = v
                 Dim i As Integer = -1
                 If v IsNot Nothing AndAlso Not IsDBNull(v) Then
