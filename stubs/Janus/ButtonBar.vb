@@ -1,6 +1,5 @@
 ' Stand-in for the Janus button bar (namespace Janus.Windows.ButtonBar): groups stacked as header buttons,
 ' the picked group's container filling the rest, as the forms lay them out.
-Imports Janus.Windows.GridEX
 
 Namespace Janus.Windows.ButtonBar
 

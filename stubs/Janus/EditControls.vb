@@ -1,7 +1,6 @@
 ' Stand-in for the Janus GridEX edit controls (namespace Janus.Windows.GridEX.EditControls): the multi-column
 ' combo on a ComboBox that draws its list's columns, the mask box on MaskedTextBox and the up-down boxes on
 ' NumericUpDown; members as the forms call them.
-Imports Janus.Windows.GridEX
 
 Namespace Janus.Windows.GridEX.EditControls
 

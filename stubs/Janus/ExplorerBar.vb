@@ -1,5 +1,4 @@
 ' Stand-in for the Janus explorer bar (namespace Janus.Windows.ExplorerBar): a panel keeping its item look.
-Imports Janus.Windows.GridEX
 
 Namespace Janus.Windows.ExplorerBar
 

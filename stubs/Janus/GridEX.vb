@@ -1,8 +1,6 @@
 ' Stand-in for the Janus GridEX grid (namespace Janus.Windows.GridEX): a UserControl holding a DataGridView.
 ' Binding, the current row and its cells, checked rows, format conditions, groups, sort keys, drop-downs,
 ' layouts and the grid events are worked out from the forms that call them; look-only settings are kept.
-Imports System.Drawing.Printing
-Imports System.Xml
 
 Namespace Janus.Windows.GridEX
 
