@@ -101,7 +101,7 @@ Partial Public Class C_ProcessDiligent
 
 
                         da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "LeaveOtherTime", False)
-                        I4 = I4 + Val(ds_Table.Tables("LeaveOtherTime")(0)("C") & "")
+                        I4 = I4 + Val(ds_Table.Tables("LeaveOtherTime").Rows(0)("C") & "")
 
                         Try
                             ds_Table.Tables("LeaveOtherTime").Clear()
@@ -115,7 +115,7 @@ Partial Public Class C_ProcessDiligent
                         "FROM TAP_LeaveForm   Where   Leave_Type = 2 and  ID_Leave=" & I & " and  PersonID=" & TmpPersonID & " and  StatusDel=0 and  Approve='A' and  (TAP_LeaveForm.Leave_DateS >= '" & M_Num.ConvertDate(d1) & "' AND  Leave_DateS < '" & M_Num.ConvertDate(d1.AddDays(1)) & "')   "
 
                         da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "LeaveOtherTime", False)
-                        I4 = I4 + Val(ds_Table.Tables("LeaveOtherTime")(0)("C") & "")
+                        I4 = I4 + Val(ds_Table.Tables("LeaveOtherTime").Rows(0)("C") & "")
                     Next
                     If I4 > 0 Then
                         dv1 = dv1 + I4

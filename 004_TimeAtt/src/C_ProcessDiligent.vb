@@ -68,4 +68,5 @@ Partial Public Class C_ProcessDiligent
 
     End Sub
     Dim SUkichi(20) As Double
+    Dim BririTro(15) As Double
 End Class

@@ -16,7 +16,6 @@ Imports Newtonsoft.Json.Linq
 Imports System.Data.OleDb
 Imports ClosedXML.Excel
 Imports Newtonsoft.Json
-Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Threading
 Imports System.Drawing.Printing
 Imports CrystalDecisions.CrystalReports

@@ -2,7 +2,6 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 Imports System.Data.SqlClient
-Imports System.Data.SqlDbType
 Imports System.Data
 Imports System.Object
 Imports System

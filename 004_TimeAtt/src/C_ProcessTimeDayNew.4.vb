@@ -320,7 +320,7 @@ Partial Public Class C_ProcessTimeDayNew
         Try
             ' CHARACTER_MAXIMUM_LENGTH is -1 for a max-length column. When the query returns no
             ' row, the length falls back to 3.
-            Max_ShiftCodeLen = Val(ds_ck.Tables("Max_ShiftCodeLen")(0)("MaxL") & "")
+            Max_ShiftCodeLen = Val(ds_ck.Tables("Max_ShiftCodeLen").Rows(0)("MaxL") & "")
         Catch ex As Exception
             Max_ShiftCodeLen = 3
 

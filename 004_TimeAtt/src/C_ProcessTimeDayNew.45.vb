@@ -66,41 +66,41 @@ Partial Public Class C_ProcessTimeDayNew
                 If Process_in_Day.TypeOT = "N" Then
 
                     If Not Process_in_Day.C_Dec = CDe Then
-                        ' When the three parts do not add up to one day (HP_PersonID minutes),
-                        ' they are rebalanced so that C_inc + C_Dec + TLeaveD = HP_PersonID. For
-                        ' example, with HP_PersonID 480, TLeaveD 240, C_Dec 60 and C_inc 100, the
+                        ' When the three parts do not add up to one day (Companysetup.HP_PersonID minutes),
+                        ' they are rebalanced so that C_inc + C_Dec + TLeaveD = Companysetup.HP_PersonID. For
+                        ' example, with Companysetup.HP_PersonID 480, TLeaveD 240, C_Dec 60 and C_inc 100, the
                         ' else branch sets C_inc = 480 - 240 - 60 = 180, and the sum becomes 480.
-                        If Not Process_in_Day.C_inc + Process_in_Day.C_Dec + Process_in_Day.TLeaveD = HP_PersonID Then
+                        If Not Process_in_Day.C_inc + Process_in_Day.C_Dec + Process_in_Day.TLeaveD = Companysetup.HP_PersonID Then
                             ' A deduction of a full day or more, where some time is still
                             ' credited, is cut to the part of the day not credited. For example,
                             ' 480 - 100 = 380.
-                            If Process_in_Day.C_Dec >= HP_PersonID And Process_in_Day.C_inc > 0 Then
-                                Process_in_Day.C_Dec = HP_PersonID
+                            If Process_in_Day.C_Dec >= Companysetup.HP_PersonID And Process_in_Day.C_inc > 0 Then
+                                Process_in_Day.C_Dec = Companysetup.HP_PersonID
                                 Process_in_Day.C_Dec = Process_in_Day.C_Dec - Process_in_Day.C_inc
                             Else
 
-                                Process_in_Day.C_inc = HP_PersonID - Process_in_Day.TLeaveD
+                                Process_in_Day.C_inc = Companysetup.HP_PersonID - Process_in_Day.TLeaveD
 
                                 Process_in_Day.C_inc = Process_in_Day.C_inc - Process_in_Day.C_Dec
                             End If
                             ' These clamps keep C_inc at zero or above. They also cap C_Dec so
                             ' that C_Dec plus leave never goes past one day.
                             If Process_in_Day.C_inc < 0 Then Process_in_Day.C_inc = 0
-                            If Process_in_Day.C_Dec + Process_in_Day.TLeaveD > HP_PersonID Then
-                                Process_in_Day.C_Dec = HP_PersonID - Process_in_Day.TLeaveD
+                            If Process_in_Day.C_Dec + Process_in_Day.TLeaveD > Companysetup.HP_PersonID Then
+                                Process_in_Day.C_Dec = Companysetup.HP_PersonID - Process_in_Day.TLeaveD
                             End If
                         End If
                         If Process_in_Day.C_inc > 0 Then
-                            ' The text form is days-hh:mm, and a "day" here is HP_PersonID
-                            ' minutes. With HP_PersonID 480, C_inc 600 gives "1-02:00" and 180
-                            ' gives "0-03:00". A zero HP_PersonID makes \ and Mod throw
+                            ' The text form is days-hh:mm, and a "day" here is Companysetup.HP_PersonID
+                            ' minutes. With Companysetup.HP_PersonID 480, C_inc 600 gives "1-02:00" and 180
+                            ' gives "0-03:00". A zero Companysetup.HP_PersonID makes \ and Mod throw
                             ' DivideByZeroException.
-                            Process_in_Day.C_incS = Process_in_Day.C_inc \ HP_PersonID & "-" & Format((Process_in_Day.C_inc Mod HP_PersonID) \ 60, "00") & ":" & Format((Process_in_Day.C_inc Mod HP_PersonID) Mod 60, "00")
+                            Process_in_Day.C_incS = Process_in_Day.C_inc \ Companysetup.HP_PersonID & "-" & Format((Process_in_Day.C_inc Mod Companysetup.HP_PersonID) \ 60, "00") & ":" & Format((Process_in_Day.C_inc Mod Companysetup.HP_PersonID) Mod 60, "00")
                         Else
                             Process_in_Day.C_incS = ""
                         End If
                         If Process_in_Day.C_Dec > 0 Then
-                            Process_in_Day.C_DecS = Process_in_Day.C_Dec \ HP_PersonID & "-" & Format((Process_in_Day.C_Dec Mod HP_PersonID) \ 60, "00") & ":" & Format((Process_in_Day.C_Dec Mod HP_PersonID) Mod 60, "00")
+                            Process_in_Day.C_DecS = Process_in_Day.C_Dec \ Companysetup.HP_PersonID & "-" & Format((Process_in_Day.C_Dec Mod Companysetup.HP_PersonID) \ 60, "00") & ":" & Format((Process_in_Day.C_Dec Mod Companysetup.HP_PersonID) Mod 60, "00")
                         Else
                             Process_in_Day.C_DecS = ""
                         End If
@@ -490,9 +490,9 @@ Partial Public Class C_ProcessTimeDayNew
 
         Try
             ' When leave covers more than half the day and there is no break-start scan, the
-            ' early-before-break minutes are cleared. For example, with HP_PersonID 480 this means
+            ' early-before-break minutes are cleared. For example, with Companysetup.HP_PersonID 480 this means
             ' more than 240 minutes of leave. Errors leave the value unchanged.
-            If Not LeavestrP = "" And Process_in_Day.BeforceBreak_Total > 0 And Process_in_Day.TLeaveI + Process_in_Day.TLeaveD > HP_PersonID / 2 Then
+            If Not LeavestrP = "" And Process_in_Day.BeforceBreak_Total > 0 And Process_in_Day.TLeaveI + Process_in_Day.TLeaveD > Companysetup.HP_PersonID / 2 Then
                 If Process_in_Day.TimebreakS = Nothing Then
                     Process_in_Day.BeforceBreak_Total = 0
                 End If
@@ -807,7 +807,7 @@ Partial Public Class C_ProcessTimeDayNew
             Catch ex As Exception
                 cExeSaveDB.sqlParameter_Value("@p139", "F", 0)
             End Try
-            cExeSaveDB.sqlParameter_Value("@p140", "I", HP_PersonID)
+            cExeSaveDB.sqlParameter_Value("@p140", "I", Companysetup.HP_PersonID)
 
             cExeSaveDB.sqlParameter_Value("@p141", "F", Process_in_Day.OTP1)
             cExeSaveDB.sqlParameter_Value("@p142", "F", Process_in_Day.OTP2)

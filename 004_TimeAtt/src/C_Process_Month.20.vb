@@ -52,7 +52,7 @@ Partial Public Class C_Process_Month
                        "   and  TAM_TimeDay.WorkDay Between '" & ConvertDate(DateStart) & "' AND '" & ConvertDate(DateEnd) & "' "
             da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
             ' COUNT always returns one row, so a period with no qualifying days stores "0".
-            _PeriodID.Leave(i) = ds_Table.Tables("Rank")(0).Item("C") & ""
+            _PeriodID.Leave(i) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
         Next
         Try
             ds_Table.Tables("Rank").Clear()
@@ -196,7 +196,7 @@ Partial Public Class C_Process_Month
         da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
         ' Leave(9) to Leave(13) hold day counts for Special2, Day_Wages, Day_Food, Day_FoodOT and
         ' Day_Food_OverOT, in that order.
-        _PeriodID.Leave(9) = ds_Table.Tables("Rank")(0).Item("C") & ""
+        _PeriodID.Leave(9) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
         Try
             ds_Table.Tables("Rank").Clear()
         Catch ex As Exception
@@ -206,7 +206,7 @@ Partial Public Class C_Process_Month
              " WHERE TAM_TimeDay.Day_Wages > 0  and TAM_TimeDay.PersonID=" & TmpPersonID & _
               "   and  TAM_TimeDay.WorkDay Between '" & ConvertDate(DateStart) & "' AND '" & ConvertDate(DateEnd) & "' "
         da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
-        _PeriodID.Leave(10) = ds_Table.Tables("Rank")(0).Item("C") & ""
+        _PeriodID.Leave(10) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
         Try
             ds_Table.Tables("Rank").Clear()
         Catch ex As Exception
@@ -216,7 +216,7 @@ Partial Public Class C_Process_Month
              " WHERE TAM_TimeDay.Day_Food > 0  and TAM_TimeDay.PersonID=" & TmpPersonID & _
               "   and  TAM_TimeDay.WorkDay Between '" & ConvertDate(DateStart) & "' AND '" & ConvertDate(DateEnd) & "' "
         da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
-        _PeriodID.Leave(11) = ds_Table.Tables("Rank")(0).Item("C") & ""
+        _PeriodID.Leave(11) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
         Try
             ds_Table.Tables("Rank").Clear()
         Catch ex As Exception
@@ -226,7 +226,7 @@ Partial Public Class C_Process_Month
              " WHERE TAM_TimeDay.Day_FoodOT > 0  and TAM_TimeDay.PersonID=" & TmpPersonID & _
               "   and  TAM_TimeDay.WorkDay Between '" & ConvertDate(DateStart) & "' AND '" & ConvertDate(DateEnd) & "' "
         da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
-        _PeriodID.Leave(12) = ds_Table.Tables("Rank")(0).Item("C") & ""
+        _PeriodID.Leave(12) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
         Try
             ds_Table.Tables("Rank").Clear()
         Catch ex As Exception
@@ -236,7 +236,7 @@ Partial Public Class C_Process_Month
              " WHERE TAM_TimeDay.Day_Food_OverOT > 0  and TAM_TimeDay.PersonID=" & TmpPersonID & _
               "   and  TAM_TimeDay.WorkDay Between '" & ConvertDate(DateStart) & "' AND '" & ConvertDate(DateEnd) & "' "
         da_Table.GetDataset(ds_Table, sqlStr, "Rank", False)
-        _PeriodID.Leave(13) = ds_Table.Tables("Rank")(0).Item("C") & ""
+        _PeriodID.Leave(13) = ds_Table.Tables("Rank").Rows(0).Item("C") & ""
     End Sub
     ''' <summary>
     ''' Writes one allowance amount for TmpPersonID in the period held by _PeriodID, updating the

@@ -719,4 +719,10 @@ Module CkAlert
 
         Return xNum
     End Function
+    ''' <summary>
+    ''' Database type cases (LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase); the number ends the name.
+    ''' </summary>
+    Enum ENumTigerCaseForDatabase
+        Syvirio_Dravovik_22 = 22
+    End Enum
 End Module

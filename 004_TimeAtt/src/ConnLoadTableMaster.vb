@@ -1,6 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Data.DataSet
-Imports System.Data.DataTable
 ''' <summary>
 ''' Builds lookup tables for screens and report filters. Each method adds a DataTable under a fixed
 ''' name to the DataSet it is given and returns that same DataSet. In most lists ID is the 1-based
@@ -419,11 +417,10 @@ Public Class ConnLoadTableMaster
         MyTable1.Columns.Add(New DataColumn("P_Name", GetType(String)))
         ds_Table.Tables.Add(MyTable1)
         Try
-            ' The table was added just above and has no rows yet. Any exception from Clear or
-            ' Reset is dropped by the empty Catch, so the rows below are still built.
+            ' The table was added just above and has no rows yet. Any exception from Clear
+            ' is dropped by the empty Catch, so the rows below are still built.
             ds_Table.Tables("TypeProcess").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To X_Arr.Length - 1
@@ -600,7 +597,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TypeProcess").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To X_Arr.Length - 1
@@ -651,7 +647,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TypeProcess").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To X_Arr.Length - 1
@@ -674,7 +669,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_StatusInout").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         sqlStr = "select *  from TAM_StatusInout"
@@ -692,7 +686,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_JobOT").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         sqlStr = "select *  from TAM_JobOT Where ID_Company=" & LoginTime.ID_Company
@@ -732,7 +725,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_Leave").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         sqlStr = "select *  from TAM_Leave    "
@@ -766,7 +758,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_Month").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 12
@@ -802,7 +793,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_Period").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 5
@@ -840,7 +830,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TypeLeave").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 3
@@ -876,7 +865,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TypeMoney").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 1
@@ -928,7 +916,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TypeOTExIN").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 1
@@ -959,7 +946,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_Year").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = -3 To 7
@@ -1006,7 +992,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TypeOT").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 3
@@ -1048,7 +1033,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("Approve_TypeOT").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 9
@@ -1093,7 +1077,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TypeProcess").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 2
@@ -1114,7 +1097,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_PlateHoliday").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         sqlStr = "select *  from TAM_PlateHoliday Order by NamePlateHoliday "
@@ -1143,7 +1125,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_SelectGroup").Clear()
 
-            Reset()
         Catch
         End Try
         For i = 1 To 6
@@ -1181,7 +1162,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_GroupReport").Clear()
 
-            Reset()
         Catch
         End Try
         sqlStr = "Select TAM_GroupReport.* From TAM_GroupReport Where ID_Company=" & LoginTime.ID_Company
@@ -1279,7 +1259,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TypeDiligenReport").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 2
@@ -1296,7 +1275,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_ShifttemplateDetail").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         sqlStr = "select *  from TAM_ShifttemplateDetail"
@@ -1324,7 +1302,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_Case").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 10
@@ -1369,7 +1346,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_ReportCase").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         '*************Report Case*********
@@ -1564,7 +1540,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("PNM_EmpType").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
 
@@ -1616,7 +1591,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_SeleShow").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For j = 1 To 11
@@ -1674,7 +1648,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_SeleClass").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 9
@@ -1717,7 +1690,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("ckSummer").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1758,7 +1730,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("ckSummer").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1799,7 +1770,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TypeSP").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1838,7 +1808,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_TimeShift").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1887,7 +1856,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_ShowGraphData").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1926,7 +1894,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_displayGraph").Clear()
 
-            Reset()
         Catch
         End Try
 
@@ -1969,7 +1936,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("AN123_OT").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         MyRow = ds_Table.Tables("AN123_OT").NewRow()
@@ -2049,7 +2015,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("TAM_DorraVel").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 0 To 3
@@ -2087,7 +2052,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("DayorNight").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 2
@@ -2124,7 +2088,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("DayorNight").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 3
@@ -2168,7 +2131,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("LockOTWeek").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         For i = 1 To 7
@@ -2204,7 +2166,6 @@ Public Class ConnLoadTableMaster
         Try
             ds_Table.Tables("Type_Incom").Clear()
 
-            Reset()
         Catch ex As Exception
         End Try
         MyRow = ds_Table.Tables("Type_Incom").NewRow()

@@ -75,7 +75,7 @@ Partial Public Class DB_UpdateDB
         If ckLase_UpdateinDataBase <= 187 Then ' ลงในวันที่ 12-01-2012  
             ' The TAPS program entry and the payroll-transfer log table are created only when
             ' logged in through the salary process; TAM_SetSPCI_Group below is created either way.
-            If LoginTime.TypeProcess = M_Declared.TypeProcess.SalaryProcess Then ' กรณีที่ Caiผ่านโปรแกรม SalaryPrcheck
+            If LoginTime.TypeProcess = TypeProcess.SalaryProcess Then ' กรณีที่ Caiผ่านโปรแกรม SalaryPrcheck
                 Dim ds As New DataSet
                 Dim dtc As New Mydata(adoConn, "", "")
                 sqlStr = "SELECT * FROM  ADM_Program  Where ProCode='TAPS' "

@@ -4,6 +4,31 @@ Imports System.Data.SqlClient
 
 Partial Public Class DB_UpdateDB
     ''' <summary>
+    ''' This runs one statement in its own transaction and swallows any error after rolling back.
+    ''' Callers can therefore issue statements that may already have been applied, and later
+    ''' statements still run. Both engines receive the same text.
+    ''' </summary>
+    Sub Ex_(ByVal ST As String)
+        Try
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()
+            If adoConn = 1 Then
+                cmdsqlStr = ST
+            Else
+                cmdsqlStr = ST
+            End If
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+        End Try
+        ' The connection is closed whether the statement committed or was rolled back.
+        cExecute.Close()
+    End Sub
+    ''' <summary>
     ''' Each index gets its own statement. SQL Server rejects CREATE INDEX when an index of that
     ''' name already exists on the table.
     ''' </summary>

@@ -29,4 +29,11 @@ Partial Public Class DB_UpdateDB
 
 #End Region
 
+    Enum TypeSend
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        ForSolar = -1
+        forWK = -2
+    End Enum
 End Class

@@ -81,4 +81,10 @@ Partial Public Class FrmSenTopayroll
     Public Sub New()
         InitializeComponent()
     End Sub
+    Enum E_TigerTypeCase
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        ORChids_Belbelio = -1
+    End Enum
 End Class

@@ -177,4 +177,25 @@ nextstep:
 
     End Function
 
+    ''' <summary>
+    ''' type_case of CalSummer_TorteRix: 0 normal, 1 new (past the start date).
+    ''' </summary>
+    Enum enumSummerCase
+        CaseNormal = 0
+        CaseNew = 1
+    End Enum
+    ''' <summary>
+    ''' TAM_SETUPCompany.summerClass: which employee field picks the class table (as frmCalSummerValleno).
+    ''' </summary>
+    Enum enumSummerClass
+        Class_Cmb1 = 1
+        Class_Cmb2 = 2
+        Class_Cmb3 = 3
+        Class_Cmb4 = 4
+        Class_Cmb5 = 5
+        Class_Cmb6 = 6
+        Class_EmpType = 7
+        Class_Level = 8
+        Class_Position = 9
+    End Enum
 End Module

@@ -535,4 +535,46 @@ L1:
 
 
 
+    Enum Company
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        Pelteno = -1
+        Ellatia = -2
+        Sain = -3
+        Garvoria = -4
+        Fentavik = -5
+        Panda = -6
+        SEA = -7
+        TelroTro = -8
+        Zalleto = -9
+        ISI = -10
+        CyleBex = -11
+        Ranbow = -12
+        Mic = -13
+        MOG = -14
+        Mivomex = -15
+        GARNORA = -16
+        Brararen = -17
+        Valleno = -18
+        DranoviaFood = -19
+        Brilanix = -20
+        CenBkk = -21
+        SanamTorrenix = -22
+        TuAC = -23
+        Project = -24
+        Nito = -25
+        ALTATEC = -26
+        MET = -27
+        Bith = -28
+        GroupHome = -29
+        Almezo = -30
+        Hino1 = -31
+        Inter = -32
+        GPV = -33
+        TELMEZO = -34
+        ALCO2 = -35
+        Valtenor = -36
+        Ralleria = -37
+    End Enum
 End Module

@@ -423,4 +423,18 @@ Public Class Notification
     End Sub
 #End Region
 
+    Enum TypeUser
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        HR_ESB = -1
+        Compensation = -2
+        CFP_HR = -3
+        HR_PT = -4
+        FMT_Hat = -5
+        CFP_YMT_01 = -6
+        FTE_Hat = -7
+        FM = -8
+        HR_Clinic = -9
+    End Enum
 End Class

@@ -203,4 +203,13 @@ Partial Public Class frmMainTelrovik
         myfrm.Case_ = 8
         myfrm.ShowDialog()
     End Sub
+    Enum E_TigerType
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        ASIA_JALVETOR = -1
+        NORROLIX_E_VISION = -2
+        Ralleria = -3
+        RalteDorChicken = -4
+    End Enum
 End Class

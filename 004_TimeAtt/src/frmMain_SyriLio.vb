@@ -195,4 +195,40 @@ Partial Public Class frmMain_SyriLio
     ''' </summary>
     Dim HttpProcess_OnwebSys As String
 
+    Enum ProcessReport
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        NordeRo = -1
+        STS_WorkArea = -2
+        P_GoodHouse = -3
+        HOC_Vi = -4
+        Set_Alvavik = -5
+        Set_Com = -6
+        Set_BRARENO = -7
+        iQ = -8
+        Nada = -9
+        Diligent = -10
+        Heart = -11
+        ELE_3 = -12
+        Yuth = -13
+        Oki = -14
+        SelnoVia_TextFile = -15
+        BWA_3 = -16
+        kiT = -17
+        VelnoRio_SP = -18
+        QuavoRo = -19
+        Accord = -20
+        zenritro = -21
+    End Enum
+    Enum Type_process
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        Evtelor = -101
+        PROGRE = -102
+        FOOD = -103
+        PELTETIX = -104
+        DorraVel = -105
+    End Enum
 End Class

@@ -341,6 +341,14 @@ Partial Public Class frmUpdateDataBase
         Return j
     End Function
     ''' <summary>
+    ''' Processes code_(stFor) to code_(y), both ends included, each entry as InsertInot_2.
+    ''' </summary>
+    Public Sub InsertInot(ByVal y As Integer, Optional stFor As Integer = 1)
+        For i As Integer = stFor To y
+            InsertInot_2(i)
+        Next
+    End Sub
+    ''' <summary>
     ''' code_(y) must hold at least 8 comma-separated fields. Fields 0, 5 and 6 go into the SQL
     ''' unquoted, so they must be numeric. Field 2 uses "|" where the stored Columns_Excel value has
     ''' commas.

@@ -191,4 +191,17 @@ Partial Public Class frmUpdateDataBase
 
     End Sub
 
+    Enum ClsTypeProcess
+        ' The numbers the installations store for these cases are not in the sources. Each member
+        ' holds a value that no setting takes, so its branch stays off until the real number is
+        ' written here.
+        Warning = -1
+    End Enum
+    ''' <summary>
+    ''' Database type cases (LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase). Mode 1 is the one
+    ''' C_TypeCaseE_Tiger writes when nothing is set: the ordinary upgrade of each company's database.
+    ''' </summary>
+    Enum ENum_E_TigerTypeCase_ForDatabase
+        อัพเดทปกติ_แต่ละบริษัท = 1
+    End Enum
 End Class

@@ -174,10 +174,10 @@ Partial Public Class frm_Payroll
             '---------------------------------------------------
 
 
-            H1 = Val(ds_Table.Tables("Sum")(0).Item("H") & "")
-            PH1 = Val(ds_Table.Tables("Sum")(0).Item("HB") & "")
-            O1 = Val(ds_Table.Tables("Sum")(0).Item("OH") & "")
-            PO1 = Val(ds_Table.Tables("Sum")(0).Item("OB") & "")
+            H1 = Val(ds_Table.Tables("Sum").Rows(0).Item("H") & "")
+            PH1 = Val(ds_Table.Tables("Sum").Rows(0).Item("HB") & "")
+            O1 = Val(ds_Table.Tables("Sum").Rows(0).Item("OH") & "")
+            PO1 = Val(ds_Table.Tables("Sum").Rows(0).Item("OB") & "")
 
             ' The second period runs from C3 to C4, and the third from C5 to C6. Each is summed
             ' with the same query.
@@ -203,10 +203,10 @@ Partial Public Class frm_Payroll
 
 
 
-            H2 = Val(ds_Table.Tables("Sum")(0).Item("H") & "")
-            PH2 = Val(ds_Table.Tables("Sum")(0).Item("HB") & "")
-            O2 = Val(ds_Table.Tables("Sum")(0).Item("OH") & "")
-            PO2 = Val(ds_Table.Tables("Sum")(0).Item("OB") & "")
+            H2 = Val(ds_Table.Tables("Sum").Rows(0).Item("H") & "")
+            PH2 = Val(ds_Table.Tables("Sum").Rows(0).Item("HB") & "")
+            O2 = Val(ds_Table.Tables("Sum").Rows(0).Item("OH") & "")
+            PO2 = Val(ds_Table.Tables("Sum").Rows(0).Item("OB") & "")
 
             FDate = C5.Value.Date
             LDate = C6.Value.Date
@@ -230,10 +230,10 @@ Partial Public Class frm_Payroll
             End Try
 
 
-            H3 = Val(ds_Table.Tables("Sum")(0).Item("H") & "")
-            PH3 = Val(ds_Table.Tables("Sum")(0).Item("HB") & "")
-            O3 = Val(ds_Table.Tables("Sum")(0).Item("OH") & "")
-            PO3 = Val(ds_Table.Tables("Sum")(0).Item("OB") & "")
+            H3 = Val(ds_Table.Tables("Sum").Rows(0).Item("H") & "")
+            PH3 = Val(ds_Table.Tables("Sum").Rows(0).Item("HB") & "")
+            O3 = Val(ds_Table.Tables("Sum").Rows(0).Item("OH") & "")
+            PO3 = Val(ds_Table.Tables("Sum").Rows(0).Item("OB") & "")
             '-------------------------------------------------------
 
             H1 = Val(Format(H1 / 60, CkDigi) & "")

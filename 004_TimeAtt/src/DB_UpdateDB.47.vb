@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
-Partial Public Class frmUpdateDataBase
-    Inherits System.Windows.Forms.Form
+Partial Public Class DB_UpdateDB
 
 #Region "Update 2009_12"
 

@@ -4,8 +4,7 @@ Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports Microsoft.Office.Interop
 
-Partial Public Class frmUpdateDataBase
-    Inherits System.Windows.Forms.Form
+Partial Public Class DB_UpdateDB
 
     ''' <summary>
     ''' Applies every schema change newer than the last recorded version. The checks use &lt;=, so

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Partial Public Class frmUpdateDataBase
+Partial Public Class DB_UpdateDB
 
 #Region "Update 2010"
 
