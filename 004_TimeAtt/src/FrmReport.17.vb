@@ -6,7 +6,7 @@ Partial Public Class FrmReport
 
     ''' <summary>
     ''' Builds and shows the chosen report. The group, sort and new-page flags are all set before
-    ''' _GGroup_GARDENIA is called.
+    ''' _GGroup_AEC is called.
     ''' </summary>
     Public Sub OpenReport_GARDENIA()
         Dim s_Detail As Integer
@@ -124,7 +124,7 @@ Partial Public Class FrmReport
                         _Report._ReportFile.DataDefinition.FormulaFields("S_Detail").Text = "" & s_Detail & ""
                         'ฟิวสูตร CrystalReports
                         _Report._ReportFile.DataDefinition.FormulaFields("TXT_ReportName").Text = "'" & C_name.รายงานข้อมูลดิบ & "  " & Format(ccb1.Value, "dd/MMM/yyyy") & " - " & Format(ccb2.Value, "dd/MMM/yyyy") & "'"
-                        Call _GGroup_GARDENIA(_Report)
+                        Call _GGroup_AEC(_Report)
                         'end
                         If TimeOut1.Text.Trim <> ":" And TimeOut1.Text.Trim <> "" Then
                             '****** กรอกเวลา timein
@@ -191,7 +191,7 @@ Partial Public Class FrmReport
                 _Report._ReportFile.DataDefinition.FormulaFields("ISONo").Text = "'" & T_ISONo & "'"
                 'ฟิวสูตร CrystalReports
                 _Report._ReportFile.DataDefinition.FormulaFields("TXT_ReportName").Text = "'Shift and Overtime Planning Report  " & Format(ccb1.Value, "dd/MMM/yyyy") & " - " & Format(ccb2.Value, "dd/MMM/yyyy") & "'"
-                Call _GGroup_GARDENIA(_Report)
+                Call _GGroup_AEC(_Report)
                 'end
                 _Report._ReportFile._Table("PNM_Cmb1", "SELECT   *   FROM    PNM_Cmb1 ")
                 _Report._ReportFile._Table("PNM_Cmb2", "SELECT   *   FROM    PNM_Cmb2 ")

@@ -132,6 +132,41 @@ Partial Public Class FrmReport
         Return q & v & q
     End Function
 
+    ''' <summary>
+    ''' Lists the columns a selection row can filter on (table Tcol) and sets S_W(i, 0) to the SQL column,
+    ''' S_W(i, 1) to its table and S_W(i, 2) to the quote its values take; get_Col reads the same numbers.
+    ''' </summary>
+    Public Sub col_Name()
+        Dim dt As New DataTable
+        dt.TableName = "Tcol"
+        dt.Columns.Add(New DataColumn("P_ID", GetType(Long)))
+        dt.Columns.Add(New DataColumn("ColumnName", GetType(String)))
+        ds_.Tables.Add(dt)
+        AddCol(1, TMsg.รหัสพนักงาน, " PNT_Person.PersonCode ", " PNT_Person ", "'")
+        AddCol(2, LoginTime.L_Cmb1, "  PNM_Cmb1.Cmb1Code  ", " PNM_Cmb1 ", "'")
+        AddCol(3, LoginTime.L_Cmb2, "  PNM_Cmb2.Cmb2Code  ", " PNM_Cmb2 ", "'")
+        AddCol(4, LoginTime.L_Cmb3, "  PNM_Cmb3.Cmb3Code  ", " PNM_Cmb3 ", "'")
+        AddCol(5, LoginTime.L_Cmb4, "  PNM_Cmb4.Cmb4Code  ", " PNM_Cmb4 ", "'")
+        AddCol(6, LoginTime.L_Cmb5, "  PNM_Cmb5.Cmb5Code  ", " PNM_Cmb5 ", "'")
+        AddCol(7, LoginTime.L_Cmb6, "  PNM_Cmb6.Cmb6Code  ", " PNM_Cmb6 ", "'")
+        AddCol(8, "คนต่างชาติ", "PNT_Person.ChkNation", " PNT_Person ", "")
+        AddCol(9, "ตำแหน่ง", "PNM_Position.PositionCode", " PNM_Position ", "'")
+        AddCol(10, "ชื่อ ", "PNT_Person.FnameT  + '   ' + LnameT  ", " PNT_Person ", "'")
+        AddCol(11, "JG", "PNM_JG.JG", " PNM_JG ", "'")
+        AddCol(12, "กะ", "TAM_Shifttemplate.Shifttemplate_Name", " TAM_Shifttemplate ", "'")
+    End Sub
+
+    Private Sub AddCol(ByVal id As Integer, ByVal name As String, ByVal col As String, ByVal table As String, ByVal quote As String)
+        Dim dr As DataRow = ds_.Tables("Tcol").NewRow
+        dr("P_ID") = id
+        dr("ColumnName") = name
+        ds_.Tables("Tcol").Rows.Add(dr)
+        S_W(id, 0) = col
+        S_W(id, 1) = table
+        S_W(id, 2) = quote
+        S_W(id, 3) = ""
+    End Sub
+
     Sub Load_DataSelect()
 
         LoadTableMaster.TAM_GroupReport(ds_Table, da_Table)

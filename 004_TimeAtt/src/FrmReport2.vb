@@ -13,6 +13,8 @@ Partial Public Class FrmReport2
     Dim ds_Table As DataSet
     Dim da_Table As Mydata
     Public rpt_Name As String
+    Dim tmpSD(31) As String
+    Dim ck_Shift As String
 
     Public WithEvents cry1 As AxCrystal.AxCrystalReport
     Friend WithEvents xgp1 As mdobler.XPCommonControls.XPGradientPanel

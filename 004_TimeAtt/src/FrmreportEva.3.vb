@@ -6,10 +6,10 @@ Imports ClosedXML.Excel
 Partial Public Class FrmreportEva
     Inherits System.Windows.Forms.Form
 
-    Private dac As Mydata
-    Private dachk As Mydata
-    Private dschk As DataSet
-    Private ds1 As DataSet
+    Private dac As New Mydata(adoConn, "", "")
+    Private dachk As New Mydata(adoConn, "", "")
+    Private dschk As New DataSet
+    Private ds1 As New DataSet
     Private WhereUser As String
 
     Friend WithEvents Button11 As System.Windows.Forms.Button
@@ -477,4 +477,15 @@ Partial Public Class FrmreportEva
     End Sub
 #End Region
 
+    Private Sub getmev()
+        Dim strsql As String
+        strsql = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
+        Try
+            ds.Tables("N").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, strsql, "N", False)
+        MultiColumnCombo1.SetDataBinding(ds, "N")
+        MultiColumnCombo2.SetDataBinding(ds, "N")
+    End Sub
 End Class

@@ -2,9 +2,11 @@ Imports System.Data.SqlClient
 Partial Public Class FrmreportEva
     Inherits System.Windows.Forms.Form
 
-    Dim ds As DataSet
-    Dim da As Mydata
+    Dim ds As New DataSet
+    Dim da As New Mydata(adoConn, "", "")
     Dim strmal As String
+    Dim getmaster As New GetMasterData
+    Dim comchk As String = ""
 
     Friend WithEvents ccmMonth As Janus.Windows.GridEX.EditControls.MultiColumnCombo
     Friend WithEvents cmbYear As Janus.Windows.GridEX.EditControls.MultiColumnCombo

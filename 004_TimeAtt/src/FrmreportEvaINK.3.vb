@@ -4,7 +4,7 @@ Partial Public Class FrmreportEvaINK
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim dlg As New FrmReportView
-        dlg._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        dlg._ReportFile = New ReportClass
         Me.cry1.Connect = "dsn=cperson;uid=" & TUID & ";pwd=" & TPW
         If RadioButton1.Checked = False And RadioButton2.Checked = False And RadioButton3.Checked = False Then
             If LoginTime.TypeProcess = 143 Then

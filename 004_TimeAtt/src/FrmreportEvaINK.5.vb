@@ -82,7 +82,7 @@ Partial Public Class FrmreportEvaINK
 
             Case "Yong"
                 Try
-                    ' These three columns are added before processAckYong runs, so they exist by
+                    ' These three columns are added before processAckMisazo runs, so they exist by
                     ' the time it is called.
                     cmdsqlStr = " ALTER TABLE  EVP_MainEvolution Add FinalPointAck1   float  NULL"
                     cExecute.sqlStr = cmdsqlStr
@@ -107,7 +107,7 @@ Partial Public Class FrmreportEvaINK
                 Catch ex As Exception
 
                 End Try
-                processAckYong()
+                processAckMisazo()
                 Dim _FrmReportView As New FrmReportView
                 _FrmReportView._ReportFile = New ReportClass
                 ' The report connects through the ODBC data source named in the string, using the

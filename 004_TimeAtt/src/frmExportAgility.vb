@@ -175,9 +175,9 @@ Public Class frmExportAgility
                     If StrD = "" Then
                         ' Only the day of the month is kept, so a run across a month end reads
                         ' like "30,31,1".
-                        StrD = StrD & Day(dr("WorkDay"))
+                        StrD = StrD & Microsoft.VisualBasic.Day(dr("WorkDay"))
                     Else
-                        StrD = StrD & "," & Day(dr("WorkDay"))
+                        StrD = StrD & "," & Microsoft.VisualBasic.Day(dr("WorkDay"))
                     End If
 
                     ' The last day of the widened window closes the current run here. Rows are in

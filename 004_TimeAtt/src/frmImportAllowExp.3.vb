@@ -21,6 +21,7 @@ Partial Public Class frmImportAllowExp
     Dim ds As DataSet
     Dim dr As DataRow
     Public sql As String
+    Public StrToHeadFile As String
 
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents Txtno As System.Windows.Forms.TextBox
@@ -427,4 +428,12 @@ Partial Public Class frmImportAllowExp
     End Sub
 
 
+    ''' <summary>Like its siblings in FrmSavepath, these only build the lookup into sql; the caller reads it.</summary>
+    Public Function GetEVP_Header_SetEvolutionseftSUS4(ByVal _setID As Double, ByVal _PersonID As Double, ByVal mev_no As Double, ByVal yea_id As Double, ByVal mon_id As Double, ByVal _Evl_id As Double, ByVal lcode As String) As DataTable
+        sql = "SELECT  *" _
+            & " FROM         EVP_MainEvolutionBySeftSUS4 where EVP_MainEvolutionBySeftSUS4.set_id = " & _setID & " " _
+            & " and EVP_MainEvolutionBySeftSUS4.personid =  " & _PersonID & " and EVP_MainEvolutionBySeftSUS4.mon_id = " & mon_id & "" _
+            & " and EVP_MainEvolutionBySeftSUS4.yea_id = " & yea_id & " and " _
+            & " EVP_MainEvolutionBySeftSUS4.mev_evl = " & _Evl_id & "  and EVP_MainEvolutionBySeftSUS4.mev_no = '" & mev_no & "'and Mev_code  = '" & Replace(lcode, "'", "''") & "' "
+    End Function
 End Class

@@ -378,4 +378,38 @@ Partial Public Class frmImportAllowExp0
 
 
 
+    ''' <summary>Like its siblings in FrmSavepath, these only build the lookup into sql; the caller reads it.</summary>
+    Public Function GetEVP_Header_SetEvolutionseft(ByVal _setID As Double, ByVal _PersonID As Double, ByVal mev_no As Double, ByVal yea_id As Double, ByVal mon_id As Double, ByVal _Evl_id As Double, ByVal lcode As String) As DataTable
+        sql = "SELECT  *" _
+            & " FROM         EVP_MainEvolutionBySeft where EVP_MainEvolutionBySeft.set_id = " & _setID & " " _
+            & " and EVP_MainEvolutionBySeft.personid =  " & _PersonID & " and EVP_MainEvolutionBySeft.mon_id = " & mon_id & "" _
+            & " and EVP_MainEvolutionBySeft.yea_id = " & yea_id & " and " _
+            & " EVP_MainEvolutionBySeft.mev_evl = " & _Evl_id & "  and EVP_MainEvolutionBySeft.mev_no = '" & mev_no & "'and Mev_code  = '" & Replace(lcode, "'", "''") & "' "
+    End Function
+    Public Function GetEVP_Header_SetEvolutionseftper(ByVal _setID As Double, ByVal _PersonID As Double, ByVal mev_no As Double, ByVal yea_id As Double, ByVal mon_id As Double, ByVal _Evl_id As Double, ByVal lcode As String) As DataTable
+        sql = "SELECT  *" _
+            & " FROM         EVP_MainEvolutionBySeftFarmper where EVP_MainEvolutionBySeftFarmper.set_id = " & _setID & " " _
+            & " and EVP_MainEvolutionBySeftFarmper.personid =  " & _PersonID & " and EVP_MainEvolutionBySeftFarmper.mon_id = " & mon_id & "" _
+            & " and EVP_MainEvolutionBySeftFarmper.yea_id = " & yea_id & " and " _
+            & " EVP_MainEvolutionBySeftFarmper.mev_evl = " & _Evl_id & "  and EVP_MainEvolutionBySeftFarmper.mev_no = '" & mev_no & "'and Mev_code  = '" & Replace(lcode, "'", "''") & "' "
+    End Function
+    ''' <summary>The seventh value is the total point the caller writes, so the row is matched without a line code.</summary>
+    Public Function GetEVP_Header_SetEvolutionother(ByVal _setID As Double, ByVal _PersonID As Double, ByVal mev_no As Double, ByVal yea_id As Double, ByVal mon_id As Double, ByVal _Evl_id As Double, ByVal lcode As String) As DataTable
+        sql = "SELECT  *" _
+            & " FROM         EVP_MainEvolution where EVP_MainEvolution.set_id = " & _setID & " " _
+            & " and EVP_MainEvolution.personid =  " & _PersonID & " and EVP_MainEvolution.mon_id = " & mon_id & "" _
+            & " and EVP_MainEvolution.yea_id = " & yea_id & " and " _
+            & " EVP_MainEvolution.mev_evl = " & _Evl_id & "  and EVP_MainEvolution.mev_no = '" & mev_no & "' "
+    End Function
+    Public Sub GetEVP_timePigeon(ByVal _PersonID As Double)
+        sql = "SELECT  * FROM  EVP_TIMEPIGEON where EVP_TIMEPIGEON.PersonID = " & _PersonID & " "
+    End Sub
+    ''' <summary>The group row of one evaluator in a set; the later arguments repeat the evaluator and are not used.</summary>
+    Public Sub GetEVM_GroupDetail(ByVal _setID As Double, ByVal _PersonID As Double, ByVal ParamArray others() As Double)
+        sql = "SELECT  * FROM  EVM_GroupDetail where EVM_GroupDetail.set_id = " & _setID & " and EVM_GroupDetail.PersonID = " & _PersonID & " "
+    End Sub
+    ''' <summary>The link of an assessed person to an evaluator group; the later arguments are not used.</summary>
+    Public Sub GetEVM_PersonEvaluation(ByVal _setID As Double, ByVal _PersonID As Double, ByVal _grdID As Double, ByVal ParamArray others() As Double)
+        sql = "SELECT  * FROM  EVM_PersonEvaluation where EVM_PersonEvaluation.PersonID = " & _PersonID & " and EVM_PersonEvaluation.grd_id = " & _grdID & " "
+    End Sub
 End Class

@@ -22,6 +22,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     Dim ds_table As New DataSet
     Dim dr As DataRow
     Public sql As String
+    Public StrToHeadFile As String
 
     ''' <summary>
     ''' Imports scores from a comma-separated text file. Columns are: employee code, evaluator code,
@@ -428,4 +429,12 @@ Partial Public Class frmImportAllowExpBELLAVIK
         MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
     End Sub
 
+    ''' <summary>Like its siblings in FrmSavepath, these only build the lookup into sql; the caller reads it.</summary>
+    Public Function GetEVP_Header_SetEvolutionseftSUS4(ByVal _setID As Double, ByVal _PersonID As Double, ByVal mev_no As Double, ByVal yea_id As Double, ByVal mon_id As Double, ByVal _Evl_id As Double, ByVal lcode As String) As DataTable
+        sql = "SELECT  *" _
+            & " FROM         EVP_MainEvolutionBySeftSUS4 where EVP_MainEvolutionBySeftSUS4.set_id = " & _setID & " " _
+            & " and EVP_MainEvolutionBySeftSUS4.personid =  " & _PersonID & " and EVP_MainEvolutionBySeftSUS4.mon_id = " & mon_id & "" _
+            & " and EVP_MainEvolutionBySeftSUS4.yea_id = " & yea_id & " and " _
+            & " EVP_MainEvolutionBySeftSUS4.mev_evl = " & _Evl_id & "  and EVP_MainEvolutionBySeftSUS4.mev_no = '" & mev_no & "'and Mev_code  = '" & Replace(lcode, "'", "''") & "' "
+    End Function
 End Class

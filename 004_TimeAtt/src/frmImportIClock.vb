@@ -324,4 +324,13 @@ Public Class frmImportIClock
         End If
         fload = "Y"
     End Sub
+    ''' <summary>
+    ''' Process types that cut the card number differently. The numbers the installations store are
+    ''' not in the sources; each member holds a value no LoginTime.TypeProcess takes until the real
+    ''' number is written here.
+    ''' </summary>
+    Private Enum CodeProcess
+        SELVAFEN = -111
+        Telvetro = -112
+    End Enum
 End Class

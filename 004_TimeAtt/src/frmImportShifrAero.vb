@@ -147,4 +147,11 @@ Public Class frmImportShifrAero
     Private Sub XpGradientPanel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles XpGradientPanel1.Paint
 
     End Sub
+    ''' <summary>
+    ''' The process type whose import is the shift-period money transfer. Its stored number is not in
+    ''' the sources; the member holds a value no LoginTime.TypeProcess takes until it is written here.
+    ''' </summary>
+    Private Enum process
+        TransferTimeSalary = -121
+    End Enum
 End Class

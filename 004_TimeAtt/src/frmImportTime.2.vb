@@ -47,15 +47,15 @@ Partial Public Class frmImportTime
     Private Sub frmImportTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
 
-        If LoginTime.TypeProcess = TM.TypeMachine.FingerScult Then
+        If LoginTime.TypeProcess = TypeMachine.FingerScult Then
             Button3.Visible = True
         End If
         ' CheckBox1 is shown only for KeepTime readers.
-        If LoginTime.TypeProcess <> TM.TypeMachine.KeepTime Then
+        If LoginTime.TypeProcess <> TypeMachine.KeepTime Then
             CheckBox1.Visible = False
         End If
         ' FromPanaRoBot readers get Button5 in place of Button1; all other types get the reverse.
-        If LoginTime.TypeProcess = TM.TypeMachine.FromPanaRoBot Then
+        If LoginTime.TypeProcess = TypeMachine.FromPanaRoBot Then
             Button5.Visible = True
             Button1.Visible = False
 

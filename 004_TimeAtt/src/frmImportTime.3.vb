@@ -196,6 +196,41 @@ Partial Public Class frmImportTime
 
         End If
     End Sub
+    ''' <summary>
+    ''' Cuts one line of the machine file at the positions CkPosition set: the card from column t1 to
+    ''' column l1 as typed, the other fields from their zero-based start t for l characters (year,
+    ''' machine number and memo only when given). Returns True when the line gives no valid date and time.
+    ''' </summary>
+    Function ConVTime(ByVal str As String) As Boolean
+        Try
+            TmpIC_Cadr = Mid(str, t1, l1 - t1 + 1).Trim
+            Tdate(1) = If(l2 > 0, str.Substring(t2, l2).Trim, "")
+            Tdate(2) = str.Substring(t3, l3).Trim
+            ckMonth()
+            Tdate(3) = str.Substring(t4, l4).Trim
+            Tdate(4) = str.Substring(t5, l5).Trim
+            Tdate(5) = str.Substring(t6, l6).Trim
+            TmpManchineNo = If(l8 > 0, str.Substring(t8, l8).Trim, "")
+            TmpMemo = If(l9 > 0, str.Substring(t9, l9).Trim, "")
+            TmpDateTime = New DateTime(ckYear(Tdate(1)), CInt(Tdate(2)), CInt(Tdate(3)), CInt(Tdate(4)), CInt(Tdate(5)), 0)
+            Return False
+        Catch ex As Exception
+            Return True
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Machine families the import screen treats apart. The numbers the installations store for them
+    ''' are not in the sources; each member holds a value no LoginTime.TypeProcess takes, so its branch
+    ''' stays off until the real number is written here.
+    ''' </summary>
+    Private Enum TypeMachine
+        FingerScult = -101
+        KeepTime = -102
+        FromPanaRoBot = -103
+        MTM100 = -104
+    End Enum
+
     Function CkPosition() As Boolean
         CkPosition = False
 

@@ -234,7 +234,7 @@ Partial Public Class frmImportWingSpan_New
                     Dim p_Tam_Work As New TAM_Work(y.KeyYear, m.keyMonth, "frmimportwingspan")
                     ' A True result is logged as a failed save along with the string that was
                     ' sent.
-                    If p_Tam_Work.Data_SaveTime(k_SC) = True Then
+                    If p_Tam_Work.Data_SaveTime(k_SC, "") = True Then
                         file.WriteLine("Error " & p_Tam_Work.TEmpSt & vbCrLf & k_SC & vbCrLf)
 
                     End If

@@ -543,4 +543,16 @@ Public Class frmIncomGarvoria
         End If
         Me.txtNmemo.Text = sqlStr
     End Sub
+    ''' <summary>
+    ''' Empty when nothing is typed, NotList when the text matches no row of the list, Complete when
+    ''' a row is picked; with allowEmpty an empty combo also counts as Complete.
+    ''' </summary>
+    Private Function ChkJCombo(ByVal mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo, ByVal allowEmpty As Boolean) As Enm_JCombo
+        If Trim(mcc.Text & "") = "" Then
+            If allowEmpty Then Return Enm_JCombo.Complete
+            Return Enm_JCombo.Empty
+        End If
+        If mcc.Value Is Nothing OrElse IsDBNull(mcc.Value) Then Return Enm_JCombo.NotList
+        Return Enm_JCombo.Complete
+    End Function
 End Class
