@@ -573,7 +573,7 @@ JumpHere1:
         End Try
 
         ' For 45 and 76, unfinished work minutes from Shift_ are taken out of OTH6 unless type_ is
-        ' "A". The amount is capped at OTH6, and RENVEVIA_ADM_Use keeps what was taken. Example:
+        ' "A". The amount is capped at OTH6, and RLA_ADM_Use keeps what was taken. Example:
         ' OTH6 = 90 with 120 minutes gives use 90 and OTH6 0. OTH6 = 90 with 30 minutes gives OTH6
         ' 60.
         If LoginTime.TypeProcess = 45 Or LoginTime.TypeProcess = 76 Then
@@ -582,13 +582,13 @@ JumpHere1:
                     If ds_Table.Tables("TAP_Unfinish_Work_Use").Rows(0).Item("type_") = "A" Then
 
                     Else
-                        RENVEVIA_ADM_Use = Total_TimeMinute(ds_Table.Tables("TAP_Unfinish_Work_Use").Rows(0).Item("Shift_"))
-                        If RENVEVIA_ADM_Use > Process_in_Day.OTH6 Then
-                            RENVEVIA_ADM_Use = Process_in_Day.OTH6
+                        RLA_ADM_Use = Total_TimeMinute(ds_Table.Tables("TAP_Unfinish_Work_Use").Rows(0).Item("Shift_"))
+                        If RLA_ADM_Use > Process_in_Day.OTH6 Then
+                            RLA_ADM_Use = Process_in_Day.OTH6
                             Process_in_Day.OTH6 = 0
                         End If
-                        If RENVEVIA_ADM_Use <= Process_in_Day.OTH6 Then
-                            Process_in_Day.OTH6 -= RENVEVIA_ADM_Use
+                        If RLA_ADM_Use <= Process_in_Day.OTH6 Then
+                            Process_in_Day.OTH6 -= RLA_ADM_Use
                         End If
 
                     End If

@@ -78,24 +78,24 @@ Partial Public Class C_ProcessTimeDayNew
                     ' OTH6 values. Earlier spans are booked with zero overtime.
                     If timeisOver >= Shift_in_Day1.TimeOut Then
                         timeisOver = Shift_in_Day1.TimeOut
-                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                         Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, Process_in_Day.OTH1, Process_in_Day.OTH2, Process_in_Day.OTH3, Process_in_Day.OTH4, Process_in_Day.OTH5, Process_in_Day.OTH6, dr("Time_Start"), dr("Time_End"))
                     Else
-                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                         Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, 0, 0, 0, 0, 0, 0, dr("Time_Start"), dr("Time_End"))
                     End If
                 Next
                 ' The time left between the last span's end and shift end is booked to branch 1729
                 ' with the day's overtime. Here sqlStr only holds the start time text. Example:
                 ' shift end 17:00, break 12:00 to 13:00, last end 10:00. DateDiff gives 120 before
-                ' the break and 240 after it, each less CutBreakSkito.
+                ' the break and 240 after it, each less CutBreakGalderex.
                 If timeisOver <= Shift_in_Day1.TimeOut Then
                     sqlStr = (Format(timeisOver, "HH:mm").Replace("00:00", ""))
                     NumberMin = 0
                     If timeisOver <= Shift_in_Day1.TimebreakS Then
                         TimeChkout = timeisOver
                         timeisOver = Shift_in_Day1.TimebreakS
-                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                        NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                     End If
                     If timeisOver <= Shift_in_Day1.TimebreakE Then
                         TimeChkout = Shift_in_Day1.TimebreakE
@@ -103,7 +103,7 @@ Partial Public Class C_ProcessTimeDayNew
                         TimeChkout = timeisOver
                     End If
                     timeisOver = Shift_in_Day1.TimeOut
-                    NumberMin = NumberMin + DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                    NumberMin = NumberMin + DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                     Call insertIntoJob(TmpPersonID, 1729, Process_in_Day.WorkDay.Date, NumberMin, Process_in_Day.OTH1, Process_in_Day.OTH2, Process_in_Day.OTH3, Process_in_Day.OTH4, Process_in_Day.OTH5, Process_in_Day.OTH6, sqlStr, Format(Process_in_Day.Time_Out, "HH:mm").Replace("00:00", ""))
                 End If
             End If
@@ -157,18 +157,18 @@ Partial Public Class C_ProcessTimeDayNew
                             End If
                             If timeisOver >= Shift_in_Day1.TimeOut Then
                                 timeisOver = Shift_in_Day1.TimeOut
-                                NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                                NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                                 Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, Process_in_Day.OTH1, Process_in_Day.OTH2, Process_in_Day.OTH3, Process_in_Day.OTH4, Process_in_Day.OTH5, Process_in_Day.OTH6, dr("TimeStart"), dr("TimeEnd"))
                             Else
                                 ' When the clipped span starts before the break and ends after it,
                                 ' the two sides are added directly instead of going through
-                                ' CutBreakSkito. Example: 10:00 to 15:00 with a 12:00 to 13:00
+                                ' CutBreakGalderex. Example: 10:00 to 15:00 with a 12:00 to 13:00
                                 ' break gives 120 + 120 = 240 minutes.
                                 If TimeChkout < Shift_in_Day1.TimebreakS And timeisOver > Shift_in_Day1.TimebreakE Then
                                     NumberMin = DateDiff(DateInterval.Minute, TimeChkout, Shift_in_Day1.TimebreakS)
                                     NumberMin = NumberMin + DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, timeisOver)
                                 Else
-                                    NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                                    NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                                 End If
                                 Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, 0, 0, 0, 0, 0, 0, dr("TimeStart"), dr("TimeEnd"))
                             End If
@@ -239,14 +239,14 @@ Partial Public Class C_ProcessTimeDayNew
 
                         If timeisOver >= Shift_in_Day1.TimeOut Then
                             timeisOver = Shift_in_Day1.TimeOut
-                            NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                            NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                             Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, Process_in_Day.OTH1, Process_in_Day.OTH2, Process_in_Day.OTH3, Process_in_Day.OTH4, Process_in_Day.OTH5, Process_in_Day.OTH6, dr("TimeStart"), dr("TimeEnd"))
                         Else
                             If TimeChkout < Shift_in_Day1.TimebreakS And timeisOver > Shift_in_Day1.TimebreakE Then
                                 NumberMin = DateDiff(DateInterval.Minute, TimeChkout, Shift_in_Day1.TimebreakS)
                                 NumberMin = NumberMin + DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, timeisOver)
                             Else
-                                NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakSkito(TimeChkout, timeisOver)
+                                NumberMin = DateDiff(DateInterval.Minute, TimeChkout, timeisOver) - CutBreakGalderex(TimeChkout, timeisOver)
                             End If
                             Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, NumberMin, 0, 0, 0, 0, 0, 0, dr("TimeStart"), dr("TimeEnd"))
                         End If

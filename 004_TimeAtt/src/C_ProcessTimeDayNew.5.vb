@@ -8,6 +8,8 @@ Partial Public Class C_ProcessTimeDayNew
     ''' the date-bounded extra queries.
     ''' </summary>
     Sub Load_Company_Shift(ByVal TS As DateTime, ByVal TE As Date)
+        ' LoadDataTime loads each person's data for this same range.
+        LoadTS = TS : LoadTE = TE
         Try
             ' Tables() returns Nothing for a table that was never loaded, so Clear throws and the
             ' empty Catch ignores it. The same Try/Clear pattern before each load below lets it

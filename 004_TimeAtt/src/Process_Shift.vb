@@ -168,7 +168,7 @@ Public Class Process_Shift
     Public Note_JuratTranShift As String = ""
     Public TimeOT As String = ""
     Public MemoTimeOT As String = ""
-    Public typeS_Travel_Generali As Integer = 0 ' 0 1 
+    Public typeS_Travel_Rentador As Integer = 0 ' 0 1 
 
     Public tmp_1 As Double = 0, tmp_2 As Double = 0, tmp_3 As Double = 0, tmp_4 As Double = 0, tmp_5 As Double = 0, tmp_6 As Double = 0, tmp_7 As Double = 0, tmp_8 As Double = 0
 

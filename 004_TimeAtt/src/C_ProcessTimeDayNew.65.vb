@@ -1,0 +1,242 @@
+Option Compare Text
+Imports System.Data.SqlClient
+Partial Public Class C_ProcessTimeDayNew
+
+    Dim LoadTS As Date, LoadTE As Date
+
+    ''' <summary>
+    ''' Takes TmpPersonID's row from the DataTime table Load_Company_Shift filled into drEmp, then
+    ''' loads that person's data for the range Load_Company_Shift was given. A person with no row
+    ''' throws TMsg.ไม่มีการตั้งค่าใน_DataTime.
+    ''' </summary>
+    Public Sub LoadDataTime()
+        Dim drP() As DataRow = ds_Table.Tables("DataTime").Select("PersonID = " & TmpPersonID)
+        If drP.Length = 0 Then Throw New System.Exception(TMsg.ไม่มีการตั้งค่าใน_DataTime)
+        drEmp = drP(0)
+        LoadDataView_OnAll(LoadTS, LoadTE)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the person's stored days from D1 to D2 (both included), so SaveData_inDataBase
+    ''' writes them afresh.
+    ''' </summary>
+    Public Sub DeleteData_inDataBase(ByVal D1 As Date, ByVal D2 As Date)
+        If ckTestProcess Then Exit Sub
+        cExeDeleteDB = New connExecute(adoConn)
+        cExeDeleteDB.sqlStr = "DELETE FROM TAM_TimeDay WHERE PersonID=@p1 and WorkDay BETWEEN @p2 AND @p3"
+        cExeDeleteDB.cmdConnection()
+        cExeDeleteDB.sqlParameter_Value("@p1", "I", TmpPersonID)
+        cExeDeleteDB.sqlParameter_Value("@p2", "D", D1.Date)
+        cExeDeleteDB.sqlParameter_Value("@p3", "D", D2.Date)
+        cExeDeleteDB.ExecuteNonQuery()
+        cExeDeleteDB.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Starts TDate over as a day with neither clock-in nor clock-out: a fresh record that keeps
+    ''' only the person, the day, the salary type and the note (English under LoginTime.Lang "E").
+    ''' Callers put back what they keep and save it.
+    ''' </summary>
+    Public Sub Nostart_Out(ByVal TDate As Date, ByVal NoteT As String, ByVal NoteE As String)
+        Process_in_Day = New Process_Shift
+        Process_in_Day.PersonID = TmpPersonID
+        Process_in_Day.WorkDay = TDate
+        Process_in_Day.Type_Emp = drEmp("TypeProcessSalary") & ""
+        Process_in_Day.ID_PlateHoliday = Val(drEmp("ID_PlateHoliday") & "")
+        Process_in_Day.CkNO_TimeIn = True
+        Process_in_Day.CkNO_TimeOut = True
+        Process_in_Day.M_Note = If(LoginTime.Lang = "E", NoteE, NoteT)
+    End Sub
+
+    ''' <summary>
+    ''' Rounds late minutes by rows 1 to 8 of CutLateD as Cut_Beforce does with CutBeforceD: the
+    ''' first inclusive range holding the value gives column 2; no match returns the value.
+    ''' </summary>
+    Public Function Cut_Late(ByVal CaseOT As Integer) As Integer
+        For i As Integer = 1 To 8
+            If CaseOT >= CInt(Val(CutLateD(i)(0))) AndAlso CaseOT <= CInt(Val(CutLateD(i)(1))) Then
+                Return CInt(Val(CutLateD(i)(2)))
+            End If
+        Next
+        Return CaseOT
+    End Function
+
+    ''' <summary>
+    ''' Late_TimeIn_Cut from Late_Total, rounded by Cut_Late (only the part past whole hours under
+    ''' ck_CutLateD), with the late count; no late clears both.
+    ''' </summary>
+    Sub CutLate_()
+        If Process_in_Day.Late_Total > 0 Then
+            If drCutTime("ck_CutLateD") Then
+                Process_in_Day.Late_TimeIn_Cut = Process_in_Day.Late_Total - Process_in_Day.Late_Total Mod 60 + Cut_Late(Process_in_Day.Late_Total Mod 60)
+            Else
+                Process_in_Day.Late_TimeIn_Cut = Cut_Late(Process_in_Day.Late_Total)
+            End If
+            Process_in_Day.C_Late = 1
+        Else
+            Process_in_Day.Late_TimeIn_Cut = 0
+            Process_in_Day.C_Late = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Beforce_TimeOut_Cut from Beforce_Total the same way, by Cut_Beforce and ck_CutBeforceD.
+    ''' </summary>
+    Sub CutBeforce_()
+        If Process_in_Day.Beforce_Total > 0 Then
+            If drCutTime("ck_CutBeforceD") Then
+                Process_in_Day.Beforce_TimeOut_Cut = Process_in_Day.Beforce_Total - Process_in_Day.Beforce_Total Mod 60 + Cut_Beforce(Process_in_Day.Beforce_Total Mod 60)
+            Else
+                Process_in_Day.Beforce_TimeOut_Cut = Cut_Beforce(Process_in_Day.Beforce_Total)
+            End If
+            Process_in_Day.C_Beforce = 1
+        Else
+            Process_in_Day.Beforce_TimeOut_Cut = 0
+            Process_in_Day.C_Beforce = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' True for a marker character in front of a shift code ("+", "!", "*" ...): anything that is
+    ''' not a letter or digit.
+    ''' </summary>
+    Function ck_SPChar(ByVal C As String) As Boolean
+        Return C <> "" AndAlso Not Char.IsLetterOrDigit(C, 0)
+    End Function
+
+    ''' <summary>
+    ''' True when an open resignation (loaded into ds_ck "Resign") falls on or before TDate.
+    ''' </summary>
+    Function CK_Resign(ByVal TDate As Date) As Boolean
+        If ds_ck.Tables("Resign") Is Nothing Then Return False
+        For Each drR As DataRow In ds_ck.Tables("Resign").Rows
+            If IsDate(drR("Resigndate")) AndAlso CDate(drR("Resigndate")).Date <= TDate.Date Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Puts the planned shifts of TDate and of the next day (roster first, template second, as
+    ''' Loadshift_oldDay reads them) into PersonID_Time.
+    ''' </summary>
+    Sub Loadshift(ByVal TDate As Date)
+        If PersonID_Time Is Nothing Then PersonID_Time = New Person_ShiftTime
+        Dim S1 As String = ""
+        Dim S2 As String = Loadshift_oldDay(TDate, S1)
+        If S1 = "" Then
+            PersonID_Time.Shift_in_Day_1 = S2
+            PersonID_Time.Shift_in_Day_2 = ""
+        Else
+            PersonID_Time.Shift_in_Day_1 = S1
+            PersonID_Time.Shift_in_Day_2 = S2
+        End If
+        S1 = ""
+        S2 = Loadshift_oldDay(TDate.AddDays(1), S1)
+        PersonID_Time.Shift_Next_Day = If(S1 = "", S2, S1)
+        ' Loadshift_oldDay also sets the template of the day it read; TDate's is the one wanted.
+        Process_in_Day.ID_Shifttemplate = Shifttemplate(TDate)
+    End Sub
+
+    ''' <summary>
+    ''' Company holidays of the person's plate (ds_ck "CompanyHoliday") on TDate and the next day.
+    ''' </summary>
+    Sub loadHoliday(ByVal TDate As Date)
+        Dim drH() As DataRow = ds_ck.Tables("CompanyHoliday").Select("Holiday_Date = '" & M_Num.ConvertDateF(TDate) & "'")
+        PersonID_Time.Ck_CompanyHoliday_Day = drH.Length > 0
+        PersonID_Time.CompanyHoliday_Name = If(drH.Length > 0, drH(0)("Holiday_Note") & "", "")
+        PersonID_Time.Ck_CompanyHoliday_NextDay = ds_ck.Tables("CompanyHoliday").Select("Holiday_Date = '" & M_Num.ConvertDateF(TDate.AddDays(1)) & "'").Length > 0
+    End Sub
+
+    ''' <summary>
+    ''' A holiday swap of the person (TAP_ObmevikHoliday): a company holiday moved away from TDate
+    ''' makes it a working day, one moved onto TDate makes it a company holiday.
+    ''' </summary>
+    Sub Ck_Chankholiday(ByVal TDate As Date)
+        Dim dt As DataTable = ds_Table.Tables("TAP_ObmevikHoliday")
+        If dt Is Nothing Then Exit Sub
+        If dt.Select("DateObmevik = '" & M_Num.ConvertDateF(TDate) & "'").Length > 0 Then PersonID_Time.Ck_CompanyHoliday_Day = False
+        If dt.Select("DateToObmevik = '" & M_Num.ConvertDateF(TDate) & "'").Length > 0 Then PersonID_Time.Ck_CompanyHoliday_Day = True
+    End Sub
+
+    ''' <summary>
+    ''' The same swap for the next day, on its holiday flag. Returns a replacement for the next
+    ''' day's shift code; a swap moves no shift, so the result is empty.
+    ''' </summary>
+    Function Ck_Chankholiday_Next(ByVal TDate As Date) As String
+        Dim dt As DataTable = ds_Table.Tables("TAP_ObmevikHoliday")
+        If dt Is Nothing Then Return ""
+        If dt.Select("DateObmevik = '" & M_Num.ConvertDateF(TDate) & "'").Length > 0 Then PersonID_Time.Ck_CompanyHoliday_NextDay = False
+        If dt.Select("DateToObmevik = '" & M_Num.ConvertDateF(TDate) & "'").Length > 0 Then PersonID_Time.Ck_CompanyHoliday_NextDay = True
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Splits t1..t2 into result1, the minutes between 06:00 and 22:00, and result2, the night
+    ''' minutes outside that window.
+    ''' </summary>
+    Sub GetDate(ByVal t1 As DateTime, ByVal t2 As DateTime)
+        result1 = 0 : result2 = 0
+        Dim t As DateTime = t1
+        While t < t2
+            If t.Hour >= 6 And t.Hour < 22 Then result1 += 1 Else result2 += 1
+            t = t.AddMinutes(1)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' save_STI's line for the ELLEDOR report: one Tmp_ReportELLEDOR row per year, month, cost
+    ''' center, person and Type_, the day of WorkDay picking the D and M columns.
+    ''' </summary>
+    Public Sub save_ELLEDOR(ByVal CMID As Double, ByVal type_ As String, ByVal val_ As Double, ByVal Name_ As String, ByVal ProjectCode As String, ByVal CkMachint As Integer)
+        ModulClass.cExecute.BeginTransaction()
+        cmdsqlStr = "IF EXISTS(SELECT * FROM Tmp_ReportELLEDOR Where TYear=@TYear and TMonth=@TMonth and CMID=@CMID and PersonID=@PersonID and Type_=@Type_  )" & vbCrLf
+        cmdsqlStr &= " update Tmp_ReportELLEDOR  set D" & Process_in_Day.WorkDay.Day & "=@D_  ,M" & Process_in_Day.WorkDay.Day & "=@M_ ,NameProject=@NameProject   ,ProjectCode=@ProjectCode " & vbCrLf
+        cmdsqlStr &= " Where TYear=@TYear and TMonth=@TMonth and CMID=@CMID and PersonID=@PersonID and Type_=@Type_ " & vbCrLf
+        cmdsqlStr &= " else" & vbCrLf
+        cmdsqlStr &= " INSERT INTO [Tmp_ReportELLEDOR]([TYear],[TMonth],[CMID],[PersonID],[Type_],[D" & Process_in_Day.WorkDay.Day & "],[NameProject],[M" & Process_in_Day.WorkDay.Day & "],ProjectCode )"
+        cmdsqlStr &= " VALUES(@TYear,@TMonth,@CMID,@PersonID,@Type_,@D_,@NameProject,@M_,@ProjectCode )"
+        cExecute.sqlStr = cmdsqlStr
+        cExecute.cmdConnection()
+        cExecute.sqlParameter_Value("@TYear", "I", Process_in_Day.WorkDay.Year)
+        cExecute.sqlParameter_Value("@TMonth", "I", Process_in_Day.WorkDay.Month)
+        cExecute.sqlParameter_Value("@CMID", "I", CMID)
+        cExecute.sqlParameter_Value("@PersonID", "NM", TmpPersonID)
+        cExecute.sqlParameter_Value("@Type_", "NV", type_)
+        If CkMachint = 0 Then
+            cExecute.sqlParameter_Value("@D_", "F", CLng(val_) \ 60 + (val_ Mod 60) / 100)
+        Else
+            cExecute.sqlParameter_Value("@D_", "F", val_ / 100)
+        End If
+        cExecute.sqlParameter_Value("@NameProject", "NV", Name_)
+        cExecute.sqlParameter_Value("@M_", "F", val_)
+        cExecute.sqlParameter_Value("@ProjectCode", "NV", ProjectCode)
+        cExecute.Transaction()
+        cExecute.ExecuteNonQuery()
+        cExecute.CommitNoClose()
+    End Sub
+
+    ''' <summary>
+    ''' Work carried over into this day (TAP_Unfinish_Work): its rows for the person and day, noted
+    ''' in Process_in_Day.Unfinish_Work.
+    ''' </summary>
+    Sub Ck_TAP_Unfinish_Work()
+        Dim dt As DataTable = LoadPersonDay("TAP_Unfinish_Work", "SELECT * FROM TAP_Unfinish_Work WHERE PersonID=@PersonID AND Date_=@Date_")
+        If dt.Rows.Count > 0 Then Process_in_Day.Unfinish_Work = dt.Rows(0)("Note_") & ""
+    End Sub
+
+    ''' <summary>
+    ''' Carried-over work used on this day (TAP_Unfinish_Work_Use), read by the OT steps, noted in
+    ''' Process_in_Day.Unfinish_Work_US.
+    ''' </summary>
+    Sub Ck_TAP_Unfinish_Work_Us()
+        Dim dt As DataTable = LoadPersonDay("TAP_Unfinish_Work_Use", "SELECT * FROM TAP_Unfinish_Work_Use WHERE PersonID=@PersonID AND Date_=@Date_")
+        If dt.Rows.Count > 0 Then Process_in_Day.Unfinish_Work_US = dt.Rows(0)("Note_") & ""
+    End Sub
+
+    Private Function LoadPersonDay(ByVal Table As String, ByVal Sql As String) As DataTable
+        Dim dt As DataTable = da_Table.GetDataTable(Sql, Table, New SqlParameter() {New SqlParameter("@PersonID", TmpPersonID), New SqlParameter("@Date_", Process_in_Day.WorkDay.Date)})
+        If ds_Table.Tables.Contains(Table) Then ds_Table.Tables.Remove(Table)
+        ds_Table.Tables.Add(dt)
+        Return dt
+    End Function
+End Class
