@@ -156,6 +156,36 @@ Partial Public Class frmProcessAUTO
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Saves the settings to ConfigProcessAuto.txt, one a line in the order the Load reads them
+    ''' back: times, days back, import, process, folder, file pattern, TextBox4, CheckBox1, company
+    ''' codes.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Using sw As New StreamWriter(Application.StartupPath & "\ConfigProcessAuto.txt", False)
+            sw.WriteLine(TextBox1.Text)
+            sw.WriteLine(TextBox2.Text)
+            sw.WriteLine(If(ck1.Checked, "1", "0"))
+            sw.WriteLine(If(ck2.Checked, "1", "0"))
+            sw.WriteLine(txtDir.Text)
+            sw.WriteLine(txtSur.Text)
+            sw.WriteLine(TextBox4.Text)
+            sw.WriteLine(If(CheckBox1.Checked, "1", "0"))
+            sw.WriteLine(txtComCode.Text)
+        End Using
+        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+    End Sub
+
+    ''' <summary>
+    ''' Picks the folder the time files are read from.
+    ''' </summary>
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Using fb As New FolderBrowserDialog
+            fb.SelectedPath = txtDir.Text
+            If fb.ShowDialog() = DialogResult.OK Then txtDir.Text = fb.SelectedPath
+        End Using
+    End Sub
+
     Sub ProcessDay()
         Dim con As New C_ProcessTimeDayNew(True)
 
