@@ -158,4 +158,104 @@ Partial Public Class frmAddevaPL
         End If
 
     End Sub
+    ''' <summary>
+    ''' Reads the site from TN_Icom (one non-empty icom row names it), loads the evaluation pairs and
+    ''' the range pickers, then adds the per1 to per3 columns on first run, as frmAddevarb does.
+    ''' </summary>
+    Private Sub frmAddevaPL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim dsIcom As New DataSet
+        Try
+            da.GetDataset(dsIcom, "SELECT icom FROM TN_Icom  WHERE icom <>''", "Casecus", False)
+            If dsIcom.Tables("Casecus").Rows.Count = 1 Then chkpl = dsIcom.Tables("Casecus").Rows(0)("Icom") & ""
+        Catch ex As Exception
+        End Try
+        If chkpl = "PL" Or chkpl = "NC" Then
+            GroupBox2.Text = "ผู้ประเมิน"
+            Label4.Text = "ผู้ประเมินลำดับที่1"
+            Label5.Text = "ผู้ประเมินลำดับที่2"
+            Label6.Text = "ผู้ประเมินลำดับที่3"
+        End If
+        Evadata()
+        Load_DataSelect()
+        setOptinClick()
+        For Each col As String In New String() {"per1", "per2", "per3"}
+            Try
+                cmdsqlStr = " ALTER TABLE  EVM_PersonEvaluation Add " & col & " numeric  (18)   NULL"
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.ExecuteNonQuery()
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case tlbMenubar.Buttons.IndexOf(e.Button) + 1
+            Case 2  '"แก้ไข"
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
+            Case 5  '"ยกเลิก"
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 4  '"บันทึก"
+                update_p1_3()
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
+
+    ''' <summary>Every evaluation pair in the chosen range.</summary>
+    Private Sub Evadata()
+        LoadEva("")
+    End Sub
+
+    ''' <summary>Leaves out pairs whose assessed employee (the last in the chain) has resigned.</summary>
+    Private Sub Evadata4()
+        LoadEva(" and PNT_Person_1.ResignStatus = 1 ")
+    End Sub
+
+    ''' <summary>Leaves out pairs where either the evaluator or the assessed employee has resigned.</summary>
+    Private Sub Evadatacheckresign()
+        LoadEva(" and PNT_Person_1.ResignStatus = 1 and PNT_Person.ResignStatus = 1 ")
+    End Sub
+
+    ''' <summary>Both resign filters at once, the same rows as Evadatacheckresign.</summary>
+    Private Sub Evadatacheckresign4()
+        Evadatacheckresign()
+    End Sub
+    ''' <summary>
+    ''' Fills Person and GridEX4 with the evaluation pairs of the range the radio buttons choose.
+    ''' The column order is the one the grid handlers read by position: 5 department, 7 grd_id,
+    ''' 8 pev_id, 9 the assessed person, 11 and 12 the evaluator's code and id; pt is the copy tick.
+    ''' </summary>
+    Private Sub LoadEva(ByVal resign As String)
+        Dim strSelect As String = ""
+        If rdb_Cm1.Checked = True Then
+            strSelect = " and (PNT_Person_1.Cmb" & Val(mcc_SelectGroup.Value & "") & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
+        ElseIf rdb_IDEmp.Checked = True Then
+            strSelect = " and (PNT_Person_1.PersonCode between '" & Trim(mccS_Emp.Text & "").Replace("'", "''") & "' and '" & Trim(mccE_Emp.Text & "").Replace("'", "''") & "') "
+        End If
+        If chkpl = "PL" Then
+            strSelect &= " and (EVM_PersonEvaluation.BlockOutPL = 0 or EVM_PersonEvaluation.BlockOutPL is null) "
+        End If
+        Dim strCommand As String = "SELECT DISTINCT cast(0 as bit) as pt, PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, EVM_SetEvolution.set_name, " & _
+            " PNT_Person_1.PersonCode AS PersonCodeEMP, PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, PNM_Cmb2.Cmb2NameT, PNT_PersonDetail.Email, " & _
+            " EVM_PersonEvaluation.grd_id, EVM_PersonEvaluation.pev_id, PNT_Person_1.PersonID AS PersonIDEMP, PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS FnameTP, " & _
+            " PNT_Person.PersonCode, PNT_Person.PersonID " & _
+            " FROM EVM_PersonEvaluation LEFT OUTER JOIN EVM_GroupDetail ON EVM_PersonEvaluation.grd_id = EVM_GroupDetail.grd_id " & _
+            " LEFT OUTER JOIN PNT_Person ON EVM_GroupDetail.PersonID = PNT_Person.PersonID " & _
+            " LEFT OUTER JOIN PNT_PersonDetail ON PNT_Person.PersonID = PNT_PersonDetail.PersonID " & _
+            " LEFT OUTER JOIN EVM_SetEvolution ON EVM_GroupDetail.set_id = EVM_SetEvolution.set_id " & _
+            " LEFT OUTER JOIN PNT_Person AS PNT_Person_1 ON EVM_PersonEvaluation.PersonID = PNT_Person_1.PersonID " & _
+            " LEFT OUTER JOIN PNM_Cmb2 ON PNT_Person_1.Cmb2ID = PNM_Cmb2.Cmb2ID " & _
+            " where EVM_SetEvolution.set_name is not null and PNT_Person_1.PersonCode is not null and PNT_Person.PersonCode is not null " & strSelect & resign & _
+            " ORDER BY autoid"
+        Try
+            ds_Table.Tables("Person").Clear()
+        Catch ex As Exception
+        End Try
+        Try
+            da_Table.GetDataset(ds_Table, strCommand, "Person", False)
+            GridEX4.DataSource = ds_Table.Tables("Person")
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

@@ -160,4 +160,134 @@ Partial Public Class frmAddevaPL_FnCP
     End Sub
 
 #End Region
+    ''' <summary>
+    ''' Reads the site from TN_Icom (one non-empty icom row names it), fills the year and month of the
+    ''' evaluation round and the range pickers, then loads the list for the site.
+    ''' </summary>
+    Private Sub frmAddevaPL_FnCP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim dsIcom As New DataSet
+        Try
+            da.GetDataset(dsIcom, "SELECT icom FROM TN_Icom  WHERE icom <>''", "Casecus", False)
+            If dsIcom.Tables("Casecus").Rows.Count = 1 Then chkpl = dsIcom.Tables("Casecus").Rows(0)("Icom") & ""
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds_Table, "select distinct yea_id ,yea_nameT from EVM_Year order by yea_nameT desc ", "year1", False)
+        cmbYear.SetDataBinding(ds_Table, "year1")
+        da.GetDataset(ds_Table, "select distinct mon_id ,mon_nameT from EVM_month order by mon_nameT desc ", "mon", False)
+        ccmMonth.SetDataBinding(ds_Table, "mon")
+        LoadConfig()
+        ccb1.Value = Now
+        ccb2.Value = Now
+        da.GetDataset(ds_Table, "select Cmb1ID, Cmb1Code, Cmb1NameT from PNM_Cmb1", "PNM_Cmb1", False)
+        MultiColumnCombo1.SetDataBinding(ds_Table, "PNM_Cmb1")
+        Load_DataSelect()
+        setOptinClick()
+        If chkpl = "AKE" Then
+            EvadataAKE()
+        Else
+            Evadata()
+        End If
+    End Sub
+
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case tlbMenubar.Buttons.IndexOf(e.Button) + 1
+            Case 2  '"แก้ไข"
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
+            Case 5  '"ยกเลิก"
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 4  '"บันทึก"
+                update_p1_3()
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The AKE approval list: the round's evaluations the employee has accepted (UserAcepttoAll = 1),
+    ''' in the range the radio buttons choose. HRProve (the approval tick, column 19) and HRReason
+    ''' are what the confirm button reads back, keyed by mev_code.
+    ''' </summary>
+    Private Sub EvadataAKE()
+        Dim strSelect As String = ""
+        If rdb_Cm1.Checked = True Then
+            strSelect = " and (PNT_Person_1.Cmb" & Val(mcc_SelectGroup.Value & "") & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
+        ElseIf rdb_IDEmp.Checked = True Then
+            strSelect = " and (PNT_Person_1.PersonCode between '" & Trim(mccS_Emp.Text & "").Replace("'", "''") & "' and '" & Trim(mccE_Emp.Text & "").Replace("'", "''") & "') "
+        End If
+        Dim cmdText As String = "SELECT DISTINCT PNT_PersonDetail.Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode AS PersonCodeEMP, PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name, " & _
+            " PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNM_Cmb2.Cmb2NameT, EVP_MainEvolution.PersonID, CAST(1 AS bit) AS pt, " & _
+            " EVP_MainEvolution.Grade_Name, EVP_MainEvolution.Finalpoint, EVP_MainEvolution.fn_point1, EVP_MainEvolution.fn_point2, EVP_MainEvolution.fn_point3, EVP_MainEvolution.mev_code, " & _
+            " EVM_PersonEvaluation.per1, EVM_PersonEvaluation.per2, EVM_PersonEvaluation.per3, EVP_MainEvolution.UserAcepttoAll, EVP_MainEvolution.HRProve, EVP_MainEvolution.HRReason " & _
+            " FROM EVP_MainEvolution LEFT OUTER JOIN PNT_Person AS PNT_Person_1 ON EVP_MainEvolution.PersonID = PNT_Person_1.PersonID " & _
+            " LEFT OUTER JOIN PNT_Person ON EVP_MainEvolution.mev_evl = PNT_Person.PersonID " & _
+            " LEFT OUTER JOIN PNT_PersonDetail ON PNT_Person.PersonID = PNT_PersonDetail.PersonID " & _
+            " LEFT OUTER JOIN PNM_Cmb2 ON PNT_Person_1.Cmb2ID = PNM_Cmb2.Cmb2ID " & _
+            " LEFT OUTER JOIN EVM_SetEvolution ON EVP_MainEvolution.set_id = EVM_SetEvolution.set_id " & _
+            " LEFT OUTER JOIN EVM_GroupDetail ON EVM_GroupDetail.PersonID = EVP_MainEvolution.mev_evl AND EVM_GroupDetail.set_id = EVP_MainEvolution.set_id " & _
+            " LEFT OUTER JOIN EVM_PersonEvaluation ON EVM_PersonEvaluation.PersonID = EVP_MainEvolution.PersonID AND EVM_PersonEvaluation.grd_id = EVM_GroupDetail.grd_id " & _
+            " WHERE (EVP_MainEvolution.mon_id = " & Val(ccmMonth.Value & "") & ") AND (EVP_MainEvolution.mev_no = '" & Replace(Txtno.Text, "'", "''") & "') AND (EVP_MainEvolution.yea_id = " & Val(cmbYear.Value & "") & ") " & _
+            " and EVP_MainEvolution.UserAcepttoAll = 1 and PNT_Person_1.PersonCode is not null " & strSelect & " ORDER BY autoid"
+        Try
+            ds_Table.Tables("Person").Clear()
+        Catch ex As Exception
+        End Try
+        Try
+            da_Table.GetDataset(ds_Table, cmdText, "Person", False)
+            GridEX4.DataSource = ds_Table.Tables("Person")
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The OK button reloads the list for the site, as Button1 of frmAddevaPL_Fn does.</summary>
+    Private Sub EvadataCP()
+        If chkpl = "AKE" Then
+            EvadataAKE()
+        Else
+            Evadata()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the discipline and time points (EVP_TIMEPIGEON_CP) for the ccb1 to ccb2 range, for every
+    ''' active person of the unit picked in MultiColumnCombo1, or of the whole company when none is picked.
+    ''' </summary>
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Dim sSQl As String = "SELECT PersonID FROM PNT_Person Where ResignStatus = 1 and ChkDeletePerson = 1 and ID_Company = " & LoginTime.ID_Company
+        If Trim(MultiColumnCombo1.Value & "") <> "" Then sSQl &= " and Cmb1ID = " & Val(MultiColumnCombo1.Value & "")
+        For Each dr As DataRow In LoadCpTable("CPPerson", sSQl).Rows
+            CAlautotimeCP(CInt(dr("PersonID")), LoginTime.ID_Company)
+        Next
+        MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Dim frm As New frmExportProcess
+        frm.ds_.Tables.Add(ds_Table.Tables("Person").Copy)
+        frm.gdxExport = GridEX4
+        Dim cultureName As String = System.Globalization.CultureInfo.CurrentCulture.Name
+        If cultureName = "th-TH" Then
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
+        End If
+        frm.ShowDialog()
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(cultureName)
+    End Sub
+
+    ''' <summary>Ticks (or clears) the approval column of every row: 19 in the AKE list, 15 otherwise.</summary>
+    Private Sub เลอกทงหมดToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles เลอกทงหมดToolStripMenuItem.Click
+        SetAllTicks(True)
+    End Sub
+
+    Private Sub ไมเลอกทงหมดToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ไมเลอกทงหมดToolStripMenuItem.Click
+        SetAllTicks(False)
+    End Sub
+
+    Private Sub SetAllTicks(ByVal value As Boolean)
+        Dim col As Integer = If(chkpl = "AKE", 19, 15)
+        GridEX4.MoveFirst()
+        For row As Integer = 0 To GridEX4.RowCount - 1
+            GridEX4.SetValue(col, value)
+            GridEX4.MoveNext()
+        Next
+        GridEX4.UpdateData()
+    End Sub
 End Class

@@ -39,6 +39,32 @@ Partial Public Class frmAddevaPL_FnCP
         dt = ds_Table.Tables("GetTimeLeave")
         Return dt
     End Function
+    ''' <summary>Late count (Late1) and late minutes (late) of one person over the range, as EV reads them.</summary>
+    Public Function GetTimeLate(ByVal startdate As String, ByVal enddate As String, ByVal PersonID As Double) As DataTable
+        Return LoadCpTable("GetTimeLate", "select sum(C_Late)as Late1, sum(late_timein_cut) as late  from TAM_TimeDay where WorkDay between '" & startdate _
+                & "' and '" & enddate & "'  and PersonID=" & PersonID & "  ")
+    End Function
+
+    ''' <summary>Absence minutes (DayAbs) of one person over the range, one row per TypeProcessSalary.</summary>
+    Public Function GetDayAbsSus2012(ByVal startdate As String, ByVal enddate As String, ByVal PersonID As Double) As DataTable
+        Return LoadCpTable("GetDayAbsSus2012", "select sum(C_DayAbs_D)as DayAbs,PNT_Person.TypeProcessSalary from TAM_TimeDay Left Join PNT_Person ON TAM_TimeDay.PersonID=PNT_Person.PersonID  where TAM_TimeDay.WorkDay between '" & startdate & "' and '" _
+                & enddate & "'  and PNT_Person.PersonID=" & PersonID & " Group By PNT_Person.TypeProcessSalary ")
+    End Function
+
+    ''' <summary>The salary type (TypeProcessSalary, D for daily) of one person.</summary>
+    Public Function Gettypepro(ByVal PersonID As Double) As DataTable
+        Return LoadCpTable("Gettypepro", "select PNT_Person.TypeProcessSalary from PNT_Person where PNT_Person.PersonID=" & PersonID & " ")
+    End Function
+
+    Private Function LoadCpTable(ByVal table As String, ByVal sSQl As String) As DataTable
+        Try
+            ds_Table.Tables(table).Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds_Table, sSQl, table, False)
+        Return ds_Table.Tables(table)
+    End Function
+
     ''' <summary>
     ''' Rebuilds one person's EVP_TIMEPIGEON_CP row for the ccb1 to ccb2 range. compa selects the
     ''' TAM_SETUPCompany row that supplies the day lengths.
