@@ -1,0 +1,603 @@
+' Stand-in for Microsoft SQL Server: runs T-SQL statements of one connection on its SQLite database
+' (IF/ELSE, BEGIN/END, DECLARE/SET variables, transactions, CREATE/ALTER TABLE with SQL Server types, IDENTITY,
+' UPDATE/DELETE with FROM joins, SELECT INTO, sp_rename, system views).
+Imports Microsoft.Data.Sqlite
+
+Public Class Engine
+    Implements IDisposable
+
+    Private Shared ReadOnly Sessions As New List(Of Engine)
+    Private Shared ReadOnly DatabaseNames As New List(Of String)
+    Private Shared nextSpid As Integer = 51
+    ' SQLSERVER_TRACE=1 prints each SQLite statement run
+    Private Shared ReadOnly Trace As Boolean = Environment.GetEnvironmentVariable("SQLSERVER_TRACE") = "1"
+
+    Public ReadOnly DatabaseName As String
+    Public HostName As String = ""
+    Public ProgramName As String = ""
+    Public ReadOnly Spid As Integer
+    Public FmtOnly, Browse, NoCount As Boolean
+    Public LastEndWasCommit As Boolean
+    Private ReadOnly conn As SqliteConnection
+    Private vars As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+    Private textColumns As Dictionary(Of String, Boolean)
+    Private viewsMade As Boolean
+    Private lastIdentity As Object
+    Private rowCount As Long
+    Private stopBatch As Boolean
+
+    Public Sub New(name As String)
+        DatabaseName = name
+        SyncLock Sessions
+            Sessions.Add(Me)
+            If Not DatabaseNames.Contains(name, StringComparer.OrdinalIgnoreCase) Then DatabaseNames.Add(name)
+            Spid = nextSpid : nextSpid += 1
+        End SyncLock
+        conn = New SqliteConnection("Data Source=" & DatabaseFile(name) & ";Default Timeout=30")
+        conn.Open()
+        Values.Register(conn, Me)
+        Run("PRAGMA journal_mode=WAL")
+        Run("CREATE TABLE IF NOT EXISTS __identity(tbl TEXT COLLATE NOCASE PRIMARY KEY, col TEXT, seed INTEGER, incr INTEGER, last INTEGER)")
+    End Sub
+
+    Public Shared Function DatabaseNameOf(id As Integer) As String
+        SyncLock Sessions
+            Return If(id >= 1 AndAlso id <= DatabaseNames.Count, DatabaseNames(id - 1), Nothing)
+        End SyncLock
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SyncLock Sessions
+            Sessions.Remove(Me)
+        End SyncLock
+        conn.Dispose()
+    End Sub
+
+    ' ---- transactions ----
+    Public ReadOnly Property InTransaction As Boolean
+        Get
+            Return SQLitePCL.raw.sqlite3_get_autocommit(conn.Handle) = 0
+        End Get
+    End Property
+
+    Public Sub Begin()
+        If Not InTransaction Then Run("BEGIN")
+    End Sub
+
+    Public Sub Commit()
+        If Not InTransaction Then Throw New InvalidOperationException("The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.")
+        Run("COMMIT") : LastEndWasCommit = True
+    End Sub
+
+    Public Sub Rollback()
+        If Not InTransaction Then Throw New InvalidOperationException("The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.")
+        Run("ROLLBACK") : LastEndWasCommit = False
+    End Sub
+
+    ' ---- batches ----
+    Public Function Execute(sql As String, params As Dictionary(Of String, Object)) As List(Of Object)
+        Dim results As New List(Of Object)
+        vars = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        If params IsNot Nothing Then
+            For Each p In params : vars(If(p.Key.StartsWith("@"), p.Key, "@" & p.Key)) = p.Value : Next
+        End If
+        stopBatch = False
+        Try
+            Dim units = SplitStatements(Tokenize(sql))
+            Dim i = 0
+            While i < units.Count AndAlso Not stopBatch
+                RunUnit(units, i, results)
+            End While
+        Catch ex As Exception
+            results.Add(New StatementError With {.Message = ErrorText(ex)})
+        End Try
+        Return results
+    End Function
+
+    Private Shared Function ErrorText(ex As Exception) As String
+        If TypeOf ex Is SqliteException Then
+            Dim m = ex.Message
+            Dim at = m.IndexOf("'", StringComparison.Ordinal)
+            Return Regex.Replace(m, "^SQLite Error \d+: '(.*)'\.?$", "$1", RegexOptions.Singleline)
+        End If
+        Return ex.Message
+    End Function
+
+    Private Sub RunUnit(units As List(Of List(Of Tok)), ByRef i As Integer, results As List(Of Object))
+        Dim u = units(i)
+        Select Case u(0).U
+            Case "IF"
+                Dim cond = EvalScalar("CASE WHEN " & Expr(u.GetRange(1, u.Count - 1), Me) & " THEN 1 ELSE 0 END")
+                i += 1
+                If CLng(cond) = 1 Then RunUnit(units, i, results) Else SkipUnit(units, i)
+                If i < units.Count AndAlso units(i)(0).U = "ELSE" Then
+                    i += 1
+                    If CLng(cond) = 1 Then SkipUnit(units, i) Else RunUnit(units, i, results)
+                End If
+            Case "BEGIN"
+                If u.Count = 1 Then
+                    i += 1
+                    While i < units.Count AndAlso units(i)(0).U <> "END" AndAlso Not stopBatch
+                        RunUnit(units, i, results)
+                    End While
+                    i += 1
+                Else
+                    Statement(u, results) : i += 1
+                End If
+            Case "ELSE", "END"
+                i += 1
+            Case Else
+                Statement(u, results) : i += 1
+        End Select
+    End Sub
+
+    Private Sub SkipUnit(units As List(Of List(Of Tok)), ByRef i As Integer)
+        If i >= units.Count Then Return
+        Dim first = units(i)(0).U
+        If first = "IF" Then
+            i += 1 : SkipUnit(units, i)
+            If i < units.Count AndAlso units(i)(0).U = "ELSE" Then i += 1 : SkipUnit(units, i)
+        ElseIf first = "BEGIN" AndAlso units(i).Count = 1 Then
+            i += 1
+            While i < units.Count AndAlso units(i)(0).U <> "END"
+                SkipUnit(units, i)
+            End While
+            i += 1
+        Else
+            i += 1
+        End If
+    End Sub
+
+    ''' <summary>Runs one statement; an error stops the batch and reaches the client as an error token.</summary>
+    Private Sub Statement(u As List(Of Tok), results As List(Of Object))
+        Dim first = u(0).U
+        Dim second = If(u.Count > 1, u(1).U, "")
+        Select Case first
+            Case "SELECT", "WITH", "("
+                If u.Count > 2 AndAlso u(1).Kind = "v"c AndAlso u(2).Text = "=" Then
+                    AssignSelect(u)
+                    If Not NoCount Then results.Add(New StatementDone With {.Count = rowCount})
+                    Return
+                End If
+                Dim into = u.FindIndex(Function(x) x.U = "INTO")
+                Dim from = u.FindIndex(Function(x) x.U = "FROM")
+                If into > 0 AndAlso (from < 0 OrElse into < from) AndAlso first = "SELECT" Then
+                    Dim target = u(into + 1)
+                    Dim rest = u.GetRange(0, into)
+                    rest.AddRange(u.Skip(into + 2))
+                    Dim r = Run("CREATE " & If(target.Text.StartsWith("#"), "TEMP ", "") & "TABLE " & target.Sql() & " AS " & Expr(rest, Me))
+                    Changed()
+                    results.Add(New StatementDone With {.Count = EvalCount(target.Sql())})
+                    Return
+                End If
+                results.Add(Run(Expr(u, Me)))
+            Case "INSERT"
+                Dim k = If(second = "INTO", 2, 1)
+                Dim table = TableName(u, k)
+                Dim rest = u.GetRange(k, u.Count - k)
+                Dim r = Run("INSERT INTO " & Expr(rest, Me))
+                If TypeOf r Is StatementDone AndAlso DirectCast(r, StatementDone).Count > 0 Then
+                    Dim id = EvalScalar("SELECT last FROM __identity WHERE tbl = @__t", table)
+                    If Not Values.IsNull(id) Then lastIdentity = id
+                End If
+                results.Add(Counted(r))
+            Case "UPDATE"
+                results.Add(Counted(Run(UpdateSql(u))))
+            Case "DELETE"
+                results.Add(Counted(Run(DeleteSql(u))))
+            Case "TRUNCATE"
+                results.Add(Counted(Run("DELETE FROM " & Expr(u.GetRange(2, u.Count - 2), Me))))
+            Case "CREATE"
+                Dim kind = u.First(Function(x) {"TABLE", "INDEX", "VIEW", "FUNCTION", "PROCEDURE", "PROC", "TRIGGER"}.Contains(x.U)).U
+                If kind = "TABLE" Then
+                    Schema.CreateTable(Me, u)
+                ElseIf kind = "INDEX" Then
+                    Dim cleaned = u.Where(Function(x) x.U <> "CLUSTERED" AndAlso x.U <> "NONCLUSTERED").ToList()
+                    Dim onAt = cleaned.FindLastIndex(Function(x) x.U = "ON")
+                    Dim close = cleaned.FindLastIndex(Function(x) x.Text = ")")
+                    If onAt > close Then cleaned = cleaned.GetRange(0, onAt)
+                    Dim withAt = cleaned.FindLastIndex(Function(x) x.U = "WITH")
+                    If withAt > 0 AndAlso withAt > cleaned.FindIndex(Function(x) x.Text = "(") Then cleaned = cleaned.GetRange(0, withAt)
+                    Run(Expr(cleaned, Me))
+                ElseIf kind = "VIEW" Then
+                    Run(Expr(u, Me))
+                Else
+                    Throw New NotSupportedException("CREATE " & kind & " is not supported by this server.")
+                End If
+                Changed()
+                results.Add(New StatementDone())
+            Case "ALTER"
+                If second = "TABLE" Then
+                    Schema.AlterTable(Me, u)
+                ElseIf second = "VIEW" Then
+                    Run("DROP VIEW IF EXISTS " & TableSql(u, 2))
+                    u(0) = New Tok("w"c, "CREATE")
+                    Run(Expr(u, Me))
+                Else
+                    Throw New NotSupportedException("ALTER " & second & " is not supported by this server.")
+                End If
+                Changed()
+                results.Add(New StatementDone())
+            Case "DROP"
+                If second = "INDEX" Then
+                    Dim name = u(u.Count - 1)
+                    Dim onAt = u.FindIndex(Function(x) x.U = "ON")
+                    If onAt > 0 Then name = u(onAt - 1)
+                    Run("DROP INDEX " & name.Sql())
+                Else
+                    Run(Expr(u, Me))
+                    If second = "TABLE" Then Run("DELETE FROM __identity WHERE tbl = @__t", TableName(u, 2))
+                End If
+                Changed()
+                results.Add(New StatementDone())
+            Case "SET"
+                SetStatement(u)
+            Case "DECLARE"
+                For Each d In SplitCommas(u.GetRange(1, u.Count - 1))
+                    Dim eq = d.FindIndex(Function(x) x.Text = "=")
+                    Dim isText = d.Count > 1 AndAlso Regex.IsMatch(d(1).Text, "char|text", RegexOptions.IgnoreCase)
+                    vars(d(0).Text) = If(eq > 0, EvalScalar("SELECT " & Expr(d.GetRange(eq + 1, d.Count - eq - 1), Me)), If(isText, DeclaredText, Nothing))
+                Next
+            Case "BEGIN"
+                Begin()
+                results.Add(New StatementDone())
+            Case "COMMIT"
+                Commit() : results.Add(New StatementDone())
+            Case "ROLLBACK"
+                Rollback() : results.Add(New StatementDone())
+            Case "EXEC", "EXECUTE"
+                Exec(u, results)
+            Case "PRINT", "USE"
+            Case "RETURN"
+                stopBatch = True
+            Case Else
+                Throw New FormatException("Incorrect syntax near '" & u(0).Text & "'.")
+        End Select
+    End Sub
+
+    ' A declared text variable with no value yet: NULL, remembered as text for + joining.
+    Private Shared ReadOnly DeclaredText As New Object()
+
+    Private Function Counted(r As Object) As Object
+        If TypeOf r Is StatementDone Then
+            rowCount = DirectCast(r, StatementDone).Count
+            If NoCount Then Return New StatementDone()
+        End If
+        Return r
+    End Function
+
+    Private Function EvalCount(table As String) As Long
+        Return CLng(EvalScalar("SELECT count(*) FROM " & table))
+    End Function
+
+    Public Shared Function TableName(u As List(Of Tok), k As Integer) As String
+        ' skips dbo. / [dbo]. prefixes
+        While k + 1 < u.Count AndAlso u(k + 1).Text = "."
+            k += 2
+        End While
+        Return u(k).Text
+    End Function
+
+    Private Shared Function TableSql(u As List(Of Tok), k As Integer) As String
+        Return New Tok("q"c, TableName(u, k)).Sql()
+    End Function
+
+    Private Sub SetStatement(u As List(Of Tok))
+        If u(1).Kind = "v"c Then
+            Dim eq = u.FindIndex(Function(x) x.Text = "=")
+            vars(u(1).Text) = EvalScalar("SELECT " & Expr(u.GetRange(eq + 1, u.Count - eq - 1), Me))
+            Return
+        End If
+        Dim onOff = u(u.Count - 1).U = "ON"
+        For Each t In u.GetRange(1, u.Count - 2)
+            Select Case t.U
+                Case "FMTONLY" : FmtOnly = onOff
+                Case "NO_BROWSETABLE" : Browse = onOff
+                Case "NOCOUNT" : NoCount = onOff
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>SELECT @a = expr, @b = expr FROM ...: the variables get the values of the last row.</summary>
+    Private Sub AssignSelect(u As List(Of Tok))
+        Dim fromAt = u.FindIndex(Function(x) x.U = "FROM")
+        Dim listEnd = If(fromAt < 0, u.Count, fromAt)
+        Dim items = SplitCommas(u.GetRange(1, listEnd - 1))
+        Dim exprs = items.Select(Function(it) Expr(it.GetRange(2, it.Count - 2), Me))
+        Dim rs = DirectCast(Run("SELECT " & String.Join(", ", exprs) & " " & Expr(u.GetRange(listEnd, u.Count - listEnd), Me), True), ResultSet)
+        rowCount = rs.Rows.Count
+        If rs.Rows.Count = 0 Then Return
+        Dim last = rs.Rows(rs.Rows.Count - 1)
+        For k = 0 To items.Count - 1
+            vars(items(k)(0).Text) = last(k)
+        Next
+    End Sub
+
+    ''' <summary>UPDATE t SET ... [FROM joins] [WHERE ...]; the FROM form updates the rows the join finds.</summary>
+    Private Function UpdateSql(u As List(Of Tok)) As String
+        Dim target = TableName(u, 1)
+        Dim setAt = u.FindIndex(Function(x) x.U = "SET")
+        Dim fromAt = IndexAtDepth0(u, "FROM", setAt)
+        Dim whereAt = IndexAtDepth0(u, "WHERE", setAt)
+        Dim setEnd = If(fromAt > 0, fromAt, If(whereAt > 0, whereAt, u.Count))
+        Dim assigns = SplitCommas(u.GetRange(setAt + 1, setEnd - setAt - 1))
+        If fromAt < 0 Then
+            Dim parts = assigns.Select(Function(a) ColumnOf(a) & " = " & Expr(a.GetRange(a.FindIndex(Function(x) x.Text = "=") + 1, a.Count - a.FindIndex(Function(x) x.Text = "=") - 1), Me))
+            Return "UPDATE " & New Tok("q"c, target).Sql() & " SET " & String.Join(", ", parts) & If(whereAt > 0, " " & Expr(u.GetRange(whereAt, u.Count - whereAt), Me), "")
+        End If
+        Dim fromPart = Expr(u.GetRange(fromAt, u.Count - fromAt), Me)
+        Dim real = RealTable(u, fromAt, target)
+        Dim aliasName = New Tok("q"c, target).Sql()
+        Dim sets = assigns.Select(Function(a)
+                                      Dim eq = a.FindIndex(Function(x) x.Text = "=")
+                                      Return ColumnOf(a) & " = (SELECT " & Expr(a.GetRange(eq + 1, a.Count - eq - 1), Me) & " " & fromPart &
+                                          If(whereAt > 0, " AND ", " WHERE ") & aliasName & ".rowid = " & New Tok("q"c, real).Sql() & ".rowid)"
+                                  End Function)
+        Return "UPDATE " & New Tok("q"c, real).Sql() & " SET " & String.Join(", ", sets) & " WHERE rowid IN (SELECT " & aliasName & ".rowid " & fromPart & ")"
+    End Function
+
+    ''' <summary>DELETE [FROM] t [WHERE ...] and DELETE t FROM t JOIN ... WHERE ...</summary>
+    Private Function DeleteSql(u As List(Of Tok)) As String
+        Dim k = If(u(1).U = "FROM", 2, 1)
+        Dim target = TableName(u, k)
+        Dim fromAt = IndexAtDepth0(u, "FROM", k)
+        If fromAt < 0 Then Return "DELETE FROM " & Expr(u.GetRange(k, u.Count - k), Me)
+        Dim real = RealTable(u, fromAt, target)
+        Return "DELETE FROM " & New Tok("q"c, real).Sql() & " WHERE rowid IN (SELECT " & New Tok("q"c, target).Sql() & ".rowid " & Expr(u.GetRange(fromAt, u.Count - fromAt), Me) & ")"
+    End Function
+
+    ''' <summary>The table an alias in a FROM clause stands for (or the name itself).</summary>
+    Private Shared Function RealTable(u As List(Of Tok), fromAt As Integer, name As String) As String
+        For i = fromAt + 1 To u.Count - 1
+            If u(i).IsName AndAlso u(i).Text.Equals(name, StringComparison.OrdinalIgnoreCase) AndAlso i > 0 AndAlso u(i - 1).IsName AndAlso
+               Not {"FROM", "JOIN", "ON", "AND", "OR", "WHERE"}.Contains(u(i - 1).U) Then
+                Return If(u(i - 1).U = "AS", u(i - 2).Text, u(i - 1).Text)
+            End If
+        Next
+        Return name
+    End Function
+
+    Private Shared Function IndexAtDepth0(u As List(Of Tok), word As String, start As Integer) As Integer
+        Dim depth = 0
+        For i = start To u.Count - 1
+            If u(i).Text = "(" Then depth += 1
+            If u(i).Text = ")" Then depth -= 1
+            If depth = 0 AndAlso u(i).U = word Then Return i
+        Next
+        Return -1
+    End Function
+
+    Private Shared Function ColumnOf(assign As List(Of Tok)) As String
+        Dim eq = assign.FindIndex(Function(x) x.Text = "=")
+        Return New Tok("q"c, assign(eq - 1).Text).Sql()
+    End Function
+
+    Private Sub Exec(u As List(Of Tok), results As List(Of Object))
+        Dim name = TableName(u, 1)
+        Dim argStart = 2
+        While argStart < u.Count AndAlso u(argStart - 1).Text = "." : argStart += 2 : End While
+        Dim values As New List(Of Object)
+        If argStart < u.Count Then
+            For Each a In SplitCommas(u.GetRange(argStart, u.Count - argStart))
+                Dim eq = If(a.Count > 2 AndAlso a(0).Kind = "v"c AndAlso a(1).Text = "=", 2, 0)
+                values.Add(EvalScalar("SELECT " & Expr(a.GetRange(eq, a.Count - eq), Me)))
+            Next
+        End If
+        Select Case name.ToLowerInvariant()
+            Case "sp_rename"
+                Dim parts = CStr(values(0)).Split("."c)
+                If values.Count > 2 AndAlso CStr(values(2)).Equals("COLUMN", StringComparison.OrdinalIgnoreCase) Then
+                    Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 2)).Sql() & " RENAME COLUMN " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " TO " & New Tok("q"c, CStr(values(1))).Sql())
+                Else
+                    Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " RENAME TO " & New Tok("q"c, CStr(values(1))).Sql())
+                    Run("UPDATE __identity SET tbl = @__t WHERE tbl = @__u", CStr(values(1)), parts(parts.Length - 1))
+                End If
+                Changed()
+                results.Add(New StatementDone())
+            Case "sp_executesql"
+                results.AddRange(Execute(CStr(values(0)), Nothing))
+            Case Else
+                Throw New InvalidOperationException("Could not find stored procedure '" & name & "'.")
+        End Select
+    End Sub
+
+    ' ---- running SQLite ----
+    ''' <summary>Runs one SQLite statement; @names in it are bound from the batch's parameters and variables.
+    ''' A client's query gives typed columns; <paramref name="rows"/> asks for the bare values (the server's own look-ups).</summary>
+    Public Function Run(sql As String, Optional rows As Boolean = False, Optional t As String = Nothing, Optional t2 As String = Nothing) As Object
+        If Trace Then Console.Error.WriteLine("[" & Spid & "] " & sql)
+        Using cmd = conn.CreateCommand()
+            cmd.CommandText = sql
+            If t IsNot Nothing Then cmd.Parameters.AddWithValue("@__t", t)
+            If t2 IsNot Nothing Then cmd.Parameters.AddWithValue("@__u", t2)
+            For Each m As Match In Regex.Matches(sql, "@\w+")
+                Dim n = m.Value
+                If cmd.Parameters.Contains(n) Then Continue For
+                Dim v As Object
+                Select Case n.ToLowerInvariant()
+                    Case "@__identity", "@__scope_identity" : v = lastIdentity
+                    Case "@__rowcount" : v = rowCount
+                    Case "@__trancount" : v = If(InTransaction, 1L, 0L)
+                    Case "@__error" : v = 0L
+                    Case "@__spid" : v = CLng(Spid)
+                    Case "@__version" : v = "Microsoft SQL Server stand-in on SQLite " & conn.ServerVersion
+                    Case Else
+                        If Not vars.ContainsKey(n) Then Throw New InvalidOperationException("Must declare the scalar variable """ & n & """.")
+                        v = vars(n)
+                        If v Is DeclaredText Then v = Nothing
+                End Select
+                cmd.Parameters.AddWithValue(n, If(v, DBNull.Value))
+            Next
+            Using r = cmd.ExecuteReader()
+                If r.FieldCount = 0 Then Return New StatementDone With {.Count = r.RecordsAffected}
+                If Not rows Then Return ReadResult(r)
+                ' the server's own look-ups: values only
+                Dim rs As New ResultSet
+                While r.Read()
+                    Dim vals(r.FieldCount - 1) As Object
+                    r.GetValues(vals)
+                    rs.Rows.Add(vals)
+                End While
+                Return rs
+            End Using
+        End Using
+    End Function
+
+    Private Function ReadResult(r As SqliteDataReader) As ResultSet
+        Dim rs As New ResultSet With {.Browse = Browse}
+        Dim schema = r.GetSchemaTable()
+        Dim declared As New List(Of Boolean)
+        For i = 0 To r.FieldCount - 1
+            Dim c As New Column With {.Name = r.GetName(i)}
+            ' an expression without an alias has no name in SQL Server
+            If Regex.IsMatch(c.Name, "^['\d(-]|\(") Then c.Name = ""
+            Dim row = schema.Rows(i)
+            If TypeOf row("BaseTableName") Is String Then c.Table = CStr(row("BaseTableName"))
+            If TypeOf row("BaseColumnName") Is String Then c.BaseColumn = CStr(row("BaseColumnName"))
+            Dim decl = If(c.Table = "", "", Values.ToText(EvalScalar("SELECT type FROM pragma_table_info(@__t) WHERE name = @__u", c.Table, c.BaseColumn)))
+            declared.Add(c.Table <> "" AndAlso c.SetType(decl))
+            If c.Table <> "" Then
+                c.Key = TypeOf row("IsKey") Is Boolean AndAlso CBool(row("IsKey"))
+                Dim idCol = EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", c.Table)
+                c.Identity = TypeOf idCol Is String AndAlso CStr(idCol).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
+            End If
+            rs.Columns.Add(c)
+        Next
+        If Not FmtOnly Then
+            While r.Read()
+                Dim vals(r.FieldCount - 1) As Object
+                r.GetValues(vals)
+                rs.Rows.Add(vals)
+            End While
+        End If
+        For i = 0 To rs.Columns.Count - 1
+            If Not declared(i) OrElse Not Fits(rs, i) Then rs.Columns(i).Infer(rs.Rows, i)
+        Next
+        Return rs
+    End Function
+
+    ''' <summary>Whether every value of a column can be sent as the column's declared type.</summary>
+    Private Shared Function Fits(rs As ResultSet, i As Integer) As Boolean
+        Dim c = rs.Columns(i)
+        For Each row In rs.Rows
+            Dim v = row(i)
+            If Values.IsNull(v) Then Continue For
+            Try
+                Select Case c.Kind
+                    Case ColKind.Int, ColKind.Bit, ColKind.Float, ColKind.Decimal
+                        Convert.ToDecimal(Values.ToNumber(v))
+                    Case ColKind.DateTime, ColKind.Date
+                        Values.ToDate(v)
+                End Select
+            Catch ex As Exception
+                Return False
+            End Try
+        Next
+        Return True
+    End Function
+
+    Public Function EvalScalar(sql As String, Optional t As String = Nothing, Optional t2 As String = Nothing) As Object
+        If Not sql.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then sql = "SELECT " & sql
+        Dim saved = FmtOnly
+        FmtOnly = False
+        Try
+            Dim rs = TryCast(Run(sql, True, t, t2), ResultSet)
+            If rs Is Nothing OrElse rs.Rows.Count = 0 Then Return Nothing
+            Dim v = rs.Rows(0)(0)
+            Return If(TypeOf v Is DBNull, Nothing, v)
+        Finally
+            FmtOnly = saved
+        End Try
+    End Function
+
+    ' ---- names and system views ----
+    Public Sub Changed()
+        textColumns = Nothing
+    End Sub
+
+    Public Function IsTextColumn(name As String) As Boolean
+        If textColumns Is Nothing Then
+            textColumns = New Dictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
+            Dim rs = DirectCast(Run("SELECT p.name, p.type FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
+            For Each row In rs.Rows
+                Dim isText = Regex.IsMatch(Values.ToText(row(1)), "char|text", RegexOptions.IgnoreCase)
+                Dim n = CStr(row(0))
+                textColumns(n) = isText AndAlso (Not textColumns.ContainsKey(n) OrElse textColumns(n))
+            Next
+        End If
+        Dim r As Boolean
+        Return textColumns.TryGetValue(name, r) AndAlso r
+    End Function
+
+    Public Function IsTextVariable(name As String) As Boolean
+        Return vars.ContainsKey(name) AndAlso (TypeOf vars(name) Is String OrElse vars(name) Is DeclaredText)
+    End Function
+
+    Public Function ObjectId(name As String) As Object
+        Dim n = name.Split("."c).Last().Trim("["c, "]"c)
+        Return EvalScalar("SELECT ts_hash_id(name) FROM sqlite_master WHERE name = @__t COLLATE NOCASE", n)
+    End Function
+
+    Public Function ColLength(table As String, column As String) As Object
+        Dim t = EvalScalar("SELECT type FROM pragma_table_info(@__t) WHERE name = @__u COLLATE NOCASE", table.Split("."c).Last())
+        If t Is Nothing Then Return Nothing
+        Dim c As New Column
+        c.SetType(CStr(t))
+        Select Case c.Kind
+            Case ColKind.NVarChar : Return CLng(If(CStr(t).ToLowerInvariant().StartsWith("n"), c.Size, c.Size \ 2))
+            Case ColKind.Int : Return CLng(c.Size)
+            Case ColKind.NText, ColKind.Image : Return 16L
+            Case ColKind.Bit : Return 1L
+            Case ColKind.Decimal : Return CLng(If(c.Precision <= 9, 5, If(c.Precision <= 19, 9, 13)))
+            Case Else : Return 8L
+        End Select
+    End Function
+
+    ''' <summary>Views standing for sysobjects, syscolumns, INFORMATION_SCHEMA and master.dbo.sysprocesses, over SQLite's catalogue.</summary>
+    Public Sub NeedSystemViews()
+        If viewsMade Then Return
+        viewsMade = True
+        Run("CREATE TEMP VIEW sysobjects AS SELECT name COLLATE NOCASE AS name, ts_hash_id(name) AS id, " &
+            "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS xtype, " &
+            "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS type, 0 AS uid, '2000-01-01 00:00:00.000' AS crdate " &
+            "FROM sqlite_master WHERE name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%'")
+        Run("CREATE TEMP VIEW syscolumns AS SELECT p.name COLLATE NOCASE AS name, ts_hash_id(m.name) AS id, p.cid + 1 AS colid, " &
+            "ts_col_length(m.name, p.name) AS length, CASE p.[notnull] WHEN 1 THEN 0 ELSE 1 END AS isnullable " &
+            "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')")
+        Dim dataType = "(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type, 1, instr(p.type,'(') - 1) ELSE p.type END)"
+        Dim args = "(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type, instr(p.type,'(') + 1, length(p.type) - instr(p.type,'(') - 1) ELSE '' END)"
+        Run("CREATE TEMP VIEW INFORMATION_SCHEMA_COLUMNS AS SELECT ts_db_name() AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, " &
+            "p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, " &
+            "CASE p.[notnull] WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, " & dataType & " COLLATE NOCASE AS DATA_TYPE, " &
+            "CASE WHEN " & dataType & " LIKE '%char%' OR " & dataType & " LIKE '%binary%' THEN CAST(" & args & " AS INTEGER) END AS CHARACTER_MAXIMUM_LENGTH, " &
+            "CASE WHEN " & dataType & " IN ('numeric','decimal') THEN CAST(" & args & " AS INTEGER) END AS NUMERIC_PRECISION, " &
+            "CASE WHEN " & dataType & " IN ('numeric','decimal') THEN CAST(substr(" & args & ", instr(" & args & ", ',') + 1) AS INTEGER) END AS NUMERIC_SCALE " &
+            "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND m.name NOT LIKE '\_\_%' ESCAPE '\'")
+        Run("CREATE TEMP VIEW INFORMATION_SCHEMA_TABLES AS SELECT ts_db_name() AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, " &
+            "CASE type WHEN 'table' THEN 'BASE TABLE' ELSE 'VIEW' END AS TABLE_TYPE FROM sqlite_master WHERE type IN ('table','view') AND name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%'")
+        Run("CREATE TEMP TABLE sysprocesses (spid INTEGER, dbid INTEGER, hostname TEXT COLLATE NOCASE, program_name TEXT COLLATE NOCASE, " &
+            "net_address TEXT, loginame TEXT, status TEXT)")
+    End Sub
+
+    ''' <summary>Fills sysprocesses with the connections open now.</summary>
+    Public Sub FillProcesses()
+        Run("DELETE FROM temp.sysprocesses")
+        Dim list As List(Of Engine)
+        SyncLock Sessions
+            list = Sessions.ToList()
+        End SyncLock
+        For Each s In list
+            Using cmd = conn.CreateCommand()
+                cmd.CommandText = "INSERT INTO temp.sysprocesses VALUES (@s, @d, @h, @p, @n, 'sa', 'sleeping')"
+                cmd.Parameters.AddWithValue("@s", s.Spid)
+                SyncLock Sessions
+                    cmd.Parameters.AddWithValue("@d", DatabaseNames.FindIndex(Function(x) x.Equals(s.DatabaseName, StringComparison.OrdinalIgnoreCase)) + 1)
+                End SyncLock
+                cmd.Parameters.AddWithValue("@h", s.HostName)
+                cmd.Parameters.AddWithValue("@p", s.ProgramName)
+                cmd.Parameters.AddWithValue("@n", If(s.HostName = "", "", "7F0000000001"))
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+End Class

@@ -1,0 +1,38 @@
+' Stand-in for Microsoft SQL Server: a small TDS server on 127.0.0.1 that the program's unchanged
+' System.Data.SqlClient code talks to. T-SQL is turned into SQLite and run there (Microsoft.Data.Sqlite).
+' Start: mono SqlServer.exe --port 14330 --data /path/folder   (or appSettings "Port" / "Data" in SqlServer.exe.config).
+' A database name from the login maps to <folder>/<name>.db; a --data path ending in .db is used for every name.
+Imports System.Configuration
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+Public Module Program
+    Public DataPath As String
+
+    Function Main(args As String()) As Integer
+        Dim port = CInt(If(ConfigurationManager.AppSettings("Port"), "14330"))
+        DataPath = If(ConfigurationManager.AppSettings("Data"), "data")
+        For i = 0 To args.Length - 2
+            If args(i) = "--port" Then port = CInt(args(i + 1))
+            If args(i) = "--data" Then DataPath = args(i + 1)
+        Next
+        SQLitePCL.raw.SetProvider(New SQLitePCL.SQLite3Provider_e_sqlite3())
+        Dim listener As New TcpListener(IPAddress.Loopback, port)
+        listener.Start()
+        Console.WriteLine("SqlServer stand-in listening on 127.0.0.1:" & port & ", data " & Path.GetFullPath(DataPath))
+        Do
+            Dim client = listener.AcceptTcpClient()
+            Dim t As New Thread(Sub() Call New TdsSession(client).Run())
+            t.IsBackground = True
+            t.Start()
+        Loop
+    End Function
+
+    ''' <summary>The SQLite file that holds database <paramref name="name"/>.</summary>
+    Function DatabaseFile(name As String) As String
+        If DataPath.EndsWith(".db", StringComparison.OrdinalIgnoreCase) Then Return DataPath
+        Directory.CreateDirectory(DataPath)
+        Return Path.Combine(DataPath, If(name = "", "master", name) & ".db")
+    End Function
+End Module
