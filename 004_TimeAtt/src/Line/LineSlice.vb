@@ -7,5 +7,9 @@ Namespace Line
         ''' </summary>
         Friend Point As System.Drawing.Point
 
+        Public Sub New(ByVal Value As Single, ByVal Color As System.Drawing.Color, ByVal Text As String)
+            MyBase.New(Value, Color, Text)
+        End Sub
+
     End Class
 End Namespace

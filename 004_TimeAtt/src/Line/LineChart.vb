@@ -1,0 +1,24 @@
+Imports TimeAtt.Base
+Namespace Line
+    ''' <summary>
+    ''' Points joined in the order they are added. Horizontal runs the points from left to right with
+    ''' the values upward; Vertical runs them from top to bottom with the values to the right.
+    ''' </summary>
+    Public Class LineChart
+        Inherits BaseChart
+        Public Alignment As b_LineTypes = b_LineTypes.Horizontal
+        Public LinePlotCollection As New List(Of BaseChunk)
+
+        Public Overrides ReadOnly Property ChartType() As b_ChartType
+            Get
+                Return b_ChartType.Line
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property Chunks() As IList(Of BaseChunk)
+            Get
+                Return LinePlotCollection
+            End Get
+        End Property
+    End Class
+End Namespace
