@@ -660,6 +660,58 @@ Module CkAlert
         Return xNum
     End Function
     ''' <summary>
+    ''' Pending special income of TAP_IncomeSpecial_YMT, the table frmCkRequest_SpecialAgility
+    ''' approves; otherwise as CkWEBTAP_IncomeSpecial_FENVEBEX.
+    ''' </summary>
+    Public Function CkWEBTAP_IncomeSpecial_YMT(ByVal ck_ShowWeb As Boolean) As Integer
+
+        Dim xNum As Integer = 0
+        Dim Data As New Mydata(adoConn, "", "")
+        Dim ds_Table As New DataSet
+        Try
+            ds_Table.Tables("TAP_IncomeSpecial_YMT").Clear()
+        Catch ex As Exception
+        End Try
+
+        Dim tOTweb As New DataTable
+        Try
+            tOTweb.TableName = "TAP_IncomeSpecial_YMT"
+            tOTweb.Columns.Add(New DataColumn("CkApp", GetType(Boolean)))
+            tOTweb.Columns.Add(New DataColumn("CkNOApp", GetType(Boolean)))
+
+            ds_Table.Tables.Add(tOTweb)
+        Catch ex As Exception
+
+        End Try
+
+        sqlStr = "SELECT  0 as CkApp,0 as CkNOApp , Cmb1NameT As CM1 ,Cmb2NameT As CM2,Cmb3NameT As CM3,Cmb4NameT As CM4,Cmb5NameT As CM5,Cmb6NameT As CM6,   PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID,PNT_Person.PersonCode,TAP_IncomeSpecial_YMT.*,PNT_Person.TypeProcessSalary     " & _
+           LoginTime.sqlForm & _
+                   "  INNER JOIN TAP_IncomeSpecial_YMT ON PNT_Person.PersonID =  TAP_IncomeSpecial_YMT.PersonID  " & LoginTime.L_Wh & _
+                 " and TAP_IncomeSpecial_YMT.StatusDel=0  and  TAP_IncomeSpecial_YMT.Approve='P' Order by PNT_Person.PersonCode"
+
+        Data.GetDataset(ds_Table, sqlStr, "TAP_IncomeSpecial_YMT", False)
+        If ds_Table.Tables("TAP_IncomeSpecial_YMT").Rows.Count > 0 Then
+
+            If ck_ShowWeb = False Then
+                xNum = ds_Table.Tables("TAP_IncomeSpecial_YMT").Rows.Count
+            Else
+
+                Dim xf As New frmCkRequest_SpecialAgility()
+                xf.ds_Table = ds_Table
+                xf.ShowDialog()
+            End If
+
+        Else
+            If ck_ShowWeb = True Then
+                MessageBox.Show(TMsg.ไม่มีข้อมูลที่ต้องอนุมัติ, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+
+            End If
+
+        End If
+
+        Return xNum
+    End Function
+    ''' <summary>
     ''' Pending garvoria income. No wh filter is applied. ckTopMost applies to the modal
     ''' window.
     ''' </summary>

@@ -21,9 +21,9 @@ Partial Public Class frmMainTelrovik
             ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf CkUpdateprom))
         End If
         '--------------Ck Menu = 1 Show Report
-        Menu_ByUser("TA", LoginTime.L_IDUser)
+        Menu_ByUser("TA", CStr(LoginTime.L_IDUser))
         ' The TA3 step below reads the ckReport and ckMenu tables of ds_TableMenu_ByUser.
-        Report_ByUser("TA", LoginTime.L_IDUser)
+        Report_ByUser("TA", CStr(LoginTime.L_IDUser))
         Try
             ' A user with at least one report right always gets TA3. If no TA3 row exists, one is
             ' added with ckView True; otherwise the existing row is set to True. This has to

@@ -1266,7 +1266,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem455.Visible = True
         End If
         If M_Declared.LoginTime.TypeProcess = 215 Then
-            BrataRel.Visible = True
+            EvvivoActing.Visible = True
             CommandBarButtonItem201.Visible = True
             CommandBarButtonItem201.Text = "คำนวนเงินค่าครองชีพ"
             CommandBarButtonItem211.Visible = True
@@ -1446,9 +1446,9 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem453.Visible = False
             CommandBarButtonItem454.Visible = False
 
-            Coble_Food1.Visible = True
-            Coble_Food2.Visible = True
-            Coble_Food3.Visible = True
+            Norrabex_Food1.Visible = True
+            Norrabex_Food2.Visible = True
+            Norrabex_Food3.Visible = True
         End If
         If M_Declared.LoginTime.TypeProcess = 136 Then
             CommandBarButtonItem389.Visible = True
@@ -1840,7 +1840,7 @@ Partial Public Class frmMain_SyriLio
                 CommandBarButtonItem462.Visible = True
                 CommandBarButtonItem462.Text = "ตั้งค่า ตำแหน่งงาน (เงินค่ากะส่งระบบเงินเดือน)  "
             Case 145
-                TepkinDel.Visible = True
+                OblaliaDel.Visible = True
             Case 303
 
                 Dim dsum As New DataSet

@@ -118,6 +118,10 @@ Partial Public Class frmMain_SyriLio
     Friend WithEvents MJ5 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem50 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OBTEREL1 As System.Windows.Forms.ToolStripMenuItem
+    ''' <summary>
+    ''' Shown for TypeProcess 197; no menu holds it and no code handles it.
+    ''' </summary>
+    Friend WithEvents TAMASAT1 As New System.Windows.Forms.ToolStripMenuItem With {.Name = "TAMASAT1", .Text = "TAMASAT1", .Visible = False}
     Friend WithEvents OBTEREL2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OBTEREL3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuVi As System.Windows.Forms.ToolStripMenuItem
@@ -230,5 +234,11 @@ Partial Public Class frmMain_SyriLio
         FOOD = -103
         PELTETIX = -104
         DorraVel = -105
+    End Enum
+    ''' <summary>
+    ''' frmWelnovioOTLeave.case_: 1 opens it as the leave-form check (ToolStripMenuItem29).
+    ''' </summary>
+    Enum WelnoVioOT
+        type_OT = 1
     End Enum
 End Class
