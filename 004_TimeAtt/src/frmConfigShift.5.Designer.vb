@@ -988,17 +988,17 @@ Partial Class frmConfigShift
         Me.GroupBox7.BackColor = System.Drawing.Color.Transparent
         Me.GroupBox7.Controls.Add(Me.Label48)
         Me.GroupBox7.Controls.Add(Me.Label49)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT8)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT7)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT8)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT7)
         Me.GroupBox7.Controls.Add(Me.Label47)
         Me.GroupBox7.Controls.Add(Me.Label46)
         Me.GroupBox7.Controls.Add(Me.TextBox3)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT6)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT5)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT3)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT4)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT2)
-        Me.GroupBox7.Controls.Add(Me.TormevexOT1)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT6)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT5)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT3)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT4)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT2)
+        Me.GroupBox7.Controls.Add(Me.LamtanOT1)
         Me.GroupBox7.Controls.Add(Me.Label52)
         Me.GroupBox7.Controls.Add(Me.Label53)
         Me.GroupBox7.Location = New System.Drawing.Point(533, 60)
@@ -1028,25 +1028,25 @@ Partial Class frmConfigShift
         Me.Label49.TabIndex = 280
         Me.Label49.Text = "นาที"
         '
-        'TormevexOT8
+        'LamtanOT8
         '
-        Me.TormevexOT8.BackColor = System.Drawing.Color.White
-        Me.TormevexOT8.Location = New System.Drawing.Point(206, 41)
-        Me.TormevexOT8.Name = "TormevexOT8"
-        Me.TormevexOT8.Size = New System.Drawing.Size(24, 20)
-        Me.TormevexOT8.TabIndex = 279
-        Me.TormevexOT8.Text = "0"
-        Me.ToolTip1.SetToolTip(Me.TormevexOT8, "โอทีวันทำงานปกติ")
+        Me.LamtanOT8.BackColor = System.Drawing.Color.White
+        Me.LamtanOT8.Location = New System.Drawing.Point(206, 41)
+        Me.LamtanOT8.Name = "LamtanOT8"
+        Me.LamtanOT8.Size = New System.Drawing.Size(24, 20)
+        Me.LamtanOT8.TabIndex = 279
+        Me.LamtanOT8.Text = "0"
+        Me.ToolTip1.SetToolTip(Me.LamtanOT8, "โอทีวันทำงานปกติ")
         '
-        'TormevexOT7
+        'LamtanOT7
         '
-        Me.TormevexOT7.BackColor = System.Drawing.Color.White
-        Me.TormevexOT7.Location = New System.Drawing.Point(206, 17)
-        Me.TormevexOT7.Name = "TormevexOT7"
-        Me.TormevexOT7.Size = New System.Drawing.Size(24, 20)
-        Me.TormevexOT7.TabIndex = 278
-        Me.TormevexOT7.Text = "0"
-        Me.ToolTip1.SetToolTip(Me.TormevexOT7, "โอทีวันทำงานปกติ")
+        Me.LamtanOT7.BackColor = System.Drawing.Color.White
+        Me.LamtanOT7.Location = New System.Drawing.Point(206, 17)
+        Me.LamtanOT7.Name = "LamtanOT7"
+        Me.LamtanOT7.Size = New System.Drawing.Size(24, 20)
+        Me.LamtanOT7.TabIndex = 278
+        Me.LamtanOT7.Text = "0"
+        Me.ToolTip1.SetToolTip(Me.LamtanOT7, "โอทีวันทำงานปกติ")
         '
         'Label47
         '
@@ -1080,64 +1080,64 @@ Partial Class frmConfigShift
         Me.TextBox3.TabIndex = 275
         Me.TextBox3.Text = "จะจ่ายโอทีให้เมื่อมีการ บันทึกเวลาตามที่กำหนด"
         '
-        'TormevexOT6
+        'LamtanOT6
         '
-        Me.TormevexOT6.BackColor = System.Drawing.Color.White
-        Me.TormevexOT6.ContextMenu = Me.CM2
-        Me.TormevexOT6.Location = New System.Drawing.Point(118, 40)
-        Me.TormevexOT6.Name = "TormevexOT6"
-        Me.TormevexOT6.Size = New System.Drawing.Size(24, 20)
-        Me.TormevexOT6.TabIndex = 273
-        Me.TormevexOT6.Text = "0"
-        Me.ToolTip1.SetToolTip(Me.TormevexOT6, "โอทีวันทำงานปกติ")
+        Me.LamtanOT6.BackColor = System.Drawing.Color.White
+        Me.LamtanOT6.ContextMenu = Me.CM2
+        Me.LamtanOT6.Location = New System.Drawing.Point(118, 40)
+        Me.LamtanOT6.Name = "LamtanOT6"
+        Me.LamtanOT6.Size = New System.Drawing.Size(24, 20)
+        Me.LamtanOT6.TabIndex = 273
+        Me.LamtanOT6.Text = "0"
+        Me.ToolTip1.SetToolTip(Me.LamtanOT6, "โอทีวันทำงานปกติ")
         '
-        'TormevexOT5
+        'LamtanOT5
         '
-        Me.TormevexOT5.BackColor = System.Drawing.Color.White
-        Me.TormevexOT5.Location = New System.Drawing.Point(72, 40)
-        Me.TormevexOT5.Mask = "##:##"
-        Me.TormevexOT5.Name = "TormevexOT5"
-        Me.TormevexOT5.Size = New System.Drawing.Size(40, 20)
-        Me.TormevexOT5.TabIndex = 18
-        Me.TormevexOT5.Text = "  :  "
-        Me.TormevexOT5.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.LamtanOT5.BackColor = System.Drawing.Color.White
+        Me.LamtanOT5.Location = New System.Drawing.Point(72, 40)
+        Me.LamtanOT5.Mask = "##:##"
+        Me.LamtanOT5.Name = "LamtanOT5"
+        Me.LamtanOT5.Size = New System.Drawing.Size(40, 20)
+        Me.LamtanOT5.TabIndex = 18
+        Me.LamtanOT5.Text = "  :  "
+        Me.LamtanOT5.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TormevexOT3
+        'LamtanOT3
         '
-        Me.TormevexOT3.BackColor = System.Drawing.Color.White
-        Me.TormevexOT3.ContextMenu = Me.CM2
-        Me.TormevexOT3.Location = New System.Drawing.Point(118, 16)
-        Me.TormevexOT3.Name = "TormevexOT3"
-        Me.TormevexOT3.Size = New System.Drawing.Size(24, 20)
-        Me.TormevexOT3.TabIndex = 272
-        Me.TormevexOT3.Text = "0"
-        Me.ToolTip1.SetToolTip(Me.TormevexOT3, "โอทีวันทำงานปกติ")
+        Me.LamtanOT3.BackColor = System.Drawing.Color.White
+        Me.LamtanOT3.ContextMenu = Me.CM2
+        Me.LamtanOT3.Location = New System.Drawing.Point(118, 16)
+        Me.LamtanOT3.Name = "LamtanOT3"
+        Me.LamtanOT3.Size = New System.Drawing.Size(24, 20)
+        Me.LamtanOT3.TabIndex = 272
+        Me.LamtanOT3.Text = "0"
+        Me.ToolTip1.SetToolTip(Me.LamtanOT3, "โอทีวันทำงานปกติ")
         '
-        'TormevexOT4
+        'LamtanOT4
         '
-        Me.TormevexOT4.BackColor = System.Drawing.Color.White
-        Me.TormevexOT4.Location = New System.Drawing.Point(24, 40)
-        Me.TormevexOT4.Mask = "##:##"
-        Me.TormevexOT4.Name = "TormevexOT4"
-        Me.TormevexOT4.Size = New System.Drawing.Size(40, 20)
-        Me.TormevexOT4.TabIndex = 17
-        Me.TormevexOT4.Text = "  :  "
-        Me.TormevexOT4.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.LamtanOT4.BackColor = System.Drawing.Color.White
+        Me.LamtanOT4.Location = New System.Drawing.Point(24, 40)
+        Me.LamtanOT4.Mask = "##:##"
+        Me.LamtanOT4.Name = "LamtanOT4"
+        Me.LamtanOT4.Size = New System.Drawing.Size(40, 20)
+        Me.LamtanOT4.TabIndex = 17
+        Me.LamtanOT4.Text = "  :  "
+        Me.LamtanOT4.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TormevexOT2
+        'LamtanOT2
         '
-        Me.TormevexOT2.BackColor = System.Drawing.Color.White
-        Me.TormevexOT2.Location = New System.Drawing.Point(72, 16)
-        Me.TormevexOT2.Mask = "##:##"
-        Me.TormevexOT2.Name = "TormevexOT2"
-        Me.TormevexOT2.Size = New System.Drawing.Size(40, 20)
-        Me.TormevexOT2.TabIndex = 16
-        Me.TormevexOT2.Text = "  :  "
-        Me.TormevexOT2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.LamtanOT2.BackColor = System.Drawing.Color.White
+        Me.LamtanOT2.Location = New System.Drawing.Point(72, 16)
+        Me.LamtanOT2.Mask = "##:##"
+        Me.LamtanOT2.Name = "LamtanOT2"
+        Me.LamtanOT2.Size = New System.Drawing.Size(40, 20)
+        Me.LamtanOT2.TabIndex = 16
+        Me.LamtanOT2.Text = "  :  "
+        Me.LamtanOT2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TormevexOT1
+        'LamtanOT1
         '
-        Me.TormevexOT1.BackColor = System.Drawing.Color.White
+        Me.LamtanOT1.BackColor = System.Drawing.Color.White
     End Sub
 
 End Class

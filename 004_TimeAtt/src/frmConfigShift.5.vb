@@ -386,4 +386,122 @@ Partial Public Class frmConfigShift
             mccDayorNight.Visible = True
         End If
     End Sub
+
+    ''' <summary>
+    ''' Opens the shift screen: captions, lookup lists, key handlers, the company's shifts and the
+    ''' first shift's values. The entry groups stay locked until Add or Edit is pressed.
+    ''' </summary>
+    Private Sub frmConfigShift_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadLang()
+        ModulBut.FMain.Text = ModulClass.TMsg.ระบบเวลา & "[" & ModulClass.TMsg.กะงาน & "]"
+        ' Re-enabled by the Closed handler.
+        FRTool.GroupBox1.Enabled = False
+        loadDataSelect()
+        settxtAllkeyPass()
+        ' Only the extra group whose fields this TypeProcess saves (see Data_SaveAdd, @p67) is shown.
+        Select Case M_Declared.LoginTime.TypeProcess
+            Case 295
+                GroupBox29.Visible = True
+            Case 138
+                GroupBox31.Visible = True
+            Case 321, 325, 64
+                GroupBox32.Visible = True
+            Case 176
+                GroupBox33.Visible = True
+            Case 338
+                GroupBox34.Visible = True
+            Case 276
+                GroupBox35.Visible = True
+        End Select
+        txtFurukawa.Visible = (M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = 311)
+        CkAED = ""
+        GroupBox2.Enabled = False
+        GroupBox10.Enabled = False
+        GroupBox8.Enabled = False
+        CK_ViCountShift.Enabled = False
+        LoadNavigation("")
+        CkloadData()
+        If Module_Telrovik.Ck_TypeProgram_Telrovik_Hotel = 3 AndAlso Ck_Count() >= EplusCountShift Then
+            SetToolsBar(tlbMenubar, False, True, True, False, False, True, True, True, True, True, False, False, True, "1561")
+        Else
+            SetToolsBar(tlbMenubar, True, True, True, False, False, True, True, True, True, True, False, False, True, "1561")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Loads the company's shifts into the navigation grid. Filter is appended to the WHERE clause
+    ''' as given (it starts with " and"), or is "" for every shift.
+    ''' </summary>
+    Public Sub LoadNavigation(ByVal Filter As String)
+        GridExEventBypass = True
+        ds_Navigation.Clear()
+        Reset()
+        sqlStr = "SELECT  TAM_Shift.* FROM TAM_Shift Where ID_Company=" & M_Declared.LoginTime.ID_Company & Filter & " Order by Shift_Code"
+        da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
+        gexShift.SetDataBinding(ds_Navigation, "Navigation")
+        GridExEventBypass = False
+    End Sub
+
+    ''' <summary>
+    ''' Shows the shift at the navigation position, or a blank form when there is none.
+    ''' </summary>
+    Public Sub CkloadData()
+        ckEdit = False
+        If ds_Navigation.Tables("Navigation") Is Nothing OrElse ds_Navigation.Tables("Navigation").Rows.Count = 0 Then
+            tmpID = ""
+            ClearTextBox()
+            Exit Sub
+        End If
+        Dim drv As DataRowView = BindingContext(ds_Navigation, "Navigation").Current
+        tmpID = drv.Row("ID_Shift") & ""
+        ConVText_Shift(drv.Row)
+    End Sub
+
+    ''' <summary>
+    ''' Offers to save pending edits before the navigation moves away from the shift.
+    ''' </summary>
+    Public Sub ckEditData_FormTextBox()
+        If ckEdit = True And CkAED = "E" Then
+            If MessageBox.Show(ModulClass.TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, ModulClass.TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                Data_SaveEdit(tmpID)
+            End If
+            ckEdit = False
+        End If
+    End Sub
+
+    Public Function Data_Delete(ByVal id As String) As Boolean
+        ModulClass.cExecute = New connExecute("")
+        ModulClass.cExecute.sqlStr = "Delete From TAM_Shift Where ID_Shift=?"
+        ModulClass.cExecute.cmdConnection()
+        ModulClass.cExecute.sqlParameter_Value("@p1", "I", Val(id))
+        ModulClass.cExecute.ExecuteNonQuery()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Number of shifts the logged-in company has in the database.
+    ''' </summary>
+    Public Function Ck_Count() As Integer
+        ModulClass.cExecute = New connExecute("")
+        ModulClass.cExecute.sqlStr = "SELECT COUNT(*) FROM TAM_Shift Where ID_Company=?"
+        ModulClass.cExecute.cmdConnection()
+        ModulClass.cExecute.sqlParameter_Value("@p1", "I", Val(M_Declared.LoginTime.ID_Company))
+        Return Val(ModulClass.cExecute.ExecuteScalar() & "")
+    End Function
+
+    ''' <summary>
+    ''' Total working time of the shift: time out less time in less the break, across midnight when
+    ''' time out is earlier. Left alone while any of the three boxes is incomplete.
+    ''' </summary>
+    Public Sub CTime()
+        Dim tIn, tOut, tBreak As TimeSpan
+        If Not TimeSpan.TryParse(msk_TimeIn.Text.Trim, tIn) Then Exit Sub
+        If Not TimeSpan.TryParse(msk_TimeOut.Text.Trim, tOut) Then Exit Sub
+        If Not TimeSpan.TryParse(msk_Total_Break.Text.Trim, tBreak) Then Exit Sub
+        Dim tot As TimeSpan = tOut - tIn
+        If tot.Ticks < 0 Then tot = tot.Add(TimeSpan.FromDays(1))
+        tot = tot - tBreak
+        If tot.Ticks < 0 Then tot = TimeSpan.Zero
+        Msk_totalTime.Text = Format(Int(tot.TotalHours), "00") & ":" & Format(tot.Minutes, "00")
+    End Sub
 End Class

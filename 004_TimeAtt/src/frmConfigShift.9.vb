@@ -255,41 +255,41 @@ Partial Public Class frmConfigShift
                 ' checked. An empty box, or one holding only ":", is skipped.
                 If M_Declared.LoginTime.TypeProcess = 109 Then
                     Dim dTime As DateTime
-                    If TormevexOT1.Text <> "" And TormevexOT1.Text <> ":" Then
+                    If LamtanOT1.Text <> "" And LamtanOT1.Text <> ":" Then
                         Try
                             ' dTime is only a parse test. The first box that CDateTime rejects
                             ' gets focus, and Save exits before anything is written.
-                            dTime = CDateTime(Now.Date, TormevexOT1.Text)
+                            dTime = CDateTime(Now.Date, LamtanOT1.Text)
                         Catch ex As Exception
-                            TormevexOT1.Focus()
+                            LamtanOT1.Focus()
                             MsgBox("ข้อมูลผิดผลาด", , TMsg.ข้อความ)
                             Exit Sub
                         End Try
                     End If
-                    If TormevexOT2.Text <> "" And TormevexOT2.Text <> ":" Then
+                    If LamtanOT2.Text <> "" And LamtanOT2.Text <> ":" Then
                         Try
-                            dTime = CDateTime(Now.Date, TormevexOT2.Text)
+                            dTime = CDateTime(Now.Date, LamtanOT2.Text)
                         Catch ex As Exception
-                            TormevexOT2.Focus()
+                            LamtanOT2.Focus()
                             MsgBox("ข้อมูลผิดผลาด", , TMsg.ข้อความ)
                             Exit Sub
                         End Try
                     End If
 
-                    If TormevexOT4.Text <> "" And TormevexOT4.Text <> ":" Then
+                    If LamtanOT4.Text <> "" And LamtanOT4.Text <> ":" Then
                         Try
-                            dTime = CDateTime(Now.Date, TormevexOT4.Text)
+                            dTime = CDateTime(Now.Date, LamtanOT4.Text)
                         Catch ex As Exception
-                            TormevexOT4.Focus()
+                            LamtanOT4.Focus()
                             MsgBox("ข้อมูลผิดผลาด", , TMsg.ข้อความ)
                             Exit Sub
                         End Try
                     End If
-                    If TormevexOT5.Text <> "" And TormevexOT5.Text <> ":" Then
+                    If LamtanOT5.Text <> "" And LamtanOT5.Text <> ":" Then
                         Try
-                            dTime = CDateTime(Now.Date, TormevexOT5.Text)
+                            dTime = CDateTime(Now.Date, LamtanOT5.Text)
                         Catch ex As Exception
-                            TormevexOT5.Focus()
+                            LamtanOT5.Focus()
                             MsgBox("ข้อมูลผิดผลาด", , TMsg.ข้อความ)
                             Exit Sub
                         End Try
