@@ -167,6 +167,19 @@ Partial Public Class FrmReport
         S_W(id, 3) = ""
     End Sub
 
+    ''' <summary>
+    ''' Opens on today's range with the caller's report name, then loads the group settings and the
+    ''' pickers, and builds the selection grids (NewTable also fills S_W through col_Name).
+    ''' </summary>
+    Private Sub FrmReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ccb1.Value = Now
+        ccb2.Value = Now
+        txtReportName.Text = rpt_Name
+        AddGroup()
+        Load_DataSelect()
+        NewTable()
+    End Sub
+
     Sub Load_DataSelect()
 
         LoadTableMaster.TAM_GroupReport(ds_Table, da_Table)

@@ -10,8 +10,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class FrmReport2
     Inherits System.Windows.Forms.Form
 
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
     Public rpt_Name As String
     Dim tmpSD(31) As String
     Dim ck_Shift As String

@@ -18,7 +18,7 @@ Partial Public Class FrmSavepath
     Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox13 As System.Windows.Forms.TextBox
 
-    Dim daAmount As Mydata
+    Dim daAmount As New Mydata(ModulClass.adoConn, "", "")
 
     Dim result As DataSet
 

@@ -14,10 +14,10 @@ Partial Public Class FrmSavepath
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
 
-    Dim ds_tmp As DataSet
-    Dim da_tmp As Mydata
-    Dim ds As DataSet
-    Dim da As Mydata
+    Dim ds_tmp As New DataSet
+    Dim da_tmp As New Mydata(ModulClass.adoConn, "", "")
+    Dim ds As New DataSet
+    Dim da As New Mydata(ModulClass.adoConn, "", "")
     Public sql As String
     Public chkcom As String
     Private Sub get100save()

@@ -3,7 +3,7 @@ Partial Public Class FrmSetServeice
 
     Friend WithEvents TextBox22 As System.Windows.Forms.TextBox
 
-    Dim ds_Table As DataSet
+    Dim ds_Table As New DataSet
     Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)

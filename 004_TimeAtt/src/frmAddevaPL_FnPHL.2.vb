@@ -4,7 +4,7 @@ Partial Public Class frmAddevaPL_FnPHL
     Inherits System.Windows.Forms.Form
 
     Dim autoname As String
-    Public ds_ As DataSet
+    Public ds_ As New DataSet
 
     Friend WithEvents GridEX4 As Janus.Windows.GridEX.GridEX
     Friend WithEvents numPort As System.Windows.Forms.NumericUpDown

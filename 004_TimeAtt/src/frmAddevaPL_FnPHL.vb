@@ -6,8 +6,8 @@ Imports Janus.Windows.GridEX.EditControls
 Partial Public Class frmAddevaPL_FnPHL
     Inherits System.Windows.Forms.Form
 
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
     Dim LoadTableMaster As ConnLoadTableMaster
     Dim chkpl As String
     Dim grd_id As Double

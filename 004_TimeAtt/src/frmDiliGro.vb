@@ -209,4 +209,32 @@ Partial Public Class frmDiliGro
         MyBase.Dispose(disposing)
     End Sub
 
+    ''' <summary>
+    ''' Opens on the current month and fills the range pickers: employee codes, the six unit levels
+    ''' and the unit group that chooses which level mccS_Cm1 and mccE_Cm1 list.
+    ''' </summary>
+    Private Sub frmDiliGro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ckcomboEmp = False
+        ccmYear.Value = Now
+        ccb1.Value = Now
+        ccb2.Value = Now
+        sqlStr = "SELECT PNT_Person.PersonID ,PNT_Person.PersonCode  " & LoginTime.sqlForm & LoginTime.L_Wh & "  Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Rdb_IDEmp", False)
+        mccS_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+        mccE_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+        Dim cm() As String = {"", LoginTime.sqlDistinctCm1, LoginTime.sqlDistinctCm2, LoginTime.sqlDistinctCm3, LoginTime.sqlDistinctCm4, LoginTime.sqlDistinctCm5, LoginTime.sqlDistinctCm6}
+        For i As Integer = 1 To 6
+            da_Table.GetDataset(ds_Table, cm(i) & LoginTime.L_Wh, "CM" & i, False)
+        Next
+        mccS_Cm1.SetDataBinding(ds_Table, "CM1")
+        mccE_Cm1.SetDataBinding(ds_Table, "CM1")
+        LoadTableMaster.TAM_SelectGroup(ds_Table)
+        mcc_SelectGroup.SetDataBinding(ds_Table, "TAM_SelectGroup")
+        SetToolsBar(tlbMenubar, False, False, False, False, False, False, False, False, False, False, False, False, True, "")
+    End Sub
+
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        If tlbMenubar.Buttons.IndexOf(e.Button) + 1 = 13 Then Me.Close()
+    End Sub
+
 End Class

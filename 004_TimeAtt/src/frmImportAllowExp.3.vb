@@ -15,10 +15,10 @@ Imports System.Web
 Partial Public Class frmImportAllowExp
     Inherits System.Windows.Forms.Form
 
-    Public ds_table As DataSet
-    Dim da As Mydata
-    Dim daAmount As Mydata
-    Dim ds As DataSet
+    Public ds_table As New DataSet
+    Dim da As New Mydata(ModulClass.adoConn, "", "")
+    Dim daAmount As New Mydata(ModulClass.adoConn, "", "")
+    Dim ds As New DataSet
     Dim dr As DataRow
     Public sql As String
     Public StrToHeadFile As String

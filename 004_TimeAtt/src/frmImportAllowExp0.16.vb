@@ -6,7 +6,7 @@ Partial Public Class frmImportAllowExp0
     Inherits System.Windows.Forms.Form
 
     Public gdxExport As Janus.Windows.GridEX.GridEX
-    Public ds_ As DataSet
+    Public ds_ As New DataSet
 
     Friend WithEvents MultiColumnCombo2 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
     Friend WithEvents MultiColumnCombo3 As Janus.Windows.GridEX.EditControls.MultiColumnCombo

@@ -6,7 +6,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class frmImportAllowExp0
     Inherits System.Windows.Forms.Form
 
-    Dim daCom As Mydata
+    Dim daCom As New Mydata(ModulClass.adoConn, "", "")
 
     Private Sub Button48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button48.Click
         If Me.ccmMonth.Text = "" Then

@@ -27,8 +27,8 @@ Partial Public Class frmImportAllowExp0
     Friend WithEvents Button18 As System.Windows.Forms.Button
 
     Dim iper As Integer
-    Dim da_tmp As Mydata
-    Dim ds_tmp As DataSet
+    Dim da_tmp As New Mydata(ModulClass.adoConn, "", "")
+    Dim ds_tmp As New DataSet
     Public chkcom As String
 
     Private Sub getcardid()

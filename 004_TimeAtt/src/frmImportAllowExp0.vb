@@ -4,12 +4,12 @@ Imports System.IO
 Partial Public Class frmImportAllowExp0
     Inherits System.Windows.Forms.Form
 
-    Public ds_table As DataSet
+    Public ds_table As New DataSet
     Dim da_table As New Mydata(ModulClass.adoConn, "", "")
-    Private da As Mydata, datc As Mydata, daAmount As Mydata
-    Private ds As DataSet
+    Private da As New Mydata(ModulClass.adoConn, "", ""), datc As New Mydata(ModulClass.adoConn, "", ""), daAmount As New Mydata(ModulClass.adoConn, "", "")
+    Private ds As New DataSet
     Private cExecute As connExecute
-    Private dsc As DataSet
+    Private dsc As New DataSet
     Private dr As DataRow
     Public sql As String
 
@@ -411,5 +411,75 @@ Partial Public Class frmImportAllowExp0
     ''' <summary>The link of an assessed person to an evaluator group; the later arguments are not used.</summary>
     Public Sub GetEVM_PersonEvaluation(ByVal _setID As Double, ByVal _PersonID As Double, ByVal _grdID As Double, ByVal ParamArray others() As Double)
         sql = "SELECT  * FROM  EVM_PersonEvaluation where EVM_PersonEvaluation.PersonID = " & _PersonID & " and EVM_PersonEvaluation.grd_id = " & _grdID & " "
+    End Sub
+    ''' <summary>The forms (EVM_SetEvolution) offered for the separate sync and the competency export.</summary>
+    Private Sub getSetEvolution()
+        sql = "SELECT set_id, set_Code + ' ' + set_name AS setncode FROM EVM_SetEvolution ORDER BY set_Code"
+        Try
+            ds.Tables("SetEvolution").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sql, "SetEvolution", False)
+        MultiColumnCombo4.SetDataBinding(ds, "SetEvolution")
+        MultiColumnCombo5.SetDataBinding(ds, "SetEvolution")
+    End Sub
+
+    ''' <summary>The imported time row of one person for the round; the caller reads it through sql.</summary>
+    Public Sub GetEVP_HtimeByVal(ByVal _PersonID As Double, ByVal mev_no As String, ByVal yea_id As Double, ByVal mon_id As Double)
+        sql = "SELECT  * FROM  EVP_Htime where EVP_Htime.PersonID = " & _PersonID & " and EVP_Htime.mev_no = '" & Replace(mev_no, "'", "''") & "' " _
+            & " and EVP_Htime.yea_id = " & yea_id & " and EVP_Htime.mon_id = " & mon_id & " "
+    End Sub
+
+    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
+        GroupBox15.Visible = False
+    End Sub
+
+    ''' <summary>Ticking "form" shows the form picker the sync buttons read (MultiColumnCombo4).</summary>
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
+        GroupBox18.Visible = CheckBox3.Checked
+        If CheckBox3.Checked AndAlso MultiColumnCombo4.DataSource Is Nothing Then getSetEvolution()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the time data imported by Button18 for the chosen round, or all of it when CheckBox7
+    ''' ("delete all") is ticked.
+    ''' </summary>
+    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
+        If CheckBox7.Checked = False AndAlso (ccmMonth.Text = "" Or cmbYear.Text = "" Or Txtno.Text = "") Then
+            MsgBox("กรุณาเลือกข้อมูล!!!")
+            Exit Sub
+        End If
+        If MessageBox.Show("ต้องการลบข้อมูลใช่ หรือไม่", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        Try
+            If CheckBox7.Checked Then
+                cExecute.sqlStr = " delete from EVP_Htime "
+                cExecute.cmdConnection()
+            Else
+                cExecute.sqlStr = " delete from EVP_Htime where mev_no = ? and yea_id = ? and mon_id = ? "
+                cExecute.cmdConnection()
+                cExecute.sqlParameter_Value("@p1", "NV", Txtno.Text)
+                cExecute.sqlParameter_Value("@p2", "F", Val(cmbYear.Value & ""))
+                cExecute.sqlParameter_Value("@p3", "F", Val(ccmMonth.Value & ""))
+            End If
+            cExecute.ExecuteNonQuery()
+            MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>Exports the discipline and time points of every person (EVP_TIMEPIGEON_CP) through the export dialog.</summary>
+    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click
+        sql = "SELECT PNT_Person.PersonCode, PNT_Person.FnameT, PNT_Person.LnameT, EVP_TIMEPIGEON_CP.* FROM EVP_TIMEPIGEON_CP LEFT OUTER JOIN PNT_Person ON EVP_TIMEPIGEON_CP.PersonID = PNT_Person.PersonID ORDER BY PNT_Person.PersonCode"
+        Try
+            ds.Tables("CPTimeEva").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sql, "CPTimeEva", False)
+        GridEX1.DataSource = ds.Tables("CPTimeEva")
+        Dim frm As New frmExportProcess
+        frm.ds_.Tables.Add(ds.Tables("CPTimeEva").Copy)
+        frm.gdxExport = GridEX1
+        frm.ShowDialog()
     End Sub
 End Class

@@ -16,9 +16,9 @@ Partial Public Class frmImportAllowExpBELLAVIK
     ''' and Amount, which are reused for each row.
     ''' </summary>
     Dim result As DataSet
-    Dim da As Mydata
-    Dim daAmount As Mydata
-    Dim ds As DataSet
+    Dim da As New Mydata(ModulClass.adoConn, "", "")
+    Dim daAmount As New Mydata(ModulClass.adoConn, "", "")
+    Dim ds As New DataSet
     Dim ds_table As New DataSet
     Dim dr As DataRow
     Public sql As String

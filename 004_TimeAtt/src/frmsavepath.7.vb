@@ -5,7 +5,7 @@ Imports System.Data
 Partial Public Class FrmSavepath
     Inherits System.Windows.Forms.Form
 
-    Public ds_table As DataSet
+    Public ds_table As New DataSet
     Dim da_table As New Mydata(ModulClass.adoConn, "", "")
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
