@@ -1062,4 +1062,29 @@ Public Class frmProcessMonth
     Private Sub rdb_IDEmp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdb_IDEmp.CheckedChanged
 
     End Sub
+
+    ''' <summary>
+    ''' Records a send-to-payroll run in TAP_LogProcessSentTopayroll (read back by the duplicate-run
+    ''' check above and by frmReportLock): company, time, period, company name, user and what was
+    ''' chosen.
+    ''' </summary>
+    Sub UpdateLogfileProcessSendTopayroll(ByVal Y As Integer, ByVal M As Integer, ByVal P As String, ByVal Note As String)
+        Dim Conn As New connExecute("")
+        Try
+            Conn.sqlStr = "INSERT INTO TAP_LogProcessSentTopayroll(IDCompany, DateProcess, Year_, Month_, Period, Com_Name, UserProcess, Note_) VALUES(?,?,?,?,?,?,?,?)"
+            Conn.cmdConnection()
+            Conn.sqlParameter("NM;D;I;I;I;NV;NV;NV")
+            Conn.parameter("@p1", LoginTime.ID_Company)
+            Conn.parameter("@p2", Now)
+            Conn.parameter("@p3", Y)
+            Conn.parameter("@p4", M)
+            Conn.parameter("@p5", CInt(Val(P)))
+            Conn.parameter("@p6", Strings.Left(LoginTime.Company_Name & "", 50))
+            Conn.parameter("@p7", Strings.Left(LoginTime.L_User & "", 10))
+            Conn.parameter("@p8", Strings.Left(Note & "", 250))
+            Conn.ExecuteNonQuery()
+        Finally
+            Conn.Close()
+        End Try
+    End Sub
 End Class

@@ -449,11 +449,11 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
         If ckLase_UpdateinDataBase <= 187 Then
             ' The program entry and the payroll log table are set up only when the process type is
             ' TAPS.
-            If LoginTime.TypeProcess = TimeAttWebService.TypeOfData.TAPS Then
+            If LoginTime.TypeProcess = TypeProcess.SalaryProcess Then
 
 
                 Dim Ds As New DataSet
-                Dim MydatASS_INS As Mydata = New Mydata(adoConn, SQ, NQ)
+                Dim MydatASS_INS As Mydata = New Mydata(adoConn, "", "")
                 ' The check reads through adoConn, while the changes are written through
                 ' adoConnSysAdmin.
                 sqlStr = "SELECT * FROM  " & "ADM_Program " & " Where ProCode='TAPS' "
