@@ -16,6 +16,14 @@ Partial Public Class frmsetShift
     ''' from the start date to the end date inclusive is written.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If ShiftAssist(ds_DataWork, mccYear.Text) Then ckEdit = True
+    End Sub
+
+    ''' <summary>
+    ''' Runs frmshiftAssist and writes its pattern into the Month1 to Month12 tables of ds_DataWork
+    ''' for Year. True when at least one day was written. Shared with frmsetShifttemplate.
+    ''' </summary>
+    Friend Shared Function ShiftAssist(ByVal ds_DataWork As DataSet, ByVal Year As String) As Boolean
         Dim frm As New frmshiftAssist
         Dim TCount, Cnt As Integer
         Dim Tdate(2) As Date
@@ -23,9 +31,9 @@ Partial Public Class frmsetShift
         frm.ShowDialog()
 
         ' The calendar tables are keyed by month alone, so a range crossing into another year
-        ' would write onto the same months of the selected year. mccYear.Text is converted to
+        ' would write onto the same months of the selected year. Year is converted to
         ' a number for this comparison.
-        If (frm.TSdate(1).Year <> frm.TSdate(2).Year) Or (frm.TSdate(1).Year <> mccYear.Text) Then
+        If (frm.TSdate(1).Year <> frm.TSdate(2).Year) Or (frm.TSdate(1).Year <> Year) Then
             MessageBox.Show("ปี ของช่วงวันที่ ไม่ตรงกัน กรุณาเลือกช่วงข้อมูลการตั้งให้อยู่ภายในปีเดียวกัน", "คำเตือน", MessageBoxButtons.OK)
         Else
             If frm.CKCaseSetShift = 1 Then
@@ -34,7 +42,7 @@ Partial Public Class frmsetShift
                 Tdate = frm.TSdate
                 Do While Tdate(1).Date <= Tdate(2).Date
                     ' ckEdit is set only when at least one day falls within the range.
-                    ckEdit = True
+                    ShiftAssist = True
                     ' DayOfWeek + 1 maps Sunday to 1 and Saturday to 7 in TShift, TShiftB and
                     ' TCKH. A blank entry leaves the day's existing shift untouched.
                     If frm.TShift(Tdate(1).DayOfWeek + 1).Trim <> "" Then
@@ -65,7 +73,7 @@ Partial Public Class frmsetShift
                 Tcal = Val(frm.txt_2ObmevikShift.Text) + Val(frm.txt_2SetHoliday.Text)
 
                 ' Returns without writing any day when both counts are zero.
-                If Tcal = 0 Then Exit Sub
+                If Tcal = 0 Then Exit Function
 
                 Cnt = 1
                 k = 1
@@ -76,10 +84,10 @@ Partial Public Class frmsetShift
 
 
                 ' Without a first shift code nothing is written.
-                If S = "" Then Exit Sub
+                If S = "" Then Exit Function
 
                 Do While Tdate(1).Date <= Tdate(2).Date
-                    ckEdit = True
+                    ShiftAssist = True
                     If Cnt <= Val(frm.txt_2ObmevikShift.Text) Then
                         ds_DataWork.Tables("Month" & Tdate(1).Month).Rows(0)("DS" & Tdate(1).Day) = S
                         ' Unlike the weekday pattern, blank B codes here overwrite the
@@ -166,18 +174,18 @@ Partial Public Class frmsetShift
                 ' alone.
                 Tcal = Val(frm.T_s21.Text) + Val(frm.H_21.Text)
 
-                If Tcal = 0 Then Exit Sub
+                If Tcal = 0 Then Exit Function
 
                 Cnt = 1
                 k = 1
                 Sloop = frm.T_s1.Text.Trim
                 H = frm.H_1.Text.Trim
 
-                If Sloop = "" Then Exit Sub
+                If Sloop = "" Then Exit Function
                 KstopShift = Val(frm.T_s21.Text)
 
                 Do While Tdate(1).Date <= Tdate(2).Date
-                    ckEdit = True
+                    ShiftAssist = True
                     ' This pattern writes only DS and CKH. DB keeps its existing value.
                     If Cnt <= KstopShift Then
                         ds_DataWork.Tables("Month" & Tdate(1).Month).Rows(0)("DS" & Tdate(1).Day) = Sloop
@@ -257,14 +265,14 @@ Partial Public Class frmsetShift
                 Tdate = frm.TSdate
                 ' Each shift in the rotation runs for this many consecutive days.
                 loopCount = Val(frm.LoopCount.Text)
-                If loopCount = 0 Then Exit Sub
+                If loopCount = 0 Then Exit Function
                 Cnt = 1
 
                 k = 1
                 Sloop = frm.loopSH1.Text.Trim
-                If Sloop = "" Then Exit Sub
+                If Sloop = "" Then Exit Function
                 Do While Tdate(1) <= Tdate(2)
-                    ckEdit = True
+                    ShiftAssist = True
                     ck = ""
                     ' DayOfWeek counts from Sunday = 0, so ckholiday1 is Sunday and ckholiday7
                     ' is Saturday. The holiday flag follows the weekday alone, whatever shift
@@ -342,5 +350,5 @@ Partial Public Class frmsetShift
             frm.Dispose()
         End If
 
-    End Sub
+    End Function
 End Class
