@@ -239,4 +239,59 @@ Partial Public Class C_ProcessTimeDayNew
         ds_Table.Tables.Add(dt)
         Return dt
     End Function
+
+    ''' <summary>
+    ''' Full-day leave (Leave_type 1) approved for Tdate on this shift: the shift's minutes go to
+    ''' the leave kind, into LeaveI when it is paid (Type_Money) and LeaveD otherwise. True when
+    ''' the day is taken as leave.
+    ''' </summary>
+    Function Cal_LeaveFullTime(ByVal Tdate As Date) As Boolean
+        Dim dra() As DataRow = LeaveRows(1, "(Leave_DateS <= '" & M_Num.ConvertDateF(Tdate.Date) & "') AND (Leave_DateE >= '" & M_Num.ConvertDateF(Tdate.Date) & "')")
+        If dra.Length = 0 Then Return False
+        AddLeave(dra(0), If(Shift_in_Day1.Total_TimeShift > 0, Shift_in_Day1.Total_TimeShift, Companysetup.HP_PersonID))
+        Process_in_Day.CkTypeLeave_Full = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Leave of the first half of the shift (Leave_type 3) on Tdate: TimeIn to the break.
+    ''' </summary>
+    Function Cal_LeaveTime_2(ByVal Tdate As Date) As Boolean
+        Dim dra() As DataRow = LeaveRows(3, "(Leave_DateS >= '" & M_Num.ConvertDateF(Tdate.Date) & "') AND (Leave_DateS < '" & M_Num.ConvertDateF(Tdate.Date.AddDays(1)) & "')")
+        If dra.Length = 0 Then Return False
+        AddLeave(dra(0), DateDiff(DateInterval.Minute, Shift_in_Day1.TimeIn, Shift_in_Day1.TimebreakS))
+        Process_in_Day.CkTypeLeave_HA_Money = dra(0)("Type_Money") = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Leave of the second half of the shift (Leave_type 4) on Tdate: the break's end to TimeOut.
+    ''' </summary>
+    Function Cal_LeaveTime_3(ByVal Tdate As Date) As Boolean
+        Dim dra() As DataRow = LeaveRows(4, "(Leave_DateS >= '" & M_Num.ConvertDateF(Tdate.Date) & "') AND (Leave_DateS < '" & M_Num.ConvertDateF(Tdate.Date.AddDays(1)) & "')")
+        If dra.Length = 0 Then Return False
+        AddLeave(dra(0), DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, Shift_in_Day1.TimeOut))
+        Process_in_Day.CkTypeLeave_HB_Money = dra(0)("Type_Money") = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The person's approved leave of one type for this shift (Shift_Order 1 for the first, 0 for
+    ''' the second, as CallLeaveP reads them) matching the date condition.
+    ''' </summary>
+    Private Function LeaveRows(ByVal LeaveType As Integer, ByVal DateCond As String) As DataRow()
+        Dim Order As String = If(Process_in_Day.OrderShift_in_day = "2", "0", "1")
+        Return ds_ck.Tables("LeaveOtherTime").Select("PersonID=" & TmpPersonID & " and Leave_type=" & LeaveType & " and Shift_Order=" & Order & " and " & DateCond)
+    End Function
+
+    Private Sub AddLeave(ByVal dr As DataRow, ByVal MM As Integer)
+        If MM < 0 Then MM = 0
+        If dr("Type_Money") = True Then
+            Process_in_Day.Memo_LeaveI(dr("ID_Leave")) = Process_in_Day.Memo_LeaveI(dr("ID_Leave")) & " " & dr("Leave_Memo")
+            Process_in_Day.LeaveI(dr("ID_Leave")) += MM
+        Else
+            Process_in_Day.Memo_LeaveD(dr("ID_Leave")) = Process_in_Day.Memo_LeaveD(dr("ID_Leave")) & " " & dr("Leave_Memo")
+            Process_in_Day.LeaveD(dr("ID_Leave")) += MM
+        End If
+    End Sub
 End Class
