@@ -17,7 +17,7 @@ Partial Public Class frmImportAllowExp0
         Dim intExcelRowStart As Integer
         Dim intExcelRowEnd As Integer
         System.Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("en-US")
-        Dim d As New TimeAtt.Mydata(ModulClass.adoConn, "", "")
+        Dim d As New Mydata(ModulClass.adoConn, "", "")
 
         Dim dtsSum As New DataSet
         Dim n, p As Integer

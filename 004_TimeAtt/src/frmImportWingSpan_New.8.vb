@@ -13,7 +13,7 @@ Partial Public Class frmImportWingSpan_New
         Dim Myds As New DataSet
         Dim Mydata As Mydata
 
-        Mydata = New TimeAtt.Mydata(adoConn, "", "")
+        Mydata = New Mydata(adoConn, "", "")
         Dim tAryPersonID(2) As Long
 
         Dim tNotePad As New System.Text.StringBuilder
