@@ -38,6 +38,10 @@ Public Class Engine
         Values.Register(conn, Me)
         Run("PRAGMA journal_mode=WAL")
         Run("CREATE TABLE IF NOT EXISTS __identity(tbl TEXT COLLATE NOCASE PRIMARY KEY, col TEXT, seed INTEGER, incr INTEGER, last INTEGER)")
+        Run("CREATE TABLE IF NOT EXISTS __routines(name TEXT COLLATE NOCASE PRIMARY KEY, sql TEXT)")
+        For Each row In DirectCast(Run("SELECT sql FROM __routines", True), ResultSet).Rows
+            DefineFunction(Tokenize(CStr(row(0))))
+        Next
     End Sub
 
     Public Shared Function DatabaseNameOf(id As Integer) As String
@@ -89,21 +93,38 @@ Public Class Engine
                 RunUnit(units, i, results)
             End While
         Catch ex As Exception
-            results.Add(New StatementError With {.Message = ErrorText(ex)})
+            results.Add(ErrorOf(ex))
         End Try
         Return results
     End Function
 
-    Private Shared Function ErrorText(ex As Exception) As String
-        If TypeOf ex Is SqliteException Then
-            Dim m = ex.Message
-            Dim at = m.IndexOf("'", StringComparison.Ordinal)
-            Return Regex.Replace(m, "^SQLite Error \d+: '(.*)'\.?$", "$1", RegexOptions.Singleline)
-        End If
-        Return ex.Message
+    ''' <summary>SQLite's message in SQL Server's words where they differ, with SQL Server's error number.</summary>
+    Private Shared Function ErrorOf(ex As Exception) As StatementError
+        Dim m = ex.Message
+        If TypeOf ex Is SqliteException Then m = Regex.Replace(m, "^SQLite Error \d+: '(.*)'\.?$", "$1", RegexOptions.Singleline)
+        For Each p In ErrorForms
+            Dim hit = Regex.Match(m, p.Item1)
+            If hit.Success Then Return New StatementError With {.Number = p.Item2, .Message = If(p.Item3 = "$0", m, hit.Result(p.Item3))}
+        Next
+        Return New StatementError With {.Message = m}
     End Function
 
+    Private Shared ReadOnly ErrorForms As Tuple(Of String, Integer, String)() = {
+        Tuple.Create("^no such table: (?:main\.)?(.*)$", 208, "Invalid object name '$1'."),
+        Tuple.Create("^no such column: (.*)$", 207, "Invalid column name '$1'."),
+        Tuple.Create("^(?:table|view|index) ""?([^""]*)""? already exists$", 2714, "There is already an object named '$1' in the database."),
+        Tuple.Create("^UNIQUE constraint failed: (.*)$", 2627, "Violation of PRIMARY KEY or UNIQUE KEY constraint. Cannot insert duplicate key ($1)."),
+        Tuple.Create("^NOT NULL constraint failed: (.*)\.(.*)$", 515, "Cannot insert the value NULL into column '$2', table '$1'; column does not allow nulls. INSERT fails."),
+        Tuple.Create("^Column names in each table must be unique", 2705, "$0"),
+        Tuple.Create("^Invalid column name", 207, "$0"),
+        Tuple.Create("^Cannot find the object", 4902, "$0"),
+        Tuple.Create("^Incorrect syntax|syntax error|incomplete input", 102, "$0"),
+        Tuple.Create("^Must declare the scalar variable", 137, "$0"),
+        Tuple.Create("^Could not find stored procedure", 2812, "$0"),
+        Tuple.Create("^Conversion failed", 245, "$0")}
+
     Private Sub RunUnit(units As List(Of List(Of Tok)), ByRef i As Integer, results As List(Of Object))
+        If i >= units.Count Then Throw New FormatException("Incorrect syntax near the end of the batch.")
         Dim u = units(i)
         Select Case u(0).U
             Case "IF"
@@ -200,7 +221,10 @@ Public Class Engine
                     If withAt > 0 AndAlso withAt > cleaned.FindIndex(Function(x) x.Text = "(") Then cleaned = cleaned.GetRange(0, withAt)
                     Run(Expr(cleaned, Me))
                 ElseIf kind = "VIEW" Then
-                    Run(Expr(u, Me))
+                    Run(Expr(ViewBody(u), Me))
+                ElseIf kind = "FUNCTION" Then
+                    Dim name = DefineFunction(u)
+                    Run("INSERT INTO __routines VALUES (@__t, @__u)", False, name, String.Join(" ", u.Select(Function(x) x.Sql())))
                 Else
                     Throw New NotSupportedException("CREATE " & kind & " is not supported by this server.")
                 End If
@@ -212,7 +236,7 @@ Public Class Engine
                 ElseIf second = "VIEW" Then
                     Run("DROP VIEW IF EXISTS " & TableSql(u, 2))
                     u(0) = New Tok("w"c, "CREATE")
-                    Run(Expr(u, Me))
+                    Run(Expr(ViewBody(u), Me))
                 Else
                     Throw New NotSupportedException("ALTER " & second & " is not supported by this server.")
                 End If
@@ -224,9 +248,13 @@ Public Class Engine
                     Dim onAt = u.FindIndex(Function(x) x.U = "ON")
                     If onAt > 0 Then name = u(onAt - 1)
                     Run("DROP INDEX " & name.Sql())
+                ElseIf second = "FUNCTION" Then
+                    If DirectCast(Run("DELETE FROM __routines WHERE name = @__t", False, TableName(u, 2)), StatementDone).Count = 0 Then
+                        Throw New InvalidOperationException("Cannot drop the function '" & TableName(u, 2) & "', because it does not exist or you do not have permission.")
+                    End If
                 Else
                     Run(Expr(u, Me))
-                    If second = "TABLE" Then Run("DELETE FROM __identity WHERE tbl = @__t", TableName(u, 2))
+                    If second = "TABLE" Then Run("DELETE FROM __identity WHERE tbl = @__t", False, TableName(u, 2))
                 End If
                 Changed()
                 results.Add(New StatementDone())
@@ -249,11 +277,64 @@ Public Class Engine
                 Exec(u, results)
             Case "PRINT", "USE"
             Case "RETURN"
+                If u.Count > 1 Then returnValue = EvalScalar("SELECT " & Expr(u.GetRange(1, u.Count - 1), Me))
                 stopBatch = True
             Case Else
                 Throw New FormatException("Incorrect syntax near '" & u(0).Text & "'.")
         End Select
     End Sub
+
+    ''' <summary>CREATE VIEW v AS (SELECT ...): SQLite takes the SELECT without the brackets.</summary>
+    Private Shared Function ViewBody(u As List(Of Tok)) As List(Of Tok)
+        Dim asAt = u.FindIndex(Function(x) x.U = "AS")
+        If asAt > 0 AndAlso asAt + 1 < u.Count AndAlso u(asAt + 1).Text = "(" AndAlso Closing(u, asAt + 1) = u.Count - 1 Then
+            Dim r = u.GetRange(0, asAt + 1)
+            r.AddRange(u.GetRange(asAt + 2, u.Count - asAt - 3))
+            Return r
+        End If
+        Return u
+    End Function
+
+    Private returnValue As Object
+
+    ''' <summary>CREATE FUNCTION name (@p type, ...) RETURNS type AS BEGIN ... RETURN x END: callable from SQL by its name.</summary>
+    Private Function DefineFunction(u As List(Of Tok)) As String
+        Dim k = u.FindIndex(Function(x) x.U = "FUNCTION") + 1
+        Dim name = TableName(u, k)
+        While k + 1 < u.Count AndAlso u(k + 1).Text = "." : k += 2 : End While
+        Dim params As New List(Of KeyValuePair(Of String, String))
+        If u(k + 1).Text = "(" Then
+            Dim e = Closing(u, k + 1)
+            If e > k + 2 Then
+                For Each p In SplitCommas(u.GetRange(k + 2, e - k - 2))
+                    params.Add(New KeyValuePair(Of String, String)(p(0).Text, String.Join("", p.Skip(1).Select(Function(x) x.Text))))
+                Next
+            End If
+        End If
+        Dim asAt = u.FindIndex(Function(x) x.U = "AS")
+        Dim body = u.GetRange(asAt + 1, u.Count - asAt - 1)
+        conn.CreateFunction(Of Object)(name, Function(a As Object()) CallFunction(params, body, a), False)
+        Return name
+    End Function
+
+    Private Function CallFunction(params As List(Of KeyValuePair(Of String, String)), body As List(Of Tok), args As Object()) As Object
+        Dim saved = Tuple.Create(vars, stopBatch, returnValue)
+        vars = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        For i = 0 To params.Count - 1
+            vars(params(i).Key) = If(i < args.Length AndAlso Not Values.IsNull(args(i)), Values.ConvertTo(params(i).Value, args(i), Nothing), Nothing)
+        Next
+        stopBatch = False : returnValue = Nothing
+        Try
+            Dim units = SplitStatements(body)
+            Dim k = 0
+            While k < units.Count AndAlso Not stopBatch
+                RunUnit(units, k, New List(Of Object))
+            End While
+            Return returnValue
+        Finally
+            vars = saved.Item1 : stopBatch = saved.Item2 : returnValue = saved.Item3
+        End Try
+    End Function
 
     ' A declared text variable with no value yet: NULL, remembered as text for + joining.
     Private Shared ReadOnly DeclaredText As New Object()
@@ -390,7 +471,7 @@ Public Class Engine
                     Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 2)).Sql() & " RENAME COLUMN " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " TO " & New Tok("q"c, CStr(values(1))).Sql())
                 Else
                     Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " RENAME TO " & New Tok("q"c, CStr(values(1))).Sql())
-                    Run("UPDATE __identity SET tbl = @__t WHERE tbl = @__u", CStr(values(1)), parts(parts.Length - 1))
+                    Run("UPDATE __identity SET tbl = @__t WHERE tbl = @__u", False, CStr(values(1)), parts(parts.Length - 1))
                 End If
                 Changed()
                 results.Add(New StatementDone())
@@ -560,7 +641,8 @@ Public Class Engine
         Run("CREATE TEMP VIEW sysobjects AS SELECT name COLLATE NOCASE AS name, ts_hash_id(name) AS id, " &
             "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS xtype, " &
             "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS type, 0 AS uid, '2000-01-01 00:00:00.000' AS crdate " &
-            "FROM sqlite_master WHERE name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%'")
+            "FROM sqlite_master WHERE name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%' " &
+            "UNION ALL SELECT name, ts_hash_id(name), 'FN', 'FN', 0, '2000-01-01 00:00:00.000' FROM __routines")
         Run("CREATE TEMP VIEW syscolumns AS SELECT p.name COLLATE NOCASE AS name, ts_hash_id(m.name) AS id, p.cid + 1 AS colid, " &
             "ts_col_length(m.name, p.name) AS length, CASE p.[notnull] WHEN 1 THEN 0 ELSE 1 END AS isnullable " &
             "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')")

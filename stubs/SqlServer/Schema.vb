@@ -115,6 +115,9 @@ Public Module Schema
             If c.DefaultSql IsNot Nothing Then s &= " DEFAULT (" & c.DefaultSql & ")"
             parts.Add(s)
         Next
+        For Each n In pk.Concat(uniques.SelectMany(Function(x) x))
+            If Not cols.Exists(Function(c) c.Name.Equals(n, StringComparison.OrdinalIgnoreCase)) Then Throw New InvalidOperationException("Column name '" & n & "' does not exist in the target table or view.")
+        Next
         If pk.Count > 0 Then parts.Add("PRIMARY KEY (" & String.Join(", ", pk.Select(AddressOf Q)) & ")")
         For Each un In uniques
             parts.Add("UNIQUE (" & String.Join(", ", un.Select(AddressOf Q)) & ")")
@@ -141,7 +144,7 @@ Public Module Schema
     Public Sub AlterTable(eng As Engine, u As List(Of Tok))
         Dim name = Engine.TableName(u, 2)
         Dim k = 3
-        While u(k - 1).Text = "." : k += 2 : End While
+        While k < u.Count AndAlso u(k).Text = "." : k += 2 : End While
         Dim info = DirectCast(eng.Run("SELECT name, type, [notnull], dflt_value, pk FROM pragma_table_info(@__t) ORDER BY pk, cid", True, name), ResultSet)
         If info.Rows.Count = 0 Then Throw New InvalidOperationException("Cannot find the object """ & name & """ because it does not exist or you do not have permissions.")
         Dim idCol = eng.EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", name)

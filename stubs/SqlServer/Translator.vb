@@ -148,6 +148,8 @@ Public Module Translator
                         If first = "INSERT" Then starts = False
                 End Select
             End If
+            ' CREATE FUNCTION / PROCEDURE / TRIGGER takes the rest of the batch
+            If starts AndAlso (cur(0).U = "CREATE" OrElse cur(0).U = "ALTER") AndAlso cur.Count > 1 AndAlso {"FUNCTION", "PROCEDURE", "PROC", "TRIGGER"}.Contains(cur(1).U) Then starts = False
             If starts Then
                 result.Add(cur)
                 cur = New List(Of Tok) : caseDepth = If(u = "CASE", 1, 0)

@@ -214,6 +214,28 @@ Public Module Values
         Return v
     End Function
 
+    ''' <summary>A LIKE pattern (%, _, [set], [^set]) as a regular expression.</summary>
+    Public Function LikeToRegex(p As String) As String
+        Dim sb As New StringBuilder()
+        Dim i = 0
+        While i < p.Length
+            Dim c = p(i)
+            If c = "%"c Then
+                sb.Append(".*")
+            ElseIf c = "_"c Then
+                sb.Append(".")
+            ElseIf c = "["c AndAlso p.IndexOf("]"c, i) > i Then
+                Dim e = p.IndexOf("]"c, i)
+                sb.Append("[" & p.Substring(i + 1, e - i - 1).Replace("\", "\\") & "]")
+                i = e
+            Else
+                sb.Append(Regex.Escape(c.ToString()))
+            End If
+            i += 1
+        End While
+        Return sb.ToString()
+    End Function
+
     ''' <summary>SQL Server's ROUND, also with a third argument that truncates.</summary>
     Public Function RoundTo(v As Object, n As Object, trunc As Object) As Object
         If IsNull(v) Then Return Nothing
@@ -259,10 +281,7 @@ Public Module Values
                           End Function)
         f("ts_patindex", Function(a) As Object
                              If IsNull(a(0)) OrElse IsNull(a(1)) Then Return Nothing
-                             Dim p = CStr(a(0))
-                             Dim rx = "^" & Regex.Escape(p).Replace("%", ".*").Replace("_", ".").Replace("\[", "[").Replace("\^", "^")
-                             Dim inner = rx.TrimStart("^"c)
-                             Dim m = Regex.Match(ToText(a(1)), inner.Replace(".*", "").Replace("\.\*", ""), RegexOptions.IgnoreCase)
+                             Dim m = Regex.Match(ToText(a(1)), LikeToRegex(CStr(a(0)).Trim("%"c)), RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                              Return If(m.Success, CLng(m.Index + 1), 0L)
                          End Function)
         f("ts_newid", Function(a) Guid.NewGuid().ToString().ToUpperInvariant())
