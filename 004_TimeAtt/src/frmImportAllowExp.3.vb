@@ -74,7 +74,7 @@ Partial Public Class frmImportAllowExp
             Txtno.Focus()
             Exit Sub
         ElseIf CheckBox7.Checked = True Then
-            ExportExceldeparcry()
+            ExportExceldepar()
             Exit Sub
         ElseIf CheckBox3.Checked = True Then
             ' This company-level query keeps only main rows whose person lookup finds no
