@@ -99,7 +99,7 @@ Public Module Translator
             ElseIf c = "@"c OrElse Char.IsLetter(c) OrElse c = "_"c OrElse c = "#"c Then
                 Dim s = i
                 i += 1
-                While i < n AndAlso (Char.IsLetterOrDigit(sql(i)) OrElse "_@#$".Contains(sql(i))) : i += 1 : End While
+                While i < n AndAlso (Char.IsLetterOrDigit(sql(i)) OrElse "_@#$".Contains(sql(i)) OrElse Char.GetUnicodeCategory(sql(i)) = Globalization.UnicodeCategory.NonSpacingMark) : i += 1 : End While
                 r.Add(New Tok(If(c = "@"c, "v"c, "w"c), sql.Substring(s, i - s)))
             Else
                 Dim two = If(i + 1 < n, sql.Substring(i, 2), "")
@@ -219,6 +219,7 @@ Public Module Translator
     End Function
 
     Public Function TranslateTokens(toks As List(Of Tok), eng As Engine) As List(Of Tok)
+        toks = UnbracketSelects(toks)
         Dim out As New List(Of Tok)
         Dim limits As New Dictionary(Of Integer, String)
         Dim depth = 0
@@ -290,6 +291,22 @@ Public Module Translator
         If limits.ContainsKey(0) Then out.Add(New Tok("r"c, "LIMIT " & limits(0)))
         JoinStrings(out)
         Return out
+    End Function
+
+    ''' <summary>(SELECT ...) UNION (SELECT ...): SQLite takes the parts of a compound SELECT without brackets.</summary>
+    Private Function UnbracketSelects(toks As List(Of Tok)) As List(Of Tok)
+        Dim drop As New HashSet(Of Integer)
+        For i = 0 To toks.Count - 2
+            If toks(i).Text <> "(" OrElse toks(i + 1).U <> "SELECT" Then Continue For
+            Dim e = Closing(toks, i)
+            Dim before = If(i = 0, "", toks(i - 1).U)
+            Dim after = If(e + 1 < toks.Count, toks(e + 1).U, "")
+            If {"UNION", "ALL", "EXCEPT", "INTERSECT"}.Contains(after) OrElse ({"UNION", "ALL", "EXCEPT", "INTERSECT"}.Contains(before) AndAlso (after = "" OrElse after = "ORDER" OrElse after = ")")) Then
+                drop.Add(i) : drop.Add(e)
+            End If
+        Next
+        If drop.Count = 0 Then Return toks
+        Return toks.Where(Function(t, k) Not drop.Contains(k)).ToList()
     End Function
 
     ''' <summary>A call of a T-SQL function with its arguments translated.</summary>

@@ -155,7 +155,7 @@ Public Module Values
         {4, "dd.MM.yy"}, {104, "dd.MM.yyyy"}, {5, "dd-MM-yy"}, {105, "dd-MM-yyyy"}, {6, "dd MMM yy"}, {106, "dd MMM yyyy"},
         {7, "MMM dd, yy"}, {107, "MMM dd, yyyy"}, {8, "HH:mm:ss"}, {108, "HH:mm:ss"}, {10, "MM-dd-yy"}, {110, "MM-dd-yyyy"},
         {11, "yy/MM/dd"}, {111, "yyyy/MM/dd"}, {12, "yyMMdd"}, {112, "yyyyMMdd"}, {20, "yyyy-MM-dd HH:mm:ss"},
-        {120, "yyyy-MM-dd HH:mm:ss"}, {21, DateFormat}, {121, DateFormat}, {23, "yyyy-MM-dd"}, {126, "yyyy-MM-ddTHH:mm:ss.fff"}}
+        {120, "yyyy-MM-dd HH:mm:ss"}, {21, DateFormat}, {121, DateFormat}, {14, "HH:mm:ss:fff"}, {114, "HH:mm:ss:fff"}, {13, "dd MMM yyyy HH:mm:ss:fff"}, {113, "dd MMM yyyy HH:mm:ss:fff"}, {23, "yyyy-MM-dd"}, {126, "yyyy-MM-ddTHH:mm:ss.fff"}}
 
     ''' <summary>CONVERT(type, value[, style]) and CAST(value AS type).</summary>
     Public Function ConvertTo(type As Object, v As Object, style As Object) As Object
