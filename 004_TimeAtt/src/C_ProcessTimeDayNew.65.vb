@@ -294,4 +294,59 @@ Partial Public Class C_ProcessTimeDayNew
             Process_in_Day.LeaveD(dr("ID_Leave")) += MM
         End If
     End Sub
+
+    ''' <summary>
+    ''' Clock-in and clock-out of the shift from the punches SelectTime left in draTime: the
+    ''' earliest is the clock-in and the latest the clock-out; a single punch is the clock-in when
+    ''' nearer the shift's start, otherwise the clock-out. Their statuses and machines go to
+    ''' STimeinout(1..2) and SMachine(1..2).
+    ''' </summary>
+    Sub CalTime_Case1()
+        Process_in_Day.Time_in = Nothing
+        Process_in_Day.Time_Out = Nothing
+        Dim P As New List(Of DataRow)
+        If draTime IsNot Nothing Then P.AddRange(draTime)
+        P.Sort(Function(a, b) CDate(a("DateInOut")).CompareTo(CDate(b("DateInOut"))))
+        Dim drIn As DataRow = Nothing, drOut As DataRow = Nothing
+        If P.Count >= 2 Then
+            drIn = P(0) : drOut = P(P.Count - 1)
+        ElseIf P.Count = 1 Then
+            Dim T As Date = P(0)("DateInOut")
+            If Math.Abs(DateDiff(DateInterval.Minute, Shift_in_Day1.TimeIn, T)) <= Math.Abs(DateDiff(DateInterval.Minute, T, Shift_in_Day1.TimeOut)) Then
+                drIn = P(0)
+            Else
+                drOut = P(0)
+            End If
+        End If
+        If drIn IsNot Nothing Then
+            Process_in_Day.Time_in = drIn("DateInOut")
+            Process_in_Day.STimeinout(1) = drIn("ID_SInOut") & ""
+            Process_in_Day.SMachine(1) = drIn("MachineNo") & ""
+        End If
+        If drOut IsNot Nothing Then
+            Process_in_Day.Time_Out = drOut("DateInOut")
+            Process_in_Day.STimeinout(2) = drOut("ID_SInOut") & ""
+            Process_in_Day.SMachine(2) = drOut("MachineNo") & ""
+        End If
+        Process_in_Day.CkNO_TimeIn = drIn Is Nothing
+        Process_in_Day.CkNO_TimeOut = drOut Is Nothing
+    End Sub
+
+    ''' <summary>
+    ''' The day's credited (C_inc) and deducted (C_Dec) minutes before the cuts: on a working day
+    ''' with neither clock-in nor clock-out the part of the day not on leave is deducted, otherwise
+    ''' it is credited; days off count neither. The steps after it balance the two with the leave.
+    ''' </summary>
+    Sub Count_Day()
+        Process_in_Day.C_inc = 0
+        Process_in_Day.C_Dec = 0
+        If Process_in_Day.TypeOT <> "N" Then Exit Sub
+        Dim Rest As Integer = Companysetup.HP_PersonID - Process_in_Day.TLeaveD - Process_in_Day.TLeaveI
+        If Rest < 0 Then Rest = 0
+        If Process_in_Day.Time_in = Nothing And Process_in_Day.Time_Out = Nothing And Not Process_in_Day.CkTypeLeave_Full Then
+            Process_in_Day.C_Dec = Rest
+        Else
+            Process_in_Day.C_inc = Rest
+        End If
+    End Sub
 End Class
