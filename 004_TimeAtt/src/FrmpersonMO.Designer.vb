@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmAddpersonSys
+Partial Class FrmpersonMO
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -23,10 +23,12 @@ Partial Class frmAddpersonSys
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim GridEXLayout1 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAddpersonSys))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmpersonMO))
         Me.XpGradientPanel1 = New mdobler.XPCommonControls.XPGradientPanel
         Me.GridEX1 = New Janus.Windows.GridEX.GridEX
         Me.Button2 = New System.Windows.Forms.Button
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
         Me.XpGradientPanel1.SuspendLayout()
         CType(Me.GridEX1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -35,6 +37,8 @@ Partial Class frmAddpersonSys
         '
         Me.XpGradientPanel1.Controls.Add(Me.GridEX1)
         Me.XpGradientPanel1.Controls.Add(Me.Button2)
+        Me.XpGradientPanel1.Controls.Add(Me.Label1)
+        Me.XpGradientPanel1.Controls.Add(Me.TextBox1)
         Me.XpGradientPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.XpGradientPanel1.EndColor = System.Drawing.Color.LightSkyBlue
         Me.XpGradientPanel1.Location = New System.Drawing.Point(0, 0)
@@ -77,13 +81,29 @@ Partial Class frmAddpersonSys
         Me.Button2.TabIndex = 3
         Me.Button2.Text = "ปิด"
         '
-        'frmAddpersonSys
+        'FrmpersonMO
+        '
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(10, 113)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "รหัสพนักงาน"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(100, 110)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(150, 20)
+        Me.TextBox1.TabIndex = 1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(832, 446)
         Me.Controls.Add(Me.XpGradientPanel1)
-        Me.Name = "frmAddpersonSys"
+        Me.Name = "FrmpersonMO"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "เลือกพนักงาน"
         Me.XpGradientPanel1.ResumeLayout(False)
@@ -94,4 +114,6 @@ Partial Class frmAddpersonSys
     Friend WithEvents XpGradientPanel1 As mdobler.XPCommonControls.XPGradientPanel
     Friend WithEvents GridEX1 As Janus.Windows.GridEX.GridEX
     Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 End Class
