@@ -91,11 +91,11 @@ Partial Public Class frmApproveToPerson
 
     ''' <summary>Binds the edit panel's boxes to the columns of the loaded group row.</summary>
     Private Sub SetDataBindings(ByVal table As String, ByVal panel As Control)
-        txt_groupcode.DataBindings.Add("Text", ds_DataLoad, table & ".groupcode")
-        txt_remark.DataBindings.Add("Text", ds_DataLoad, table & ".remark")
+        txt_groupcode.DataBindings.Add("Text", ds_DataLoad, table & ".groupcode", True, DataSourceUpdateMode.OnPropertyChanged)
+        txt_remark.DataBindings.Add("Text", ds_DataLoad, table & ".remark", True, DataSourceUpdateMode.OnPropertyChanged)
         Dim mcc() As Janus.Windows.GridEX.EditControls.MultiColumnCombo = {mcc_PersonID1, mcc_PersonID2, mcc_PersonID3, mcc_PersonID4, mcc_PersonID5, mcc_PersonID6}
         For i As Integer = 0 To mcc.Length - 1
-            mcc(i).DataBindings.Add("Value", ds_DataLoad, table & ".personid" & (i + 1))
+            mcc(i).DataBindings.Add("Value", ds_DataLoad, table & ".personid" & (i + 1), True, DataSourceUpdateMode.OnPropertyChanged)
         Next
     End Sub
 

@@ -26,7 +26,8 @@ Public Class DataLayerTests
         c.ExecuteNonQuery()
         c.Close()
 
-        Assert.Equal("what?|12.50", SqlServerFixture.Scalar("select Note + '|' + convert(varchar(20), Amount) from Item where Code = 'BIND1'"))
+        Assert.Equal("what?", SqlServerFixture.Scalar("select Note from Item where Code = 'BIND1'"))
+        Assert.Equal(12.5D, CDec(SqlServerFixture.Scalar("select Amount from Item where Code = 'BIND1'")))
         Assert.Equal(DBNull.Value, SqlServerFixture.Scalar("select Amount from Item where Code = 'BIND2'"))
     End Sub
 
@@ -69,12 +70,12 @@ Public Class DataLayerTests
         Assert.False(da.Update(ds, "Item"))
         Assert.Equal("new", SqlServerFixture.Scalar("select Note from Item where Code = 'UPD1'"))
         Assert.Equal(0, Count("UPD2"))
-        Assert.Equal(7D, SqlServerFixture.Scalar("select Amount from Item where Code = 'UPD3'"))
+        Assert.Equal(7D, CDec(SqlServerFixture.Scalar("select Amount from Item where Code = 'UPD3'")))
         Assert.Null(t.GetChanges())
 
         ' A row the database refuses (Code is not null) makes Update report the failure.
-        t.Rows.Add(Nothing, Nothing)
         t.Columns("Code").AllowDBNull = True
+        t.Rows.Add(Nothing, Nothing)
         Assert.True(da.Update(ds, "Item"))
     End Sub
 

@@ -35,14 +35,15 @@ Public Class frmApproveToPersonTests
             Assert.Equal(1, tree.RowCount)
             Assert.Equal("G1", CType(Member(frm, "txt_groupcode"), TextBox).Text)
 
+            Dim loaded As DataSet = CType(frm.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataSet)
+            Assert.Null(loaded.GetChanges())
             Click(frm, 2)
             CType(Member(frm, "mcc_PersonID2"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = 12D
             Click(frm, 4)
         End Using
         closer.Stop()
 
-        Assert.Equal(12D, SqlServerFixture.Scalar("select personid2 from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
-        Assert.Equal(11D, SqlServerFixture.Scalar("select personid1 from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
-        Assert.Equal(1, SqlServerFixture.Scalar("select count(*) from TAM_ApproveLeaveCmb where groupid = 1 and cmbid = 12"))
+        Assert.Equal("11|12", SqlServerFixture.Scalar("select convert(varchar(10), personid1) + '|' + convert(varchar(10), personid2) from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
+        Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAM_ApproveLeaveCmb where groupid = 1 and cmbid = 12")))
     End Sub
 End Class
