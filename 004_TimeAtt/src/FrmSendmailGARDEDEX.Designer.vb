@@ -41,7 +41,6 @@ Partial Class FrmSendmailGARDEDEX
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim GridEXLayout35 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout25 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout37 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout38 As Janus.Windows.GridEX.GridEXLayout

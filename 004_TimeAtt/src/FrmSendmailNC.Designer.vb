@@ -92,12 +92,10 @@ Partial Class FrmSendmailNC
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim GridEXLayout35 As Janus.Windows.GridEX.GridEXLayout = New Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout25 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout37 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout38 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout39 As Janus.Windows.GridEX.GridEXLayout
-        Dim GridEXLayout36 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout40 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout41 As Janus.Windows.GridEX.GridEXLayout
         Dim GridEXLayout42 As Janus.Windows.GridEX.GridEXLayout
@@ -109,7 +107,6 @@ Partial Class FrmSendmailNC
         GridEXLayout38 = New Janus.Windows.GridEX.GridEXLayout
         GridEXLayout39 = New Janus.Windows.GridEX.GridEXLayout
         GridEXLayout40 = New Janus.Windows.GridEX.GridEXLayout
-        GridEXLayout36 = New Janus.Windows.GridEX.GridEXLayout
         GridEXLayout41 = New Janus.Windows.GridEX.GridEXLayout
         GridEXLayout42 = New Janus.Windows.GridEX.GridEXLayout
         GridEXLayout43 = New Janus.Windows.GridEX.GridEXLayout

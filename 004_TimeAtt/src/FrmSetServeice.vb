@@ -402,4 +402,14 @@ Partial Public Class FrmSetServeice
     Private Sub FrmSetServeice_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
         Save()
     End Sub
+    ''' <summary>
+    ''' The database case whose service settings also keep the absence, clock-in and behaviour
+    ''' percentages. Its stored number is not in the sources; the member holds a value no
+    ''' E_TigerTypeCase_ForDatabase takes until the real number is written here.
+    ''' </summary>
+    Private NotInheritable Class E_Tiger
+        Public Enum E_TigerType
+            PRIRIFEN = -131
+        End Enum
+    End Class
 End Class
