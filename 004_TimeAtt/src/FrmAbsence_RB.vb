@@ -33,7 +33,7 @@ Public Class FrmAbsence_RB
         Me.Close()
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim frm As New FrmSetEmail
+        Dim frm As New FrmSetemailRB
         frm.ShowDialog()
     End Sub
     Sub LoadEmailText()

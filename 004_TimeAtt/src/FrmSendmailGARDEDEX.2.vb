@@ -537,7 +537,7 @@ Partial Public Class FrmSendmailGARDEDEX
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim frm As New FrmSetEmail
+        Dim frm As New FrmSetemailRB
         frm.ShowDialog()
     End Sub
 

@@ -470,7 +470,7 @@ Partial Public Class FrmSendmailNC
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim FrmsetMailconfig As New FrmSetEmail
+        Dim FrmsetMailconfig As New FrmSetemailRB
 
         FrmsetMailconfig.ShowDialog()
     End Sub

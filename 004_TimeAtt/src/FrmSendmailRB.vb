@@ -361,7 +361,7 @@ Partial Public Class FrmSendmailRB
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs)
-        Dim F As New FrmSetEmail
+        Dim F As New FrmSetemailRB
         F.ShowDialog()
 
     End Sub

@@ -203,7 +203,7 @@ LoginTime.L_Wh & "   and PNT_PersonDetail.Email <>''   " & sqlw & "  Order by PN
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim FrmSetEmail As New FrmSetEmail
+        Dim FrmSetEmail As New FrmSetemailRB
         FrmSetEmail.ShowDialog()
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

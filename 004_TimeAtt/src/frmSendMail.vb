@@ -646,7 +646,7 @@ Public Class frmSendMail
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim fs As New FrmSetEmail
+        Dim fs As New FrmSetemailRB
         fs.ShowDialog()
     End Sub
 
