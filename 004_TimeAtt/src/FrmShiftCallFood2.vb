@@ -545,4 +545,81 @@ Public Class FrmShiftCallFood2
             Call ShowData()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Recalculates the month as FrmShiftCallFood does: one row per person with the day codes,
+    ''' holiday flags and the count of working days that earn the daily meal rate. The overtime
+    ''' meal money (Food_OVOT, Count_OVOT) stays 0, as the overtime figures are not read here.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        LoadData()
+        Dim ro_Person As DataRow
+        Dim i As Integer
+        Dim count(2) As Long
+        xgp1.Visible = True
+        xgp2.Visible = True
+        XtraProgressBar1.Visible = True
+        Me.Refresh()
+        Try
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()
+            ' Clears the month's rows before recalculating. If this fails it is rolled back, and
+            ' the loop still runs and updates any rows that remain.
+            cmdsqlStr = " delete  tmp_ZenvolorFood Where M_= " & CCmMonth.Value.Month
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+        End Try
+
+        count(0) = 0
+        count(1) = 0
+        count(2) = 0
+        count(0) = ds_Table.Tables("DataTime").Rows.Count
+        XtraProgressBar1.BarValue = 0
+        For Each ro_Person In ds_Table.Tables("DataTime").Rows
+            ' Lets the form repaint and show progress during the per-person database round trips.
+            Application.DoEvents()
+            ' D, H and OT must be reset for each person. Ck_Data only writes days that have a
+            ' value, so without this reset a blank day would keep the previous person's shift.
+            For i = 1 To 31
+                D(i) = ""
+                H(i) = False
+                OT(i) = 0
+            Next
+            ck = ""
+            Food_OVOT = 0
+            Count_OVOT = 0
+            LoadShiftEmp(ro_Person("personid"))
+            ' Appending "" turns a null template id into "", and Val then gives 0.
+            Loadplate(Val(ro_Person("ID_Shifttemplate") & ""))
+            Ck_Data()
+            tmpFood = 0
+            ' Counts the days that have a shift code and are not holidays. For example, 22
+            ' scheduled days with 2 holidays gives 20.
+            For i = 1 To 31
+                If D(i) <> "" And H(i) = False Then
+                    tmpFood = tmpFood + 1
+                End If
+            Next
+            ' OrderShift is always 1 here. The Integer is converted to the String parameter.
+            SaveData(ro_Person("personid"), 1)
+
+            count(1) = count(1) + 1
+            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                ' Percentage of people done. For example, 37 of 150 gives Int(24.67) = 24. The
+                ' loop body never runs when count(0) is 0, so there is no division by zero.
+                XtraProgressBar1.BarValue = Int(count(1) / count(0) * 100)
+                XtraProgressBar1.TextBegin = "กำลังเตรียมข้อมูล"
+                XtraProgressBar1.BarPerformStep()
+            End If
+        Next
+
+        xgp1.Visible = False
+        xgp2.Visible = False
+        ShowData()
+    End Sub
 End Class
