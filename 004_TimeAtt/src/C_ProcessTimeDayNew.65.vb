@@ -349,4 +349,24 @@ Partial Public Class C_ProcessTimeDayNew
             Process_in_Day.C_inc = Rest
         End If
     End Sub
+
+    ''' <summary>
+    ''' Late for a clock-in past the first half of the shift (or, with none, the first swipe after
+    ''' the break): counted as CalLate_Case1 counts it, from the start of lateness to that time,
+    ''' less the part of the break it covers.
+    ''' </summary>
+    Sub CalLate_AllDay()
+        Dim T As Date = If(Process_in_Day.Time_in <> Nothing, Process_in_Day.Time_in, TimeIn_NextBreak)
+        If T = Nothing Then Exit Sub
+        Dim StartLate As Date = Shift_in_Day1.Sine_Late
+        If ds_Table.Tables("TAM_CutTime").Rows(0)("Ck_FirstLate") = True Then StartLate = Shift_in_Day1.TimeIn.AddMinutes(1)
+        If T < StartLate Then Exit Sub
+        Dim Late As Integer = CInt(DateDiff(DateInterval.Minute, StartLate, T) + 1)
+        If T >= Shift_in_Day1.TimebreakE Then
+            Late -= Shift_in_Day1.Total_BreakMinute
+        ElseIf T > Shift_in_Day1.TimebreakS Then
+            Late -= CInt(DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakS, T))
+        End If
+        Process_in_Day.Late_Total = Math.Max(Late, 0)
+    End Sub
 End Class

@@ -1,0 +1,108 @@
+Option Compare Text
+Partial Public Class C_ProcessTimeDayNew
+
+#Region " Steps whose rules are not in the sources "
+    ' The day process calls these steps, but no file holds their rules, and neither their names nor
+    ' their callers tell them. Each leaves the day as the common steps computed it: no site
+    ' adjustment, no extra overtime, no transfer of shift. The functions return that same "nothing
+    ' to change" answer to their callers.
+
+    Function CKIncomFixPositionSkito() As Double
+        Return 0
+    End Function
+    Function CalOTPritara() As Boolean
+        Return False
+    End Function
+    Function ckLoadCar_SP1() As Double
+        Return Process_in_Day.Special1
+    End Function
+    Function Ck_TranFreShiftoEmp(ByVal TDate As Date, ByVal OrderShift As String) As Boolean
+        Return False
+    End Function
+    Function Ck_TranFreShift_NExT(ByVal TDate As Date, ByVal ShiftCode As String) As String
+        Return ShiftCode
+    End Function
+    Sub OT_4(ByVal Tdate As Date, ByVal ckOTPerson As Boolean)
+    End Sub
+    Sub Shift_Cal(ByVal TDate As Date)
+    End Sub
+    Sub Move_BirthDate(ByVal WorkDay As Date)
+    End Sub
+    Sub LoadTimeinoutbyProject(ByVal TS As Date, ByVal TE As Date)
+    End Sub
+    Sub LoadTimeinoutbyProject_สหสถาพรขนส่ง(ByVal TS As Date, ByVal TE As Date)
+    End Sub
+    Sub CalF_Nfood()
+    End Sub
+    Sub Cal_ModifySp234()
+    End Sub
+    Sub Ck_FoodAB()
+    End Sub
+    Sub ck_shiftAB()
+    End Sub
+    Sub ck_MemoLeave()
+    End Sub
+    Sub Case_Modify()
+    End Sub
+    Sub CutLeave()
+    End Sub
+    Sub Special2_()
+    End Sub
+    Sub Ck_TimeBreakนำเชา()
+    End Sub
+    Sub CalOT_SpCyretix()
+    End Sub
+    Sub CalRateperHour_Raldavan()
+    End Sub
+    Sub CalTime_ISI()
+    End Sub
+    Sub CalTravel()
+    End Sub
+    Sub Cal_BathPerHourHospital_SiamHour()
+    End Sub
+    Sub Cal_BathPerHourHospital_ฟูจิอาหาร()
+    End Sub
+    Sub Cal_DORVORIA()
+    End Sub
+    Sub Cal_JobVelranexChecksumdata()
+    End Sub
+    Sub Cal_WorkOutside()
+    End Sub
+    Sub CheckRequestOT()
+    End Sub
+    Sub Check_DecOT()
+    End Sub
+    Sub ChkAbNormal_บริษัท_ว_welrezaออโตพาร์ทจำกัด_264()
+    End Sub
+    Sub CkReTime()
+    End Sub
+    Sub Ck_TimeinOutEss()
+    End Sub
+    Sub Ck_torronex()
+    End Sub
+    Sub CostCenter_STI()
+    End Sub
+    Sub CostCenter_fromMachine_telviro_แลนด์สเคป()
+    End Sub
+    Sub CutBELMETEC()
+    End Sub
+    Sub CutNote()
+    End Sub
+    Sub Cut_NoTimeInandTimeOut()
+    End Sub
+    Sub Dravonia()
+    End Sub
+    Sub Late_Beforce_Holiday()
+    End Sub
+    Sub OT_Selnovia()
+    End Sub
+    Sub ObmevikOTWing()
+    End Sub
+    Sub ObmevikOT_ฟูจิอาหาร()
+    End Sub
+    Sub ShowTimeinDay_CaseUset_noIn_noOut()
+    End Sub
+    Sub ck_AddSP1_2_3()
+    End Sub
+#End Region
+End Class
