@@ -1,4 +1,3 @@
-Imports TimeAtt.Base
 
 ''' <summary>
 ''' Draws a Bar, Pie or Line chart and its key as images. Bars and line points are scaled so the
@@ -10,7 +9,7 @@ Public Class Render
     Private Const Margin As Integer = 10
     Private Const BarStep As Integer = 30
 
-    Public Function DrawChart(ByVal Chart As BaseChart) As Bitmap
+    Public Function DrawChart(ByVal Chart As Base.BaseChart) As Bitmap
         Dim Size As Size = ChartSize(Chart)
         Dim Bmp As New Bitmap(Math.Max(Size.Width, 1), Math.Max(Size.Height, 1))
         Using G As Graphics = Graphics.FromImage(Bmp)
@@ -18,11 +17,11 @@ Public Class Render
             G.Clear(Chart.Color)
             Dim Area As New Rectangle(Margin, Margin, Bmp.Width - 2 * Margin, Bmp.Height - 2 * Margin)
             Select Case Chart.ChartType
-                Case b_ChartType.Bar
+                Case Base.b_ChartType.Bar
                     DrawBars(G, DirectCast(Chart, Bar.BarChart), Area)
-                Case b_ChartType.Pie
+                Case Base.b_ChartType.Pie
                     DrawPie(G, DirectCast(Chart, Pie.PieChart))
-                Case b_ChartType.Line
+                Case Base.b_ChartType.Line
                     DrawLine(G, DirectCast(Chart, Line.LineChart), Area)
             End Select
             If Chart.GraphBorder Then G.DrawRectangle(Pens.Black, 0, 0, Bmp.Width - 1, Bmp.Height - 1)
@@ -33,9 +32,9 @@ Public Class Render
     ''' <summary>
     ''' The key lists the title and, for each chunk with a text, a box in its colour and the text.
     ''' </summary>
-    Public Function DrawKey(ByVal Chart As BaseChart) As Bitmap
-        Dim Rows As New List(Of BaseChunk)
-        For Each C As BaseChunk In Chart.Chunks
+    Public Function DrawKey(ByVal Chart As Base.BaseChart) As Bitmap
+        Dim Rows As New List(Of Base.BaseChunk)
+        For Each C As Base.BaseChunk In Chart.Chunks
             If C.Text & "" <> "" Then Rows.Add(C)
         Next
         Using TitleFont As New Font(SystemFonts.DefaultFont, Chart.KeyTitleFontStyle)
@@ -44,7 +43,7 @@ Public Class Render
             Using Measure As New Bitmap(1, 1)
                 Using G As Graphics = Graphics.FromImage(Measure)
                     Width = Math.Max(Width, CInt(G.MeasureString(Chart.KeyTitle & "", TitleFont).Width) + 2 * Margin)
-                    For Each C As BaseChunk In Rows
+                    For Each C As Base.BaseChunk In Rows
                         Width = Math.Max(Width, CInt(G.MeasureString(C.Text, SystemFonts.DefaultFont).Width) + RowH + 2 * Margin)
                     Next
                 End Using
@@ -54,7 +53,7 @@ Public Class Render
                 G.Clear(Chart.Color)
                 G.DrawString(Chart.KeyTitle & "", TitleFont, Brushes.Black, Margin, Margin)
                 Dim Y As Integer = Margin + RowH
-                For Each C As BaseChunk In Rows
+                For Each C As Base.BaseChunk In Rows
                     Using B As New SolidBrush(C.Color)
                         G.FillRectangle(B, Margin, Y + 2, RowH - 6, RowH - 6)
                     End Using
@@ -66,24 +65,24 @@ Public Class Render
         End Using
     End Function
 
-    Private Function ChartSize(ByVal Chart As BaseChart) As Size
+    Private Function ChartSize(ByVal Chart As Base.BaseChart) As Size
         If Not Chart.AutoSize Then Return Chart.ImageSize
         Dim Count As Integer = Math.Max(Chart.Chunks.Count, 1)
         Select Case Chart.ChartType
-            Case b_ChartType.Pie
+            Case Base.b_ChartType.Pie
                 Dim P As Pie.PieChart = DirectCast(Chart, Pie.PieChart)
                 Return New Size(P.Diameter + 2 * Margin, P.Diameter + P.Thickness + 2 * Margin)
-            Case b_ChartType.Bar
-                If DirectCast(Chart, Bar.BarChart).Alignment <= b_BarTypes.HorizontalRight Then
+            Case Base.b_ChartType.Bar
+                If DirectCast(Chart, Bar.BarChart).Alignment <= Base.b_BarTypes.HorizontalRight Then
                     Return New Size(Chart.ImageSize.Width, Count * BarStep + 2 * Margin)
                 End If
         End Select
         Return New Size(Count * BarStep + 2 * Margin, Chart.ImageSize.Height)
     End Function
 
-    Private Shared Function MaxValue(ByVal Chunks As IList(Of BaseChunk)) As Single
+    Private Shared Function MaxValue(ByVal Chunks As IList(Of Base.BaseChunk)) As Single
         Dim Max As Single = 0
-        For Each C As BaseChunk In Chunks
+        For Each C As Base.BaseChunk In Chunks
             If C.Value > Max Then Max = C.Value
         Next
         If Max <= 0 Then Max = 1
@@ -91,10 +90,10 @@ Public Class Render
     End Function
 
     Private Sub DrawBars(ByVal G As Graphics, ByVal Chart As Bar.BarChart, ByVal Area As Rectangle)
-        Dim Chunks As IList(Of BaseChunk) = Chart.BarSliceCollection
+        Dim Chunks As IList(Of Base.BaseChunk) = Chart.BarSliceCollection
         If Chunks.Count = 0 Then Exit Sub
         Dim Max As Single = MaxValue(Chunks)
-        Dim Horizontal As Boolean = Chart.Alignment <= b_BarTypes.HorizontalRight
+        Dim Horizontal As Boolean = Chart.Alignment <= Base.b_BarTypes.HorizontalRight
         Dim Across As Integer = If(Horizontal, Area.Height, Area.Width)
         Dim Along As Integer = If(Horizontal, Area.Width, Area.Height)
         ' With pairs, a slot holds two bars and the gap comes after the pair.
@@ -103,16 +102,16 @@ Public Class Render
         Dim SlotW As Single = Across / Slots
         Dim BarW As Single = Math.Max(1, SlotW * 0.8F / PerSlot)
         For i As Integer = 0 To Chunks.Count - 1
-            Dim C As BaseChunk = Chunks(i)
+            Dim C As Base.BaseChunk = Chunks(i)
             Dim Pos As Single = (i \ PerSlot) * SlotW + SlotW * 0.1F + (i Mod PerSlot) * BarW
             Dim Len As Single = Math.Max(0, C.Value) / Max * Along
             Dim R As RectangleF
             Select Case Chart.Alignment
-                Case b_BarTypes.VerticalBottom
+                Case Base.b_BarTypes.VerticalBottom
                     R = New RectangleF(Area.Left + Pos, Area.Bottom - Len, BarW, Len)
-                Case b_BarTypes.VerticalTop
+                Case Base.b_BarTypes.VerticalTop
                     R = New RectangleF(Area.Left + Pos, Area.Top, BarW, Len)
-                Case b_BarTypes.HorizontalLeft
+                Case Base.b_BarTypes.HorizontalLeft
                     R = New RectangleF(Area.Left, Area.Top + Pos, Len, BarW)
                 Case Else
                     R = New RectangleF(Area.Right - Len, Area.Top + Pos, Len, BarW)
@@ -124,9 +123,9 @@ Public Class Render
     End Sub
 
     Private Sub DrawPie(ByVal G As Graphics, ByVal Chart As Pie.PieChart)
-        Dim Chunks As IList(Of BaseChunk) = Chart.PieSliceCollection
+        Dim Chunks As IList(Of Base.BaseChunk) = Chart.PieSliceCollection
         Dim Total As Single = 0
-        For Each C As BaseChunk In Chunks
+        For Each C As Base.BaseChunk In Chunks
             Total += Math.Max(0, C.Value)
         Next
         If Total <= 0 Then Exit Sub
@@ -134,7 +133,7 @@ Public Class Render
         ' The edge is drawn first, Thickness times one pixel lower each, in a darker shade.
         For Depth As Integer = Chart.Thickness To 0 Step -1
             Dim Start As Single = -90
-            For Each C As BaseChunk In Chunks
+            For Each C As Base.BaseChunk In Chunks
                 Dim Sweep As Single = Math.Max(0, C.Value) / Total * 360
                 Dim Col As Color = If(Depth = 0, C.Color, ControlPaint.Dark(C.Color))
                 Using B As New SolidBrush(Col)
@@ -146,10 +145,10 @@ Public Class Render
     End Sub
 
     Private Sub DrawLine(ByVal G As Graphics, ByVal Chart As Line.LineChart, ByVal Area As Rectangle)
-        Dim Chunks As IList(Of BaseChunk) = Chart.LinePlotCollection
+        Dim Chunks As IList(Of Base.BaseChunk) = Chart.LinePlotCollection
         If Chunks.Count = 0 Then Exit Sub
         Dim Max As Single = MaxValue(Chunks)
-        Dim Horizontal As Boolean = Chart.Alignment <> b_LineTypes.Vertical
+        Dim Horizontal As Boolean = Chart.Alignment <> Base.b_LineTypes.Vertical
         Dim Steps As Integer = Math.Max(Chunks.Count - 1, 1)
         Dim Points(Chunks.Count - 1) As Point
         For i As Integer = 0 To Chunks.Count - 1

@@ -1,7 +1,6 @@
-Imports TimeAtt.Base
 Namespace Bar
     Public Class BarSlice
-        Inherits BaseChunk
+        Inherits Base.BaseChunk
 
         Public Sub New(ByVal Value As Single, ByVal Color As System.Drawing.Color, ByVal Text As String)
             MyBase.New(Value, Color, Text)

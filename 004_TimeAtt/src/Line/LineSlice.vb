@@ -1,7 +1,6 @@
-Imports TimeAtt.Base
 Namespace Line
     Public Class LineSlice
-        Inherits BaseChunk
+        Inherits Base.BaseChunk
         ''' <summary>
         ''' Point is a structure, so an unassigned slice sits at (0,0).
         ''' </summary>

@@ -1,21 +1,20 @@
-Imports TimeAtt.Base
 Namespace Pie
     ''' <summary>
     ''' Slices share the circle by their values. Thickness is the depth of the pie's edge drawn below it.
     ''' </summary>
     Public Class PieChart
-        Inherits BaseChart
+        Inherits Base.BaseChart
         Public Diameter As Integer = 150
         Public Thickness As Integer
-        Public PieSliceCollection As New List(Of BaseChunk)
+        Public PieSliceCollection As New List(Of Base.BaseChunk)
 
-        Public Overrides ReadOnly Property ChartType() As b_ChartType
+        Public Overrides ReadOnly Property ChartType() As Base.b_ChartType
             Get
-                Return b_ChartType.Pie
+                Return Base.b_ChartType.Pie
             End Get
         End Property
 
-        Public Overrides ReadOnly Property Chunks() As IList(Of BaseChunk)
+        Public Overrides ReadOnly Property Chunks() As IList(Of Base.BaseChunk)
             Get
                 Return PieSliceCollection
             End Get
