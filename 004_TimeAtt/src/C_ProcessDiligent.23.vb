@@ -15,4 +15,11 @@ Partial Public Class C_ProcessDiligent
         If dt.Rows.Count > 0 Then Return Val(dt.Rows(0)("C") & "")
         Return 0
     End Function
+
+    ''' <summary>
+    ''' The savings step of TypeProcess 141; no file holds its rules, so the allowance stays as
+    ''' worked out above.
+    ''' </summary>
+    Sub CalSakon()
+    End Sub
 End Class

@@ -459,4 +459,12 @@ Partial Public Class frmMainTelrovik
 
 #End Region
 
+
+    ''' <summary>
+    ''' The start-up check for a newer program, run on a pool thread. No file tells where a newer
+    ''' program is published, so it finds none; the database upgrade offer (CkAlert.ckLase_Update)
+    ''' is made separately.
+    ''' </summary>
+    Private Sub CkUpdateprom(ByVal state As Object)
+    End Sub
 End Class

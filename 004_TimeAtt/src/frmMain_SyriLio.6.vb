@@ -305,7 +305,7 @@ Partial Public Class frmMain_SyriLio
     ''' </summary>
     Private Sub CommandBarButtonItem49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem49.Click
         Dim bc As New FrmReportView
-        bc._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        bc._ReportFile = New ReportClass
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptTAM_Leave.rpt")
         bc._ReportFile.Refresh()
         ' Unlike the holiday and payment-period reports, TAM_Leave is read without an ID_Company
@@ -326,7 +326,7 @@ Partial Public Class frmMain_SyriLio
 
     Private Sub CommandBarButtonItem47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem47.Click
         Dim bc As New FrmReportView
-        bc._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        bc._ReportFile = New ReportClass
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptTAM_Holiday.rpt")
         bc._ReportFile.Refresh()
 
@@ -345,7 +345,7 @@ Partial Public Class frmMain_SyriLio
 
     Private Sub CommandBarButtonItem50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem50.Click
         Dim bc As New FrmReportView
-        bc._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        bc._ReportFile = New ReportClass
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptTAM_Machine.rpt")
         bc._ReportFile.Refresh()
 
@@ -363,7 +363,7 @@ Partial Public Class frmMain_SyriLio
 
     Private Sub CommandBarButtonItem48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem48.Click
         Dim bc As New FrmReportView
-        bc._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        bc._ReportFile = New ReportClass
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptTAM_SETPayMent.rpt")
         bc._ReportFile.Refresh()
 
@@ -402,7 +402,7 @@ Partial Public Class frmMain_SyriLio
         Dim dssCutTime As New DataSet
         Dim cCutTime As New Mydata(adoConn, "", "")
         Dim bc As New FrmReportView
-        bc._ReportFile = New CrystalDecisions.CrystalReports.Engine.ReportClass
+        bc._ReportFile = New ReportClass
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptCutTime.rpt")
         bc._ReportFile.Refresh()
         ' The report reads only the first row of the result. If the company has no TAM_CutTime

@@ -126,4 +126,25 @@ Partial Public Class frmProcessAUTO
         Tdate(2) = If(Len(Tdate(2)) = 3 And i >= 0, (i + 1).ToString("00"), "")
     End Sub
 
+
+#Region " Steps whose rules are not in the sources "
+    ' The timer and the buttons call these site steps, but no file holds their file layouts or
+    ' exports. Each reports that it did nothing, so the run log shows it, and lets the run go on.
+
+    Sub Import_Vi()
+        ListBox1.Items.Add("Import_Vi : -")
+    End Sub
+    Sub SaveDRADEZA()
+        ListBox1.Items.Add("SaveDRADEZA : -")
+    End Sub
+    Sub ExportCSV()
+        ListBox1.Items.Add("ExportCSV : -")
+    End Sub
+    Sub Autoload_DorvoVel()
+        ListBox1.Items.Add("Autoload_DorvoVel : -")
+    End Sub
+    Sub LoadTimeRaldavan(ByVal FileName As String)
+        ListBox1.Items.Add("LoadTimeRaldavan : - " & FileName)
+    End Sub
+#End Region
 End Class

@@ -204,4 +204,10 @@ Partial Public Class frmUpdateDataBase
     Enum ENum_E_TigerTypeCase_ForDatabase
         อัพเดทปกติ_แต่ละบริษัท = 1
     End Enum
+    ''' <summary>
+    ''' The October 2006 step of Up2006. No file holds its statements (as in DB_UpdateDB), so it
+    ''' applies nothing and the steps after it run.
+    ''' </summary>
+    Sub Oct2006()
+    End Sub
 End Class
