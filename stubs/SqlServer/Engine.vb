@@ -78,8 +78,18 @@ Public Class Engine
         Run("ROLLBACK") : LastEndWasCommit = False
     End Sub
 
+    ''' <summary>Resets the session: open transaction rolled back, SET options and #temp tables gone.</summary>
+    Public Sub Reset()
+        If InTransaction Then Rollback()
+        FmtOnly = False : Browse = False : NoCount = False
+        For Each row In DirectCast(Run("SELECT name FROM sqlite_temp_master WHERE type = 'table' AND name LIKE '#%'", True), ResultSet).Rows
+            Run("DROP TABLE temp." & New Tok("q"c, CStr(row(0))).Sql())
+        Next
+    End Sub
+
     ' ---- batches ----
     Public Function Execute(sql As String, params As Dictionary(Of String, Object)) As List(Of Object)
+        If Trace Then Console.Error.WriteLine("[" & Spid & "] batch: " & sql)
         Dim results As New List(Of Object)
         vars = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         If params IsNot Nothing Then
@@ -535,12 +545,13 @@ Public Class Engine
             Dim row = schema.Rows(i)
             If TypeOf row("BaseTableName") Is String Then c.Table = CStr(row("BaseTableName"))
             If TypeOf row("BaseColumnName") Is String Then c.BaseColumn = CStr(row("BaseColumnName"))
-            Dim decl = If(c.Table = "", "", Values.ToText(EvalScalar("SELECT type FROM pragma_table_info(@__t) WHERE name = @__u", c.Table, c.BaseColumn)))
-            declared.Add(c.Table <> "" AndAlso c.SetType(decl))
-            If c.Table <> "" Then
-                c.Key = TypeOf row("IsKey") Is Boolean AndAlso CBool(row("IsKey"))
+            Dim info = If(c.Table = "", Nothing, DirectCast(Run("SELECT type, [notnull], pk FROM pragma_table_info(@__t) WHERE name = @__u", True, c.Table, c.BaseColumn), ResultSet))
+            declared.Add(info IsNot Nothing AndAlso info.Rows.Count = 1 AndAlso c.SetType(Values.ToText(info.Rows(0)(0))))
+            If declared(i) Then
+                c.Key = CLng(info.Rows(0)(2)) > 0
                 Dim idCol = EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", c.Table)
                 c.Identity = TypeOf idCol Is String AndAlso CStr(idCol).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
+                c.Nullable = Not (c.Key OrElse c.Identity OrElse CLng(info.Rows(0)(1)) = 1)
             End If
             rs.Columns.Add(c)
         Next

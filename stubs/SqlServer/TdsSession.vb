@@ -7,7 +7,7 @@ Public Class TdsSession
     Private ReadOnly client As TcpClient
     Private ReadOnly stream As NetworkStream
     Private outBuf As New MemoryStream()
-    Private w As New BinaryWriter(outBuf, Encoding.Unicode)
+    Private w As BinaryWriter = New BinaryWriter(outBuf, Encoding.Unicode)
     Private packetSize As Integer = 4096
     Private db As Engine
     Private transactionId As Long
@@ -22,9 +22,11 @@ Public Class TdsSession
     Public Sub Run()
         Try
             Do
-                Dim type As Byte
-                Dim msg = ReadMessage(type)
+                Dim type, status As Byte
+                Dim msg = ReadMessage(type, status)
                 If msg Is Nothing Then Exit Do
+                ' a pooled connection taken again: SQL Server's session reset
+                If (status And &H18) <> 0 AndAlso db IsNot Nothing Then db.Reset() : transactionId = 0
                 Select Case type
                     Case &H12 : PreLogin()
                     Case &H10 : Login(msg)
@@ -44,12 +46,12 @@ Public Class TdsSession
     End Sub
 
     ' ---- packets ----
-    Private Function ReadMessage(ByRef type As Byte) As Byte()
+    Private Function ReadMessage(ByRef type As Byte, ByRef status As Byte) As Byte()
         Dim all As New MemoryStream()
         Dim header(7) As Byte
         Do
             If Not ReadExact(header, 8) Then Return Nothing
-            type = header(0)
+            If all.Length = 0 Then type = header(0) : status = header(1)
             Dim len = (CInt(header(2)) << 8) Or header(3)
             Dim body(len - 9) As Byte
             If Not ReadExact(body, len - 8) Then Return Nothing
@@ -267,7 +269,18 @@ Public Class TdsSession
         w.Write(CByte(&H81)) : w.Write(CUShort(rs.Columns.Count))
         For Each c In rs.Columns
             w.Write(0) ' user type
-            w.Write(CUShort(1 Or 8 Or If(c.Identity, &H10, 0)))
+            w.Write(CUShort(If(c.Nullable, 1, 0) Or 8 Or If(c.Identity, &H10, 0)))
+            ' NOT NULL int, bit, float and datetime columns go as SQL Server's fixed-length types
+            If IsFixed(c) Then
+                Select Case c.Kind
+                    Case ColKind.Int : w.Write(CByte(If(c.Size = 1, &H30, If(c.Size = 2, &H34, If(c.Size = 4, &H38, &H7F)))))
+                    Case ColKind.Bit : w.Write(CByte(&H32))
+                    Case ColKind.Float : w.Write(CByte(&H3E))
+                    Case ColKind.DateTime : w.Write(CByte(&H3D))
+                End Select
+                WriteBVarChar(c.Name)
+                Continue For
+            End If
             Select Case c.Kind
                 Case ColKind.Int : w.Write(CByte(&H26)) : w.Write(CByte(c.Size))
                 Case ColKind.Bit : w.Write(CByte(&H68)) : w.Write(CByte(1))
@@ -310,8 +323,22 @@ Public Class TdsSession
         Next
     End Sub
 
+    Private Shared Function IsFixed(c As Column) As Boolean
+        Return Not c.Nullable AndAlso (c.Kind = ColKind.Int OrElse c.Kind = ColKind.Bit OrElse c.Kind = ColKind.Float OrElse c.Kind = ColKind.DateTime)
+    End Function
+
     Private Sub WriteValue(c As Column, v As Object)
         Dim isNull = v Is Nothing OrElse TypeOf v Is DBNull
+        If IsFixed(c) Then
+            Dim ms As New MemoryStream()
+            Dim saved = w
+            w = New BinaryWriter(ms)
+            If isNull Then v = 0L
+            WriteValue(New Column With {.Kind = c.Kind, .Size = c.Size}, v)
+            w = saved
+            w.Write(ms.ToArray(), 1, CInt(ms.Length) - 1)
+            Return
+        End If
         Select Case c.Kind
             Case ColKind.Int, ColKind.Bit, ColKind.Float, ColKind.Decimal, ColKind.DateTime, ColKind.Date
                 If isNull Then w.Write(CByte(0)) : Return
