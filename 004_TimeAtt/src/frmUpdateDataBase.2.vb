@@ -265,9 +265,9 @@ Partial Public Class frmUpdateDataBase
     ''' <summary>
     ''' code_ is filled at indexes 1 to 26 as "code,name". The split is on commas, so a name must
     ''' not contain one. A menu code is inserted only if no 'TA' row with that code exists yet, so
-    ''' running this again adds no duplicates.
+    ''' running this again adds no duplicates. Button1 (the 2005 update) runs it.
     ''' </summary>
-    Public Sub UpDateDataMenu()
+    Public Sub UpDateDataMenu() Handles Button1.Click
         Dim ds_DataLoad As New DataSet
         Dim adoconnect As Mydata
         adoconnect = New Mydata(adoConn, "", "")
