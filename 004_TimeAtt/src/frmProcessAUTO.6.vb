@@ -123,7 +123,7 @@ Partial Public Class frmProcessAUTO
                     ' SendEmail_Thread keeps only the last thread started, and errors raised
                     ' inside a thread never reach the Catch below.
                     SendEmail_Thread = New Thread(
-                       Sub() sendEmail_Ralvebex(sendEmail)
+                       Sub() sendEmail.Send()
                     )
                     SendEmail_Thread.Start()
                 Catch ex As Exception
