@@ -420,7 +420,7 @@ Partial Public Class frmAfterProcessDay
         LoadGx()
 
         If M_Declared.LoginTime.TypeProcess = 115 Then
-            VanChai()
+            QuateRio()
         End If
 
         ' OTA and OTB stay hidden unless TypeProcess is 116. Under 116 only OTA is forced visible,

@@ -199,7 +199,7 @@ Partial Public Class frmAfterProcessDay
                     End If
                     ' This block runs independently of the condition above, so it also executes
                     ' when that save was skipped.
-                    If LoginTime.Type_CaseProgram = 1 And LoginTime.TypeProcess = ProcessDay.ChangeShift Then
+                    If LoginTime.Type_CaseProgram = 1 And LoginTime.TypeProcess = Global.TimeAtt.ProcessDay.ChangeShift Then
 
                         Dim odrViewRowId As DataRowView = gexTime.GetRow().DataRow
                         Dim ValueField As Object = odrViewRowId.Row("ShiftCode", DataRowVersion.Original)

@@ -38,7 +38,7 @@ Partial Public Class frmTmpEmp
     Dim ds_TmpTime As New DataSet
     Dim da_SP As New Mydata(adoConn, "", "")
     Dim ds_SP As New DataSet
-    Dim ckshow As Integer = 0
+    Public ckshow As Integer = 0
     Dim ds_D As New DataSet
     Dim da_D As New Mydata(adoConn, "", "")
     ''' <summary>
