@@ -22,7 +22,13 @@ Public Class Engine
     Private vars As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
     Private textColumns As Dictionary(Of String, Boolean)
     Private viewsMade As Boolean
-    Private lastIdentity As Object
+    Private identityValue As Object
+
+    Public ReadOnly Property LastIdentity As Object
+        Get
+            Return identityValue
+        End Get
+    End Property
     Private rowCount As Long
     Private stopBatch As Boolean
 
@@ -93,7 +99,10 @@ Public Class Engine
         Dim results As New List(Of Object)
         vars = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         If params IsNot Nothing Then
-            For Each p In params : vars(If(p.Key.StartsWith("@"), p.Key, "@" & p.Key)) = p.Value : Next
+            ' a date written as text in a parameter is stored and compared like a date literal
+            For Each p In params
+                vars(If(p.Key.StartsWith("@"), p.Key, "@" & p.Key)) = If(TypeOf p.Value Is String, NormalizeDateText(CStr(p.Value)), p.Value)
+            Next
         End If
         stopBatch = False
         Try
@@ -209,7 +218,7 @@ Public Class Engine
                 Dim r = Run("INSERT INTO " & Expr(rest, Me))
                 If TypeOf r Is StatementDone AndAlso DirectCast(r, StatementDone).Count > 0 Then
                     Dim id = EvalScalar("SELECT last FROM __identity WHERE tbl = @__t", table)
-                    If Not Values.IsNull(id) Then lastIdentity = id
+                    If Not Values.IsNull(id) Then identityValue = id
                 End If
                 results.Add(Counted(r))
             Case "UPDATE"
@@ -506,7 +515,7 @@ Public Class Engine
                 If cmd.Parameters.Contains(n) Then Continue For
                 Dim v As Object
                 Select Case n.ToLowerInvariant()
-                    Case "@__identity", "@__scope_identity" : v = lastIdentity
+                    Case "@__identity", "@__scope_identity" : v = identityValue
                     Case "@__rowcount" : v = rowCount
                     Case "@__trancount" : v = If(InTransaction, 1L, 0L)
                     Case "@__error" : v = 0L

@@ -286,6 +286,8 @@ Public Module Values
                          End Function)
         f("ts_newid", Function(a) Guid.NewGuid().ToString().ToUpperInvariant())
         f("ts_db_name", Function(a) If(a.Length = 0 OrElse IsNull(a(0)), eng.DatabaseName, Engine.DatabaseNameOf(CInt(ToNumber(a(0))))))
+        f("ts_identity", Function(a) eng.LastIdentity)
+        f("ts_ident_current", Function(a) eng.EvalScalar("SELECT last FROM __identity WHERE tbl = @__t", ToText(a(0)).Split("."c).Last().Trim("["c, "]"c)))
         f("ts_object_id", Function(a) eng.ObjectId(ToText(a(0))))
         f("ts_col_length", Function(a) eng.ColLength(ToText(a(0)), ToText(a(1))))
         f("ts_hash_id", Function(a) CObj(CLng(StringComparer.OrdinalIgnoreCase.GetHashCode(ToText(a(0))) And &H7FFFFFFF)))
