@@ -13,6 +13,7 @@ Partial Public Class FrmReport2
     Dim ds_Table As New DataSet
     Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
     Public rpt_Name As String
+    Public Code_Report As String = ""
     Dim tmpSD(31) As String
     Dim ck_Shift As String
 
