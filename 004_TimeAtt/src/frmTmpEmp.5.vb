@@ -167,4 +167,31 @@ Partial Public Class frmTmpEmp
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Loads the person's time settings (TAP_DataTime, with the salary type from PNT_Person) into
+    ''' DataLoad for the bound boxes, then the person's special-money rows.
+    ''' </summary>
+    Public Sub LoadData(ByVal ID As String)
+        ds_DataLoad.Clear()
+        Reset()
+        sqlStr = "SELECT TAP_DataTime.*, (SELECT PNT_Person.TypeProcessSalary FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS TypeProcessSalary " & _
+                 " FROM TAP_DataTime Where TAP_DataTime.PersonID=" & Val(ID)
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "DataLoad", False)
+        LoadData_Detail(ID)
+        If Val(ID) > 0 Then saveData_SP1_3(0)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the edited time settings, the special-money grid and the SP3 start date of the
+    ''' person on show.
+    ''' </summary>
+    Public Function Data_SaveAdd() As Boolean
+        Me.BindingContext(ds_DataLoad, "DataLoad").EndCurrentEdit()
+        da_DataLoad.Update(ds_DataLoad, "DataLoad")
+        grd_Detail.UpdateData()
+        If ds_SP.Tables.Contains("ckData") Then da_SP.Update(ds_SP, "ckData")
+        saveData_SP1_3(1)
+        Return True
+    End Function
 End Class
