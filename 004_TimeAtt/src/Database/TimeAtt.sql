@@ -19,38 +19,38 @@ GO
 
 CREATE TABLE [dbo].[ADM_ckMenu] (
 	[ID_Menu] [numeric](18, 0) NULL,
-	[ID_User] [numeric](18,0) NULL
+	[ID_User] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[ADM_ckMenu_Telrovik] (
-	[ckView] [int] NULL,
-	[ckAdd] [int] NULL,
-	[ckEdit] [int] NULL,
+	[ckView] [bit] NULL,
+	[ckAdd] [bit] NULL,
+	[ckEdit] [bit] NULL,
 	[CkDel] [bit] NULL,
 	[ID_ckADM_Menu] [numeric](18, 0) NULL,
 	[ID_Menu] [numeric](18, 0) NULL,
-	[ID_User] [numeric](18,0) NULL
+	[ID_User] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[ADM_CkProgram] (
-	[ProCode] [nvarchar](50) NULL,
+	[ProCode] [nvarchar](250) NULL,
 	[UserID] [nvarchar](50) NULL
 )
 GO
 
 CREATE TABLE [dbo].[ADM_ckReport] (
 	[View_Report] [nvarchar](250) NULL,
-	[ID_Report] [numeric](18,0) NULL,
-	[ID_User] [numeric](18,0) NULL
+	[ID_Report] [numeric](18, 0) NULL,
+	[ID_User] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[ADM_ckReport_Telrovik] (
 	[View_Report] [nvarchar](250) NULL,
-	[ID_Report] [numeric](18,0) NULL,
-	[ID_User] [numeric](18,0) NULL
+	[ID_Report] [numeric](18, 0) NULL,
+	[ID_User] [numeric](18, 0) NULL
 )
 GO
 
@@ -62,7 +62,7 @@ GO
 CREATE TABLE [dbo].[ADM_Menu] (
 	[ID_Menu] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Menu_Prog] [nvarchar](250) NULL,
-	[Menu_Code] [nvarchar](50) NULL,
+	[Menu_Code] [nvarchar](250) NULL,
 	[Menu_NameT] [nvarchar](250) NULL,
 	[Menu_NameE] [nvarchar](250) NULL,
 	[Menu] [nvarchar](250) NULL,
@@ -73,7 +73,7 @@ GO
 CREATE TABLE [dbo].[ADM_Menu_Telrovik] (
 	[ID_Menu] [numeric](18, 0) NULL,
 	[Menu_Prog] [nvarchar](250) NULL,
-	[Menu_Code] [nvarchar](50) NULL,
+	[Menu_Code] [nvarchar](250) NULL,
 	[Menu_NameT] [nvarchar](250) NULL,
 	[Menu_NameE] [nvarchar](250) NULL,
 	[FormName] [nvarchar](250) NULL,
@@ -82,7 +82,7 @@ CREATE TABLE [dbo].[ADM_Menu_Telrovik] (
 GO
 
 CREATE TABLE [dbo].[ADM_Program] (
-	[ProCode] [nvarchar](50) NULL,
+	[ProCode] [nvarchar](250) NULL,
 	[ProName] [nvarchar](250) NULL,
 	[ProName_E] [nvarchar](250) NULL
 )
@@ -91,7 +91,7 @@ GO
 CREATE TABLE [dbo].[ADM_Report] (
 	[ID_Report] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Report_Prog] [nvarchar](250) NULL,
-	[Report_Code] [nvarchar](50) NULL,
+	[Report_Code] [nvarchar](250) NULL,
 	[Report_NameT] [nvarchar](250) NULL,
 	[Report_NameE] [nvarchar](250) NULL,
 	[Report] [nvarchar](250) NULL,
@@ -100,9 +100,9 @@ CREATE TABLE [dbo].[ADM_Report] (
 GO
 
 CREATE TABLE [dbo].[ADM_Report_Telrovik] (
-	[ID_Report] [numeric](18,0) NULL,
+	[ID_Report] [numeric](18, 0) NULL,
 	[Report_Prog] [nvarchar](250) NULL,
-	[Report_Code] [nvarchar](50) NULL,
+	[Report_Code] [nvarchar](250) NULL,
 	[Report_NameT] [nvarchar](250) NULL,
 	[Report_NameE] [nvarchar](250) NULL,
 	[FormName] [nvarchar](250) NULL,
@@ -115,12 +115,7 @@ CREATE TABLE [dbo].[ADM_tblLabel] (
 	[tblLabelT] [nvarchar](250) NULL,
 	[tblLabelE] [nvarchar](250) NULL,
 	[Label] [nvarchar](250) NULL,
-	[id] [numeric](18,0) NULL,
-	[OT1] [float] NULL,
-	[OT2] [float] NULL,
-	[OT3] [float] NULL,
-	[OT4] [float] NULL,
-	[OT5] [float] NULL
+	[id] [numeric](18, 0) NULL
 )
 GO
 
@@ -138,14 +133,14 @@ GO
 
 CREATE TABLE [dbo].[ADM_UserPws] (
 	[Pws] [nvarchar](250) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[User2PWD] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[COM_Company] (
 	[ID_Company] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Company_Code] [nvarchar](50) NULL,
+	[Company_Code] [nvarchar](250) NULL,
 	[Company_NameT] [nvarchar](250) NULL,
 	[Company_NameE] [nvarchar](250) NULL,
 	CONSTRAINT [PK_COM_Company] PRIMARY KEY CLUSTERED ([ID_Company])
@@ -160,13 +155,13 @@ GO
 CREATE TABLE [dbo].[ct_making] (
 	[date_] [datetime] NULL,
 	[group_id] [numeric](18, 0) NULL,
-	[personid] [numeric](18,0) NULL
+	[personid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[CT_PersonMaking] (
 	[Total_money] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Date_] [datetime] NULL
 )
 GO
@@ -178,9 +173,9 @@ GO
 
 CREATE TABLE [dbo].[Dalnolor_ConfigAcne] (
 	[CK_DEL] [int] NULL,
-	[Cmb2ID] [numeric](18,0) NULL,
+	[Cmb2ID] [numeric](18, 0) NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
-	[Cmb2NameT] [text](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
 	[Month1] [float] NULL,
 	[Month2] [float] NULL,
 	[Month3] [float] NULL,
@@ -191,10 +186,9 @@ CREATE TABLE [dbo].[Dalnolor_ConfigAcne] (
 GO
 
 CREATE TABLE [dbo].[DOC_ConfigPathServer] (
-	[Eva_IDCompany] [numeric](18,0) NULL,
+	[Eva_IDCompany] [numeric](18, 0) NULL,
 	[Eva_Paht] [varchar](2000) NULL,
-	[IDCompany] [numeric](18,0) NULL,
-	[Icom] [nvarchar](250) NULL
+	[IDCompany] [numeric](18, 0) NULL
 )
 GO
 
@@ -207,7 +201,7 @@ GO
 CREATE TABLE [dbo].[DRAVADEX_Cmb2] (
 	[Cmb2ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
-	[Cmb2NameT] [text](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
 	CONSTRAINT [PK_DRAVADEX_Cmb2] PRIMARY KEY CLUSTERED ([Cmb2ID])
 )
 GO
@@ -218,79 +212,66 @@ CREATE TABLE [dbo].[DRAVADEX_Level] (
 GO
 
 CREATE TABLE [dbo].[EVM_Cmb1CP] (
-	[cmb1nameT] [text](100) NULL,
-	[Cmb1ID] [numeric](18,0) NULL,
+	[cmb1nameT] [nvarchar](100) NULL,
+	[Cmb1ID] [numeric](18, 0) NULL,
 	[cmb1nameE] [nvarchar](250) NULL,
-	[Cmb1code] [nvarchar](50) NULL,
-	[GradeE] [numeric](18,2) NULL,
-	[GradeGplus] [numeric](18,2) NULL,
-	[GradeG] [numeric](18,2) NULL,
-	[GradeP] [numeric](18,2) NULL,
-	[Gradei] [numeric](18,2) NULL,
+	[Cmb1code] [nvarchar](250) NULL,
+	[GradeE] [numeric](18, 2) NULL,
+	[GradeGplus] [numeric](18, 2) NULL,
+	[GradeG] [numeric](18, 2) NULL,
+	[GradeP] [numeric](18, 2) NULL,
+	[Gradei] [numeric](18, 2) NULL,
 	[fixname1] [varchar](250) NULL,
 	[fixname2] [varchar](250) NULL,
 	[fixname3] [varchar](250) NULL,
 	[unfixname1] [varchar](250) NULL,
 	[unfixname2] [varchar](250) NULL,
 	[unfixname3] [varchar](250) NULL,
-	[GradeE2] [numeric](18,2) NULL,
-	[GradeGplus2] [numeric](18,2) NULL,
-	[GradeG2] [numeric](18,2) NULL,
-	[GradeP2] [numeric](18,2) NULL,
-	[Gradei2] [numeric](18,2) NULL,
-	[GradeE3] [numeric](18,2) NULL,
-	[GradeGplus3] [numeric](18,2) NULL,
-	[GradeG3] [numeric](18,2) NULL,
-	[GradeP3] [numeric](18,2) NULL,
-	[Gradei3] [numeric](18,2) NULL
+	[GradeE2] [numeric](18, 2) NULL,
+	[GradeGplus2] [numeric](18, 2) NULL,
+	[GradeG2] [numeric](18, 2) NULL,
+	[GradeP2] [numeric](18, 2) NULL,
+	[Gradei2] [numeric](18, 2) NULL,
+	[GradeE3] [numeric](18, 2) NULL,
+	[GradeGplus3] [numeric](18, 2) NULL,
+	[GradeG3] [numeric](18, 2) NULL,
+	[GradeP3] [numeric](18, 2) NULL,
+	[Gradei3] [numeric](18, 2) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVM_EvolutionHeader] (
 	[hev_id] [numeric](18, 0) NULL,
-	[hev_code] [nvarchar](50) NULL,
+	[hev_code] [nvarchar](250) NULL,
 	[hev_name] [nvarchar](250) NULL,
-	[Chk_close] [varchar](500) NULL,
-	[TABLE_NAME] [nvarchar](250) NULL
+	[Chk_close] [varchar](500) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVM_Grade] (
-	[gde_id] [numeric](18,0) NULL,
+	[gde_id] [numeric](18, 0) NULL,
 	[gde_name] [nvarchar](250) NULL,
-	[set_id] [numeric](18,2) NULL,
-	[Finalpoint] [float] NULL,
+	[set_id] [numeric](18, 2) NULL,
 	[gde_startpoint] [float] NULL,
 	[gde_endpoint] [float] NULL,
-	[personid] [numeric](18,0) NULL,
-	[mev_evl] [numeric](18,2) NULL,
-	[Personcode] [varchar](50) NULL,
-	[fl] [nvarchar](250) NULL,
-	[Grade_name] [nvarchar](250) NULL,
-	[set_code] [nvarchar](50) NULL,
-	[Strengthsmemo] [nvarchar](250) NULL,
-	[Nexttimememo] [nvarchar](250) NULL,
-	[Competencymemo] [nvarchar](250) NULL,
-	[Kpimemo] [nvarchar](250) NULL,
-	[mev_remark] [varchar](500) NULL,
-	[T] [float] NULL,
-	[sheet1] [nvarchar](250) NULL,
+	[Finalpoint] [float] NULL,
 	[set_name] [nvarchar](250) NULL,
-	[ss] [nvarchar](250) NULL,
-	[tt] [nvarchar](250) NULL
+	[Personcode] [nvarchar](50) NULL,
+	[fl] [nvarchar](250) NULL,
+	[Grade_name] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVM_GroupDetail] (
 	[id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[grd_id] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[set_id] [numeric](18,2) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[set_id] [numeric](18, 2) NULL,
 	[Chk_close] [varchar](500) NULL,
 	[grd_no] [float] NULL,
 	[Header] [nvarchar](250) NULL,
 	[Chkold5] [int] NULL,
-	[set_rb_bel_id] [numeric](18,2) NULL,
+	[set_rb_bel_id] [numeric](18, 2) NULL,
 	CONSTRAINT [PK_EVM_GroupDetail] PRIMARY KEY CLUSTERED ([id])
 )
 GO
@@ -303,41 +284,41 @@ CREATE TABLE [dbo].[EVM_GroupSetSUS] (
 GO
 
 CREATE TABLE [dbo].[EVM_month] (
-	[mon_id] [numeric](18,0) NULL,
+	[mon_id] [numeric](18, 0) NULL,
 	[mon_nameT] [nvarchar](250) NULL,
 	[mon] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVM_PersonEvaluation] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[per2] [numeric](18) NULL,
 	[per3] [numeric](18) NULL,
-	[per1] [numeric](18,2) NULL,
+	[per1] [numeric](18, 2) NULL,
 	[grd_id] [numeric](18, 0) NULL,
 	[BlockOutPL] [bit] NULL,
 	[pev_no] [float] NULL,
 	[pev_id] [numeric](18, 0) NULL,
 	[Chk_close] [varchar](500) NULL,
 	[lBlockOutPL] [bit] NULL,
-	[set_rb_bel_id] [numeric](18,2) NULL,
+	[set_rb_bel_id] [numeric](18, 2) NULL,
 	[Person5] [nvarchar](250) NULL,
 	[Pergrd] [float] NULL,
 	[newPergrd] [nvarchar](250) NULL,
 	[Friend] [bit] NULL,
-	[per1per] [numeric](18,2) NULL,
-	[per2per] [numeric](18,2) NULL,
-	[per3per] [numeric](18,2) NULL,
-	[per4per] [numeric](18,2) NULL
+	[Per1per] [numeric](18, 2) NULL,
+	[Per2per] [numeric](18, 2) NULL,
+	[Per3per] [numeric](18, 2) NULL,
+	[Per4per] [numeric](18, 2) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVM_SetEvolution] (
-	[set_id] [numeric](18,2) NULL,
+	[set_id] [numeric](18, 2) NULL,
 	[set_name] [nvarchar](250) NULL,
 	[_SutPRIDETIX] [float] NULL,
 	[set_s3] [float] NULL,
-	[set_CODE] [nvarchar](50) NULL,
+	[set_CODE] [nvarchar](250) NULL,
 	[set_s5] [float] NULL,
 	[set_s6] [float] NULL,
 	[returnboss] [float] NULL,
@@ -363,45 +344,20 @@ CREATE TABLE [dbo].[EVM_SetEvolution] (
 	[ClosesetID] [numeric](18, 0) NULL,
 	[Header] [nvarchar](250) NULL,
 	[_SutCP] [float] NULL,
-	[dep_point] [numeric](18,2) NULL,
-	[dep_point6] [numeric](18,2) NULL,
-	[dep_point3] [numeric](18,2) NULL,
+	[dep_point] [numeric](18, 2) NULL,
+	[dep_point6] [numeric](18, 2) NULL,
+	[dep_point3] [numeric](18, 2) NULL,
 	[Month6_] [float] NULL,
 	[Month3_] [float] NULL,
 	[Type_CourseID] [numeric](18, 0) NULL,
 	[everMonth] [float] NULL,
-	[f] [float] NULL,
-	[l] [float] NULL,
-	[personid] [numeric](18,0) NULL,
-	[grd_id] [numeric](18, 0) NULL,
-	[T] [float] NULL,
-	[d] [float] NULL,
 	[hev_id] [numeric](18, 0) NULL,
-	[hev_code] [nvarchar](50) NULL,
-	[personcode] [varchar](50) NULL,
-	[fl] [nvarchar](250) NULL,
-	[mev_code] [nvarchar](50) NULL,
-	[mev_evl] [numeric](18,2) NULL,
-	[ss] [nvarchar](250) NULL,
-	[mev_totalpoint] [numeric](18,2) NULL,
-	[Strengthsmemo] [nvarchar](250) NULL,
-	[Nexttimememo] [nvarchar](250) NULL,
-	[Competencymemo] [nvarchar](250) NULL,
-	[Kpimemo] [nvarchar](250) NULL,
-	[mev_remark] [varchar](500) NULL,
-	[dev_pointsum] [float] NULL,
-	[dev_memo] [nvarchar](250) NULL,
-	[s1point] [float] NULL,
-	[s1pointfull] [float] NULL,
-	[mev_id] [numeric](18,0) NULL,
-	[Point] [float] NULL,
-	[pontfull] [nvarchar](250) NULL,
-	[per1] [numeric](18,2) NULL,
-	[gde_startpoint] [float] NULL,
-	[gde_endpoint] [float] NULL,
-	[gde_id] [numeric](18,0) NULL,
-	[gde_name] [nvarchar](250) NULL,
-	[Cmb1NameT] [text](100) NULL
+	[hes_no] [float] NULL,
+	[hes_weigth] [numeric](18, 2) NULL,
+	[hes_point] [numeric](18, 2) NULL,
+	[hev_target] [numeric](18, 2) NULL,
+	[hev_Detrail] [nvarchar](250) NULL,
+	[hev_reason] [nvarchar](250) NULL
 )
 GO
 
@@ -416,18 +372,6 @@ CREATE TABLE [dbo].[EVM_timeink] (
 	[Late1512] [float] NULL,
 	[Late60] [nvarchar](250) NULL,
 	[LateM60] [nvarchar](250) NULL,
-	[Finalpoint] [float] NULL,
-	[LateCount] [float] NULL,
-	[LateCount1560] [float] NULL,
-	[LateCountup60] [float] NULL,
-	[LeaveD2] [float] NULL,
-	[LeaveI2] [float] NULL,
-	[LeaveD3] [float] NULL,
-	[LeaveI3] [float] NULL,
-	[LeaveD1] [float] NULL,
-	[LeaveI1] [float] NULL,
-	[SummerAll] [float] NULL,
-	[DayAbs] [nvarchar](50) NULL,
 	[Sick2023_Begin] [nvarchar](250) NULL,
 	[Sick2023_SumLev1] [float] NULL,
 	[Sick2023_BeginLev2] [nvarchar](250) NULL,
@@ -435,10 +379,7 @@ CREATE TABLE [dbo].[EVM_timeink] (
 	[Late12] [nvarchar](250) NULL,
 	[Late6015] [nvarchar](250) NULL,
 	[Late6060] [nvarchar](250) NULL,
-	[LateM6060] [nvarchar](250) NULL,
-	[mev_evl] [numeric](18,2) NULL,
-	[Set_id] [numeric](18,2) NULL,
-	[Personid] [numeric](18,0) NULL
+	[LateM6060] [nvarchar](250) NULL
 )
 GO
 
@@ -449,7 +390,7 @@ CREATE TABLE [dbo].[EVM_Train] (
 GO
 
 CREATE TABLE [dbo].[EVM_Year] (
-	[yea_id] [numeric](18,0) NULL,
+	[yea_id] [numeric](18, 0) NULL,
 	[yea_nameT] [nvarchar](250) NULL,
 	[year1] [float] NULL,
 	[yea_nameE] [nvarchar](250) NULL
@@ -457,7 +398,7 @@ CREATE TABLE [dbo].[EVM_Year] (
 GO
 
 CREATE TABLE [dbo].[EVP_DetailEvolution] (
-	[mev_id] [numeric](18,0) NULL,
+	[mev_id] [numeric](18, 0) NULL,
 	[hes_id] [numeric](18, 0) NULL,
 	[dev_pointsum] [float] NULL,
 	[dev_memo] [nvarchar](250) NULL,
@@ -467,38 +408,46 @@ CREATE TABLE [dbo].[EVP_DetailEvolution] (
 	[dev_tr1seft] [nvarchar](250) NULL,
 	[dev_tr2seft] [nvarchar](250) NULL,
 	[dev_tr3seft] [nvarchar](250) NULL,
-	[dev_point] [float] NULL
+	[dev_point] [float] NULL,
+	[set_id] [numeric](18, 2) NULL,
+	[hev_id] [numeric](18, 0) NULL,
+	[hes_no] [float] NULL,
+	[hes_weigth] [numeric](18, 2) NULL,
+	[hes_point] [numeric](18, 2) NULL,
+	[hev_target] [numeric](18, 2) NULL,
+	[hev_Detrail] [nvarchar](250) NULL,
+	[hev_reason] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
 	[hes_id] [numeric](18, 0) NULL,
 	[hev_id] [numeric](18, 0) NULL,
-	[hev_target] [numeric](18,2) NULL,
-	[set_id] [numeric](18,2) NULL,
+	[hev_target] [numeric](18, 2) NULL,
+	[set_id] [numeric](18, 2) NULL,
 	[chk_close] [varchar](500) NULL,
 	[hes_no] [float] NULL,
-	[hes_weigth] [numeric](18,2) NULL,
+	[hes_weigth] [numeric](18, 2) NULL,
 	[hev_Detrail] [nvarchar](250) NULL,
 	[hev_reason] [nvarchar](250) NULL,
-	[hes_point] [numeric](18,2) NULL
+	[hes_point] [numeric](18, 2) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_Htime] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18,0) NULL,
-	[mon_id] [numeric](18,0) NULL
+	[yea_id] [numeric](18, 0) NULL,
+	[mon_id] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_Leave] (
-	[personid] [numeric](18,0) NULL,
+	[personid] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18,0) NULL,
-	[mon_id] [numeric](18,0) NULL,
-	[mev_id] [numeric](18,0) NULL,
+	[yea_id] [numeric](18, 0) NULL,
+	[mon_id] [numeric](18, 0) NULL,
+	[mev_id] [numeric](18, 0) NULL,
 	[lea_late] [nvarchar](250) NULL,
 	[lea_absentee] [nvarchar](250) NULL,
 	[lea_sick] [nvarchar](250) NULL,
@@ -526,25 +475,24 @@ CREATE TABLE [dbo].[EVP_Leave] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolution] (
-	[id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[mev_evl] [numeric](18,2) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[mev_evl] [numeric](18, 2) NULL,
+	[Personid] [numeric](18, 0) NULL,
 	[mev_code] [nvarchar](50) NULL,
 	[Finalpoint] [float] NULL,
-	[Set_id] [numeric](18,2) NULL,
-	[yea_id] [numeric](18,0) NULL,
+	[Set_id] [numeric](18, 2) NULL,
+	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
-	[mon_id] [numeric](18,0) NULL,
-	[mev_id] [numeric](18,0) NULL,
+	[mon_id] [numeric](18, 0) NULL,
+	[mev_id] [numeric](18, 0) NULL,
 	[Grade_Name] [nvarchar](250) NULL,
-	[gde_id] [numeric](18,0) NULL,
+	[gde_id] [numeric](18, 0) NULL,
 	[FinalpointP1] [float] NULL,
 	[Grade_Namep1] [nvarchar](250) NULL,
 	[Finalpointp2] [float] NULL,
 	[Grade_Namep2] [nvarchar](250) NULL,
 	[Finalpointp3] [float] NULL,
 	[Grade_Namep3] [nvarchar](250) NULL,
-	[yongpoints1] [numeric](18,2) NULL,
+	[yongpoints1] [numeric](18, 2) NULL,
 	[FinalPointACK] [float] NULL,
 	[GradeAck] [varchar](50) NULL,
 	[KingPoint1] [float] NULL,
@@ -578,16 +526,16 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 	[R1INK] [float] NULL,
 	[FinalPointACK1] [float] NULL,
 	[GradeINK] [varchar](50) NULL,
-	[mev_totalpoint] [numeric](18,2) NULL,
+	[mev_totalpoint] [numeric](18, 2) NULL,
 	[finalpointself] [float] NULL,
 	[sendtoper] [float] NULL,
-	[sendtoper1] [float] NULL,
+	[sendtoper1] [bit] NULL,
 	[sendtoper4] [float] NULL,
 	[per1HRProve] [float] NULL,
 	[UserAcepttoAll] [bit] NULL,
-	[HRProve] [float] NULL,
+	[HRProve] [bit] NULL,
 	[HRReason] [nvarchar](250) NULL,
-	[FinalNC] [numeric](18,2) NULL,
+	[FinalNC] [numeric](18, 2) NULL,
 	[BonusdelNC] [float] NULL,
 	[beforekatapart1] [float] NULL,
 	[beforekatapart2] [float] NULL,
@@ -596,23 +544,23 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 	[beforekatapart5] [float] NULL,
 	[beforekatapart6] [float] NULL,
 	[mev_BTotal] [numeric](18, 2) NULL,
-	[Mev_remark] [varchar](500) NULL,
+	[mev_remark] [varchar](500) NULL,
 	[Kpimemo] [nvarchar](250) NULL,
 	[Competencymemo] [nvarchar](250) NULL,
 	[Nexttimememo] [nvarchar](250) NULL,
 	[Strengthsmemo] [nvarchar](250) NULL,
-	[per1] [numeric](18,2) NULL,
+	[per1] [numeric](18, 2) NULL,
 	[lBlockOutPL] [bit] NULL,
 	[Grader1] [varchar](50) NULL,
-	[yongpoints2] [numeric](18,2) NULL,
-	[yongpoints3] [numeric](18,2) NULL,
+	[yongpoints2] [numeric](18, 2) NULL,
+	[yongpoints3] [numeric](18, 2) NULL,
 	[SETink1] [nvarchar](250) NULL,
 	[SETink2] [nvarchar](250) NULL,
 	[SETink3] [nvarchar](250) NULL,
 	[fn_point1] [float] NULL,
 	[fn_point2] [float] NULL,
 	[fn_point3] [float] NULL,
-	[mev_sumpoint] [numeric](18,2) NULL,
+	[mev_sumpoint] [numeric](18, 2) NULL,
 	[mev_ceoapprove] [bit] NULL,
 	[mev_managerapprove] [bit] NULL,
 	[mev_ceoremark] [varchar](500) NULL,
@@ -632,121 +580,74 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 	[Nexttimememoself] [nvarchar](250) NULL,
 	[Strengthsmemoself] [nvarchar](250) NULL,
 	[Baseuppoint] [float] NULL,
-	[FinalBonus] [numeric](18,2) NULL,
+	[FinalBonus] [numeric](18, 2) NULL,
 	[finalGradeBonus] [varchar](200) NULL,
-	[FinalBaseup] [numeric](18,2) NULL,
+	[FinalBaseup] [numeric](18, 2) NULL,
 	[finalGradeBaseup] [varchar](200) NULL,
 	[memotmf] [varchar](250) NULL,
 	[Pergrd] [float] NULL,
 	[chkLeave] [int] NULL,
 	[GradenameNewINK] [nvarchar](250) NULL,
 	[LogPHL_Oldbefore] [varchar](2500) NULL,
-	[sendtoper2] [float] NULL,
-	[sendtoper3] [float] NULL,
-	[TMF1] [numeric](18,2) NULL,
-	[TMF2] [numeric](18,2) NULL,
-	[TMF3] [numeric](18,2) NULL,
-	[tmf4] [numeric](18,2) NULL,
-	[pertmf4] [numeric](18,2) NULL,
-	[finalpointCP] [numeric](18,2) NULL,
-	[levelCP] [numeric](18,2) NULL,
+	[sendtoper2] [bit] NULL,
+	[sendtoper3] [bit] NULL,
+	[TMF1] [numeric](18, 2) NULL,
+	[TMF2] [numeric](18, 2) NULL,
+	[TMF3] [numeric](18, 2) NULL,
+	[tmf4] [numeric](18, 2) NULL,
+	[pertmf4] [numeric](18, 2) NULL,
+	[finalpointCP] [numeric](18, 2) NULL,
+	[levelCP] [numeric](18, 2) NULL,
 	[GradeCP] [varchar](250) NULL,
 	[set_4pig] [float] NULL,
 	[mev_startdate] [datetime] NULL,
 	[mev_enddate] [datetime] NULL,
 	[mev_ceostatus] [bit] NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[DDatesave] [datetime] NULL,
-	[DatePointrbse] [datetime] NULL,
-	[PersonCode1] [nvarchar](50) NULL,
-	[PersonCode2] [nvarchar](50) NULL,
-	[PersonCode3] [nvarchar](50) NULL,
-	[Per11] [nvarchar](250) NULL,
-	[Per22] [nvarchar](250) NULL,
-	[FnameTP1] [nvarchar](250) NULL,
-	[EVLnew] [nvarchar](250) NULL,
-	[name] [nvarchar](50) NULL,
-	[grd_id] [numeric](18, 0) NULL,
-	[set_rb_bel_id] [numeric](18,2) NULL,
-	[Pev_id] [numeric](18, 0) NULL,
-	[Icom] [nvarchar](250) NULL,
-	[headname] [varchar](250) NULL,
-	[hes_point] [numeric](18,2) NULL,
-	[hes_weigth] [numeric](18,2) NULL,
-	[hev_Target] [numeric](18,2) NULL,
-	[Tarmemo] [varchar](2500) NULL,
-	[Ckmemo] [varchar](2500) NULL,
-	[ex5] [nvarchar](250) NULL,
-	[ve4] [nvarchar](250) NULL,
-	[me3] [nvarchar](250) NULL,
-	[be2] [nvarchar](250) NULL,
-	[un1] [nvarchar](250) NULL,
-	[BehaveTypeID] [numeric](18, 0) NULL,
-	[tcount] [float] NULL,
-	[Manager] [nvarchar](250) NULL,
-	[hes_id] [numeric](18, 0) NULL,
-	[TABLE_NAME] [nvarchar](250) NULL,
-	[GBRevTargetM] [nvarchar](250) NULL,
-	[GBRevTargetP] [nvarchar](250) NULL,
-	[GBRevOutcomeM] [nvarchar](250) NULL,
-	[GBRevOutcomeP] [nvarchar](250) NULL,
-	[GBNincTargetM] [nvarchar](250) NULL,
-	[GBNincTargetP] [nvarchar](250) NULL,
-	[GBNincOutcomeM] [nvarchar](250) NULL,
-	[GBNincOutcomeP] [nvarchar](250) NULL,
-	[GBTargetTotal] [numeric](18, 2) NULL,
-	[GBOutccomeTotal] [numeric](18, 2) NULL,
-	[BURevTargetM] [nvarchar](250) NULL,
-	[BURevTargetP] [nvarchar](250) NULL,
-	[BURevOutcomeM] [nvarchar](250) NULL,
-	[BURevOutcomeP] [nvarchar](250) NULL,
-	[BUNincTargetM] [nvarchar](250) NULL,
-	[BUNincTargetP] [nvarchar](250) NULL,
-	[BUNincOutcomeM] [nvarchar](250) NULL,
-	[BUNincOutcomeP] [nvarchar](250) NULL,
-	[BUTargetTotal] [numeric](18, 2) NULL,
-	[BUOutccomeTotal] [numeric](18, 2) NULL,
-	CONSTRAINT [PK_EVP_MainEvolution] PRIMARY KEY CLUSTERED ([id])
+	[DatePointrbse] [datetime] NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
-	[yea_id] [numeric](18,0) NULL,
+	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
-	[mon_id] [numeric](18,0) NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[set_id] [numeric](18,2) NULL,
-	[mev_evl] [numeric](18,2) NULL,
+	[mon_id] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[set_id] [numeric](18, 2) NULL,
+	[mev_evl] [numeric](18, 2) NULL,
 	[EVL] [nvarchar](250) NULL,
 	[EVL1] [nvarchar](250) NULL,
-	[mev_sumpoint] [numeric](18,2) NULL,
-	[hes_weigth] [numeric](18,2) NULL,
-	[hes_point] [numeric](18,2) NULL,
-	[mev_code] [nvarchar](50) NULL,
-	[set_s3] [float] NULL
+	[mev_sumpoint] [numeric](18, 2) NULL,
+	[hes_weigth] [numeric](18, 2) NULL,
+	[hes_point] [numeric](18, 2) NULL,
+	[mev_code] [nvarchar](50) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
 	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18,0) NULL,
-	[mon_id] [numeric](18,0) NULL,
-	[mev_evl] [numeric](18,2) NULL,
-	[set_id] [numeric](18,2) NULL,
-	[hes_point] [numeric](18,2) NULL,
+	[yea_id] [numeric](18, 0) NULL,
+	[mon_id] [numeric](18, 0) NULL,
+	[mev_evl] [numeric](18, 2) NULL,
+	[set_id] [numeric](18, 2) NULL,
+	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
-	[personid] [numeric](18,0) NULL
+	[personid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_PRIDETIX3Y] (
-	[Personid] [numeric](18,0) NULL,
-	[yea_id] [numeric](18,0) NULL
+	[PRIDETIX3Y_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Personid] [numeric](18, 0) NULL,
+	[yea_id] [numeric](18, 0) NULL,
+	[grade_name] [nvarchar](250) NULL,
+	CONSTRAINT [PK_EVP_PRIDETIX3Y] PRIMARY KEY CLUSTERED ([PRIDETIX3Y_id])
 )
 GO
 
 CREATE TABLE [dbo].[EVP_TIME_INKSummerall] (
-	[PersonID] [numeric](18,0) NULL,
+	[Personid] [numeric](18, 0) NULL,
 	[SummerAll] [float] NULL
 )
 GO
@@ -754,12 +655,12 @@ GO
 CREATE TABLE [dbo].[EVP_TIMEPIGEON] (
 	[TimePigeonPointFull] [float] NULL,
 	[TimePigeonPoint] [float] NULL,
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_TIMEPIGEON_CP] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[CP_Behave] [float] NULL,
 	[CP_Other] [float] NULL,
 	[CP_Late] [float] NULL,
@@ -782,7 +683,7 @@ GO
 CREATE TABLE [dbo].[GRP_Job] (
 	[jobid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[MachineCode] [nvarchar](50) NULL,
-	[remark] [nvarchar](250) NULL,
+	[remark] [varchar](250) NULL,
 	[man] [float] NULL,
 	[startdate] [datetime] NULL,
 	[enddate] [datetime] NULL,
@@ -809,15 +710,15 @@ CREATE TABLE [dbo].[GRP_Job] (
 GO
 
 CREATE TABLE [dbo].[GRP_JobPerson] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[JobID] [numeric](18, 0) NULL,
-	[companyid] [numeric](18,0) NULL
+	[companyid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[GRP_JobPosition] (
 	[jobid] [numeric](18, 0) NULL,
-	[positionID] [numeric](18,0) NULL,
+	[positionID] [numeric](18, 0) NULL,
 	[qua] [float] NULL,
 	[wage] [numeric](18, 2) NULL,
 	[salary2] [numeric](18, 2) NULL
@@ -825,11 +726,11 @@ CREATE TABLE [dbo].[GRP_JobPosition] (
 GO
 
 CREATE TABLE [dbo].[GRP_JobWork] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Period] [int] NULL,
 	[JobID] [numeric](18, 0) NULL,
-	[CompanyID] [numeric](18,0) NULL,
-	[Cmb6ID] [numeric](18,0) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[Cmb6ID] [numeric](18, 0) NULL,
 	[DEL1] [nvarchar](250) NULL,
 	[DEL2] [nvarchar](250) NULL,
 	[DEL3] [nvarchar](250) NULL,
@@ -883,24 +784,6 @@ CREATE TABLE [dbo].[PNM_BehaveNote] (
 	[BehaveNoteID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[BehaveNoteNameT] [nvarchar](250) NULL,
 	[RoyalCk] [bit] NULL,
-	[ComNameE] [nvarchar](250) NULL,
-	[FnameE] [nvarchar](250) NULL,
-	[LnameE] [nvarchar](250) NULL,
-	[PersonCode] [varchar](50) NULL,
-	[Cmb2NameE] [nvarchar](250) NULL,
-	[ComName] [nvarchar](250) NULL,
-	[FnameT] [text](100) NULL,
-	[LnameT] [text](100) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[StartDate] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[I4] [float] NULL,
-	[I10] [float] NULL,
-	[I11] [float] NULL,
-	[I2] [float] NULL,
-	[I1] [float] NULL,
-	[C1] [float] NULL,
-	[E1] [nvarchar](2) NULL,
 	CONSTRAINT [PK_PNM_BehaveNote] PRIMARY KEY CLUSTERED ([BehaveNoteID])
 )
 GO
@@ -924,9 +807,9 @@ GO
 CREATE TABLE [dbo].[pnm_cmb] (
 	[ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Cmb] [float] NULL,
-	[Code] [nvarchar](50) NULL,
+	[Code] [nvarchar](250) NULL,
 	[NameT] [nvarchar](250) NULL,
-	[Cmb3ID] [numeric](18,0) NULL,
+	[Cmb3ID] [numeric](18, 0) NULL,
 	[ManchineNoforWorkCenter] [varchar](250) NULL,
 	[Show_STI] [bit] NULL,
 	[Name] [nvarchar](50) NULL,
@@ -936,9 +819,9 @@ GO
 
 CREATE TABLE [dbo].[PNM_Cmb1] (
 	[Cmb1ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb1NameT] [text](100) NULL,
+	[Cmb1NameT] [nvarchar](100) NULL,
 	[Cmb1NameE] [nvarchar](250) NULL,
-	[Cmb1Code] [nvarchar](50) NULL,
+	[Cmb1Code] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb1] PRIMARY KEY CLUSTERED ([Cmb1ID])
 )
 GO
@@ -951,7 +834,7 @@ GO
 
 CREATE TABLE [dbo].[Pnm_cmb2] (
 	[Cmb2ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb2NameT] [text](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
 	[Cmb2NameE] [nvarchar](250) NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
 	[ManchineNoforWorkCenter] [varchar](250) NULL,
@@ -961,9 +844,9 @@ GO
 
 CREATE TABLE [dbo].[PNM_Cmb3] (
 	[Cmb3ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb3NameT] [text](100) NULL,
+	[Cmb3NameT] [nvarchar](100) NULL,
 	[Cmb3NameE] [nvarchar](250) NULL,
-	[Cmb3Code] [nvarchar](50) NULL,
+	[Cmb3Code] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb3] PRIMARY KEY CLUSTERED ([Cmb3ID])
 )
 GO
@@ -972,17 +855,18 @@ CREATE TABLE [dbo].[PNM_Cmb4] (
 	[Cmb4ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[ThaiSetComDaily] [float] NULL,
 	[ThaiSetComFood] [float] NULL,
-	[Cmb4NameT] [text](100) NULL,
+	[Cmb4NameT] [nvarchar](100) NULL,
 	[Cmb4NameE] [nvarchar](250) NULL,
-	[Cmb4Code] [nvarchar](50) NULL,
+	[Cmb4Code] [nvarchar](250) NULL,
 	[CMB] [float] NULL,
+	[Branch] [float] NULL,
 	CONSTRAINT [PK_PNM_Cmb4] PRIMARY KEY CLUSTERED ([Cmb4ID])
 )
 GO
 
 CREATE TABLE [dbo].[PNM_Cmb5] (
 	[Cmb5ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb5NameT] [text](100) NULL,
+	[Cmb5NameT] [nvarchar](100) NULL,
 	[Cmb5NameE] [nvarchar](250) NULL,
 	[Cmb5Code] [nvarchar](50) NULL,
 	[sysR] [nvarchar](250) NULL,
@@ -998,7 +882,7 @@ GO
 
 CREATE TABLE [dbo].[PNM_Cmb6] (
 	[cmb6ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb6NameT] [text](100) NULL,
+	[Cmb6NameT] [nvarchar](100) NULL,
 	[Cmb6NameE] [nvarchar](250) NULL,
 	[Cmb6Code] [nvarchar](50) NULL,
 	CONSTRAINT [PK_PNM_Cmb6] PRIMARY KEY CLUSTERED ([cmb6ID])
@@ -1050,7 +934,7 @@ GO
 
 CREATE TABLE [dbo].[PNM_Initial] (
 	[InitialID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[InitialT] [text](50) NULL,
+	[InitialT] [nvarchar](50) NULL,
 	[InitialE] [nvarchar](250) NULL,
 	[Initial] [nvarchar](250) NULL,
 	[InitialCode] [nvarchar](50) NULL,
@@ -1092,9 +976,9 @@ GO
 
 CREATE TABLE [dbo].[PNM_Position] (
 	[PositionID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[PositionNameT] [text](50) NULL,
+	[PositionNameT] [nvarchar](50) NULL,
 	[PositionNameE] [nvarchar](250) NULL,
-	[PositionCode] [nvarchar](50) NULL,
+	[PositionCode] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Position] PRIMARY KEY CLUSTERED ([PositionID])
 )
 GO
@@ -1120,46 +1004,20 @@ CREATE TABLE [dbo].[PNM_Sex] (
 GO
 
 CREATE TABLE [dbo].[PNT_Behave] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[BehaveDate] [datetime] NULL,
 	[BehaveTypeID] [numeric](18, 0) NULL,
 	[BehaveSaveDate] [datetime] NULL,
 	[BehaveComment] [nvarchar](250) NULL,
 	[BehaveNoteID] [nvarchar](250) NULL,
 	[BehaveDetailID] [nvarchar](250) NULL,
-	[Behave_100Percent] [nvarchar](50) NULL,
-	[HP_D] [nvarchar](250) NULL,
-	[HP_M] [nvarchar](250) NULL,
-	[Late1] [varchar](250) NULL,
-	[DayAbs] [nvarchar](50) NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[LeaveI1] [float] NULL,
-	[LeaveI2] [float] NULL,
-	[LeaveI3] [float] NULL,
-	[LeaveI4] [float] NULL,
-	[LeaveI5] [float] NULL,
-	[LeaveI6] [float] NULL,
-	[LeaveI7] [float] NULL,
-	[LeaveI8] [float] NULL,
-	[LeaveI9] [float] NULL,
-	[LeaveI10] [float] NULL,
-	[LeaveI11] [float] NULL,
-	[LeaveI12] [float] NULL,
-	[LeaveI13] [float] NULL,
-	[LeaveI14] [float] NULL,
-	[LeaveI15] [float] NULL,
-	[LeaveI16] [float] NULL,
-	[LeaveI17] [float] NULL,
-	[LeaveI18] [float] NULL,
-	[LeaveI19] [float] NULL,
-	[LeaveI20] [float] NULL,
-	[LeaveI21] [int] NULL
+	[Behave_100Percent] [nvarchar](50) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_Bus] (
 	[BusID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[BusCode] [nvarchar](50) NULL,
+	[BusCode] [nvarchar](250) NULL,
 	[distance] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNT_Bus] PRIMARY KEY CLUSTERED ([BusID])
 )
@@ -1169,25 +1027,24 @@ CREATE TABLE [dbo].[PNT_BusStop] (
 	[StationID] [numeric](18, 0) NULL,
 	[BusStop] [nvarchar](250) NULL,
 	[Station] [nvarchar](50) NULL,
-	[BusID] [numeric](18,0) NULL
+	[BusID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_ChangeSalary] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[ChangeDate] [datetime] NULL,
 	[OldSalary] [numeric](18, 2) NULL,
 	[NewSalary] [numeric](18, 2) NULL,
 	[SalaryStatus] [numeric](18, 2) NULL,
 	[TypeProcessOld] [nvarchar](250) NULL,
-	[TypeProcessNEW] [nvarchar](250) NULL,
-	[Salary] [float] NULL
+	[TypeProcessNEW] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_Education] (
 	[DegreeID] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[EducateLevel] [float] NULL,
 	[MajorID] [numeric](18, 0) NULL,
 	[YearIN] [float] NULL,
@@ -1197,44 +1054,44 @@ CREATE TABLE [dbo].[PNT_Education] (
 GO
 
 CREATE TABLE [dbo].[PNT_EmpToBus] (
-	[BusID] [numeric](18,0) NULL,
+	[BusID] [numeric](18, 0) NULL,
 	[StationID] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_ObmevikDtoM] (
 	[DateObmevik] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_Person] (
 	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[PersonCode] [varchar](50) NULL,
-	[FnameT] [text](100) NULL,
-	[LnameT] [text](100) NULL,
-	[Cmb2ID] [numeric](18,0) NULL,
-	[Cmb1ID] [numeric](18,0) NULL,
-	[PositionID] [numeric](18,0) NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[FnameT] [nvarchar](100) NULL,
+	[LnameT] [nvarchar](100) NULL,
+	[Cmb2ID] [numeric](18, 0) NULL,
+	[Cmb1ID] [numeric](18, 0) NULL,
+	[PositionID] [numeric](18, 0) NULL,
 	[InitialID] [numeric](18, 0) NULL,
-	[Cmb3ID] [numeric](18,0) NULL,
-	[Cmb4ID] [numeric](18,0) NULL,
+	[Cmb3ID] [numeric](18, 0) NULL,
+	[Cmb4ID] [numeric](18, 0) NULL,
 	[ResignStatus] [int] NULL,
 	[chkDeletePerson] [int] NULL,
-	[CompanyID] [numeric](18,0) NULL,
-	[PersonCardID] [text](100) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
 	[Salary] [float] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
 	[FnameE] [nvarchar](250) NULL,
 	[LnameE] [nvarchar](250) NULL,
-	[SSFID] [numeric](18, 0) NULL,
+	[SSFID] [nvarchar](250) NULL,
 	[StartDate] [datetime] NULL,
 	[BirthDate] [datetime] NULL,
 	[PassDate] [datetime] NULL,
 	[SexID] [numeric](18, 0) NULL,
-	[cmb6ID] [numeric](18,0) NULL,
-	[Cmb5ID] [numeric](18,0) NULL,
+	[cmb6ID] [numeric](18, 0) NULL,
+	[Cmb5ID] [numeric](18, 0) NULL,
 	[CardAmphur] [nvarchar](50) NULL,
 	[CardProvince] [nvarchar](50) NULL,
 	[CardDistric] [nvarchar](50) NULL,
@@ -1247,12 +1104,13 @@ CREATE TABLE [dbo].[PNT_Person] (
 	[Cmb8ID] [numeric](18, 0) NULL,
 	[Cmb9ID] [numeric](18, 0) NULL,
 	[cmb10ID] [numeric](18, 0) NULL,
-	[ImportStatus] [int] NULL,
-	[IdentityID] [numeric](18, 0) NULL,
+	[ImportStatus] [nvarchar](250) NULL,
+	[IdentityID] [nvarchar](250) NULL,
 	[EndDate] [datetime] NULL,
 	[numProof] [float] NULL,
 	[EmpTypeID] [numeric](18, 0) NULL,
-	[LevelID] [numeric](18,0) NULL,
+	[LevelID] [numeric](18, 0) NULL,
+	[Person] [nvarchar](50) NULL,
 	[Chkold5] [int] NULL,
 	[CardPostID] [nvarchar](50) NULL,
 	[CurrentAddress] [nvarchar](250) NULL,
@@ -1268,44 +1126,89 @@ CREATE TABLE [dbo].[PNT_Person] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonDetail] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Email] [nvarchar](250) NULL,
 	[NationalityID] [numeric](18, 0) NULL,
-	[Tel] [nvarchar](250) NULL
+	[Tel] [nvarchar](250) NULL,
+	[SSFID] [nvarchar](250) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_PersonOther] (
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL,
+	[SSFID] [nvarchar](250) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_Resign] (
 	[Resigndate] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[ResignStatus] [int] NULL,
-	[ResignTypeID] [numeric](18, 0) NULL,
-	[Special2] [float] NULL,
-	[StartDate] [datetime] NULL,
-	[Absent] [float] NULL,
-	[L2] [int] NULL,
-	[L3] [int] NULL,
-	[L5] [int] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL
+	[ResignTypeID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_TmpEss] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[ckTmp] [int] NULL,
 	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL
+	[AddDate] [datetime] NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Data_Save] [datetime] NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
+	[Approve] [varchar](1) NULL,
+	[User_Approve] [varchar](150) NULL,
+	[StatusDel] [bit] NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[OT_Date] [datetime] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[ID_Card] [varchar](20) NULL,
+	[DateInOut] [datetime] NULL,
+	[ID_SInOut] [int] NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[UserChange] [varchar](100) NULL,
+	[DateI] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PNT_TranferPerson] (
 	[TranferDate] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[TranferHead] [float] NULL,
 	[TranferFrom] [nvarchar](250) NULL,
 	[TranferTo] [nvarchar](250) NULL,
@@ -1319,41 +1222,47 @@ CREATE TABLE [dbo].[PR_Configcompany] (
 	[OT3] [float] NULL,
 	[OT4] [float] NULL,
 	[OT5] [float] NULL,
-	[ID_Company] [numeric](18,0) NULL
+	[ID_Company] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigIncome] (
 	[ConfigIncomeID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
-	[IncomeCode] [nvarchar](50) NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[IncomeOT] [float] NULL,
 	[IncomeShow] [float] NULL,
-	[IncomeCodeFix] [nvarchar](50) NULL,
+	[IncomeCodeFix] [nvarchar](250) NULL,
 	[IncomeType] [nvarchar](250) NULL,
 	[IncomeFix] [float] NULL,
 	[IncomeNameT] [nvarchar](250) NULL,
 	[IncomeNameE] [nvarchar](250) NULL,
 	[IncomeID] [numeric](18, 0) NULL,
-	[PersonCode] [varchar](50) NULL,
-	[personid] [numeric](18,0) NULL,
-	[PersonCardID] [text](100) NULL,
+	[RoundType] [nvarchar](250) NULL,
+	[Shift_Code] [varchar](50) NULL,
+	[Holiday_Date] [datetime] NULL,
+	[ID_PlateHoliday] [numeric](18, 0) NULL,
 	CONSTRAINT [PK_PR_ConfigIncome] PRIMARY KEY CLUSTERED ([ConfigIncomeID])
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigRound] (
-	[ID_Company] [numeric](18,0) NULL,
-	[RoundType] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NULL,
+	[RoundType] [nvarchar](250) NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[IncomeAuto] [nvarchar](250) NULL,
+	[Shift_Code] [varchar](50) NULL,
+	[Holiday_Date] [datetime] NULL,
+	[ID_PlateHoliday] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigSetPeriod] (
-	[ID_Company] [numeric](18,0) NULL,
-	[SetPeriodYear] [float] NULL,
-	[SetPeriodMonth] [float] NULL,
-	[SetPeriodPeriod] [float] NULL
+	[ID_Company] [numeric](18, 0) NULL,
+	[SetPeriodYear] [nvarchar](250) NULL,
+	[SetPeriodMonth] [nvarchar](250) NULL,
+	[SetPeriodPeriod] [nvarchar](250) NULL
 )
 GO
 
@@ -1363,63 +1272,71 @@ CREATE TABLE [dbo].[PRT_AMount] (
 	[AmountMonth] [numeric](18, 2) NULL,
 	[AmountYear] [numeric](18, 2) NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[BackPay] [float] NULL
+	[PersonID] [numeric](18, 0) NULL,
+	[BackPay] [float] NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[IncomeType] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PRT_AmountFix] (
 	[AmountMoney] [numeric](18, 2) NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[PeriodTotal] [numeric](18, 2) NULL
+	[PersonID] [numeric](18, 0) NULL,
+	[PeriodTotal] [numeric](18, 2) NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[IncomeType] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PRT_DataPay] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Period] [int] NULL,
 	[HourMProcess] [float] NULL,
 	[MonthProcessOT] [float] NULL,
-	[HourMProcessOT] [float] NULL
+	[HourMProcessOT] [float] NULL,
+	[SSFID] [nvarchar](250) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PRT_Payment] (
-	[PersonID] [numeric](18,0) NULL,
-	[payYear] [float] NULL,
-	[PayMonth] [float] NULL,
-	[PayPeriod] [float] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[payYear] [nvarchar](250) NULL,
+	[PayMonth] [nvarchar](250) NULL,
+	[PayPeriod] [nvarchar](250) NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
 	[Amount] [numeric](18, 2) NULL,
 	[Salary] [float] NULL,
 	[ChkTax] [int] NULL,
 	[ChkSSF] [int] NULL,
 	[ChkPF] [int] NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[Cmb3NameT] [text](100) NULL,
-	[Cmb4NameT] [text](100) NULL,
-	[Cmb5NameT] [text](100) NULL,
-	[Cmb6NameT] [text](100) NULL,
-	[PositionNameT] [text](50) NULL,
-	[Cmb1Code] [nvarchar](50) NULL,
+	[Cmb1NameT] [nvarchar](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
+	[Cmb3NameT] [nvarchar](100) NULL,
+	[Cmb4NameT] [nvarchar](100) NULL,
+	[Cmb5NameT] [nvarchar](100) NULL,
+	[Cmb6NameT] [nvarchar](100) NULL,
+	[PositionNameT] [nvarchar](50) NULL,
+	[Cmb1Code] [nvarchar](250) NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
-	[Cmb3Code] [nvarchar](50) NULL,
-	[Cmb4Code] [nvarchar](50) NULL,
+	[Cmb3Code] [nvarchar](250) NULL,
+	[Cmb4Code] [nvarchar](250) NULL,
 	[Cmb5Code] [nvarchar](50) NULL,
 	[Cmb6Code] [nvarchar](50) NULL,
-	[PositionCode] [nvarchar](50) NULL,
+	[PositionCode] [nvarchar](250) NULL,
 	[NoTawi50] [float] NULL,
 	[Chk20] [int] NULL
 )
 GO
 
 CREATE TABLE [dbo].[PRT_Payment_Temp] (
-	[PersonID] [numeric](18,0) NULL,
-	[PayPeriod] [float] NULL,
-	[PayMonth] [float] NULL,
-	[PayYear] [float] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[PayPeriod] [nvarchar](250) NULL,
+	[PayMonth] [nvarchar](250) NULL,
+	[PayYear] [nvarchar](250) NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
 	[Amount] [numeric](18, 2) NULL,
 	[Amountbefore] [numeric](18, 2) NULL,
@@ -1430,7 +1347,7 @@ CREATE TABLE [dbo].[PRT_Payment_Temp] (
 GO
 
 CREATE TABLE [dbo].[PRT_TimeSheet] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
@@ -1575,14 +1492,7 @@ CREATE TABLE [dbo].[PRT_TimeSheet] (
 	[SummerLeave] [varchar](20) NULL,
 	[SumABS] [varchar](20) NULL,
 	[Brilanix_MLI] [varchar](20) NULL,
-	[Brilanix_MLD] [varchar](20) NULL,
-	[LineDATA] [nvarchar](250) NULL,
-	[Time_Name] [nvarchar](250) NULL,
-	[InComeAuto_Time] [float] NULL,
-	[InComeAuto_I] [nvarchar](250) NULL,
-	[InComeAuto_d] [nvarchar](250) NULL,
-	[Time_Data_N] [nvarchar](250) NULL,
-	[Time_Money_N] [numeric](18, 2) NULL
+	[Brilanix_MLD] [varchar](20) NULL
 )
 GO
 
@@ -1595,7 +1505,7 @@ CREATE TABLE [dbo].[SKIM_Branch] (
 GO
 
 CREATE TABLE [dbo].[SKIM_Position_incom] (
-	[PositionID] [numeric](18,0) NULL,
+	[PositionID] [numeric](18, 0) NULL,
 	[BranchID] [numeric](18, 0) NULL,
 	[Food] [int] NULL,
 	[Distance] [nvarchar](250) NULL
@@ -1618,23 +1528,19 @@ CREATE TABLE [dbo].[SKIP_Job] (
 GO
 
 CREATE TABLE [dbo].[SKIP_Job_ByEmp] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Date_] [datetime] NULL,
 	[Time_Start] [nvarchar](250) NULL,
 	[Memo] [varchar](600) NULL,
 	[Time_End] [nvarchar](250) NULL,
 	[BranchID] [numeric](18, 0) NULL,
 	[TimeStart] [nvarchar](250) NULL,
-	[TimeEnd] [nvarchar](250) NULL,
-	[DateStart] [datetime] NULL,
-	[DateEnd] [datetime] NULL,
-	[PositionID] [numeric](18,0) NULL,
-	[jobID] [numeric](18, 0) NULL
+	[TimeEnd] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[SKIP_Job_Work] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[JobID] [numeric](18, 0) NULL
 )
 GO
@@ -1645,116 +1551,64 @@ CREATE TABLE [dbo].[SKIP_JobLogin] (
 GO
 
 CREATE TABLE [dbo].[TAM_ApprovCmb] (
-	[cmbid] [numeric](18,0) NULL
+	[cmbid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveAllowanceCmb] (
-	[cmbid] [numeric](18,0) NULL,
-	[groupid] [numeric](18,0) NULL
+	[cmbid] [numeric](18, 0) NULL,
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveAllowanceGroup] (
-	[companyid] [numeric](18,0) NULL,
+	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
-	[personid1] [numeric](18,0) NULL,
-	[personid2] [numeric](18,0) NULL,
-	[personid3] [numeric](18,0) NULL,
+	[personid1] [numeric](18, 0) NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
 	[personid4] [nvarchar](250) NULL,
 	[personid5] [nvarchar](250) NULL,
 	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18,0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[TAM_ApproveLeaveLevel_Pelraren] (
-	[ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[BeforeVocation_DayTo4] [float] NULL,
-	[LeaveVocation_DayTo4] [float] NULL,
-	[LeaveSick_DayTo4] [float] NULL,
-	[LeaveBirth_DayTo1] [float] NULL,
-	[LeaveMilitary_DayTo1] [float] NULL,
-	[LeaveMonk_DayTo1] [float] NULL,
-	[BeforeMonk_DayTo1] [float] NULL,
-	[LeaveNoPay_DayTo1] [float] NULL,
-	[BeforeNoPay_DayTo1] [float] NULL,
-	[BeforeVocation_DayFrom1] [float] NULL,
-	[BeforeVocation_DayTo1] [float] NULL,
-	[BeforeVocation_LeaveBefore1] [float] NULL,
-	[BeforeVocation_DayFrom2] [float] NULL,
-	[BeforeVocation_DayTo2] [float] NULL,
-	[BeforeVocation_LeaveBefore2] [float] NULL,
-	[BeforeVocation_DayFrom3] [float] NULL,
-	[BeforeVocation_DayTo3] [float] NULL,
-	[BeforeVocation_LeaveBefore3] [float] NULL,
-	[BeforeBusiness_DayFrom1] [float] NULL,
-	[BeforeBusiness_DayTo1] [float] NULL,
-	[BeforeBusiness_LeaveBefore1] [float] NULL,
-	[BeforeBusiness_DayFrom2] [float] NULL,
-	[BeforeBusiness_DayTo2] [float] NULL,
-	[BeforeBusiness_LeaveBefore2] [float] NULL,
-	[BeforeBusiness_DayFrom3] [float] NULL,
-	[BeforeBusiness_DayTo3] [float] NULL,
-	[BeforeBusiness_LeaveBefore3] [float] NULL,
-	[LeaveVocation_DayFrom1] [float] NULL,
-	[LeaveVocation_DayTo1] [float] NULL,
-	[LeaveVocation_DayFrom2] [float] NULL,
-	[LeaveVocation_DayTo2] [float] NULL,
-	[LeaveVocation_DayFrom3] [float] NULL,
-	[LeaveVocation_DayTo3] [float] NULL,
-	[LeaveBusiness_DayFrom1] [float] NULL,
-	[LeaveBusiness_DayTo1] [float] NULL,
-	[LeaveBusiness_DayFrom2] [float] NULL,
-	[LeaveBusiness_DayTo2] [float] NULL,
-	[LeaveBusiness_DayFrom3] [float] NULL,
-	[LeaveBusiness_DayTo3] [float] NULL,
-	[LeaveSick_DayFrom1] [float] NULL,
-	[LeaveSick_DayTo1] [float] NULL,
-	[LeaveSick_DayFrom2] [float] NULL,
-	[LeaveSick_DayTo2] [float] NULL,
-	[LeaveSick_DayFrom3] [float] NULL,
-	[LeaveSick_DayTo3] [float] NULL,
-	[x] [nvarchar](250) NULL,
-	CONSTRAINT [PK_TAM_ApproveLeaveLevel_Pelraren] PRIMARY KEY CLUSTERED ([ID])
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveTrainningCmb] (
-	[cmbid] [numeric](18,0) NULL,
-	[groupid] [numeric](18,0) NULL
+	[cmbid] [numeric](18, 0) NULL,
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveTrainningGroup] (
-	[companyid] [numeric](18,0) NULL,
+	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
-	[personid1] [numeric](18,0) NULL,
-	[personid2] [numeric](18,0) NULL,
-	[personid3] [numeric](18,0) NULL,
+	[personid1] [numeric](18, 0) NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
 	[personid4] [nvarchar](250) NULL,
 	[personid5] [nvarchar](250) NULL,
 	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18,0) NULL
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveWelfareCmb] (
-	[cmbid] [numeric](18,0) NULL,
-	[groupid] [numeric](18,0) NULL
+	[cmbid] [numeric](18, 0) NULL,
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveWelfareGroup] (
-	[companyid] [numeric](18,0) NULL,
+	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
-	[personid1] [numeric](18,0) NULL,
-	[personid2] [numeric](18,0) NULL,
-	[personid3] [numeric](18,0) NULL,
+	[personid1] [numeric](18, 0) NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
 	[personid4] [nvarchar](250) NULL,
 	[personid5] [nvarchar](250) NULL,
 	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18,0) NULL
+	[groupid] [numeric](18, 0) NULL
 )
 GO
 
@@ -1765,7 +1619,7 @@ CREATE TABLE [dbo].[TAM_BenifitJALTELIX] (
 GO
 
 CREATE TABLE [dbo].[TAM_ConfigHospital] (
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Ck_CoutdaySp] [int] NULL,
 	[CodeFood1] [nvarchar](50) NULL,
 	[CodeFood2] [nvarchar](50) NULL,
@@ -1790,68 +1644,37 @@ GO
 
 CREATE TABLE [dbo].[TAM_ConfigLeave] (
 	[Leave_Level] [int] NULL,
-	[ID_Company] [numeric](18,0) NULL,
-	[ID_Leave] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
 	[Ck_onlyLeave] [int] NULL,
 	[LeaveLevel] [float] NULL,
 	[LeaveD] [varchar](10) NULL,
 	[LeaveH] [float] NULL,
 	[LeaveM] [nvarchar](250) NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
 	[HperUser] [varchar](5) NULL,
-	[Year_Leave4] [varchar](10) NULL,
-	[New_Annal_D] [int] NULL,
-	[StartDate] [datetime] NULL,
-	[Move_Annal_D] [int] NULL,
-	[Move_Annal_H] [int] NULL,
-	[Move_Annal_M] [int] NULL,
-	[User_Annal_H] [float] NULL,
-	[User_Annal_M] [float] NULL,
-	[PassDate] [datetime] NULL,
-	[New_Annal_AVG] [float] NULL,
-	[New_Annal_H] [int] NULL,
-	[New_Annal_M] [int] NULL,
-	[SumLeave1] [float] NULL,
-	[SumleaveOther] [float] NULL,
-	[Year_SumHistory] [float] NULL,
-	[DateLeave1_M] [datetime] NULL,
-	[DateLeaveOther_M] [datetime] NULL,
-	[OTSum_Year] [varchar](10) NULL,
-	[PersonCode] [varchar](50) NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
+	[PersonCode] [nvarchar](50) NULL,
 	[OldSummer] [nvarchar](50) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[UserSumer] [nvarchar](50) NULL,
 	[MoveSummer] [nvarchar](50) NULL,
 	[Old_Annal_D] [float] NULL,
 	[Old_Annal_H] [float] NULL,
 	[Old_Annal_M] [float] NULL,
 	[Dec_] [nvarchar](250) NULL,
-	[EmpTypeCode] [nvarchar](50) NULL,
-	[inc] [float] NULL,
-	[ck3G2S] [bit] NULL,
-	[Ck123_ShiftAuto] [bit] NULL,
-	[wd] [nvarchar](250) NULL,
-	[TotalH] [numeric](18, 2) NULL,
-	[AT_AN] [float] NULL,
-	[LD] [float] NULL,
-	[LI] [float] NULL,
-	[S3] [float] NULL,
-	[DF] [float] NULL,
-	[DW] [float] NULL,
-	[S1] [float] NULL,
-	[S2] [float] NULL,
-	[S4] [nvarchar](2) NULL,
-	[OTP1] [float] NULL,
-	[Pay_Shutdown] [float] NULL,
-	[tmp_5] [float] NULL,
-	[Total_money] [numeric](18, 2) NULL,
 	[LAll] [nvarchar](250) NULL,
-	[L3D] [float] NULL,
-	[L3H] [float] NULL,
-	[L3M] [float] NULL,
+	[Year_Annal] [varchar](5) NULL,
 	[NewSummer] [float] NULL,
+	[New_Annal_D] [int] NULL,
+	[New_Annal_H] [int] NULL,
+	[New_Annal_M] [int] NULL,
+	[Move_Annal_D] [int] NULL,
+	[Move_Annal_H] [int] NULL,
+	[Move_Annal_M] [int] NULL,
+	[New_Annal_AVG] [float] NULL,
 	[Y_] [int] NULL,
-	[CutL1] [varchar](10) NULL
+	[CutL1] [varchar](10) NULL,
+	[StartDate] [datetime] NULL
 )
 GO
 
@@ -1881,15 +1704,15 @@ CREATE TABLE [dbo].[TAM_ConfigProgramTime] (
 	[TrainingCareerPath] [bit] NULL,
 	[PasswordNotDuplicate] [bit] NULL,
 	[Ck_EWH] [bit] NULL,
-	[Ck_ShowHreal] [int] NULL,
-	[Ck_ShowTypeLeave21OT] [int] NULL,
-	[Ck_ShowLeaveNo4CaseHotel] [int] NULL,
-	[Ck_ShowType_SP] [int] NULL
+	[Ck_ShowHreal] [bit] NULL,
+	[Ck_ShowTypeLeave21OT] [bit] NULL,
+	[Ck_ShowLeaveNo4CaseHotel] [bit] NULL,
+	[Ck_ShowType_SP] [bit] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ConfigSummer] (
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[sum1] [nvarchar](100) NULL,
 	[sum2] [nvarchar](100) NULL,
 	[sum3] [nvarchar](100) NULL,
@@ -1909,13 +1732,13 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[_D] [nvarchar](250) NULL,
 	[CutOT_A] [nvarchar](250) NULL,
 	[CutOT_B] [nvarchar](250) NULL,
-	[Ck_FirstLate] [int] NULL,
-	[ckOverLateTime] [int] NULL,
+	[Ck_FirstLate] [bit] NULL,
+	[ckOverLateTime] [bit] NULL,
 	[OverLateTime] [float] NULL,
 	[CkLate_To_Abs] [int] NULL,
 	[Late_absHour] [float] NULL,
-	[ck_NoCountLate] [int] NULL,
-	[ck_CutLateD] [int] NULL,
+	[ck_NoCountLate] [bit] NULL,
+	[ck_CutLateD] [bit] NULL,
 	[CutLate1_D] [float] NULL,
 	[CutLate2_D] [float] NULL,
 	[CutLate3_D] [float] NULL,
@@ -1924,7 +1747,7 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutLate6_D] [float] NULL,
 	[CutLate7_D] [float] NULL,
 	[CutLate8_D] [float] NULL,
-	[Ck_CutLateP] [int] NULL,
+	[Ck_CutLateP] [bit] NULL,
 	[CutLate1_P] [float] NULL,
 	[CutLate2_P] [float] NULL,
 	[CutLate3_P] [float] NULL,
@@ -1933,8 +1756,8 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutLate6_P] [float] NULL,
 	[CutLate7_P] [float] NULL,
 	[CutLate8_P] [float] NULL,
-	[CkCountLate_P] [int] NULL,
-	[Cklate_TimeorMoney] [numeric](18, 2) NULL,
+	[CkCountLate_P] [bit] NULL,
+	[Cklate_TimeorMoney] [bit] NULL,
 	[CountLate1_P] [float] NULL,
 	[CountLate2_P] [float] NULL,
 	[CountLate3_P] [float] NULL,
@@ -1943,15 +1766,15 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CountLate6_P] [float] NULL,
 	[CountLate7_P] [float] NULL,
 	[CountLate8_P] [float] NULL,
-	[CkLateToPayroll] [int] NULL,
-	[ck_CutLate] [int] NULL,
-	[ck_CutBeforce] [int] NULL,
-	[ckOverBeforce] [int] NULL,
+	[CkLateToPayroll] [bit] NULL,
+	[ck_CutLate] [bit] NULL,
+	[ck_CutBeforce] [bit] NULL,
+	[ckOverBeforce] [bit] NULL,
 	[OverBeforce] [float] NULL,
 	[ckBeforce_To_Abs] [int] NULL,
 	[Beforce_AbsHour] [float] NULL,
-	[ck_NoCountBeforce] [int] NULL,
-	[ck_CutBeforceD] [int] NULL,
+	[ck_NoCountBeforce] [bit] NULL,
+	[ck_CutBeforceD] [bit] NULL,
 	[CutBeforce1_D] [float] NULL,
 	[CutBeforce2_D] [float] NULL,
 	[CutBeforce3_D] [float] NULL,
@@ -1960,7 +1783,7 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutBeforce6_D] [float] NULL,
 	[CutBeforce7_D] [float] NULL,
 	[CutBeforce8_D] [float] NULL,
-	[Ck_CutBeforceP] [int] NULL,
+	[Ck_CutBeforceP] [bit] NULL,
 	[CutBeforce1_P] [float] NULL,
 	[CutBeforce2_P] [float] NULL,
 	[CutBeforce3_P] [float] NULL,
@@ -1970,7 +1793,7 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutBeforce7_P] [float] NULL,
 	[CutBeforce8_P] [float] NULL,
 	[ckCountBeforceP] [int] NULL,
-	[ckBeforce_TimeorMoney] [numeric](18, 2) NULL,
+	[ckBeforce_TimeorMoney] [bit] NULL,
 	[CountBeforce1_P] [float] NULL,
 	[CountBeforce2_P] [float] NULL,
 	[CountBeforce3_P] [float] NULL,
@@ -1979,8 +1802,8 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CountBeforce6_P] [float] NULL,
 	[CountBeforce7_P] [float] NULL,
 	[CountBeforce8_P] [float] NULL,
-	[Ck_CutOT] [int] NULL,
-	[Ck_CutAllTimeOT] [int] NULL,
+	[Ck_CutOT] [bit] NULL,
+	[Ck_CutAllTimeOT] [bit] NULL,
 	[CutOT1_D] [float] NULL,
 	[CutOT2_D] [float] NULL,
 	[CutOT3_D] [float] NULL,
@@ -1989,8 +1812,8 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutOT6_D] [float] NULL,
 	[CutOT7_D] [float] NULL,
 	[CutOT8_D] [float] NULL,
-	[CkBeforceToPayroll] [int] NULL,
-	[ck_ProcessOTAll] [int] NULL,
+	[CkBeforceToPayroll] [bit] NULL,
+	[ck_ProcessOTAll] [bit] NULL,
 	[CutOT9_D] [float] NULL,
 	[CutOT10_D] [float] NULL,
 	[CutOT11_D] [float] NULL,
@@ -2051,7 +1874,7 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 	[CutOT_B10] [float] NULL,
 	[CutOT_B11] [float] NULL,
 	[CutOT_B12] [float] NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[_P] [nvarchar](250) NULL,
 	[CutLate2] [nvarchar](250) NULL,
 	[Cut2OT] [nvarchar](250) NULL,
@@ -2059,54 +1882,25 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 )
 GO
 
-CREATE TABLE [dbo].[TAM_GroupProduct1] (
-	[Code_] [int] NULL,
-	[NameProduct] [nvarchar](250) NULL,
-	[TAM_GroupProduct1ID] [numeric](18,0) NULL,
-	[PersoniD] [numeric](18,0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[TAM_GroupProduct2] (
-	[TAM_GroupProduct2ID] [numeric](18,0) NULL,
-	[Name_] [nvarchar](200) NULL,
-	[Code_] [int] NULL,
-	[TAM_GroupProduct1ID] [numeric](18,0) NULL,
-	[PersonCode] [varchar](50) NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[H] [float] NULL,
-	[HB] [nvarchar](250) NULL,
-	[OH] [float] NULL,
-	[OB] [nvarchar](250) NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[Cmb1Code] [nvarchar](50) NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[Cmb2Code] [nvarchar](50) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[Amount] [numeric](18, 2) NULL,
-	[Total] [float] NULL,
-	[S_2] [nvarchar](250) NULL,
-	[S_3] [nvarchar](250) NULL,
-	[S_1] [nvarchar](250) NULL,
-	[SO_1] [nvarchar](250) NULL,
-	[SO_2] [nvarchar](250) NULL
-)
-GO
-
 CREATE TABLE [dbo].[TAM_GroupReport] (
-	[ID_Company] [numeric](18,0) NULL,
-	[Group1] [numeric](18,0) NULL,
-	[Group2] [numeric](18,0) NULL,
-	[Group3] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NULL,
+	[Group1] [numeric](18, 0) NULL,
+	[Group2] [numeric](18, 0) NULL,
+	[Group3] [nvarchar](250) NULL,
+	[P_Name] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Holiday] (
 	[Holiday_Note] [nvarchar](250) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Holiday_Date] [datetime] NULL,
-	[typeHoliday] [float] NULL
+	[typeHoliday] [float] NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[IncomeAuto] [nvarchar](250) NULL,
+	[RoundType] [nvarchar](250) NULL,
+	[Shift_Code] [varchar](50) NULL
 )
 GO
 
@@ -2114,7 +1908,7 @@ CREATE TABLE [dbo].[TAM_JobOT] (
 	[ID_JobOT] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[approvepersonid1] [nvarchar](250) NULL,
 	[approvepersonid2] [nvarchar](250) NULL,
-	[id_Company] [numeric](18,0) NULL,
+	[id_Company] [numeric](18, 0) NULL,
 	[Job_Name] [nvarchar](250) NULL,
 	CONSTRAINT [PK_TAM_JobOT] PRIMARY KEY CLUSTERED ([ID_JobOT])
 )
@@ -2125,10 +1919,10 @@ CREATE TABLE [dbo].[TAM_Leave] (
 	[ckLeaveAll] [int] NULL,
 	[Leave_NameT] [nvarchar](250) NULL,
 	[Leave_NameE] [nvarchar](250) NULL,
-	[Leave_Code] [nvarchar](50) NULL,
+	[Leave_Code] [nvarchar](250) NULL,
 	[ckShowLeavType] [int] NULL,
 	[ccName] [nvarchar](250) NULL,
-	[CkLeaveNopay] [int] NULL,
+	[CkLeaveNopay] [bit] NULL,
 	CONSTRAINT [PK_TAM_Leave] PRIMARY KEY CLUSTERED ([ID_Leave])
 )
 GO
@@ -2164,13 +1958,13 @@ CREATE TABLE [dbo].[TAM_Melrorel_SETOT] (
 	[CM2] [nvarchar](250) NULL,
 	[CM3] [nvarchar](100) NULL,
 	[CM4] [nvarchar](100) NULL,
-	[PositionID] [numeric](18,0) NULL,
+	[PositionID] [numeric](18, 0) NULL,
 	[OTRate] [numeric](18, 2) NULL,
 	[CM5] [nvarchar](100) NULL,
-	[Cmb1ID] [numeric](18,0) NULL,
-	[Cmb2ID] [numeric](18,0) NULL,
-	[Cmb3ID] [numeric](18,0) NULL,
-	[Cmb4ID] [numeric](18,0) NULL
+	[Cmb1ID] [numeric](18, 0) NULL,
+	[Cmb2ID] [numeric](18, 0) NULL,
+	[Cmb3ID] [numeric](18, 0) NULL,
+	[Cmb4ID] [numeric](18, 0) NULL
 )
 GO
 
@@ -2182,7 +1976,7 @@ CREATE TABLE [dbo].[TAM_PlateHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAM_PrinenoSP2] (
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[A] [nvarchar](250) NULL,
 	[B] [float] NULL,
 	[C] [float] NULL
@@ -2190,8 +1984,7 @@ CREATE TABLE [dbo].[TAM_PrinenoSP2] (
 GO
 
 CREATE TABLE [dbo].[TAM_SetDiligent] (
-	[ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Diligent_Name] [nvarchar](250) NULL,
 	[ID_Diligent] [numeric](18, 0) NULL,
 	[Diligent_Type] [float] NULL,
@@ -2227,20 +2020,20 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ck_L18] [int] NULL,
 	[ck_L19] [int] NULL,
 	[ck_L20] [int] NULL,
-	[ck_Absent] [int] NULL,
-	[Ck_Early] [int] NULL,
-	[Ck_Earlybreak] [int] NULL,
-	[Ck_Late] [int] NULL,
-	[Ck_Latebreak] [int] NULL,
-	[ck_NoIN] [int] NULL,
-	[Ck_NoInBreak] [int] NULL,
-	[CK_NoOT] [int] NULL,
-	[Ck_NoOut] [int] NULL,
-	[Ck_NoOutBreak] [int] NULL,
-	[Ck_Earlytotalminute] [numeric](18, 2) NULL,
-	[Ck_EarlyBreakTotalMinute] [numeric](18, 2) NULL,
-	[Ck_LatetotalMinute] [numeric](18, 2) NULL,
-	[Ck_LateBreaktotalMinute] [numeric](18, 2) NULL,
+	[ck_Absent] [bit] NULL,
+	[Ck_Early] [bit] NULL,
+	[Ck_Earlybreak] [bit] NULL,
+	[Ck_Late] [bit] NULL,
+	[Ck_Latebreak] [bit] NULL,
+	[ck_NoIN] [bit] NULL,
+	[Ck_NoInBreak] [bit] NULL,
+	[CK_NoOT] [bit] NULL,
+	[Ck_NoOut] [bit] NULL,
+	[Ck_NoOutBreak] [bit] NULL,
+	[Ck_Earlytotalminute] [bit] NULL,
+	[Ck_EarlyBreakTotalMinute] [bit] NULL,
+	[Ck_LatetotalMinute] [bit] NULL,
+	[Ck_LateBreaktotalMinute] [bit] NULL,
 	[Absent_B] [float] NULL,
 	[NoIN_B] [float] NULL,
 	[NoInBreak_B] [float] NULL,
@@ -2296,23 +2089,21 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ManchineNopay] [float] NULL,
 	[LimitOT] [nvarchar](250) NULL,
 	[L] [float] NULL,
-	[_B] [nvarchar](250) NULL,
-	[P_Name] [nvarchar](250) NULL,
-	CONSTRAINT [PK_TAM_SetDiligent] PRIMARY KEY CLUSTERED ([ID])
+	[_B] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_SETPayMent] (
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Pay_Year] [int] NULL,
 	[Pay_Month] [tinyint] NULL,
 	[Pay_Period] [float] NULL,
 	[Start_Date_D] [datetime] NULL,
 	[End_Date_D] [datetime] NULL,
-	[Start_Date_M] [datetime] NULL,
-	[End_Date_M] [datetime] NULL,
 	[Start_OTDate_D] [datetime] NULL,
 	[End_OTDate_D] [datetime] NULL,
+	[Start_Date_M] [datetime] NULL,
+	[End_Date_M] [datetime] NULL,
 	[Start_OTDate_M] [datetime] NULL,
 	[End_OTDate_M] [datetime] NULL
 )
@@ -2320,7 +2111,7 @@ GO
 
 CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[ID_SetUpCompany] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[SumLeave1] [float] NULL,
 	[Year_SumHistory] [float] NULL,
 	[SumleaveOther] [float] NULL,
@@ -2330,15 +2121,15 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[HP_M] [varchar](10) NULL,
 	[DperMonth] [float] NULL,
 	[LockOTinHour] [float] NULL,
-	[BaseOTSpecial1] [float] NULL,
-	[BaseOTSpecial2] [float] NULL,
-	[BaseOTSpecial3] [float] NULL,
-	[ckBaseOTOutSpecial1] [int] NULL,
-	[ckBaseOTOutSpecial2] [int] NULL,
-	[ckBaseOTOutSpecial3] [int] NULL,
-	[NotPayleaveHD1] [float] NULL,
-	[NotPayleaveHD2] [float] NULL,
-	[NotPayleaveHD3] [float] NULL,
+	[BaseOTSpecial1] [bit] NULL,
+	[BaseOTSpecial2] [bit] NULL,
+	[BaseOTSpecial3] [bit] NULL,
+	[ckBaseOTOutSpecial1] [bit] NULL,
+	[ckBaseOTOutSpecial2] [bit] NULL,
+	[ckBaseOTOutSpecial3] [bit] NULL,
+	[NotPayleaveHD1] [bit] NULL,
+	[NotPayleaveHD2] [bit] NULL,
+	[NotPayleaveHD3] [bit] NULL,
 	[CkMinute] [int] NULL,
 	[Ckp1] [int] NULL,
 	[ckP2] [int] NULL,
@@ -2348,10 +2139,6 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[Name_Special1] [nvarchar](250) NULL,
 	[Name_Special2] [nvarchar](250) NULL,
 	[Name_Special3] [nvarchar](250) NULL,
-	[Late] [int] NULL,
-	[ckadd] [int] NULL,
-	[ckedit] [int] NULL,
-	[ckdel] [bit] NULL,
 	CONSTRAINT [PK_TAM_SETUPCompany] PRIMARY KEY CLUSTERED ([ID_SetUpCompany])
 )
 GO
@@ -2361,7 +2148,7 @@ CREATE TABLE [dbo].[TAM_Shift] (
 	[Shift_Code] [varchar](50) NULL,
 	[TimeIn] [nvarchar](5) NULL,
 	[TimeOut] [nvarchar](5) NULL,
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Shift_Name] [nvarchar](250) NULL,
 	[LateDelinew1] [float] NULL,
 	[LateDelinew2] [float] NULL,
@@ -2372,15 +2159,15 @@ CREATE TABLE [dbo].[TAM_Shift] (
 	[LateDelinewBM1] [float] NULL,
 	[LateDelinewBM2] [float] NULL,
 	[LateDelinewBM3] [float] NULL,
-	[CK_ViCountShift] [int] NULL,
+	[CK_ViCountShift] [bit] NULL,
 	[ShiftCase] [float] NULL,
-	[Shift_Type] [float] NULL,
+	[Shift_Type] [bit] NULL,
 	[SinceIn] [float] NULL,
 	[SinceLate] [float] NULL,
 	[TimeBreak_S] [float] NULL,
-	[Ck_BeforceTimebreak] [int] NULL,
+	[Ck_BeforceTimebreak] [bit] NULL,
 	[TimeBreak_E] [float] NULL,
-	[Ck_LateTimeBreak] [int] NULL,
+	[Ck_LateTimeBreak] [bit] NULL,
 	[Total_break] [numeric](18, 2) NULL,
 	[Time_to_Shift] [float] NULL,
 	[OT_1] [float] NULL,
@@ -2391,14 +2178,14 @@ CREATE TABLE [dbo].[TAM_Shift] (
 	[OT_6] [float] NULL,
 	[OT_7] [float] NULL,
 	[OT_8] [float] NULL,
-	[CkLate_N] [int] NULL,
-	[CkBeforce_N] [int] NULL,
+	[CkLate_N] [bit] NULL,
+	[CkBeforce_N] [bit] NULL,
 	[N_FoodD] [float] NULL,
 	[N_FoodM] [float] NULL,
 	[N_ShiftD] [float] NULL,
 	[N_ShiftM] [float] NULL,
-	[ckLate_OT] [int] NULL,
-	[ckBeforce_OT] [int] NULL,
+	[ckLate_OT] [bit] NULL,
+	[ckBeforce_OT] [bit] NULL,
 	[OT_FoodD] [float] NULL,
 	[OT_FoodM] [float] NULL,
 	[OT_ShiftD] [float] NULL,
@@ -2417,25 +2204,34 @@ CREATE TABLE [dbo].[TAM_Shift] (
 	[SH_2] [float] NULL,
 	[CK_LimilOTLow] [int] NULL,
 	[LateCutShift] [float] NULL,
-	[CanNotRequestOT] [float] NULL,
+	[CanNotRequestOT] [bit] NULL,
 	[LamtanOT] [float] NULL,
 	[Shift] [nchar](5) NULL,
-	[CountS] [float] NULL,
+	[ToTalH] [numeric](18, 2) NULL,
+	[IncomeCode] [nvarchar](250) NULL,
+	[IncomeAuto] [nvarchar](250) NULL,
+	[RoundType] [nvarchar](250) NULL,
+	[Holiday_Date] [datetime] NULL,
+	[ID_PlateHoliday] [numeric](18, 0) NULL,
+	[personid] [numeric](18, 0) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[D1] [int] NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
+	[HperUser] [varchar](5) NULL,
 	CONSTRAINT [PK_TAM_Shift] PRIMARY KEY CLUSTERED ([ID_Shift])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Shift_LanleNex] (
-	[ID_company] [numeric](18,0) NULL,
-	[CMID] [numeric](18,0) NULL
+	[ID_company] [numeric](18, 0) NULL,
+	[CMID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Shifttemplate] (
 	[ID_Shifttemplate] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Shifttemplate_Name] [nvarchar](250) NULL,
-	[Id_Company] [numeric](18,0) NULL,
+	[Id_Company] [numeric](18, 0) NULL,
 	CONSTRAINT [PK_TAM_Shifttemplate] PRIMARY KEY CLUSTERED ([ID_Shifttemplate])
 )
 GO
@@ -2443,7 +2239,7 @@ GO
 CREATE TABLE [dbo].[TAM_ShifttemplateDetail] (
 	[CKH] [bit] NULL,
 	[DS] [nvarchar](250) NULL,
-	[ID_Shifttemplate] [numeric](18,0) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[Person] [nvarchar](50) NULL,
 	[work_Month] [int] NULL,
 	[Work_Year] [int] NULL,
@@ -2540,15 +2336,13 @@ CREATE TABLE [dbo].[TAM_ShifttemplateDetail] (
 	[CKH28] [bit] NULL,
 	[CKH29] [bit] NULL,
 	[CKH30] [bit] NULL,
-	[CKH31] [bit] NULL,
-	[TimeIn] [nvarchar](5) NULL,
-	[TimeOut] [nvarchar](5) NULL
+	[CKH31] [bit] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_statusInout] (
 	[ID_SInout] [int] NULL,
-	[ckPayShift] [int] NULL,
+	[ckPayShift] [bit] NULL,
 	[DetailT] [nvarchar](250) NULL,
 	[CkpayDiligent] [int] NULL,
 	[DetailE] [nvarchar](250) NULL
@@ -2576,7 +2370,7 @@ CREATE TABLE [dbo].[TAM_ThaiHUSue] (
 	[CT18] [bit] NULL,
 	[CT19] [bit] NULL,
 	[CT20] [bit] NULL,
-	[id_company] [numeric](18,0) NULL
+	[id_company] [numeric](18, 0) NULL
 )
 GO
 
@@ -2584,7 +2378,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[ID_TimeDay] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[LeaveI1] [float] NULL,
 	[LeaveD1] [float] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[WorkDay] [datetime] NULL,
 	[Special4] [float] NULL,
 	[TypeOT] [nvarchar](20) NULL,
@@ -2708,7 +2502,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[C_DayAbs_S] [float] NULL,
 	[Ck_Day_Dec] [int] NULL,
 	[C_Beforce] [float] NULL,
-	[ID_JobOT] [numeric](18,0) NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
 	[CKRequestOT] [int] NULL,
 	[ckMoveOTTDK] [int] NULL,
 	[NoPayDiligentI] [float] NULL,
@@ -2720,12 +2514,12 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[TimeBoutsID] [numeric](18, 0) NULL,
 	[Leave_Type] [float] NULL,
 	[Day_MemoE] [nvarchar](250) NULL,
-	[FnameT] [text](100) NULL,
-	[LnameT] [text](100) NULL,
-	[Code] [nvarchar](50) NULL,
+	[FnameT] [nvarchar](100) NULL,
+	[LnameT] [nvarchar](100) NULL,
+	[Code] [nvarchar](250) NULL,
 	[NameT] [nvarchar](250) NULL,
 	[weekday] [float] NULL,
-	[id_Leave] [numeric](18,0) NULL,
+	[id_Leave] [numeric](18, 0) NULL,
 	[tmp_] [nvarchar](250) NULL,
 	[DW] [float] NULL,
 	[name] [nvarchar](50) NULL,
@@ -2736,37 +2530,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[Unfinish_Work_US] [nvarchar](250) NULL,
 	[GetTimeLate] [nvarchar](250) NULL,
 	[AbsD] [nvarchar](250) NULL,
-	[T40] [float] NULL,
-	[T41] [float] NULL,
-	[T42] [float] NULL,
-	[T43] [float] NULL,
-	[T44] [float] NULL,
-	[T45] [float] NULL,
-	[T46] [float] NULL,
-	[T47] [float] NULL,
-	[T48] [float] NULL,
-	[T49] [float] NULL,
-	[T50] [float] NULL,
-	[T51] [float] NULL,
-	[T52] [float] NULL,
-	[T53] [float] NULL,
-	[T54] [float] NULL,
-	[T55] [float] NULL,
-	[T56] [float] NULL,
-	[T57] [float] NULL,
-	[T58] [float] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[NName] [nvarchar](100) NULL,
-	[PersonCode] [varchar](50) NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[Cmb3NameT] [text](100) NULL,
-	[Cmb4NameT] [text](100) NULL,
-	[Cmb5NameT] [text](100) NULL,
-	[Cmb6NameT] [text](100) NULL,
-	[PositionNameT] [text](50) NULL,
-	[StartDate] [datetime] NULL,
-	[PassDate] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
 	[Name_Surname] [nvarchar](200) NULL,
 	[Cmb1NameE] [nvarchar](250) NULL,
 	[Cmb2NameE] [nvarchar](250) NULL,
@@ -2774,59 +2538,42 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[Cmb4NameE] [nvarchar](250) NULL,
 	[Cmb5NameE] [nvarchar](250) NULL,
 	[Cmb6NameE] [nvarchar](250) NULL,
-	[EmpTypeNameT] [nvarchar](250) NULL,
 	[EmpTypeNameE] [nvarchar](250) NULL,
-	[LevelT] [nvarchar](250) NULL,
 	[LevelE] [nvarchar](250) NULL,
 	[Name_SurnameT] [nvarchar](250) NULL,
+	[Cmb1NameT] [nvarchar](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
+	[Cmb3NameT] [nvarchar](100) NULL,
+	[Cmb4NameT] [nvarchar](100) NULL,
+	[Cmb5NameT] [nvarchar](100) NULL,
+	[Cmb6NameT] [nvarchar](100) NULL,
+	[EmpTypeNameT] [nvarchar](250) NULL,
+	[LevelT] [nvarchar](250) NULL,
 	[AgeStart] [nvarchar](250) NULL,
-	[Age_] [float] NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
+	[StartDate] [datetime] NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
 	[HperUser] [varchar](5) NULL,
-	[annal] [nvarchar](250) NULL,
 	[New_Annal_D] [int] NULL,
 	[Move_Annal_D] [int] NULL,
 	[New_Annal_H] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[New_Annal_M] [int] NULL,
 	[Move_Annal_M] [int] NULL,
-	[wage] [numeric](18, 2) NULL,
-	[Food] [int] NULL,
-	[OT1] [float] NULL,
-	[OT2] [float] NULL,
-	[OT4] [float] NULL,
-	[OT5] [float] NULL,
-	[Late] [int] NULL,
-	[Night] [nvarchar](250) NULL,
-	[Absent] [float] NULL,
-	[L1] [int] NULL,
-	[L2] [int] NULL,
-	[L3] [int] NULL,
-	[L4] [int] NULL,
-	[L5] [int] NULL,
-	[L6] [int] NULL,
-	[L7] [varchar](50) NULL,
-	[L8] [varchar](50) NULL,
-	[L9] [varchar](50) NULL,
-	[L10] [varchar](50) NULL,
-	[NationalityNameT] [nvarchar](250) NULL,
-	[WorkType] [nvarchar](250) NULL,
+	[NName] [nvarchar](100) NULL,
+	[InitialT] [nvarchar](50) NULL,
 	[Shifttemplate_Name] [nvarchar](250) NULL,
-	[out] [nvarchar](250) NULL,
-	[Early] [int] NULL,
-	[WorkTotal] [numeric](18, 2) NULL,
 	CONSTRAINT [PK_TAM_TimeDay] PRIMARY KEY CLUSTERED ([ID_TimeDay])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Travel_Generali] (
-	[ID_Company] [numeric](18,0) NULL
+	[ID_Company] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_VeldaDorSue] (
-	[id_Company] [numeric](18,0) NULL,
-	[SpDiligent_Elnozo] [float] NULL
+	[id_Company] [numeric](18, 0) NULL
 )
 GO
 
@@ -2834,7 +2581,7 @@ CREATE TABLE [dbo].[TAM_Work] (
 	[id_work] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[CKH] [bit] NULL,
 	[DS] [nvarchar](250) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[work_Month] [int] NULL,
 	[Work_Year] [int] NULL,
 	[DS1] [varchar](11) NULL,
@@ -2996,16 +2743,51 @@ CREATE TABLE [dbo].[TAM_Work] (
 	[Shift] [nchar](5) NULL,
 	[DupTAM_Work] [nvarchar](250) NULL,
 	[DataLoad] [float] NULL,
-	[Shiftorder] [varchar](4) NULL,
-	[Date_ObmevikShift] [datetime] NULL,
-	[Old_Shift] [varchar](6) NULL,
-	[New_Shift] [varchar](6) NULL,
-	[Memo_Shift] [varchar](200) NULL,
-	[TimeIn] [nvarchar](5) NULL,
-	[TimeOut] [nvarchar](5) NULL,
-	[FnameE] [nvarchar](250) NULL,
-	[personcode] [varchar](50) NULL,
-	[PersonCardID] [text](100) NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Data_Save] [datetime] NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
+	[Approve] [varchar](1) NULL,
+	[User_Approve] [varchar](150) NULL,
+	[StatusDel] [bit] NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[OT_Date] [datetime] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[ID_Card] [varchar](20) NULL,
+	[DateInOut] [datetime] NULL,
+	[ID_SInOut] [int] NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[UserChange] [varchar](100) NULL,
+	[DateI] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAM_Work] PRIMARY KEY CLUSTERED ([id_work])
 )
 GO
@@ -3016,18 +2798,17 @@ CREATE TABLE [dbo].[TAM_WorkCenterNoCal] (
 GO
 
 CREATE TABLE [dbo].[TAM_ZalviTorConfig] (
-	[ID_Company] [numeric](18,0) NULL,
-	[CMBID] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[CMBID] [numeric](18, 0) NULL,
 	[Code_] [int] NULL,
 	[LimitRate] [float] NULL,
-	[Cmb2ID] [numeric](18,0) NULL
+	[Cmb2ID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ZalviTorName] (
 	[Name] [nvarchar](50) NULL,
-	[Code_] [int] NULL,
-	[DropDown2] [nvarchar](250) NULL
+	[Code_] [int] NULL
 )
 GO
 
@@ -3038,7 +2819,7 @@ CREATE TABLE [dbo].[TAP_ALNONOReport] (
 	[V] [float] NULL,
 	[O] [float] NULL,
 	[M] [int] NULL,
-	[IDCompany] [numeric](18,0) NULL
+	[IDCompany] [numeric](18, 0) NULL
 )
 GO
 
@@ -3046,16 +2827,16 @@ CREATE TABLE [dbo].[TAP_BenifitJALTELIX] (
 	[Y_] [int] NULL,
 	[P_] [int] NULL,
 	[M_] [int] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Benifit_1] [float] NULL,
 	[TotalBenifitCount] [numeric](18, 2) NULL,
-	[Remark] [nvarchar](250) NULL,
+	[Remark] [varchar](250) NULL,
 	[ChkBackPay] [int] NULL,
 	[BenifitCount1] [float] NULL,
 	[BenifitCount2] [float] NULL,
 	[Benifit_2] [float] NULL,
 	[TotalBenifit] [numeric](18, 2) NULL,
-	[Companyid] [numeric](18,0) NULL,
+	[Companyid] [numeric](18, 0) NULL,
 	[SDate] [datetime] NULL,
 	[EDate] [datetime] NULL
 )
@@ -3064,7 +2845,7 @@ GO
 CREATE TABLE [dbo].[TAP_Bio_Nitto] (
 	[statusdel] [bit] NULL,
 	[Approve] [varchar](1) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[DateS] [datetime] NULL
 )
 GO
@@ -3073,7 +2854,7 @@ CREATE TABLE [dbo].[TAP_CalRam] (
 	[Year_] [int] NULL,
 	[Period_] [int] NULL,
 	[Month_] [int] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Baht_] [numeric](18, 2) NULL,
 	[L1] [int] NULL,
 	[L2] [int] NULL,
@@ -3083,13 +2864,13 @@ CREATE TABLE [dbo].[TAP_CalRam] (
 GO
 
 CREATE TABLE [dbo].[TAP_DataTime] (
-	[ID_Shifttemplate] [numeric](18,0) NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Move_Annal_D] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[Move_Annal_M] [int] NULL,
-	[PRIROVEX_LimitOTH] [float] NULL,
+	[PRIROVEX_LimitOTH] [nvarchar](250) NULL,
 	[New_Annal_D] [int] NULL,
 	[New_Annal_H] [int] NULL,
 	[New_Annal_M] [int] NULL,
@@ -3111,7 +2892,7 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[Rrp_Note] [nvarchar](250) NULL,
 	[Money_Food] [numeric](18, 2) NULL,
 	[NotINout] [float] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
 	[TotalOT_Leave21] [numeric](18, 2) NULL,
 	[DecLateB] [float] NULL,
 	[DecBeforceB] [nvarchar](250) NULL,
@@ -3137,9 +2918,58 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP1] [float] NULL,
 	[RatOT6_SP2] [float] NULL,
 	[RatOT6_SP3] [float] NULL,
-	[CkTimeIn] [int] NULL,
-	[CkTimeOut] [int] NULL,
-	[ckExportEmptoAS400isuzu] [int] NULL
+	[CkTimeIn] [bit] NULL,
+	[CkTimeOut] [bit] NULL,
+	[ckExportEmptoAS400isuzu] [int] NULL,
+	[SSFID] [nvarchar](250) NULL,
+	[CompanyID] [numeric](18, 0) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Data_Save] [datetime] NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
+	[Approve] [varchar](1) NULL,
+	[User_Approve] [varchar](150) NULL,
+	[StatusDel] [bit] NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[OT_Date] [datetime] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[ID_Card] [varchar](20) NULL,
+	[DateInOut] [datetime] NULL,
+	[ID_SInOut] [int] NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[UserChange] [varchar](100) NULL,
+	[DateI] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL
 )
 GO
 
@@ -3149,86 +2979,50 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[Diligent_Year] [float] NULL,
 	[Diligent_Period] [float] NULL,
 	[Diligent_Month] [float] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
 	[Note2] [nvarchar](250) NULL,
 	[ID_DiligentCal] [numeric](18, 0) NULL,
-	[StartDate] [datetime] NULL,
-	[Diligent_Type] [float] NULL,
-	[Diligent_B1] [float] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[Salary] [float] NULL,
-	[Diligent_B2] [float] NULL,
-	[Diligent_B21] [float] NULL,
-	[Diligent_B3] [float] NULL,
-	[Diligent_B4] [float] NULL,
-	[Diligent_B5] [float] NULL,
-	[Diligent_B6] [float] NULL,
-	[Diligent_B7] [float] NULL,
-	[Diligent_B8] [float] NULL,
-	[Diligent_B9] [float] NULL,
-	[Diligent_B10] [float] NULL,
-	[Diligent_B11] [float] NULL,
-	[Diligent_B12] [float] NULL,
-	[Diligent_B22] [float] NULL,
-	[Diligent_B23] [float] NULL,
-	[Diligent_B24] [float] NULL,
-	[Diligent_B25] [float] NULL,
-	[Diligent_B26] [float] NULL,
-	[Diligent_B27] [float] NULL,
-	[Diligent_B28] [float] NULL,
-	[Diligent_B29] [float] NULL,
-	[Diligent_B210] [float] NULL,
-	[Diligent_B211] [float] NULL,
-	[Diligent_B212] [float] NULL,
-	[workage] [float] NULL,
-	[Diligent_Age] [int] NULL,
-	[ck_Absent] [int] NULL,
-	[cK_Early] [int] NULL,
-	[cK_Late] [int] NULL,
-	[ck_L3] [int] NULL,
 	[L] [float] NULL,
-	[L3_B] [float] NULL,
-	[Diligent_AddMoney] [float] NULL,
 	[LB] [float] NULL,
-	[Late_B] [float] NULL,
-	[cK_Latebreak] [int] NULL,
-	[Latebreak_B] [float] NULL,
-	[Early_B] [float] NULL,
-	[cK_Earlybreak] [int] NULL,
-	[Earlybreak_B] [float] NULL,
-	[cK_NoIN] [int] NULL,
-	[NoIN_B] [float] NULL,
-	[cK_NoOut] [int] NULL,
-	[NoOut_B] [float] NULL,
-	[cK_NoOutBreak] [int] NULL,
-	[NoOutBreak_B] [float] NULL,
-	[cK_NoInBreak] [int] NULL,
-	[NoInBreak_B] [float] NULL,
-	[CountAddTimeinout] [float] NULL,
-	[Absent_B] [float] NULL,
-	[CK_reduceLevel] [bit] NULL,
-	[cK_LatetotalMinute] [numeric](18, 2) NULL,
-	[LatetotalMinute_B] [numeric](18, 2) NULL,
-	[cK_LateBreaktotalMinute] [numeric](18, 2) NULL,
-	[LateBreaktotalMinute_B] [numeric](18, 2) NULL,
-	[cK_EarlyBreakTotalMinute] [numeric](18, 2) NULL,
-	[EarlyBreakTotalMinute_B] [numeric](18, 2) NULL,
-	[cK_Earlytotalminute] [numeric](18, 2) NULL,
-	[Earlytotalminute_B] [numeric](18, 2) NULL,
-	[CaseZalneTor] [nvarchar](50) NULL,
-	[DatePartInt] [datetime] NULL,
-	[WorkDay] [datetime] NULL,
-	[C_DayAbs_D] [float] NULL,
-	[TLeaveD] [float] NULL,
-	[TLeaveI] [float] NULL,
-	[Behave_100Percent] [nvarchar](50) NULL,
-	[PassDate] [datetime] NULL,
 	[C1] [float] NULL,
 	[LevelCode] [nvarchar](50) NULL,
-	[PersonCode] [varchar](50) NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[NName] [nvarchar](100) NULL,
 	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
+)
+GO
+
+-- Defined as in frmUpdateDataBase's own Update2021_07, which nothing calls (UP_DB runs DB_UpdateDB's copy,
+-- which lacks this table).
+CREATE TABLE [dbo].[TAP_IncomeSpecial_FENVEBEX] (
+	[ID_Income] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[DateS] [datetime] NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Code_] [int] NOT NULL,
+	[Income] [numeric](18, 2) NOT NULL,
+	[Remark] [nvarchar](250) NULL,
+	[Approve] [varchar](1) NULL,
+	[Data_Save] [datetime] NULL,
+	[CreateBy] [numeric](18, 0) NULL,
+	[StatusDel] [bit] NULL,
+	[User_Delete] [varchar](150) NULL,
+	[User_ApproveHR] [varchar](150) NULL,
+	[User_Approve1] [varchar](150) NULL,
+	[User_Approve2] [varchar](150) NULL,
+	[User_Approve3] [varchar](150) NULL,
+	[User_Approve4] [varchar](150) NULL,
+	[User_Approve5] [varchar](150) NULL,
+	[User_Approve6] [varchar](150) NULL,
+	[User_ApproveHRMemo] [varchar](250) NULL,
+	[User_Approve1Memo] [varchar](250) NULL,
+	[User_Approve2Memo] [varchar](250) NULL,
+	[User_Approve3Memo] [varchar](250) NULL,
+	[User_Approve4Memo] [varchar](250) NULL,
+	[User_Approve5Memo] [varchar](250) NULL,
+	[User_Approve6Memo] [varchar](250) NULL,
+	CONSTRAINT [PK_TAP_IncomeSpecial_FENVEBEX] PRIMARY KEY CLUSTERED ([ID_Income])
 )
 GO
 
@@ -3243,9 +3037,9 @@ GO
 CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[ID_LeaveForm] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[DateSave_P] [datetime] NULL,
-	[ID_Leave] [numeric](18,0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
 	[Leave_type] [float] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[StatusDel] [bit] NULL,
 	[Approve] [varchar](1) NULL,
 	[Leave_DateS] [datetime] NULL,
@@ -3254,9 +3048,9 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Leave_DateTotal] [datetime] NULL,
 	[Leave_TimeE] [nvarchar](250) NULL,
 	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
 	[Leave_Memo] [nvarchar](250) NULL,
-	[Document_No] [float] NULL,
+	[Document_No] [nvarchar](250) NULL,
 	[Data_Save] [datetime] NULL,
 	[User_Approve] [varchar](150) NULL,
 	[Doc_Sick] [bit] NULL,
@@ -3270,14 +3064,43 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Approve_MeMO] [nvarchar](250) NULL,
 	[ImportHRIQ] [nvarchar](250) NULL,
 	[dw] [float] NULL,
-	[FnameE] [nvarchar](250) NULL,
+	[OT_Date] [datetime] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[ID_Card] [varchar](20) NULL,
+	[DateInOut] [datetime] NULL,
+	[ID_SInOut] [int] NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[UserChange] [varchar](100) NULL,
+	[DateI] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAP_LeaveForm] PRIMARY KEY CLUSTERED ([ID_LeaveForm])
 )
 GO
 
 CREATE TABLE [dbo].[TAP_LeaveHistory] (
 	[ID_LeaveHistory] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[LeaveI1] [float] NULL,
 	[LeaveD1] [float] NULL,
 	[Year_] [int] NULL,
@@ -3330,17 +3153,59 @@ GO
 
 CREATE TABLE [dbo].[TAP_Logfile] (
 	[LUP] [nvarchar](250) NULL,
-	[IdCompany] [numeric](18,0) NULL,
-	[PersonCode] [varchar](50) NULL,
+	[IdCompany] [numeric](18, 0) NULL,
+	[PersonCode] [nvarchar](50) NULL,
 	[EditType] [nvarchar](250) NULL,
 	[OldValue] [nvarchar](250) NULL,
 	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL
+	[UserName] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Data_Save] [datetime] NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
+	[Approve] [varchar](1) NULL,
+	[User_Approve] [varchar](150) NULL,
+	[StatusDel] [bit] NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[OT_Date] [datetime] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[ID_Card] [varchar](20) NULL,
+	[DateInOut] [datetime] NULL,
+	[ID_SInOut] [int] NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[UserChange] [varchar](100) NULL,
+	[DateI] [datetime] NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[DateObmevik] [datetime] NULL,
 	[DateToObmevik] [datetime] NULL,
 	[Note_] [nvarchar](250) NULL,
@@ -3349,7 +3214,7 @@ CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikShift] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Date_ObmevikShift] [datetime] NULL,
 	[Old_Shift] [varchar](6) NULL,
 	[New_Shift] [varchar](6) NULL,
@@ -3359,7 +3224,7 @@ CREATE TABLE [dbo].[TAP_ObmevikShift] (
 GO
 
 CREATE TABLE [dbo].[TAP_OTAuto] (
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
@@ -3369,50 +3234,67 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[OT_TimeS] [datetime] NULL,
 	[OT_TimeE] [datetime] NULL,
 	[OT_TotalTime] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[OT_Date] [datetime] NULL,
 	[TypeOT] [nvarchar](20) NULL,
 	[Approve] [varchar](1) NULL,
 	[StatusDel] [bit] NULL,
-	[ID_JobOT] [numeric](18,0) NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
 	[managerid] [numeric](18, 0) NULL,
 	[TypeOTBreak] [float] NULL,
 	[OT_Money] [float] NULL,
 	[User_Approve] [varchar](150) NULL,
 	[Type_OT] [float] NULL,
 	[CreatePersonID] [numeric](18, 0) NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[Cmb3NameT] [text](100) NULL,
-	[Cmb4NameT] [text](100) NULL,
-	[Cmb5NameT] [text](100) NULL,
-	[Cmb6NameT] [text](100) NULL,
+	[Cmb1NameT] [nvarchar](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
+	[Cmb3NameT] [nvarchar](100) NULL,
+	[Cmb4NameT] [nvarchar](100) NULL,
+	[Cmb5NameT] [nvarchar](100) NULL,
+	[Cmb6NameT] [nvarchar](100) NULL,
 	[CkOT] [int] NULL,
-	[Cmb2Id] [numeric](18,0) NULL,
+	[Cmb2Id] [numeric](18, 0) NULL,
 	[HRAppDate] [datetime] NULL,
-	[ShiftCode] [nvarchar](20) NULL,
-	[TimeIN] [nvarchar](5) NULL,
-	[TimeOut] [nvarchar](5) NULL,
-	[WorkDay] [datetime] NULL,
-	[Personcode] [varchar](50) NULL,
-	[PersonCardID] [text](100) NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
 	[DateInOut] [datetime] NULL,
 	[ID_Card] [varchar](20) NULL,
-	[DateI] [datetime] NULL,
 	[ID_SInOut] [int] NULL,
 	[UserChange] [varchar](100) NULL,
 	[MachineNo] [varchar](10) NULL,
 	[AddMemo] [varchar](200) NULL,
-	[ID_TimeInOut_Approve] [numeric](18,0) NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
+	[ID_TimeInOut_Approve] [numeric](18, 0) NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[DateI] [datetime] NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAP_OTNormal] PRIMARY KEY CLUSTERED ([ID_OTNormal])
 )
 GO
 
 CREATE TABLE [dbo].[TAP_OTSpecial] (
 	[ID_OTSpecial] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[StatusDel] [bit] NULL,
 	[Date_OTSpecial] [datetime] NULL,
 	[OT1] [float] NULL,
@@ -3425,12 +3307,12 @@ CREATE TABLE [dbo].[TAP_OTSpecial] (
 	[OT_Food] [nvarchar](250) NULL,
 	[OT_Special] [nvarchar](250) NULL,
 	[UserObmevik] [varchar](100) NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[Cmb3NameT] [text](100) NULL,
-	[Cmb4NameT] [text](100) NULL,
-	[Cmb5NameT] [text](100) NULL,
-	[Cmb6NameT] [text](100) NULL,
+	[Cmb1NameT] [nvarchar](100) NULL,
+	[Cmb2NameT] [nvarchar](100) NULL,
+	[Cmb3NameT] [nvarchar](100) NULL,
+	[Cmb4NameT] [nvarchar](100) NULL,
+	[Cmb5NameT] [nvarchar](100) NULL,
+	[Cmb6NameT] [nvarchar](100) NULL,
 	[Timein] [nvarchar](5) NULL,
 	[Timeout] [nvarchar](5) NULL,
 	[A] [nvarchar](250) NULL,
@@ -3439,18 +3321,18 @@ CREATE TABLE [dbo].[TAP_OTSpecial] (
 GO
 
 CREATE TABLE [dbo].[TAP_Person_NotPayHoliday] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Date_NotPayHoliday] [datetime] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_Position_Dalbeza] (
-	[ID_Company] [numeric](18,0) NULL
+	[ID_Company] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_PRIROVEX_MoveOT_Holiday] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[DateNoOT] [datetime] NULL,
 	[DateHoliday] [datetime] NULL,
 	[Note_] [nvarchar](250) NULL
@@ -3462,31 +3344,32 @@ CREATE TABLE [dbo].[TAP_Shift_LanleNex] (
 	[Y] [int] NULL,
 	[P] [int] NULL,
 	[M] [int] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Note_] [nvarchar](250) NULL,
 	[CM] [varchar](50) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_Signature] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Pic_] [float] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_SpareCard] (
 	[StatusDel] [bit] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Spare_DateS] [datetime] NULL,
 	[Spare_DateE] [datetime] NULL,
-	[PersonCardID] [text](100) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
 	[Spare_Memo] [nvarchar](250) NULL,
-	[UserChange] [varchar](100) NULL
+	[UserChange] [varchar](100) NULL,
+	[ManchineNoforWorkCenter] [varchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_specialday] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Special_Date] [datetime] NULL,
 	[Special_F1] [float] NULL,
 	[Special_F2] [float] NULL,
@@ -3498,21 +3381,15 @@ CREATE TABLE [dbo].[TAP_specialday] (
 	[S_5] [nvarchar](250) NULL,
 	[S_6] [nvarchar](250) NULL,
 	[Id_Special] [numeric](18, 0) NULL,
-	[T_Date] [datetime] NULL,
 	[WorkDay] [datetime] NULL,
-	[WorkDate] [datetime] NULL,
-	[T_1] [nvarchar](250) NULL,
 	[ShiftCode] [nvarchar](20) NULL,
 	[TimeIN] [nvarchar](5) NULL,
-	[T_2] [nvarchar](250) NULL,
-	[TimeOut] [nvarchar](5) NULL,
-	[T_3] [nvarchar](250) NULL,
-	[ck] [bit] NULL
+	[TimeOut] [nvarchar](5) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_SUMMER] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Age_P] [float] NULL,
 	[Day_P] [int] NULL,
 	[Month_P] [int] NULL,
@@ -3533,7 +3410,7 @@ CREATE TABLE [dbo].[TAP_TDKCAMERA] (
 GO
 
 CREATE TABLE [dbo].[TAP_TDKCAMERAProcess] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Year_] [int] NULL,
 	[Month_] [int] NULL,
 	[Period_] [int] NULL,
@@ -3551,16 +3428,46 @@ CREATE TABLE [dbo].[TAP_TimeInOut] (
 	[UserChange] [varchar](100) NULL,
 	[MachineNo] [varchar](10) NULL,
 	[AddMemo] [varchar](200) NULL,
-	[ID_TimeInOut_Approve] [numeric](18,0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[TAP_TimeInOut_Approve] (
-	[ID_Card] [varchar](20) NULL,
-	[ID_SInOut] [int] NULL,
-	[StatusDel] [bit] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[ID_LeaveForm] [numeric](18, 0) NULL,
+	[ID_Leave] [numeric](18, 0) NULL,
+	[Data_Save] [datetime] NULL,
+	[Leave_Memo] [nvarchar](250) NULL,
+	[Leave_type] [float] NULL,
+	[Leave_DateS] [datetime] NULL,
+	[Leave_DateE] [datetime] NULL,
+	[Leave_DateTotal] [datetime] NULL,
+	[Leave_TimeS] [nvarchar](250) NULL,
+	[Leave_TimeE] [nvarchar](250) NULL,
+	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Type_Money] [bit] NULL,
 	[Approve] [varchar](1) NULL,
-	[ID_TimeInOut] [numeric](18,0) NULL
+	[User_Approve] [varchar](150) NULL,
+	[Shift_Order] [bit] NULL,
+	[Doc_Sick] [bit] NULL,
+	[ID_Shifttemplate] [numeric](18, 0) NULL,
+	[Work_Year] [int] NULL,
+	[work_Month] [int] NULL,
+	[OT_Date] [datetime] NULL,
+	[TypeOT] [nvarchar](20) NULL,
+	[OT_TimeS] [datetime] NULL,
+	[OT_TimeE] [datetime] NULL,
+	[OT_TotalTime] [numeric](18, 2) NULL,
+	[TypeOTBreak] [float] NULL,
+	[OT_Money] [float] NULL,
+	[ID_JobOT] [numeric](18, 0) NULL,
+	[Type_OT] [float] NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[OT_comment] [nvarchar](250) NULL,
+	[PersonCode] [nvarchar](50) NULL,
+	[EditType] [nvarchar](250) NULL,
+	[OldValue] [nvarchar](250) NULL,
+	[NewValue] [nvarchar](250) NULL,
+	[UserName] [nvarchar](250) NULL,
+	[LUP] [nvarchar](250) NULL,
+	[ckTmp] [int] NULL,
+	[AddUser] [nvarchar](250) NULL,
+	[AddDate] [datetime] NULL
 )
 GO
 
@@ -3573,7 +3480,7 @@ CREATE TABLE [dbo].[TAP_TimeINOut_spa] (
 	[StatusDel] [bit] NULL,
 	[UserChange] [varchar](100) NULL,
 	[DateI] [datetime] NULL,
-	[ID_TimeInOut] [numeric](18,0) NULL
+	[ID_TimeInOut] [numeric](18, 0) NULL
 )
 GO
 
@@ -3584,7 +3491,7 @@ CREATE TABLE [dbo].[TAP_TimeINOutTmp_spa] (
 GO
 
 CREATE TABLE [dbo].[TAP_TimeMachine] (
-	[personID] [numeric](18,0) NULL,
+	[personID] [numeric](18, 0) NULL,
 	[MachineNo] [varchar](10) NULL,
 	[TimeTotal] [float] NULL,
 	[WorkDate] [datetime] NULL
@@ -3601,7 +3508,7 @@ GO
 
 CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Tmp1] [int] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
@@ -3748,97 +3655,21 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[L17] [int] NULL,
 	[L18] [int] NULL,
 	[L19] [int] NULL,
-	[L20] [int] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[WorkDay] [datetime] NULL,
-	[Nname] [nvarchar](100) NULL,
-	[TotalH] [numeric](18, 2) NULL,
-	[StartDate] [datetime] NULL,
-	[Resigndate] [datetime] NULL
+	[L20] [int] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_TimeSheet_STI] (
 	[TYear] [int] NULL,
 	[TMonth] [float] NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[Approve2] [nvarchar](250) NULL,
-	[ck3G2S] [bit] NULL,
-	[FnameT] [text](100) NULL,
-	[LnameT] [text](100) NULL,
-	[ID_Company] [numeric](18,0) NULL,
-	[Y_] [int] NULL,
-	[M_] [int] NULL,
-	[P_] [int] NULL,
-	[TAM_GroupProduct1ID] [numeric](18,0) NULL,
-	[Cmb3ID] [numeric](18,0) NULL,
-	[PersonCode] [varchar](50) NULL,
-	[Name_Surname] [nvarchar](200) NULL,
-	[Project_Code] [nvarchar](50) NULL,
-	[Position] [nvarchar](250) NULL,
-	[PositionCode] [nvarchar](50) NULL,
-	[PositionNameT] [text](50) NULL,
-	[CM1] [nvarchar](250) NULL,
-	[Cmb1NameT] [text](100) NULL,
-	[CM2] [nvarchar](250) NULL,
-	[Cmb2NameT] [text](100) NULL,
-	[CM3] [nvarchar](100) NULL,
-	[Cmb3NameT] [text](100) NULL,
-	[CM4] [nvarchar](100) NULL,
-	[Cmb4NameT] [text](100) NULL,
-	[CM5] [nvarchar](100) NULL,
-	[Cmb5NameT] [text](100) NULL,
-	[CM6] [nvarchar](100) NULL,
-	[Cmb6NameT] [text](100) NULL,
-	[TypeWork] [nvarchar](50) NULL,
-	[ckApp] [int] NULL,
-	[Name_] [nvarchar](200) NULL,
-	[No] [varchar](250) NULL,
-	[Code_] [int] NULL,
-	[Cmb3Code] [nvarchar](50) NULL,
-	[WH] [float] NULL,
-	[O1] [float] NULL,
-	[O2] [float] NULL,
-	[O3] [float] NULL,
-	[O4] [float] NULL,
-	[O5] [float] NULL,
-	[LI] [float] NULL,
-	[LD] [float] NULL,
-	[Work_Project] [nvarchar](250) NULL,
-	[Working_Hour] [float] NULL,
-	[OT1] [float] NULL,
-	[OT2] [float] NULL,
-	[OT3] [float] NULL,
-	[OT4] [float] NULL,
-	[OT5] [float] NULL,
-	[Working_HourTotal] [float] NULL,
-	[Working_HourPer] [float] NULL,
-	[OT1_Total] [float] NULL,
-	[OT2_Total] [float] NULL,
-	[OT3_Total] [float] NULL,
-	[OT4_Total] [float] NULL,
-	[OT5_Total] [float] NULL,
-	[OT1_HourPer] [float] NULL,
-	[OT2_HourPer] [float] NULL,
-	[OT3_HourPer] [float] NULL,
-	[OT4_HourPer] [float] NULL,
-	[OT5_HourPer] [float] NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[A2] [float] NULL,
-	[Amount] [numeric](18, 2) NULL,
-	[A3] [float] NULL,
-	[A4] [float] NULL,
-	[A5] [float] NULL,
-	[A6] [float] NULL,
-	[TotalOT] [float] NULL,
-	[ckSum] [bit] NULL,
-	[A0] [float] NULL
+	[PersonID] [numeric](18, 0) NULL,
+	[Approve2] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_TimSheet_LogWork] (
 	[TotalH] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Y_] [int] NULL,
 	[M_] [int] NULL,
 	[P_] [int] NULL
@@ -3868,14 +3699,16 @@ CREATE TABLE [dbo].[TAP_TmpSummer] (
 	[L3D] [float] NULL,
 	[L3H] [float] NULL,
 	[L3M] [float] NULL,
-	[Y_Summer] [float] NULL,
-	[Personid] [numeric](18,0) NULL,
+	[Y_Summer] [nvarchar](250) NULL,
+	[Personid] [numeric](18, 0) NULL,
 	[New_Annal_D] [int] NULL,
 	[New_Annal_H] [int] NULL,
 	[New_Annal_M] [int] NULL,
 	[Move_Annal_D] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[Move_Annal_M] [int] NULL,
+	[TypeProcessSalary] [nvarchar](250) NULL,
+	[NewSummer] [float] NULL,
 	[TTotalMoveSummer] [nvarchar](50) NULL,
 	[OldSummer] [nvarchar](50) NULL
 )
@@ -3883,47 +3716,33 @@ GO
 
 CREATE TABLE [dbo].[TAP_TmpSummerGarvator] (
 	[Date_] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL,
-	[oldSummer] [nvarchar](50) NULL,
-	[SumLeave1] [float] NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
-	[StartDate] [datetime] NULL,
-	[PassDate] [datetime] NULL,
-	[New_Annal_D] [int] NULL,
-	[Move_Annal_D] [int] NULL,
-	[Move_Annal_H] [int] NULL,
-	[Move_Annal_M] [int] NULL,
-	[L1] [int] NULL,
-	[D1] [int] NULL,
-	[NName] [nvarchar](100) NULL
+	[PersonID] [numeric](18, 0) NULL,
+	[oldSummer] [nvarchar](50) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_Unfinish_WorkTRDate] (
-	[ID_Company] [numeric](18,0) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
 	[Date_S] [datetime] NULL,
 	[TrDate] [datetime] NULL,
 	[Date_Count] [datetime] NULL
 )
 GO
 
-CREATE TABLE [dbo].[TAP_WorkTeltezo] (
-	[PersonID] [numeric](18,0) NULL,
-	[work_Date] [datetime] NULL,
-	[TAM_GroupProduct1ID] [numeric](18,0) NULL,
-	[TAM_GroupProduct2ID] [numeric](18,0) NULL,
-	[Work_TimeS] [varchar](6) NULL,
-	[Work_TimeE] [varchar](6) NULL,
-	[Work_TimeTotal] [varchar](6) NULL,
-	[Work_DateTimeS] [datetime] NULL,
-	[Work_DateTimeE] [datetime] NULL,
-	[TAM_GroupProduct1_Code] [nvarchar](50) NULL,
-	[Memo_] [varchar](250) NULL
+-- Defined as in frmUpdateDataBase's own Update2015_1, which nothing calls (UP_DB runs DB_UpdateDB's copy,
+-- which lacks this table).
+CREATE TABLE [dbo].[TMP_ApecSummer] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Y] [int] NOT NULL,
+	[D1] [float] NULL,
+	[D2] [float] NULL,
+	[D3] [float] NULL,
+	CONSTRAINT [PK_TMP_ApecSummer] PRIMARY KEY CLUSTERED ([PersonID], [Y])
 )
 GO
 
 CREATE TABLE [dbo].[Tmp_CutOTTranfer] (
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Year_] [int] NULL,
 	[tmpDay] [float] NULL,
 	[Old_hour] [float] NULL,
@@ -3934,7 +3753,7 @@ GO
 
 CREATE TABLE [dbo].[TMP_Doc_MailMerge] (
 	[ComName] [nvarchar](250) NULL,
-	[PersonCode] [varchar](50) NULL,
+	[PersonCode] [nvarchar](50) NULL,
 	[N1] [nvarchar](50) NULL,
 	[N11] [varchar](250) NULL,
 	[N2] [nvarchar](50) NULL,
@@ -3973,7 +3792,7 @@ CREATE TABLE [dbo].[Tmp_Evvivo] (
 	[Period_] [int] NULL,
 	[Year_] [int] NULL,
 	[Month_] [int] NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Money_] [float] NULL,
 	[De_Money] [float] NULL,
 	[Total_] [float] NULL,
@@ -3992,7 +3811,7 @@ CREATE TABLE [dbo].[tmp_FoodBeltalioCo] (
 	[Food2] [varchar](50) NULL,
 	[Food3] [varchar](50) NULL,
 	[Type] [nvarchar](3) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Work_] [datetime] NULL
 )
 GO
@@ -4003,37 +3822,37 @@ CREATE TABLE [dbo].[tmp_FoodBeltalioGo] (
 	[F2] [int] NULL,
 	[F3] [int] NULL,
 	[Date_] [datetime] NULL,
-	[PersonID] [numeric](18,0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TMP_PayrollWorkplaze] (
 	[WP_NumSend] [float] NULL,
 	[RPT_ID] [numeric](18, 0) NULL,
-	[WP_Status] [int] NULL,
-	[WP_Year] [float] NULL,
-	[WP_Period] [float] NULL,
+	[WP_Status] [nvarchar](250) NULL,
+	[WP_Year] [nvarchar](250) NULL,
+	[WP_Period] [nvarchar](250) NULL,
 	[OpenErorStatus] [int] NULL,
 	[WP_Company] [float] NULL,
 	[Send_Date] [datetime] NULL,
 	[RPT_PathAttach] [nvarchar](250) NULL,
-	[WP_Month] [float] NULL,
+	[WP_Month] [nvarchar](250) NULL,
 	[WP_UserSend] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[Tmp_PositionHolidayEvvivo] (
 	[PositionMoney] [numeric](18, 2) NULL,
-	[PositionID] [numeric](18,0) NULL,
-	[ID_Company] [numeric](18,0) NULL
+	[PositionID] [numeric](18, 0) NULL,
+	[ID_Company] [numeric](18, 0) NULL
 )
 GO
 
 CREATE TABLE [dbo].[Tmp_ReportELLEDOR] (
 	[TYear] [int] NULL,
 	[TMonth] [float] NULL,
-	[CMID] [numeric](18,0) NULL,
-	[PersonID] [numeric](18,0) NULL,
+	[CMID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NULL,
 	[Type_] [bit] NULL,
 	[NameProject] [nvarchar](250) NULL,
 	[ProjectCode] [nvarchar](50) NULL,
@@ -4045,7 +3864,7 @@ GO
 
 CREATE TABLE [dbo].[TMP_RptWorkplaze] (
 	[RPT_StatusSend] [float] NULL,
-	[rpt_code] [nvarchar](50) NULL,
+	[rpt_code] [nvarchar](250) NULL,
 	[RPT_ID] [numeric](18, 0) NULL,
 	[RPT_PathAttach] [nvarchar](250) NULL,
 	[RPT_Spath] [nvarchar](250) NULL
@@ -4057,8 +3876,7 @@ CREATE TABLE [dbo].[tmp_sysReport] (
 	[Y_] [int] NULL,
 	[M_] [int] NULL,
 	[P_] [int] NULL,
-	[personid] [numeric](18,0) NULL,
-	[TypeProcessSalary] [numeric](18, 2) NULL,
+	[Personid] [numeric](18, 0) NULL,
 	[AMount] [numeric](18, 2) NULL,
 	[OH1] [nvarchar](250) NULL,
 	[OM1] [nvarchar](250) NULL,
@@ -4069,9 +3887,7 @@ CREATE TABLE [dbo].[tmp_sysReport] (
 	[OH4] [nvarchar](250) NULL,
 	[OM4] [nvarchar](250) NULL,
 	[OH5] [nvarchar](250) NULL,
-	[OM5] [nvarchar](250) NULL,
-	[HperUser] [varchar](5) NULL,
-	[OT_PayBH] [float] NULL
+	[OM5] [nvarchar](250) NULL
 )
 GO
 
@@ -4082,16 +3898,16 @@ CREATE TABLE [dbo].[TN_Icom] (
 	[Hos3] [varchar](1500) NULL,
 	[Hos4] [varchar](1500) NULL,
 	[Hos5] [varchar](1500) NULL,
-	[Hos11] [numeric](18,2) NULL,
-	[Hos21] [numeric](18,2) NULL,
-	[Hos31] [numeric](18,2) NULL,
-	[Hos41] [numeric](18,2) NULL,
-	[Hos51] [numeric](18,2) NULL,
+	[Hos11] [numeric](18, 2) NULL,
+	[Hos21] [numeric](18, 2) NULL,
+	[Hos31] [numeric](18, 2) NULL,
+	[Hos41] [numeric](18, 2) NULL,
+	[Hos51] [numeric](18, 2) NULL,
 	[Hos1] [varchar](1000) NULL,
-	[per1per] [numeric](18,2) NULL,
-	[per2per] [numeric](18,2) NULL,
-	[per3per] [numeric](18,2) NULL,
-	[per4per] [numeric](18,2) NULL
+	[per1per] [numeric](18, 2) NULL,
+	[per2per] [numeric](18, 2) NULL,
+	[per3per] [numeric](18, 2) NULL,
+	[per4per] [numeric](18, 2) NULL
 )
 GO
 
@@ -4109,7 +3925,7 @@ CREATE TABLE [dbo].[TN_Type_Course] (
 GO
 
 CREATE TABLE [dbo].[V_Food] (
-	[PersonCardID] [text](100) NULL,
+	[PersonCardID] [nvarchar](100) NULL,
 	[machname] [nvarchar](250) NULL,
 	[SN] [nvarchar](200) NULL
 )
