@@ -71,7 +71,8 @@ Public Class Engine
     End Property
 
     Public Sub Begin()
-        If Not InTransaction Then Run("BEGIN")
+        ' IMMEDIATE: the write lock is taken at once, so a transaction never has to upgrade a stale read
+        If Not InTransaction Then Run("BEGIN IMMEDIATE")
     End Sub
 
     Public Sub Commit()
