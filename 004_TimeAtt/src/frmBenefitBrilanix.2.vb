@@ -215,7 +215,7 @@ Partial Public Class frmBenefitBrilanix
     Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         Select Case e.Button.Tag
             Case 1
-                Call ToolsBarADE(tlbMenubar, Add, "")
+                Call ToolsBarADE(tlbMenubar, M_Num.mDBType.Add, "")
                 CkAED = "A"
                 ckAdd = False
                 StatusBarPanel2.Text = TMsg.สถานะเพิ่ม

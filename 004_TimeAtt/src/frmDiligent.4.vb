@@ -802,7 +802,7 @@ Partial Public Class frmDiligent
         'GroupBox4
         '
         Me.GroupBox4.BackColor = System.Drawing.Color.Transparent
-        Me.GroupBox4.Controls.Add(Me.grpTorledor)
+        Me.GroupBox4.Controls.Add(Me.grpNisire)
         Me.GroupBox4.Controls.Add(Me.MaskAge)
         Me.GroupBox4.Controls.Add(Me.rdb5)
         Me.GroupBox4.Controls.Add(Me.Label65)
@@ -856,16 +856,16 @@ Partial Public Class frmDiligent
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "รูปแบบการได้เงิน"
         '
-        'grpTorledor
+        'grpNisire
         '
-        Me.grpTorledor.Controls.Add(Me.MaskAddMoney)
-        Me.grpTorledor.Controls.Add(Me.Label67)
-        Me.grpTorledor.Controls.Add(Me.Label66)
-        Me.grpTorledor.Location = New System.Drawing.Point(361, 12)
-        Me.grpTorledor.Name = "grpTorledor"
-        Me.grpTorledor.Size = New System.Drawing.Size(195, 44)
-        Me.grpTorledor.TabIndex = 138
-        Me.grpTorledor.TabStop = False
+        Me.grpNisire.Controls.Add(Me.MaskAddMoney)
+        Me.grpNisire.Controls.Add(Me.Label67)
+        Me.grpNisire.Controls.Add(Me.Label66)
+        Me.grpNisire.Location = New System.Drawing.Point(361, 12)
+        Me.grpNisire.Name = "grpNisire"
+        Me.grpNisire.Size = New System.Drawing.Size(195, 44)
+        Me.grpNisire.TabIndex = 138
+        Me.grpNisire.TabStop = False
         '
         'MaskAddMoney
         '

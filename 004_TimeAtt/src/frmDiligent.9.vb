@@ -358,4 +358,30 @@ Partial Public Class frmDiligent
         fm.ShowDialog()
 
     End Sub
+
+    ''' <summary>
+    ''' Lists the people with their diligence result (TAP_Diligent) for the chosen year, month and
+    ''' period. ck is 1 where a result is stored and 0 where it is still to be inserted, as the save
+    ''' button expects. CKMD1 keeps daily-paid and CKMD2 monthly-paid staff; with neither or both
+    ''' ticked everyone is listed.
+    ''' </summary>
+    Sub Load_DataOption()
+        If ccmYear.Text.Trim = "" Or mccMonth.Text.Trim = "" Or ccmPeriod.Text.Trim = "" Then Exit Sub
+        Dim W_Else As String = ""
+        If CKMD1.Checked And Not CKMD2.Checked Then W_Else = " and PNT_Person.TypeProcessSalary='D' "
+        If CKMD2.Checked And Not CKMD1.Checked Then W_Else = " and PNT_Person.TypeProcessSalary='M' "
+        sqlStr = LoginTime.sqlPersonName & ", TAP_Diligent.ID_DiligentCal," & _
+                 " ISNULL(TAP_Diligent.ID_Diligent, (SELECT TOP 1 TAP_DataTime.ID_Diligent FROM TAP_DataTime Where TAP_DataTime.PersonID = PNT_Person.PersonID)) AS ID_Diligent," & _
+                 " ISNULL(TAP_Diligent.B_Diligent, 0) AS B_Diligent, ISNULL(TAP_Diligent.B_Level, 0) AS B_Level, TAP_Diligent.ElnoZo_Sp1, TAP_Diligent.ElnoZo_Sp2," & _
+                 " CASE WHEN TAP_Diligent.ID_DiligentCal IS NULL THEN 0 ELSE 1 END AS ck " & LoginTime.sqlForm & _
+                 " LEFT OUTER JOIN TAP_Diligent ON (TAP_Diligent.PersonID = PNT_Person.PersonID and TAP_Diligent.Diligent_Year=@p1 and TAP_Diligent.Diligent_Month=@p2 and TAP_Diligent.Diligent_Period=@p3) " & _
+                 LoginTime.L_Wh & W_Else & " Order by PNT_Person.PersonCode "
+        Dim dt As DataTable = da_Table.GetDataTable(sqlStr, "Person", New SqlClient.SqlParameter() { _
+                New SqlClient.SqlParameter("@p1", ccmYear.Value.Year), _
+                New SqlClient.SqlParameter("@p2", CInt(Val(mccMonth.Value & ""))), _
+                New SqlClient.SqlParameter("@p3", CInt(Val(ccmPeriod.Text & "")))})
+        If ds_Table.Tables.Contains("Person") Then ds_Table.Tables.Remove("Person")
+        ds_Table.Tables.Add(dt)
+        gexPerson.SetDataBinding(ds_Table, "Person")
+    End Sub
 End Class
