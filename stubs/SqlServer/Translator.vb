@@ -207,7 +207,7 @@ Public Module Translator
         {"DATALENGTH", "length"}, {"COUNT_BIG", "count"}, {"LTRIM", "ltrim"}, {"RTRIM", "rtrim"}, {"UPPER", "upper"},
         {"LOWER", "lower"}, {"REPLACE", "replace"}, {"ABS", "abs"}, {"COALESCE", "coalesce"}, {"NULLIF", "nullif"},
         {"CONVERT", "ts_convert"}, {"TRY_CONVERT", "ts_convert"}, {"CAST", "ts_convert"}, {"DATEADD", "ts_dateadd"},
-        {"DATEDIFF", "ts_datediff"}, {"SCOPE_IDENTITY", "ts_identity"}, {"IDENT_CURRENT", "ts_ident_current"}, {"DATEPART", "ts_datepart"}, {"DATENAME", "ts_datename"}, {"YEAR", "ts_datepart"},
+        {"DATEDIFF", "ts_datediff"}, {"SCOPE_IDENTITY", "ts_identity"}, {"ENCRYPTBYPASSPHRASE", "ts_encryptbypassphrase"}, {"DECRYPTBYPASSPHRASE", "ts_decryptbypassphrase"}, {"IDENT_CURRENT", "ts_ident_current"}, {"DATEPART", "ts_datepart"}, {"DATENAME", "ts_datename"}, {"YEAR", "ts_datepart"},
         {"MONTH", "ts_datepart"}, {"DAY", "ts_datepart"}, {"SUM", "sum"}, {"MAX", "max"}, {"MIN", "min"}, {"AVG", "avg"}, {"COUNT", "count"}}
     Private ReadOnly TextFunctions As New HashSet(Of String) From {"ts_left", "ts_right", "substr", "ltrim", "rtrim", "upper", "lower",
         "replace", "ts_replicate", "ts_space", "ts_str", "ts_datename", "ts_db_name"}

@@ -169,9 +169,9 @@ Public Module Values
                 Dim s As String
                 Dim d As DateTime
                 If TypeOf v Is String AndAlso st >= 0 AndAlso CStr(v).Length >= 10 AndAlso TryDate(CStr(v), d) Then
-                    s = If(StyleFormats.ContainsKey(st), d.ToString(StyleFormats(st), Inv), d.ToString("MMM d yyyy h:mmtt", Inv))
+                    s = If(StyleFormats.ContainsKey(st), d.ToString(StyleFormats(st), Inv), ConvertTo("varchar", FormatDate(d), Nothing).ToString())
                 ElseIf TypeOf v Is String AndAlso st < 0 AndAlso CStr(v).Length = 23 AndAlso TryDate(CStr(v), d) Then
-                    s = d.ToString("MMM d yyyy h:mmtt", Inv)
+                    s = d.ToString("MMM ", Inv) & d.Day.ToString().PadLeft(2) & d.ToString(" yyyy ", Inv) & d.ToString("%h", Inv).PadLeft(2) & d.ToString(":mmtt", Inv)
                 Else
                     s = ToText(v)
                 End If
@@ -183,6 +183,15 @@ Public Module Values
                     s = s.Substring(0, 30)
                 End If
                 Return s
+            Case "int", "bigint", "smallint", "tinyint", "bit", "numeric", "decimal", "money", "smallmoney", "float", "real"
+                ' a date as a number: days since 1900-01-01
+                Dim d As DateTime
+                If TypeOf v Is String AndAlso CStr(v).Length = 23 AndAlso TryDate(CStr(v), d) Then
+                    v = (d - New DateTime(1900, 1, 1)).TotalDays
+                    If baseType.EndsWith("int") Then v = Math.Round(CDbl(v), MidpointRounding.AwayFromZero)
+                End If
+        End Select
+        Select Case baseType
             Case "int", "bigint", "smallint", "tinyint", "bit"
                 Dim x = ToNumber(v)
                 If TypeOf x Is Double Then
@@ -212,6 +221,31 @@ Public Module Values
                 Return ToBytes(v)
         End Select
         Return v
+    End Function
+
+    ''' <summary>ENCRYPTBYPASSPHRASE: AES with a key from the passphrase; a header, the IV, then the cipher text.</summary>
+    Public Function Encrypt(pass As String, v As Object) As Byte()
+        Dim plain = If(TypeOf v Is Byte(), CType(v, Byte()), Encoding.Unicode.GetBytes(ToText(v)))
+        Using aes = Security.Cryptography.Aes.Create()
+            aes.Key = Security.Cryptography.SHA256.Create().ComputeHash(Encoding.Unicode.GetBytes(pass))
+            aes.GenerateIV()
+            Dim body = aes.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length)
+            Return New Byte() {2, 0, 0, 0}.Concat(aes.IV).Concat(body).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>DECRYPTBYPASSPHRASE: the plain bytes, or NULL when the passphrase or the data do not fit.</summary>
+    Public Function Decrypt(pass As String, data As Byte()) As Object
+        If data.Length < 36 OrElse data(0) <> 2 Then Return Nothing
+        Try
+            Using aes = Security.Cryptography.Aes.Create()
+                aes.Key = Security.Cryptography.SHA256.Create().ComputeHash(Encoding.Unicode.GetBytes(pass))
+                aes.IV = data.Skip(4).Take(16).ToArray()
+                Return aes.CreateDecryptor().TransformFinalBlock(data, 20, data.Length - 20)
+            End Using
+        Catch ex As Security.Cryptography.CryptographicException
+            Return Nothing
+        End Try
     End Function
 
     ''' <summary>A LIKE pattern (%, _, [set], [^set]) as a regular expression.</summary>
@@ -284,6 +318,8 @@ Public Module Values
                              Dim m = Regex.Match(ToText(a(1)), LikeToRegex(CStr(a(0)).Trim("%"c)), RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                              Return If(m.Success, CLng(m.Index + 1), 0L)
                          End Function)
+        f("ts_encryptbypassphrase", Function(a) If(IsNull(a(0)) OrElse IsNull(a(1)), Nothing, Encrypt(ToText(a(0)), a(1))))
+        f("ts_decryptbypassphrase", Function(a) If(IsNull(a(0)) OrElse IsNull(a(1)), Nothing, Decrypt(ToText(a(0)), ToBytes(a(1)))))
         f("ts_newid", Function(a) Guid.NewGuid().ToString().ToUpperInvariant())
         f("ts_db_name", Function(a) If(a.Length = 0 OrElse IsNull(a(0)), eng.DatabaseName, Engine.DatabaseNameOf(CInt(ToNumber(a(0))))))
         f("ts_identity", Function(a) eng.LastIdentity)
