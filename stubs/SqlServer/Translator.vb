@@ -219,7 +219,7 @@ Public Module Translator
     End Function
 
     Public Function TranslateTokens(toks As List(Of Tok), eng As Engine) As List(Of Tok)
-        toks = UnbracketSelects(toks)
+        toks = NestJoins(UnbracketSelects(toks))
         Dim out As New List(Of Tok)
         Dim limits As New Dictionary(Of Integer, String)
         Dim depth = 0
@@ -307,6 +307,43 @@ Public Module Translator
         Next
         If drop.Count = 0 Then Return toks
         Return toks.Where(Function(t, k) Not drop.Contains(k)).ToList()
+    End Function
+
+    ''' <summary>A JOIN B JOIN C ON x ON y: an ON belongs to the nearest JOIN without one; SQLite needs the inner joins bracketed.</summary>
+    Private Function NestJoins(toks As List(Of Tok)) As List(Of Tok)
+        Dim opens(toks.Count) As Integer, closes(toks.Count) As Integer
+        Dim pending As New Dictionary(Of Integer, List(Of Integer))
+        Dim depth = 0, changed = False
+        For i = 0 To toks.Count - 1
+            Dim t = toks(i)
+            If t.Text = "(" AndAlso t.Kind = "o"c Then depth += 1 : Continue For
+            If t.Text = ")" AndAlso t.Kind = "o"c Then pending.Remove(depth) : depth -= 1 : Continue For
+            If Not pending.ContainsKey(depth) Then pending(depth) = New List(Of Integer)
+            Dim stack = pending(depth)
+            If t.U = "JOIN" Then
+                stack.Add(i + 1)
+            ElseIf t.U = "ON" AndAlso stack.Count > 0 Then
+                Dim p = stack(stack.Count - 1)
+                stack.RemoveAt(stack.Count - 1)
+                Dim d = 0, inner = False
+                For k = p To i - 1
+                    If toks(k).Text = "(" Then d += 1
+                    If toks(k).Text = ")" Then d -= 1
+                    If d = 0 AndAlso toks(k).U = "JOIN" Then inner = True
+                Next
+                If inner Then opens(p) += 1 : closes(i) += 1 : changed = True
+            ElseIf {"WHERE", "GROUP", "ORDER", "UNION", "HAVING"}.Contains(t.U) Then
+                stack.Clear()
+            End If
+        Next
+        If Not changed Then Return toks
+        Dim r As New List(Of Tok)
+        For i = 0 To toks.Count - 1
+            For k = 1 To closes(i) : r.Add(New Tok("o"c, ")")) : Next
+            For k = 1 To opens(i) : r.Add(New Tok("o"c, "(")) : Next
+            r.Add(toks(i))
+        Next
+        Return r
     End Function
 
     ''' <summary>A call of a T-SQL function with its arguments translated.</summary>
