@@ -12,8 +12,9 @@
 -- TAM_ConfigProgramTime row with no licence key, and empty pnm_ckcom and TN_Icom rows.
 
 CREATE TABLE [dbo].[ADM_ckCompany] (
-	[ID_User] [numeric](18, 0) NULL,
-	[ID_Company] [numeric](18, 0) NULL
+	[ID_User] [numeric](18, 0) NOT NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_ADM_ckCompany] PRIMARY KEY CLUSTERED ([ID_User], [ID_Company])
 )
 GO
 
@@ -155,7 +156,8 @@ GO
 CREATE TABLE [dbo].[ct_making] (
 	[date_] [datetime] NULL,
 	[group_id] [numeric](18, 0) NULL,
-	[personid] [numeric](18, 0) NULL
+	[personid] [numeric](18, 0) NULL,
+	[ProductWeight] [nvarchar](250) NULL
 )
 GO
 
@@ -167,7 +169,8 @@ CREATE TABLE [dbo].[CT_PersonMaking] (
 GO
 
 CREATE TABLE [dbo].[CT_Product] (
-	[Group_ID] [numeric](18, 0) NULL
+	[Group_ID] [numeric](18, 0) NULL,
+	[ProductWeight] [nvarchar](250) NULL
 )
 GO
 
@@ -193,8 +196,9 @@ CREATE TABLE [dbo].[DOC_ConfigPathServer] (
 GO
 
 CREATE TABLE [dbo].[DOC_DocumentNametr] (
-	[DOCCode] [nvarchar](50) NULL,
-	[DocName] [nvarchar](250) NULL
+	[DOCCode] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[DocName] [nvarchar](250) NULL,
+	CONSTRAINT [PK_DOC_DocumentNametr] PRIMARY KEY CLUSTERED ([DOCCode])
 )
 GO
 
@@ -207,7 +211,8 @@ CREATE TABLE [dbo].[DRAVADEX_Cmb2] (
 GO
 
 CREATE TABLE [dbo].[DRAVADEX_Level] (
-	[LevelCode] [nvarchar](50) NULL
+	[LevelCode] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	CONSTRAINT [PK_DRAVADEX_Level] PRIMARY KEY CLUSTERED ([LevelCode])
 )
 GO
 
@@ -253,12 +258,7 @@ CREATE TABLE [dbo].[EVM_Grade] (
 	[gde_name] [nvarchar](250) NULL,
 	[set_id] [numeric](18, 2) NULL,
 	[gde_startpoint] [float] NULL,
-	[gde_endpoint] [float] NULL,
-	[Finalpoint] [float] NULL,
-	[set_name] [nvarchar](250) NULL,
-	[Personcode] [nvarchar](50) NULL,
-	[fl] [nvarchar](250) NULL,
-	[Grade_name] [nvarchar](250) NULL
+	[gde_endpoint] [float] NULL
 )
 GO
 
@@ -314,7 +314,7 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 GO
 
 CREATE TABLE [dbo].[EVM_SetEvolution] (
-	[set_id] [numeric](18, 2) NULL,
+	[set_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[set_name] [nvarchar](250) NULL,
 	[_SutPRIDETIX] [float] NULL,
 	[set_s3] [float] NULL,
@@ -350,14 +350,8 @@ CREATE TABLE [dbo].[EVM_SetEvolution] (
 	[Month6_] [float] NULL,
 	[Month3_] [float] NULL,
 	[Type_CourseID] [numeric](18, 0) NULL,
-	[everMonth] [float] NULL,
-	[hev_id] [numeric](18, 0) NULL,
-	[hes_no] [float] NULL,
-	[hes_weigth] [numeric](18, 2) NULL,
-	[hes_point] [numeric](18, 2) NULL,
-	[hev_target] [numeric](18, 2) NULL,
-	[hev_Detrail] [nvarchar](250) NULL,
-	[hev_reason] [nvarchar](250) NULL
+	[everMonth] [int] NULL,
+	CONSTRAINT [PK_EVM_SetEvolution] PRIMARY KEY CLUSTERED ([set_id])
 )
 GO
 
@@ -408,20 +402,12 @@ CREATE TABLE [dbo].[EVP_DetailEvolution] (
 	[dev_tr1seft] [nvarchar](250) NULL,
 	[dev_tr2seft] [nvarchar](250) NULL,
 	[dev_tr3seft] [nvarchar](250) NULL,
-	[dev_point] [float] NULL,
-	[set_id] [numeric](18, 2) NULL,
-	[hev_id] [numeric](18, 0) NULL,
-	[hes_no] [float] NULL,
-	[hes_weigth] [numeric](18, 2) NULL,
-	[hes_point] [numeric](18, 2) NULL,
-	[hev_target] [numeric](18, 2) NULL,
-	[hev_Detrail] [nvarchar](250) NULL,
-	[hev_reason] [nvarchar](250) NULL
+	[dev_point] [float] NULL
 )
 GO
 
 CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
-	[hes_id] [numeric](18, 0) NULL,
+	[hes_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[hev_id] [numeric](18, 0) NULL,
 	[hev_target] [numeric](18, 2) NULL,
 	[set_id] [numeric](18, 2) NULL,
@@ -430,7 +416,8 @@ CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hev_Detrail] [nvarchar](250) NULL,
 	[hev_reason] [nvarchar](250) NULL,
-	[hes_point] [numeric](18, 2) NULL
+	[hes_point] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVP_Header_SetEvolution] PRIMARY KEY CLUSTERED ([hes_id])
 )
 GO
 
@@ -475,6 +462,7 @@ CREATE TABLE [dbo].[EVP_Leave] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolution] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[mev_evl] [numeric](18, 2) NULL,
 	[Personid] [numeric](18, 0) NULL,
 	[mev_code] [nvarchar](50) NULL,
@@ -483,7 +471,6 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
 	[mon_id] [numeric](18, 0) NULL,
-	[mev_id] [numeric](18, 0) NULL,
 	[Grade_Name] [nvarchar](250) NULL,
 	[gde_id] [numeric](18, 0) NULL,
 	[FinalpointP1] [float] NULL,
@@ -605,7 +592,8 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 	[mev_ceostatus] [bit] NULL,
 	[ID_Company] [numeric](18, 0) NULL,
 	[DDatesave] [datetime] NULL,
-	[DatePointrbse] [datetime] NULL
+	[DatePointrbse] [datetime] NULL,
+	CONSTRAINT [PK_EVP_MainEvolution] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
@@ -726,9 +714,11 @@ CREATE TABLE [dbo].[GRP_JobPosition] (
 GO
 
 CREATE TABLE [dbo].[GRP_JobWork] (
-	[PersonID] [numeric](18, 0) NULL,
-	[Period] [int] NULL,
-	[JobID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Year] [int] NOT NULL,
+	[Month] [int] NOT NULL,
+	[Period] [int] NOT NULL,
+	[JobID] [numeric](18, 0) NOT NULL,
 	[CompanyID] [numeric](18, 0) NULL,
 	[Cmb6ID] [numeric](18, 0) NULL,
 	[DEL1] [nvarchar](250) NULL,
@@ -748,7 +738,8 @@ CREATE TABLE [dbo].[GRP_JobWork] (
 	[POINT3] [float] NULL,
 	[POINT4] [float] NULL,
 	[POINT5] [float] NULL,
-	[POINT6] [float] NULL
+	[POINT6] [float] NULL,
+	CONSTRAINT [PK_GRP_JobWork] PRIMARY KEY CLUSTERED ([PersonID], [Year], [Month], [Period], [JobID])
 )
 GO
 
@@ -859,7 +850,6 @@ CREATE TABLE [dbo].[PNM_Cmb4] (
 	[Cmb4NameE] [nvarchar](250) NULL,
 	[Cmb4Code] [nvarchar](250) NULL,
 	[CMB] [float] NULL,
-	[Branch] [float] NULL,
 	CONSTRAINT [PK_PNM_Cmb4] PRIMARY KEY CLUSTERED ([Cmb4ID])
 )
 GO
@@ -1126,23 +1116,16 @@ CREATE TABLE [dbo].[PNT_Person] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonDetail] (
-	[PersonID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Email] [nvarchar](250) NULL,
 	[NationalityID] [numeric](18, 0) NULL,
 	[Tel] [nvarchar](250) NULL,
-	[SSFID] [nvarchar](250) NULL,
-	[CompanyID] [numeric](18, 0) NULL,
-	[PersonCardID] [nvarchar](100) NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL
+	CONSTRAINT [PK_PNT_PersonDetail] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
 CREATE TABLE [dbo].[PNT_PersonOther] (
-	[PersonID] [numeric](18, 0) NULL,
-	[SSFID] [nvarchar](250) NULL,
-	[CompanyID] [numeric](18, 0) NULL,
-	[PersonCardID] [nvarchar](100) NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NULL
 )
 GO
 
@@ -1158,51 +1141,7 @@ CREATE TABLE [dbo].[PNT_TmpEss] (
 	[PersonID] [numeric](18, 0) NULL,
 	[ckTmp] [int] NULL,
 	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Data_Save] [datetime] NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Approve] [varchar](1) NULL,
-	[User_Approve] [varchar](150) NULL,
-	[StatusDel] [bit] NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[OT_Date] [datetime] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_SInOut] [int] NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL
+	[AddDate] [datetime] NULL
 )
 GO
 
@@ -1239,22 +1178,13 @@ CREATE TABLE [dbo].[PR_ConfigIncome] (
 	[IncomeNameT] [nvarchar](250) NULL,
 	[IncomeNameE] [nvarchar](250) NULL,
 	[IncomeID] [numeric](18, 0) NULL,
-	[RoundType] [nvarchar](250) NULL,
-	[Shift_Code] [varchar](50) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL,
 	CONSTRAINT [PK_PR_ConfigIncome] PRIMARY KEY CLUSTERED ([ConfigIncomeID])
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigRound] (
 	[ID_Company] [numeric](18, 0) NULL,
-	[RoundType] [nvarchar](250) NULL,
-	[IncomeCode] [nvarchar](250) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[Shift_Code] [varchar](50) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL
+	[RoundType] [nvarchar](250) NULL
 )
 GO
 
@@ -1267,15 +1197,14 @@ CREATE TABLE [dbo].[PR_ConfigSetPeriod] (
 GO
 
 CREATE TABLE [dbo].[PRT_AMount] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[AmountYear] [int] NOT NULL,
+	[AmountMonth] [int] NOT NULL,
+	[AmountPeriod] [int] NOT NULL,
+	[IncomeAuto] [nvarchar](250) NOT NULL,
 	[Amountmoney] [numeric](18, 2) NULL,
-	[AmountPeriod] [numeric](18, 2) NULL,
-	[AmountMonth] [numeric](18, 2) NULL,
-	[AmountYear] [numeric](18, 2) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18, 0) NULL,
 	[BackPay] [float] NULL,
-	[IncomeCode] [nvarchar](250) NULL,
-	[IncomeType] [nvarchar](250) NULL
+	CONSTRAINT [PK_PRT_AMount] PRIMARY KEY CLUSTERED ([PersonID], [AmountYear], [AmountMonth], [AmountPeriod], [IncomeAuto])
 )
 GO
 
@@ -1283,22 +1212,17 @@ CREATE TABLE [dbo].[PRT_AmountFix] (
 	[AmountMoney] [numeric](18, 2) NULL,
 	[IncomeAuto] [nvarchar](250) NULL,
 	[PersonID] [numeric](18, 0) NULL,
-	[PeriodTotal] [numeric](18, 2) NULL,
-	[IncomeCode] [nvarchar](250) NULL,
-	[IncomeType] [nvarchar](250) NULL
+	[PeriodTotal] [numeric](18, 2) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PRT_DataPay] (
-	[PersonID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Period] [int] NULL,
 	[HourMProcess] [float] NULL,
 	[MonthProcessOT] [float] NULL,
 	[HourMProcessOT] [float] NULL,
-	[SSFID] [nvarchar](250) NULL,
-	[CompanyID] [numeric](18, 0) NULL,
-	[PersonCardID] [nvarchar](100) NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL
+	CONSTRAINT [PK_PRT_DataPay] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1533,9 +1457,7 @@ CREATE TABLE [dbo].[SKIP_Job_ByEmp] (
 	[Time_Start] [nvarchar](250) NULL,
 	[Memo] [varchar](600) NULL,
 	[Time_End] [nvarchar](250) NULL,
-	[BranchID] [numeric](18, 0) NULL,
-	[TimeStart] [nvarchar](250) NULL,
-	[TimeEnd] [nvarchar](250) NULL
+	[BranchID] [numeric](18, 0) NULL
 )
 GO
 
@@ -1613,8 +1535,9 @@ CREATE TABLE [dbo].[TAM_ApproveWelfareGroup] (
 GO
 
 CREATE TABLE [dbo].[TAM_BenifitJALTELIX] (
+	[CheckCase] [nvarchar](250) NOT NULL,
 	[MasterBenifitJALTELIX] [nvarchar](250) NULL,
-	[CheckCase] [nvarchar](250) NULL
+	CONSTRAINT [PK_TAM_BenifitJALTELIX] PRIMARY KEY CLUSTERED ([CheckCase])
 )
 GO
 
@@ -1643,9 +1566,9 @@ CREATE TABLE [dbo].[TAM_ConfigHospital] (
 GO
 
 CREATE TABLE [dbo].[TAM_ConfigLeave] (
-	[Leave_Level] [int] NULL,
-	[ID_Company] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[ID_Leave] [numeric](18, 0) NOT NULL,
+	[Leave_Level] [int] NOT NULL,
 	[Ck_onlyLeave] [int] NULL,
 	[LeaveLevel] [float] NULL,
 	[LeaveD] [varchar](10) NULL,
@@ -1674,7 +1597,8 @@ CREATE TABLE [dbo].[TAM_ConfigLeave] (
 	[New_Annal_AVG] [float] NULL,
 	[Y_] [int] NULL,
 	[CutL1] [varchar](10) NULL,
-	[StartDate] [datetime] NULL
+	[StartDate] [datetime] NULL,
+	CONSTRAINT [PK_TAM_ConfigLeave] PRIMARY KEY CLUSTERED ([ID_Company], [ID_Leave], [Leave_Level])
 )
 GO
 
@@ -1896,11 +1820,7 @@ CREATE TABLE [dbo].[TAM_Holiday] (
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
 	[ID_Company] [numeric](18, 0) NULL,
 	[Holiday_Date] [datetime] NULL,
-	[typeHoliday] [float] NULL,
-	[IncomeCode] [nvarchar](250) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[RoundType] [nvarchar](250) NULL,
-	[Shift_Code] [varchar](50) NULL
+	[typeHoliday] [float] NULL
 )
 GO
 
@@ -1935,10 +1855,10 @@ CREATE TABLE [dbo].[TAM_Machine] (
 	[E_IDCard] [nvarchar](50) NULL,
 	[S_Date] [datetime] NULL,
 	[E_Date] [datetime] NULL,
-	[S_Month] [float] NULL,
-	[E_Month] [float] NULL,
-	[S_Year] [float] NULL,
-	[E_Year] [float] NULL,
+	[S_Month] [int] NULL,
+	[E_Month] [int] NULL,
+	[S_Year] [int] NULL,
+	[E_Year] [int] NULL,
 	[S_Hour] [float] NULL,
 	[E_Hour] [float] NULL,
 	[S_Minute] [float] NULL,
@@ -2097,7 +2017,7 @@ CREATE TABLE [dbo].[TAM_SETPayMent] (
 	[ID_Company] [numeric](18, 0) NULL,
 	[Pay_Year] [int] NULL,
 	[Pay_Month] [tinyint] NULL,
-	[Pay_Period] [float] NULL,
+	[Pay_Period] [int] NULL,
 	[Start_Date_D] [datetime] NULL,
 	[End_Date_D] [datetime] NULL,
 	[Start_OTDate_D] [datetime] NULL,
@@ -2208,16 +2128,6 @@ CREATE TABLE [dbo].[TAM_Shift] (
 	[LamtanOT] [float] NULL,
 	[Shift] [nchar](5) NULL,
 	[ToTalH] [numeric](18, 2) NULL,
-	[IncomeCode] [nvarchar](250) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[RoundType] [nvarchar](250) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[personid] [numeric](18, 0) NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[D1] [int] NULL,
-	[TypeProcessSalary] [nvarchar](250) NULL,
-	[HperUser] [varchar](5) NULL,
 	CONSTRAINT [PK_TAM_Shift] PRIMARY KEY CLUSTERED ([ID_Shift])
 )
 GO
@@ -2232,17 +2142,18 @@ CREATE TABLE [dbo].[TAM_Shifttemplate] (
 	[ID_Shifttemplate] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Shifttemplate_Name] [nvarchar](250) NULL,
 	[Id_Company] [numeric](18, 0) NULL,
+	[PersonPic] [nvarchar](250) NULL,
 	CONSTRAINT [PK_TAM_Shifttemplate] PRIMARY KEY CLUSTERED ([ID_Shifttemplate])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ShifttemplateDetail] (
+	[ID_Shifttemplate] [numeric](18, 0) NOT NULL,
+	[Work_Year] [int] NOT NULL,
+	[work_Month] [int] NOT NULL,
 	[CKH] [bit] NULL,
 	[DS] [nvarchar](250) NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[Person] [nvarchar](50) NULL,
-	[work_Month] [int] NULL,
-	[Work_Year] [int] NULL,
 	[DB] [nvarchar](250) NULL,
 	[DS1] [varchar](11) NULL,
 	[DS2] [varchar](11) NULL,
@@ -2336,16 +2247,18 @@ CREATE TABLE [dbo].[TAM_ShifttemplateDetail] (
 	[CKH28] [bit] NULL,
 	[CKH29] [bit] NULL,
 	[CKH30] [bit] NULL,
-	[CKH31] [bit] NULL
+	[CKH31] [bit] NULL,
+	CONSTRAINT [PK_TAM_ShifttemplateDetail] PRIMARY KEY CLUSTERED ([ID_Shifttemplate], [Work_Year], [work_Month])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_statusInout] (
-	[ID_SInout] [int] NULL,
+	[ID_SInout] [int] IDENTITY (1, 1) NOT NULL,
 	[ckPayShift] [bit] NULL,
 	[DetailT] [nvarchar](250) NULL,
 	[CkpayDiligent] [int] NULL,
-	[DetailE] [nvarchar](250) NULL
+	[DetailE] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_statusInout] PRIMARY KEY CLUSTERED ([ID_SInout])
 )
 GO
 
@@ -2530,39 +2443,13 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[Unfinish_Work_US] [nvarchar](250) NULL,
 	[GetTimeLate] [nvarchar](250) NULL,
 	[AbsD] [nvarchar](250) NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[Name_Surname] [nvarchar](200) NULL,
-	[Cmb1NameE] [nvarchar](250) NULL,
-	[Cmb2NameE] [nvarchar](250) NULL,
-	[Cmb3NameE] [nvarchar](250) NULL,
-	[Cmb4NameE] [nvarchar](250) NULL,
-	[Cmb5NameE] [nvarchar](250) NULL,
-	[Cmb6NameE] [nvarchar](250) NULL,
-	[EmpTypeNameE] [nvarchar](250) NULL,
-	[LevelE] [nvarchar](250) NULL,
-	[Name_SurnameT] [nvarchar](250) NULL,
-	[Cmb1NameT] [nvarchar](100) NULL,
-	[Cmb2NameT] [nvarchar](100) NULL,
-	[Cmb3NameT] [nvarchar](100) NULL,
-	[Cmb4NameT] [nvarchar](100) NULL,
-	[Cmb5NameT] [nvarchar](100) NULL,
-	[Cmb6NameT] [nvarchar](100) NULL,
-	[EmpTypeNameT] [nvarchar](250) NULL,
-	[LevelT] [nvarchar](250) NULL,
-	[AgeStart] [nvarchar](250) NULL,
-	[Cmb2Code] [nvarchar](50) NULL,
-	[StartDate] [datetime] NULL,
-	[TypeProcessSalary] [nvarchar](250) NULL,
-	[HperUser] [varchar](5) NULL,
-	[New_Annal_D] [int] NULL,
-	[Move_Annal_D] [int] NULL,
-	[New_Annal_H] [int] NULL,
-	[Move_Annal_H] [int] NULL,
-	[New_Annal_M] [int] NULL,
-	[Move_Annal_M] [int] NULL,
 	[NName] [nvarchar](100) NULL,
-	[InitialT] [nvarchar](50) NULL,
-	[Shifttemplate_Name] [nvarchar](250) NULL,
+	[S_OTH1] [nvarchar](250) NULL,
+	[S_OTH2] [nvarchar](250) NULL,
+	[S_OTH3] [nvarchar](250) NULL,
+	[S_OTH4] [nvarchar](250) NULL,
+	[S_OTH5] [nvarchar](250) NULL,
+	[S_OTH6] [nvarchar](250) NULL,
 	CONSTRAINT [PK_TAM_TimeDay] PRIMARY KEY CLUSTERED ([ID_TimeDay])
 )
 GO
@@ -2743,51 +2630,6 @@ CREATE TABLE [dbo].[TAM_Work] (
 	[Shift] [nchar](5) NULL,
 	[DupTAM_Work] [nvarchar](250) NULL,
 	[DataLoad] [float] NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Data_Save] [datetime] NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Approve] [varchar](1) NULL,
-	[User_Approve] [varchar](150) NULL,
-	[StatusDel] [bit] NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[OT_Date] [datetime] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_SInOut] [int] NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAM_Work] PRIMARY KEY CLUSTERED ([id_work])
 )
 GO
@@ -2807,8 +2649,9 @@ CREATE TABLE [dbo].[TAM_ZalviTorConfig] (
 GO
 
 CREATE TABLE [dbo].[TAM_ZalviTorName] (
+	[Code_] [int] IDENTITY (1, 1) NOT NULL,
 	[Name] [nvarchar](50) NULL,
-	[Code_] [int] NULL
+	CONSTRAINT [PK_TAM_ZalviTorName] PRIMARY KEY CLUSTERED ([Code_])
 )
 GO
 
@@ -2920,65 +2763,16 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP3] [float] NULL,
 	[CkTimeIn] [bit] NULL,
 	[CkTimeOut] [bit] NULL,
-	[ckExportEmptoAS400isuzu] [int] NULL,
-	[SSFID] [nvarchar](250) NULL,
-	[CompanyID] [numeric](18, 0) NULL,
-	[PersonCardID] [nvarchar](100) NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Data_Save] [datetime] NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Approve] [varchar](1) NULL,
-	[User_Approve] [varchar](150) NULL,
-	[StatusDel] [bit] NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[OT_Date] [datetime] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_SInOut] [int] NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL
+	[ckExportEmptoAS400isuzu] [int] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_Diligent] (
 	[ID_Diligent] [numeric](18, 0) NOT NULL,
 	[B_Diligent] [float] NULL,
-	[Diligent_Year] [float] NULL,
-	[Diligent_Period] [float] NULL,
-	[Diligent_Month] [float] NULL,
+	[Diligent_Year] [int] NULL,
+	[Diligent_Period] [int] NULL,
+	[Diligent_Month] [int] NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
@@ -2987,9 +2781,6 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[L] [float] NULL,
 	[LB] [float] NULL,
 	[C1] [float] NULL,
-	[LevelCode] [nvarchar](50) NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[NName] [nvarchar](100) NULL,
 	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
 )
 GO
@@ -3027,10 +2818,11 @@ CREATE TABLE [dbo].[TAP_IncomeSpecial_FENVEBEX] (
 GO
 
 CREATE TABLE [dbo].[TAP_Label] (
+	[Frm_] [nvarchar](50) NOT NULL,
+	[Code_] [int] NOT NULL,
 	[Text_Thai] [nvarchar](250) NULL,
-	[Frm_] [nvarchar](50) NULL,
-	[Code_] [int] NULL,
-	[Text_Eng] [nvarchar](250) NULL
+	[Text_Eng] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAP_Label] PRIMARY KEY CLUSTERED ([Frm_], [Code_])
 )
 GO
 
@@ -3064,36 +2856,6 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Approve_MeMO] [nvarchar](250) NULL,
 	[ImportHRIQ] [nvarchar](250) NULL,
 	[dw] [float] NULL,
-	[OT_Date] [datetime] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_SInOut] [int] NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAP_LeaveForm] PRIMARY KEY CLUSTERED ([ID_LeaveForm])
 )
 GO
@@ -3158,58 +2920,17 @@ CREATE TABLE [dbo].[TAP_Logfile] (
 	[EditType] [nvarchar](250) NULL,
 	[OldValue] [nvarchar](250) NULL,
 	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Data_Save] [datetime] NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Approve] [varchar](1) NULL,
-	[User_Approve] [varchar](150) NULL,
-	[StatusDel] [bit] NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[OT_Date] [datetime] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_SInOut] [int] NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL
+	[UserName] [nvarchar](250) NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
-	[PersonID] [numeric](18, 0) NULL,
-	[DateObmevik] [datetime] NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[DateObmevik] [datetime] NOT NULL,
 	[DateToObmevik] [datetime] NULL,
 	[Note_] [nvarchar](250) NULL,
-	[NewShift] [varchar](5) NULL
+	[NewShift] [varchar](5) NULL,
+	CONSTRAINT [PK_TAP_ObmevikHoliday] PRIMARY KEY CLUSTERED ([PersonID], [DateObmevik])
 )
 GO
 
@@ -3255,39 +2976,6 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[CkOT] [int] NULL,
 	[Cmb2Id] [numeric](18, 0) NULL,
 	[HRAppDate] [datetime] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[DateInOut] [datetime] NULL,
-	[ID_Card] [varchar](20) NULL,
-	[ID_SInOut] [int] NULL,
-	[UserChange] [varchar](100) NULL,
-	[MachineNo] [varchar](10) NULL,
-	[AddMemo] [varchar](200) NULL,
-	[ID_TimeInOut_Approve] [numeric](18, 0) NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[DateI] [datetime] NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL,
 	CONSTRAINT [PK_TAP_OTNormal] PRIMARY KEY CLUSTERED ([ID_OTNormal])
 )
 GO
@@ -3363,8 +3051,7 @@ CREATE TABLE [dbo].[TAP_SpareCard] (
 	[Spare_DateE] [datetime] NULL,
 	[PersonCardID] [nvarchar](100) NULL,
 	[Spare_Memo] [nvarchar](250) NULL,
-	[UserChange] [varchar](100) NULL,
-	[ManchineNoforWorkCenter] [varchar](250) NULL
+	[UserChange] [varchar](100) NULL
 )
 GO
 
@@ -3380,11 +3067,7 @@ CREATE TABLE [dbo].[TAP_specialday] (
 	[S_4] [nvarchar](250) NULL,
 	[S_5] [nvarchar](250) NULL,
 	[S_6] [nvarchar](250) NULL,
-	[Id_Special] [numeric](18, 0) NULL,
-	[WorkDay] [datetime] NULL,
-	[ShiftCode] [nvarchar](20) NULL,
-	[TimeIN] [nvarchar](5) NULL,
-	[TimeOut] [nvarchar](5) NULL
+	[Id_Special] [numeric](18, 0) NULL
 )
 GO
 
@@ -3415,59 +3098,21 @@ CREATE TABLE [dbo].[TAP_TDKCAMERAProcess] (
 	[Month_] [int] NULL,
 	[Period_] [int] NULL,
 	[DayProcess] [float] NULL,
-	[CameraGrade] [nvarchar](250) NULL
+	[CameraGrade] [nvarchar](250) NULL,
+	[Money] [int] NULL
 )
 GO
 
 CREATE TABLE [dbo].[TAP_TimeInOut] (
-	[ID_Card] [varchar](20) NULL,
+	[ID_Card] [varchar](20) NOT NULL,
+	[DateInOut] [datetime] NOT NULL,
 	[ID_SInOut] [int] NULL,
-	[DateInOut] [datetime] NULL,
 	[StatusDel] [bit] NULL,
 	[DateI] [datetime] NULL,
 	[UserChange] [varchar](100) NULL,
 	[MachineNo] [varchar](10) NULL,
 	[AddMemo] [varchar](200) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[ID_LeaveForm] [numeric](18, 0) NULL,
-	[ID_Leave] [numeric](18, 0) NULL,
-	[Data_Save] [datetime] NULL,
-	[Leave_Memo] [nvarchar](250) NULL,
-	[Leave_type] [float] NULL,
-	[Leave_DateS] [datetime] NULL,
-	[Leave_DateE] [datetime] NULL,
-	[Leave_DateTotal] [datetime] NULL,
-	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
-	[Type_Money] [bit] NULL,
-	[Approve] [varchar](1) NULL,
-	[User_Approve] [varchar](150) NULL,
-	[Shift_Order] [bit] NULL,
-	[Doc_Sick] [bit] NULL,
-	[ID_Shifttemplate] [numeric](18, 0) NULL,
-	[Work_Year] [int] NULL,
-	[work_Month] [int] NULL,
-	[OT_Date] [datetime] NULL,
-	[TypeOT] [nvarchar](20) NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
-	[TypeOTBreak] [float] NULL,
-	[OT_Money] [float] NULL,
-	[ID_JobOT] [numeric](18, 0) NULL,
-	[Type_OT] [float] NULL,
-	[CK_ShiftOrder2] [varchar](1) NULL,
-	[OT_comment] [nvarchar](250) NULL,
-	[PersonCode] [nvarchar](50) NULL,
-	[EditType] [nvarchar](250) NULL,
-	[OldValue] [nvarchar](250) NULL,
-	[NewValue] [nvarchar](250) NULL,
-	[UserName] [nvarchar](250) NULL,
-	[LUP] [nvarchar](250) NULL,
-	[ckTmp] [int] NULL,
-	[AddUser] [nvarchar](250) NULL,
-	[AddDate] [datetime] NULL
+	CONSTRAINT [PK_TAP_TimeInOut] PRIMARY KEY CLUSTERED ([ID_Card], [DateInOut])
 )
 GO
 
@@ -3499,10 +3144,11 @@ CREATE TABLE [dbo].[TAP_TimeMachine] (
 GO
 
 CREATE TABLE [dbo].[TAP_TimeReport] (
-	[Date_] [datetime] NULL,
-	[TimeS] [nvarchar](10) NULL,
+	[Date_] [datetime] NOT NULL,
+	[TimeS] [nvarchar](10) NOT NULL,
 	[TimeE] [nvarchar](10) NULL,
-	[Note_] [nvarchar](250) NULL
+	[Note_] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAP_TimeReport] PRIMARY KEY CLUSTERED ([Date_], [TimeS])
 )
 GO
 
@@ -3524,9 +3170,9 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[pelvitia_Total] [numeric](18, 2) NULL,
 	[pelvitia_SumNew] [float] NULL,
 	[pelvitia_Ues] [float] NULL,
-	[pelvitia_TotalperMonth] [numeric](18, 2) NULL,
+	[pelvitia_TotalperMonth] [int] NULL,
 	[pelvitia_SDate] [datetime] NULL,
-	[pelvitia_TotalOldMonth] [numeric](18, 2) NULL,
+	[pelvitia_TotalOldMonth] [int] NULL,
 	[OT1N_H] [float] NULL,
 	[OT1N_M] [float] NULL,
 	[OT2N_H] [float] NULL,
@@ -3661,7 +3307,7 @@ GO
 
 CREATE TABLE [dbo].[TAP_TimeSheet_STI] (
 	[TYear] [int] NULL,
-	[TMonth] [float] NULL,
+	[TMonth] [int] NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[Approve2] [nvarchar](250) NULL
 )
@@ -3850,7 +3496,7 @@ GO
 
 CREATE TABLE [dbo].[Tmp_ReportELLEDOR] (
 	[TYear] [int] NULL,
-	[TMonth] [float] NULL,
+	[TMonth] [int] NULL,
 	[CMID] [numeric](18, 0) NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[Type_] [bit] NULL,
