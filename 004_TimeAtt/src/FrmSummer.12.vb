@@ -87,7 +87,7 @@ Partial Public Class FrmSummer
                 If mcc_SelectGroup.Value = 7 Then '-อายุงาน
                     ' Level codes are compared as numbers. The invariant culture keeps a '.'
                     ' decimal point in the SQL whatever the Windows locale.
-                    CdCmb = " and (PNM_Level.LevelCode between " & Val(mccS_Cm1.DropDownList.GetValue("cmCode") & "").ToString(Globalization.CultureInfo.InvariantCulture) & " and " & Val(mccE_Cm1.DropDownList.GetValue("cmCode") & "").ToString(Globalization.CultureInfo.InvariantCulture) & ") "
+                    CdCmb = " and (PNM_Level.LevelCode between " & Val(mccS_Cm1.DropDownList.GetValue("cmCode") & "").ToString(System.Globalization.CultureInfo.InvariantCulture) & " and " & Val(mccE_Cm1.DropDownList.GetValue("cmCode") & "").ToString(System.Globalization.CultureInfo.InvariantCulture) & ") "
                 Else
                     If mccS_Cm1.Text = mccE_Cm1.Text Then
                         CdCmb = " and (PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code    =  '" & (mccS_Cm1.DropDownList.GetValue("cmCode") & "").Replace("'", "''") & "'   ) "

@@ -610,4 +610,13 @@ Partial Public Class FrmSummer
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Entitlement entered for month row M (1 to 12) in service band B (1 to 12): T_1 to T_10,
+    ''' T_111 and T_112 hold the twelve month boxes of bands 1 to 12.
+    ''' </summary>
+    Function NewData(ByVal M As Integer, ByVal B As Integer) As Double
+        Dim Band() As ArrayList = {T_1, T_2, T_3, T_4, T_5, T_6, T_7, T_8, T_9, T_10, T_111, T_112}
+        Return Val(Band(B - 1)(M - 1).Text & "")
+    End Function
 End Class
