@@ -283,7 +283,7 @@ CREATE TABLE [dbo].[EVM_GroupSetSUS] (
 )
 GO
 
-CREATE TABLE [dbo].[EVM_month] (
+CREATE TABLE [dbo].[EVM_Month] (
 	[mon_id] [numeric](18, 0) NULL,
 	[mon_nameT] [nvarchar](250) NULL,
 	[mon] [nvarchar](250) NULL
@@ -668,7 +668,7 @@ CREATE TABLE [dbo].[GRP_Config_IncombyJob] (
 )
 GO
 
-CREATE TABLE [dbo].[GRP_Job] (
+CREATE TABLE [dbo].[grp_job] (
 	[jobid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[MachineCode] [nvarchar](50) NULL,
 	[remark] [varchar](250) NULL,
@@ -693,7 +693,7 @@ CREATE TABLE [dbo].[GRP_Job] (
 	[Ck_status] [int] NULL,
 	[SocialRateMoney_bydep] [numeric](18, 2) NULL,
 	[RateMoney_bydepPer12] [numeric](18, 2) NULL,
-	CONSTRAINT [PK_GRP_Job] PRIMARY KEY CLUSTERED ([jobid])
+	CONSTRAINT [PK_grp_job] PRIMARY KEY CLUSTERED ([jobid])
 )
 GO
 
@@ -795,19 +795,6 @@ CREATE TABLE [dbo].[pnm_ckcom] (
 )
 GO
 
-CREATE TABLE [dbo].[pnm_cmb] (
-	[ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[Cmb] [float] NULL,
-	[Code] [nvarchar](250) NULL,
-	[NameT] [nvarchar](250) NULL,
-	[Cmb3ID] [numeric](18, 0) NULL,
-	[ManchineNoforWorkCenter] [varchar](250) NULL,
-	[Show_STI] [bit] NULL,
-	[Name] [nvarchar](50) NULL,
-	CONSTRAINT [PK_pnm_cmb] PRIMARY KEY CLUSTERED ([ID])
-)
-GO
-
 CREATE TABLE [dbo].[PNM_Cmb1] (
 	[Cmb1ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Cmb1NameT] [nvarchar](100) NULL,
@@ -819,17 +806,20 @@ GO
 
 CREATE TABLE [dbo].[PNM_Cmb10] (
 	[cmb10ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Cmb10Code] [nvarchar](50) NULL,
+	[Cmb10NameT] [nvarchar](250) NULL,
+	[Cmb10NameE] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb10] PRIMARY KEY CLUSTERED ([cmb10ID])
 )
 GO
 
-CREATE TABLE [dbo].[Pnm_cmb2] (
+CREATE TABLE [dbo].[PNM_Cmb2] (
 	[Cmb2ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Cmb2NameT] [nvarchar](100) NULL,
 	[Cmb2NameE] [nvarchar](250) NULL,
 	[Cmb2Code] [nvarchar](50) NULL,
 	[ManchineNoforWorkCenter] [varchar](250) NULL,
-	CONSTRAINT [PK_Pnm_cmb2] PRIMARY KEY CLUSTERED ([Cmb2ID])
+	CONSTRAINT [PK_PNM_Cmb2] PRIMARY KEY CLUSTERED ([Cmb2ID])
 )
 GO
 
@@ -881,18 +871,27 @@ GO
 
 CREATE TABLE [dbo].[PNM_Cmb7] (
 	[Cmb7ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Cmb7Code] [nvarchar](50) NULL,
+	[Cmb7NameT] [nvarchar](250) NULL,
+	[Cmb7NameE] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb7] PRIMARY KEY CLUSTERED ([Cmb7ID])
 )
 GO
 
 CREATE TABLE [dbo].[PNM_Cmb8] (
 	[Cmb8ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Cmb8Code] [nvarchar](50) NULL,
+	[Cmb8NameT] [nvarchar](250) NULL,
+	[Cmb8NameE] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb8] PRIMARY KEY CLUSTERED ([Cmb8ID])
 )
 GO
 
 CREATE TABLE [dbo].[PNM_Cmb9] (
 	[Cmb9ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Cmb9Code] [nvarchar](50) NULL,
+	[Cmb9NameT] [nvarchar](250) NULL,
+	[Cmb9NameE] [nvarchar](250) NULL,
 	CONSTRAINT [PK_PNM_Cmb9] PRIMARY KEY CLUSTERED ([Cmb9ID])
 )
 GO
@@ -2252,13 +2251,13 @@ CREATE TABLE [dbo].[TAM_ShifttemplateDetail] (
 )
 GO
 
-CREATE TABLE [dbo].[TAM_statusInout] (
+CREATE TABLE [dbo].[TAM_StatusInout] (
 	[ID_SInout] [int] IDENTITY (1, 1) NOT NULL,
 	[ckPayShift] [bit] NULL,
 	[DetailT] [nvarchar](250) NULL,
 	[CkpayDiligent] [int] NULL,
 	[DetailE] [nvarchar](250) NULL,
-	CONSTRAINT [PK_TAM_statusInout] PRIMARY KEY CLUSTERED ([ID_SInout])
+	CONSTRAINT [PK_TAM_StatusInout] PRIMARY KEY CLUSTERED ([ID_SInout])
 )
 GO
 
