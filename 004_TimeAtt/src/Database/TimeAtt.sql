@@ -1,15 +1,16 @@
 -- TimeAtt: the tables the program reads and writes but does not create itself, and the rows a new
 -- database needs before anyone can log in.
 --
--- Run on an empty database, then let the program add the rest: the tables, columns, views and
--- menu rows made by DB_UpdateDB.UP_DB (frmUpdateDataBase, button "Update"). Columns those steps
--- add with ALTER TABLE are left out here so that the steps add them. Tables a form creates for
--- itself when opened (TAM_ConfigKIM, TAP_SETFood, ADM_WordReport, TAM_Email_BrireRo, ...) are
--- also left to that form.
+-- Run on an empty database; the program then adds the rest itself: DB_UpdateDB.UP_DB (started by
+-- frmUpdateDataBase's "Update" button, which CkAlert.ckLase_Update offers from the main window
+-- while TAM_ConfigProgramTime.Last_Update is below 471) creates its tables and views and adds its
+-- columns with ALTER TABLE. Those columns are left out here so that its steps add them. Tables a
+-- form creates for itself when opened (TAM_ConfigKIM, TAP_SETFood, ADM_WordReport, ...) are also
+-- left to that form.
 --
--- Seed: company 1, user "admin" with password "admin" (kept plain in ADM_User.Pwd; the program
--- encrypts it into Pwd2 once DB_UpdateDB has added that column and the password is changed), one
--- TAM_ConfigProgramTime row with no licence key, and empty pnm_ckcom and TN_Icom rows.
+-- Seed: company 1, user "admin" with password "admin" (plain in ADM_User.Pwd, which the login
+-- dialog compares while Pwd2 is empty), TAM_SETUPCompany and TAM_ConfigProgramTime rows for the
+-- company, and empty pnm_ckcom and TN_Icom rows. No licence key or registration code is stored.
 
 CREATE TABLE [dbo].[ADM_ckCompany] (
 	[ID_User] [numeric](18, 0) NOT NULL,
