@@ -20,6 +20,11 @@ Partial Public Class frmCalService
     Dim da_Table As Mydata
     Dim LoadTableMaster As ConnLoadTableMaster
     Dim ckabs, ckleave, ckLate, ckBeforce, ckprorate As Boolean
+    ''' <summary>
+    ''' Read from TAP_Config_servicLeave: when True the service share is prorated from the share
+    ''' itself instead of the salary.
+    ''' </summary>
+    Dim DecServiceProrate As Boolean
 
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents mcc_SelectGroup As Janus.Windows.GridEX.EditControls.MultiColumnCombo
