@@ -999,8 +999,8 @@ CREATE TABLE [dbo].[PNT_Behave] (
 	[BehaveTypeID] [numeric](18, 0) NULL,
 	[BehaveSaveDate] [datetime] NULL,
 	[BehaveComment] [nvarchar](250) NULL,
-	[BehaveNoteID] [nvarchar](250) NULL,
-	[BehaveDetailID] [nvarchar](250) NULL,
+	[BehaveNoteID] [numeric](18, 0) NULL,
+	[BehaveDetailID] [numeric](18, 0) NULL,
 	[Behave_100Percent] [nvarchar](50) NULL
 )
 GO
@@ -1478,59 +1478,65 @@ CREATE TABLE [dbo].[TAM_ApprovCmb] (
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveAllowanceCmb] (
-	[cmbid] [numeric](18, 0) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[cmbid] [numeric](18, 0) NOT NULL,
+	[groupid] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAM_ApproveAllowanceCmb] PRIMARY KEY CLUSTERED ([cmbid], [groupid])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveAllowanceGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
 	[personid1] [numeric](18, 0) NULL,
 	[personid2] [numeric](18, 0) NULL,
 	[personid3] [numeric](18, 0) NULL,
-	[personid4] [nvarchar](250) NULL,
-	[personid5] [nvarchar](250) NULL,
-	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_ApproveAllowanceGroup] PRIMARY KEY CLUSTERED ([groupid])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveTrainningCmb] (
-	[cmbid] [numeric](18, 0) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[cmbid] [numeric](18, 0) NOT NULL,
+	[groupid] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAM_ApproveTrainningCmb] PRIMARY KEY CLUSTERED ([cmbid], [groupid])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveTrainningGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
 	[personid1] [numeric](18, 0) NULL,
 	[personid2] [numeric](18, 0) NULL,
 	[personid3] [numeric](18, 0) NULL,
-	[personid4] [nvarchar](250) NULL,
-	[personid5] [nvarchar](250) NULL,
-	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_ApproveTrainningGroup] PRIMARY KEY CLUSTERED ([groupid])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveWelfareCmb] (
-	[cmbid] [numeric](18, 0) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[cmbid] [numeric](18, 0) NOT NULL,
+	[groupid] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAM_ApproveWelfareCmb] PRIMARY KEY CLUSTERED ([cmbid], [groupid])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_ApproveWelfareGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[companyid] [numeric](18, 0) NULL,
 	[groupcode] [varchar](50) NULL,
 	[personid1] [numeric](18, 0) NULL,
 	[personid2] [numeric](18, 0) NULL,
 	[personid3] [numeric](18, 0) NULL,
-	[personid4] [nvarchar](250) NULL,
-	[personid5] [nvarchar](250) NULL,
-	[personid6] [nvarchar](250) NULL,
-	[groupid] [numeric](18, 0) NULL
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_ApproveWelfareGroup] PRIMARY KEY CLUSTERED ([groupid])
 )
 GO
 
@@ -1826,8 +1832,8 @@ GO
 
 CREATE TABLE [dbo].[TAM_JobOT] (
 	[ID_JobOT] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[approvepersonid1] [nvarchar](250) NULL,
-	[approvepersonid2] [nvarchar](250) NULL,
+	[approvepersonid1] [numeric](18, 0) NULL,
+	[approvepersonid2] [numeric](18, 0) NULL,
 	[id_Company] [numeric](18, 0) NULL,
 	[Job_Name] [nvarchar](250) NULL,
 	CONSTRAINT [PK_TAM_JobOT] PRIMARY KEY CLUSTERED ([ID_JobOT])
