@@ -114,6 +114,7 @@ Public Class Engine
             End While
         Catch ex As Exception
             results.Add(ErrorOf(ex))
+            If Trace Then Console.Error.WriteLine("[" & Spid & "] error: " & ex.Message)
         End Try
         Return results
     End Function
@@ -132,7 +133,7 @@ Public Class Engine
     Private Shared ReadOnly ErrorForms As Tuple(Of String, Integer, String)() = {
         Tuple.Create("^no such table: (?:main\.)?(.*)$", 208, "Invalid object name '$1'."),
         Tuple.Create("^no such column: (.*)$", 207, "Invalid column name '$1'."),
-        Tuple.Create("^(?:table|view|index) ""?([^""]*)""? already exists$", 2714, "There is already an object named '$1' in the database."),
+        Tuple.Create("^(?:table|view|index) ""?([^""]*)""? already exists$|^there is already (?:a|an) \w+ named (.*)$", 2714, "There is already an object named '$1$2' in the database."),
         Tuple.Create("^UNIQUE constraint failed: (.*)$", 2627, "Violation of PRIMARY KEY or UNIQUE KEY constraint. Cannot insert duplicate key ($1)."),
         Tuple.Create("^NOT NULL constraint failed: (.*)\.(.*)$", 515, "Cannot insert the value NULL into column '$2', table '$1'; column does not allow nulls. INSERT fails."),
         Tuple.Create("^Column names in each table must be unique", 2705, "$0"),
