@@ -91,12 +91,32 @@ Partial Public Class frmApproveToPerson
 
     ''' <summary>Binds the edit panel's boxes to the columns of the loaded group row.</summary>
     Private Sub SetDataBindings(ByVal table As String, ByVal panel As Control)
-        txt_groupcode.DataBindings.Add("Text", ds_DataLoad, table & ".groupcode", True, DataSourceUpdateMode.OnPropertyChanged)
-        txt_remark.DataBindings.Add("Text", ds_DataLoad, table & ".remark", True, DataSourceUpdateMode.OnPropertyChanged)
+        BindBox(txt_groupcode, "Text", table & ".groupcode")
+        BindBox(txt_remark, "Text", table & ".remark")
         Dim mcc() As Janus.Windows.GridEX.EditControls.MultiColumnCombo = {mcc_PersonID1, mcc_PersonID2, mcc_PersonID3, mcc_PersonID4, mcc_PersonID5, mcc_PersonID6}
         For i As Integer = 0 To mcc.Length - 1
-            mcc(i).DataBindings.Add("Value", ds_DataLoad, table & ".personid" & (i + 1), True, DataSourceUpdateMode.OnPropertyChanged)
+            BindBox(mcc(i), "Value", table & ".personid" & (i + 1))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Binds one box to a column. What is typed or picked goes into the row as soon as it differs
+    ''' from the row's value, so the row is marked changed before Save without waiting for the box
+    ''' to lose focus (the toolbar takes no focus).
+    ''' </summary>
+    Private Sub BindBox(ByVal box As Control, ByVal prop As String, ByVal member As String)
+        Dim b As Binding = box.DataBindings.Add(prop, ds_DataLoad, member, True)
+        Dim write As EventHandler = Sub(sender, e)
+                                        Dim bm As BindingManagerBase = b.BindingManagerBase
+                                        If bm Is Nothing OrElse bm.Count = 0 OrElse bm.Position < 0 Then Exit Sub
+                                        Dim rowValue As Object = CType(bm.Current, DataRowView)(b.BindingMemberInfo.BindingField)
+                                        If (rowValue & "") <> (CallByName(box, prop, CallType.Get) & "") Then b.WriteValue()
+                                    End Sub
+        If TypeOf box Is Janus.Windows.GridEX.EditControls.MultiColumnCombo Then
+            AddHandler CType(box, Janus.Windows.GridEX.EditControls.MultiColumnCombo).ValueChanged, write
+        Else
+            AddHandler box.TextChanged, write
+        End If
     End Sub
 
     ''' <summary>Opens (True) or locks (False) the edit panel.</summary>
