@@ -20,7 +20,35 @@ Public Module Schema
         Next
         Dim temp = name.StartsWith("#")
         eng.Run(CreateSql(name, cols, pk, uniques, temp))
-        If Not temp Then SetIdentity(eng, name, cols, True)
+        If Not temp Then SetIdentity(eng, name, cols, True) : SetTypeTriggers(eng, name, cols)
+    End Sub
+
+    ''' <summary>Triggers that store values as SQL Server would: numbers rounded to the column's scale, whole numbers
+    ''' cut, bits as 0/1, dates in the stored text form.</summary>
+    Private Sub SetTypeTriggers(eng As Engine, table As String, cols As List(Of ColDef))
+        Dim sets As New List(Of String)
+        For Each c In cols
+            Dim col As New Column
+            If Not col.SetType(c.Type) Then Continue For
+            Dim q = New Tok("q"c, c.Name).Sql()
+            Select Case col.Kind
+                Case ColKind.Decimal
+                    sets.Add(q & " = CASE WHEN typeof(" & q & ") IN ('integer', 'real') THEN round(" & q & ", " & col.Scale & ") ELSE " & q & " END")
+                Case ColKind.Int
+                    sets.Add(q & " = CASE WHEN typeof(" & q & ") = 'real' THEN CAST(" & q & " AS INTEGER) ELSE " & q & " END")
+                Case ColKind.Bit
+                    sets.Add(q & " = CASE WHEN " & q & " IS NULL THEN NULL WHEN typeof(" & q & ") = 'text' THEN (lower(" & q & ") IN ('true', '1')) WHEN " & q & " <> 0 THEN 1 ELSE 0 END")
+                Case ColKind.DateTime, ColKind.Date
+                    Dim time = If(col.Kind = ColKind.Date, "00:00:00.000", "[0-2][0-9]:[0-5][0-9]:[0-5][0-9].[0-9][0-9][0-9]")
+                    sets.Add(q & " = CASE WHEN " & q & " IS NOT NULL AND " & q & " NOT GLOB '[0-9][0-9][0-9][0-9]-[0-1][0-9]-[0-3][0-9] " & time & "' " &
+                             "THEN ts_convert('" & If(col.Kind = ColKind.Date, "date", "datetime") & "', " & q & ") ELSE " & q & " END")
+            End Select
+        Next
+        For Each ev In {"INSERT", "UPDATE"}
+            Dim trig = Q("__types_" & ev.ToLowerInvariant() & "_" & table)
+            eng.Run("DROP TRIGGER IF EXISTS " & trig)
+            If sets.Count > 0 Then eng.Run("CREATE TRIGGER " & trig & " AFTER " & ev & " ON " & Q(table) & " BEGIN UPDATE " & Q(table) & " SET " & String.Join(", ", sets) & " WHERE rowid = NEW.rowid; END")
+        Next
     End Sub
 
     ''' <summary>One item of a column list: a column or a table constraint.</summary>
@@ -217,5 +245,6 @@ Public Module Schema
             End Try
         Next
         SetIdentity(eng, name, cols, False)
+        SetTypeTriggers(eng, name, cols)
     End Sub
 End Module
