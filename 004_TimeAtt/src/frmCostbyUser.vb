@@ -46,7 +46,7 @@ Public Class frmCostbyUser
             ds_Table.Tables("Person").Clear()
         Catch ex As Exception
         End Try
-        sqlStr = sqlPerson & "  " & sqlForm & L_Wh & " and PNT_Person.PersonCode='" & Replace(Code_, "'", "''") & "'  order by PNT_Person.PersonCode "
+        sqlStr = LoginTime.sqlPerson & "  " & sqlForm & L_Wh & " and PNT_Person.PersonCode='" & Replace(Code_, "'", "''") & "'  order by PNT_Person.PersonCode "
         da_Table.GetDataset(ds_Table, sqlStr, "Person")
         If ds_Table.Tables("Person").Rows.Count > 0 Then
             IDEmp = da_Table.DS_GetColum(Me, ds_Table, "PersonID", "Person") & ""

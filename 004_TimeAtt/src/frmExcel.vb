@@ -1,7 +1,6 @@
 Imports Janus.Windows.GridEX
 Imports System.io
 Imports System.Data.SqlClient
-Imports System.String
 
 Public Class frmExcel
     Inherits System.Windows.Forms.Form

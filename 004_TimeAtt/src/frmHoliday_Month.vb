@@ -243,12 +243,12 @@ Public Class frmHoliday_Month
         ' numbers, so every tag must stay numeric.
         Select Case e.Button.Tag
             Case 1 '' ' เพิ่ม
-                ToolsBarADE(tlbMenubar, mDBType.Add)
+                ToolsBarADE(tlbMenubar, mDBType.Add, "")
                 CkAED = "A"
                 ckAdd = False
                 StatusBarPanel2.Text = TMsg.สถานะเพิ่ม
             Case 2 '' แก้ไข
-                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True)
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
                 CkAED = "E"
                 ckEdit = False
                 StatusBarPanel2.Text = TMsg.สถานะแก้ไข
@@ -268,7 +268,7 @@ Public Class frmHoliday_Month
                 End If
             Case 4 '-------บันทึก
             Case 5 ' ' ยกเลิก
-                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True)
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
                 CkAED = ""
                 ckEdit = False
                 ckAdd = False
@@ -343,7 +343,7 @@ Public Class frmHoliday_Month
         LoadTableMaster.TAM_Month(ds_Table)
         mccMonth.SetDataBinding(ds_Table, "TAM_Month")
 
-        SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True)
+        SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
         StatusBarPanel2.Text = TMsg.สถานะปกติ
         ' The handlers are attached in code here, so before this point the scope options and range
         ' combos do not reload the grid.

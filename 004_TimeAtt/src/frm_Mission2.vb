@@ -224,4 +224,12 @@ Public Class frm_Mission2
 
 
    
+
+    ''' <summary>
+    ''' Takes today's date from the database server into Gdate, the first day listed.
+    ''' </summary>
+    Sub getdate()
+        Dim dt As DataTable = da_Table.GetDataTable("SELECT GETDATE() AS D", "D")
+        Gdate = CDate(dt.Rows(0)("D")).Date
+    End Sub
 End Class

@@ -452,4 +452,22 @@ Partial Public Class frmcarsetEX
 
     End Sub
 
+
+    ''' <summary>
+    ''' Fills table Table of ds from sql through the form's table adapter.
+    ''' </summary>
+    Sub GetDataset(ByVal ds As DataSet, ByVal sql As String, ByVal Table As String, Optional ByVal WithKey As Boolean = False)
+        da_Table.GetDataset(ds, sql, Table, WithKey)
+    End Sub
+
+    ''' <summary>
+    ''' A day whose plan is closed (a tmp_ShuttleServiceClose row for the company and date) can only
+    ''' be reopened (Delete); an open day can only be saved (Save), which closes it.
+    ''' </summary>
+    Sub CkButton_save()
+        Dim dt As DataTable = da_Table.GetDataTable("SELECT COUNT(*) AS C FROM tmp_ShuttleServiceClose Where IDCompany=@p1 and Date_=@p2", "ckClose", _
+            New SqlParameter() {New SqlParameter("@p1", Val(LoginTime.ID_Company & "")), New SqlParameter("@p2", ccbDate.Value.Date)})
+        Dim Closed As Boolean = Val(dt.Rows(0)("C") & "") > 0
+        SetToolsBar(tlbMenubar, False, False, Closed, Not Closed, False, False, False, False, False, False, False, False, True, "")
+    End Sub
 End Class

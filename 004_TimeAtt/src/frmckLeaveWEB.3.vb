@@ -47,4 +47,15 @@ Partial Public Class frmckLeaveWEB
                                     Handles ccbDateE.CloseUp
         LoadR()
     End Sub
+
+    ''' <summary>
+    ''' The leave-date filter for the pending list: leave forms starting between the two picked
+    ''' dates, or "" while either date is empty.
+    ''' </summary>
+    Function getdate() As String
+        getdate = ""
+        If ccbDateS.IsNullDate = False And ccbDateE.IsNullDate = False Then
+            getdate = " and ( TAP_LeaveForm.Leave_DateS between '" & M_Num.ConvertDate(ccbDateS.Value) & "' AND  '" & M_Num.ConvertDate(ccbDateE.Value) & "' )  "
+        End If
+    End Function
 End Class

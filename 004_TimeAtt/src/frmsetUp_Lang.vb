@@ -34,7 +34,7 @@ Public Class frmsetUp_Lang
         CkloadData()
 
 
-        SetToolsBar(tlbMenubar, , True, , , , True, True, True, True, , , , True)
+        SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, False, False, False, True, "")
         ck_Loaddata = 2
 
     End Sub
@@ -101,7 +101,7 @@ Public Class frmsetUp_Lang
             Case 1
 
             Case 2
-                SetToolsBar(tlbMenubar, , , , True, True, True, True, True, True, , , , True)
+                SetToolsBar(tlbMenubar, False, False, False, True, True, True, True, True, True, False, False, False, True, "")
                 CkAED = "E"
                 grd_Detail.Tables(0).Columns("Text_Eng").EditType = EditType.TextBox
                 grd_Detail.Tables(0).Columns("Text_Laos").EditType = EditType.TextBox
@@ -117,7 +117,7 @@ Public Class frmsetUp_Lang
                 End If
 
             Case 5
-                SetToolsBar(tlbMenubar, , True, , , , True, True, True, True, True, , , True)
+                SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, True, False, False, True, "")
 
                 grd_Detail.Tables(0).Columns("Text_Eng").EditType = EditType.NoEdit
                 grd_Detail.Tables(0).Columns("Text_Laos").EditType = EditType.NoEdit
