@@ -207,7 +207,7 @@ Public Class Engine
                     Dim target = u(into + 1)
                     Dim rest = u.GetRange(0, into)
                     rest.AddRange(u.Skip(into + 2))
-                    Dim r = Run("CREATE " & If(target.Text.StartsWith("#"), "TEMP ", "") & "TABLE " & target.Sql() & " AS " & Expr(rest, Me))
+                    Run("CREATE " & If(target.Text.StartsWith("#"), "TEMP ", "") & "TABLE " & target.Sql() & " AS " & Expr(rest, Me))
                     Changed()
                     results.Add(New StatementDone With {.Count = EvalCount(target.Sql())})
                     Return
@@ -244,6 +244,10 @@ Public Class Engine
                 ElseIf kind = "VIEW" Then
                     Run(Expr(ViewBody(u), Me))
                 ElseIf kind = "FUNCTION" Then
+                    Dim k = u.FindIndex(Function(x) x.U = "FUNCTION") + 1
+                    If CLng(EvalScalar("SELECT count(*) FROM __routines WHERE name = @__t", TableName(u, k))) > 0 Then
+                        Throw New InvalidOperationException("There is already an object named '" & TableName(u, k) & "' in the database.")
+                    End If
                     Dim name = DefineFunction(u)
                     Run("INSERT INTO __routines VALUES (@__t, @__u)", False, name, String.Join(" ", u.Select(Function(x) x.Sql())))
                 Else
@@ -475,6 +479,11 @@ Public Class Engine
     End Function
 
     Private Sub Exec(u As List(Of Tok), results As List(Of Object))
+        If u(1).Text = "(" Then
+            ' EXEC ('batch text')
+            results.AddRange(Nested(CStr(EvalScalar("SELECT " & Expr(u.GetRange(1, u.Count - 1), Me)))))
+            Return
+        End If
         Dim name = TableName(u, 1)
         Dim argStart = 2
         While argStart < u.Count AndAlso u(argStart - 1).Text = "." : argStart += 2 : End While
@@ -497,11 +506,21 @@ Public Class Engine
                 Changed()
                 results.Add(New StatementDone())
             Case "sp_executesql"
-                results.AddRange(Execute(CStr(values(0)), Nothing))
+                results.AddRange(Nested(CStr(values(0))))
             Case Else
                 Throw New InvalidOperationException("Could not find stored procedure '" & name & "'.")
         End Select
     End Sub
+
+    ''' <summary>A batch run from inside another (EXEC): the outer batch keeps its variables.</summary>
+    Private Function Nested(sql As String) As List(Of Object)
+        Dim saved = vars
+        Try
+            Return Execute(sql, Nothing)
+        Finally
+            vars = saved : stopBatch = False
+        End Try
+    End Function
 
     ' ---- running SQLite ----
     ''' <summary>Runs one SQLite statement; @names in it are bound from the batch's parameters and variables.
