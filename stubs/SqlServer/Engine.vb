@@ -288,7 +288,7 @@ Public Class Engine
             Case "DECLARE"
                 For Each d In SplitCommas(u.GetRange(1, u.Count - 1))
                     Dim eq = d.FindIndex(Function(x) x.Text = "=")
-                    Dim isText = d.Count > 1 AndAlso Regex.IsMatch(d(1).Text, "char|text", RegexOptions.IgnoreCase)
+                    Dim isText = d.Count > 1 AndAlso Regex.IsMatch(d(If(d(1).U = "AS" AndAlso d.Count > 2, 2, 1)).Text, "char|text", RegexOptions.IgnoreCase)
                     vars(d(0).Text) = If(eq > 0, EvalScalar("SELECT " & Expr(d.GetRange(eq + 1, d.Count - eq - 1), Me)), If(isText, DeclaredText, Nothing))
                 Next
             Case "BEGIN"

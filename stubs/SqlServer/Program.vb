@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft SQL Server: a small TDS server on 127.0.0.1 that the program's unchanged
 ' System.Data.SqlClient code talks to. T-SQL is turned into SQLite and run there (Microsoft.Data.Sqlite).
-' Start: mono SqlServer.exe --port 14330 --data /path/folder   (or appSettings "Port" / "Data" in SqlServer.exe.config).
+' Start: mono SqlServer.exe --port 14330 --data /path/folder   (or appSettings "Port" / "Data" in SqlServer.exe.config;
+' a configured Data folder is taken beside the program).
 ' A database name from the login maps to <folder>/<name>.db; a --data path ending in .db is used for every name.
 Imports System.Configuration
 Imports System.Net
@@ -12,7 +13,8 @@ Public Module Program
 
     Function Main(args As String()) As Integer
         Dim port = CInt(If(ConfigurationManager.AppSettings("Port"), "14330"))
-        DataPath = If(ConfigurationManager.AppSettings("Data"), "data")
+        ' the configured folder is taken beside the program; a --data path from the current folder
+        DataPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, If(ConfigurationManager.AppSettings("Data"), "data"))
         For i = 0 To args.Length - 2
             If args(i) = "--port" Then port = CInt(args(i + 1))
             If args(i) = "--data" Then DataPath = args(i + 1)
