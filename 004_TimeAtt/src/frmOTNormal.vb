@@ -337,4 +337,53 @@ Partial Class frmOTNormal
         Call Load_DataOption()
     End Sub
 
+
+    ''' <summary>
+    ''' Fills the selection lists: employee codes (bound to the code combos on first click, see
+    ''' SetEmp), the six group value lists CM1 to CM6 and the group picker.
+    ''' </summary>
+    Sub Load_DataSelect()
+        Try
+            ds_Table.Tables("Rdb_IDEmp").Clear()
+            Reset()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT PNT_Person.PersonID ,PNT_Person.PersonCode  " & LoginTime.sqlForm & LoginTime.L_Wh & "  Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Rdb_IDEmp")
+        Dim CmSql() As String = {LoginTime.sqlDistinctCm1, LoginTime.sqlDistinctCm2, LoginTime.sqlDistinctCm3, LoginTime.sqlDistinctCm4, LoginTime.sqlDistinctCm5, LoginTime.sqlDistinctCm6}
+        For i As Integer = 1 To 6
+            Try
+                ds_Table.Tables("CM" & i).Clear()
+                Reset()
+            Catch ex As Exception
+            End Try
+            sqlStr = CmSql(i - 1) & LoginTime.L_Wh & " order by PNM_Cmb" & i & ".Cmb" & i & "Code "
+            da_Table.GetDataset(ds_Table, sqlStr, "CM" & i)
+        Next
+        mccS_Cm1.SetDataBinding(ds_Table, "CM1")
+        mccE_Cm1.SetDataBinding(ds_Table, "CM1")
+        Dim ltm As New ConnLoadTableMaster
+        ltm.TAM_SelectGroup(ds_Table)
+        mcc_SelectGroup.SetDataBinding(ds_Table, "TAM_SelectGroup")
+    End Sub
+
+    ''' <summary>
+    ''' The employee-code combos are bound once, on the first click of either.
+    ''' </summary>
+    Sub SetEmp()
+        If ckcomboEmp = False Then
+            Application.DoEvents()
+            mccE_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+            mccS_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+            ckcomboEmp = True
+        End If
+    End Sub
+
+    Private Sub mccE_Emp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccE_Emp.Click
+        SetEmp()
+    End Sub
+
+    Private Sub mccS_Emp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccS_Emp.Click
+        SetEmp()
+    End Sub
 End Class

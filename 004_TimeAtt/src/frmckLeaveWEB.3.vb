@@ -58,4 +58,43 @@ Partial Public Class frmckLeaveWEB
             getdate = " and ( TAP_LeaveForm.Leave_DateS between '" & M_Num.ConvertDate(ccbDateS.Value) & "' AND  '" & M_Num.ConvertDate(ccbDateE.Value) & "' )  "
         End If
     End Function
+
+    ''' <summary>
+    ''' Marks every listed request as not approved (and so not approved at the same time).
+    ''' </summary>
+    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
+        If Not ds_Table.Tables.Contains("TmpTime") Then Exit Sub
+        For Each r As DataRow In ds_Table.Tables("TmpTime").Rows
+            r("CkNOApp") = True
+            r("CkApp") = False
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clears the not-approved mark on every listed request.
+    ''' </summary>
+    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
+        If Not ds_Table.Tables.Contains("TmpTime") Then Exit Sub
+        For Each r As DataRow In ds_Table.Tables("TmpTime").Rows
+            r("CkNOApp") = False
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The sender address must be filled and look like an e-mail address; otherwise focus stays in
+    ''' the box and the error icon says why.
+    ''' </summary>
+    Private Sub txtFrom_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtFrom.Validating
+        Dim txt As TextBox = sender
+        If txt.TextLength = 0 Then
+            e.Cancel = True
+            erpEmailAddresses.SetError(txt, "Email address is a required field")
+        ElseIf txt.Text.IndexOf(".") = -1 Or txt.Text.IndexOf("@") = -1 Then
+            e.Cancel = True
+            txt.Select(0, txt.Text.Length)
+            erpEmailAddresses.SetError(txt, "E-mail address must be valid e-mail address format." & Chr(13) & "For example 'someone@microsoft.com'")
+        Else
+            erpEmailAddresses.SetError(txt, "")
+        End If
+    End Sub
 End Class

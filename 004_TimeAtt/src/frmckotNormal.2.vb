@@ -321,4 +321,96 @@ Partial Public Class frmckOTNormal
         Load_DataOption()
     End Sub
 
+
+    ''' <summary>
+    ''' Fills the selection lists: employee codes (bound to the code combos on first click, see
+    ''' SetEmp), the six group value lists CM1 to CM6 and the group picker.
+    ''' </summary>
+    Sub Load_DataSelect()
+        Try
+            ds_Table.Tables("Rdb_IDEmp").Clear()
+            Reset()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT PNT_Person.PersonID ,PNT_Person.PersonCode  " & LoginTime.sqlForm & LoginTime.L_Wh & "  Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Rdb_IDEmp")
+        Dim CmSql() As String = {LoginTime.sqlDistinctCm1, LoginTime.sqlDistinctCm2, LoginTime.sqlDistinctCm3, LoginTime.sqlDistinctCm4, LoginTime.sqlDistinctCm5, LoginTime.sqlDistinctCm6}
+        For i As Integer = 1 To 6
+            Try
+                ds_Table.Tables("CM" & i).Clear()
+                Reset()
+            Catch ex As Exception
+            End Try
+            sqlStr = CmSql(i - 1) & LoginTime.L_Wh & " order by PNM_Cmb" & i & ".Cmb" & i & "Code "
+            da_Table.GetDataset(ds_Table, sqlStr, "CM" & i)
+        Next
+        mccS_Cm1.SetDataBinding(ds_Table, "CM1")
+        mccE_Cm1.SetDataBinding(ds_Table, "CM1")
+        Dim ltm As New ConnLoadTableMaster
+        ltm.TAM_SelectGroup(ds_Table)
+        mcc_SelectGroup.SetDataBinding(ds_Table, "TAM_SelectGroup")
+    End Sub
+
+    ''' <summary>
+    ''' The employee-code combos are bound once, on the first click of either.
+    ''' </summary>
+    Sub SetEmp()
+        If ckcomboEmp = False Then
+            Application.DoEvents()
+            mccE_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+            mccS_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
+            ckcomboEmp = True
+        End If
+    End Sub
+
+    Private Sub mccE_Emp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccE_Emp.Click
+        SetEmp()
+    End Sub
+
+    Private Sub mccS_Emp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccS_Emp.Click
+        SetEmp()
+    End Sub
+
+    ''' <summary>
+    ''' Approval colours on the request grid, as on the OT request screen: "1" to "3" by approval
+    ''' step, "N" (not approved) struck out in red.
+    ''' </summary>
+    Private Sub AddConditionalFormatting()
+        Dim new_condition As Janus.Windows.GridEX.GridEXFormatCondition
+        new_condition = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("Approve"), Janus.Windows.GridEX.ConditionOperator.Equal, "1")
+        new_condition.FormatStyle.BackColor = Color.FromArgb(192, 192, 255)
+        gexTime.RootTable.FormatConditions.Add(new_condition)
+        new_condition = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("Approve"), Janus.Windows.GridEX.ConditionOperator.Equal, "2")
+        new_condition.FormatStyle.BackColor = Color.FromArgb(192, 192, 50)
+        gexTime.RootTable.FormatConditions.Add(new_condition)
+        new_condition = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("Approve"), Janus.Windows.GridEX.ConditionOperator.Equal, "3")
+        new_condition.FormatStyle.BackColor = Color.FromArgb(192, 125, 150)
+        gexTime.RootTable.FormatConditions.Add(new_condition)
+        new_condition = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("Approve"), Janus.Windows.GridEX.ConditionOperator.Equal, "N")
+        new_condition.FormatStyle.FontStrikeout = Janus.Windows.GridEX.TriState.True
+        new_condition.FormatStyle.ForeColor = Color.Red
+        gexTime.RootTable.FormatConditions.Add(new_condition)
+    End Sub
+
+    Private Sub frmckOTNormal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+        FMain.Text = TMsg.ระบบเวลา
+    End Sub
+
+    ''' <summary>
+    ''' Tag 2 enters edit mode, 5 leaves it and 13 closes the screen.
+    ''' </summary>
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case e.Button.Tag
+            Case 2
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "1320")
+                CkAED = "E"
+                StatusBarPanel2.Text = TMsg.สถานะแก้ไข
+            Case 5
+                SetToolsBar(tlbMenubar, False, True, True, False, False, False, False, False, False, False, False, False, True, "1320")
+                CkAED = ""
+                StatusBarPanel2.Text = TMsg.สถานะปกติ
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
 End Class
