@@ -223,8 +223,17 @@ Public Class TdsSession
             Dim res = results(i)
             If TypeOf res Is ResultSet Then
                 Dim rs = DirectCast(res, ResultSet)
-                WriteResultSet(rs)
-                WriteDone(&H10 Or more, &HC1, rs.Rows.Count, doneToken)
+                Dim start = outBuf.Length
+                Try
+                    WriteResultSet(rs)
+                Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+                    ' a value that does not fit its column becomes an error, as in SQL Server
+                    outBuf.SetLength(start)
+                    res = New StatementError With {.Number = 8114, .Message = ex.Message}
+                End Try
+            End If
+            If TypeOf res Is ResultSet Then
+                WriteDone(&H10 Or more, &HC1, DirectCast(res, ResultSet).Rows.Count, doneToken)
             ElseIf TypeOf res Is StatementError Then
                 Dim e = DirectCast(res, StatementError)
                 Dim server = "127.0.0.1"
