@@ -246,4 +246,57 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 	Private Sub GridEX1_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles GridEX1.FormattingRow
 
 	End Sub
+
+	''' <summary>
+	''' Exports the bus summary of the day (one row per bus) to Excel.
+	''' </summary>
+	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+		Try
+			Dim frm As New frmExportProcess
+			frm.ds_.Tables.Add(ds.Tables("tmp_ShuttleServiceTotal").Copy)
+			frm.gdxExport = grdBus
+			frm.Old_DaTA_ = "Export Excel"
+			frm.New_DaTA_ = Me.Name
+			frm.ShowDialog()
+		Catch ex As Exception
+		End Try
+	End Sub
+
+	''' <summary>
+	''' Prints the shuttle list of the day as the grid shows it.
+	''' </summary>
+	Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+		Dim frm = New frmPrintGrex
+		frm.Ojb = gexTime
+		frm.ShowDialog()
+	End Sub
+
+	''' <summary>
+	''' Closes the bus-change panel without saving.
+	''' </summary>
+	Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+		G1.Visible = False
+		G2.Visible = False
+	End Sub
+
+	''' <summary>
+	''' Every list on the screen is for the chosen date, so a new date reloads them.
+	''' </summary>
+	Private Sub ccbDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbDate.CloseUp
+		If ds.Tables.Contains("tmp_ShuttleService") Then ds.Tables("tmp_ShuttleService").DefaultView.RowFilter = ""
+		LoadNavigation()
+	End Sub
+
+	''' <summary>
+	''' The T columns of the bus summary stand for the time slots named in the header row ("H");
+	''' the button lists the people of that bus and slot on the first tab.
+	''' </summary>
+	Private Sub grdBus_ColumnButtonClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles grdBus.ColumnButtonClick
+		If ds.Tables("H") Is Nothing OrElse ds.Tables("H").Rows.Count = 0 Then Exit Sub
+		If Not ds.Tables("H").Columns.Contains(e.Column.Key) Then Exit Sub
+		Dim Bus As String = grdBus.GetValue("Bus_NO") & ""
+		Dim Slot As String = ds.Tables("H").Rows(0)(e.Column.Key) & ""
+		ds.Tables("tmp_ShuttleService").DefaultView.RowFilter = "Bus_NO='" & Bus.Replace("'", "''") & "' and TimeIn_Out='" & Slot.Replace("'", "''") & "'"
+		TabControl1.SelectedIndex = 0
+	End Sub
 End Class
