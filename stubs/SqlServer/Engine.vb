@@ -496,13 +496,21 @@ Public Class Engine
         End If
         Select Case name.ToLowerInvariant()
             Case "sp_rename"
-                Dim parts = CStr(values(0)).Split("."c)
+                Dim parts = CStr(values(0)).Split("."c).Select(Function(x) x.Trim("["c, "]"c)).ToArray()
+                Dim table As String
                 If values.Count > 2 AndAlso CStr(values(2)).Equals("COLUMN", StringComparison.OrdinalIgnoreCase) Then
-                    Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 2)).Sql() & " RENAME COLUMN " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " TO " & New Tok("q"c, CStr(values(1))).Sql())
+                    table = parts(parts.Length - 2)
+                    Run("ALTER TABLE " & New Tok("q"c, table).Sql() & " RENAME COLUMN " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " TO " & New Tok("q"c, CStr(values(1))).Sql())
+                    Run("UPDATE __identity SET col = @__t WHERE tbl = @__u AND col = '" & parts(parts.Length - 1).Replace("'", "''") & "' COLLATE NOCASE", False, CStr(values(1)), table)
                 Else
-                    Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " RENAME TO " & New Tok("q"c, CStr(values(1))).Sql())
-                    Run("UPDATE __identity SET tbl = @__t WHERE tbl = @__u", False, CStr(values(1)), parts(parts.Length - 1))
+                    table = CStr(values(1))
+                    For Each trig In {"__identity_", "__types_insert_", "__types_update_"}
+                        Run("DROP TRIGGER IF EXISTS " & New Tok("q"c, trig & parts(parts.Length - 1)).Sql())
+                    Next
+                    Run("ALTER TABLE " & New Tok("q"c, parts(parts.Length - 1)).Sql() & " RENAME TO " & New Tok("q"c, table).Sql())
+                    Run("UPDATE __identity SET tbl = @__t WHERE tbl = @__u", False, table, parts(parts.Length - 1))
                 End If
+                Schema.Retrigger(Me, table)
                 Changed()
                 results.Add(New StatementDone())
             Case "sp_executesql"
@@ -691,7 +699,7 @@ Public Class Engine
         Dim args = "(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type, instr(p.type,'(') + 1, length(p.type) - instr(p.type,'(') - 1) ELSE '' END)"
         Run("CREATE TEMP VIEW INFORMATION_SCHEMA_COLUMNS AS SELECT ts_db_name() AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, " &
             "p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, " &
-            "CASE p.[notnull] WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, " & dataType & " COLLATE NOCASE AS DATA_TYPE, " &
+            "CASE WHEN p.[notnull] = 1 OR p.pk > 0 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(" & dataType & ") COLLATE NOCASE AS DATA_TYPE, " &
             "CASE WHEN " & dataType & " LIKE '%char%' OR " & dataType & " LIKE '%binary%' THEN CAST(" & args & " AS INTEGER) END AS CHARACTER_MAXIMUM_LENGTH, " &
             "CASE WHEN " & dataType & " IN ('numeric','decimal') THEN CAST(" & args & " AS INTEGER) END AS NUMERIC_PRECISION, " &
             "CASE WHEN " & dataType & " IN ('numeric','decimal') THEN CAST(substr(" & args & ", instr(" & args & ", ',') + 1) AS INTEGER) END AS NUMERIC_SCALE " &

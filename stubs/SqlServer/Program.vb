@@ -35,6 +35,7 @@ Public Module Program
     Function DatabaseFile(name As String) As String
         If DataPath.EndsWith(".db", StringComparison.OrdinalIgnoreCase) Then Return DataPath
         Directory.CreateDirectory(DataPath)
-        Return Path.Combine(DataPath, If(name = "", "master", name) & ".db")
+        ' database names are not case-sensitive
+        Return Path.Combine(DataPath, If(name = "", "master", name).ToLowerInvariant() & ".db")
     End Function
 End Module

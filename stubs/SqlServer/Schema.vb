@@ -169,22 +169,34 @@ Public Module Schema
                 "UPDATE " & Q(table) & " SET " & col & " = (SELECT last FROM __identity WHERE tbl = " & lit & ") WHERE rowid = NEW.rowid AND NEW." & col & " IS NULL; END")
     End Sub
 
+    ''' <summary>The columns of a table as stored, with its primary key in key order.</summary>
+    Private Function ColumnsOf(eng As Engine, name As String, pk As List(Of String)) As List(Of ColDef)
+        Dim idCol = eng.EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", name)
+        Dim cols As New List(Of ColDef)
+        For Each r In DirectCast(eng.Run("SELECT name, type, [notnull], dflt_value, pk FROM pragma_table_info(@__t) ORDER BY cid", True, name), ResultSet).Rows
+            cols.Add(New ColDef With {.Name = CStr(r(0)), .Type = CStr(r(1)).ToLowerInvariant(), .NotNull = CLng(r(2)) = 1, .DefaultSql = If(Values.IsNull(r(3)), Nothing, CStr(r(3))),
+                                      .Identity = TypeOf idCol Is String AndAlso CStr(idCol).Equals(CStr(r(0)), StringComparison.OrdinalIgnoreCase)})
+        Next
+        For Each r In DirectCast(eng.Run("SELECT name FROM pragma_table_info(@__t) WHERE pk > 0 ORDER BY pk", True, name), ResultSet).Rows
+            pk.Add(CStr(r(0)))
+        Next
+        Return cols
+    End Function
+
+    ''' <summary>Makes the identity and type triggers of a table again (after sp_rename).</summary>
+    Public Sub Retrigger(eng As Engine, name As String)
+        Dim cols = ColumnsOf(eng, name, New List(Of String))
+        SetIdentity(eng, name, cols, False)
+        SetTypeTriggers(eng, name, cols)
+    End Sub
+
     Public Sub AlterTable(eng As Engine, u As List(Of Tok))
         Dim name = Engine.TableName(u, 2)
         Dim k = 3
         While k < u.Count AndAlso u(k).Text = "." : k += 2 : End While
-        Dim info = DirectCast(eng.Run("SELECT name, type, [notnull], dflt_value, pk FROM pragma_table_info(@__t) ORDER BY pk, cid", True, name), ResultSet)
-        If info.Rows.Count = 0 Then Throw New InvalidOperationException("Cannot find the object """ & name & """ because it does not exist or you do not have permissions.")
-        Dim idCol = eng.EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", name)
-        Dim cols As New List(Of ColDef), pk As New List(Of String), uniques As New List(Of List(Of String))
-        Dim info2 = DirectCast(eng.Run("SELECT name, type, [notnull], dflt_value, pk FROM pragma_table_info(@__t)", True, name), ResultSet)
-        For Each r In info2.Rows
-            cols.Add(New ColDef With {.Name = CStr(r(0)), .Type = CStr(r(1)), .NotNull = CLng(r(2)) = 1, .DefaultSql = If(Values.IsNull(r(3)), Nothing, CStr(r(3))),
-                                      .Identity = TypeOf idCol Is String AndAlso CStr(idCol).Equals(CStr(r(0)), StringComparison.OrdinalIgnoreCase)})
-        Next
-        For Each r In info.Rows
-            If CLng(r(4)) > 0 Then pk.Add(CStr(r(0)))
-        Next
+        Dim pk As New List(Of String), uniques As New List(Of List(Of String))
+        Dim cols = ColumnsOf(eng, name, pk)
+        If cols.Count = 0 Then Throw New InvalidOperationException("Cannot find the object """ & name & """ because it does not exist or you do not have permissions.")
         Dim oldNames = cols.Select(Function(c) c.Name).ToList()
         If u(k).U = "WITH" Then k += 2
         Dim rest = u.GetRange(k + 1, u.Count - k - 1)
