@@ -692,7 +692,7 @@ Public Class frmExportZENNERO
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Dim so As New frmGroupSickList
+        Dim so As New frmGroupSickListNA
         so.ShowDialog()
     End Sub
 End Class

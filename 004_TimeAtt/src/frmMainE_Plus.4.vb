@@ -617,7 +617,7 @@ Partial Public Class frmMainE_Plus
     End Sub
 
     Private Sub TA4_14_Click(sender As Object, e As EventArgs) Handles TA4_14.Click
-        Dim FRP As New frmOTTranfer
+        Dim FRP As New frmCutOTTranfer
         FRP.MdiParent = Me
         FRP.Show()
         FRP.Dock = Windows.Forms.DockStyle.Fill

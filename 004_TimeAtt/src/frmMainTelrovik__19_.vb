@@ -490,7 +490,7 @@ Partial Public Class frmMainTelrovik
     End Sub
 
     Private Sub TA4_14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TA4_14.Click
-        Dim LOCAL As New frmOTTranfer
+        Dim LOCAL As New frmCutOTTranfer
         LOCAL.MdiParent = Me
         LOCAL.Show()
         LOCAL.Dock = DockStyle.Fill

@@ -723,7 +723,7 @@ Partial Public Class frmMain_SyriLio
         ' The screen differs by company: GPV, TELMEZO and ALCO2 each get their own setup dialog,
         ' and the default is the late deduction dialog.
         If LoginTime.TypeProcess = ModulBut.Company.GPV Then
-            Dim Frm As New frmGroupSickListGPV
+            Dim Frm As New frmGroupSickListNA
             Frm.ShowDialog()
         ElseIf LoginTime.TypeProcess = ModulBut.Company.TELMEZO Then
             Dim Frm As New frmSETPositionTelmezo

@@ -92,7 +92,7 @@ Partial Public Class frmMain_SyriLio
             Dim fm As New frmNumberMachine
             fm.ShowDialog()
         ElseIf LoginTime.TypeProcess = 241 Then
-            Dim fm As New frmGroupProject
+            Dim fm As New frmWorkProject
             fm.ShowDialog()
         Else
 
@@ -153,7 +153,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub OBTEREL2_Click(sender As Object, e As EventArgs)
-        Dim frm As New frmGroupSickList
+        Dim frm As New frmGroupSickListNA
         frm.ShowDialog()
 
     End Sub

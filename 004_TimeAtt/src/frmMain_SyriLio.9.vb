@@ -469,7 +469,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub CommandBarButtonItem339_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem339.Click
-        Dim fm As New frmOTTranfer
+        Dim fm As New frmCutOTTranfer
         fm.MdiParent = Me
         fm.Show()
         fm.Dock = DockStyle.Fill
