@@ -212,7 +212,10 @@ Public Class Engine
                     results.Add(New StatementDone With {.Count = EvalCount(target.Sql())})
                     Return
                 End If
-                results.Add(Run(Expr(u, Me)))
+                Dim sql = Expr(u, Me)
+                Dim res = Run(sql)
+                If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
+                results.Add(res)
             Case "INSERT"
                 Dim k = If(second = "INTO", 2, 1)
                 Dim table = TableName(u, k)
@@ -418,6 +421,44 @@ Public Class Engine
             vars(items(k)(0).Text) = last(k)
         Next
     End Sub
+
+    ''' <summary>Browse mode (the key information SqlCommandBuilder reads): key columns a query leaves out are added
+    ''' as hidden columns, as SQL Server does.</summary>
+    Private Function WithHiddenKeys(sql As String, rs As ResultSet) As ResultSet
+        If Regex.IsMatch(sql, "\b(DISTINCT|GROUP\s+BY|UNION)\b", RegexOptions.IgnoreCase) Then Return rs
+        Dim toks = Tokenize(sql)
+        Dim fromAt = IndexAtDepth0(toks, "FROM", 0)
+        If fromAt < 0 Then Return rs
+        Dim extra As New List(Of String)
+        For Each table In rs.Columns.Where(Function(c) c.Table <> "").Select(Function(c) c.Table).Distinct(StringComparer.OrdinalIgnoreCase).ToList()
+            Dim at = toks.FindIndex(fromAt, Function(x) x.IsName AndAlso x.Text.Equals(table, StringComparison.OrdinalIgnoreCase))
+            If at < 0 Then Continue For
+            Dim aliasName = table
+            If at + 2 < toks.Count AndAlso toks(at + 1).U = "AS" Then
+                aliasName = toks(at + 2).Text
+            ElseIf at + 1 < toks.Count AndAlso toks(at + 1).IsName AndAlso Not {"WHERE", "JOIN", "INNER", "LEFT", "RIGHT", "FULL", "CROSS", "ON", "ORDER", "LIMIT", "OUTER"}.Contains(toks(at + 1).U) Then
+                aliasName = toks(at + 1).Text
+            End If
+            For Each row In DirectCast(Run("SELECT name FROM pragma_table_info(@__t) WHERE pk > 0 ORDER BY pk", True, table), ResultSet).Rows
+                Dim key = CStr(row(0))
+                If Not rs.Columns.Exists(Function(c) c.Table.Equals(table, StringComparison.OrdinalIgnoreCase) AndAlso c.BaseColumn.Equals(key, StringComparison.OrdinalIgnoreCase)) Then
+                    extra.Add(New Tok("q"c, aliasName).Sql() & "." & New Tok("q"c, key).Sql() & " AS " & New Tok("q"c, key).Sql())
+                End If
+            Next
+        Next
+        If extra.Count = 0 Then Return rs
+        Dim withKeys As ResultSet
+        Try
+            withKeys = DirectCast(Run(String.Join(" ", toks.Take(fromAt).Select(Function(x) x.Sql())) & ", " & String.Join(", ", extra) & " " &
+                                      String.Join(" ", toks.Skip(fromAt).Select(Function(x) x.Sql()))), ResultSet)
+        Catch ex As SqliteException
+            Return rs
+        End Try
+        For i = rs.Columns.Count To withKeys.Columns.Count - 1
+            withKeys.Columns(i).Hidden = True
+        Next
+        Return withKeys
+    End Function
 
     ''' <summary>UPDATE t SET ... [FROM joins] [WHERE ...]; the FROM form updates the rows the join finds.</summary>
     Private Function UpdateSql(u As List(Of Tok)) As String

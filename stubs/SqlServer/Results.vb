@@ -23,6 +23,7 @@ Public Class Column
     Public Key As Boolean
     Public Identity As Boolean
     Public Nullable As Boolean = True
+    Public Hidden As Boolean
 
     ''' <summary>Sets the TDS type from a SQL Server type name as kept in the SQLite column declaration.</summary>
     Public Function SetType(decl As String) As Boolean

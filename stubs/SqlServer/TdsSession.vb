@@ -278,7 +278,7 @@ Public Class TdsSession
         w.Write(CByte(&H81)) : w.Write(CUShort(rs.Columns.Count))
         For Each c In rs.Columns
             w.Write(0) ' user type
-            w.Write(CUShort(If(c.Nullable, 1, 0) Or 8 Or If(c.Identity, &H10, 0)))
+            w.Write(CUShort(If(c.Nullable, 1, 0) Or 8 Or If(c.Identity, &H10, 0) Or If(c.Hidden, &H2000, 0)))
             ' NOT NULL int, bit, float and datetime columns go as SQL Server's fixed-length types
             If IsFixed(c) Then
                 Select Case c.Kind
@@ -319,7 +319,7 @@ Public Class TdsSession
                 Dim c = rs.Columns(i)
                 Dim different = c.BaseColumn <> "" AndAlso c.BaseColumn <> c.Name
                 tw.Write(CByte(i + 1)) : tw.Write(CByte(tables.IndexOf(c.Table) + 1))
-                tw.Write(CByte(If(c.Table = "", 4, 0) Or If(c.Key, 8, 0) Or If(different, &H20, 0)))
+                tw.Write(CByte(If(c.Table = "", 4, 0) Or If(c.Key, 8, 0) Or If(c.Hidden, &H10, 0) Or If(different, &H20, 0)))
                 If different Then tw.Write(CByte(c.BaseColumn.Length)) : tw.Write(Encoding.Unicode.GetBytes(c.BaseColumn))
             Next
             w.Write(CByte(&HA5)) : w.Write(CUShort(tb.Length)) : w.Write(tb.ToArray())
