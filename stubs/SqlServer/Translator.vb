@@ -220,6 +220,8 @@ Public Module Translator
 
     Public Function TranslateTokens(toks As List(Of Tok), eng As Engine) As List(Of Tok)
         toks = NestJoins(UnbracketSelects(toks))
+        ' column types matter only where + may join strings
+        Dim hasPlus = toks.Exists(Function(x) x.Kind = "o"c AndAlso x.Text = "+")
         Dim out As New List(Of Tok)
         Dim limits As New Dictionary(Of Integer, String)
         Dim depth = 0
@@ -282,7 +284,7 @@ Public Module Translator
                 Case "o"c
                     out.Add(New Tok("o"c, If(t.Text = "!<", ">=", If(t.Text = "!>", "<=", t.Text))))
                 Case "w"c, "q"c
-                    out.Add(New Tok(t.Kind, t.Sql(), eng.IsTextColumn(t.Text)))
+                    out.Add(New Tok(t.Kind, t.Sql(), hasPlus AndAlso eng.IsTextColumn(t.Text)))
                 Case Else
                     out.Add(New Tok(t.Kind, t.Sql(), t.IsText))
             End Select
