@@ -17,12 +17,12 @@ Partial Public Class frmShiftSummer
             M = mEn
         End If
 
-        Call TAM_Month(ds_Table)
+        Call LoadTableMaster.TAM_Month(ds_Table)
         mccMonth.SetDataBinding(ds_Table, "TAM_Month")
         Call AddGB()
         ' TAM_SeleClass has to be loaded before mmcSelec.Value is set and before LoadData, which
         ' selects from it.
-        Call TAM_SeleClass(ds_Table)
+        Call LoadTableMaster.TAM_SeleClass(ds_Table)
         mmcSelec.SetDataBinding(ds_Table, "TAM_SeleClass")
         Try
             ds_Table.Tables("ShiftClass").Clear()
@@ -51,9 +51,9 @@ Partial Public Class frmShiftSummer
         ' The ckSummer table is filled by one of two loaders depending on TypeProcess. Both fill
         ' the table bound to MccCkSum on the next line.
         If LoginTime.TypeProcess = 172 Then
-            Call ckSummerDalvato(ds_Table)
+            Call LoadTableMaster.ckSummerDalvato(ds_Table)
         Else
-            Call ckSummer(ds_Table)
+            Call LoadTableMaster.ckSummer(ds_Table)
         End If
         MccCkSum.SetDataBinding(ds_Table, "ckSummer")
         ' Rights are checked only when Type_OpenMenu is 1. In every other case the buttons keep
@@ -683,5 +683,45 @@ Partial Public Class frmShiftSummer
         T12_11.Text = "0"
         T12_12.Text = "0"
         T12_13.Text = "0"
+    End Sub
+
+    ''' <summary>
+    ''' Stores the bands on screen for the class picked in the grid (TAM_ConfigSummerClass), in
+    ''' the comma lists ShowData reads back: Sum1 to Sum12, the day type, the start month and the
+    ''' add option. A class with no stored row yet gets one.
+    ''' </summary>
+    Public Sub SaveEdit()
+        Dim IDClass As Object = da_Table.DS_GetColum(Me, ds_Table, "ID", "Data")
+        If IDClass Is Nothing OrElse IDClass Is DBNull.Value Then Exit Sub
+        Dim Sums(12) As String
+        Sums(1) = txt_CutOT1_D1.Text & "," & txt_CutOT1_D2.Text & "," & Txt_11.Text & "," & Txt_12.Text & "," & Txt_13.Text & "," & Txt_14.Text & "," & Txt_15.Text & "," & Txt_16.Text & "," & Txt_17.Text & "," & Txt_18.Text & "," & Txt_19.Text & "," & Txt_110.Text & "," & Txt_111.Text & "," & Txt_112.Text & "," & txN1.Text
+        Sums(2) = txt_CutOT2_D1.Text & "," & txt_CutOT2_D2.Text & "," & Txt_21.Text & "," & Txt_22.Text & "," & Txt_23.Text & "," & Txt_24.Text & "," & Txt_25.Text & "," & Txt_26.Text & "," & Txt_27.Text & "," & Txt_28.Text & "," & Txt_29.Text & "," & Txt_210.Text & "," & Txt_211.Text & "," & Txt_212.Text & "," & txN2.Text
+        Sums(3) = txt_CutOT3_D1.Text & "," & txt_CutOT3_D2.Text & "," & Txt_31.Text & "," & Txt_32.Text & "," & Txt_33.Text & "," & Txt_34.Text & "," & Txt_35.Text & "," & Txt_36.Text & "," & Txt_37.Text & "," & Txt_38.Text & "," & Txt_39.Text & "," & Txt_310.Text & "," & Txt_311.Text & "," & Txt_312.Text & "," & txN3.Text
+        Sums(4) = txt_CutOT4_D1.Text & "," & txt_CutOT4_D2.Text & "," & Txt_41.Text & "," & Txt_42.Text & "," & Txt_43.Text & "," & Txt_44.Text & "," & Txt_45.Text & "," & Txt_46.Text & "," & Txt_47.Text & "," & Txt_48.Text & "," & Txt_49.Text & "," & Txt_410.Text & "," & Txt_411.Text & "," & Txt_412.Text & "," & txN4.Text
+        Sums(5) = txt_CutOT5_D1.Text & "," & txt_CutOT5_D2.Text & "," & Txt_51.Text & "," & Txt_52.Text & "," & Txt_53.Text & "," & Txt_54.Text & "," & Txt_55.Text & "," & Txt_56.Text & "," & Txt_57.Text & "," & Txt_58.Text & "," & Txt_59.Text & "," & Txt_510.Text & "," & Txt_511.Text & "," & Txt_512.Text & "," & txN5.Text
+        Sums(6) = txt_CutOT6_D1.Text & "," & txt_CutOT6_D2.Text & "," & Txt_61.Text & "," & Txt_62.Text & "," & Txt_63.Text & "," & Txt_64.Text & "," & Txt_65.Text & "," & Txt_66.Text & "," & Txt_67.Text & "," & Txt_68.Text & "," & Txt_69.Text & "," & Txt_610.Text & "," & Txt_611.Text & "," & Txt_612.Text & "," & txN6.Text
+        Sums(7) = txt_CutOT7_D1.Text & "," & txt_CutOT7_D2.Text & "," & Txt_71.Text & "," & Txt_72.Text & "," & Txt_73.Text & "," & Txt_74.Text & "," & Txt_75.Text & "," & Txt_76.Text & "," & Txt_77.Text & "," & Txt_78.Text & "," & Txt_79.Text & "," & Txt_710.Text & "," & Txt_711.Text & "," & Txt_712.Text & "," & txN7.Text
+        Sums(8) = txt_CutOT8_D1.Text & "," & txt_CutOT8_D2.Text & "," & Txt_81.Text & "," & Txt_82.Text & "," & Txt_83.Text & "," & Txt_84.Text & "," & Txt_85.Text & "," & Txt_86.Text & "," & Txt_87.Text & "," & Txt_88.Text & "," & Txt_89.Text & "," & Txt_810.Text & "," & Txt_811.Text & "," & Txt_812.Text & "," & txN8.Text
+        Sums(9) = txt_CutOT9_D1.Text & "," & txt_CutOT9_D2.Text & "," & Txt_91.Text & "," & Txt_92.Text & "," & Txt_93.Text & "," & Txt_94.Text & "," & Txt_95.Text & "," & Txt_96.Text & "," & Txt_97.Text & "," & Txt_98.Text & "," & Txt_99.Text & "," & Txt_910.Text & "," & Txt_911.Text & "," & Txt_912.Text & "," & txN9.Text
+        Sums(10) = txt_CutOT10_D1.Text & "," & txt_CutOT10_D2.Text & "," & Txt_101.Text & "," & Txt_102.Text & "," & Txt_103.Text & "," & Txt_104.Text & "," & Txt_105.Text & "," & Txt_106.Text & "," & Txt_107.Text & "," & Txt_108.Text & "," & Txt_109.Text & "," & Txt_1010.Text & "," & Txt_1011.Text & "," & Txt_1012.Text & "," & txN10.Text
+        Sums(11) = txt_CutOT11_D1.Text & "," & txt_CutOT11_D2.Text & "," & T11_1.Text & "," & T11_2.Text & "," & T11_3.Text & "," & T11_4.Text & "," & T11_5.Text & "," & T11_6.Text & "," & T11_7.Text & "," & T11_8.Text & "," & T11_9.Text & "," & T11_10.Text & "," & T11_11.Text & "," & T11_12.Text & "," & T11_13.Text
+        Sums(12) = txt_CutOT12_D1.Text & "," & txt_CutOT12_D2.Text & "," & T12_1.Text & "," & T12_2.Text & "," & T12_3.Text & "," & T12_4.Text & "," & T12_5.Text & "," & T12_6.Text & "," & T12_7.Text & "," & T12_8.Text & "," & T12_9.Text & "," & T12_10.Text & "," & T12_11.Text & "," & T12_12.Text & "," & T12_13.Text
+        cExecute = New connExecute("")
+        If ckOldData Then
+            cExecute.sqlStr = "Update TAM_ConfigSummerClass set Sum1=@p1,Sum2=@p2,Sum3=@p3,Sum4=@p4,Sum5=@p5,Sum6=@p6,Sum7=@p7,Sum8=@p8,Sum9=@p9,Sum10=@p10,Sum11=@p11,Sum12=@p12,ckTypeDay=@p13,M_StartSummer=@p14,CkAddSummer=@p15 Where ID_Company=@p16 and ID_Class=@p17"
+        Else
+            cExecute.sqlStr = "INSERT INTO TAM_ConfigSummerClass(Sum1,Sum2,Sum3,Sum4,Sum5,Sum6,Sum7,Sum8,Sum9,Sum10,Sum11,Sum12,ckTypeDay,M_StartSummer,CkAddSummer,ID_Company,ID_Class) VALUES(@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14,@p15,@p16,@p17)"
+        End If
+        cExecute.cmdConnection()
+        For i As Integer = 1 To 12
+            cExecute.sqlParameter_Value("@p" & i, "NV", Sums(i) & "")
+        Next
+        cExecute.sqlParameter_Value("@p13", "B", RDStart.Checked)
+        cExecute.sqlParameter_Value("@p14", "I", Val(mccMonth.Value & ""))
+        cExecute.sqlParameter_Value("@p15", "I", Val(MccCkSum.Value & ""))
+        cExecute.sqlParameter_Value("@p16", "I", Val(LoginTime.ID_Company & ""))
+        cExecute.sqlParameter_Value("@p17", "I", Val(IDClass & ""))
+        cExecute.ExecuteNonQuery()
+        ckOldData = True
     End Sub
 End Class
