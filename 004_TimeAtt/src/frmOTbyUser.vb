@@ -1314,4 +1314,33 @@ Public Class frmOTbyUser
         f.ShowDialog()
         LoadTypeOT()
     End Sub
+
+    ''' <summary>
+    ''' Length of the time span S to E as "hh:mm", across midnight when E is earlier, or ""
+    ''' while either time is incomplete.
+    ''' </summary>
+    Private Function SpanText(ByVal S As String, ByVal E As String) As String
+        Dim tS, tE As TimeSpan
+        If Not TimeSpan.TryParse(S.Trim, tS) OrElse Not TimeSpan.TryParse(E.Trim, tE) Then Return ""
+        Dim t As TimeSpan = tE - tS
+        If t.Ticks < 0 Then t = t.Add(TimeSpan.FromDays(1))
+        Return Format(Int(t.TotalHours), "00") & ":" & Format(t.Minutes, "00")
+    End Function
+
+    ''' <summary>
+    ''' Puts the length of the typed OT span into the total box.
+    ''' </summary>
+    Sub CTime()
+        Dim t As String = SpanText(mkeOT_TimeS.Text, mkeOT_TimeE.Text)
+        If t <> "" Then mkeOT_TimeTotal.Text = t
+    End Sub
+
+    ''' <summary>
+    ''' Puts the length of the current grid row's OT span into its OT_TotalTime.
+    ''' </summary>
+    Sub CTime2()
+        If gexTime.GetRow() Is Nothing Then Exit Sub
+        Dim t As String = SpanText(gexTime.GetValue("OT_TimeS") & "", gexTime.GetValue("OT_TimeE") & "")
+        If t <> "" Then gexTime.SetValue("OT_TotalTime", t)
+    End Sub
 End Class
