@@ -20,6 +20,9 @@ Partial Class frmTableEdit
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.btnSave = New System.Windows.Forms.Button
         Me.btnClose = New System.Windows.Forms.Button
+        Me.lblPersonCode = New System.Windows.Forms.Label
+        Me.txtPersonCode = New System.Windows.Forms.TextBox
+        Me.lblPerson = New System.Windows.Forms.Label
         Me.gexEdit = New Janus.Windows.GridEX.GridEX
         CType(Me.gexEdit, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1.SuspendLayout()
@@ -27,6 +30,9 @@ Partial Class frmTableEdit
         '
         'Panel1
         '
+        Me.Panel1.Controls.Add(Me.lblPerson)
+        Me.Panel1.Controls.Add(Me.txtPersonCode)
+        Me.Panel1.Controls.Add(Me.lblPersonCode)
         Me.Panel1.Controls.Add(Me.btnClose)
         Me.Panel1.Controls.Add(Me.btnSave)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
@@ -47,6 +53,28 @@ Partial Class frmTableEdit
         Me.btnClose.Text = "ปิด"
         Me.btnClose.Name = "btnClose"
         '
+        'lblPersonCode
+        '
+        Me.lblPersonCode.AutoSize = True
+        Me.lblPersonCode.Location = New System.Drawing.Point(220, 13)
+        Me.lblPersonCode.Text = "รหัสพนักงาน"
+        Me.lblPersonCode.Visible = False
+        Me.lblPersonCode.Name = "lblPersonCode"
+        '
+        'txtPersonCode
+        '
+        Me.txtPersonCode.Location = New System.Drawing.Point(300, 10)
+        Me.txtPersonCode.Size = New System.Drawing.Size(110, 20)
+        Me.txtPersonCode.Visible = False
+        Me.txtPersonCode.Name = "txtPersonCode"
+        '
+        'lblPerson
+        '
+        Me.lblPerson.AutoSize = True
+        Me.lblPerson.Location = New System.Drawing.Point(420, 13)
+        Me.lblPerson.Text = ""
+        Me.lblPerson.Name = "lblPerson"
+        '
         'gexEdit
         '
         Me.gexEdit.Dock = System.Windows.Forms.DockStyle.Fill
@@ -59,7 +87,7 @@ Partial Class frmTableEdit
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(700, 450)
+        Me.ClientSize = New System.Drawing.Size(760, 450)
         Me.Controls.Add(Me.gexEdit)
         Me.Controls.Add(Me.Panel1)
         Me.Name = "frmTableEdit"
@@ -74,5 +102,8 @@ Partial Class frmTableEdit
     Protected Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Protected Friend WithEvents btnSave As System.Windows.Forms.Button
     Protected Friend WithEvents btnClose As System.Windows.Forms.Button
+    Protected Friend WithEvents lblPersonCode As System.Windows.Forms.Label
+    Protected Friend WithEvents txtPersonCode As System.Windows.Forms.TextBox
+    Protected Friend WithEvents lblPerson As System.Windows.Forms.Label
     Protected Friend WithEvents gexEdit As Janus.Windows.GridEX.GridEX
 End Class
