@@ -573,8 +573,8 @@ Public Class Engine
 
     ' ---- running SQLite ----
     ''' <summary>Runs one SQLite statement; @names in it are bound from the batch's parameters and variables.
-    ''' A client's query gives typed columns; <paramref name="rows"/> asks for the bare values (the server's own look-ups).</summary>
-    Public Function Run(sql As String, Optional rows As Boolean = False, Optional t As String = Nothing, Optional t2 As String = Nothing) As Object
+    ''' A client's query gives typed columns; <paramref name="plain"/> asks for the bare values (the server's own look-ups).</summary>
+    Public Function Run(sql As String, Optional plain As Boolean = False, Optional t As String = Nothing, Optional t2 As String = Nothing) As Object
         If Trace Then Console.Error.WriteLine("[" & Spid & "] " & sql)
         Using cmd = conn.CreateCommand()
             cmd.CommandText = sql
@@ -600,7 +600,7 @@ Public Class Engine
             Next
             Using r = cmd.ExecuteReader()
                 If r.FieldCount = 0 Then Return New StatementDone With {.Count = r.RecordsAffected}
-                If Not rows Then Return ReadResult(r)
+                If Not plain Then Return ReadResult(r)
                 ' the server's own look-ups: values only
                 Dim rs As New ResultSet
                 While r.Read()

@@ -33,10 +33,6 @@ Public Class Tok
         End Select
         Return Text
     End Function
-
-    Public Overrides Function ToString() As String
-        Return Sql()
-    End Function
 End Class
 
 Public Module Translator
@@ -419,7 +415,7 @@ Public Module Translator
                 curText.Pop() : curText.Push(False)
                 If t.Text <> "-" AndAlso t.Text <> "*" AndAlso t.Text <> "/" Then pending.Pop() : pending.Push(-1)
             ElseIf t.Kind = "w"c AndAlso (nextText = "." OrElse nextText = "(") Then
-            ElseIf t.Kind = "w"c AndAlso Not t.IsText AndAlso Regex.IsMatch(t.Text, "^[A-Za-z]+$") AndAlso IsKeyword(t.Text) Then
+            ElseIf t.Kind = "w"c AndAlso Not t.IsText AndAlso Regex.IsMatch(t.Text, "^[A-Za-z]+$") AndAlso Keywords.Contains(t.Text) Then
                 curText.Pop() : curText.Push(False) : pending.Pop() : pending.Push(-1)
             Else
                 operandDone(t.IsText)
@@ -430,8 +426,4 @@ Public Module Translator
     Private ReadOnly Keywords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SELECT", "FROM", "WHERE", "AND", "OR", "NOT",
         "ON", "AS", "WHEN", "THEN", "ELSE", "END", "CASE", "IS", "NULL", "LIKE", "IN", "BETWEEN", "JOIN", "INNER", "LEFT", "OUTER", "ORDER",
         "GROUP", "BY", "HAVING", "SET", "VALUES", "UNION", "ALL", "DISTINCT", "INTO", "EXISTS", "ASC", "DESC", "LIMIT", "UPDATE", "DELETE", "INSERT"}
-
-    Private Function IsKeyword(w As String) As Boolean
-        Return Keywords.Contains(w)
-    End Function
 End Module
