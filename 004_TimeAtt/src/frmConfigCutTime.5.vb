@@ -359,4 +359,14 @@ Partial Public Class frmConfigCutTime
 
     End Function
 
+
+    ''' <summary>
+    ''' Process types (LoginTime.TypeProcess) this screen treats apart.
+    ''' </summary>
+    Private Enum process
+        ' The number the installations store for this case is not in the sources. The member holds
+        ' a value that no LoginTime.TypeProcess setting takes, so its branch stays off until the
+        ' real number is written here.
+        K_FP6000 = -901
+    End Enum
 End Class
