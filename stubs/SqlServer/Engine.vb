@@ -70,19 +70,24 @@ Public Class Engine
         End Get
     End Property
 
+    ' @@TRANCOUNT: a BEGIN inside a transaction only counts; the outermost COMMIT commits
+    Private tranCount As Integer
+
     Public Sub Begin()
         ' IMMEDIATE: the write lock is taken at once, so a transaction never has to upgrade a stale read
-        If Not InTransaction Then Run("BEGIN IMMEDIATE")
+        If Not InTransaction Then Run("BEGIN IMMEDIATE") : tranCount = 0
+        tranCount += 1
     End Sub
 
     Public Sub Commit()
         If Not InTransaction Then Throw New InvalidOperationException("The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.")
-        Run("COMMIT") : LastEndWasCommit = True
+        tranCount -= 1
+        If tranCount <= 0 Then Run("COMMIT") : LastEndWasCommit = True : tranCount = 0
     End Sub
 
     Public Sub Rollback()
         If Not InTransaction Then Throw New InvalidOperationException("The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.")
-        Run("ROLLBACK") : LastEndWasCommit = False
+        Run("ROLLBACK") : LastEndWasCommit = False : tranCount = 0
     End Sub
 
     ''' <summary>Resets the session: open transaction rolled back, SET options and #temp tables gone.</summary>
@@ -587,7 +592,7 @@ Public Class Engine
                 Select Case n.ToLowerInvariant()
                     Case "@__identity", "@__scope_identity" : v = identityValue
                     Case "@__rowcount" : v = rowCount
-                    Case "@__trancount" : v = If(InTransaction, 1L, 0L)
+                    Case "@__trancount" : v = If(InTransaction, CLng(tranCount), 0L)
                     Case "@__error" : v = 0L
                     Case "@__spid" : v = CLng(Spid)
                     Case "@__version" : v = "Microsoft SQL Server stand-in on SQLite " & conn.ServerVersion
