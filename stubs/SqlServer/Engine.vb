@@ -715,7 +715,7 @@ Public Class Engine
     End Function
 
     Public Function ColLength(table As String, column As String) As Object
-        Dim t = EvalScalar("SELECT type FROM pragma_table_info(@__t) WHERE name = @__u COLLATE NOCASE", table.Split("."c).Last())
+        Dim t = EvalScalar("SELECT type FROM pragma_table_info(@__t) WHERE name = @__u COLLATE NOCASE", table.Split("."c).Last().Trim("["c, "]"c), column)
         If t Is Nothing Then Return Nothing
         Dim c As New Column
         c.SetType(CStr(t))
