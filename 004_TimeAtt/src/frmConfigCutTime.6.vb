@@ -55,8 +55,12 @@ Partial Public Class frmConfigCutTime
     ''' Shared handler for every control wired above. It never sets ckEdit back to False, so the
     ''' flag stays set until other code clears it.
     ''' </summary>
-    Private Sub CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HCKElary.CheckedChanged, HCKLate.CheckedChanged, RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton7.Click, rdb_Ckbforce_TimeorMoney.Click
         If CkAED = "E" Then ckEdit = True
+    End Sub
+
+    Private Sub XpGradientPanel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles XpGradientPanel2.Paint
+
     End Sub
 
     Public Sub SetDataBindings()
