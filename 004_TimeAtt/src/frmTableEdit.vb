@@ -1,9 +1,10 @@
 ''' <summary>
 ''' The common body of the small setting screens that keep one table: its rows in a grid, added,
 ''' changed or deleted there and written back with Save. A screen names the table, its order, the
-''' column that holds the company (filtered on and filled in for new rows), the captions and the
-''' columns it hides. A screen of one employee's rows names the column that holds the employee
-''' (PersonColumn): the employee is then picked by code and new rows get the employee's PersonID.
+''' column that holds the company (filtered on and filled in for new rows), the captions, the
+''' columns it hides and a fixed condition on the rows (Where). A screen of one employee's rows
+''' names the column that holds the employee (PersonColumn): the employee is then picked by code
+''' and new rows get the employee's PersonID.
 ''' </summary>
 Public Class frmTableEdit
     Protected TableName As String
@@ -12,6 +13,7 @@ Public Class frmTableEdit
     Protected Captions As New Dictionary(Of String, String)
     Protected Hidden As New List(Of String)
     Protected PersonColumn As String = ""
+    Protected Where As String = ""
     Protected Defaults As New Dictionary(Of String, Object)
     Dim PersonID As Double = -1
     Protected da As New Mydata(adoConn, "", "")
@@ -42,6 +44,7 @@ Public Class frmTableEdit
         If CompanyColumn <> "" Then sql &= " where " & CompanyColumn & " = " & CInt(Val(LoginTime.ID_Company & ""))
         ' The employee is a number read from the database, taken as it is like the company.
         If PersonColumn <> "" Then sql &= If(CompanyColumn <> "", " and ", " where ") & PersonColumn & " = " & PersonID
+        If Where <> "" Then sql &= If(sql.Contains(" where "), " and ", " where ") & Where
         If OrderBy <> "" Then sql &= " order by " & OrderBy
         da.GetDataset(ds, sql, TableName)
         If CompanyColumn <> "" Then ds.Tables(TableName).Columns(CompanyColumn).DefaultValue = LoginTime.ID_Company
