@@ -147,4 +147,82 @@ Partial Public Class frmDiliEvtelor
 
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
+
+    Public Sub setOptinClick()
+        AddHandler rdb_All.Click, AddressOf rdb_Click
+        AddHandler rdb_Cm1.Click, AddressOf rdb_Click
+        AddHandler rdb_IDEmp.Click, AddressOf rdb_Click
+        AddHandler mccE_Cm1.CloseUp, AddressOf mcc_CloseUp
+        AddHandler mccS_Cm1.CloseUp, AddressOf mcc_CloseUp
+        AddHandler mccS_Emp.CloseUp, AddressOf mcc_CloseUp
+        AddHandler mccE_Emp.CloseUp, AddressOf mcc_CloseUp
+    End Sub
+
+    Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
+        Load_DataOption()
+        Select Case mcc.Name
+            Case "mccE_Cm1", "mccS_Cm1"
+                rdb_Cm1.Checked = True
+            Case "mccE_Emp", "mccS_Emp"
+                rdb_IDEmp.Checked = True
+        End Select
+    End Sub
+
+    Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Load_DataOption()
+    End Sub
+
+    ''' <summary>
+    ''' Reloads the stored results (TAP_DiligentEvtelor) of the chosen year, month and period for
+    ''' the people in scope, as on the sibling allowance screen.
+    ''' </summary>
+    Sub Load_DataOption()
+        Dim stt As String = ""
+        If rdb_Cm1.Checked Then
+            If Trim(mcc_SelectGroup.Text & "") = "" Then Exit Sub
+            If mcc_SelectGroup.Value > 0 Then
+                stt = " and (PNT_Person.Cmb" & mcc_SelectGroup.Value & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
+            End If
+        End If
+        If rdb_IDEmp.Checked = True Then
+            stt = " and (PNT_Person.PersonCode between '" & Replace(Trim(mccS_Emp.Text & ""), "'", "''") & "' and '" & Replace(Trim(mccE_Emp.Text & ""), "'", "''") & "') "
+        End If
+        Try
+            ds_Table.Tables("TAP_DiligentEvtelor").Clear()
+            FileSystem.Reset()
+        Catch ex As Exception
+        End Try
+        sqlStr = M_Declared.LoginTime.sqlPersonName & ",PNT_Person.StartDate, PNT_Person.PassDate,TAP_DiligentEvtelor.*  ,1 as ck  " & _
+                 M_Declared.LoginTime.sqlForm & _
+                 "  INNER JOIN  TAP_DiligentEvtelor ON (PNT_Person.PersonID =  TAP_DiligentEvtelor.PersonID and   TAP_DiligentEvtelor.P_ =" & Val(ccmPeriod.Text & "") & " and   TAP_DiligentEvtelor.Y_=" & ccmYear.Value.Year & " and TAP_DiligentEvtelor.M_ =" & Val(mccMonth.Value & "") & ")   " & _
+                 M_Declared.LoginTime.L_Wh & "  " & stt & "  Order by PNT_Person.PersonCode "
+        da_.GetDataset(ds_Table, sqlStr, "TAP_DiligentEvtelor", False)
+        gexPerson.SetDataBinding(ds_Table, "TAP_DiligentEvtelor")
+    End Sub
+
+    ''' <summary>
+    ''' Lists the year, month and period runs that have stored results, latest year first.
+    ''' </summary>
+    Sub LoadNavigation()
+        GridEX1.DataSource = Nothing
+        ds_Navigation.Clear()
+        FileSystem.Reset()
+        sqlStr = "SELECT DISTINCT TAP_DiligentEvtelor.Y_, TAP_DiligentEvtelor.M_, TAP_DiligentEvtelor.P_ FROM TAP_DiligentEvtelor INNER JOIN PNT_Person ON PNT_Person.PersonID = TAP_DiligentEvtelor.PersonID Where PNT_Person.CompanyID=" & M_Declared.LoginTime.ID_Company & "  order by Y_ Desc, M_ , P_  "
+        da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
+        StatusBarPanel5.Text = ds_Navigation.Tables("Navigation").Rows.Count
+        GridEX1.SetDataBinding(ds_Navigation, "Navigation")
+    End Sub
+
+    ''' <summary>
+    ''' Puts the picked run into the year, month and period boxes and shows its results.
+    ''' </summary>
+    Sub CkloadData()
+        If ds_Navigation.Tables("Navigation") Is Nothing OrElse ds_Navigation.Tables("Navigation").Rows.Count = 0 Then Exit Sub
+        Dim drv As DataRowView = BindingContext(ds_Navigation, "Navigation").Current
+        ccmYear.Value = New Date(CInt(drv("Y_")), 1, 1)
+        mccMonth.Value = drv("M_")
+        ccmPeriod.Text = drv("P_") & ""
+        Load_DataOption()
+    End Sub
 End Class
