@@ -222,6 +222,12 @@ Public Class Engine
                 If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
                 results.Add(res)
             Case "INSERT"
+                If second = "BULK" Then
+                    ' INSERT BULK table (columns): the rows follow in a bulk load message
+                    bulkTable = TableName(u, 2)
+                    results.Add(New StatementDone())
+                    Return
+                End If
                 Dim k = If(second = "INTO", 2, 1)
                 Dim table = TableName(u, k)
                 Dim rest = u.GetRange(k, u.Count - k)
@@ -559,6 +565,8 @@ Public Class Engine
                 Schema.Retrigger(Me, table)
                 Changed()
                 results.Add(New StatementDone())
+            Case "sp_tablecollations_100", "sp_tablecollations_90"
+                results.Add(TableCollations(CStr(values(0))))
             Case "sp_executesql"
                 results.AddRange(Nested(CStr(values(0))))
             Case Else
@@ -574,6 +582,55 @@ Public Class Engine
         Finally
             vars = saved : stopBatch = False
         End Try
+    End Function
+
+    ' ---- bulk load (SqlBulkCopy) ----
+    Private bulkTable As String
+
+    ''' <summary>The columns of a table and their collations, as SqlBulkCopy asks before a bulk load.</summary>
+    Private Function TableCollations(table As String) As ResultSet
+        Dim name = table.Split("."c).Last().Trim("["c, "]"c)
+        Dim rs As New ResultSet
+        rs.Columns.Add(New Column With {.Name = "colid", .Kind = ColKind.Int, .Size = 4})
+        rs.Columns.Add(New Column With {.Name = "name", .Size = 256})
+        rs.Columns.Add(New Column With {.Name = "tds_collation", .Kind = ColKind.VarBinary, .Size = 5})
+        rs.Columns.Add(New Column With {.Name = "collation_name", .Size = 256})
+        For Each row In DirectCast(Run("SELECT cid + 1, name, type FROM pragma_table_info(@__t) ORDER BY cid", True, name), ResultSet).Rows
+            Dim isText = Regex.IsMatch(Values.ToText(row(2)), "char|text", RegexOptions.IgnoreCase)
+            rs.Rows.Add(New Object() {row(0), row(1), Nothing, If(isText, "Thai_CI_AS", Nothing)})
+        Next
+        Return rs
+    End Function
+
+    ''' <summary>The rows of a bulk load, into the table the INSERT BULK before it named.</summary>
+    Public Function BulkInsert(columns As List(Of String), rows As List(Of Object())) As List(Of Object)
+        Dim results As New List(Of Object)
+        Try
+            If bulkTable Is Nothing Then Throw New InvalidOperationException("A bulk load came without INSERT BULK.")
+            Dim own = Not InTransaction
+            If own Then Begin()
+            Try
+                Using cmd = conn.CreateCommand()
+                    cmd.CommandText = "INSERT INTO " & New Tok("q"c, bulkTable).Sql() & " (" & String.Join(", ", columns.Select(Function(c) New Tok("q"c, c).Sql())) &
+                                      ") VALUES (" & String.Join(", ", columns.Select(Function(c, i) "@b" & i)) & ")"
+                    For i = 0 To columns.Count - 1 : cmd.Parameters.Add(New SqliteParameter("@b" & i, DBNull.Value)) : Next
+                    For Each row In rows
+                        For i = 0 To columns.Count - 1 : cmd.Parameters(i).Value = If(row(i), DBNull.Value) : Next
+                        cmd.ExecuteNonQuery()
+                    Next
+                End Using
+                If own Then Commit()
+            Catch
+                If own Then Rollback()
+                Throw
+            End Try
+            results.Add(New StatementDone With {.Count = rows.Count})
+        Catch ex As Exception
+            results.Add(ErrorOf(ex))
+        Finally
+            bulkTable = Nothing
+        End Try
+        Return results
     End Function
 
     ' ---- running SQLite ----

@@ -33,6 +33,7 @@ Public Class TdsSession
                     Case &H1 : Batch(msg)
                     Case &H3 : Rpc(msg)
                     Case &HE : TransactionRequest(msg)
+                    Case &H7 : BulkLoad(msg)
                     Case &H6 : WriteDone(&H20, 0, 0, &HFD) : Flush()
                 End Select
             Loop
@@ -196,6 +197,28 @@ Public Class TdsSession
             results = db.Execute("EXEC " & proc & " " & String.Join(",", args), ps)
         End If
         Send(results, True)
+    End Sub
+
+    ''' <summary>A bulk load (SqlBulkCopy): COLMETADATA, ROW tokens and DONE.</summary>
+    Private Sub BulkLoad(msg As Byte())
+        Dim r As New TdsReader(msg, 0)
+        Dim names As New List(Of String), types As New List(Of TdsReader.TypeInfo), rows As New List(Of Object())
+        While r.Pos < msg.Length
+            Dim token = r.U8()
+            If token = &H81 Then
+                Dim count = r.U16()
+                For i = 1 To count
+                    r.I32() : r.U16()
+                    types.Add(r.ReadType(True))
+                    names.Add(r.Str(r.U8()))
+                Next
+            ElseIf token = &HD1 Then
+                rows.Add(types.Select(Function(t) r.ValueOf(t, True)).ToArray())
+            Else
+                Exit While
+            End If
+        End While
+        Send(db.BulkInsert(names, rows), False)
     End Sub
 
     Private Sub TransactionRequest(msg As Byte())
@@ -428,62 +451,65 @@ Public Class TdsReader
         Pos += chars * 2 : Return Encoding.Unicode.GetString(b, Pos - chars * 2, chars * 2)
     End Function
 
+    ''' <summary>A column or parameter type as SqlClient writes it (TYPE_INFO).</summary>
+    Public Class TypeInfo
+        Public Type As Byte
+        Public MaxLen, Scale As Integer
+        Public CodePage As Integer = 874
+    End Class
+
+    ' fixed-length types (NOT NULL columns in a bulk load) and their sizes
+    Private Shared ReadOnly FixedSizes As New Dictionary(Of Byte, Integer) From {
+        {&H30, 1}, {&H32, 1}, {&H34, 2}, {&H38, 4}, {&H7F, 8}, {&H3B, 4}, {&H3E, 8}, {&H3A, 4}, {&H3D, 8}, {&H7A, 4}, {&H3C, 8}}
+
+    ''' <summary>Reads TYPE_INFO; in a bulk load's COLMETADATA text and image types also carry a table name.</summary>
+    Public Function ReadType(Optional bulk As Boolean = False) As TypeInfo
+        Dim ti As New TypeInfo With {.Type = U8()}
+        Select Case ti.Type
+            Case &H26, &H68, &H6D, &H6E, &H6F, &H24 : ti.MaxLen = U8()
+            Case &H6A, &H6C : ti.MaxLen = U8() : U8() : ti.Scale = U8()
+            Case &H29, &H2A, &H2B : ti.Scale = U8()
+            Case &H28
+            Case &HE7, &HA7, &HA5, &HAD, &HEF, &HAF
+                ti.MaxLen = U16()
+                If ti.Type <> &HA5 AndAlso ti.Type <> &HAD Then ti.CodePage = Values.CodePage(Bytes(5))
+            Case &H63, &H23, &H22
+                ti.MaxLen = I32()
+                If ti.Type <> &H22 Then ti.CodePage = Values.CodePage(Bytes(5))
+                If bulk Then Str(U16())
+            Case &HF1 : U8()
+            Case Else
+                If Not FixedSizes.ContainsKey(ti.Type) Then Throw New NotSupportedException("data type 0x" & ti.Type.ToString("X2"))
+                ti.MaxLen = FixedSizes(ti.Type)
+        End Select
+        Return ti
+    End Function
+
     ''' <summary>Reads TYPE_INFO and the value that follows; returns Nothing for NULL.</summary>
     Public Function Value() As Object
-        Dim type = U8()
+        Return ValueOf(ReadType())
+    End Function
+
+    ''' <summary>Reads one value of a type; Nothing for NULL. Dates come back in the stored text form.</summary>
+    Public Function ValueOf(ti As TypeInfo, Optional bulk As Boolean = False) As Object
+        Dim type = ti.Type
+        If FixedSizes.ContainsKey(type) Then
+            Dim fixedValue = Bytes(ti.MaxLen)
+            Select Case type
+                Case &H30, &H32, &H34, &H38, &H7F : Return Decode(&H26, fixedValue, 0)
+                Case &H3B, &H3E : Return Decode(&H6D, fixedValue, 0)
+                Case &H3A, &H3D : Return Decode(&H6F, fixedValue, 0)
+                Case Else : Return Decode(&H6E, fixedValue, 0)
+            End Select
+        End If
         Select Case type
             Case &H26, &H68, &H6D, &H6E, &H6F, &H24, &H6A, &H6C, &H28, &H29, &H2A, &H2B
-                Dim maxLen = 0, scale = 0
-                Select Case type
-                    Case &H6A, &H6C : maxLen = U8() : U8() : scale = U8()
-                    Case &H29, &H2A, &H2B : scale = U8()
-                    Case &H28
-                    Case Else : maxLen = U8()
-                End Select
                 Dim len = U8()
                 If len = 0 Then Return Nothing
-                Dim v = Bytes(len)
-                Select Case type
-                    Case &H26
-                        Select Case len
-                            Case 1 : Return CLng(v(0))
-                            Case 2 : Return CLng(BitConverter.ToInt16(v, 0))
-                            Case 4 : Return CLng(BitConverter.ToInt32(v, 0))
-                            Case Else : Return BitConverter.ToInt64(v, 0)
-                        End Select
-                    Case &H68 : Return CLng(v(0))
-                    Case &H6D : Return If(len = 4, CDbl(BitConverter.ToSingle(v, 0)), BitConverter.ToDouble(v, 0))
-                    Case &H6E
-                        Dim m = If(len = 4, CLng(BitConverter.ToInt32(v, 0)), (CLng(BitConverter.ToInt32(v, 0)) << 32) Or BitConverter.ToUInt32(v, 4))
-                        Return CDbl(m / 10000D)
-                    Case &H6F
-                        If len = 4 Then Return Values.FormatDate(New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(v, 0)).AddMinutes(BitConverter.ToUInt16(v, 2)))
-                        Return Values.FormatDate(New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(v, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(v, 4) / 0.3)))
-                    Case &H24 : Return New Guid(v).ToString()
-                    Case &H6A, &H6C
-                        Dim mag(v.Length - 1) As Byte
-                        Array.Copy(v, 1, mag, 0, v.Length - 1)
-                        Dim d = CDec(New System.Numerics.BigInteger(mag).ToString()) / CDec(Math.Pow(10, scale))
-                        If v(0) = 0 Then d = -d
-                        If scale = 0 AndAlso Math.Abs(d) < Long.MaxValue Then Return CLng(d)
-                        Return CDbl(d)
-                    Case Else ' date / time / datetime2 / datetimeoffset
-                        Dim dateBytes = If(type = &H29, 0, 3)
-                        Dim timeLen = len - dateBytes - If(type = &H2B, 2, 0)
-                        Dim t As Long = 0
-                        For i = timeLen - 1 To 0 Step -1 : t = (t << 8) Or v(i) : Next
-                        Dim result = DateTime.MinValue
-                        If dateBytes > 0 Then result = result.AddDays(v(timeLen) Or (CInt(v(timeLen + 1)) << 8) Or (CInt(v(timeLen + 2)) << 16))
-                        If timeLen > 0 Then result = result.AddTicks(t * CLng(Math.Pow(10, 7 - scale)))
-                        Return Values.FormatDate(result)
-                End Select
+                Return Decode(type, Bytes(len), ti.Scale)
             Case &HE7, &HA7, &HA5, &HAD, &HEF, &HAF
-                Dim maxLen = U16()
-                Dim isText = type <> &HA5 AndAlso type <> &HAD
-                Dim cp = 874
-                If isText Then cp = Values.CodePage(Bytes(5))
                 Dim data As Byte()
-                If maxLen = &HFFFF Then
+                If ti.MaxLen = &HFFFF Then
                     data = Plp()
                     If data Is Nothing Then Return Nothing
                 Else
@@ -491,22 +517,63 @@ Public Class TdsReader
                     If len = &HFFFF Then Return Nothing
                     data = Bytes(len)
                 End If
-                If Not isText Then Return data
-                Return If(type = &HE7 OrElse type = &HEF, Encoding.Unicode.GetString(data), Encoding.GetEncoding(cp).GetString(data))
+                If type = &HA5 OrElse type = &HAD Then Return data
+                Return If(type = &HE7 OrElse type = &HEF, Encoding.Unicode.GetString(data), Encoding.GetEncoding(ti.CodePage).GetString(data))
             Case &H63, &H23, &H22
-                I32()
-                Dim cp = 874
-                If type <> &H22 Then cp = Values.CodePage(Bytes(5))
+                If bulk Then
+                    ' text pointer and timestamp before the length
+                    Dim ptr = U8()
+                    If ptr = 0 Then Return Nothing
+                    Bytes(ptr + 8)
+                End If
                 Dim len = I32()
                 If len = -1 Then Return Nothing
                 Dim data = Bytes(len)
                 If type = &H22 Then Return data
-                Return If(type = &H63, Encoding.Unicode.GetString(data), Encoding.GetEncoding(cp).GetString(data))
-            Case &HF1 ' xml
-                U8()
-                Return Encoding.Unicode.GetString(Plp())
+                Return If(type = &H63, Encoding.Unicode.GetString(data), Encoding.GetEncoding(ti.CodePage).GetString(data))
+            Case &HF1
+                Dim data = Plp()
+                Return If(data Is Nothing, Nothing, Encoding.Unicode.GetString(data))
         End Select
-        Throw New NotSupportedException("parameter type 0x" & type.ToString("X2"))
+        Throw New NotSupportedException("data type 0x" & type.ToString("X2"))
+    End Function
+
+    Private Shared Function Decode(type As Byte, v As Byte(), scale As Integer) As Object
+        Dim len = v.Length
+        Select Case type
+            Case &H26
+                Select Case len
+                    Case 1 : Return CLng(v(0))
+                    Case 2 : Return CLng(BitConverter.ToInt16(v, 0))
+                    Case 4 : Return CLng(BitConverter.ToInt32(v, 0))
+                    Case Else : Return BitConverter.ToInt64(v, 0)
+                End Select
+            Case &H68 : Return CLng(v(0))
+            Case &H6D : Return If(len = 4, CDbl(BitConverter.ToSingle(v, 0)), BitConverter.ToDouble(v, 0))
+            Case &H6E
+                Dim m = If(len = 4, CLng(BitConverter.ToInt32(v, 0)), (CLng(BitConverter.ToInt32(v, 0)) << 32) Or BitConverter.ToUInt32(v, 4))
+                Return CDbl(m / 10000D)
+            Case &H6F
+                If len = 4 Then Return Values.FormatDate(New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(v, 0)).AddMinutes(BitConverter.ToUInt16(v, 2)))
+                Return Values.FormatDate(New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(v, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(v, 4) / 0.3)))
+            Case &H24 : Return New Guid(v).ToString()
+            Case &H6A, &H6C
+                Dim mag(v.Length - 1) As Byte
+                Array.Copy(v, 1, mag, 0, v.Length - 1)
+                Dim d = CDec(New System.Numerics.BigInteger(mag).ToString()) / CDec(Math.Pow(10, scale))
+                If v(0) = 0 Then d = -d
+                If scale = 0 AndAlso Math.Abs(d) < Long.MaxValue Then Return CLng(d)
+                Return CDbl(d)
+            Case Else ' date / time / datetime2 / datetimeoffset
+                Dim dateBytes = If(type = &H29, 0, 3)
+                Dim timeLen = len - dateBytes - If(type = &H2B, 2, 0)
+                Dim t As Long = 0
+                For i = timeLen - 1 To 0 Step -1 : t = (t << 8) Or v(i) : Next
+                Dim result = DateTime.MinValue
+                If dateBytes > 0 Then result = result.AddDays(v(timeLen) Or (CInt(v(timeLen + 1)) << 8) Or (CInt(v(timeLen + 2)) << 16))
+                If timeLen > 0 Then result = result.AddTicks(t * CLng(Math.Pow(10, 7 - scale)))
+                Return Values.FormatDate(result)
+        End Select
     End Function
 
     Private Function Plp() As Byte()
