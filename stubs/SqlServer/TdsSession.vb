@@ -1,5 +1,5 @@
 ' Stand-in for Microsoft SQL Server: one client connection speaking TDS 7.4 (prelogin, login, SQL batches,
-' RPC calls such as sp_executesql, transaction-manager requests, attention) and answering with the token
+' RPC calls such as sp_executesql, transaction-manager requests, bulk loads, attention) and answering with the token
 ' stream SqlClient reads (COLMETADATA, TABNAME, COLINFO, ROW, DONE, ERROR, ENVCHANGE, LOGINACK).
 Imports System.Net.Sockets
 
