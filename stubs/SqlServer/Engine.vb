@@ -686,6 +686,7 @@ Public Class Engine
             Dim row = schema.Rows(i)
             If TypeOf row("BaseTableName") Is String Then c.Table = CStr(row("BaseTableName"))
             If TypeOf row("BaseColumnName") Is String Then c.BaseColumn = CStr(row("BaseColumnName"))
+            If c.Table.StartsWith("sqlite_", StringComparison.OrdinalIgnoreCase) Then c.Table = "" : c.BaseColumn = ""
             Dim info = If(c.Table = "", Nothing, DirectCast(Run("SELECT type, [notnull], pk FROM pragma_table_info(@__t) WHERE name = @__u", True, c.Table, c.BaseColumn), ResultSet))
             declared.Add(info IsNot Nothing AndAlso info.Rows.Count = 1 AndAlso c.SetType(Values.ToText(info.Rows(0)(0))))
             If declared(i) Then
@@ -793,7 +794,7 @@ Public Class Engine
         Run("CREATE TEMP VIEW sysobjects AS SELECT name COLLATE NOCASE AS name, ts_hash_id(name) AS id, " &
             "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS xtype, " &
             "(CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END) COLLATE NOCASE AS type, 0 AS uid, '2000-01-01 00:00:00.000' AS crdate " &
-            "FROM sqlite_master WHERE name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%' " &
+            "FROM sqlite_master WHERE type IN ('table', 'view', 'trigger') AND name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT LIKE 'sqlite%' " &
             "UNION ALL SELECT name, ts_hash_id(name), 'FN', 'FN', 0, '2000-01-01 00:00:00.000' FROM __routines")
         Run("CREATE TEMP VIEW syscolumns AS SELECT p.name COLLATE NOCASE AS name, ts_hash_id(m.name) AS id, p.cid + 1 AS colid, " &
             "ts_col_length(m.name, p.name) AS length, CASE p.[notnull] WHEN 1 THEN 0 ELSE 1 END AS isnullable " &
