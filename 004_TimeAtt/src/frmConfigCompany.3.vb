@@ -64,4 +64,131 @@ Partial Public Class frmConfigCompany
 
     End Sub
 
+
+    ''' <summary>
+    ''' Boxes of the company row (TAM_SETUPCompany): the working hours, days per month and machine
+    ''' number by their column names, every other box named like a column (see ModulSetupCompany).
+    ''' </summary>
+    Private Function CompanyControls(ByVal Cols As DataColumnCollection) As Dictionary(Of String, Control)
+        Dim Fixed As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        Fixed("HP_D") = mskHPD
+        Fixed("HP_M") = mskHPM
+        Fixed("DperMonth") = TxtDperMonth
+        Fixed("Company_Machine") = TxtNumberMachine
+        Return MatchControls(Me, Cols, Fixed)
+    End Function
+
+    ''' <summary>
+    ''' The OT rate names are kept apart, in PR_Configcompany.OT1 to OT5.
+    ''' </summary>
+    Private Function OTControls(ByVal Cols As DataColumnCollection) As Dictionary(Of String, Control)
+        Dim Fixed As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        Fixed("OT1") = txtOT1
+        Fixed("OT2") = txtOT2
+        Fixed("OT3") = txtOT3
+        Fixed("OT4") = txtOT4
+        Fixed("OT5") = txtOT5
+        Dim map As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        For Each kv As KeyValuePair(Of String, Control) In Fixed
+            If Cols.Contains(kv.Key) Then map(kv.Key) = kv.Value
+        Next
+        Return map
+    End Function
+
+    ''' <summary>
+    ''' Shows the logged-in company's settings and keeps a copy of them for the change log.
+    ''' </summary>
+    Sub LoadConfig()
+        ds_DataLoad.Clear()
+        Reset()
+        sqlStr = "SELECT * FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAM_SETUPCompany", False)
+        If ds_DataLoad.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
+            ShowRow(CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns), ds_DataLoad.Tables("TAM_SETUPCompany").Rows(0))
+        End If
+        sqlStr = "SELECT OT1,OT2,OT3,OT4,OT5 FROM PR_Configcompany Where ID_Company=" & LoginTime.ID_Company
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "PR_Configcompany", False)
+        If ds_DataLoad.Tables("PR_Configcompany").Rows.Count > 0 Then
+            ShowRow(OTControls(ds_DataLoad.Tables("PR_Configcompany").Columns), ds_DataLoad.Tables("PR_Configcompany").Rows(0))
+        End If
+        SaveLog()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the boxes back and reloads the company settings the program runs with.
+    ''' </summary>
+    Sub SaveConfig()
+        If ds_DataLoad.Tables("TAM_SETUPCompany") IsNot Nothing Then
+            Dim map As Dictionary(Of String, Control) = CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns)
+            SaveRow("TAM_SETUPCompany", map, map.Keys, Val(LoginTime.ID_Company & ""))
+        End If
+        If ds_DataLoad.Tables("PR_Configcompany") IsNot Nothing Then
+            Dim map As Dictionary(Of String, Control) = OTControls(ds_DataLoad.Tables("PR_Configcompany").Columns)
+            SaveRow("PR_Configcompany", map, map.Keys, Val(LoginTime.ID_Company & ""))
+        End If
+        Load_Com(LoginTime.ID_Company)
+        LoadOT(LoginTime.ID_Company)
+    End Sub
+
+    Private Sub frmConfigCompany_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        LoadLang()
+        FMain.Text = TMsg.ระบบเวลา
+        If FRTool IsNot Nothing Then FRTool.GroupBox1.Enabled = False
+        LoadConfig()
+        CkAED = ""
+        XpGradientPanel1.Enabled = False
+        SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+    End Sub
+
+    Private Sub frmConfigCompany_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+        FMain.Text = TMsg.ระบบเวลา
+        If FRTool IsNot Nothing Then FRTool.GroupBox1.Enabled = True
+    End Sub
+
+    Private Sub frmConfigCompany_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        ' Enter moves to the next box, as Tab does.
+        If e.KeyChar = vbCr Then
+            SendKeys.Send(vbTab)
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Tag 2 unlocks the settings, 4 saves them, 5 drops the edits and 13 closes.
+    ''' </summary>
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case e.Button.Tag
+            Case 2
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
+                CkAED = "E"
+                ckEdit = False
+                XpGradientPanel1.Enabled = True
+            Case 4
+                SaveConfig()
+                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                LoadConfig()
+                CkAED = ""
+                XpGradientPanel1.Enabled = False
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 5
+                LoadConfig()
+                CkAED = ""
+                XpGradientPanel1.Enabled = False
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
+
+    Private Sub rdb_Special11_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdb_Special11.CheckedChanged
+        If CkAED = "E" Then ckEdit = True
+    End Sub
+
+    Private Sub GroupBox10_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox10.Enter
+
+    End Sub
+
+    Private Sub XpGradientPanel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles XpGradientPanel1.Paint
+
+    End Sub
 End Class

@@ -35,42 +35,17 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     ''' <summary>
-    ''' The company-row columns this screen edits: the mail server boxes by their column names,
-    ''' and every other box whose name is a TAM_SETUPCompany column (with or without a leading
-    ''' "txt"/"txt_"), compared without case.
+    ''' The company-row columns this screen edits: the mail server boxes by their column names and
+    ''' every box named like a TAM_SETUPCompany column (see ModulSetupCompany).
     ''' </summary>
     Private Function SetupControls(ByVal Cols As DataColumnCollection) As Dictionary(Of String, Control)
-        Dim map As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
-        map("smtpHost") = txtHost
-        map("smtpUserName") = txtUsername
-        map("smtppassword") = txtPassword
-        map("smtpUsessl") = chkSSL
-        map("smtpPort") = numPort
-        Dim Pending As New List(Of Control)({Me})
-        Do While Pending.Count > 0
-            Dim c As Control = Pending(0)
-            Pending.RemoveAt(0)
-            Pending.AddRange(c.Controls.Cast(Of Control))
-            If c Is Me OrElse c.Name = "" OrElse map.ContainsValue(c) Then Continue Do
-            For Each n As String In {c.Name, System.Text.RegularExpressions.Regex.Replace(c.Name, "^txt_?", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)}
-                If Cols.Contains(n) AndAlso Not map.ContainsKey(n) Then
-                    map(n) = c
-                    Exit For
-                End If
-            Next
-        Loop
-        For Each k As String In map.Keys.ToList()
-            If Not Cols.Contains(k) Then map.Remove(k)
-        Next
-        Return map
-    End Function
-
-    Private Function ControlValue(ByVal c As Control) As Object
-        If TypeOf c Is CheckBox Then Return CType(c, CheckBox).Checked
-        If TypeOf c Is NumericUpDown Then Return CType(c, NumericUpDown).Value
-        If TypeOf c Is Janus.Windows.CalendarCombo.CalendarCombo Then Return CType(c, Janus.Windows.CalendarCombo.CalendarCombo).Value
-        If TypeOf c Is Janus.Windows.GridEX.EditControls.MultiColumnCombo Then Return CType(c, Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value
-        Return c.Text
+        Dim Fixed As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        Fixed("smtpHost") = txtHost
+        Fixed("smtpUserName") = txtUsername
+        Fixed("smtppassword") = txtPassword
+        Fixed("smtpUsessl") = chkSSL
+        Fixed("smtpPort") = numPort
+        Return MatchControls(Me, Cols, Fixed)
     End Function
 
     ''' <summary>
@@ -84,24 +59,7 @@ Partial Public Class frmSetConfigEmail_com
         sqlStr = "select * from TAM_SETUPCompany  where  ID_Company=" & LoginTime.ID_Company
         da_Table.GetDataset(ds_Table, sqlStr, "TAM_SETUPCompany", False)
         If ds_Table.Tables("TAM_SETUPCompany").Rows.Count = 0 Then Exit Sub
-        Dim dr As DataRow = ds_Table.Tables("TAM_SETUPCompany").Rows(0)
-        For Each kv As KeyValuePair(Of String, Control) In SetupControls(ds_Table.Tables("TAM_SETUPCompany").Columns)
-            Dim v As Object = dr(kv.Key)
-            Try
-                If TypeOf kv.Value Is CheckBox Then
-                    CType(kv.Value, CheckBox).Checked = Not IsDBNull(v) AndAlso CBool(v)
-                ElseIf TypeOf kv.Value Is NumericUpDown Then
-                    CType(kv.Value, NumericUpDown).Value = Val(v & "")
-                ElseIf TypeOf kv.Value Is Janus.Windows.CalendarCombo.CalendarCombo Then
-                    If Not IsDBNull(v) Then CType(kv.Value, Janus.Windows.CalendarCombo.CalendarCombo).Value = CDate(v)
-                ElseIf TypeOf kv.Value Is Janus.Windows.GridEX.EditControls.MultiColumnCombo Then
-                    CType(kv.Value, Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = v
-                Else
-                    kv.Value.Text = v & ""
-                End If
-            Catch ex As Exception
-            End Try
-        Next
+        ShowRow(SetupControls(ds_Table.Tables("TAM_SETUPCompany").Columns), ds_Table.Tables("TAM_SETUPCompany").Rows(0))
     End Sub
 
     ''' <summary>
@@ -111,27 +69,11 @@ Partial Public Class frmSetConfigEmail_com
     Sub SaveConfig(ByVal AllCompany As Boolean)
         If ds_Table.Tables("TAM_SETUPCompany") Is Nothing Then Exit Sub
         Dim map As Dictionary(Of String, Control) = SetupControls(ds_Table.Tables("TAM_SETUPCompany").Columns)
-        Dim cols As New List(Of String)
         If AllCompany Then
-            For Each k As String In {"smtpHost", "smtpUserName", "smtppassword", "smtpUsessl", "smtpPort"}
-                If map.ContainsKey(k) Then cols.Add(k)
-            Next
+            SaveRow("TAM_SETUPCompany", map, {"smtpHost", "smtpUserName", "smtppassword", "smtpUsessl", "smtpPort"}, Nothing)
         Else
-            cols.AddRange(map.Keys)
+            SaveRow("TAM_SETUPCompany", map, map.Keys, Val(LoginTime.ID_Company & ""))
         End If
-        If cols.Count = 0 Then Exit Sub
-        cExecute = New connExecute("")
-        Dim sets As New List(Of String)
-        For i As Integer = 0 To cols.Count - 1
-            sets.Add(cols(i) & "=@p" & (i + 1))
-        Next
-        cExecute.sqlStr = "Update TAM_SETUPCompany set " & String.Join(",", sets.ToArray()) & If(AllCompany, "", " Where ID_Company=@p" & (cols.Count + 1))
-        cExecute.cmdConnection()
-        For i As Integer = 0 To cols.Count - 1
-            cExecute.parameter("@p" & (i + 1), ControlValue(map(cols(i))))
-        Next
-        If Not AllCompany Then cExecute.parameter("@p" & (cols.Count + 1), Val(LoginTime.ID_Company & ""))
-        cExecute.ExecuteNonQuery()
     End Sub
 
     Private Sub frmSetConfigEmail_com_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
