@@ -686,7 +686,7 @@ Public Class Engine
             Dim row = schema.Rows(i)
             If TypeOf row("BaseTableName") Is String Then c.Table = CStr(row("BaseTableName"))
             If TypeOf row("BaseColumnName") Is String Then c.BaseColumn = CStr(row("BaseColumnName"))
-            If c.Table.StartsWith("sqlite_", StringComparison.OrdinalIgnoreCase) Then c.Table = "" : c.BaseColumn = ""
+            If c.Table.StartsWith("sqlite_", StringComparison.OrdinalIgnoreCase) OrElse c.Table.StartsWith("__") Then c.Table = "" : c.BaseColumn = ""
             Dim info = If(c.Table = "", Nothing, DirectCast(Run("SELECT type, [notnull], pk FROM pragma_table_info(@__t) WHERE name = @__u", True, c.Table, c.BaseColumn), ResultSet))
             declared.Add(info IsNot Nothing AndAlso info.Rows.Count = 1 AndAlso c.SetType(Values.ToText(info.Rows(0)(0))))
             If declared(i) Then
