@@ -37,7 +37,7 @@ Partial Public Class frmJob
 
                 End Try
             Next
-            With sqlConn(ds_DataLoad.Tables("grp_job").Rows(0).RowState)
+            With GetExec(ds_DataLoad.Tables("grp_job").Rows(0).RowState)
                 Try
                     .BeginTransaction()
                     .Transaction()
@@ -430,4 +430,233 @@ Partial Public Class frmJob
     End Sub
 
 
+
+    ''' <summary>
+    ''' The job picked in the tree, or 0 when none.
+    ''' </summary>
+    Private Function CurrentJobID() As Decimal
+        Try
+            Return Val(CType(pos_na.Current, DataRowView)("jobid") & "")
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Folder of the current job's documents under Path_Server.
+    ''' </summary>
+    Private Function JobFolder() As String
+        Return System.IO.Path.Combine(Path_Server, CStr(CurrentJobID()))
+    End Function
+
+    ''' <summary>
+    ''' Lists the documents kept for the current job (name, size, date) in the document grid.
+    ''' </summary>
+    Private Sub LoadFile()
+        If DTFile.Columns.Count = 0 Then
+            DTFile.Columns.Add("FileName", GetType(String))
+            DTFile.Columns.Add("FileSize", GetType(Long))
+            DTFile.Columns.Add("FileDate", GetType(Date))
+            DTFile.Columns.Add("FilePath", GetType(String))
+            DSFile.Tables.Add(DTFile)
+            dvDoc = New DataView(DTFile)
+        End If
+        DTFile.Clear()
+        If System.IO.Directory.Exists(JobFolder()) Then
+            For Each f As String In System.IO.Directory.GetFiles(JobFolder())
+                Dim fi As New System.IO.FileInfo(f)
+                DTFile.Rows.Add(fi.Name, fi.Length, fi.LastWriteTime, fi.FullName)
+            Next
+        End If
+        gex.DataSource = dvDoc
+    End Sub
+
+    Private Sub OpenDocument()
+        If gex.GetRow() Is Nothing Then Exit Sub
+        Dim f As String = gex.GetValue("FilePath") & ""
+        If f <> "" AndAlso System.IO.File.Exists(f) Then Process.Start(f)
+    End Sub
+
+    Private Sub frmJob_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Path_Server = "" Then Path_Server = System.IO.Path.Combine(Application.StartupPath, "DocumentJob")
+        LoadNavigation()
+        _SetGrdNavigation()
+        pos_na = CType(BindingContext(ds_Navigation, "navigation"), CurrencyManager)
+        LoadData()
+        pos_da = CType(BindingContext(ds_DataLoad, "grp_job"), CurrencyManager)
+        SetDataBindings("grp_job", Panel1)
+        gexLeaveForm.SetDataBinding(ds_DataLoad, "grp_jobposition")
+        grdPerson.SetDataBinding(ds_DataLoad, "grp_jobperson")
+        gexPoint.SetDataBinding(ds_DataLoad, "grp_point")
+        SetEnable(False)
+        SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, False, False, False, True, "")
+    End Sub
+
+    Private Sub frmJob_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        ' Enter moves to the next box, as Tab does.
+        If e.KeyChar = vbCr Then
+            SendKeys.Send(vbTab)
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub pos_na_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles pos_na.PositionChanged
+        PosNa_PositionChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Tag 2 unlocks the job, 4 saves it, 5 drops the edits, 6 to 9 move through the jobs and 13
+    ''' closes.
+    ''' </summary>
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case e.Button.Tag
+            Case 2
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
+                SetEnable(True)
+            Case 4
+                gexLeaveForm.UpdateData()
+                gexPoint.UpdateData()
+                grdPerson.UpdateData()
+                If SaveData() = False Then
+                    MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
+                LoadData()
+                SetEnable(False)
+                SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, False, False, False, True, "")
+            Case 5
+                LoadData()
+                SetEnable(False)
+                SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, False, False, False, True, "")
+            Case 6
+                ckEditData_FormTextBox()
+                pos_na.Position = 0
+            Case 7
+                ckEditData_FormTextBox()
+                If pos_na.Position > 0 Then pos_na.Position -= 1
+            Case 8
+                ckEditData_FormTextBox()
+                If pos_na.Position < pos_na.Count - 1 Then pos_na.Position += 1
+            Case 9
+                ckEditData_FormTextBox()
+                pos_na.Position = pos_na.Count - 1
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Adds a document to the current job: the picked file is copied into the job's folder.
+    ''' </summary>
+    Private Sub ToolStripLabel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel3.Click
+        If CurrentJobID() = 0 Then Exit Sub
+        Using dlg As New OpenFileDialog
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            System.IO.Directory.CreateDirectory(JobFolder())
+            System.IO.File.Copy(dlg.FileName, System.IO.Path.Combine(JobFolder(), System.IO.Path.GetFileName(dlg.FileName)), True)
+        End Using
+        LoadFile()
+    End Sub
+
+    Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
+        OpenDocument()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the selected document of the current job after confirmation.
+    ''' </summary>
+    Private Sub ToolStripLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
+        If gex.GetRow() Is Nothing Then Exit Sub
+        Dim f As String = gex.GetValue("FilePath") & ""
+        If f = "" OrElse Not System.IO.File.Exists(f) Then Exit Sub
+        If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        System.IO.File.Delete(f)
+        LoadFile()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the current job's document folder.
+    ''' </summary>
+    Private Sub ToolStripLabel4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel4.Click
+        If CurrentJobID() = 0 Then Exit Sub
+        System.IO.Directory.CreateDirectory(JobFolder())
+        Process.Start(JobFolder())
+    End Sub
+
+    Private Sub gex_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gex.DoubleClick
+        OpenDocument()
+    End Sub
+
+    Private Sub gex_LinkClicked(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gex.LinkClicked
+        OpenDocument()
+    End Sub
+
+    ''' <summary>
+    ''' New position rows belong to the current job.
+    ''' </summary>
+    Private Sub gexLeaveForm_AddingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gexLeaveForm.AddingRecord
+        gexLeaveForm.SetValue("jobid", CurrentJobID())
+    End Sub
+
+    ''' <summary>
+    ''' The count and the wage must be numbers.
+    ''' </summary>
+    Private Sub gexLeaveForm_UpdatingCell(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.UpdatingCellEventArgs) Handles gexLeaveForm.UpdatingCell
+        Select Case e.Column.Key.ToLower
+            Case "qua", "wage"
+                If (e.Value & "") <> "" AndAlso Not IsNumeric(e.Value) Then e.Cancel = True
+        End Select
+    End Sub
+
+    Private Sub gexLeaveForm_UpdatingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gexLeaveForm.UpdatingRecord
+        If Val(gexLeaveForm.GetValue("jobid") & "") = 0 Then gexLeaveForm.SetValue("jobid", CurrentJobID())
+    End Sub
+
+    ''' <summary>
+    ''' total is the count times the wage of the row.
+    ''' </summary>
+    Private Sub ShowPositionTotal()
+        Try
+            gexLeaveForm.SetValue("total", Val(gexLeaveForm.GetValue("qua") & "") * Val(gexLeaveForm.GetValue("wage") & ""))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub gexLeaveForm_RecordAdded(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexLeaveForm.RecordAdded
+        ShowPositionTotal()
+    End Sub
+
+    Private Sub gexLeaveForm_RecordUpdated(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexLeaveForm.RecordUpdated
+        ShowPositionTotal()
+    End Sub
+
+    Private Sub gexLeaveForm_Error(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ErrorEventArgs) Handles gexLeaveForm.Error
+        e.DisplayErrorMessage = False
+        MessageBox.Show(e.Exception.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+    End Sub
+
+    ''' <summary>
+    ''' New point rows belong to the current job.
+    ''' </summary>
+    Private Sub gexPoint_AddingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gexPoint.AddingRecord
+        gexPoint.SetValue("jobid", CurrentJobID())
+    End Sub
+
+    Private Sub gexPoint_UpdatingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gexPoint.UpdatingRecord
+        If Val(gexPoint.GetValue("jobid") & "") = 0 Then gexPoint.SetValue("jobid", CurrentJobID())
+    End Sub
+
+    ''' <summary>
+    ''' Jobs no longer in use (Ck_status "ยกเลิกการใช้งาน") are shown grey and struck out.
+    ''' </summary>
+    Private Sub gexTree_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexTree.FormattingRow
+        Try
+            If (e.Row.Cells("Ck_status").Value & "") = "ยกเลิกการใช้งาน" Then
+                Dim st As New Janus.Windows.GridEX.GridEXFormatStyle
+                st.ForeColor = Color.Gray
+                st.FontStrikeout = Janus.Windows.GridEX.TriState.True
+                e.Row.RowStyle = st
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class
