@@ -20,7 +20,7 @@ Public Class Engine
     Public LastEndWasCommit As Boolean
     Private ReadOnly conn As SqliteConnection
     Private vars As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-    Private textColumns As Dictionary(Of String, Boolean)
+    Private textColumns As Dictionary(Of String, String)
     Private viewsMade As Boolean
     Private identityValue As Object
 
@@ -749,18 +749,22 @@ Public Class Engine
         textColumns = Nothing
     End Sub
 
-    Public Function IsTextColumn(name As String) As Boolean
+    ''' <summary>The declared type of a column name, where every table that has it agrees ("" when they differ).</summary>
+    Public Function ColumnType(name As String) As String
         If textColumns Is Nothing Then
-            textColumns = New Dictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
-            Dim rs = DirectCast(Run("SELECT p.name, p.type FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
+            textColumns = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            Dim rs = DirectCast(Run("SELECT p.name, lower(p.type) FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
             For Each row In rs.Rows
-                Dim isText = Regex.IsMatch(Values.ToText(row(1)), "char|text", RegexOptions.IgnoreCase)
-                Dim n = CStr(row(0))
-                textColumns(n) = isText AndAlso (Not textColumns.ContainsKey(n) OrElse textColumns(n))
+                Dim n = CStr(row(0)), t = Values.ToText(row(1)).Replace(" real", "")
+                textColumns(n) = If(textColumns.ContainsKey(n) AndAlso textColumns(n) <> t, "", t)
             Next
         End If
-        Dim r As Boolean
-        Return textColumns.TryGetValue(name, r) AndAlso r
+        Dim r As String = Nothing
+        Return If(textColumns.TryGetValue(name, r), r, "")
+    End Function
+
+    Public Function IsTextColumn(name As String) As Boolean
+        Return Regex.IsMatch(ColumnType(name), "char|text")
     End Function
 
     Public Function IsTextVariable(name As String) As Boolean
@@ -799,8 +803,8 @@ Public Class Engine
         Run("CREATE TEMP VIEW syscolumns AS SELECT p.name COLLATE NOCASE AS name, ts_hash_id(m.name) AS id, p.cid + 1 AS colid, " &
             "ts_col_length(m.name, p.name) AS length, CASE p.[notnull] WHEN 1 THEN 0 ELSE 1 END AS isnullable " &
             "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')")
-        Dim dataType = "(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type, 1, instr(p.type,'(') - 1) ELSE p.type END)"
-        Dim args = "(CASE WHEN instr(p.type,'(') > 0 THEN substr(p.type, instr(p.type,'(') + 1, length(p.type) - instr(p.type,'(') - 1) ELSE '' END)"
+        Dim dataType = "(CASE WHEN instr(replace(p.type, ' real', ''),'(') > 0 THEN substr(replace(p.type, ' real', ''), 1, instr(replace(p.type, ' real', ''),'(') - 1) ELSE replace(p.type, ' real', '') END)"
+        Dim args = "(CASE WHEN instr(replace(p.type, ' real', ''),'(') > 0 THEN substr(replace(p.type, ' real', ''), instr(replace(p.type, ' real', ''),'(') + 1, length(replace(p.type, ' real', '')) - instr(replace(p.type, ' real', ''),'(') - 1) ELSE '' END)"
         Run("CREATE TEMP VIEW INFORMATION_SCHEMA_COLUMNS AS SELECT ts_db_name() AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, " &
             "p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, " &
             "CASE WHEN p.[notnull] = 1 OR p.pk > 0 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(" & dataType & ") COLLATE NOCASE AS DATA_TYPE, " &

@@ -27,7 +27,7 @@ Public Class Column
 
     ''' <summary>Sets the TDS type from a SQL Server type name as kept in the SQLite column declaration.</summary>
     Public Function SetType(decl As String) As Boolean
-        Dim m = Regex.Match(decl.ToLowerInvariant().Replace(" ", ""), "^([a-z0-9_]+)(\((-?\d+|max)(,(\d+))?\))?")
+        Dim m = Regex.Match(decl.ToLowerInvariant().Replace(" real", "").Replace(" ", ""), "^([a-z0-9_]+)(\((-?\d+|max)(,(\d+))?\))?")
         If Not m.Success Then Return False
         Dim n = If(m.Groups(3).Value = "max", -1, If(m.Groups(3).Success, CInt(m.Groups(3).Value), 0))
         Select Case m.Groups(1).Value

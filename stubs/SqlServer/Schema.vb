@@ -134,10 +134,19 @@ Public Module Schema
         Return New Tok("q"c, name).Sql()
     End Function
 
+    ''' <summary>The declaration SQLite keeps: numbers with decimals get " real" after the type name, so that whole values
+    ''' stay decimal numbers (15001 / 30 is 500.03, not 500) while the SQL Server type is kept.</summary>
+    Private Function StoredType(type As String) As String
+        Dim t = type.Replace(" real", "")
+        Dim m = Regex.Match(t, "^(numeric|decimal)\(\d+,\s*(\d+)\)$|^(small)?money$")
+        If m.Success AndAlso (m.Groups(2).Value = "" OrElse CInt(m.Groups(2).Value) > 0) Then Return Regex.Replace(t, "^[a-z]+", "$0 real")
+        Return t
+    End Function
+
     Private Function CreateSql(name As String, cols As List(Of ColDef), pk As List(Of String), uniques As List(Of List(Of String)), temp As Boolean) As String
         Dim parts As New List(Of String)
         For Each c In cols
-            Dim s = Q(c.Name) & " " & c.Type
+            Dim s = Q(c.Name) & " " & StoredType(c.Type)
             If Regex.IsMatch(c.Type, "char|text|sysname") Then s &= " COLLATE NOCASE"
             If c.NotNull AndAlso Not c.Identity Then s &= " NOT NULL"
             If c.DefaultSql IsNot Nothing Then s &= " DEFAULT (" & c.DefaultSql & ")"

@@ -356,17 +356,23 @@ Public Module Translator
             Case "DATEADD", "DATEDIFF", "DATEPART", "DATENAME"
                 parts.Add("'" & args(0)(0).Text & "'")
                 For k = 1 To args.Count - 1 : parts.Add(Expr(args(k), eng)) : Next
-            Case "CONVERT", "TRY_CONVERT"
-                Dim type = String.Join("", args(0).Select(Function(x) x.Text))
+            Case "CONVERT", "TRY_CONVERT", "CAST"
+                Dim type As String, value As List(Of Tok)
+                If name.ToUpperInvariant() = "CAST" Then
+                    Dim asAt = args(0).FindLastIndex(Function(x) x.U = "AS")
+                    type = String.Join("", args(0).Skip(asAt + 1).Select(Function(x) x.Text))
+                    value = args(0).GetRange(0, asAt)
+                Else
+                    type = String.Join("", args(0).Select(Function(x) x.Text))
+                    value = args(1)
+                End If
                 parts.Add("'" & type & "'")
-                For k = 1 To args.Count - 1 : parts.Add(Expr(args(k), eng)) : Next
-                isText = type.ToLowerInvariant().Contains("char")
-            Case "CAST"
-                Dim a = args(0)
-                Dim asAt = a.FindLastIndex(Function(x) x.U = "AS")
-                Dim type = String.Join("", a.Skip(asAt + 1).Select(Function(x) x.Text))
-                parts.Add("'" & type & "'")
-                parts.Add(Expr(a.GetRange(0, asAt), eng))
+                parts.Add(Expr(value, eng))
+                parts.Add(If(args.Count > 2 AndAlso name.ToUpperInvariant() <> "CAST", Expr(args(2), eng), "NULL"))
+                ' a column's own type, so that a decimal keeps its scale as text
+                If value.Count > 0 AndAlso value(value.Count - 1).IsName AndAlso (value.Count = 1 OrElse (value.Count = 3 AndAlso value(1).Text = ".")) Then
+                    parts.Add("'" & eng.ColumnType(value(value.Count - 1).Text) & "'")
+                End If
                 isText = type.ToLowerInvariant().Contains("char")
             Case Else
                 If Not (args.Count = 1 AndAlso args(0).Count = 0) Then

@@ -158,7 +158,7 @@ Public Module Values
         {120, "yyyy-MM-dd HH:mm:ss"}, {21, DateFormat}, {121, DateFormat}, {14, "HH:mm:ss:fff"}, {114, "HH:mm:ss:fff"}, {13, "dd MMM yyyy HH:mm:ss:fff"}, {113, "dd MMM yyyy HH:mm:ss:fff"}, {23, "yyyy-MM-dd"}, {126, "yyyy-MM-ddTHH:mm:ss.fff"}}
 
     ''' <summary>CONVERT(type, value[, style]) and CAST(value AS type).</summary>
-    Public Function ConvertTo(type As Object, v As Object, style As Object) As Object
+    Public Function ConvertTo(type As Object, v As Object, style As Object, Optional from As String = "") As Object
         If IsNull(v) Then Return Nothing
         Dim t = CStr(type).ToLowerInvariant().Replace(" ", "")
         Dim baseType = Regex.Match(t, "^[a-z0-9]+").Value
@@ -168,10 +168,16 @@ Public Module Values
             Case "char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname"
                 Dim s As String
                 Dim d As DateTime
-                If TypeOf v Is String AndAlso st >= 0 AndAlso CStr(v).Length >= 10 AndAlso TryDate(CStr(v), d) Then
+                Dim fromDate = from = "" OrElse from.Contains("date")
+                If TypeOf v Is String AndAlso fromDate AndAlso st >= 0 AndAlso CStr(v).Length >= 10 AndAlso TryDate(CStr(v), d) Then
                     s = If(StyleFormats.ContainsKey(st), d.ToString(StyleFormats(st), Inv), ConvertTo("varchar", FormatDate(d), Nothing).ToString())
-                ElseIf TypeOf v Is String AndAlso st < 0 AndAlso CStr(v).Length = 23 AndAlso TryDate(CStr(v), d) Then
+                ElseIf TypeOf v Is String AndAlso fromDate AndAlso st < 0 AndAlso CStr(v).Length = 23 AndAlso TryDate(CStr(v), d) Then
                     s = d.ToString("MMM ", Inv) & d.Day.ToString().PadLeft(2) & d.ToString(" yyyy ", Inv) & d.ToString("%h", Inv).PadLeft(2) & d.ToString(":mmtt", Inv)
+                ElseIf (TypeOf v Is Long OrElse TypeOf v Is Double) AndAlso Regex.IsMatch(from, "^(numeric|decimal|money|smallmoney)") Then
+                    ' a decimal column as text keeps its scale: 12.50
+                    Dim c As New Column
+                    c.SetType(from)
+                    s = Convert.ToDecimal(v).ToString("F" & If(from.EndsWith("money") AndAlso st <= 0, 2, c.Scale), Inv)
                 Else
                     s = ToText(v)
                 End If
@@ -292,7 +298,7 @@ Public Module Values
         f("ts_datepart", Function(a) DatePart(a(0), a(1)))
         f("ts_datename", Function(a) If(IsNull(a(1)), Nothing, If(Part(a(0)) = "month", ToDate(a(1)).ToString("MMMM", Inv),
                                         If(Part(a(0)) = "weekday", ToDate(a(1)).DayOfWeek.ToString(), ToText(DatePart(a(0), a(1)))))))
-        f("ts_convert", Function(a) ConvertTo(a(0), a(1), If(a.Length > 2, a(2), Nothing)))
+        f("ts_convert", Function(a) ConvertTo(a(0), a(1), If(a.Length > 2, a(2), Nothing), If(a.Length > 3, ToText(a(3)), "")))
         f("ts_isdate", Function(a) As Object
                            Dim d As DateTime
                            Return If(Not IsNull(a(0)) AndAlso TypeOf a(0) Is String AndAlso (TryDate(CStr(a(0)), d) OrElse DateTime.TryParse(CStr(a(0)), Inv, DateTimeStyles.None, d)), 1L, 0L)
