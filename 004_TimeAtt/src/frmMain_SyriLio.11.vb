@@ -574,7 +574,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub ToolStripMenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' VelnoRio_SP has its own import form. Every other type uses the QuavoRo import.
         If LoginTime.TypeProcess = ProcessReport.VelnoRio_SP Then
-            Dim frm As New frmImportVelnoRio_SP
+            Dim frm As New frmImportVelnoRio
             frm.ShowDialog()
         Else
             Dim frm As New frmImportQuavoRo

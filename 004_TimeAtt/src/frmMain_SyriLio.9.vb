@@ -799,7 +799,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub CommandBarButtonItem379_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem379.Click
-        Dim fm As New frmOTNormal2
+        Dim fm As New frmOTNormal
         fm.MdiParent = Me
         fm.Dock = DockStyle.Fill
         fm.Show()
