@@ -679,6 +679,7 @@ Public Class Engine
         Dim rs As New ResultSet With {.Browse = Browse}
         Dim schema = r.GetSchemaTable()
         Dim declared As New List(Of Boolean)
+        Dim tables As New Dictionary(Of String, ResultSet)(StringComparer.OrdinalIgnoreCase)
         For i = 0 To r.FieldCount - 1
             Dim c As New Column With {.Name = r.GetName(i)}
             ' an expression without an alias has no name in SQL Server
@@ -687,13 +688,16 @@ Public Class Engine
             If TypeOf row("BaseTableName") Is String Then c.Table = CStr(row("BaseTableName"))
             If TypeOf row("BaseColumnName") Is String Then c.BaseColumn = CStr(row("BaseColumnName"))
             If c.Table.StartsWith("sqlite_", StringComparison.OrdinalIgnoreCase) OrElse c.Table.StartsWith("__") Then c.Table = "" : c.BaseColumn = ""
-            Dim info = If(c.Table = "", Nothing, DirectCast(Run("SELECT type, [notnull], pk FROM pragma_table_info(@__t) WHERE name = @__u", True, c.Table, c.BaseColumn), ResultSet))
-            declared.Add(info IsNot Nothing AndAlso info.Rows.Count = 1 AndAlso c.SetType(Values.ToText(info.Rows(0)(0))))
+            ' name, type, not null, key; the identity column (column 4) on every row
+            If c.Table <> "" AndAlso Not tables.ContainsKey(c.Table) Then
+                tables(c.Table) = DirectCast(Run("SELECT name, type, [notnull], pk, (SELECT col FROM __identity WHERE tbl = @__t) FROM pragma_table_info(@__t)", True, c.Table), ResultSet)
+            End If
+            Dim info = If(c.Table = "", Nothing, tables(c.Table).Rows.Find(Function(x) CStr(x(0)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)))
+            declared.Add(info IsNot Nothing AndAlso c.SetType(Values.ToText(info(1))))
             If declared(i) Then
-                c.Key = CLng(info.Rows(0)(2)) > 0
-                Dim idCol = EvalScalar("SELECT col FROM __identity WHERE tbl = @__t", c.Table)
-                c.Identity = TypeOf idCol Is String AndAlso CStr(idCol).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
-                c.Nullable = Not (c.Key OrElse c.Identity OrElse CLng(info.Rows(0)(1)) = 1)
+                c.Key = CLng(info(3)) > 0
+                c.Identity = TypeOf info(4) Is String AndAlso CStr(info(4)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
+                c.Nullable = Not (c.Key OrElse c.Identity OrElse CLng(info(2)) = 1)
             End If
             rs.Columns.Add(c)
         Next
