@@ -57,13 +57,13 @@ Partial Class frmTableEdit
         '
         Me.lblPersonCode.AutoSize = True
         Me.lblPersonCode.Location = New System.Drawing.Point(220, 13)
-        Me.lblPersonCode.Text = "รหัสพนักงาน"
+        Me.lblPersonCode.Text = "รหัสพนักงาน/บัตรรูด"
         Me.lblPersonCode.Visible = False
         Me.lblPersonCode.Name = "lblPersonCode"
         '
         'txtPersonCode
         '
-        Me.txtPersonCode.Location = New System.Drawing.Point(300, 10)
+        Me.txtPersonCode.Location = New System.Drawing.Point(340, 10)
         Me.txtPersonCode.Size = New System.Drawing.Size(110, 20)
         Me.txtPersonCode.Visible = False
         Me.txtPersonCode.Name = "txtPersonCode"
@@ -71,7 +71,7 @@ Partial Class frmTableEdit
         'lblPerson
         '
         Me.lblPerson.AutoSize = True
-        Me.lblPerson.Location = New System.Drawing.Point(420, 13)
+        Me.lblPerson.Location = New System.Drawing.Point(460, 13)
         Me.lblPerson.Text = ""
         Me.lblPerson.Name = "lblPerson"
         '

@@ -3,8 +3,8 @@
 ''' changed or deleted there and written back with Save. A screen names the table, its order, the
 ''' column that holds the company (filtered on and filled in for new rows), the captions, the
 ''' columns it hides and a fixed condition on the rows (Where). A screen of one employee's rows
-''' names the column that holds the employee (PersonColumn): the employee is then picked by code
-''' and new rows get the employee's PersonID.
+''' names the column that holds the employee (PersonColumn): the employee is then picked by code or
+''' card and new rows get the employee's PersonID.
 ''' </summary>
 Public Class frmTableEdit
     Protected TableName As String
@@ -30,7 +30,7 @@ Public Class frmTableEdit
 
     Private Sub txtPersonCode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPersonCode.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
-        Dim dt As DataTable = da.GetDataTable(LoginTime.sqlPersonName_Only & LoginTime.sqlForm & LoginTime.L_Wh_NoResig & " and PNT_Person.PersonCode = @code", _
+        Dim dt As DataTable = da.GetDataTable(LoginTime.sqlPersonName_Only & LoginTime.sqlForm & LoginTime.L_Wh_NoResig & " and (PNT_Person.PersonCode = @code or PNT_Person.PersonCardID = @code)", _
             "Person", New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@code", txtPersonCode.Text.Trim)})
         PersonID = If(dt.Rows.Count > 0, CDbl(dt.Rows(0)("PersonID")), -1)
         lblPerson.Text = If(dt.Rows.Count > 0, dt.Rows(0)("NName") & "", "")
