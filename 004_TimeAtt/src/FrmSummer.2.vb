@@ -61,7 +61,7 @@ Partial Public Class FrmSummer
 
     Dim ML As ArrayList = New ArrayList()
     Private Ck_codeMenu As String = "140"
-    Private CkCompart As Integer = 0
+    Public CkCompart As Integer = 0
 
     ''' <summary>
     ''' Field initializers above run first, then InitializeComponent. Every WithEvents control field
