@@ -127,6 +127,8 @@ Public Class Engine
     ''' <summary>SQLite's message in SQL Server's words where they differ, with SQL Server's error number.</summary>
     Private Shared Function ErrorOf(ex As Exception) As StatementError
         Dim m = ex.Message
+        ' a statement cut short leaves the translation without its parts
+        If TypeOf ex Is ArgumentOutOfRangeException OrElse TypeOf ex Is IndexOutOfRangeException Then m = "Incorrect syntax near the end of the statement."
         If TypeOf ex Is SqliteException Then m = Regex.Replace(m, "^SQLite Error \d+: '(.*)'\.?$", "$1", RegexOptions.Singleline)
         For Each p In ErrorForms
             Dim hit = Regex.Match(m, p.Item1)
@@ -475,6 +477,7 @@ Public Class Engine
     Private Function UpdateSql(u As List(Of Tok)) As String
         Dim target = TableName(u, 1)
         Dim setAt = u.FindIndex(Function(x) x.U = "SET")
+        If setAt < 0 OrElse setAt = u.Count - 1 Then Throw New FormatException("Incorrect syntax near '" & u(u.Count - 1).Text & "'.")
         Dim fromAt = IndexAtDepth0(u, "FROM", setAt)
         Dim whereAt = IndexAtDepth0(u, "WHERE", setAt)
         Dim setEnd = If(fromAt > 0, fromAt, If(whereAt > 0, whereAt, u.Count))
