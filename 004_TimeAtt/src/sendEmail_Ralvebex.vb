@@ -25,7 +25,7 @@ Public Class sendEmail_Ralvebex
         Dim smtp As New SmtpClient(setup("smtpHost") & "")
         smtp.Port = If(Val(setup("smtpPort") & "") > 0, CInt(Val(setup("smtpPort") & "")), 25)
         smtp.EnableSsl = (setup("smtpUsessl") & "").ToLower = "true"
-        If setup("smtpFrom") & "" <> "" Then smtp.Credentials = New System.Net.NetworkCredential(setup("smtpFrom") & "", setup("smtppassword") & "")
+        If setup("smtpFrom") & "" <> "" Then smtp.Credentials = New System.Net.NetworkCredential(CStr(setup("smtpFrom") & ""), CStr(setup("smtppassword") & ""))
 
         SendEach(da, smtp, setup("smtpFrom") & "", "TAM_TimeDay.C_DayAbs_D > 0", texts("SubjectAbsence") & "", texts("BodyAbsence") & "", "ขาดงาน")
         SendEach(da, smtp, setup("smtpFrom") & "", "TAM_TimeDay.Late_TimeIn > 0", texts("SubjectLate") & "", texts("BodyLate") & "", "สาย (นาที)")
