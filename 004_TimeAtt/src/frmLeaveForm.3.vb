@@ -163,4 +163,348 @@ Partial Public Class frmLeaveForm
     End Sub
 
 
+
+#Region "Loading"
+    ''' <summary>
+    ''' Company switches the leave screen follows (TAM_SETUPCompany), read when the form opens.
+    ''' </summary>
+    Private Sub LoadCompanySetup()
+        Dim dt As DataTable = da_Table.GetDataTable("SELECT * FROM TAM_SETUPCompany Where ID_Company=@p1", "Setup", _
+            New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@p1", Val(LoginTime.ID_Company & ""))})
+        If dt.Rows.Count = 0 Then Exit Sub
+        Dim r As DataRow = dt.Rows(0)
+        If dt.Columns.Contains("ck_processLeavSave") Then ck_processLeavSave = Not IsDBNull(r("ck_processLeavSave")) AndAlso CBool(r("ck_processLeavSave"))
+        If dt.Columns.Contains("Ck_LeaveTotalNoHoliday") Then Ck_LeaveTotalNoHoliday = Not IsDBNull(r("Ck_LeaveTotalNoHoliday")) AndAlso CBool(r("Ck_LeaveTotalNoHoliday"))
+        If dt.Columns.Contains("CKSumOT_LeaveOT") Then CKSumOT_LeaveOT = Not IsDBNull(r("CKSumOT_LeaveOT")) AndAlso CBool(r("CKSumOT_LeaveOT"))
+        If dt.Columns.Contains("Year_SumHistory") Then Y_SumHistory = r("Year_SumHistory") & ""
+        If dt.Columns.Contains("UploadPath") Then P_LeavePath = r("UploadPath") & ""
+    End Sub
+
+    ''' <summary>
+    ''' The person list: everyone the login may see, or only tmpID when the form is opened for one
+    ''' person (ck_show = 1).
+    ''' </summary>
+    Sub LoadNavigation()
+        ds_Navigation.Clear()
+        Reset()
+        Dim Pic As String = If(ck_Pic = 0, "  null as PersonPic ", " PNT_Person.PersonPic ")
+        If ck_show = 1 Then
+            sqlStr = LoginTime.sqlPerson & ",PNT_Person.Cmb1ID,PNT_Person.Cmb2ID,PNT_Person.Cmb3ID,PNT_Person.Cmb4ID,PNT_Person.Cmb5ID,PNT_Person.Cmb6ID,  " & Pic & "   " & LoginTime.sqlForm & LoginTime.L_Wh & "  and  PNT_Person.PersonID=" & Val(tmpID) & "   order by PNT_Person.PersonCode "
+        Else
+            sqlStr = LoginTime.sqlPerson & ",PNT_Person.Cmb1ID,PNT_Person.Cmb2ID,PNT_Person.Cmb3ID,PNT_Person.Cmb4ID,PNT_Person.Cmb5ID,PNT_Person.Cmb6ID,  " & Pic & "   " & LoginTime.sqlForm & LoginTime.L_Wh & " order by PNT_Person.PersonCode "
+        End If
+        da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
+        gexTree.SetDataBinding(ds_Navigation, "Navigation")
+        StatusBarPanel5.Text = ds_Navigation.Tables("Navigation").Rows.Count
+    End Sub
+
+    ''' <summary>
+    ''' Leave kinds, day/time modes and sick-leave groups for the combos.
+    ''' </summary>
+    Sub Load_DataSelect()
+        LoadTableMaster.TAM_Leave(ds_Table, da_Table)
+        mcc_Type_Leave.SetDataBinding(ds_Table, "TAM_Leave")
+        LoadTableMaster.TAM_TypeLeave(ds_Table)
+        mccType_Leave.SetDataBinding(ds_Table, "TAM_TypeLeave")
+        For Each g As String In {"TAM_GroupSick1", "TAM_GroupSick2"}
+            Try
+                ds_Table.Tables(g).Clear()
+            Catch ex As Exception
+            End Try
+            Try
+                da_Table.GetDataset(ds_Table, "SELECT * From " & g & " WHERE (Status = 0) OR (Status IS NULL) order by Name_", g, False)
+            Catch ex As Exception
+            End Try
+        Next
+        If ds_Table.Tables.Contains("TAM_GroupSick1") Then Mcctype1.SetDataBinding(ds_Table, "TAM_GroupSick1")
+        If ds_Table.Tables.Contains("TAM_GroupSick2") Then Mcctype2.SetDataBinding(ds_Table, "TAM_GroupSick2")
+    End Sub
+
+    ''' <summary>
+    ''' Shows the person at the navigation position: name, probation and start dates, leave level,
+    ''' holiday plate and leave forms.
+    ''' </summary>
+    Sub CkloadData()
+        ckEdit = False
+        If ds_Navigation.Tables("Navigation") IsNot Nothing AndAlso ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
+            tmpID = da_Navigation.DS_GetColum(Me, ds_Navigation, "PersonID", "Navigation") & ""
+            tmpIDCard = da_Navigation.DS_GetColum(Me, ds_Navigation, "PersonCardID", "Navigation") & ""
+            lblName.Text = da_Navigation.DS_GetColum(Me, ds_Navigation, "PersonCode", "Navigation") & " " & da_Navigation.DS_GetColum(Me, ds_Navigation, "NName", "Navigation")
+            StatusBarPanel3.Text = lblName.Text
+            Dim dt As DataTable = da_Table.GetDataTable("SELECT PNT_Person.StartDate, PNT_Person.PassDate, TAP_DataTime.LeaveLevel, TAM_PlateHoliday.NamePlateHoliday " & _
+                " FROM PNT_Person LEFT OUTER JOIN TAP_DataTime ON PNT_Person.PersonID = TAP_DataTime.PersonID " & _
+                " LEFT OUTER JOIN TAM_PlateHoliday ON TAP_DataTime.ID_PlateHoliday = TAM_PlateHoliday.ID_PlateHoliday Where PNT_Person.PersonID=@p1", "Person", _
+                New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@p1", Val(tmpID))})
+            If dt.Rows.Count > 0 Then
+                If Not IsDBNull(dt.Rows(0)("PassDate")) Then T_PassDate = dt.Rows(0)("PassDate")
+                If Not IsDBNull(dt.Rows(0)("StartDate")) Then TSD = dt.Rows(0)("StartDate")
+                LeaveDataTime = Val(dt.Rows(0)("LeaveLevel") & "")
+                NamePlateHoliday = dt.Rows(0)("NamePlateHoliday") & ""
+            End If
+        Else
+            tmpID = ""
+            lblName.Text = ""
+        End If
+        LoadData(tmpID)
+    End Sub
+
+    ''' <summary>
+    ''' Leave forms of person ID, newest first. Deleted forms are left out while ckShow is ticked;
+    ''' rejected ones are shown only while CheckBox1 (all statuses) is ticked.
+    ''' </summary>
+    Sub LoadData(ByVal ID As String)
+        Try
+            ds_DataLoad.Tables("DataLoad").Clear()
+        Catch ex As Exception
+        End Try
+        Dim Wh As String = ""
+        If ckShow.Checked Then Wh &= " and StatusDel=0 "
+        If Not CheckBox1.Checked Then Wh &= " and Approve<>'N' "
+        sqlStr = "SELECT TAP_LeaveForm.* FROM TAP_LeaveForm Where PersonID=" & Val(ID) & Wh & " Order by Leave_DateS Desc"
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "DataLoad", False)
+        gexLeaveForm.SetDataBinding(ds_DataLoad, "DataLoad")
+    End Sub
+#End Region
+
+#Region "Binding"
+    Private Function BoundControls() As Control()
+        Return New Control() {txt_Document_No, mcc_Type_Leave, ccbDate_Save, txtLeaveMemo, mccType_Leave, ccbLeave_DateS, ccbLeave_DateE, _
+            txt_Leave_DateTotal, txt_leave_TimeS, txt_leave_TimeE, txt_leave_TimeTotal, rdoType_Money, CkShiftOrder1, ckDoc_Sick, _
+            ck_Leaveregulations, doc_sick_filename, ckType1, ckType2, Mcctype1, Mcctype2}
+    End Function
+
+    ''' <summary>
+    ''' Ties the entry boxes to the leave form at the grid position (the TAP_LeaveForm columns
+    ''' Data_SaveAdd writes).
+    ''' </summary>
+    Sub SetDataBindings()
+        ClearBinding()
+        If ds_DataLoad.Tables("DataLoad") Is Nothing Then Exit Sub
+        Dim b = Sub(c As Control, prop As String, col As String, nullValue As Object)
+                    If ds_DataLoad.Tables("DataLoad").Columns.Contains(col) Then c.DataBindings.Add(prop, ds_DataLoad, "DataLoad." & col, True, DataSourceUpdateMode.Never, nullValue)
+                End Sub
+        b(txt_Document_No, "Text", "Document_No", "")
+        b(mcc_Type_Leave, "Value", "ID_Leave", Nothing)
+        b(ccbDate_Save, "BindableValue", "Data_Save", Nothing)
+        b(txtLeaveMemo, "Text", "Leave_Memo", "")
+        b(mccType_Leave, "Value", "Leave_type", Nothing)
+        b(ccbLeave_DateS, "BindableValue", "Leave_DateS", Nothing)
+        b(ccbLeave_DateE, "BindableValue", "Leave_DateE", Nothing)
+        b(txt_Leave_DateTotal, "Text", "Leave_DateTotal", "")
+        b(txt_leave_TimeS, "Text", "Leave_TimeS", "")
+        b(txt_leave_TimeE, "Text", "Leave_TimeE", "")
+        b(txt_leave_TimeTotal, "Text", "Leave_TimeTotal", "")
+        b(rdoType_Money, "Checked", "Type_Money", False)
+        b(CkShiftOrder1, "Checked", "Shift_Order", False)
+        b(ckDoc_Sick, "Checked", "Doc_Sick", False)
+        b(ck_Leaveregulations, "Checked", "ck_Leaveregulations", False)
+        b(doc_sick_filename, "Text", "doc_sick_filename", "")
+        b(ckType1, "Checked", "ckType1", False)
+        b(ckType2, "Checked", "ckType2", False)
+        b(Mcctype1, "Value", "TAM_GroupSick1ID", Nothing)
+        b(Mcctype2, "Value", "TAM_GroupSick2ID", Nothing)
+    End Sub
+
+    Sub ClearBinding()
+        For Each c As Control In BoundControls()
+            c.DataBindings.Clear()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Empties the entry boxes for a new leave form.
+    ''' </summary>
+    Sub ClearTextBox()
+        txt_Document_No.Text = ""
+        mcc_Type_Leave.Text = ""
+        txtLeaveMemo.Text = ""
+        txt_Leave_DateTotal.Text = "0"
+        txt_leave_TimeS.Text = ":"
+        txt_leave_TimeE.Text = ":"
+        txt_leave_TimeTotal.Text = ":"
+        ckDoc_Sick.Checked = False
+        ck_Leaveregulations.Checked = False
+        doc_sick_filename.Text = ""
+        ckType1.Checked = False
+        ckType2.Checked = False
+        Mcctype1.Text = ""
+        Mcctype2.Text = ""
+        CkShiftOrder1.Checked = True
+        ckAdd_Save = False
+    End Sub
+#End Region
+
+#Region "Save"
+    Private Function CurrentLeaveFormID() As Object
+        If ds_DataLoad.Tables("DataLoad") Is Nothing OrElse ds_DataLoad.Tables("DataLoad").Rows.Count = 0 Then Return Nothing
+        Return CType(BindingContext(ds_DataLoad, "DataLoad").Current, DataRowView)("ID_LeaveForm")
+    End Function
+
+    ''' <summary>
+    ''' Start and end of the request as stored: whole days for a full-day leave, the typed times
+    ''' on the start date otherwise.
+    ''' </summary>
+    Private Sub LeaveSpan(ByRef DS As Object, ByRef DE As Object)
+        If mccType_Leave.Value <> 1 Then
+            Dim s() As String = Split(If(txt_leave_TimeS.Text = "", " :", txt_leave_TimeS.Text), ":")
+            Dim e() As String = Split(If(txt_leave_TimeE.Text = "", " :", txt_leave_TimeE.Text), ":")
+            Dim d As Date = ccbLeave_DateS.Value.Date
+            DS = If(ccbLeave_DateS.IsNullDate, DBNull.Value, CObj(d.AddHours(Val(s(0))).AddMinutes(Val(s(1)))))
+            DE = If(ccbLeave_DateS.IsNullDate, DBNull.Value, CObj(d.AddHours(Val(e(0))).AddMinutes(Val(e(1)))))
+        Else
+            DS = If(ccbLeave_DateS.IsNullDate, DBNull.Value, CObj(ccbLeave_DateS.Value.Date))
+            DE = If(ccbLeave_DateE.IsNullDate, DBNull.Value, CObj(ccbLeave_DateE.Value.Date))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes the boxes back into the leave form at the grid position. True when nothing was
+    ''' saved (no form, or the database refused it).
+    ''' </summary>
+    Public Function Data_SaveEdit() As Boolean
+        Dim id As Object = CurrentLeaveFormID()
+        If id Is Nothing OrElse IsDBNull(id) Then Return True
+        Dim DS As Object = Nothing, DE As Object = Nothing
+        LeaveSpan(DS, DE)
+        Try
+            cExecute = New connExecute("")
+            cExecute.sqlStr = "UPDATE TAP_LeaveForm SET Document_No=?, ID_Leave=?, Data_Save=?, Leave_Memo=?, Leave_type=?, Leave_DateS=?, Leave_DateE=?, " & _
+                "Leave_DateTotal=?, Leave_TimeS=?, Leave_TimeE=?, Leave_TimeTotal=?, Type_Money=?, Shift_Order=?, Doc_Sick=?, ck_Leaveregulations=?, " & _
+                "doc_sick_filename=?, ckType1=?, ckType2=?, TAM_GroupSick1ID=?, TAM_GroupSick2ID=? Where ID_LeaveForm=?"
+            cExecute.cmdConnection()
+            cExecute.sqlParameter("NV;NM;D;NT;I;D;D;I;NV;NV;NV;B;B;B;B;NV;B;B;NM;NM;NM")
+            cExecute.parameter("@p1", Trim(txt_Document_No.Text & ""))
+            cExecute.parameter("@p2", mcc_Type_Leave.Value)
+            cExecute.parameter("@p3", If(ccbDate_Save.IsNullDate, CObj(Now.Date), CObj(ccbDate_Save.Value)))
+            cExecute.parameter("@p4", txtLeaveMemo.Text)
+            cExecute.parameter("@p5", mccType_Leave.Value)
+            cExecute.parameter("@p6", DS)
+            cExecute.parameter("@p7", DE)
+            cExecute.parameter("@p8", Val(txt_Leave_DateTotal.Text & ""))
+            cExecute.parameter("@p9", txt_leave_TimeS.Text)
+            cExecute.parameter("@p10", txt_leave_TimeE.Text)
+            cExecute.parameter("@p11", txt_leave_TimeTotal.Text)
+            cExecute.parameter("@p12", rdoType_Money.Checked)
+            cExecute.parameter("@p13", CkShiftOrder1.Checked)
+            cExecute.parameter("@p14", ckDoc_Sick.Checked)
+            cExecute.parameter("@p15", ck_Leaveregulations.Checked)
+            cExecute.parameter("@p16", doc_sick_filename.Text.Trim & "")
+            cExecute.parameter("@p17", ckType1.Checked)
+            cExecute.parameter("@p18", ckType2.Checked)
+            cExecute.parameter("@p19", If(Mcctype1.Text & "" = "", DBNull.Value, Mcctype1.Value))
+            cExecute.parameter("@p20", If(Mcctype2.Text & "" = "", DBNull.Value, Mcctype2.Value))
+            cExecute.parameter("@p21", id)
+            cExecute.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return True
+        End Try
+        If F_upload <> "" And P_LeavePath <> "" Then
+            Try
+                IO.Directory.CreateDirectory(P_LeavePath & "\" & tmpID)
+                IO.File.Copy(F_upload, P_LeavePath & "\" & tmpID & "\" & doc_sick_filename.Text.Trim(), True)
+            Catch ex As Exception
+            End Try
+        End If
+        LoadData(tmpID)
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Marks the leave form at the grid position deleted (StatusDel = 1) and reloads the list.
+    ''' False when there was nothing to delete.
+    ''' </summary>
+    Public Function Data_Delete() As Boolean
+        Dim id As Object = CurrentLeaveFormID()
+        If id Is Nothing OrElse IsDBNull(id) Then Return False
+        cExecute = New connExecute("")
+        cExecute.sqlStr = "UPDATE TAP_LeaveForm SET StatusDel=1 Where ID_LeaveForm=?"
+        cExecute.cmdConnection()
+        cExecute.sqlParameter_Value("@p1", "NM", id)
+        cExecute.ExecuteNonQuery()
+        UpdateLogfile("Leave form", "ลบใบลา-" & lblName.Text, Format(ccbLeave_DateS.Value, "dd/MM/yy"), "")
+        LoadData(tmpID)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' True (and a message) when the requested days touch a date the company blocked for leave
+    ''' (TAM_LeaveBlockDate).
+    ''' </summary>
+    Function CkLeaveBlock() As Boolean
+        Dim dt As DataTable = da_Table.GetDataTable("SELECT * FROM TAM_LeaveBlockDate Where CompanyID=@p1", "TAM_LeaveBlockDate", _
+            New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@p1", Val(LoginTime.ID_Company & ""))})
+        TAM_LeaveBlockDate = dt.Select()
+        Dim dS As Date = ccbLeave_DateS.Value.Date
+        Dim dE As Date = If(mccType_Leave.Value = 1 AndAlso Not ccbLeave_DateE.IsNullDate, ccbLeave_DateE.Value.Date, dS)
+        For Each r As DataRow In TAM_LeaveBlockDate
+            Dim d As Date = CDate(r("Date")).Date
+            If d >= dS And d <= dE Then
+                MessageBox.Show(TMsg.คำเตือน & " : " & Format(d, "dd/MMM/yyyy") & "  " & r("Remark") & "", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+#End Region
+
+#Region "Leave rights"
+    ''' <summary>
+    ''' Leave days from S to E for person ID, leaving out the days the person's schedule marks as
+    ''' holidays (TAM_Work CKH, or the shift template when the month has no schedule). Holiday
+    ''' dates found are listed in Holidays.
+    ''' </summary>
+    Function Calวันลาหักวันหยุด(ByVal ID As String, ByVal S As Date, ByVal E As Date, ByRef Holidays As String) As Integer
+        Dim n As Integer = 0
+        Holidays = ""
+        Dim d As Date = S.Date
+        Do While d <= E.Date
+            Dim ckh As Object = New connExecute("").ExecuteScalar(String.Format( _
+                "declare @c bit; SELECT @c=CKH{1} FROM TAM_Work Where PersonID={0} and work_Month={2} and Work_Year={3}; " & _
+                "if @c is null SELECT @c=CKH{1} FROM TAM_ShifttemplateDetail Where ID_Shifttemplate=(SELECT ID_Shifttemplate FROM TAP_DataTime Where PersonID={0}) and work_Month={2} and Work_Year={3}; " & _
+                "select @c", CLng(Val(ID)), d.Day, d.Month, d.Year), Nothing)
+            If Not IsDBNull(ckh) AndAlso ckh IsNot Nothing AndAlso CBool(ckh) Then
+                Holidays &= Format(d, "dd/MM/yy") & " "
+            Else
+                n += 1
+            End If
+            d = d.AddDays(1)
+        Loop
+        Return n
+    End Function
+
+    ''' <summary>
+    ''' Right (tmpL) and use this year (tmpL2) of leave kind ID_Leave for the person, in minutes;
+    ''' Tmp_TotalLeave is what is left. The right comes from the company's rule for the person's
+    ''' leave level (TAM_ConfigLeave); annual leave (1) uses the person's own balance.
+    ''' </summary>
+    Sub Load_Leav(ByVal ID_Leave As Object, ByVal Level As Object)
+        tmpL = 0
+        tmpL2 = 0
+        Tmp_TotalLeave = 0
+        If Trim(ID_Leave & "") = "" OrElse Val(tmpID) = 0 Then Exit Sub
+        Dim p As New SqlClient.SqlParameter("@p1", Val(tmpID))
+        Dim t As DataTable = da_Table.GetDataTable("SELECT PNT_Person.TypeProcessSalary, TAP_DataTime.* FROM PNT_Person INNER JOIN TAP_DataTime ON PNT_Person.PersonID = TAP_DataTime.PersonID Where PNT_Person.PersonID=@p1", "T", New SqlClient.SqlParameter() {p})
+        HP = If(t.Rows.Count > 0 AndAlso t.Rows(0)("TypeProcessSalary") & "" = "M", LoginTime.HP_M, LoginTime.HP_D)
+        If t.Rows.Count > 0 AndAlso t.Columns.Contains("HperUser") AndAlso t.Rows(0)("HperUser") & "" <> "" Then
+            Dim h() As String = Split(t.Rows(0)("HperUser") & "", ":")
+            If h.Length > 1 Then HP = Val(h(0)) * 60 + Val(h(1))
+        End If
+        If Val(ID_Leave) = 1 And t.Rows.Count > 0 Then
+            Dim r As DataRow = t.Rows(0)
+            tmpL = (Val(r("New_Annal_D") & "") + Val(r("Move_Annal_D") & "")) * HP + (Val(r("New_Annal_H") & "") + Val(r("Move_Annal_H") & "")) * 60 + Val(r("New_Annal_M") & "") + Val(r("Move_Annal_M") & "")
+        Else
+            Dim c As DataTable = da_Table.GetDataTable("SELECT LeaveD, LeaveH, LeaveM FROM TAM_ConfigLeave Where Leave_Level=@p1 and ID_Company=@p2 and ID_Leave=@p3", "C", _
+                New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@p1", Val(Level & "")), New SqlClient.SqlParameter("@p2", Val(LoginTime.ID_Company & "")), New SqlClient.SqlParameter("@p3", Val(ID_Leave & ""))})
+            If c.Rows.Count > 0 Then tmpL = Val(c.Rows(0)("LeaveD") & "") * HP + Val(c.Rows(0)("LeaveH") & "") * 60 + Val(c.Rows(0)("LeaveM") & "")
+        End If
+        Dim i As Integer = CInt(Val(ID_Leave))
+        If i >= 1 And i <= 21 Then
+            Dim y As Integer = If(ccbLeave_DateS.IsNullDate, Now.Year, ccbLeave_DateS.Value.Year)
+            Dim u As Object = New connExecute("").ExecuteScalar(String.Format("SELECT SUM(LeaveI{0} + LeaveD{0}) FROM TAM_TimeDay Where PersonID={1} and YEAR(WorkDay)={2}", i, CLng(Val(tmpID)), y), Nothing)
+            tmpL2 = Val(u & "")
+        End If
+        Tmp_TotalLeave = CInt(tmpL - tmpL2)
+    End Sub
+#End Region
 End Class
