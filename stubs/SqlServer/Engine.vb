@@ -756,6 +756,18 @@ Public Class Engine
         textColumns = Nothing
     End Sub
 
+    Private ReadOnly attached As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+
+    ''' <summary>Another database of the server, named in a query (db.dbo.table): its SQLite file attached to this connection.</summary>
+    Public Function Attach(name As String) As String
+        Dim schemaName = New Tok("q"c, name).Sql()
+        If attached.Add(name) Then
+            If InTransaction Then attached.Remove(name) : Throw New InvalidOperationException("Database '" & name & "' cannot be opened inside a transaction here; use it once outside the transaction first.")
+            Run("ATTACH DATABASE @__t AS " & schemaName, False, DatabaseFile(name))
+        End If
+        Return schemaName
+    End Function
+
     ''' <summary>The declared type of a column name, where every table that has it agrees ("" when they differ).</summary>
     Public Function ColumnType(name As String) As String
         If textColumns Is Nothing Then

@@ -234,6 +234,13 @@ Public Module Translator
                 If limits.ContainsKey(depth) Then out.Add(New Tok("r"c, "LIMIT " & limits(depth))) : limits.Remove(depth)
                 depth -= 1
             End If
+            ' another database: database.dbo.table or database..table
+            If t.IsName AndAlso nextText = "." AndAlso i + 3 < toks.Count AndAlso Not t.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso
+               Not t.Text.Equals("master", StringComparison.OrdinalIgnoreCase) AndAlso (toks(i + 2).Text = "." OrElse (toks(i + 2).Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso toks(i + 3).Text = ".")) Then
+                If Not t.Text.Equals(eng.DatabaseName, StringComparison.OrdinalIgnoreCase) Then out.Add(New Tok("r"c, eng.Attach(t.Text))) : out.Add(New Tok("o"c, "."))
+                i += If(toks(i + 2).Text = ".", 3, 4)
+                Continue While
+            End If
             If t.IsName AndAlso (t.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) OrElse t.Text.Equals("master", StringComparison.OrdinalIgnoreCase)) AndAlso nextText = "." Then
                 i += 2
                 If i < toks.Count AndAlso toks(i).Text = "." Then i += 1
