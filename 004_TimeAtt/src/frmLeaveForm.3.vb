@@ -507,4 +507,284 @@ Partial Public Class frmLeaveForm
         Tmp_TotalLeave = CInt(tmpL - tmpL2)
     End Sub
 #End Region
+
+#Region "Handlers"
+    Private Sub frmLeaveForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        FMain.Text = TMsg.ระบบเวลา
+        LoadCompanySetup()
+        ButtonBar1.Groups(0).ContainerControl.Controls.Add(gexTree)
+        gexTree.Dock = DockStyle.Fill
+        MenuItem3.Text = LoginTime.L_Cmb1
+        MenuItem4.Text = LoginTime.L_Cmb2
+        MenuItem5.Text = LoginTime.L_Cmb3
+        MenuItem6.Text = LoginTime.L_Cmb4
+        MenuItem7.Text = LoginTime.L_Cmb5
+        MenuItem8.Text = LoginTime.L_Cmb6
+        Load_DataSelect()
+        LoadNavigation()
+        CkloadData()
+        SetDataBindings()
+        ModuleToolBar.ToolsBarADE(tlbMenubar, M_Num.mDBType.NORMAL, Ck_codeMenu)
+        GroupBox1.Enabled = False
+        GroupBox3.Enabled = False
+        GroupBox4.Enabled = False
+        GroupBox5.Enabled = False
+        ckDoc_Sick.Enabled = False
+        Button4.Enabled = False
+        Button5.Enabled = False
+        CkAED = ""
+        StatusBarPanel2.Text = TMsg.สถานะปกติ
+    End Sub
+
+    ''' <summary>
+    ''' Adds a group level on column GroupBy of the person list.
+    ''' </summary>
+    Private Sub SetGroup()
+        Dim GroupEx As New Janus.Windows.GridEX.GridEXGroup
+        GroupEx.Column = gexTree.RootTable.Columns(GroupBy)
+        GroupEx.GroupPrefix = ""
+        gexTree.RootTable.Groups.Add(GroupEx)
+    End Sub
+
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        gexTree.RootTable.Groups.Clear()
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        GroupBy = "PositionNameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        GroupBy = "Cmb1NameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        GroupBy = "Cmb2NameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+        GroupBy = "Cmb3NameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        GroupBy = "Cmb4NameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+        GroupBy = "Cmb5NameT"
+        SetGroup()
+    End Sub
+
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+        GroupBy = "Cmb6NameT"
+        SetGroup()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the day process over the requested days of this person.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If tmpID = "" Then Exit Sub
+        CalProcess()
+        LoadData(tmpID)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the company's rules for the chosen leave kind beside the form.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        frLeaveNote.L = mcc_Type_Leave.Value
+        frLeaveNote.LHD()
+        frLeaveNote.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Attaches a medical certificate; the file is copied under P_LeavePath when the form is saved.
+    ''' </summary>
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Using dlg As New OpenFileDialog
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            F_upload = dlg.FileName
+            doc_sick_filename.Text = IO.Path.GetFileName(dlg.FileName)
+            ckDoc_Sick.Checked = True
+        End Using
+    End Sub
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        F_upload = ""
+        doc_sick_filename.Text = ""
+    End Sub
+
+    Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
+        LoadData(tmpID)
+    End Sub
+
+    Private Sub ckShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckShow.Click
+        LoadData(tmpID)
+    End Sub
+
+    ''' <summary>
+    ''' Only the second-level sick groups under the chosen first-level group are offered.
+    ''' </summary>
+    Private Sub Mcctype2_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mcctype2.DropDown
+        If Not ds_Table.Tables.Contains("TAM_GroupSick2") Then Exit Sub
+        Dim dv As DataView = ds_Table.Tables("TAM_GroupSick2").DefaultView
+        dv.RowFilter = If(Mcctype1.Text & "" = "", "", "TAM_GroupSick1ID=" & Val(Mcctype1.Value & ""))
+    End Sub
+
+    ''' <summary>
+    ''' A picked second-level group also sets its first-level group.
+    ''' </summary>
+    Private Sub Mcctype2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mcctype2.CloseUp
+        If Not ds_Table.Tables.Contains("TAM_GroupSick2") OrElse Mcctype2.Text & "" = "" Then Exit Sub
+        Dim r() As DataRow = ds_Table.Tables("TAM_GroupSick2").Select("TAM_GroupSick2ID=" & Val(Mcctype2.Value & ""))
+        If r.Length > 0 AndAlso Not IsDBNull(r(0)("TAM_GroupSick1ID")) Then Mcctype1.Value = r(0)("TAM_GroupSick1ID")
+    End Sub
+
+    Private Sub ccbLeave_DateS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbLeave_DateS.Click
+        If CkAED = "A" Then ckAdd_Save = True
+    End Sub
+
+    Private Sub ccbLeave_DateE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbLeave_DateE.Click
+        If CkAED = "A" Then ckAdd_Save = True
+    End Sub
+
+    ''' <summary>
+    ''' A new end date recounts the leave days, as leaving the box does.
+    ''' </summary>
+    Private Sub ccbLeave_DateE_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbLeave_DateE.CloseUp
+        ccbLeave_DateE_LostFocus(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Deleted forms are struck out in red, rejected ones grey.
+    ''' </summary>
+    Private Sub gexLeaveForm_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexLeaveForm.FormattingRow
+        If e.Row.RowType <> Janus.Windows.GridEX.RowType.Record Then Exit Sub
+        Try
+            Dim st As New Janus.Windows.GridEX.GridEXFormatStyle
+            If Val(e.Row.Cells("StatusDel").Value & "") = 1 Then
+                st.ForeColor = Color.Red
+                st.FontStrikeout = Janus.Windows.GridEX.TriState.True
+                e.Row.RowStyle = st
+            ElseIf e.Row.Cells("Approve").Value & "" = "N" Then
+                st.ForeColor = Color.Gray
+                e.Row.RowStyle = st
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the medical certificate of the form.
+    ''' </summary>
+    Private Sub gexLeaveForm_LinkClicked(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gexLeaveForm.LinkClicked
+        Dim f As String = gexLeaveForm.GetValue("doc_sick_filename") & ""
+        If f = "" OrElse P_LeavePath = "" Then Exit Sub
+        Dim p As String = P_LeavePath & "\" & gexLeaveForm.GetValue("PersonID") & "\" & f
+        If IO.File.Exists(p) Then Process.Start(p)
+    End Sub
+
+    ''' <summary>
+    ''' Another form picked outside edit mode shows its leave kind's rights.
+    ''' </summary>
+    Private Sub gexLeaveForm_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexLeaveForm.SelectionChanged
+        If CkAED <> "" Then Exit Sub
+        ckEdit = False
+        Load_Leav(mcc_Type_Leave.Value, LeaveDataTime)
+    End Sub
+
+    Private Sub gexTree_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexTree.Click
+        CkloadData()
+    End Sub
+
+    ''' <summary>
+    ''' Group headers show how many people they hold.
+    ''' </summary>
+    Private Sub gexTree_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexTree.FormattingRow
+        If e.Row.RowType = Janus.Windows.GridEX.RowType.GroupHeader Then
+            e.Row.GroupCaption = e.Row.GroupCaption & " (" & e.Row.GetRecordCount(e.Row.Table) & " " & TMsg.คน & ")"
+        End If
+    End Sub
+
+    Private Sub mccType_Leave_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles mccType_Leave.CloseUp
+        rdo3()
+    End Sub
+
+    Sub FindPersonID()
+        Dim CK As Boolean
+        da_Navigation.FindNavigation(Me, Trim(mcc_PersonID.Text), "PersonCode", "Navigation", ds_Navigation, CK)
+        If CK = True Then
+            CkloadData()
+        Else
+            MessageBox.Show(TMsg.ไม่พบข้อมูลที่ค้นหา, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
+    End Sub
+
+    Private Sub mcc_PersonID_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_PersonID.CloseUp
+        If mcc_PersonID.Text = "" Then Exit Sub
+        FindPersonID()
+        mcc_PersonID.Text = ""
+    End Sub
+
+    Private Sub mcc_PersonID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mcc_PersonID.KeyPress
+        If e.KeyChar = vbCr AndAlso mcc_PersonID.Text <> "" Then
+            FindPersonID()
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub mcc_Type_Leave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_Type_Leave.Click
+        If CkAED = "A" Then ckAdd_Save = True
+    End Sub
+
+    Private Sub mcc_Type_Leave_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mcc_Type_Leave.KeyPress
+        If CkAED = "A" Then ckAdd_Save = True
+    End Sub
+
+    ''' <summary>
+    ''' Enter on a typed leave kind works out its rights as picking it does.
+    ''' </summary>
+    Private Sub mcc_Type_Leave_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mcc_Type_Leave.KeyUp
+        If e.KeyCode = Keys.Enter Then Cal_N()
+    End Sub
+
+    Private Sub rdoType_Money_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoType_Money.CheckedChanged
+        If CkAED = "E" Then ckEdit = True
+    End Sub
+
+    ''' <summary>
+    ''' Total of a time leave: end less start, less the shift break that falls inside (see
+    ''' M_CalLeavBreak.getTotalTime), once both times are complete.
+    ''' </summary>
+    Private Sub CalLeaveTime()
+        Dim tS, tE As TimeSpan
+        If Not TimeSpan.TryParse(txt_leave_TimeS.Text.Trim, tS) OrElse Not TimeSpan.TryParse(txt_leave_TimeE.Text.Trim, tE) Then Exit Sub
+        Try
+            txt_leave_TimeTotal.Text = getTotalTime(CInt(Val(tmpID)), ccbLeave_DateS.Value.Date, txt_leave_TimeS.Text.Trim, txt_leave_TimeE.Text.Trim)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub txt_leave_TimeS_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_leave_TimeS.KeyUp
+        CalLeaveTime()
+    End Sub
+
+    Private Sub txt_leave_TimeS_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_leave_TimeS.TextChanged
+        If CkAED <> "" Then CalLeaveTime()
+    End Sub
+
+    Private Sub txt_leave_TimeE_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_leave_TimeE.KeyUp
+        CalLeaveTime()
+    End Sub
+
+    Private Sub txt_leave_TimeE_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_leave_TimeE.TextChanged
+        If CkAED <> "" Then CalLeaveTime()
+    End Sub
+#End Region
 End Class
