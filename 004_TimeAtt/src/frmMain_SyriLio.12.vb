@@ -77,7 +77,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub MT_P3_Click(sender As Object, e As EventArgs)
-        Dim frm As New frmSETGroup
+        Dim frm As New frmSetGroup2
         frm.MdiParent = Me
         frm.Show()
         frm.Dock = DockStyle.Fill

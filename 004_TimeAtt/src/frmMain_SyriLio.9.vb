@@ -137,7 +137,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub CommandBarButtonItem299_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem299.Click
         ' Or evaluates both comparisons without short-circuiting, which is harmless here because
         ' neither has side effects. Both 45 and 76 open FrmMisTime, and every other value opens
-        ' frmTimeVelnoLia.
+        ' the training/meeting topics (frmVelnoLiaAdd).
         If LoginTime.TypeProcess = 45 Or LoginTime.TypeProcess = 76 Then
             Dim ck As New FrmMisTime
             ck.ShowDialog()
@@ -145,7 +145,7 @@ Partial Public Class frmMain_SyriLio
             ck.Button3.Visible = False
             ck.Button4.Visible = False
         Else
-            Dim db As New frmTimeVelnoLia
+            Dim db As New frmVelnoLiaAdd
             db.ShowDialog()
         End If
     End Sub
