@@ -24,6 +24,8 @@ Public Class Column
     Public Identity As Boolean
     Public Nullable As Boolean = True
     Public Hidden As Boolean
+    ' a computed number: sums of decimals lose the binary noise of SQLite's doubles
+    Public Computed As Boolean
 
     ''' <summary>Sets the TDS type from a SQL Server type name as kept in the SQLite column declaration.</summary>
     Public Function SetType(decl As String) As Boolean
@@ -76,7 +78,7 @@ Public Class Column
             Kind = ColKind.Int
             Size = If(rows.All(Function(r) Values.IsNull(r(index)) OrElse Math.Abs(CLng(r(index))) <= Integer.MaxValue), 4, 8)
         ElseIf allNum Then
-            Kind = ColKind.Float
+            Kind = ColKind.Float : Computed = True
         ElseIf allDate Then
             Kind = ColKind.DateTime
         ElseIf maxLen > 4000 Then

@@ -388,7 +388,8 @@ Public Class TdsSession
             Case ColKind.Bit
                 w.Write(CByte(1)) : w.Write(CByte(If(Convert.ToDouble(Values.ToNumber(v)) <> 0, 1, 0)))
             Case ColKind.Float
-                w.Write(CByte(8)) : w.Write(Convert.ToDouble(Values.ToNumber(v)))
+                Dim d = Convert.ToDouble(Values.ToNumber(v))
+                w.Write(CByte(8)) : w.Write(If(c.Computed, Math.Round(d, 10), d))
             Case ColKind.Decimal
                 Dim d = Math.Round(Convert.ToDecimal(Values.ToNumber(v)), c.Scale, MidpointRounding.AwayFromZero)
                 Dim bits = Decimal.GetBits(d)
