@@ -40,7 +40,7 @@ Partial Class frmLoadShiftformText
         Me.Panel1.Controls.Add(Me.Label4)
         Me.Panel1.Controls.Add(Me.Label3)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Panel1.Size = New System.Drawing.Size(700, 120)
+        Me.Panel1.Size = New System.Drawing.Size(700, 136)
         Me.Panel1.Name = "Panel1"
         '
         'Label3
@@ -80,14 +80,14 @@ Partial Class frmLoadShiftformText
         '
         'btnLoad
         '
-        Me.btnLoad.Location = New System.Drawing.Point(420, 10)
+        Me.btnLoad.Location = New System.Drawing.Point(300, 104)
         Me.btnLoad.Size = New System.Drawing.Size(110, 26)
         Me.btnLoad.Text = "รับข้อมูลเข้า"
         Me.btnLoad.Name = "btnLoad"
         '
         'btnClose
         '
-        Me.btnClose.Location = New System.Drawing.Point(420, 45)
+        Me.btnClose.Location = New System.Drawing.Point(420, 104)
         Me.btnClose.Size = New System.Drawing.Size(110, 26)
         Me.btnClose.Text = "ปิด"
         Me.btnClose.Name = "btnClose"
