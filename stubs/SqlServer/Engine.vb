@@ -656,6 +656,7 @@ Public Class Engine
                     Case "@__error" : v = 0L
                     Case "@__spid" : v = CLng(Spid)
                     Case "@__version" : v = "Microsoft SQL Server stand-in on SQLite " & conn.ServerVersion
+                    Case "@__servername" : v = Environment.MachineName
                     Case Else
                         If Not vars.ContainsKey(n) Then Throw New InvalidOperationException("Must declare the scalar variable """ & n & """.")
                         v = vars(n)

@@ -1,8 +1,9 @@
 ' Stand-in for Microsoft SQL Server: a small TDS server on 127.0.0.1 that the program's unchanged
 ' System.Data.SqlClient code talks to. T-SQL is turned into SQLite and run there (Microsoft.Data.Sqlite).
-' Start: mono SqlServer.exe --port 14330 --data /path/folder   (or appSettings "Port" / "Data" in SqlServer.exe.config;
+' Start: mono SqlServer.exe --port 14330 --data /path/folder [--init Name=script.sql]   (or appSettings "Port" / "Data" in SqlServer.exe.config;
 ' a configured Data folder is taken beside the program).
 ' A database name from the login maps to <folder>/<name>.db; a --data path ending in .db is used for every name.
+' --init runs a T-SQL script (batches split on GO lines) on database Name when its file does not exist yet.
 Imports System.Configuration
 Imports System.Net
 Imports System.Net.Sockets
@@ -20,6 +21,9 @@ Public Module Program
             If args(i) = "--data" Then DataPath = args(i + 1)
         Next
         SQLitePCL.raw.SetProvider(New SQLitePCL.SQLite3Provider_e_sqlite3())
+        For i = 0 To args.Length - 2
+            If args(i) = "--init" Then InitDatabase(args(i + 1).Split("="c)(0), args(i + 1).Split("="c)(1))
+        Next
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
         Console.WriteLine("SqlServer stand-in listening on 127.0.0.1:" & port & ", data " & Path.GetFullPath(DataPath))
@@ -30,6 +34,17 @@ Public Module Program
             t.Start()
         Loop
     End Function
+
+    ''' <summary>Runs <paramref name="script"/> on a database that has no file yet; a failing batch stops the start.</summary>
+    Sub InitDatabase(name As String, script As String)
+        If File.Exists(DatabaseFile(name)) Then Return
+        Using db As New Engine(name)
+            For Each batch In Regex.Split(File.ReadAllText(script), "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+                If batch.Trim() <> "" Then db.Execute(batch, Nothing)
+            Next
+        End Using
+        Console.WriteLine("Database " & name & " created from " & script)
+    End Sub
 
     ''' <summary>The SQLite file that holds database <paramref name="name"/>.</summary>
     Function DatabaseFile(name As String) As String

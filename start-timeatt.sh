@@ -1,0 +1,18 @@
+#!/usr/bin/env bash
+# Starts TimeAtt under Mono with what it needs from stubs/: builds the suite, starts the SQL Server stand-in on
+# 127.0.0.1:$TIMEATT_SQL_PORT (a new database gets 004_TimeAtt/src/Database/TimeAtt.sql), points TimeAtt's
+# ConnectionStr.txt setting at it, then runs TimeAtt (under Xvfb when there is no display). Arguments go to TimeAtt,
+# e.g. "CYDELOR 30 EXPORT" or "MIC_LEAVE".
+set -euo pipefail
+cd "$(dirname "$0")"
+port=${TIMEATT_SQL_PORT:-14330}
+data=${TIMEATT_DATA:-$HOME/.timeatt}
+export MONO_IOMAP=all
+dotnet build TimeAttSuite.sln -nologo -v q -clp:ErrorsOnly >/dev/null
+mono stubs/SqlServer/bin/Debug/SqlServer.exe --port "$port" --data "$data" --init TimeAtt=004_TimeAtt/src/Database/TimeAtt.sql &
+sql=$!
+trap 'kill $sql 2>/dev/null' EXIT
+for _ in $(seq 50); do (echo >/dev/tcp/127.0.0.1/"$port") 2>/dev/null && break; sleep 0.2; done
+bin=004_TimeAtt/src/bin/Debug
+printf 'Data Source=127.0.0.1,%s;Initial Catalog=TimeAtt;User ID=sa;Password=sa\n127.0.0.1\nTimeAtt\nsa\nsa\n' "$port" > "$bin/ConnectionStr.txt"
+if [ -n "${DISPLAY:-}" ]; then mono "$bin/TimeAtt.exe" "$@"; else xvfb-run -a mono "$bin/TimeAtt.exe" "$@"; fi
