@@ -514,4 +514,89 @@ Partial Public Class frmConfigCutTime
     End Sub
 
 #End Region
+
+    Public Sub New()
+        InitializeComponent()
+        ds_Navigation = New DataSet
+        da_Navigation = New Mydata(adoConn, "", "")
+        LoadTableMaster = New ConnLoadTableMaster
+        ds_Table = New DataSet
+        da_Table = New Mydata(adoConn, "", "")
+        ds_DataLoad = New DataSet
+        da_DataLoad = New Mydata(adoConn, "", "")
+    End Sub
+
+    ''' <summary>
+    ''' Shows the company's cut-time rules (its TAM_CutTime row) and keeps a copy for the change log.
+    ''' </summary>
+    Sub LoadCutTime()
+        Try
+            ds_DataLoad.Tables("TAM_CutTime").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT  TAM_CutTime.*  FROM TAM_CutTime Where ID_Company=" & LoginTime.ID_Company & "  "
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAM_CutTime", False)
+        If ds_DataLoad.Tables("TAM_CutTime").Rows.Count > 0 Then
+            tmpID = ds_DataLoad.Tables("TAM_CutTime").Rows(0)("ID_CutTime") & ""
+            ConVText_Show(ds_DataLoad.Tables("TAM_CutTime").Rows(0))
+        Else
+            tmpID = ""
+            ClearTextBox()
+        End If
+        tmpData()
+    End Sub
+
+    Private Sub frmConfigCutTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        FMain.Text = TMsg.ระบบเวลา
+        If FRTool IsNot Nothing Then FRTool.GroupBox1.Enabled = False
+        loadDataSelect()
+        settxtAllkeyPass()
+        LoadCutTime()
+        CkAED = ""
+        XpGradientPanel2.Enabled = False
+        SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+    End Sub
+
+    Private Sub frmConfigCutTime_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        FMain.Text = TMsg.ระบบเวลา
+        If FRTool IsNot Nothing Then FRTool.GroupBox1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Tag 2 unlocks the rules, 4 saves them (and logs what changed), 5 drops the edits and 13
+    ''' closes.
+    ''' </summary>
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case e.Button.Tag
+            Case 2
+                If tmpID = "" Then Exit Sub
+                SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
+                CkAED = "E"
+                ckEdit = False
+                XpGradientPanel2.Enabled = True
+            Case 4
+                Data_SaveEdit(tmpID)
+                CkEditData()
+                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                LoadCutTime()
+                CkAED = ""
+                ckEdit = False
+                XpGradientPanel2.Enabled = False
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 5
+                If CkAED = "E" And ckEdit = True Then
+                    If MessageBox.Show(TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                        Data_SaveEdit(tmpID)
+                        CkEditData()
+                    End If
+                End If
+                LoadCutTime()
+                CkAED = ""
+                ckEdit = False
+                XpGradientPanel2.Enabled = False
+                SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
+            Case 13
+                Me.Close()
+        End Select
+    End Sub
 End Class
