@@ -2,7 +2,7 @@
 ' hold no date (IsNullDate, BindableValue as DBNull), with the date formats the forms set.
 Namespace Janus.Windows.CalendarCombo
 
-    Public Enum DateFormat : Custom : CustomFormat : UserCustomFormat : Year : Yearly : Year_Format : End Enum
+    Public Enum DateFormat : Custom : CustomFormat : UserCustomFormat : Custom_Date_Format : Year : Yearly : Year_Format : End Enum
 
     Public Class CalendarCombo
         Inherits DateTimePicker

@@ -5,12 +5,12 @@
 Namespace Janus.Windows.GridEX
 
     Public Enum ButtonAppearance : [Default] : Regular : RegularFocus : Flat : FlatBorderless : Standard : Button : PopUp : Office : XP : FilledSheet : WinXPGradient : Stretch : Soft : Raised : Marked : Borderless : [Single] : Office2003 : End Enum
-    Public Enum GridLineStyle : Solid : Dotted : Dot : Dash : Dashed : DashDot : DashDotDot : DotDash : Light : Dark : None : End Enum
+    Public Enum GridLineStyle : Solid : Solid2003 : Dotted : Dot : Dash : Dashed : DashDot : DashDotDot : DotDash : Light : Dark : None : End Enum
     Public Enum ImageVerticalAlignment : Near : Center : Far : Top : Bottom : End Enum
     Public Enum InheritableBoolean : [Default] : [True] : [False] : End Enum
     Public Enum TriState : Empty : [True] : [False] : End Enum
     Public Enum ThemedArea : None = 0 : [Default] = 1 : All = 255 : End Enum
-    Public Enum BorderStyle : [Default] : None : Flat : FlatThin : FixedSingle : FixedSingleBeveled : FixedThin : Sunken : SunkenLight : RaisedLight : Rigid : SingleBlack : Etched : Dotted : NoBorder : RaisedLight3D : SunkenLight3D : Sunken3D : End Enum
+    Public Enum BorderStyle : [Default] : None : Flat : FlatThin : FixedSingle : FixedSingleBeveled : FixedThin : Sunken : SunkenLight : RaisedLight : Rigid : SingleBlack : Etched : Dotted : NoBorder : RaisedLight3D : SunkenLight3D : Sunken3D : Rigid5 : End Enum
     Public Enum Appearance : [Default] : Empty : Flat : FlatBorder : FlatBorder3D : Invisible : Normal : Raised : Regular : End Enum
     Public Enum GridLines : [Default] : None : Horizontal : Vertical : Both : End Enum
     Public Enum ConditionOperator : Equal : NotEqual : GreaterThan : LessThan : End Enum
