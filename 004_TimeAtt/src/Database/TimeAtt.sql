@@ -3158,6 +3158,14 @@ CREATE TABLE [dbo].[TAP_TimeReport] (
 )
 GO
 
+CREATE TABLE [dbo].[TAP_TimeReportPerson] (
+	[Date_] [datetime] NOT NULL,
+	[PersonCode] [nvarchar](50) NOT NULL,
+	[Note_] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAP_TimeReportPerson] PRIMARY KEY CLUSTERED ([Date_], [PersonCode])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Tmp1] [int] NULL,
 	[PersonID] [numeric](18, 0) NULL,
