@@ -549,4 +549,22 @@ Public Class FrmDiligenperyear
         frm.rpt_Name = "รายงานเงินเบี้ยขยันประจำปี"
         frm.ShowDialog()
     End Sub
+
+    ''' <summary>
+    ''' Sends the half-year amounts to payroll as the annual diligence income. Call_ stores them
+    ''' under Month_ 1 and Period_ 1 (January-June) or 2 (July-December).
+    ''' </summary>
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Val(txtYear.Text) = 0 Then Exit Sub
+        Dim Fr As New FrmSenTopayroll
+        Fr.Y_ = New Date(Val(txtYear.Text), 1, 1)
+        Fr.M_ = LoadTableMaster.TAM_Month(New DataSet).Tables("TAM_Month").Rows(0)("M_Name")
+        If RadioButton1.Checked = True Then
+            Fr.P_ = "1"
+        Else
+            Fr.P_ = "2"
+        End If
+        Fr.Case_ = 27
+        Fr.ShowDialog()
+    End Sub
 End Class

@@ -622,4 +622,21 @@ Public Class FrmShiftCallFood2
         xgp2.Visible = False
         ShowData()
     End Sub
+
+    ''' <summary>
+    ''' Opens the food-time view for the day of the clicked day column (D1-D31 or OT1-OT31) in the
+    ''' chosen month.
+    ''' </summary>
+    Private Sub gexTime_LinkClicked(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs)
+        Dim n As Integer
+        If e.Column.Key.StartsWith("OT") Then
+            n = Val(Mid(e.Column.Key, 3))
+        ElseIf e.Column.Key.StartsWith("D") Then
+            n = Val(Mid(e.Column.Key, 2))
+        End If
+        If n < 1 Or n > Date.DaysInMonth(ccmYear.Value.Year, CCmMonth.Value.Month) Then Exit Sub
+        Dim view As New frmViewTime
+        view.T_ = New Date(ccmYear.Value.Year, CCmMonth.Value.Month, n)
+        view.ShowDialog()
+    End Sub
 End Class

@@ -385,4 +385,19 @@ NextRow:
         frm01.New_DaTA_ = Me.Name
         frm01.ShowDialog()
     End Sub
+
+    ''' <summary>
+    ''' Sends the skill money of the chosen month and year to payroll.
+    ''' </summary>
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If mccMonth.Text = "" Then
+            MessageBox.Show("กรุณาเลือกเดือนที่จะ  ประมวลผล", TMsg.ข้อความ, MessageBoxButtons.OK)
+            Exit Sub
+        End If
+        Dim frm As New FrmSenTopayroll
+        frm.Y_ = New Date(Val(MccYear.Text), 1, 1)
+        frm.M_ = mccMonth.Text
+        frm.Case_ = 112
+        frm.ShowDialog()
+    End Sub
 End Class

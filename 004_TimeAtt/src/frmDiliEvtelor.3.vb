@@ -274,4 +274,17 @@ Partial Public Class frmDiliEvtelor
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
+
+    ''' <summary>
+    ''' Loads the company's diligence rules. CallEvtelor picks each employee's rule row from this
+    ''' table by ID_Diligent.
+    ''' </summary>
+    Sub Diligent()
+        Try
+            ds_Table.Tables("Diligent").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT * FROM TAM_SetDiligent Where ID_Company=" & LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, sqlStr, "Diligent", False)
+    End Sub
 End Class

@@ -391,4 +391,16 @@ Partial Public Class frmImportAllowExp0
     End Sub
 
 
+
+    ''' <summary>
+    ''' Department grade summary for the chosen month, year and round. The sibling appraisal form
+    ''' holds this export, so it runs there on the same three choices.
+    ''' </summary>
+    Sub ExportExceldeparcrySum()
+        Dim frm As New frmImportAllowExp
+        frm.ccmMonth.Value = ccmMonth.Value
+        frm.cmbYear.Value = cmbYear.Value
+        frm.Txtno.Text = Txtno.Text
+        frm.ExportExceldepar()
+    End Sub
 End Class

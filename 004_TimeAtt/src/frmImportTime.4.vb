@@ -580,4 +580,23 @@ Partial Public Class frmImportTime
         SelectPicture()
     End Sub
 
+
+    ''' <summary>
+    ''' Reads one line of the point-of-sale transaction file: card, date, time in, then time out
+    ''' and machine number when given, separated by commas or tabs. Sets TmpDateTimeIn and
+    ''' TmpDateTimeOUT for the times the line holds. Returns True when the line gives no valid card
+    ''' and time.
+    ''' </summary>
+    Function ConVTimeRaldavan(ByVal str As String) As Boolean
+        Dim f() As String = str.Split(New Char() {","c, ControlChars.Tab})
+        If f.Length < 3 OrElse f(0).Trim = "" Then Return True
+        TmpIC_Cadr = f(0).Trim
+        TmpManchineNo = If(f.Length > 4, f(4).Trim, "")
+        Dim ci As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
+        If Not DateTime.TryParse(f(1).Trim & " " & f(2).Trim, ci, System.Globalization.DateTimeStyles.None, TmpDateTimeIn) Then Return True
+        If f.Length > 3 AndAlso f(3).Trim <> "" Then
+            If Not DateTime.TryParse(f(1).Trim & " " & f(3).Trim, ci, System.Globalization.DateTimeStyles.None, TmpDateTimeOUT) Then Return True
+        End If
+        Return False
+    End Function
 End Class

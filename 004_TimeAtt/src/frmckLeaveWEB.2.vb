@@ -225,4 +225,106 @@ Partial Public Class frmckLeaveWEB
 
     End Sub
 
+
+    ''' <summary>
+    ''' Balance of leave type 21 (leave for overtime) in minutes: the carried amount LOT ("h:mm" as
+    ''' minutes, otherwise days of HP) plus the overtime worked from T on. With the company's
+    ''' CKSumOT_LeaveOT set (and Type_LeaveOT 1) the overtime hours are weighted by the OT rates.
+    ''' </summary>
+    Function Cal_L21(ByVal T As Date, ByVal PersonID As Double, ByVal LOT As String) As Integer
+        Dim ds As New DataSet
+        Dim Da As New Mydata(adoConn, "", "")
+        Cal_L21 = 0
+        If InStr(LOT, ":") > 0 Then
+            Dim str() As String = Split(LOT, ":")
+            Cal_L21 = Val(str(0)) * 60 + Val(str(1))
+        Else
+            Cal_L21 = Val(LOT & "") * HP
+        End If
+        sqlStr = "SELECT SUM(OTH1) AS O1,SUM(OTH2) AS O2,SUM(OTH3) AS O3,SUM(OTH4) AS O4,SUM(OTH5) AS O5,SUM(OTH6) AS O6  FROM TAM_TimeDay " & _
+                " Where Type_OT=1 and  WorkDay>='" & ConvertDate(T) & "' and  PersonID = " & Val(PersonID)
+        Da.GetDataset(ds, sqlStr, "L21", False)
+        If ds.Tables("L21").Rows.Count = 0 Then Exit Function
+        Dim r As DataRow = ds.Tables("L21").Rows(0)
+        Dim cksumOTLeaveOT As Boolean = False
+        If LoginTime.Type_LeaveOT = 1 Then
+            sqlStr = "SELECT CKSumOT_LeaveOT FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company
+            Da.GetDataset(ds, sqlStr, "N", False)
+            Try
+                If ds.Tables("N").Rows.Count > 0 Then cksumOTLeaveOT = ds.Tables("N").Rows(0)("CKSumOT_LeaveOT")
+            Catch ex As Exception
+            End Try
+        End If
+        If cksumOTLeaveOT Then
+            Cal_L21 += Val(r("O1") & "") * Val(LoginTime.OT1) + Val(r("O2") & "") * Val(LoginTime.OT2) + Val(r("O3") & "") * Val(LoginTime.OT3) + _
+                       Val(r("O4") & "") * Val(LoginTime.OT4) + Val(r("O5") & "") * Val(LoginTime.OT5) + Val(r("O6") & "")
+        Else
+            Cal_L21 += Val(r("O1") & "") + Val(r("O2") & "") + Val(r("O3") & "") + Val(r("O4") & "") + Val(r("O5") & "") + Val(r("O6") & "")
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Leave of type ID_Leave already taken by the person in tmpID, in minutes: the history row of
+    ''' year Y (TAP_LeaveHistory) plus the days in TAM_TimeDay from T on. Sets LeaveL4 to it,
+    ''' Leave_N(2) to the taken amount and Leave_N(3) to what is left of LeaveL1.
+    ''' </summary>
+    Sub Cal_Leave(ByVal Y As String, ByVal T As Date, ByVal ID_Leave As Integer)
+        Dim ds As New DataSet
+        Dim Da As New Mydata(adoConn, "", "")
+        Dim Used As Double = 0
+        sqlStr = "SELECT LeaveI" & ID_Leave & " as I, LeaveD" & ID_Leave & " as D FROM TAP_LeaveHistory Where Year_='" & Replace(Y, "'", "''") & "' and PersonID = " & Val(tmpID)
+        Da.GetDataset(ds, sqlStr, "H", False)
+        If ds.Tables("H").Rows.Count > 0 Then Used = Val(ds.Tables("H").Rows(0)("I") & "") + Val(ds.Tables("H").Rows(0)("D") & "")
+        sqlStr = "SELECT sum(LeaveI" & ID_Leave & ") as I, sum(LeaveD" & ID_Leave & ") as D FROM TAM_TimeDay Where WorkDay>='" & ConvertDate(T) & "' and PersonID = " & Val(tmpID)
+        Da.GetDataset(ds, sqlStr, "U", False)
+        If ds.Tables("U").Rows.Count > 0 Then Used += Val(ds.Tables("U").Rows(0)("I") & "") + Val(ds.Tables("U").Rows(0)("D") & "")
+        LeaveL4 = Used
+        Leave_N(2) = (CLng(Used) \ HP) & " " & TMsg.วัน & " " & ((CLng(Used) Mod HP) \ 60) & ":" & ((CLng(Used) Mod HP) Mod 60)
+        Dim kk As Long = CLng(LeaveL1 - Used)
+        If kk < 0 Then
+            kk = -kk
+            Leave_N(3) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+        Else
+            Leave_N(3) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Mail server settings of the company (TAM_SETUPCompany), as the mail forms read them.
+    ''' </summary>
+    Public Sub LoadConfig()
+        Try
+            ds_Table.Tables("TAM_SETUPCompany").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = "select * from TAM_SETUPCompany  where  ID_Company=" & LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_SETUPCompany", False)
+        If ds_Table.Tables("TAM_SETUPCompany").Rows.Count = 0 Then Exit Sub
+        Dim r As DataRow = ds_Table.Tables("TAM_SETUPCompany").Rows(0)
+        txtHost.Text = r("smtpHost") & ""
+        txtUsername.Text = r("smtpUserName") & ""
+        txtPassword.Text = r("smtppassword") & ""
+        Try
+            chkSSL.Checked = r("smtpUsessl")
+        Catch ex As Exception
+            chkSSL.Checked = False
+        End Try
+        numPort.Text = Val(r("smtpPort") & "")
+    End Sub
+
+    ''' <summary>
+    ''' Folder of the attached documents, first line of TmpFileTime\ConfigGarvoRiaincom.txt as the
+    ''' other web-approval forms read it. A missing file leaves it empty.
+    ''' </summary>
+    Sub LoadConfigPath()
+        Try
+            Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\ConfigGarvoRiaincom.txt", IO.FileMode.Open, IO.FileAccess.Read)
+            Dim sr As New System.IO.StreamReader(fs)
+            Path_incom = sr.ReadLine
+            sr.Close()
+            fs.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
+    Private Path_incom As String = ""
 End Class
