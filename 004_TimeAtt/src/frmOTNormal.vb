@@ -386,4 +386,51 @@ Partial Class frmOTNormal
     Private Sub mccS_Emp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccS_Emp.Click
         SetEmp()
     End Sub
+
+    ''' <summary>
+    ''' The OT note presets (start, end, total, note) offered in MultiColumnCombo1.
+    ''' </summary>
+    Sub getNoteLeave()
+        MultiColumnCombo1.DataBindings.Clear()
+        Try
+            ds_Table.Tables("TAM_ConfigOT").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT TAM_ConfigOT.* FROM  TAM_ConfigOT  "
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_ConfigOT", False)
+        MultiColumnCombo1.SetDataBinding(ds_Table, "TAM_ConfigOT")
+    End Sub
+
+    ''' <summary>
+    ''' Lists the employees picked by the options (all, group range or code range) in gexPerson,
+    ''' and their OT requests of the date in ccbDate in gexTime.
+    ''' </summary>
+    Sub Load_DataOption()
+        Dim sqlCmb As String = ""
+        If rdb_Cm1.Checked = True Then
+            If mcc_SelectGroup.Text = "" Then Exit Sub
+            If mcc_SelectGroup.Value > 0 Then
+                sqlCmb = " and (PNT_Person.Cmb" & mcc_SelectGroup.Value & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
+            End If
+        End If
+        If rdb_IDEmp.Checked = True Then
+            sqlCmb = " and (PNT_Person.PersonCode between '" & Replace(Trim(mccS_Emp.Text & ""), "'", "''") & "' and '" & Replace(Trim(mccE_Emp.Text & ""), "'", "''") & "') "
+        End If
+        Try
+            ds_Table.Tables("Person").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & LoginTime.sqlForm & LoginTime.L_Wh & sqlCmb & " Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        gexPerson.SetDataBinding(ds_Table, "Person")
+        Try
+            ds_Table.Tables("TAP_OTNormal").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & ", TAP_OTNormal.* " & LoginTime.sqlForm & _
+                 " INNER JOIN TAP_OTNormal ON PNT_Person.PersonID = TAP_OTNormal.PersonID " & LoginTime.L_Wh & sqlCmb & _
+                 " and TAP_OTNormal.OT_Date='" & ConvertDate(ccbDate.Value.Date) & "' and TAP_OTNormal.StatusDel=0 Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "TAP_OTNormal", False)
+        gexTime.SetDataBinding(ds_Table, "TAP_OTNormal")
+    End Sub
 End Class

@@ -294,4 +294,51 @@ Partial Public Class frmTeltaRix
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Fills "Person" for Cal: the employees picked by the options with their pay setup from
+    ''' TAP_TimSheet_LogWorkOT (M1-M12, H1-H4, TotalSalary, Contribution, NigthShift), salary,
+    ''' start date and employee type.
+    ''' </summary>
+    Sub LoadDataOptionProcess()
+        Try
+            ds_Table.Tables("Person").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & ", PNT_Person.StartDate, PNT_Person.Salary, PNT_Person.TypeProcessSalary, PNM_EmpType.EmpTypeNameT, TAP_TimSheet_LogWorkOT.* " & LoginTime.sqlForm & _
+                 " LEFT OUTER JOIN PNM_EmpType ON PNT_Person.EmpTypeID = PNM_EmpType.EmpTypeID " & _
+                 " LEFT OUTER JOIN TAP_TimSheet_LogWorkOT ON PNT_Person.PersonID = TAP_TimSheet_LogWorkOT.PersonID " & _
+                 LoginTime.L_Wh & WH_() & " Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the results Cal stored in TMP_SEECalToPayroll for the chosen year, month and period.
+    ''' </summary>
+    Sub Load_DataOption()
+        If mccMonth.Text = "" Or ccmPeriod.Text = "" Then Exit Sub
+        Try
+            ds_Table.Tables("TMP_SEECalToPayroll").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & ", TMP_SEECalToPayroll.* " & LoginTime.sqlForm & _
+                 " INNER JOIN TMP_SEECalToPayroll ON PNT_Person.PersonID = TMP_SEECalToPayroll.PersonID " & LoginTime.L_Wh & WH_() & _
+                 " and TMP_SEECalToPayroll.Year_=" & ccmYear.Value.Year & " and TMP_SEECalToPayroll.Month_=" & Val(mccMonth.Value & "") & _
+                 " and TMP_SEECalToPayroll.Period_=" & Val(ccmPeriod.Text) & " Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "TMP_SEECalToPayroll", False)
+        gexPerson.SetDataBinding(ds_Table, "TMP_SEECalToPayroll")
+    End Sub
+
+    ''' <summary>
+    ''' Puts the year, month and period of the current "Navigation" row into the boxes and shows
+    ''' its results. Nothing happens while no run list is loaded.
+    ''' </summary>
+    Sub CkloadData()
+        If ds_Navigation.Tables("Navigation") Is Nothing OrElse ds_Navigation.Tables("Navigation").Rows.Count = 0 Then Exit Sub
+        Dim drv As DataRowView = BindingContext(ds_Navigation, "Navigation").Current
+        ccmYear.Value = New Date(CInt(drv("Year_")), 1, 1)
+        mccMonth.Value = drv("Month_")
+        ccmPeriod.Text = drv("Period_") & ""
+        Load_DataOption()
+    End Sub
 End Class

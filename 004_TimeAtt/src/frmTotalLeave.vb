@@ -239,4 +239,58 @@ Public Class frmTotalLeave
     End Sub
 
 
+
+    ''' <summary>
+    ''' One row per leave type 1-21 for PersonID: entitlement, taken, remaining, taken with pay cut
+    ''' (LeaveD) and without (LeaveI), shown as days and h:mm of HP minutes. Taken leave is the
+    ''' history of the company's Year_SumHistory plus the days from the company's count start
+    ''' (SumLeave1 for annual leave, SumleaveOther for the rest). Entitlement is Lsummer for annual
+    ''' leave, Cal_L21 for leave type 21 and the TAM_ConfigLeave row of LeaveLevel for the others.
+    ''' </summary>
+    Sub LoadData()
+        If HP = 0 Then HP = If(TypeProcessSalary = "M", LoginTime.HP_M, LoginTime.HP_D)
+        Dim T1 As Date = Now.Date, T2 As Date = Now.Date, Y As String = ""
+        sqlStr = "SELECT SumLeave1, SumleaveOther, Year_SumHistory FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Setup", False)
+        If ds_DataLoad.Tables("Setup").Rows.Count > 0 Then
+            Try
+                T1 = CDate(ds_DataLoad.Tables("Setup").Rows(0)("SumLeave1"))
+                T2 = CDate(ds_DataLoad.Tables("Setup").Rows(0)("SumleaveOther"))
+            Catch ex As Exception
+            End Try
+            Y = ds_DataLoad.Tables("Setup").Rows(0)("Year_SumHistory") & ""
+        End If
+        Cal_Leave(Y)
+        AllLeave1(T1)
+        AllLeave(T2)
+        sqlStr = "SELECT * FROM TAM_ConfigLeave Where Leave_Level =" & Val(LeaveLevel & "") & " and ID_Company=" & LoginTime.ID_Company
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Config", False)
+        Dim tb As New DataTable("TotalLeave")
+        tb.Columns.Add("ID_Leave", GetType(Integer))
+        For Each c As String In New String() {"LeaveName", "Leave_", "Used", "Remain", "LeaveD", "LeaveI"}
+            tb.Columns.Add(c, GetType(String))
+        Next
+        For i As Integer = 1 To 21
+            Dim Total As Long
+            If i = 1 Then
+                Total = CLng(Lsummer)
+            ElseIf i = 21 Then
+                Total = Cal_L21(T2)
+            Else
+                Total = 0
+                Dim dv As New DataView(ds_DataLoad.Tables("Config"), "ID_Leave=" & i, "", DataViewRowState.CurrentRows)
+                If dv.Count > 0 Then Total = Val(dv(0)("LeaveD") & "") * HP + Val(dv(0)("LeaveH") & "") * 60 + Val(dv(0)("LeaveM") & "")
+            End If
+            Dim Used As Long = drI(i) + drD(i)
+            tb.Rows.Add(i, LoginTime.Leave(i), DayText(Total), DayText(Used), DayText(Total - Used), DayText(drD(i)), DayText(drI(i)))
+        Next
+        gexTime.SetDataBinding(tb, "")
+    End Sub
+
+    ''' <summary>Minutes as "days วัน h:m" with HP minutes to the day; negative values keep the sign.</summary>
+    Private Function DayText(ByVal kk As Long) As String
+        Dim s As String = If(kk < 0, "-", "")
+        kk = Math.Abs(kk)
+        Return s & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+    End Function
 End Class

@@ -413,4 +413,33 @@ Partial Public Class frmckOTNormal
                 Me.Close()
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Loads the worked OT (minutes OTH1 to OTH6 and their total OTALL) of the employees picked by
+    ''' the options, between ccbDate and ccbDate2, into "TimeDay" for gexTime.
+    ''' </summary>
+    Sub Load_DataOption()
+        Dim sqlCmb As String = ""
+        If rdb_Cm1.Checked = True Then
+            If Trim(mcc_SelectGroup.Text & "") = "" Then Exit Sub
+            If mcc_SelectGroup.Value > 0 Then
+                sqlCmb = " and (PNT_Person.Cmb" & mcc_SelectGroup.Value & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
+            End If
+        End If
+        If rdb_IDEmp.Checked = True Then
+            sqlCmb = " and (PNT_Person.PersonCode between '" & Trim(mccS_Emp.Text & "").Replace("'", "''") & "' and '" & Trim(mccE_Emp.Text & "").Replace("'", "''") & "') "
+        End If
+        Try
+            ds_Table.Tables("TimeDay").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & ", TAM_TimeDay.WorkDay, TAM_TimeDay.Type_OT, TAM_TimeDay.OTH1, TAM_TimeDay.OTH2, TAM_TimeDay.OTH3, TAM_TimeDay.OTH4, TAM_TimeDay.OTH5, TAM_TimeDay.OTH6," & _
+                 " (TAM_TimeDay.OTH1 + TAM_TimeDay.OTH2 + TAM_TimeDay.OTH3 + TAM_TimeDay.OTH4 + TAM_TimeDay.OTH5 + TAM_TimeDay.OTH6) as OTALL " & LoginTime.sqlForm & _
+                 " INNER JOIN TAM_TimeDay ON PNT_Person.PersonID = TAM_TimeDay.PersonID " & LoginTime.L_Wh & sqlCmb & _
+                 " and (TAM_TimeDay.WorkDay Between '" & ConvertDate(ccbDate.Value.Date) & "' and '" & ConvertDate(ccbDate2.Value.Date) & "')" & _
+                 " and (TAM_TimeDay.OTH1 + TAM_TimeDay.OTH2 + TAM_TimeDay.OTH3 + TAM_TimeDay.OTH4 + TAM_TimeDay.OTH5 + TAM_TimeDay.OTH6 > 0)" & _
+                 " Order by PNT_Person.PersonCode, TAM_TimeDay.WorkDay"
+        da_Table.GetDataset(ds_Table, sqlStr, "TimeDay", False)
+        gexTime.SetDataBinding(ds_Table, "TimeDay")
+    End Sub
 End Class
