@@ -7,6 +7,10 @@ Imports Microsoft.Win32
 Partial Public Class frmMain_SyriLio
     Inherits System.Windows.Forms.Form
 
+    Private Sub frmMain_SyriLio_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        LoadMain()
+    End Sub
+
     ''' <summary>
     ''' Applies the per-customer menu layout after login. TypeProcess selects the customer setup.
     ''' S_ckMoney and CkEditMoney gate pay-data items, and ADM_ckProgram rows gate single features

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmOTNormal
     Inherits System.Windows.Forms.Form
     Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmckLeaveWEB
     Inherits System.Windows.Forms.Form
     Friend WithEvents Button3 As System.Windows.Forms.Button
