@@ -5,12 +5,19 @@ Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
 
-    Public Function TAP_IncomeSpecial_FENVEBEX(xID As String, I As Integer) As String
+    ''' <summary>
+    ''' Approver names of a TAP_IncomeSpecial_YMT request, read the same way as for TAP_IncomeSpecial_FENVEBEX.
+    ''' </summary>
+    Public Function TAP_IncomeSpecial_YMT(xID As String, I As Integer) As String
+        Return TAP_IncomeSpecial_FENVEBEX(xID, I, "TAP_IncomeSpecial_YMT")
+    End Function
+
+    Public Function TAP_IncomeSpecial_FENVEBEX(xID As String, I As Integer, Optional T_ As String = "TAP_IncomeSpecial_FENVEBEX") As String
         Dim sql, sqlwhere, xxx, xcmb As String
         Dim dr As DataRow
         Dim ApproveGrop As Int32
         Dim temp As String
-        sql = "SELECT TAP_IncomeSpecial_FENVEBEX.* " _
+        sql = "SELECT " & T_ & ".* " _
             & ",p1.FnameT + '  ' + p1.LnameT as P1NameT , isnull(p1.FnameE,'') + '  ' + isnull(p1.LnameE,'') as P1NameE " _
             & ",p2.FnameT + '  ' + p2.LnameT as P2NameT , isnull(p2.FnameE,'') + '  ' + isnull(p2.LnameE,'') as P2NameE " _
             & ",p3.FnameT + '  ' + p3.LnameT as p3NameT , isnull(p3.FnameE,'') + '  ' + isnull(p3.LnameE,'') as p3NameE " _
@@ -18,7 +25,7 @@ Partial Public Class frmWelnovioOTLeave
             & ",p5.FnameT + '  ' + p5.LnameT as p5NameT , isnull(p5.FnameE,'') + '  ' + isnull(p5.LnameE,'') as p5NameE " _
             & ",p6.FnameT + '  ' + p6.LnameT as p6NameT , isnull(p6.FnameE,'') + '  ' + isnull(p6.LnameE,'') as p6NameE "
 
-        sqlwhere = " FROM TAP_IncomeSpecial_FENVEBEX left outer join pnt_person on TAP_IncomeSpecial_FENVEBEX.personid = pnt_person.personid "
+        sqlwhere = " FROM " & T_ & " left outer join pnt_person on " & T_ & ".personid = pnt_person.personid "
 
         ApproveGrop = M_Declared.LoginTime.ApproveGrop
 

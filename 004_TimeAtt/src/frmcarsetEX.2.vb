@@ -296,4 +296,14 @@ Partial Public Class frmcarsetEX
     End Sub
 
 
+
+    ''' <summary>
+    ''' Rebuilds the shuttle rows of TDate in tmp_ShuttleService (set ckNewday, 1 for the day and 2
+    ''' for the next day). The sibling shuttle form holds this calculation, so it runs there.
+    ''' </summary>
+    Sub Cal_Car(ByVal TDate As Date, ByVal ckNewday As Integer)
+        Using frm As New frmcarsetBeltalio
+            frm.Cal_Car(TDate, ckNewday)
+        End Using
+    End Sub
 End Class
