@@ -80,7 +80,7 @@ Partial Public Class frmIxreZo
         Me.xgp1.Visible = True : Me.xgp2.Visible = True
         Me.Refresh()
         If LoginTime.TypeProcess = 186 Then
-            If Case_ = 1 Then Call CallEvraTix()
+            If Case_ = 1 Then Call CallSaHAThai()
             If Case_ = 2 Then Call CallEvraTixDEP()
             Call Load_DataOption()
         Else

@@ -252,4 +252,153 @@ Partial Public Class frmIxreZo
         Next
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
+
+    ''' <summary>
+    ''' Reads the company's TAM_ConfigChie row into the boxes Data_SaveEdit writes from: the twelve
+    ''' "from,to,amount" bands, the incentive amounts, the leave numbers L1-L6 (SH1-SH6 under
+    ''' TypeProcess 186). With no row one is inserted, so Data_SaveEdit has a row to update.
+    ''' </summary>
+    Sub LoadConfig()
+        Try
+            ds_Table.Tables("TAM_ConfigChie").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = "SELECT   *  From TAM_ConfigChie  Where CompanyID= " & LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_ConfigChie", False)
+        If ds_Table.Tables("TAM_ConfigChie").Rows.Count > 0 Then
+            Dim R As DataRow = ds_Table.Tables("TAM_ConfigChie").Rows(0)
+            Dim S() As TextBox = {TXTS1, TXTS2, TXTS3, TXTS4, TXTS5, TXTS6, TXTS7, TXTS8, TXTS9, TXTS10, TXTS11, TXTS12}
+            Dim E() As TextBox = {TXTE1, TXTE2, TXTE3, TXTE4, TXTE5, TXTE6, TXTE7, TXTE8, TXTE9, TXTE10, TXTE11, TXTE12}
+            Dim B() As TextBox = {TXTB1, TXTB2, TXTB3, TXTB4, TXTB5, TXTB6, TXTB7, TXTB8, TXTB9, TXTB10, TXTB11, TXTB12}
+            For i As Integer = 1 To 12
+                Dim v() As String = (R("Config" & i) & ",,").Split(","c)
+                S(i - 1).Text = v(0) : E(i - 1).Text = v(1) : B(i - 1).Text = v(2)
+            Next
+            txtDE.Text = R("ConfigMoneyDe") & ""
+            TXTMoney.Text = R("ConfigMoney") & ""
+            txtTop.Text = R("TopDeMoney") & ""
+            Dim L() As TextBox = If(LoginTime.TypeProcess = 186, New TextBox() {SH1, SH2, SH3, SH4, SH5, SH6}, New TextBox() {L1, L2, L3, L4, L5, L6})
+            For i As Integer = 1 To 6
+                L(i - 1).Text = R("L" & i) & ""
+            Next
+        Else
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()
+            cmdsqlStr = " INSERT INTO  TAM_ConfigChie(CompanyID)  VALUES(?) "
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "NM", LoginTime.ID_Company)
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+            cExecute = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Amount for WDay years of service: the B value of the first band whose from-to range
+    ''' (TXTSn to TXTEn, both included) holds WDay; 0 when none does.
+    ''' </summary>
+    Function Cal_Age(ByVal WDay As Double) As Double
+        Dim S() As TextBox = {TXTS1, TXTS2, TXTS3, TXTS4, TXTS5, TXTS6, TXTS7, TXTS8, TXTS9, TXTS10, TXTS11, TXTS12}
+        Dim E() As TextBox = {TXTE1, TXTE2, TXTE3, TXTE4, TXTE5, TXTE6, TXTE7, TXTE8, TXTE9, TXTE10, TXTE11, TXTE12}
+        Dim B() As TextBox = {TXTB1, TXTB2, TXTB3, TXTB4, TXTB5, TXTB6, TXTB7, TXTB8, TXTB9, TXTB10, TXTB11, TXTB12}
+        For i As Integer = 0 To 11
+            If Val(B(i).Text) <> 0 AndAlso WDay >= Val(S(i).Text) AndAlso WDay <= Val(E(i).Text) Then Return Val(B(i).Text)
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Diligence incentive for the chosen period (ccb1 to ccb2), stored in TAP_DataChie under the
+    ''' chosen year, month and period. Every late arrival, early leave, absent day and day of the
+    ''' leave types set in L1-L6 counts once; each count takes txtDE off TXTMoney, at most txtTop.
+    ''' </summary>
+    Sub CallChi()
+        Dim D1 As Date = ccb1.Value.Date, D2 As Date = ccb2.Value.Date
+        Dim W As String = " and (TAM_TimeDay.WorkDay between '" & ConvertDate(D1) & "' and '" & ConvertDate(D2) & "') "
+        Try
+            ds_Table.Tables("Person").Clear()
+        Catch ex As Exception
+        End Try
+        sqlStr = LoginTime.sqlPersonName & " , PNT_Person.StartDate" & LoginTime.sqlForm & " INNER JOIN  TAP_DataTime ON  PNT_Person.PersonID =  TAP_DataTime.PersonID " & _
+                 LoginTime.L_Wh & " and ( TAP_DataTime.Ck_DiligentChi=0 or  TAP_DataTime.Ck_DiligentChi is null ) Order by PNT_Person.PersonCode "
+        da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        cExecute = New connExecute("")
+        Try
+            cmdsqlStr = "Delete TAP_DataChie  Where  Period_ =? and   Year_=? and Month_ =?  "
+            cExecute.BeginTransaction()
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "I", Val(ccmPeriod.Text & ""))
+            cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+            cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+        End Try
+        Dim LeaveNo() As TextBox = {L1, L2, L3, L4, L5, L6}
+        Dim n As Long = 0, nMax As Long = ds_Table.Tables("Person").Rows.Count
+        XtraProgressBar1.BarValue = 0
+        For Each Rd As DataRow In ds_Table.Tables("Person").Rows
+            n += 1
+            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                XtraProgressBar1.BarValue = Int(n / nMax * 100)
+                XtraProgressBar1.TextBegin = Rd("NName") & "... "
+                XtraProgressBar1.BarPerformStep(False)
+            End If
+            sqlStr = "SELECT sum(C_Late) as C1, sum(C_Beforce) as C2 From TAM_TimeDay Where Personid=" & Rd("PersonID") & W
+            da_Table.GetDataset(ds_Table, sqlStr, "ckChi", False)
+            Dim Late As Double = Val(ds_Table.Tables("ckChi").Rows(0)("C1") & "")
+            Dim Early As Double = Val(ds_Table.Tables("ckChi").Rows(0)("C2") & "")
+            ds_Table.Tables("ckChi").Clear()
+            sqlStr = "SELECT count(WorkDay) as C1 From TAM_TimeDay Where C_DayAbs_D>0 and Personid=" & Rd("PersonID") & W
+            da_Table.GetDataset(ds_Table, sqlStr, "ckChi", False)
+            Dim Absent As Double = Val(ds_Table.Tables("ckChi").Rows(0)("C1") & "")
+            ds_Table.Tables("ckChi").Clear()
+            Dim Leave As Double = 0
+            Dim Note As String = ""
+            For Each t As TextBox In LeaveNo
+                Dim k As Integer = Val(t.Text)
+                If k < 1 Or k > 21 Then Continue For
+                sqlStr = "SELECT count(WorkDay) as C1 From TAM_TimeDay Where (LeaveI" & k & " > 0 or LeaveD" & k & " > 0) and Personid=" & Rd("PersonID") & W
+                da_Table.GetDataset(ds_Table, sqlStr, "ckChi", False)
+                Dim c As Double = Val(ds_Table.Tables("ckChi").Rows(0)("C1") & "")
+                ds_Table.Tables("ckChi").Clear()
+                If c > 0 Then
+                    Leave += c
+                    Note &= If(Note = "", "", ",") & LoginTime.Leave(k) & "(" & c & ")"
+                End If
+            Next
+            Dim DeMoney As Double = (Late + Early + Absent + Leave) * Val(txtDE.Text)
+            If DeMoney > Val(txtTop.Text) Then DeMoney = Val(txtTop.Text)
+            Dim Total As Double = Val(TXTMoney.Text) - DeMoney
+            If Total < 0 Then Total = 0
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()
+            cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_, Late , Early , Money_, De_Money, fABsent, fL1, Note_, Total_) VALUES(?,?,?,?,?,?,?,?,?,?,?,?) "
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "NM", Rd("Personid"))
+            cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+            cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+            cExecute.sqlParameter_Value("@p4", "I", Val(ccmPeriod.Text & ""))
+            cExecute.sqlParameter_Value("@p5", "I", Late)
+            cExecute.sqlParameter_Value("@p6", "I", Early)
+            cExecute.sqlParameter_Value("@p7", "F", Val(TXTMoney.Text))
+            cExecute.sqlParameter_Value("@p8", "F", DeMoney)
+            cExecute.sqlParameter_Value("@p9", "F", Absent)
+            cExecute.sqlParameter_Value("@p10", "F", Leave)
+            cExecute.sqlParameter_Value("@p11", "NV", Note)
+            cExecute.sqlParameter_Value("@p12", "F", Total)
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+            cExecute = Nothing
+            Application.DoEvents()
+        Next
+        MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
 End Class
