@@ -191,4 +191,34 @@ Partial Public Class frmConfigCompany
     Private Sub XpGradientPanel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles XpGradientPanel1.Paint
 
     End Sub
+
+    ''' <summary>
+    ''' The special-setting dialogs get the login company and the three special-money names shown
+    ''' on this form.
+    ''' </summary>
+    Private Function SpecialNames() As String()
+        Return New String() {"", txt_Name_Special1.Text, txt_Name_Special2.Text, txt_Name_Special3.Text}
+    End Function
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim frm As New frmSetCompanyS
+        frm.Case_Process = 2
+        frm.TSp = SpecialNames()
+        frm.tmpID = LoginTime.ID_Company
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, Button3.Click
+        Dim frm As New FrmInTerF
+        frm.Case_Process = 2
+        frm.TSp = SpecialNames()
+        frm.tmpID = LoginTime.ID_Company
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim frm As New frmSettingSP
+        frm.S = SpecialNames()
+        frm.ShowDialog()
+    End Sub
 End Class

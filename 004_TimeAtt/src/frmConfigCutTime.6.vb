@@ -599,4 +599,27 @@ Partial Public Class frmConfigCutTime
                 Me.Close()
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Shows or hides the "no rounding" choices for normal days, holidays and annual holidays.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        CKNoCut_N.Visible = Not CKNoCut_N.Visible
+        CKNoCut_H.Visible = CKNoCut_N.Visible
+        CKNoCut_HD.Visible = CKNoCut_N.Visible
+    End Sub
+
+    ''' <summary>Late minutes rounded to absence (TAM_LateCuttoABS).</summary>
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim frm As New frmTAM_LateCuttoABS
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>Early-leave minutes rounded to absence: the same dialog on TAM_EarlyCuttoABS.</summary>
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim frm As New frmTAM_LateCuttoABS
+        frm.tableName = "TAM_EarlyCuttoABS"
+        frm.Text = Button4.Text
+        frm.ShowDialog()
+    End Sub
 End Class

@@ -792,4 +792,107 @@ Partial Public Class frmImportAllowExp0
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Financial KPI rows (EVP_MainEvolutionBySeftFarmper, what Button53 imports) of the chosen
+    ''' round for the employee, supervisor and form codes in TextBox17, TextBox16 and TextBox15.
+    ''' Returns False after telling which code is unknown.
+    ''' </summary>
+    Private Function FarmperKeys(ByRef PersonID As Double, ByRef EvlID As Double, ByRef SetID As Double) As Boolean
+        If ccmMonth.Text = "" Or cmbYear.Text = "" Or Txtno.Text = "" Then
+            MsgBox("กรุณาเลือกข้อมูล!!!")
+            Return False
+        End If
+        Dim Codes() As TextBox = {TextBox17, TextBox16}
+        Dim IDs(1) As Double
+        For i As Integer = 0 To 1
+            sql = "select PersonID from PNT_Person where PersonCode='" & Codes(i).Text.Replace("'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
+            Try
+                ds.Tables("Person").Clear()
+            Catch ex As Exception
+            End Try
+            da.GetDataset(ds, sql, "Person", False)
+            If ds.Tables("Person").Rows.Count = 0 Then
+                Codes(i).Focus()
+                MsgBox(If(i = 0, "ไม่มีรหัสลูกน้องนี้ กรุณาตรวจสอบ!!!", "ไม่มีรหัสหัวหน้านี้ กรุณาตรวจสอบ!!!"))
+                Return False
+            End If
+            IDs(i) = ds.Tables("Person").Rows(0)("PersonID")
+        Next
+        sql = "select set_id  from EVM_SetEvolution where set_Code='" & TextBox15.Text.Replace("'", "''") & "' "
+        Try
+            ds.Tables("setid").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds, sql, "setid", False)
+        If ds.Tables("setid").Rows.Count = 0 Then
+            TextBox15.Focus()
+            MsgBox("รหัสแบบฟอร์มนี้ไม่มีกรุณาตรวจสอบ")
+            Return False
+        End If
+        PersonID = IDs(0) : EvlID = IDs(1) : SetID = ds.Tables("setid").Rows(0)("set_id")
+        Return True
+    End Function
+
+    ''' <summary>Shows the imported Financial KPI rows of the three codes, as Button3 does for KPIs.</summary>
+    Private Sub Button51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button51.Click
+        Dim PersonID, EvlID, SetID As Double
+        If Not FarmperKeys(PersonID, EvlID, SetID) Then Exit Sub
+        sql = "SELECT PNT_Person_1.PersonCode as รหัสหัวหน้า , Pnt_person.PersonCode as รหัสลูกน้อง , EVM_SetEvolution.set_name as ชื่อแบบฟอร์ม, EVP_MainEvolutionBySeftFarmper.* " & _
+              " FROM EVP_MainEvolutionBySeftFarmper LEFT OUTER JOIN PNT_Person AS PNT_Person_1 ON EVP_MainEvolutionBySeftFarmper.mev_evl = PNT_Person_1.PersonID " & _
+              " LEFT OUTER JOIN PNT_Person ON EVP_MainEvolutionBySeftFarmper.PersonID = PNT_Person.PersonID " & _
+              " LEFT OUTER JOIN EVM_SetEvolution ON EVP_MainEvolutionBySeftFarmper.set_id = EVM_SetEvolution.set_id " & _
+              " where EVP_MainEvolutionBySeftFarmper.mon_id = " & ccmMonth.Value & " and EVP_MainEvolutionBySeftFarmper.yea_id = " & cmbYear.Value & _
+              " and EVP_MainEvolutionBySeftFarmper.mev_no = '" & Txtno.Text.Replace("'", "''") & "' and EVP_MainEvolutionBySeftFarmper.personid = " & PersonID & _
+              " and EVP_MainEvolutionBySeftFarmper.mev_evl = " & EvlID & " and EVP_MainEvolutionBySeftFarmper.set_id = " & SetID
+        Try
+            ds_table.Tables("Col4_5row").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds_table, sql, "Col4_5row", False)
+        GroupBox15.Visible = True
+        GridEX2.DataSource = ds_table.Tables("Col4_5row")
+        GridEX2.RetrieveStructure()
+    End Sub
+
+    ''' <summary>Deletes the imported Financial KPI rows of the three codes in the chosen round.</summary>
+    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
+        Dim PersonID, EvlID, SetID As Double
+        If Not FarmperKeys(PersonID, EvlID, SetID) Then Exit Sub
+        cExecute = New connExecute("")
+        Try
+            cExecute.sqlStr = " Delete from EVP_MainEvolutionBySeftFarmper Where mev_evl = ? and PersonID = ? and set_id = ? and yea_id = ? and mon_id = ? and mev_no = ? "
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "NM", EvlID)
+            cExecute.sqlParameter_Value("@p2", "NM", PersonID)
+            cExecute.sqlParameter_Value("@p3", "NM", SetID)
+            cExecute.sqlParameter_Value("@p4", "NM", cmbYear.Value)
+            cExecute.sqlParameter_Value("@p5", "NM", ccmMonth.Value)
+            cExecute.sqlParameter_Value("@p6", "NV", Txtno.Text)
+            cExecute.ExecuteNonQuery()
+            MsgBox("บันทึกสำเร็จ")
+        Catch ex As Exception
+            MsgBox("บันทึกไม่สำเร็จ กรุณาตรวจสอบ")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Competency sheet of the chosen round, one column per topic (ExportExcelstdcompe). The
+    ''' round's rows are loaded into "Export" first, which sizes the sheet.
+    ''' </summary>
+    Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button46.Click
+        If ccmMonth.Text = "" Or cmbYear.Text = "" Or Txtno.Text = "" Then
+            MsgBox("กรุณาเลือกข้อมูล!!!")
+            Exit Sub
+        End If
+        sql = "SELECT EVP_MainEvolution.mev_id FROM EVP_MainEvolution LEFT OUTER JOIN EVP_DetailEvolution ON EVP_MainEvolution.mev_id = EVP_DetailEvolution.mev_id " & _
+              " where EVP_MainEvolution.mon_id = " & ccmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & _
+              " and EVP_MainEvolution.mev_no = '" & Replace(Txtno.Text, "'", "''") & "'"
+        Try
+            ds_table.Tables("Export").Clear()
+        Catch ex As Exception
+        End Try
+        da.GetDataset(ds_table, sql, "Export", False)
+        ExportExcelstdcompe()
+    End Sub
 End Class
