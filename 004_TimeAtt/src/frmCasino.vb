@@ -19,4 +19,11 @@ Public Class frmCasino
         Defaults.Add("TotalTime", "00:00")
         Defaults.Add("Note_", "")
     End Sub
+
+    ' The minutes follow the time typed as hours:minutes, e.g. 01:30 is 90.
+    Private Sub gexEdit_CellUpdated(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gexEdit.CellUpdated
+        If e.Column.Key <> "TotalTime" Then Exit Sub
+        Dim part() As String = (gexEdit.GetValue("TotalTime") & "").Replace(".", ":").Split(":"c)
+        gexEdit.SetValue("TotalMinute", CInt(Val(part(0))) * 60 + If(part.Length > 1, CInt(Val(part(1))), 0))
+    End Sub
 End Class
