@@ -126,7 +126,7 @@ Partial Public Class FrmSummer
             ' Every selected employee's saved TAP_SUMMER row is deleted and committed before any
             ' figures are worked out. An employee later skipped through JumpEmp therefore ends the
             ' run with no row at all.
-            cmdsqlStr = "Delete From TAP_SUMMER  Where PersonID=" & row.Item("PersonID")
+            cmdsqlStr = "Delete From " & SummerTable & "  Where PersonID=" & row.Item("PersonID")
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.Transaction()
@@ -829,6 +829,9 @@ Partial Public Class FrmSummer
 
             cmdsqlStr = " INSERT INTO TAP_SUMMER (PersonID,Age_P,Day_P,Month_P,NewSummer,OldSummer,UserSumer," & _
             "MoveSummer,TotalMoveSummer,TTotalMoveSummer,CutL1,TotalSalaryPay,Memo_,TmpData1,TmpData2) VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)  "
+            ' The monthly table keeps the year in Y_ instead of the two spare fields.
+            If SummerTable <> "TAP_SUMMER" Then cmdsqlStr = " INSERT INTO " & SummerTable & " (PersonID,Age_P,Day_P,Month_P,NewSummer,OldSummer,UserSumer," & _
+                "MoveSummer,TotalMoveSummer,TTotalMoveSummer,CutL1,TotalSalaryPay,Memo_,Y_) VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?)  "
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             ' Values are added in the column order of the INSERT. Keep them in step when adding or
@@ -873,8 +876,12 @@ Partial Public Class FrmSummer
             ' The salary is formatted with the CkDigi pattern before it is saved.
             cExecute.sqlParameter_Value("@p12", "F", Format(Salary, CkDigi))
             cExecute.sqlParameter_Value("@p13", "NV", CdDoy)
-            cExecute.sqlParameter_Value("@p14", "NV", Tan(1))
-            cExecute.sqlParameter_Value("@p15", "NV", Tan(2))
+            If SummerTable = "TAP_SUMMER" Then
+                cExecute.sqlParameter_Value("@p14", "NV", Tan(1))
+                cExecute.sqlParameter_Value("@p15", "NV", Tan(2))
+            Else
+                cExecute.sqlParameter_Value("@p14", "I", ccMStop.Value.Year)
+            End If
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
