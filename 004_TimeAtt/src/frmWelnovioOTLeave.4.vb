@@ -9,6 +9,18 @@ Partial Public Class frmWelnovioOTLeave
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' The approval-status pictures of gexLeaveForm, one per status code; the original pictures are
+    ''' not part of the sources, so each is a blank placeholder.
+    ''' </summary>
+    Sub LoadImgStatus()
+        Dim il As New ImageList
+        For Each code As String In New String() {"1", "2", "3", "4", "5", "6", "A", "N", "R", "P"}
+            il.Images.Add(code, New Bitmap(16, 16))
+        Next
+        gexLeaveForm.ExternalImageList = il
+    End Sub
+
+    ''' <summary>
     ''' Loads approved leave forms whose HR note contains the chosen approval date, applies the
     ''' group or employee filter, fills status and type text, and binds gexLeaveForm.
     ''' </summary>
