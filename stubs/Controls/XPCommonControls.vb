@@ -6,6 +6,7 @@ Namespace mdobler.XPCommonControls
     ''' <summary>A panel whose background is a linear gradient from StartColor to EndColor.</summary>
     Public Class XPGradientPanel
         Inherits Panel
+        Implements System.ComponentModel.ISupportInitialize
 
         Private _startColor As Color = SystemColors.Control
         Private _endColor As Color = SystemColors.Control
@@ -13,6 +14,13 @@ Namespace mdobler.XPCommonControls
 
         Public Sub New()
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
+        End Sub
+
+        ' The designer brackets its settings with these; the panel needs no deferred work.
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
         Public Property StartColor() As Color
