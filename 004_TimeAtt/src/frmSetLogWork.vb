@@ -50,6 +50,16 @@ Public Class frmSetLogWork
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Dim err As String = SaveRows()
+        If err <> "" Then
+            MessageBox.Show(TMsg.ไม่สามารถบันทึกได้ & vbCrLf & err, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    ''' <summary>Writes the changed rows in one transaction and reloads; returns "" or the error.</summary>
+    Friend Function SaveRows() As String
         gexPerson.UpdateData()
         Dim cExec As New connExecute("")
         Try
@@ -75,12 +85,11 @@ Public Class frmSetLogWork
             cExec.Commit()
         Catch ex As Exception
             cExec.Rollback()
-            MessageBox.Show(TMsg.ไม่สามารถบันทึกได้ & vbCrLf & ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            Return ex.Message
         End Try
         LoadData()
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
-    End Sub
+        Return ""
+    End Function
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
