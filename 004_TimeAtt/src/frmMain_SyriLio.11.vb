@@ -469,7 +469,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 #End Region
 
-    Private Sub MTWorkcenter4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MTWorkcenter4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MTWorkcenter4.Click
         ' Branch order matters only between 336 and 252. The fallback passes Case_ = 2 to
         ' "WorkCenterEmp", unlike MTWorkcenter3's fallback, which passes no Case_.
         If LoginTime.TypeProcess = 336 Then
@@ -488,7 +488,7 @@ Partial Public Class frmMain_SyriLio
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem29.Click
         Dim fm As New frmWelnovioOTLeave
         fm.MdiParent = Me
         fm.case_ = WelnoVioOT.type_OT
@@ -496,19 +496,19 @@ Partial Public Class frmMain_SyriLio
         fm.Show()
     End Sub
 
-    Private Sub MT_Audit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MT_Audit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit2.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Audit2"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MT_Audit1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MT_Audit1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit1.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Audit1"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MT_Audit3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MT_Audit3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit3.Click
         ' All three branches open the same report with Code_Report "196". They differ only in
         ' Case_: 101 for TypeProcess 126, 2 for kiT, and 100 otherwise.
         If LoginTime.TypeProcess = 126 Then
@@ -589,7 +589,7 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem37.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "QTY1"
         frm.ShowDialog()
@@ -601,13 +601,13 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem38.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Norrarix"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MT_Audit4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MT_Audit4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit4.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Audit4"
         ' The checks run in order, so a later match overrides an earlier one. When Ck_TransferCMID
@@ -732,7 +732,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub ToolStripMenuItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem39.Click
         ' SelnoVia_TextFile uses FrmReport2 with the "ShutDown" report. Every other type uses
         ' FrmReport with "Mog2".
         If LoginTime.TypeProcess = ProcessReport.SelnoVia_TextFile Then
@@ -747,7 +747,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub ExportExcel_CP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportExcel_CP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportExcel_CP.Click
         Dim frm As New frmExportCP
         frm.ShowDialog()
     End Sub
@@ -759,7 +759,7 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub MMOT1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MMOT1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MMOT1.Click
         Dim frm2 As New FrmReport
         frm2.rpt_Name = "QUATELIO"
         frm2.ShowDialog()
@@ -770,27 +770,27 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem41.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "EvteLorR1"
         frm.ShowDialog()
     End Sub
 
-    Private Sub CommandBarButtonItem319_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CommandBarButtonItem319_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem319_1.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "ByTime"
         frm.Code_Report = "2022"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MT_Audit5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MT_Audit5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit5.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Audit6"
         frm.ShowDialog()
     End Sub
 
 
-    Private Sub Mposition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mposition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mposition.Click
         ' QuavoRo gets the "ObviNex" report in place of the standard "Mposition" one.
         If LoginTime.TypeProcess = ProcessReport.QuavoRo Then
             Dim Frm As New FrmReport
@@ -852,7 +852,7 @@ Partial Public Class frmMain_SyriLio
         fm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem46.Click
         Dim Frm As New FrmReport
         Frm.rpt_Name = "Ku1"
         Frm.ShowDialog()

@@ -41,7 +41,7 @@ Partial Public Class frmMain_SyriLio
     ''' This opens the same leave-summary report and code "213" as NTM3_Click, but it also sets
     ''' Case_ to 3. That is the only difference between the two menu entries.
     ''' </summary>
-    Private Sub ToolStripMenuItem49_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem49_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem49.Click
         Dim frm As New FrmReport
         frm.rpt_Name = ModulBut.Report_Name.รายงานสรุปใบลางาน
         frm.Code_Report = "213"
@@ -102,7 +102,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub MT_CenRaldavan_Click(sender As Object, e As EventArgs)
+    Private Sub MT_CenRaldavan_Click(sender As Object, e As EventArgs) Handles MT_CenRaldavan.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "CT-ACC"
         frm.ShowDialog()
@@ -197,7 +197,7 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub MProcess3_Click(sender As Object, e As EventArgs)
+    Private Sub MProcess3_Click(sender As Object, e As EventArgs) Handles MProcess3.Click
         Dim frm As New FrmReport
         frm.rpt_Name = ModulBut.Report_Name.รายงานข้อมูลหลังประมวลผลแยกตามพนักงาน
         frm.Code_Report = "rptTimeProcessDayByEmp_3byHour"
@@ -209,7 +209,7 @@ Partial Public Class frmMain_SyriLio
     ''' <summary>
     ''' Only type 268 opens a report from this item.
     ''' </summary>
-    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
         If LoginTime.TypeProcess = 268 Then
             Dim fm As New FrmReport
             fm.rpt_Name = "Reaxt3"
@@ -242,7 +242,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
 
-    Private Sub MakeTimeToNewComapnyToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MakeTimeToNewComapnyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MakeTimeToNewComapnyToolStripMenuItem.Click
         Dim fm As New frmCopyDataToNewCompany
         fm.ShowDialog()
     End Sub
@@ -250,7 +250,7 @@ Partial Public Class frmMain_SyriLio
     ''' <summary>
     ''' Case_ is set before Show so the form has it when it first loads.
     ''' </summary>
-    Private Sub MakeTimeinoutShow_Click(sender As Object, e As EventArgs)
+    Private Sub MakeTimeinoutShow_Click(sender As Object, e As EventArgs) Handles MakeTimeinoutShow.Click
         Dim fm As New frmBeforeProcess
         fm.MdiParent = Me
         fm.Case_ = 1
@@ -262,14 +262,14 @@ Partial Public Class frmMain_SyriLio
     ''' This is the same report as ToolStripMenuItem49_Click but with no Case_ value, so FrmReport
     ''' keeps its own default for Case_.
     ''' </summary>
-    Private Sub NTM3_Click(sender As Object, e As EventArgs)
+    Private Sub NTM3_Click(sender As Object, e As EventArgs) Handles NTM3.Click
         Dim frm As New FrmReport
         frm.rpt_Name = ModulBut.Report_Name.รายงานสรุปใบลางาน
         frm.Code_Report = "213"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuCheckin_Click(sender As Object, e As EventArgs)
+    Private Sub MenuCheckin_Click(sender As Object, e As EventArgs) Handles MenuCheckin.Click
         Dim fm As New FrmReport2
         fm.rpt_Name = "VSTCS"
         fm.ShowDialog()
@@ -361,7 +361,7 @@ Partial Public Class frmMain_SyriLio
         fm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem52_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem52_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem52.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "rptTotalMonth"
         frm.ShowDialog()
@@ -371,7 +371,7 @@ Partial Public Class frmMain_SyriLio
     ''' Types 370, 378 and 379 share the per-employee OT monthly report, and every other type gets
     ''' rptTotalMonthCh.
     ''' </summary>
-    Private Sub mnuCh1_Click(sender As Object, e As EventArgs)
+    Private Sub mnuCh1_Click(sender As Object, e As EventArgs) Handles mnuCh1.Click
         If LoginTime.TypeProcess = 370 Or LoginTime.TypeProcess = 378 Or LoginTime.TypeProcess = 379 Then
             Dim frm As New FrmReport
             frm.rpt_Name = "rptTotalMonthChOTEmp"
@@ -385,7 +385,7 @@ Partial Public Class frmMain_SyriLio
       
     End Sub
 
-    Private Sub mnuCh2_Click(sender As Object, e As EventArgs)
+    Private Sub mnuCh2_Click(sender As Object, e As EventArgs) Handles mnuCh2.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "rptTotalMonthChOT"
         frm.ShowDialog()
@@ -398,13 +398,13 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub MenuExportExcel_Melrato1_Click(sender As Object, e As EventArgs)
+    Private Sub MenuExportExcel_Melrato1_Click(sender As Object, e As EventArgs) Handles MenuExportExcel_Cattalor_byPerson.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "ExportExcel_Melrato_byPerson"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuExportExcel_Melrato_byMaker_Click(sender As Object, e As EventArgs)
+    Private Sub MenuExportExcel_Melrato_byMaker_Click(sender As Object, e As EventArgs) Handles MenuExportExcel_Cattalor_byMaker.Click
 
         Dim frm As New FrmReport
         frm.rpt_Name = "ExportExcel_Melrato_byMaker"
