@@ -228,7 +228,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     ''' <summary>
-    ''' This is the only handler here wired through a Handles clause. It opens the report only for
+    ''' It opens the report only for
     ''' type 286, and the click does nothing for any other type.
     ''' </summary>
     Private Sub CommandBarButtonItem452_Click(sender As Object, e As EventArgs) Handles CommandBarButtonItem452.Click
