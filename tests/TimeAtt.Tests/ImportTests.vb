@@ -16,9 +16,9 @@ End Class
 <Collection("db")>
 Public Class ImportTests
     Public Sub New(ByVal db As SqlServerFixture)
-        SqlServerFixture.Run("if object_id('PNT_Person') is null create table PNT_Person (PersonID numeric(18,0) primary key, PersonCode nvarchar(50), PersonCardID nvarchar(50), Resignstatus int, chkDeletePerson int)",
+        SqlServerFixture.Run("if object_id('PNT_Person') is null create table PNT_Person (PersonID numeric(18,0) primary key, PersonCode nvarchar(50), PersonCardID nvarchar(50), CompanyID int, ResignStatus int, chkDeletePerson int, InitialID int, PositionID int, Cmb1ID int, Cmb2ID int, Cmb3ID int, Cmb4ID int, Cmb5ID int, Cmb6ID int, FnameT nvarchar(50), LnameT nvarchar(50), FnameE nvarchar(50), LnameE nvarchar(50))",
             "delete from PNT_Person",
-            "insert into PNT_Person values (10, 'E010', 'C010', 1, 1)",
+            "insert into PNT_Person (PersonID, PersonCode, PersonCardID, ResignStatus, chkDeletePerson) values (10, 'E010', 'C010', 1, 1)",
             "if object_id('TAP_RefundAnnal') is null create table TAP_RefundAnnal (PersonID numeric(11,0) not null, Year_ int not null, Month_ int not null, Period_ int not null, Status int not null, Money_Refund float null, fL1 nvarchar(50) null, Note_ nvarchar(250) null)",
             "if object_id('TAP_TimeInOut') is null create table TAP_TimeInOut (ID_Card varchar(20) not null, DateInOut datetime not null, ID_SInOut int null, StatusDel bit null, DateI datetime null, UserChange varchar(100) null, MachineNo varchar(10) null, AddMemo varchar(200) null)")
     End Sub
