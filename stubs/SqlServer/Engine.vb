@@ -66,28 +66,43 @@ Public Class Engine
     ' ---- transactions ----
     Public ReadOnly Property InTransaction As Boolean
         Get
-            Return SQLitePCL.raw.sqlite3_get_autocommit(conn.Handle) = 0
+            Return beginPending OrElse SQLitePCL.raw.sqlite3_get_autocommit(conn.Handle) = 0
         End Get
     End Property
 
     ' @@TRANCOUNT: a BEGIN inside a transaction only counts; the outermost COMMIT commits
     Private tranCount As Integer
+    ' A transaction takes SQLite's write lock with its first statement, not at BEGIN; when the first batch of a
+    ' transaction fails as a whole, nothing was done, so the lock is let go again (SQL Server undoes a failed
+    ' statement and locks only what a statement touches, so a transaction the client leaves open after a failed
+    ' statement does not stop the other connections).
+    Private beginPending, lockTakenInBatch As Boolean
 
     Public Sub Begin()
-        ' IMMEDIATE: the write lock is taken at once, so a transaction never has to upgrade a stale read
-        If Not InTransaction Then Run("BEGIN IMMEDIATE") : tranCount = 0
+        If Not InTransaction Then beginPending = True : tranCount = 0
         tranCount += 1
+    End Sub
+
+    ' IMMEDIATE: the write lock is taken at once, so a transaction never has to upgrade a stale read
+    Private Sub TakeWriteLock()
+        If Not beginPending Then Return
+        beginPending = False : lockTakenInBatch = True
+        Run("BEGIN IMMEDIATE")
     End Sub
 
     Public Sub Commit()
         If Not InTransaction Then Throw New InvalidOperationException("The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.")
         tranCount -= 1
-        If tranCount <= 0 Then Run("COMMIT") : LastEndWasCommit = True : tranCount = 0
+        If tranCount <= 0 Then EndTransaction("COMMIT") : LastEndWasCommit = True : tranCount = 0
     End Sub
 
     Public Sub Rollback()
         If Not InTransaction Then Throw New InvalidOperationException("The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.")
-        Run("ROLLBACK") : LastEndWasCommit = False : tranCount = 0
+        EndTransaction("ROLLBACK") : LastEndWasCommit = False : tranCount = 0
+    End Sub
+
+    Private Sub EndTransaction(sql As String)
+        If beginPending Then beginPending = False Else Run(sql)
     End Sub
 
     ''' <summary>Resets the session: open transaction rolled back, SET options and #temp tables gone.</summary>
@@ -111,6 +126,7 @@ Public Class Engine
             Next
         End If
         stopBatch = False
+        lockTakenInBatch = False
         Try
             Dim units = SplitStatements(Tokenize(sql))
             Dim i = 0
@@ -121,6 +137,10 @@ Public Class Engine
             results.Add(ErrorOf(ex))
             If Trace Then Console.Error.WriteLine("[" & Spid & "] error: " & ex.Message)
         End Try
+        If lockTakenInBatch AndAlso results.Count > 0 AndAlso results.All(Function(r) TypeOf r Is StatementError) AndAlso
+           SQLitePCL.raw.sqlite3_get_autocommit(conn.Handle) = 0 Then
+            Run("ROLLBACK") : beginPending = True
+        End If
         Return results
     End Function
 
@@ -612,6 +632,7 @@ Public Class Engine
             If bulkTable Is Nothing Then Throw New InvalidOperationException("A bulk load came without INSERT BULK.")
             Dim own = Not InTransaction
             If own Then Begin()
+            TakeWriteLock()
             Try
                 Using cmd = conn.CreateCommand()
                     cmd.CommandText = "INSERT INTO " & New Tok("q"c, bulkTable).Sql() & " (" & String.Join(", ", columns.Select(Function(c) New Tok("q"c, c).Sql())) &
@@ -640,6 +661,7 @@ Public Class Engine
     ''' <summary>Runs one SQLite statement; @names in it are bound from the batch's parameters and variables.
     ''' A client's query gives typed columns; <paramref name="plain"/> asks for the bare values (the server's own look-ups).</summary>
     Public Function Run(sql As String, Optional plain As Boolean = False, Optional t As String = Nothing, Optional t2 As String = Nothing) As Object
+        TakeWriteLock()
         If Trace Then Console.Error.WriteLine("[" & Spid & "] " & sql)
         Using cmd = conn.CreateCommand()
             cmd.CommandText = sql

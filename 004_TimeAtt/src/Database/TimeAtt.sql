@@ -56,6 +56,21 @@ CREATE TABLE [dbo].[ADM_ckReport_Telrovik] (
 )
 GO
 
+CREATE TABLE [dbo].[ADM_ExcelTAM] (
+	[ID_Excel] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Code_L] [int] NULL,
+	[Type_Columns] [nvarchar](5) NULL,
+	[Columns_Excel] [nvarchar](50) NULL,
+	[Columns_T] [nvarchar](50) NULL,
+	[Columns_E] [nvarchar](50) NULL,
+	[Join_Table] [nvarchar](250) NULL,
+	[TA] [bit] NULL,
+	[PN] [bit] NULL,
+	[PR] [bit] NULL,
+	CONSTRAINT [PK_ADM_ExcelTAM] PRIMARY KEY CLUSTERED ([ID_Excel])
+)
+GO
+
 CREATE TABLE [dbo].[ADM_GroupSys] (
 	[ID_Group_SYS] [numeric](18, 0) NULL
 )
