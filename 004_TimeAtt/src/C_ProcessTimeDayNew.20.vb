@@ -401,6 +401,53 @@ L10:
         '-----------------ot 3
     End Sub
     ''' <summary>
+    ''' Overtime after the shift, recorded as "B1" (OTB1-OTB6). The window runs from shift end to
+    ''' the clock-out. An "E" request for the day limits it to the requested times; without one,
+    ''' overtime is counted only when ckOTPerson grants it automatically.
+    ''' </summary>
+    Sub OT_4(ByVal TDate As Date, ByVal ckOTPerson As Boolean)
+        Dim drOT As DataRow
+        Dim TmpTimeIn, TmpTimeOut As DateTime
+        ' Needs a clock-out, and no missing-clock-out flag.
+        If Process_in_Day.CkTimeOut = False Then Exit Sub
+        If Process_in_Day.CkNO_TimeOut Then Exit Sub
+        If Process_in_Day.Time_Out = Nothing Then Exit Sub
+
+        draOTNormal = ds_Table.Tables("TAP_OTNormal").Select(" TypeOT='E' and ( OT_Date >= '" & ConvertDateF(TDate) & "' AND  OT_Date <= '" & ConvertDateF(TDate) & "') " & CkOTNormal_Hospital)
+        If draOTNormal.Length > 0 Then
+            ' Only the first matching request is used.
+            drOT = draOTNormal(0)
+            Process_in_Day.ID_JobOT = Val(drOT("ID_JobOT") & "")
+            Process_in_Day.Type_OT = drOT("Type_OT")
+            Process_in_Day.CKRequestOT = True
+            TmpTimeIn = CDateTime(TDate, drOT("OT_TimeS"))
+            ' A start before SinceIn belongs to the next day, as after a night shift.
+            If TmpTimeIn < Shift_in_Day1.SinceIn Then TmpTimeIn = TmpTimeIn.AddDays(1)
+            ' An end at or before the start falls on the next day.
+            If drOT("OT_TimeS") >= drOT("OT_TimeE") Then
+                TmpTimeOut = CDateTime(TmpTimeIn.AddDays(1), drOT("OT_TimeE"))
+            Else
+                TmpTimeOut = CDateTime(TmpTimeIn, drOT("OT_TimeE"))
+            End If
+            Process_in_Day.RequiemOTE_In = TmpTimeIn
+            Process_in_Day.RequiemOTE_Out = TmpTimeOut
+        ElseIf ckOTPerson Then
+            TmpTimeIn = Shift_in_Day1.TimeOut
+            TmpTimeOut = Process_in_Day.Time_Out
+        Else
+            Exit Sub
+        End If
+
+        ' Only time from shift end up to the clock-out counts.
+        If TmpTimeIn < Shift_in_Day1.TimeOut Then TmpTimeIn = Shift_in_Day1.TimeOut
+        If Not Process_in_Day.CkNO_TimeIn And Process_in_Day.Time_in <> Nothing Then
+            If TmpTimeIn < Process_in_Day.Time_in Then TmpTimeIn = Process_in_Day.Time_in
+        End If
+        If TmpTimeOut > Process_in_Day.Time_Out Then TmpTimeOut = Process_in_Day.Time_Out
+        If TmpTimeIn >= TmpTimeOut Then Exit Sub
+        Cal_OT_person.Cal_ROT(TmpTimeIn, TmpTimeOut, Process_in_Day, "B1", Companysetup, Process_in_Day.TypeOT, drEmp)
+    End Sub
+    ''' <summary>
     ''' Planned evening overtime from requests of TypeOT 'E'. Only row 0 is used.
     ''' </summary>
     Public Sub CalPMPO(ByVal TDate As DateTime)

@@ -22,8 +22,6 @@ Partial Public Class C_ProcessTimeDayNew
     Function Ck_TranFreShift_NExT(ByVal TDate As Date, ByVal ShiftCode As String) As String
         Return ShiftCode
     End Function
-    Sub OT_4(ByVal Tdate As Date, ByVal ckOTPerson As Boolean)
-    End Sub
     Sub Shift_Cal(ByVal TDate As Date)
     End Sub
     Sub Move_BirthDate(ByVal WorkDay As Date)
