@@ -2930,6 +2930,7 @@ CREATE TABLE [dbo].[TAP_LeaveHistory] (
 	[Beforce_TimeOUT] [int] NULL,
 	[C_Beforce] [float] NULL,
 	[C_DayABS_D] [float] NULL,
+	[Late_Alert] [int] NULL,
 	CONSTRAINT [PK_TAP_LeaveHistory] PRIMARY KEY CLUSTERED ([ID_LeaveHistory])
 )
 GO
@@ -2988,12 +2989,6 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[User_Approve] [varchar](150) NULL,
 	[Type_OT] [float] NULL,
 	[CreatePersonID] [numeric](18, 0) NULL,
-	[Cmb1NameT] [nvarchar](100) NULL,
-	[Cmb2NameT] [nvarchar](100) NULL,
-	[Cmb3NameT] [nvarchar](100) NULL,
-	[Cmb4NameT] [nvarchar](100) NULL,
-	[Cmb5NameT] [nvarchar](100) NULL,
-	[Cmb6NameT] [nvarchar](100) NULL,
 	[CkOT] [int] NULL,
 	[Cmb2Id] [numeric](18, 0) NULL,
 	[HRAppDate] [datetime] NULL,
@@ -3016,12 +3011,6 @@ CREATE TABLE [dbo].[TAP_OTSpecial] (
 	[OT_Food] [nvarchar](250) NULL,
 	[OT_Special] [nvarchar](250) NULL,
 	[UserObmevik] [varchar](100) NULL,
-	[Cmb1NameT] [nvarchar](100) NULL,
-	[Cmb2NameT] [nvarchar](100) NULL,
-	[Cmb3NameT] [nvarchar](100) NULL,
-	[Cmb4NameT] [nvarchar](100) NULL,
-	[Cmb5NameT] [nvarchar](100) NULL,
-	[Cmb6NameT] [nvarchar](100) NULL,
 	[Timein] [nvarchar](5) NULL,
 	[Timeout] [nvarchar](5) NULL,
 	[A] [nvarchar](250) NULL,
