@@ -3,9 +3,9 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region " Steps whose rules are not in the sources "
     ' The day process calls these steps, but no file holds their rules, and neither their names nor
-    ' their callers tell them. Each leaves the day as the common steps computed it: no site
-    ' adjustment, no extra overtime, no transfer of shift. The functions return that same "nothing
-    ' to change" answer to their callers.
+    ' their callers tell them; nearly all run only for one customer's TypeProcess. Each leaves the
+    ' day as the common steps computed it: no site adjustment, no extra overtime, no transfer of
+    ' shift. The functions return that same "nothing to change" answer to their callers.
 
     Function CKIncomFixPositionSkito() As Double
         Return 0
@@ -98,9 +98,26 @@ Partial Public Class C_ProcessTimeDayNew
     End Sub
     Sub ObmevikOT_ฟูจิอาหาร()
     End Sub
-    Sub ShowTimeinDay_CaseUset_noIn_noOut()
-    End Sub
     Sub ck_AddSP1_2_3()
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' After the day is worked out, an employee who need not punch in (CkTimeIn off in the
+    ''' employee record) is shown the shift start as the day's time in, and one who need not punch
+    ''' out (CkTimeOut off) the shift end as the time out, on a normal working day with a shift and
+    ''' no full-day leave. Punches already read are kept. The caller skips this when the company
+    ''' setting Ck_TimeIn_outNot_Show hides those times.
+    ''' </summary>
+    Sub ShowTimeinDay_CaseUset_noIn_noOut()
+        If Process_in_Day.TypeOT <> "N" Then Exit Sub
+        If Not Shift_in_Day1.Shift_Type Then Exit Sub
+        If Process_in_Day.CkTypeLeave_Full Then Exit Sub
+        If drEmp("CkTimeIn") = False And Process_in_Day.Time_in = Nothing Then
+            Process_in_Day.Time_in = Shift_in_Day1.TimeIn
+        End If
+        If drEmp("CkTimeOut") = False And Process_in_Day.Time_Out = Nothing Then
+            Process_in_Day.Time_Out = Shift_in_Day1.TimeOut
+        End If
+    End Sub
 End Class
