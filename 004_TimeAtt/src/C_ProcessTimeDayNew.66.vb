@@ -98,8 +98,6 @@ Partial Public Class C_ProcessTimeDayNew
     End Sub
     Sub ObmevikOT_ฟูจิอาหาร()
     End Sub
-    Sub ck_AddSP1_2_3()
-    End Sub
 #End Region
 
     ''' <summary>
@@ -109,6 +107,22 @@ Partial Public Class C_ProcessTimeDayNew
     ''' no full-day leave. Punches already read are kept. The caller skips this when the company
     ''' setting Ck_TimeIn_outNot_Show hides those times.
     ''' </summary>
+    ''' <summary>
+    ''' Adds the amounts keyed in for this person and day (TAP_SpecialDay, loaded as Special_F123)
+    ''' to Special1-3: Special_F1-F3 on the day's first shift, Special_F1_S2-F3_S2 on the second.
+    ''' Only the first row for the day is read.
+    ''' </summary>
+    Sub ck_AddSP1_2_3()
+        If Not ds_Table.Tables.Contains("Special_F123") Then Exit Sub
+        Dim dra() As DataRow = ds_Table.Tables("Special_F123").Select("Special_Date = #" & Process_in_Day.WorkDay.ToString("MM/dd/yyyy", M_Declared.CIEn) & "#")
+        If dra.Length <= 0 Then Exit Sub
+        Dim S2 As String = ""
+        If Process_in_Day.OrderShift_in_day = "2" Then S2 = "_S2"
+        Process_in_Day.Special1 = Process_in_Day.Special1 + Val(dra(0)("Special_F1" & S2) & "")
+        Process_in_Day.Special2 = Process_in_Day.Special2 + Val(dra(0)("Special_F2" & S2) & "")
+        Process_in_Day.Special3 = Process_in_Day.Special3 + Val(dra(0)("Special_F3" & S2) & "")
+    End Sub
+
     Sub ShowTimeinDay_CaseUset_noIn_noOut()
         If Process_in_Day.TypeOT <> "N" Then Exit Sub
         If Not Shift_in_Day1.Shift_Type Then Exit Sub
