@@ -255,7 +255,7 @@ Namespace Janus.Windows.GridEX
         End Sub
     End Class
 
-    ''' <summary>Columns by index or key; a key not held gives Nothing.</summary>
+    ''' <summary>Columns by index or key; a key not held gives Nothing, unless the grid's layout string is missing.</summary>
     Public Class GridEXColumnCollection
         Inherits GridEXItems(Of GridEXColumn)
         Friend Table As GridEXTable
@@ -274,6 +274,8 @@ Namespace Janus.Windows.GridEX
             Return c
         End Function
         Protected Overrides Function Make(key As String) As GridEXColumn
+            ' A grid whose designer layout came without its layout string keeps the columns the code names.
+            If Table IsNot Nothing AndAlso Table.Grid IsNot Nothing AndAlso Table.Grid.LayoutMissing Then Return New GridEXColumn(key) With {.Auto = True}
             Return Nothing
         End Function
         Protected Overrides Sub Attach(x As GridEXColumn)
@@ -751,10 +753,12 @@ Namespace Janus.Windows.GridEX
             End Get
             Set(v As GridEXLayout)
                 _layout = v
+                LayoutMissing = v IsNot Nothing AndAlso String.IsNullOrEmpty(v.LayoutString)
                 If v IsNot Nothing Then LayoutData = v.LayoutString
             End Set
         End Property
         Private _layout As GridEXLayout
+        Friend LayoutMissing As Boolean
         Public ReadOnly Property Layouts As New GridEXItems(Of GridEXLayout)
         Public Property GridLineColor As Color
             Get
