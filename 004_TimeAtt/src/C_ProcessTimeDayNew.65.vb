@@ -13,6 +13,16 @@ Partial Public Class C_ProcessTimeDayNew
         Dim drP() As DataRow = ds_Table.Tables("DataTime").Select("PersonID = " & TmpPersonID)
         If drP.Length = 0 Then Throw New System.Exception(TMsg.ไม่มีการตั้งค่าใน_DataTime)
         drEmp = drP(0)
+        ' The person's automatic OT settings (TAP_OTAuto): OT before work once the clock-in is
+        ' OTAutoBeforecMinute or more minutes early, and OT on rest days and holidays. NULL reads
+        ' as off.
+        Dim drA() As DataRow = ds_Table.Tables("TAP_OTAUTO").Select("PersonID = " & TmpPersonID)
+        ckotAutobyEmp(1) = False : ckotAutobyEmp(2) = False : OTAUTOBeforcebyEMP = 0
+        If drA.Length > 0 Then
+            ckotAutobyEmp(1) = (drA(0)("CK_OTAutoBeforec") & "") = "True"
+            ckotAutobyEmp(2) = (drA(0)("CK_OTAutoHorHD") & "") = "True"
+            OTAUTOBeforcebyEMP = Val(drA(0)("OTAutoBeforecMinute") & "")
+        End If
         LoadDataView_OnAll(LoadTS, LoadTE)
     End Sub
 
