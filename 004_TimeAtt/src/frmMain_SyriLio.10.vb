@@ -833,6 +833,8 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem2.Click
+        CheckTimeFromManchine = New System.Threading.Thread(AddressOf Show_CheckTimeFromManchine)
+        CheckTimeFromManchine.SetApartmentState(System.Threading.ApartmentState.STA)
         CheckTimeFromManchine.Start()
     End Sub
 

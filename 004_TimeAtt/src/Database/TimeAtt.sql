@@ -3618,3 +3618,7 @@ INSERT INTO [pnm_ckcom] ([ckCom], [ckcomFingerScanner], [IClockServerIP]) VALUES
 GO
 INSERT INTO [TN_Icom] ([icom]) VALUES ('')
 GO
+-- S_OTH1 to S_OTH6 are display columns the day-check forms add to their own results (frmShowDatabyday,
+-- frmAfterProcessDay, frmCkDataProcessDay); TAM_TimeDay holds only OTH1 to OTH6.
+ALTER TABLE [dbo].[TAM_TimeDay] DROP COLUMN [S_OTH1], [S_OTH2], [S_OTH3], [S_OTH4], [S_OTH5], [S_OTH6]
+GO
