@@ -9,7 +9,8 @@ port=${TIMEATT_SQL_PORT:-14330}
 data=${TIMEATT_DATA:-$HOME/.timeatt}
 export MONO_IOMAP=all
 dotnet build TimeAttSuite.sln -nologo -v q -clp:ErrorsOnly >/dev/null
-mono stubs/SqlServer/bin/Debug/SqlServer.exe --port "$port" --data "$data" --init TimeAtt=004_TimeAtt/src/Database/TimeAtt.sql &
+mono stubs/SqlServer/bin/Debug/SqlServer.exe --port "$port" --data "$data" --init TimeAtt=004_TimeAtt/src/Database/TimeAtt.sql \
+  --init SyriLio_CT=004_TimeAtt/src/Database/SyriLio_CT.sql &
 sql=$!
 trap 'kill $sql 2>/dev/null' EXIT
 for _ in $(seq 50); do (echo >/dev/tcp/127.0.0.1/"$port") 2>/dev/null && break; sleep 0.2; done
