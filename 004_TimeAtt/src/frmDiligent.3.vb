@@ -156,10 +156,10 @@ Partial Public Class frmDiligent
         Me.GroupBox17 = New System.Windows.Forms.GroupBox
         Me.Button16 = New System.Windows.Forms.Button
         Me.Label162 = New System.Windows.Forms.Label
-        Me.txtVelraRo2 = New System.Windows.Forms.TextBox
+        Me.txtBrilanixG2 = New System.Windows.Forms.TextBox
         Me.Label166 = New System.Windows.Forms.Label
         Me.Label169 = New System.Windows.Forms.Label
-        Me.txtVelraRo1 = New System.Windows.Forms.TextBox
+        Me.txtBrilanixG1 = New System.Windows.Forms.TextBox
         Me.Label170 = New System.Windows.Forms.Label
         Me.GroupBox16 = New System.Windows.Forms.GroupBox
         Me.Label160 = New System.Windows.Forms.Label

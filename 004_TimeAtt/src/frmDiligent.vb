@@ -371,8 +371,6 @@ Partial Public Class frmDiligent
     Friend WithEvents Label136 As System.Windows.Forms.Label
     Friend WithEvents Label143 As System.Windows.Forms.Label
     Friend WithEvents su5 As System.Windows.Forms.TextBox
-    Friend WithEvents txtVelraRo1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtVelraRo2 As System.Windows.Forms.TextBox
 
     ''' <summary>
     ''' CkAED, tmpID and Ck_codeMenu are Nothing until assigned, and calling an instance member such
