@@ -87,6 +87,7 @@ Partial Class frmsetShift
   ''' </summary>
   <System.Diagnostics.DebuggerStepThrough()> _
   Private Sub InitializeComponent()
+    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmsetShift))
     Me.components = New System.ComponentModel.Container()
     Dim ButtonBarGroup1 As Janus.Windows.ButtonBar.ButtonBarGroup = New Janus.Windows.ButtonBar.ButtonBarGroup
     Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
@@ -411,6 +412,7 @@ Partial Class frmsetShift
     '
     'ImageList1
     '
+    Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
     Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
     Me.ImageList1.Images.SetKeyName(0, "")
     Me.ImageList1.Images.SetKeyName(1, "")
@@ -428,6 +430,7 @@ Partial Class frmsetShift
     '
     'ImgView
     '
+    Me.ImgView.ImageStream = CType(resources.GetObject("ImgView.ImageStream"), System.Windows.Forms.ImageListStreamer)
     Me.ImgView.TransparentColor = System.Drawing.Color.Transparent
     Me.ImgView.Images.SetKeyName(0, "")
     Me.ImgView.Images.SetKeyName(1, "")
@@ -438,6 +441,7 @@ Partial Class frmsetShift
     '
     'ImageList2
     '
+    Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
     Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
     Me.ImageList2.Images.SetKeyName(0, "")
     Me.ImageList2.Images.SetKeyName(1, "")
