@@ -3622,3 +3622,12 @@ GO
 -- frmAfterProcessDay, frmCkDataProcessDay); TAM_TimeDay holds only OTH1 to OTH6.
 ALTER TABLE [dbo].[TAM_TimeDay] DROP COLUMN [S_OTH1], [S_OTH2], [S_OTH3], [S_OTH4], [S_OTH5], [S_OTH6]
 GO
+-- TAM_TmpSETElnozo: the discipline settings of the report setup (frmsetElnozo, FrmReport); DB_UpdateDB
+-- makes it only for TypeProcess 23, while the menu item shows wherever report 178 is allowed.
+CREATE TABLE [dbo].[TAM_TmpSETElnozo] (
+	[IDCompany] [numeric](18, 0) NOT NULL ,
+	[V1] [numeric](18, 0) NULL ,
+	[V2] [numeric](18, 0) NULL ,
+	CONSTRAINT [PK_TAM_TmpSETElnozo] PRIMARY KEY CLUSTERED ([IDCompany])
+)
+GO
