@@ -5,8 +5,9 @@
 -- frmUpdateDataBase's "Update" button, which CkAlert.ckLase_Update offers from the main window
 -- while TAM_ConfigProgramTime.Last_Update is below 471) creates its tables and views and adds its
 -- columns with ALTER TABLE. Those columns are left out here so that its steps add them. Tables a
--- form creates for itself when opened (TAM_ConfigKIM, TAP_SETFood, ADM_WordReport, ...) are also
--- left to that form.
+-- form creates for itself when opened (TAP_SETFood, ADM_WordReport, ...) are also left to that
+-- form; TAM_ConfigKIM is here because the command-line jobs (CYDELOR, MIC_LEAVE) read it before
+-- any form is opened.
 --
 -- Seed: company 1, user "admin" with password "admin" (plain in ADM_User.Pwd, which the login
 -- dialog compares while Pwd2 is empty), TAM_SETUPCompany and TAM_ConfigProgramTime rows for the
@@ -1583,6 +1584,20 @@ CREATE TABLE [dbo].[TAM_ConfigHospital] (
 	[Ck_CoutdaySp4] [int] NULL,
 	[Ck_CoutdaySp5] [int] NULL,
 	[Ck_CoutdaySp6] [int] NULL
+)
+GO
+
+CREATE TABLE [dbo].[TAM_ConfigKIM] (
+	[IDcompany] [numeric](18, 0) NOT NULL,
+	[Shift1] [nvarchar](250) NULL,
+	[Level1] [nvarchar](250) NULL,
+	[Shift2] [nvarchar](250) NULL,
+	[Level2] [nvarchar](250) NULL,
+	[Level3] [nvarchar](250) NULL,
+	[PathFile1] [nvarchar](250) NULL,
+	[PathFile2] [nvarchar](250) NULL,
+	[PathImportLeave] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_ConfigKIM] PRIMARY KEY CLUSTERED ([IDcompany])
 )
 GO
 
