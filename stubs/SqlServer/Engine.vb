@@ -276,6 +276,12 @@ Public Class Engine
                     If onAt > close Then cleaned = cleaned.GetRange(0, onAt)
                     Dim withAt = cleaned.FindLastIndex(Function(x) x.U = "WITH")
                     If withAt > 0 AndAlso withAt > cleaned.FindIndex(Function(x) x.Text = "(") Then cleaned = cleaned.GetRange(0, withAt)
+                    ' SQL Server names an index within its table, SQLite in the names of the tables: an index named
+                    ' like a table or view is kept as "table.index"
+                    Dim at = cleaned.FindIndex(Function(x) x.U = "INDEX") + 1
+                    If CLng(EvalScalar("SELECT count(*) FROM sqlite_master WHERE type IN ('table', 'view') AND name = @__t COLLATE NOCASE", cleaned(at).Text)) > 0 Then
+                        cleaned(at) = New Tok("q"c, TableName(cleaned, at + 2) & "." & cleaned(at).Text)
+                    End If
                     Run(Expr(cleaned, Me))
                 ElseIf kind = "VIEW" Then
                     Run(Expr(ViewBody(u), Me))
@@ -308,6 +314,8 @@ Public Class Engine
                     Dim name = u(u.Count - 1)
                     Dim onAt = u.FindIndex(Function(x) x.U = "ON")
                     If onAt > 0 Then name = u(onAt - 1)
+                    Dim owner = If(onAt > 0, TableName(u, onAt + 1), If(u.Count > 4 AndAlso u(u.Count - 2).Text = ".", u(u.Count - 3).Text, ""))
+                    If CLng(EvalScalar("SELECT count(*) FROM sqlite_master WHERE type = 'index' AND name = @__t COLLATE NOCASE", owner & "." & name.Text)) > 0 Then name = New Tok("q"c, owner & "." & name.Text)
                     Run("DROP INDEX " & name.Sql())
                 ElseIf second = "FUNCTION" Then
                     If DirectCast(Run("DELETE FROM __routines WHERE name = @__t", False, TableName(u, 2)), StatementDone).Count = 0 Then

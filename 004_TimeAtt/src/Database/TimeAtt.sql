@@ -7,7 +7,9 @@
 -- columns with ALTER TABLE. Those columns are left out here so that its steps add them. Tables a
 -- form creates for itself when opened (TAP_SETFood, ADM_WordReport, ...) are also left to that
 -- form; TAM_ConfigKIM is here because the command-line jobs (CYDELOR, MIC_LEAVE) read it before
--- any form is opened.
+-- any form is opened. TAP_OT_Old_Period and TAP_DataChie are here with the columns UP_DB creates
+-- them with, because on a new database its steps that change their columns run before the steps
+-- that create them.
 --
 -- Seed: company 1, user "admin" with password "admin" (plain in ADM_User.Pwd, which the login
 -- dialog compares while Pwd2 is empty), TAM_SETUPCompany and TAM_ConfigProgramTime rows for the
@@ -2742,6 +2744,32 @@ CREATE TABLE [dbo].[TAP_CalRam] (
 )
 GO
 
+CREATE TABLE [dbo].[TAP_DataChie] (
+	[PersonID] [numeric](11, 0) NOT NULL,
+	[Year_] [int] NOT NULL,
+	[Month_] [int] NOT NULL,
+	[Period_] [int] NOT NULL,
+	[ABsent] [int] NULL,
+	[Not_inOUT] [int] NULL,
+	[Late] [int] NULL,
+	[Early] [int] NULL,
+	[L1] [int] NULL,
+	[L2] [int] NULL,
+	[L3] [int] NULL,
+	[Total_Cout] [int] NULL,
+	[DisCount_total] [int] NULL,
+	[Money_] [float] NULL,
+	[De_Money] [float] NULL,
+	[Top_] [int] NULL,
+	[Avg_] [float] NULL,
+	[L4] [int] NULL,
+	[L5] [int] NULL,
+	[L6] [int] NULL,
+	[Total_] [float] NULL,
+	CONSTRAINT [PK_Table1_1] PRIMARY KEY CLUSTERED ([PersonID], [Year_], [Month_], [Period_])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_DataTime] (
 	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
@@ -2978,6 +3006,23 @@ CREATE TABLE [dbo].[TAP_ObmevikShift] (
 	[New_Shift] [varchar](6) NULL,
 	[Memo_Shift] [varchar](200) NULL,
 	[Status_Del] [bit] NULL
+)
+GO
+
+CREATE TABLE [dbo].[TAP_OT_Old_Period] (
+	[OT_OldPeriod] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[personID] [numeric](18, 0) NULL,
+	[Y_] [nvarchar](50) NULL,
+	[M_] [nvarchar](50) NULL,
+	[Period_] [nvarchar](50) NULL,
+	[OT1] [nvarchar](6) NULL,
+	[OT2] [nvarchar](6) NULL,
+	[OT3] [nvarchar](6) NULL,
+	[OT4] [nvarchar](6) NULL,
+	[OT5] [nvarchar](6) NULL,
+	[OT6] [nvarchar](6) NULL,
+	[Note_] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAP_OT_Old_Period] PRIMARY KEY CLUSTERED ([OT_OldPeriod])
 )
 GO
 
