@@ -3691,3 +3691,57 @@ CREATE TABLE [dbo].[TAM_TmpSETElnozo] (
 	CONSTRAINT [PK_TAM_TmpSETElnozo] PRIMARY KEY CLUSTERED ([IDCompany])
 )
 GO
+
+-- Approval groups (frmApproveToPerson writes approvers 1 to 6; the OT group keeps the engine e-mail,
+-- the leave group the approve pattern and Sunday case); DB_UpdateDB's own CREATE then finds them made.
+CREATE TABLE [dbo].[TAM_ApproveGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[groupcode] [varchar](50) NOT NULL,
+	[personid1] [numeric](18, 0) NOT NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
+	[remark] [varchar](250) NULL,
+	[companyid] [numeric](18, 0) NOT NULL,
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	[Email_NorrarixEngine] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_ApproveGroup] PRIMARY KEY CLUSTERED ([groupid]),
+	CONSTRAINT [IX_TAM_ApproveGroup] UNIQUE NONCLUSTERED ([groupcode], [companyid])
+)
+GO
+
+CREATE TABLE [dbo].[TAM_ApproveLeaveGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[groupcode] [varchar](50) NOT NULL,
+	[personid1] [numeric](18, 0) NOT NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
+	[remark] [varchar](250) NULL,
+	[companyid] [numeric](18, 0) NOT NULL,
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	[pmkapprovepattern] [varchar](50) NULL,
+	[JALTELIXApprovePattern] [varchar](50) NULL,
+	[JALTELIXApproveCaseLeaveSunday] [int] NULL,
+	CONSTRAINT [PK_TAM_ApproveLeaveGroup] PRIMARY KEY CLUSTERED ([groupid]),
+	CONSTRAINT [IX_TAM_ApproveLeaveGroup] UNIQUE NONCLUSTERED ([groupcode], [companyid])
+)
+GO
+
+CREATE TABLE [dbo].[TAM_ApproveTimeInoutGroup] (
+	[groupid] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[groupcode] [varchar](50) NOT NULL,
+	[personid1] [numeric](18, 0) NOT NULL,
+	[personid2] [numeric](18, 0) NULL,
+	[personid3] [numeric](18, 0) NULL,
+	[remark] [varchar](250) NULL,
+	[companyid] [numeric](18, 0) NOT NULL,
+	[personid4] [numeric](18, 0) NULL,
+	[personid5] [numeric](18, 0) NULL,
+	[personid6] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_ApproveTimeInoutGroup] PRIMARY KEY CLUSTERED ([groupid]),
+	CONSTRAINT [IX_TAM_ApproveTimeInoutGroup] UNIQUE NONCLUSTERED ([groupcode], [companyid])
+)
+GO
