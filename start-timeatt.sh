@@ -9,6 +9,7 @@ port=${TIMEATT_SQL_PORT:-14330}
 data=${TIMEATT_DATA:-$HOME/.timeatt}
 export MONO_IOMAP=all
 dotnet build TimeAttSuite.sln -nologo -v q -clp:ErrorsOnly >/dev/null
+if (echo >/dev/tcp/127.0.0.1/"$port") 2>/dev/null; then echo "port $port is in use: set TIMEATT_SQL_PORT" >&2; exit 1; fi
 mono stubs/SqlServer/bin/Debug/SqlServer.exe --port "$port" --data "$data" --init TimeAtt=004_TimeAtt/src/Database/TimeAtt.sql \
   --init SyriLio_CT=004_TimeAtt/src/Database/SyriLio_CT.sql &
 sql=$!
