@@ -3034,8 +3034,8 @@ GO
 CREATE TABLE [dbo].[TAP_OTNormal] (
 	[ID_OTNormal] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[DateSave_P] [datetime] NULL,
-	[OT_TimeS] [datetime] NULL,
-	[OT_TimeE] [datetime] NULL,
+	[OT_TimeS] [varchar](5) NULL,
+	[OT_TimeE] [varchar](5) NULL,
 	[OT_TotalTime] [numeric](18, 2) NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[OT_Date] [datetime] NULL,
