@@ -24,12 +24,15 @@ Public Class SqlServerFixture
         m_Data = Path.Combine(Path.GetTempPath(), "timeatt-tests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Data)
         Dim exe As String = Path.Combine(root, "stubs", "SqlServer", "bin", "Debug", "SqlServer.exe")
-        m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ' TimeAttMain and SyriLio_CT: the program's own schema, for the tests that go the program's whole way.
+        Dim scripts As String = Path.Combine(root, "004_TimeAtt", "src", "Database")
+        Dim init As String = " --init ""TimeAttMain=" & Path.Combine(scripts, "TimeAtt.sql") & """ --init ""SyriLio_CT=" & Path.Combine(scripts, "SyriLio_CT.sql") & """"
+        m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """" & init) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         ModulClass.adoConn = 1
         ModulClass.sqlcon = "Data Source=127.0.0.1," & port & ";Initial Catalog=timeatt;User ID=sa;Password=sa;Pooling=false"
         Sys.adoConn = 1
         Sys.sqlcon = ModulClass.sqlcon
-        Dim until As Date = Now.AddSeconds(20)
+        Dim until As Date = Now.AddSeconds(60)
         Do
             Try
                 Using c As New SqlConnection(Sys.sqlcon)
