@@ -647,7 +647,7 @@ Public Class frmBenefitSelrozo
         End Try
         ds_Table = da_Table.GetDataset(ds_Table, "Select * from TAM_ConfigBonusSelrozo Where Companyid = " & ID_Company & " ", "TAM_ConfigBonusSelrozo", False)
 
-        If ds_Table.Tables("TAM_ConfigBonustoyota").Rows.Count = 0 Then Exit Sub
+        If ds_Table.Tables("TAM_ConfigBonusSelrozo").Rows.Count = 0 Then Exit Sub
 
         Dim row_ As System.Data.DataRow = ds_Table.Tables("TAM_ConfigBonusSelrozo").Rows(0)
 
