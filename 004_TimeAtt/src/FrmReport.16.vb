@@ -230,13 +230,13 @@ Partial Public Class FrmReport
         For Each dr In Reader.Rows
             ' Concatenating with "" turns DBNull into an empty cell. Every value is written as
             ' text.
-            ws.Cell("A" & RowIndex).SetValue(dr(0) & "")
-            ws.Cell("B" & RowIndex).SetValue(dr(1) & "")
-            ws.Cell("C" & RowIndex).SetValue(dr(2) & "")
-            ws.Cell("D" & RowIndex).SetValue(dr(3) & "")
-            ws.Cell("E" & RowIndex).SetValue(dr(4) & "")
-            ws.Cell("F" & RowIndex).SetValue(dr(5) & "")
-            ws.Cell("G" & RowIndex).SetValue(dr(6) & "")
+            ws.Cell("A" & RowIndex).SetValue(CStr(dr(0) & ""))
+            ws.Cell("B" & RowIndex).SetValue(CStr(dr(1) & ""))
+            ws.Cell("C" & RowIndex).SetValue(CStr(dr(2) & ""))
+            ws.Cell("D" & RowIndex).SetValue(CStr(dr(3) & ""))
+            ws.Cell("E" & RowIndex).SetValue(CStr(dr(4) & ""))
+            ws.Cell("F" & RowIndex).SetValue(CStr(dr(5) & ""))
+            ws.Cell("G" & RowIndex).SetValue(CStr(dr(6) & ""))
             RowIndex = RowIndex + 1
         Next
 
@@ -342,12 +342,12 @@ Partial Public Class FrmReport
         RowIndex = 3
 
         For Each dr In Reader.Rows
-            ws.Cell("A" & RowIndex).SetValue(dr(0) & "")
-            ws.Cell("B" & RowIndex).SetValue(dr(1) & "")
-            ws.Cell("C" & RowIndex).SetValue(dr(2) & "")
-            ws.Cell("D" & RowIndex).SetValue(dr(3) & "")
-            ws.Cell("E" & RowIndex).SetValue(dr(4) & "")
-            ws.Cell("F" & RowIndex).SetValue(dr(5) & "")
+            ws.Cell("A" & RowIndex).SetValue(CStr(dr(0) & ""))
+            ws.Cell("B" & RowIndex).SetValue(CStr(dr(1) & ""))
+            ws.Cell("C" & RowIndex).SetValue(CStr(dr(2) & ""))
+            ws.Cell("D" & RowIndex).SetValue(CStr(dr(3) & ""))
+            ws.Cell("E" & RowIndex).SetValue(CStr(dr(4) & ""))
+            ws.Cell("F" & RowIndex).SetValue(CStr(dr(5) & ""))
             RowIndex = RowIndex + 1
         Next
 
