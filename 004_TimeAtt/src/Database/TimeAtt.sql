@@ -3745,3 +3745,71 @@ CREATE TABLE [dbo].[TAM_ApproveTimeInoutGroup] (
 	CONSTRAINT [IX_TAM_ApproveTimeInoutGroup] UNIQUE NONCLUSTERED ([groupcode], [companyid])
 )
 GO
+
+-- The contract dates frmTmpEmp shows and binds for each person.
+ALTER TABLE [dbo].[PNT_Person] ADD [ContractBegin] [datetime] NULL, [ContractExpire] [datetime] NULL
+GO
+
+-- The jobs of a day frmJobDRAVOFEN saves (DB_UpdateDB makes the table without the company, document and
+-- time of each job, which the form saves and lists).
+CREATE TABLE [dbo].[TAP_Job_DRAVOFEN] (
+	[PersonId] [numeric](18, 0) NOT NULL,
+	[Date_] [date] NOT NULL,
+	[Job1_Code] [numeric](18, 0) NULL,
+	[Job1_RatesJob] [float] NULL,
+	[Job1_Percent] [float] NULL,
+	[Job1_BathJob] [float] NULL,
+	[Job1_OT] [varchar](6) NULL,
+	[Job1_RatesOT] [float] NULL,
+	[Job1_BathOT] [float] NULL,
+	[Job2_Code] [numeric](18, 0) NULL,
+	[Job2_RatesJob] [float] NULL,
+	[Job2_Percent] [float] NULL,
+	[Job2_BathJob] [float] NULL,
+	[Job2_OT] [varchar](6) NULL,
+	[Job2_RatesOT] [float] NULL,
+	[Job2_BathOT] [float] NULL,
+	[Job3_Code] [numeric](18, 0) NULL,
+	[Job3_RatesJob] [float] NULL,
+	[Job3_Percent] [float] NULL,
+	[Job3_BathJob] [float] NULL,
+	[Job3_OT] [varchar](6) NULL,
+	[Job3_RatesOT] [float] NULL,
+	[Job3_BathOT] [float] NULL,
+	[Company_1] [nvarchar](250) NULL,
+	[Company_2] [nvarchar](250) NULL,
+	[Company_3] [nvarchar](250) NULL,
+	[Doc_1] [nvarchar](250) NULL,
+	[Doc_2] [nvarchar](250) NULL,
+	[Doc_3] [nvarchar](250) NULL,
+	[Time_1] [nvarchar](50) NULL,
+	[Time_2] [nvarchar](50) NULL,
+	[Time_3] [nvarchar](50) NULL,
+	CONSTRAINT [PK_TAP_Job_TAK] PRIMARY KEY CLUSTERED ([PersonId], [Date_])
+)
+GO
+
+-- The OT rates by position frmSetup_Cyretix keeps (DB_UpdateDB makes it only for the ForSolar setup).
+CREATE TABLE [dbo].[TAP_Position_Cyretix] (
+	[PositionID] [numeric](18, 0) NOT NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[N_Hour] [nvarchar](10) NULL,
+	[H_Hour] [nvarchar](10) NULL,
+	[O11] [nvarchar](10) NULL,
+	[O12] [nvarchar](10) NULL,
+	[O13] [nvarchar](10) NULL,
+	[O21] [nvarchar](10) NULL,
+	[O22] [nvarchar](10) NULL,
+	[O23] [nvarchar](10) NULL,
+	[O31] [nvarchar](10) NULL,
+	[O32] [nvarchar](10) NULL,
+	[O33] [nvarchar](10) NULL,
+	[O41] [nvarchar](10) NULL,
+	[O42] [nvarchar](10) NULL,
+	[O43] [nvarchar](10) NULL,
+	[O51] [nvarchar](10) NULL,
+	[O52] [nvarchar](10) NULL,
+	[O53] [nvarchar](10) NULL,
+	CONSTRAINT [PK_TAP_Position_Cyretix] PRIMARY KEY CLUSTERED ([PositionID], [ID_Company])
+)
+GO
