@@ -3813,3 +3813,46 @@ CREATE TABLE [dbo].[TAP_Position_Cyretix] (
 	CONSTRAINT [PK_TAP_Position_Cyretix] PRIMARY KEY CLUSTERED ([PositionID], [ID_Company])
 )
 GO
+
+-- The service money by month and its settings FrmCalServiceBrilanix keeps per company (DB_UpdateDB makes
+-- both only for TypeProcess 21, and without the company and the settings the form saves).
+CREATE TABLE [dbo].[TAM_BrilanixService] (
+	[Month_] [int] NOT NULL,
+	[Id_company] [numeric](18, 0) NOT NULL,
+	[Service_MoneyM] [float] NULL,
+	[Service_MoneyD] [float] NULL,
+	CONSTRAINT [PK_TAM_BrilanixService] PRIMARY KEY CLUSTERED ([Month_], [Id_company])
+)
+GO
+
+CREATE TABLE [dbo].[TAM_BrilanixServiceConfig] (
+	[ID_] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Config_M] [nvarchar](250) NULL,
+	[Config_D] [nvarchar](250) NULL,
+	[LeaveAB_Notel_Normal] [float] NULL,
+	[LeaveAB_Tel_Normal] [float] NULL,
+	[LeaveSick_Tel] [float] NULL,
+	[LeaveSick_noTel] [float] NULL,
+	[LeaveBisiness] [float] NULL,
+	[CO] [nvarchar](50) NULL,
+	[CX] [nvarchar](50) NULL,
+	[FA] [nvarchar](50) NULL,
+	[ST] [nvarchar](50) NULL,
+	[SN] [nvarchar](50) NULL,
+	[SD] [nvarchar](50) NULL,
+	[mCO] [nvarchar](50) NULL,
+	[mCX] [nvarchar](50) NULL,
+	[mFA] [nvarchar](50) NULL,
+	[mST] [nvarchar](50) NULL,
+	[mSN] [nvarchar](50) NULL,
+	[mSD] [nvarchar](50) NULL,
+	[dCO] [nvarchar](50) NULL,
+	[dCX] [nvarchar](50) NULL,
+	[dFA] [nvarchar](50) NULL,
+	[dST] [nvarchar](50) NULL,
+	[dSN] [nvarchar](50) NULL,
+	[dSD] [nvarchar](50) NULL,
+	[Id_company] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAM_BrilanixServiceConfig] PRIMARY KEY CLUSTERED ([ID_])
+)
+GO
