@@ -3856,3 +3856,23 @@ CREATE TABLE [dbo].[TAM_BrilanixServiceConfig] (
 	CONSTRAINT [PK_TAM_BrilanixServiceConfig] PRIMARY KEY CLUSTERED ([ID_])
 )
 GO
+
+-- Length of service from @d1 to @d2 as years/months/days, the text frmTmpEmp shows and frmCalSummerValleno
+-- splits on '/'.
+CREATE FUNCTION [dbo].[date1] (@d1 datetime, @d2 datetime)
+RETURNS nvarchar(30)
+AS
+BEGIN
+	DECLARE @m int
+	SET @m = DATEDIFF(month, @d1, @d2)
+	IF DAY(@d2) < DAY(@d1) SET @m = @m - 1
+	RETURN CAST(@m / 12 AS nvarchar(10)) + '/' + CAST(@m % 12 AS nvarchar(10)) + '/' + CAST(DATEDIFF(day, DATEADD(month, @m, @d1), @d2) AS nvarchar(10))
+END
+GO
+
+-- The job notes frmJobDRAVOFEN offers (made by frmUpdateDataBase's update, not by DB_UpdateDB).
+CREATE TABLE [dbo].[TAM_NoteDRAVOFEN] (
+	[NOTE_] [nvarchar](100) NOT NULL,
+	CONSTRAINT [PK_TAM_NoteDRAVOFEN] PRIMARY KEY CLUSTERED ([NOTE_])
+)
+GO
