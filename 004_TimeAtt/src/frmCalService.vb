@@ -18,7 +18,7 @@ Partial Public Class frmCalService
 
     Dim ds_Table As DataSet
     Dim da_Table As Mydata
-    Dim LoadTableMaster As ConnLoadTableMaster
+    Dim LoadTableMaster As New ConnLoadTableMaster
     Dim ckabs, ckleave, ckLate, ckBeforce, ckprorate As Boolean
     ''' <summary>
     ''' Read from TAP_Config_servicLeave: when True the service share is prorated from the share
