@@ -16,8 +16,8 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmCalService
     Inherits System.Windows.Forms.Form
 
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(adoConn, "", "")
     Dim LoadTableMaster As New ConnLoadTableMaster
     Dim ckabs, ckleave, ckLate, ckBeforce, ckprorate As Boolean
     ''' <summary>
