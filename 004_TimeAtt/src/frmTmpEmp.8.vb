@@ -26,10 +26,10 @@ Partial Public Class frmTmpEmp
         ModulClass.sqlStr = "SELECT * FROM  TAP_SPbyEmp  Where PersonID=" & Val(ID)
         da_SP.GetDataset(ds_SP, ModulClass.sqlStr, "ckData", False)
 
-        If ds_SP.Tables("ckData").Rows.Count <= 0 Then
+        If ds_SP.Tables("ckData").Rows.Count <= 0 AndAlso Val(ID) > 0 Then
 
             ' Codes 4 through 10 give seven zero-money rows, added only when the employee has none
-            ' at all.
+            ' at all (with no employee shown, as LoadData("") has it, there is no one to add them for).
             For i As Integer = 4 To 10
                 cExecute = New connExecute("")
                 ' Each row commits on its own, so a failure partway keeps the rows already
