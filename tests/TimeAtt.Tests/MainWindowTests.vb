@@ -18,6 +18,8 @@ Public Class MainWindowTests
         Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(current & ": " & Describe(e.Exception))
         Dim main As frmMain_SyriLio = Nothing
         Dim closer As New Timer With {.Interval = 200}
+        Dim lanvavia As String = IO.Path.GetFullPath("c:/Lanvavia")
+        Dim madeFolder As Boolean = False
         Try
             Dim b As New SqlConnectionStringBuilder(keepSql) With {.InitialCatalog = "TimeAttMain"}
             ModulClass.sqlcon = b.ConnectionString
@@ -36,8 +38,10 @@ Public Class MainWindowTests
                 k.SetValue("Type_ODBC", 0)
             End Using
 
-            ' The Word/CSV exports write their files into c:\Lanvavia, a folder made at setup.
-            IO.Directory.CreateDirectory("c:\Lanvavia")
+            ' The Word/CSV exports write their files into c:\Lanvavia, a folder made at setup
+            ' (under Mono the path lands in the working folder).
+            madeFolder = Not IO.Directory.Exists(lanvavia)
+            IO.Directory.CreateDirectory(lanvavia)
 
             ' frmUpdateDataBase's update button
             Module_Telrovik.ckLase_UpdateinDataBase = 0
@@ -99,7 +103,7 @@ Public Class MainWindowTests
             For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
                 o.Dispose()
             Next
-            If IO.Directory.Exists("c:\Lanvavia") Then IO.Directory.Delete("c:\Lanvavia", True)
+            If madeFolder Then IO.Directory.Delete(lanvavia, True)
             Registry.CurrentUser.DeleteSubKeyTree("Software\Tiger\HR", False)
             ModulClass.sqlcon = keepSql
             Sys.sqlcon = keepSql
