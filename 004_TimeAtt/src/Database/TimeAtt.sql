@@ -3876,3 +3876,9 @@ CREATE TABLE [dbo].[TAM_NoteDRAVOFEN] (
 	CONSTRAINT [PK_TAM_NoteDRAVOFEN] PRIMARY KEY CLUSTERED ([NOTE_])
 )
 GO
+
+-- The company's time-rounding settings (frmConfigCutTime edits this row; the day process and the rounding
+-- report read it): every tier "from,to,rounded" is 0,0,0, so nothing is rounded until it is set.
+INSERT INTO TAM_CutTime (ID_Company, CutLate1_D, CutLate1_P, CountLate1_P, CutBeforce1_D, CutBeforce1_P, CountBeforce1_P, CutOT1_D, CutLate2_D, CutLate2_P, CountLate2_P, CutBeforce2_D, CutBeforce2_P, CountBeforce2_P, CutOT2_D, CutLate3_D, CutLate3_P, CountLate3_P, CutBeforce3_D, CutBeforce3_P, CountBeforce3_P, CutOT3_D, CutLate4_D, CutLate4_P, CountLate4_P, CutBeforce4_D, CutBeforce4_P, CountBeforce4_P, CutOT4_D, CutLate5_D, CutLate5_P, CountLate5_P, CutBeforce5_D, CutBeforce5_P, CountBeforce5_P, CutOT5_D, CutLate6_D, CutLate6_P, CountLate6_P, CutBeforce6_D, CutBeforce6_P, CountBeforce6_P, CutOT6_D, CutLate7_D, CutLate7_P, CountLate7_P, CutBeforce7_D, CutBeforce7_P, CountBeforce7_P, CutOT7_D, CutLate8_D, CutLate8_P, CountLate8_P, CutBeforce8_D, CutBeforce8_P, CountBeforce8_P, CutOT8_D)
+VALUES (1, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0')
+GO
