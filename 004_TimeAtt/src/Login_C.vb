@@ -175,13 +175,15 @@ Public Class Login_C
             sqlForm &= " LEFT OUTER JOIN PNM_Cmb" & i & " ON PNT_Person.Cmb" & i & "ID = PNM_Cmb" & i & ".Cmb" & i & "ID "
         Next
         sqlForm &= " LEFT OUTER JOIN PNM_Position ON PNT_Person.PositionID = PNM_Position.PositionID "
+        sqlForm &= " LEFT OUTER JOIN PNM_Sex ON PNT_Person.SexID = PNM_Sex.SexID "
 
         Dim NName As String = "PNT_Person.PersonCode + '  ' + isnull(PNM_Initial.Initial" & L & ",'') + ' ' + isnull(PNT_Person.Fname" & L & ",'') + ' ' + isnull(PNT_Person.Lname" & L & ",'') AS NName"
-        sqlPersonName_Only = "SELECT PNT_Person.PersonID, PNT_Person.PersonCode, " & NName
+        sqlPersonName_Only = "SELECT PNT_Person.PersonID, PNT_Person.PersonCode, PNT_Person.PersonCardID, " & NName
         sqlPersonName = "SELECT PNT_Person.PersonID, PNT_Person.PersonCode, PNT_Person.PersonCardID, PNT_Person.CompanyID, " & NName
         For i As Integer = 1 To 6
             sqlPersonName &= ", PNT_Person.Cmb" & i & "ID, PNM_Cmb" & i & ".Cmb" & i & "Code, PNM_Cmb" & i & ".Cmb" & i & "NameT, PNM_Cmb" & i & ".Cmb" & i & "NameE"
         Next
+        sqlPersonName &= ", PNM_Position.PositionNameT, PNM_Position.PositionNameE"
         ' with the names of the person's groups and position, which the lists show and group by
         sqlPerson = "SELECT PNT_Person.*, " & NName
         For i As Integer = 1 To 6

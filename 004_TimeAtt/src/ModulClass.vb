@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -132,10 +132,11 @@ Module ModulClass
     End Enum
 
     ''' <summary>
-    ''' Whether Windows is 64-bit, where frmConfig keeps its settings under Wow6432Node.
+    ''' Whether this is the 32-bit program on 64-bit Windows, which sees its settings under Wow6432Node
+    ''' (one key with Software\Tiger\HR there; a 64-bit process such as Mono's has no such view).
     ''' </summary>
     Public Function Is64Bit() As Boolean
-        Return Environment.Is64BitOperatingSystem
+        Return Environment.Is64BitOperatingSystem AndAlso Not Environment.Is64BitProcess
     End Function
 
     ''' <summary>
