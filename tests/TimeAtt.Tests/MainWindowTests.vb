@@ -1,65 +1,35 @@
-Imports Microsoft.Win32
-
 ''' <summary>
-''' The main window's jobs: on a database made by the program's schema scripts and its own update (DB_UpdateDB),
-''' admin logs in and every menu item of frmMain_SyriLio is clicked; each window that opens is closed again.
-''' Runs on database TimeAttMain so the other tests' tables in "timeatt" stay as they are.
+''' The main window's jobs: every menu item of frmMain_SyriLio is clicked; each window that opens is closed again.
 ''' </summary>
 <Collection("db")>
 Public Class MainWindowTests
+    Private ReadOnly db As SqlServerFixture
+
     Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
     End Sub
 
     <Fact>
     Public Sub Every_menu_item_of_the_main_window_opens_and_closes_without_an_error()
-        Dim keepSql As String = ModulClass.sqlcon
         Dim failures As New List(Of String)
         Dim current As String = ""
         Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(current & ": " & Describe(e.Exception))
-        Dim main As frmMain_SyriLio = Nothing
+        Dim main As frmMain_SyriLio = db.Main
         Dim closer As New Timer With {.Interval = 200}
         Dim lanvavia As String = IO.Path.GetFullPath("c:/Lanvavia")
         Dim madeFolder As Boolean = False
         Try
-            Dim b As New SqlConnectionStringBuilder(keepSql) With {.InitialCatalog = "TimeAttMain"}
-            ModulClass.sqlcon = b.ConnectionString
-            Sys.sqlcon = ModulClass.sqlcon
-            ' What frmConfig saves for this connection on a configured machine.
-            Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Tiger\HR")
-                k.SetValue("TypeDatabase", "1")
-                k.SetValue("ServerName", b.DataSource)
-                k.SetValue("DatabaseName", b.InitialCatalog)
-                k.SetValue("UserID", b.UserID)
-                k.SetValue("Password2", "#" & New MyCrypt().Encrypt(b.Password))
-                k.SetValue("IPAddress", "")
-                k.SetValue("ckProgramTimeAuto", "")
-                k.SetValue("CkCurrentUser", 0)
-                k.SetValue("NO_SET_ODBC", 1)
-                k.SetValue("Type_ODBC", 0)
-            End Using
-
             ' The Word/CSV exports write their files into c:\Lanvavia, a folder made at setup
             ' (under Mono the path lands in the working folder).
             madeFolder = Not IO.Directory.Exists(lanvavia)
             IO.Directory.CreateDirectory(lanvavia)
-
-            ' frmUpdateDataBase's update button
-            Module_Telrovik.ckLase_UpdateinDataBase = 0
-            Call New DB_UpdateDB().UP_DB()
-
-            Using login As New frmLogin_Telrovik
-                login.Load_()
-                login.txtId_emp.Text = "admin"
-                login.txtPass.Text = "admin"
-                Assert.True(login.Loginok())
-            End Using
+            ' Questions are answered No/Cancel: only opening is tried here.
+            Ui.Agree = False
 
             AddHandler Application.ThreadException, onError
-            main = New frmMain_SyriLio
-            ModulBut.FMain = main
             AddHandler closer.Tick, Sub()
                                         For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            If o Is main Then Continue For
+                                            If o Is main OrElse o.GetType().Name = "MessageBoxForm" Then Continue For
                                             Try
                                                 o.AutoValidate = AutoValidate.Disable
                                                 o.DialogResult = DialogResult.Cancel
@@ -70,11 +40,9 @@ Public Class MainWindowTests
                                         Next
                                     End Sub
             closer.Start()
-            main.Show()
-            Application.DoEvents()
 
             Dim items As New List(Of ToolStripMenuItem)
-            For Each m As MenuStrip In AllControls(main).OfType(Of MenuStrip)()
+            For Each m As MenuStrip In Ui.AllControls(main).OfType(Of MenuStrip)()
                 For Each it As ToolStripItem In m.Items
                     Collect(it, items)
                 Next
@@ -98,15 +66,12 @@ Public Class MainWindowTests
             Next
         Finally
             closer.Stop()
+            Ui.Agree = True
             RemoveHandler Application.ThreadException, onError
-            If main IsNot Nothing Then main.Dispose()
             For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                o.Dispose()
+                If o IsNot main Then o.Dispose()
             Next
             If madeFolder Then IO.Directory.Delete(lanvavia, True)
-            Registry.CurrentUser.DeleteSubKeyTree("Software\Tiger\HR", False)
-            ModulClass.sqlcon = keepSql
-            Sys.sqlcon = keepSql
         End Try
         Assert.True(failures.Count = 0, failures.Count & " menu items failed:" & vbLf & String.Join(vbLf, failures))
     End Sub
@@ -127,12 +92,4 @@ Public Class MainWindowTests
             Collect(c, acc)
         Next
     End Sub
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Dim l As New List(Of Control) From {c}
-        For Each x As Control In c.Controls
-            l.AddRange(AllControls(x))
-        Next
-        Return l
-    End Function
 End Class

@@ -1,16 +1,24 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
+Imports Microsoft.Win32
 
 ''' <summary>
-''' Starts the SQL Server stand-in on a free port with an empty data folder, points the connection
-''' settings at it and lays out the tables the login and the user log use.
+''' Starts the SQL Server stand-in on a free port with an empty data folder and makes the database the
+''' program's way: TimeAtt.sql and SyriLio_CT.sql, the connection saved where frmConfig saves it, then
+''' DB_UpdateDB.UP_DB. Logs admin in and shows the main window: the tests begin behind the user-count
+''' check, where main_Win goes on after it. Once a run; each test puts in its own rows.
 ''' </summary>
 Public Class SqlServerFixture
     Implements IDisposable
 
     Private ReadOnly m_Server As Process
     Private ReadOnly m_Data As String
+    Private ReadOnly m_KeptSettings As Dictionary(Of String, Object)
+    Private m_Main As frmMain_SyriLio
+
+    ''' <summary>The key frmConfig saves the connection in (no Registry.tg: the machine's key).</summary>
+    Public Shared ReadOnly SettingsKey As String = If(ModulClass.Is64Bit(), "Software\Wow6432Node\Tiger\HR", "Software\Tiger\HR")
 
     Public Sub New()
         Dim root As String = AppDomain.CurrentDomain.BaseDirectory
@@ -24,14 +32,28 @@ Public Class SqlServerFixture
         m_Data = Path.Combine(Path.GetTempPath(), "timeatt-tests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Data)
         Dim exe As String = Path.Combine(root, "stubs", "SqlServer", "bin", "Debug", "SqlServer.exe")
-        ' TimeAttMain and SyriLio_CT: the program's own schema, for the tests that go the program's whole way.
         Dim scripts As String = Path.Combine(root, "004_TimeAtt", "src", "Database")
-        Dim init As String = " --init ""TimeAttMain=" & Path.Combine(scripts, "TimeAtt.sql") & """ --init ""SyriLio_CT=" & Path.Combine(scripts, "SyriLio_CT.sql") & """"
+        Dim init As String = " --init ""TimeAtt=" & Path.Combine(scripts, "TimeAtt.sql") & """ --init ""SyriLio_CT=" & Path.Combine(scripts, "SyriLio_CT.sql") & """"
         m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """" & init) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        ModulClass.adoConn = 1
-        ModulClass.sqlcon = "Data Source=127.0.0.1," & port & ";Initial Catalog=timeatt;User ID=sa;Password=sa;Pooling=false"
-        Sys.adoConn = 1
-        Sys.sqlcon = ModulClass.sqlcon
+
+        ' What frmConfig saves for this connection; the machine's own settings are put back at the end.
+        Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(SettingsKey)
+            If k IsNot Nothing Then m_KeptSettings = k.GetValueNames().ToDictionary(Function(n) n, Function(n) k.GetValue(n))
+        End Using
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
+            k.SetValue("TypeDatabase", "1")
+            k.SetValue("ServerName", "127.0.0.1," & port)
+            k.SetValue("DatabaseName", "TimeAtt")
+            k.SetValue("UserID", "sa")
+            k.SetValue("Password2", "#" & New MyCrypt().Encrypt("sa"))
+            k.SetValue("IPAddress", "")
+            k.SetValue("ckProgramTimeAuto", "")
+            k.SetValue("CkCurrentUser", 0)
+            k.SetValue("NO_SET_ODBC", 1)
+            k.SetValue("Type_ODBC", 0)
+        End Using
+        Assert.Equal(0, ModulClass.LoadRegisty(False))
+
         Dim until As Date = Now.AddSeconds(60)
         Do
             Try
@@ -43,18 +65,36 @@ Public Class SqlServerFixture
                 Threading.Thread.Sleep(200)
             End Try
         Loop
-        Run("create table TAP_Logfile (ID int identity(1,1) primary key, PersonCode nvarchar(50), EditType nvarchar(100), OldValue nvarchar(4000), NewValue nvarchar(4000), UserName nvarchar(50), LUP datetime, IdCompany int, SyncStatus varchar(1))",
-            "create table TAM_ConfigProgramTime (ID int primary key, Type_Process int, PasswordLock bit null, PasswordLockTime tinyint null)",
-            "insert into TAM_ConfigProgramTime values (1, 1, 1, 3)",
-            "create table ADM_User (ID_User int primary key, UserName nvarchar(50), Pwd nvarchar(50), Pwd2 varchar(250), WH_Person nvarchar(200), CountLock int null)",
-            "insert into ADM_User values (1, 'somchai', 'pass1', null, '', 0)",
-            "insert into ADM_User values (2, 'suda', 'pass2', null, '', 0)",
-            "create table COM_Company (ID_Company int primary key, Company_Code nvarchar(20), Company_NameT nvarchar(100), Company_NameE nvarchar(100))",
-            "insert into COM_Company values (1, 'C01', N'บริษัทหนึ่ง', 'Company One')",
-            "insert into COM_Company values (2, 'C02', N'บริษัทสอง', 'Company Two')",
-            "create table ADM_ckCompany (ID_User int, ID_Company int)",
-            "insert into ADM_ckCompany values (1, 1)")
+
+        ' frmUpdateDataBase's update button on a database older than the program
+        Module_Telrovik.ckLase_UpdateinDataBase = 0
+        Call New DB_UpdateDB().UP_DB()
+        Ui.Start()
+        Login("admin", "admin")
     End Sub
+
+    ''' <summary>The login dialog's OK with this user and password (the first company).</summary>
+    Public Shared Sub Login(ByVal user As String, ByVal password As String)
+        Using f As New frmLogin_Telrovik
+            f.Load_()
+            f.txtId_emp.Text = user
+            f.txtPass.Text = password
+            Assert.True(f.Loginok(), String.Join(vbLf, Ui.Messages))
+        End Using
+    End Sub
+
+    ''' <summary>The main window after login, shown once for the run.</summary>
+    Public ReadOnly Property Main As frmMain_SyriLio
+        Get
+            If m_Main Is Nothing Then
+                m_Main = New frmMain_SyriLio
+                ModulBut.FMain = m_Main
+                m_Main.Show()
+                Application.DoEvents()
+            End If
+            Return m_Main
+        End Get
+    End Property
 
     ''' <summary>Runs statements straight through SqlClient, outside the code under test.</summary>
     Public Shared Sub Run(ByVal ParamArray sql() As String)
@@ -77,7 +117,21 @@ Public Class SqlServerFixture
         End Using
     End Function
 
+    Public Shared Function Table(ByVal sql As String) As DataTable
+        Return New Mydata(1).GetDataTable(sql, "T")
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Stop()
+        If m_Main IsNot Nothing Then m_Main.Dispose()
+        Registry.LocalMachine.DeleteSubKeyTree(SettingsKey, False)
+        If m_KeptSettings IsNot Nothing Then
+            Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
+                For Each v In m_KeptSettings
+                    k.SetValue(v.Key, v.Value)
+                Next
+            End Using
+        End If
         Try
             If Not m_Server.HasExited Then m_Server.Kill()
         Catch ex As InvalidOperationException
