@@ -74,7 +74,18 @@ Module ModulSetupCompany
     ''' every row when IDCompany is Nothing.
     ''' </summary>
     Public Sub SaveRow(ByVal Table As String, ByVal Map As Dictionary(Of String, Control), ByVal Cols As IEnumerable(Of String), ByVal IDCompany As Object)
-        Dim names As List(Of String) = Cols.Where(Function(n) Map.ContainsKey(n)).ToList()
+        Dim Values As New Dictionary(Of String, Object)
+        For Each n As String In Cols.Where(Function(c) Map.ContainsKey(c))
+            Values(n) = ControlValue(Map(n))
+        Next
+        SaveValues(Table, Values, IDCompany)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the column values into Table, as SaveRow does with the boxes' values.
+    ''' </summary>
+    Public Sub SaveValues(ByVal Table As String, ByVal Values As Dictionary(Of String, Object), ByVal IDCompany As Object)
+        Dim names As List(Of String) = Values.Keys.ToList()
         If names.Count = 0 Then Exit Sub
         Dim ex As New connExecute("")
         Dim sets As New List(Of String)
@@ -84,7 +95,7 @@ Module ModulSetupCompany
         ex.sqlStr = "Update " & Table & " set " & String.Join(",", sets.ToArray()) & If(IDCompany Is Nothing, "", " Where ID_Company=@p" & (names.Count + 1))
         ex.cmdConnection()
         For i As Integer = 0 To names.Count - 1
-            ex.parameter("@p" & (i + 1), ControlValue(Map(names(i))))
+            ex.parameter("@p" & (i + 1), Values(names(i)))
         Next
         If IDCompany IsNot Nothing Then ex.parameter("@p" & (names.Count + 1), IDCompany)
         ex.ExecuteNonQuery()

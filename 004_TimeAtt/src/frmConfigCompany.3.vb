@@ -96,6 +96,18 @@ Partial Public Class frmConfigCompany
     End Function
 
     ''' <summary>
+    ''' The program-wide boxes, kept in the one TAM_ConfigProgramTime row: the day process's web
+    ''' address (frmProcessDay) and whether leave counts only the scheduled work days.
+    ''' </summary>
+    Private Function ProgramControls(ByVal Cols As DataColumnCollection) As Dictionary(Of String, Control)
+        Dim map As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        For Each c As Control In New Control() {HttpProcess_Onweb, Ck_LeaveTotalNoHoliday}
+            If Cols.Contains(c.Name) Then map(c.Name) = c
+        Next
+        Return map
+    End Function
+
+    ''' <summary>
     ''' Shows the logged-in company's settings and keeps a copy of them for the change log.
     ''' </summary>
     Sub LoadConfig()
@@ -105,6 +117,16 @@ Partial Public Class frmConfigCompany
         da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAM_SETUPCompany", False)
         If ds_DataLoad.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
             ShowRow(CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns), ds_DataLoad.Tables("TAM_SETUPCompany").Rows(0))
+        End If
+        If ds_DataLoad.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
+            ' "N": the month run counts late/early before the period's adjustment, "P": after it.
+            rdoCKCKSumLateBeforcePeriod2.Checked = ds_DataLoad.Tables("TAM_SETUPCompany").Rows(0)("CKSumLateBeforcePeriod") & "" = "P"
+            rdoCKCKSumLateBeforcePeriod1.Checked = Not rdoCKCKSumLateBeforcePeriod2.Checked
+        End If
+        sqlStr = "SELECT * FROM TAM_ConfigProgramTime"
+        da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAM_ConfigProgramTime", False)
+        If ds_DataLoad.Tables("TAM_ConfigProgramTime").Rows.Count > 0 Then
+            ShowRow(ProgramControls(ds_DataLoad.Tables("TAM_ConfigProgramTime").Columns), ds_DataLoad.Tables("TAM_ConfigProgramTime").Rows(0))
         End If
         sqlStr = "SELECT OT1,OT2,OT3,OT4,OT5 FROM PR_Configcompany Where ID_Company=" & LoginTime.ID_Company
         da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "PR_Configcompany", False)
@@ -121,6 +143,13 @@ Partial Public Class frmConfigCompany
         If ds_DataLoad.Tables("TAM_SETUPCompany") IsNot Nothing Then
             Dim map As Dictionary(Of String, Control) = CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns)
             SaveRow("TAM_SETUPCompany", map, map.Keys, Val(LoginTime.ID_Company & ""))
+            If ds_DataLoad.Tables("TAM_SETUPCompany").Columns.Contains("CKSumLateBeforcePeriod") Then
+                SaveValues("TAM_SETUPCompany", New Dictionary(Of String, Object) From {{"CKSumLateBeforcePeriod", If(rdoCKCKSumLateBeforcePeriod2.Checked, "P", "N")}}, Val(LoginTime.ID_Company & ""))
+            End If
+        End If
+        If ds_DataLoad.Tables("TAM_ConfigProgramTime") IsNot Nothing Then
+            Dim map As Dictionary(Of String, Control) = ProgramControls(ds_DataLoad.Tables("TAM_ConfigProgramTime").Columns)
+            SaveRow("TAM_ConfigProgramTime", map, map.Keys, Nothing)
         End If
         If ds_DataLoad.Tables("PR_Configcompany") IsNot Nothing Then
             Dim map As Dictionary(Of String, Control) = OTControls(ds_DataLoad.Tables("PR_Configcompany").Columns)

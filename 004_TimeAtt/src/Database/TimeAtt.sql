@@ -12,8 +12,8 @@
 -- that create them.
 --
 -- Seed: company 1, user "admin" with password "admin" (plain in ADM_User.Pwd, which the login
--- dialog compares while Pwd2 is empty), TAM_SETUPCompany and TAM_ConfigProgramTime rows for the
--- company, and empty pnm_ckcom and TN_Icom rows. No licence key or registration code is stored.
+-- dialog compares while Pwd2 is empty), TAM_SETUPCompany, PR_Configcompany and TAM_ConfigProgramTime
+-- rows for the company, and empty pnm_ckcom and TN_Icom rows. No licence key or registration code is stored.
 
 CREATE TABLE [dbo].[ADM_ckCompany] (
 	[ID_User] [numeric](18, 0) NOT NULL,
@@ -2097,6 +2097,11 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[Name_Special1] [nvarchar](250) NULL,
 	[Name_Special2] [nvarchar](250) NULL,
 	[Name_Special3] [nvarchar](250) NULL,
+	[CkH_Special1] [bit] NULL,
+	[CkHD_Special1] [bit] NULL,
+	[ck_Hosptial] [bit] NULL,
+	[ckLeaveDIV2] [bit] NULL,
+	[CKSumLateBeforcePeriod] [varchar](1) NULL,
 	CONSTRAINT [PK_TAM_SETUPCompany] PRIMARY KEY CLUSTERED ([ID_SetUpCompany])
 )
 GO
@@ -3664,8 +3669,12 @@ GO
 INSERT INTO [COM_Company] ([Company_Code], [Company_NameT], [Company_NameE]) VALUES ('001', N'บริษัท', N'Company')
 GO
 -- HP_D and HP_M (working hours a day of daily and of monthly staff) must be "hh:mm": Load_Com
--- splits them on ":" outside any Try when the user logs in.
-INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth]) VALUES (1, '08:00', '08:00', 30)
+-- splits them on ":" outside any Try when the user logs in. CKSumLateBeforcePeriod: the month run
+-- counts late/early in the part of a split period before the adjustment ("N") or after it ("P").
+INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [CKSumLateBeforcePeriod]) VALUES (1, '08:00', '08:00', 30, 'N')
+GO
+-- The company's OT rates (frmConfigCompany's defaults), which the day process files each OT under.
+INSERT INTO [PR_Configcompany] ([OT1], [OT2], [OT3], [OT4], [OT5], [ID_Company]) VALUES (1, 1, 1, 1, 1, 1)
 GO
 INSERT INTO [ADM_User] ([UserName], [Pwd], [WH_Person]) VALUES ('admin', 'admin', '')
 GO
