@@ -297,7 +297,7 @@ Partial Public Class frmsetShift
 
         ElseIf e.Row.RowType = Janus.Windows.GridEX.RowType.Record Then
             ' SexID 1 gets image 2; any other value, including a missing one, gets image 4.
-            If e.Row.Cells("SexID").Value = 1 Then
+            If Val(e.Row.Cells("SexID").Value & "") = 1 Then
                 e.Row.Cells("Icon").ImageIndex = 2
             Else
                 e.Row.Cells("Icon").ImageIndex = 4
