@@ -237,7 +237,7 @@ Partial Public Class frmImportTime
             mm = Nothing
         Catch ex As Exception
 
-            cExecute.sqlParameter_Value("@p1", "IM", DBNull.Value)
+            cExecute.sqlParameter_Value("@p20", "IM", DBNull.Value)
         End Try
         cExecute.ExecuteNonQuery()
         Return True

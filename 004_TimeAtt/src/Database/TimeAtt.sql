@@ -1887,12 +1887,12 @@ GO
 
 CREATE TABLE [dbo].[TAM_Machine] (
 	[ID_Machine] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
-	[MachinePic] [float] NULL,
+	[MachinePic] [image] NULL,
 	[Name_Machine] [nvarchar](250) NULL,
 	[S_IDCard] [nvarchar](50) NULL,
 	[E_IDCard] [nvarchar](50) NULL,
-	[S_Date] [datetime] NULL,
-	[E_Date] [datetime] NULL,
+	[S_Date] [int] NULL,
+	[E_Date] [int] NULL,
 	[S_Month] [int] NULL,
 	[E_Month] [int] NULL,
 	[S_Year] [int] NULL,
@@ -1901,12 +1901,12 @@ CREATE TABLE [dbo].[TAM_Machine] (
 	[E_Hour] [float] NULL,
 	[S_Minute] [float] NULL,
 	[E_Minute] [float] NULL,
-	[S_MavhineNo] [float] NULL,
-	[E_MavhineNo] [float] NULL,
+	[S_MavhineNo] [nvarchar](50) NULL,
+	[E_MavhineNo] [nvarchar](50) NULL,
 	[S_AddMemo] [nvarchar](250) NULL,
 	[E_AddMemo] [nvarchar](250) NULL,
 	[Path_File] [nvarchar](250) NULL,
-	[MachineMeno] [float] NULL,
+	[MachineMeno] [nvarchar](500) NULL,
 	CONSTRAINT [PK_TAM_Machine] PRIMARY KEY CLUSTERED ([ID_Machine])
 )
 GO
