@@ -13,6 +13,9 @@ Partial Public Class C_ProcessTimeDayNew
         Dim drP() As DataRow = ds_Table.Tables("DataTime").Select("PersonID = " & TmpPersonID)
         If drP.Length = 0 Then Throw New System.Exception(TMsg.ไม่มีการตั้งค่าใน_DataTime)
         drEmp = drP(0)
+        ' The person's working minutes a day, which the day's credited and deducted minutes add up
+        ' to: the company's for monthly staff (HP_M) or for daily staff (HP_D).
+        Companysetup.HP_PersonID = If(drEmp("TypeProcessSalary") & "" = "M", Companysetup.HP_M, Companysetup.HP_D)
         ' The person's automatic OT settings (TAP_OTAuto): OT before work once the clock-in is
         ' OTAutoBeforecMinute or more minutes early, and OT on rest days and holidays. NULL reads
         ' as off.

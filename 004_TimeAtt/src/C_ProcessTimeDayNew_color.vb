@@ -12,6 +12,12 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.ShiftDay = Shift_Day
         Process_in_Day.PersonID = TmpPersonID
         Process_in_Day.ID_PlateHoliday = Val(drEmp("ID_PlateHoliday") & "")
+        ' The person's settings (TAP_DataTime): whether they punch in and out, and whether late
+        ' arrival and early leave count; a NULL setting is off.
+        Process_in_Day.CkTimeIn = drEmp("CkTimeIn") & "" = "True"
+        Process_in_Day.CkTimeOut = drEmp("CkTimeOut") & "" = "True"
+        Process_in_Day.CkLate = drEmp("CkLate") & "" = "True"
+        Process_in_Day.CkBeforce = drEmp("CkBeforce") & "" = "True"
         LeavestrP = ""
         If M_Declared.LoginTime.TypeProcess = 15 Then
             TmpTimeCytatraFood(1) = Nothing

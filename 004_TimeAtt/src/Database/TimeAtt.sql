@@ -2862,6 +2862,8 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[ck_PerHour] [bit] NULL,
 	[Ck_CutOT] [bit] NULL,
 	[Ck_OTPayB] [bit] NULL,
+	[CkLate] [bit] NULL,
+	[CkBeforce] [bit] NULL,
 	[S_Shift1] [nvarchar](50) NULL,
 	[S_Shift2] [nvarchar](50) NULL,
 	[Shift_PerHourSpecial] [nvarchar](250) NULL,
