@@ -184,12 +184,12 @@ Public Class Login_C
             sqlPersonName &= ", PNT_Person.Cmb" & i & "ID, PNM_Cmb" & i & ".Cmb" & i & "Code, PNM_Cmb" & i & ".Cmb" & i & "NameT, PNM_Cmb" & i & ".Cmb" & i & "NameE"
         Next
         sqlPersonName &= ", PNM_Position.PositionNameT, PNM_Position.PositionNameE"
-        ' with the names of the person's groups and position, which the lists show and group by
+        ' with the person's title and the names of the person's groups and position, which the lists show and group by
         sqlPerson = "SELECT PNT_Person.*, " & NName
         For i As Integer = 1 To 6
             sqlPerson &= ", PNM_Cmb" & i & ".Cmb" & i & "NameT, PNM_Cmb" & i & ".Cmb" & i & "NameE"
         Next
-        sqlPerson &= ", PNM_Position.PositionNameT, PNM_Position.PositionNameE"
+        sqlPerson &= ", PNM_Position.PositionNameT, PNM_Position.PositionNameE, PNM_Initial.InitialT, PNM_Initial.InitialE"
         sqlPosition = "SELECT DISTINCT PNM_Position.PositionID, PNM_Position.PositionCode, PNM_Position.PositionNameT, PNM_Position.PositionNameE " & sqlForm
         sqlLevel = "SELECT DISTINCT PNM_Level.LevelID, PNM_Level.LevelCode, PNM_Level.LevelNameT, PNM_Level.LevelNameE " & sqlForm & " INNER JOIN PNM_Level ON PNT_Person.LevelID = PNM_Level.LevelID "
         sqlDistinctCm1 = DistinctCm(1)

@@ -16,6 +16,8 @@ Public Class frmCT
         MyBase.New()
         Me.Text = "บันทึกการทำงานรายเหมา"
         TableName = "CT_PersonMaking"
+        ' The piece-rate tables are in the SyriLio_CT database, where frmCT_Making and the month process keep and read them.
+        da = New Mydata(adoConn, "SyriLio_CT", "")
         OrderBy = "PersonID"
         Captions.Add("PersonID", "รหัสพนักงาน")
         Captions.Add("Total_money", "ยอดเงิน")

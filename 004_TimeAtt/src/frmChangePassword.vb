@@ -40,7 +40,7 @@ Public Class frmChangePassword
                 Dim MyCrypt As New MyCrypt
                 Dim m As String = dr("Pwd2") & ""
                 Try
-                    If m <> "" Then m = MyCrypt.Decrypt(m, "YOUR_CRYPT_KEY")
+                    If m <> "" Then m = MyCrypt.Decrypt(m)
                 Catch ex As Exception
                 End Try
                 If txtOldPassword.Text.Trim.Replace("'", "") <> m Then

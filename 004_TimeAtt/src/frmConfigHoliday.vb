@@ -23,7 +23,8 @@ Public Class frmConfigHoliday
     End Sub
 
     Sub LoadHoliday()
-        If ds.Tables.Contains("TAM_Holiday") Then ds.Tables.Remove("TAM_Holiday")
+        ' Emptied and filled again, not removed: the grid's binding (the form's currency manager) keeps this table.
+        If ds.Tables.Contains("TAM_Holiday") Then ds.Tables("TAM_Holiday").Clear()
         Dim plate As Integer = CInt(Val(cboPlate.SelectedValue & ""))
         ' The values are numbers built here, so the select text takes them as they are.
         da.GetDataset(ds, "select * from TAM_Holiday where ID_Company = " & CInt(Val(LoginTime.ID_Company & "")) & _

@@ -19,7 +19,8 @@ Public Class frmConfigPeriod
     End Sub
 
     Sub LoadPeriod()
-        If ds.Tables.Contains("TAM_SETPayMent") Then ds.Tables.Remove("TAM_SETPayMent")
+        ' Emptied and filled again, not removed: the grid's binding (the form's currency manager) keeps this table.
+        If ds.Tables.Contains("TAM_SETPayMent") Then ds.Tables("TAM_SETPayMent").Clear()
         ' The values are numbers built here, so the select text takes them as they are.
         da.GetDataset(ds, "select * from TAM_SETPayMent where ID_Company = " & CInt(Val(LoginTime.ID_Company & "")) & _
                       " and Pay_Year = " & CInt(numYear.Value) & " order by Pay_Month, Pay_Period", "TAM_SETPayMent")

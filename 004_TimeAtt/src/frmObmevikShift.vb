@@ -12,6 +12,7 @@ Public Class frmObmevikShift
         OrderBy = "Date_ObmevikShift desc"
         PersonColumn = "PersonID"
         Defaults.Add("Status_Del", False)
+        Hidden.Add("ID_ObmevikShift")
         Captions.Add("Date_ObmevikShift", "วันที่เปลี่ยน")
         Captions.Add("Old_Shift", "กะงานเดิม")
         Captions.Add("New_Shift", "กะงานใหม่")

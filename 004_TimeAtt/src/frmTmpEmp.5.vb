@@ -169,16 +169,19 @@ Partial Public Class frmTmpEmp
 
 
     ''' <summary>
-    ''' Loads the person's time settings (TAP_DataTime, with the salary type from PNT_Person) into
+    ''' Loads the person's time settings (TAP_DataTime, with the salary type and dates from PNT_Person) into
     ''' DataLoad for the bound boxes, then the person's special-money rows.
     ''' </summary>
     Public Sub LoadData(ByVal ID As String)
         ds_DataLoad.Clear()
         Reset()
-        sqlStr = "SELECT TAP_DataTime.*, (SELECT PNT_Person.TypeProcessSalary FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS TypeProcessSalary " & _
+        sqlStr = "SELECT TAP_DataTime.*, (SELECT PNT_Person.TypeProcessSalary FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS TypeProcessSalary, " & _
+                 " (SELECT PNT_Person.StartDate FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS StartDate, (SELECT PNT_Person.PassDate FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS PassDate, " & _
+                 " (SELECT PNT_Person.numProof FROM PNT_Person WHERE PNT_Person.PersonID = TAP_DataTime.PersonID) AS numProof " & _
                  " FROM TAP_DataTime Where TAP_DataTime.PersonID=" & Val(ID)
         da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "DataLoad", False)
         LoadData_Detail(ID)
+        tmpID = ID
         If Val(ID) > 0 Then saveData_SP1_3(0)
     End Sub
 

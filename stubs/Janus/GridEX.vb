@@ -941,6 +941,7 @@ Namespace Janus.Windows.GridEX
         Friend Sub BuildColumns()
             If _building Then Return
             _building = True
+            _builds += 1
             Try
                 Grid.Columns.Clear()
                 Dim props = Fields()
@@ -966,6 +967,7 @@ Namespace Janus.Windows.GridEX
             End Try
         End Sub
         Private _building As Boolean
+        Private _builds As Integer
 
         Friend Sub SyncColumn(c As GridEXColumn)
             Dim g As DataGridViewColumn = c.GridCol
@@ -1283,7 +1285,11 @@ Namespace Janus.Windows.GridEX
             For Each c As GridEXColumn In RootTable.Columns
                 If c.ActAsSelector AndAlso c.GridCol IsNot Nothing AndAlso Not Object.Equals(Grid(c.GridCol.Index, e.RowIndex).Value, r.IsChecked) Then Grid(c.GridCol.Index, e.RowIndex).Value = r.IsChecked
             Next
+            Dim builds As Integer = _builds
             RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
+            ' A column the handler names is made then and the grid's columns are built again: the row being
+            ' painted is no longer the grid's, so its painting stops and the grid paints again.
+            If _builds <> builds Then e.Handled = True : Grid.Invalidate()
         End Sub
 
         Private Sub OnCellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)

@@ -167,32 +167,6 @@ CREATE TABLE [dbo].[COM_Company] (
 )
 GO
 
-CREATE TABLE [dbo].[ct_group] (
-	[Group_ID] [numeric](18, 0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[ct_making] (
-	[date_] [datetime] NULL,
-	[group_id] [numeric](18, 0) NULL,
-	[personid] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_PersonMaking] (
-	[Total_money] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[Date_] [datetime] NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_Product] (
-	[Group_ID] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
 CREATE TABLE [dbo].[Dalnolor_ConfigAcne] (
 	[CK_DEL] [int] NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
@@ -237,7 +211,7 @@ GO
 
 CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[cmb1nameT] [nvarchar](100) NULL,
-	[Cmb1ID] [numeric](18, 0) NULL,
+	[Cmb1ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[cmb1nameE] [nvarchar](250) NULL,
 	[Cmb1code] [nvarchar](250) NULL,
 	[GradeE] [numeric](18, 2) NULL,
@@ -260,15 +234,17 @@ CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[GradeGplus3] [numeric](18, 2) NULL,
 	[GradeG3] [numeric](18, 2) NULL,
 	[GradeP3] [numeric](18, 2) NULL,
-	[Gradei3] [numeric](18, 2) NULL
+	[Gradei3] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_Cmb1CP] PRIMARY KEY CLUSTERED ([Cmb1ID])
 )
 GO
 
 CREATE TABLE [dbo].[EVM_EvolutionHeader] (
-	[hev_id] [numeric](18, 0) NULL,
+	[hev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[hev_code] [nvarchar](250) NULL,
 	[hev_name] [nvarchar](250) NULL,
-	[Chk_close] [varchar](500) NULL
+	[Chk_close] [varchar](500) NULL,
+	CONSTRAINT [PK_EVM_EvolutionHeader] PRIMARY KEY CLUSTERED ([hev_id])
 )
 GO
 
@@ -296,9 +272,11 @@ CREATE TABLE [dbo].[EVM_GroupDetail] (
 GO
 
 CREATE TABLE [dbo].[EVM_GroupSetSUS] (
+	[GroupsetsusID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[kpitotal] [numeric](18, 2) NULL,
 	[Comtotal] [numeric](18, 2) NULL,
-	[timetotal] [float] NULL
+	[timetotal] [float] NULL,
+	CONSTRAINT [PK_EVM_GroupSetSUS] PRIMARY KEY CLUSTERED ([GroupsetsusID])
 )
 GO
 
@@ -317,7 +295,7 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[grd_id] [numeric](18, 0) NULL,
 	[BlockOutPL] [bit] NULL,
 	[pev_no] [float] NULL,
-	[pev_id] [numeric](18, 0) NULL,
+	[pev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Chk_close] [varchar](500) NULL,
 	[lBlockOutPL] [bit] NULL,
 	[set_rb_bel_id] [numeric](18, 2) NULL,
@@ -328,7 +306,8 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[Per1per] [numeric](18, 2) NULL,
 	[Per2per] [numeric](18, 2) NULL,
 	[Per3per] [numeric](18, 2) NULL,
-	[Per4per] [numeric](18, 2) NULL
+	[Per4per] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_PersonEvaluation] PRIMARY KEY CLUSTERED ([pev_id])
 )
 GO
 
@@ -441,10 +420,11 @@ CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_Htime] (
-	[PersonID] [numeric](18, 0) NULL,
-	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18, 0) NULL,
-	[mon_id] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[mev_no] [varchar](50) NOT NULL,
+	[yea_id] [numeric](18, 0) NOT NULL,
+	[mon_id] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_Htime] PRIMARY KEY CLUSTERED ([PersonID], [mev_no], [yea_id], [mon_id])
 )
 GO
 
@@ -617,6 +597,7 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -628,11 +609,13 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[mev_sumpoint] [numeric](18, 2) NULL,
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
-	[mev_code] [nvarchar](50) NULL
+	[mev_code] [nvarchar](50) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[mev_no] [varchar](50) NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -640,7 +623,8 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
 	[set_id] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
-	[personid] [numeric](18, 0) NULL
+	[personid] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeftSUS4] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
@@ -662,7 +646,8 @@ GO
 CREATE TABLE [dbo].[EVP_TIMEPIGEON] (
 	[TimePigeonPointFull] [float] NULL,
 	[TimePigeonPoint] [float] NULL,
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_TIMEPIGEON] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1143,7 +1128,8 @@ CREATE TABLE [dbo].[PNT_PersonDetail] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonOther] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_PNT_PersonOther] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1201,16 +1187,18 @@ CREATE TABLE [dbo].[PR_ConfigIncome] (
 GO
 
 CREATE TABLE [dbo].[PR_ConfigRound] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[RoundType] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[RoundType] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigRound] PRIMARY KEY CLUSTERED ([ID_Company], [RoundType])
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigSetPeriod] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[SetPeriodYear] [nvarchar](250) NULL,
-	[SetPeriodMonth] [nvarchar](250) NULL,
-	[SetPeriodPeriod] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[SetPeriodYear] [nvarchar](250) NOT NULL,
+	[SetPeriodMonth] [nvarchar](250) NOT NULL,
+	[SetPeriodPeriod] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigSetPeriod] PRIMARY KEY CLUSTERED ([ID_Company], [SetPeriodYear], [SetPeriodMonth], [SetPeriodPeriod])
 )
 GO
 
@@ -1228,9 +1216,10 @@ GO
 
 CREATE TABLE [dbo].[PRT_AmountFix] (
 	[AmountMoney] [numeric](18, 2) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[PeriodTotal] [numeric](18, 2) NULL
+	[IncomeAuto] [nvarchar](250) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[PeriodTotal] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_PRT_AmountFix] PRIMARY KEY CLUSTERED ([PersonID], [IncomeAuto])
 )
 GO
 
@@ -1845,20 +1834,22 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 GO
 
 CREATE TABLE [dbo].[TAM_GroupReport] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Group1] [numeric](18, 0) NULL,
-	[Group2] [numeric](18, 0) NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Group1] [nvarchar](50) NOT NULL,
+	[Group2] [nvarchar](50) NOT NULL,
 	[Group3] [nvarchar](250) NULL,
-	[P_Name] [nvarchar](250) NULL
+	[P_Name] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_GroupReport] PRIMARY KEY CLUSTERED ([ID_Company], [Group1], [Group2])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Holiday] (
 	[Holiday_Note] [nvarchar](250) NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[ID_Company] [numeric](18, 0) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[typeHoliday] [float] NULL
+	[ID_PlateHoliday] [numeric](18, 0) NOT NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Holiday_Date] [datetime] NOT NULL,
+	[typeHoliday] [float] NULL,
+	CONSTRAINT [PK_TAM_Holiday] PRIMARY KEY CLUSTERED ([ID_Company], [ID_PlateHoliday], [Holiday_Date])
 )
 GO
 
@@ -1912,17 +1903,18 @@ CREATE TABLE [dbo].[TAM_Machine] (
 GO
 
 CREATE TABLE [dbo].[TAM_Melrorel_SETOT] (
-	[CM1] [nvarchar](250) NULL,
-	[CM2] [nvarchar](250) NULL,
-	[CM3] [nvarchar](100) NULL,
-	[CM4] [nvarchar](100) NULL,
-	[PositionID] [numeric](18, 0) NULL,
+	[CM1] [nvarchar](250) NOT NULL,
+	[CM2] [nvarchar](250) NOT NULL,
+	[CM3] [nvarchar](100) NOT NULL,
+	[CM4] [nvarchar](100) NOT NULL,
+	[PositionID] [numeric](18, 0) NOT NULL,
 	[OTRate] [numeric](18, 2) NULL,
 	[CM5] [nvarchar](100) NULL,
 	[Cmb1ID] [numeric](18, 0) NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
 	[Cmb3ID] [numeric](18, 0) NULL,
-	[Cmb4ID] [numeric](18, 0) NULL
+	[Cmb4ID] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_Melrorel_SETOT] PRIMARY KEY CLUSTERED ([CM1], [CM2], [CM3], [CM4], [PositionID])
 )
 GO
 
@@ -2052,10 +2044,10 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 GO
 
 CREATE TABLE [dbo].[TAM_SETPayMent] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Pay_Year] [int] NULL,
-	[Pay_Month] [tinyint] NULL,
-	[Pay_Period] [int] NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Pay_Year] [int] NOT NULL,
+	[Pay_Month] [tinyint] NOT NULL,
+	[Pay_Period] [int] NOT NULL,
 	[Start_Date_D] [datetime] NULL,
 	[End_Date_D] [datetime] NULL,
 	[Start_OTDate_D] [datetime] NULL,
@@ -2063,7 +2055,8 @@ CREATE TABLE [dbo].[TAM_SETPayMent] (
 	[Start_Date_M] [datetime] NULL,
 	[End_Date_M] [datetime] NULL,
 	[Start_OTDate_M] [datetime] NULL,
-	[End_OTDate_M] [datetime] NULL
+	[End_OTDate_M] [datetime] NULL,
+	CONSTRAINT [PK_TAM_SETPayMent] PRIMARY KEY CLUSTERED ([ID_Company], [Pay_Year], [Pay_Month], [Pay_Period])
 )
 GO
 
@@ -2773,7 +2766,7 @@ GO
 CREATE TABLE [dbo].[TAP_DataTime] (
 	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Move_Annal_D] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[Move_Annal_M] [int] NULL,
@@ -2825,9 +2818,45 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP1] [float] NULL,
 	[RatOT6_SP2] [float] NULL,
 	[RatOT6_SP3] [float] NULL,
-	[CkTimeIn] [bit] NULL,
-	[CkTimeOut] [bit] NULL,
-	[ckExportEmptoAS400isuzu] [int] NULL
+	[CkTimeIn] [bit] NOT NULL DEFAULT (0),
+	[CkTimeOut] [bit] NOT NULL DEFAULT (0),
+	[ckExportEmptoAS400isuzu] [int] NULL,
+	[CkLate] [bit] NOT NULL DEFAULT (0),
+	[CkBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayLate] [bit] NOT NULL DEFAULT (0),
+	[CkPayBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayShift] [bit] NOT NULL DEFAULT (0),
+	[CkPayFood] [bit] NOT NULL DEFAULT (0),
+	[CkPayOT] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPayB] [bit] NOT NULL DEFAULT (0),
+	[S_OT] [bit] NOT NULL DEFAULT (0),
+	[Money_Food1] [int] NULL,
+	[Money_Food2] [int] NULL,
+	[Money_Food3] [int] NULL,
+	[Money_Food4] [int] NULL,
+	[Money_Food5] [int] NULL,
+	[Money_Food6] [int] NULL,
+	[Special1] [float] NULL,
+	[Special2] [float] NULL,
+	[Special3] [float] NULL,
+	[S_OTB] [int] NULL,
+	[B_MoneyShiftpersent] [float] NULL,
+	[OT_Break] [float] NULL,
+	[S_Shift1] [nvarchar](250) NULL,
+	[S_Shift2] [nvarchar](250) NULL,
+	[Shift_Code1] [nvarchar](250) NULL,
+	[Shift_Code2] [nvarchar](250) NULL,
+	[Shift_Code3] [nvarchar](250) NULL,
+	[Shift_Code4] [nvarchar](250) NULL,
+	[Shift_Code5] [nvarchar](250) NULL,
+	[Shift_Code6] [nvarchar](250) NULL,
+	[Shift_B1] [float] NULL,
+	[Shift_B2] [float] NULL,
+	[Shift_B3] [float] NULL,
+	[Shift_B4] [float] NULL,
+	[Shift_B5] [float] NULL,
+	[Shift_B6] [float] NULL,
+	CONSTRAINT [PK_TAP_DataTime] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3000,12 +3029,14 @@ CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikShift] (
+	[ID_ObmevikShift] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[Date_ObmevikShift] [datetime] NULL,
 	[Old_Shift] [varchar](6) NULL,
 	[New_Shift] [varchar](6) NULL,
 	[Memo_Shift] [varchar](200) NULL,
-	[Status_Del] [bit] NULL
+	[Status_Del] [bit] NULL,
+	CONSTRAINT [PK_TAP_ObmevikShift] PRIMARY KEY CLUSTERED ([ID_ObmevikShift])
 )
 GO
 
@@ -3027,7 +3058,8 @@ CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 GO
 
 CREATE TABLE [dbo].[TAP_OTAuto] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_OTAuto] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3085,7 +3117,8 @@ CREATE TABLE [dbo].[TAP_Person_NotPayHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_Position_Dalbeza] (
-	[ID_Company] [numeric](18, 0) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_Position_Dalbeza] PRIMARY KEY CLUSTERED ([ID_Company])
 )
 GO
 
@@ -3157,8 +3190,9 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 GO
 
 CREATE TABLE [dbo].[TAP_TDKCAMERA] (
-	[CarGrade] [nvarchar](250) NULL,
-	[Money] [int] NULL
+	[CarGrade] [nvarchar](250) NOT NULL,
+	[Money] [int] NULL,
+	CONSTRAINT [PK_TAP_TDKCAMERA] PRIMARY KEY CLUSTERED ([CarGrade])
 )
 GO
 
@@ -3677,6 +3711,9 @@ GO
 INSERT INTO [pnm_ckcom] ([ckCom], [ckcomFingerScanner], [IClockServerIP]) VALUES ('', '', '')
 GO
 INSERT INTO [TN_Icom] ([icom]) VALUES ('')
+GO
+-- The holiday format the annual holidays are kept under (frmConfigHoliday lists the formats to choose from).
+INSERT INTO [TAM_PlateHoliday] ([NamePlateHoliday]) VALUES (N'วันหยุดประจำปี')
 GO
 -- S_OTH1 to S_OTH6 are display columns the day-check forms add to their own results (frmShowDatabyday,
 -- frmAfterProcessDay, frmCkDataProcessDay); TAM_TimeDay holds only OTH1 to OTH6.

@@ -1,0 +1,258 @@
+''' <summary>
+''' The setting screens and the employee records, tried from the main window as a new user would:
+''' each keeps what it saves (the table's key finds the rows again) and refuses the same row twice.
+''' </summary>
+<Collection("db")>
+Public Class SettingsScreensTests
+    Private ReadOnly db As SqlServerFixture
+    Private Const Saved As String = "บันทึกเสร็จเรียบร้อย"
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    <Fact>
+    Public Sub Two_holidays_are_kept_on_reopening_and_the_same_day_twice_is_refused()
+        Dim f As frmConfigHoliday = FromTools(Of frmConfigHoliday)("Button7")
+        Try
+            Assert.True(f.cboPlate.Items.Count > 0, "no holiday format to choose")
+            f.numYear.Value = 2031
+            AddRow(f.gexHoliday, "Holiday_Date", #4/13/2031#, "Holiday_Note", "สงกรานต์")
+            AddRow(f.gexHoliday, "Holiday_Date", #12/5/2031#, "Holiday_Note", "วันพ่อ")
+            Assert.Equal(Saved, Click(f.btnSave))
+            Refused(f.gexHoliday, "Holiday_Date", #4/13/2031#, "Holiday_Note", "again")
+        Finally
+            f.Close()
+        End Try
+        f = FromTools(Of frmConfigHoliday)("Button7")
+        Try
+            f.numYear.Value = 2031
+            Assert.Equal(2, f.gexHoliday.RowCount)
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("select Holiday_Date, Holiday_Note from TAM_Holiday where ID_Company = 1 and year(Holiday_Date) = 2031 order by Holiday_Date")
+        Assert.Equal({#4/13/2031#, #12/5/2031#}, t.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+        Assert.Equal("สงกรานต์", t.Rows(0)(1))
+    End Sub
+
+    <Fact>
+    Public Sub A_pay_period_is_kept_on_reopening_and_the_same_period_twice_is_refused()
+        Dim f As frmConfigPeriod = FromTools(Of frmConfigPeriod)("Button6")
+        Try
+            f.numYear.Value = 2031
+            AddRow(f.gexPeriod, "Pay_Month", 1, "Pay_Period", 1, "Start_Date_D", #1/1/2031#, "End_Date_D", #1/31/2031#)
+            Assert.Equal(Saved, Click(f.btnSave))
+            Refused(f.gexPeriod, "Pay_Month", 1, "Pay_Period", 1)
+        Finally
+            f.Close()
+        End Try
+        f = FromTools(Of frmConfigPeriod)("Button6")
+        Try
+            f.numYear.Value = 2031
+            Assert.Equal(1, f.gexPeriod.RowCount)
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("select Pay_Month, Pay_Period, End_Date_D from TAM_SETPayMent where ID_Company = 1 and Pay_Year = 2031")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(#1/31/2031#, CDate(t.Rows(0)("End_Date_D")))
+    End Sub
+
+    <Fact>
+    Public Sub An_employees_automatic_OT_is_kept_and_a_second_row_for_him_is_refused()
+        Dim id As Integer = NewPerson("SET-OTA")
+        Dim f As frmOTAuto = Open(Of frmOTAuto)("CommandBarButtonItem12")
+        Try
+            PickPerson(f, "SET-OTA")
+            AddRow(f.gexEdit, "OTAutoBeforecMinute", 30, "CK_OTAutoBeforec", True)
+            Assert.Equal(Saved, Click(f.btnSave))
+            Refused(f.gexEdit, "OTAutoBeforecMinute", 45)
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("select OTAutoBeforecMinute from TAP_OTAuto where PersonID = " & id)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(30, CInt(t.Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub An_employees_shift_change_is_kept()
+        Dim id As Integer = NewPerson("SET-SHF")
+        Dim f As frmObmevikShift = Open(Of frmObmevikShift)("CommandBarButtonItem15")
+        Try
+            ' Saving before an employee is picked keeps nothing.
+            AddRow(f.gexEdit, "Date_ObmevikShift", #3/2/2031#, "Old_Shift", "A", "New_Shift", "B")
+            Click(f.btnSave)
+            Assert.Equal(0, CInt(SqlServerFixture.Scalar("select count(*) from TAP_ObmevikShift where Date_ObmevikShift = '2031-03-02'")))
+            PickPerson(f, "SET-SHF")
+            AddRow(f.gexEdit, "Date_ObmevikShift", #3/2/2031#, "Old_Shift", "A", "New_Shift", "B")
+            Assert.Equal(Saved, Click(f.btnSave))
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("select Old_Shift, New_Shift, Status_Del from TAP_ObmevikShift where PersonID = " & id)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("B", t.Rows(0)("New_Shift"))
+        Assert.False(CBool(t.Rows(0)("Status_Del")))
+    End Sub
+
+    <Fact>
+    Public Sub A_days_piece_rate_pay_is_kept_where_the_month_process_reads_it()
+        Dim id As Integer = NewPerson("SET-CT")
+        Dim f As frmCT = Open(Of frmCT)("CommandBarButtonItem295")
+        Try
+            AddRow(f.gexEdit, "PersonID", id, "Total_money", 350)
+            Assert.Equal(Saved, Click(f.btnSave))
+            Refused(f.gexEdit, "PersonID", id, "Total_money", 1)
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = New Mydata(1, "SyriLio_CT").GetDataTable("select Total_money, Date_ from CT_PersonMaking where PersonID = " & id, "T")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(350D, CDec(t.Rows(0)(0)))
+        Assert.Equal(Today, CDate(t.Rows(0)(1)))
+    End Sub
+
+    <Fact>
+    Public Sub The_employee_records_move_between_two_employees_and_keep_an_edit()
+        Dim a As Integer = NewPerson("SET-EMA")
+        Dim b As Integer = NewPerson("SET-EMB", "NULL")
+        SqlServerFixture.Run("INSERT INTO TAP_DataTime (PersonID) VALUES (" & a & ")", "INSERT INTO TAP_DataTime (PersonID) VALUES (" & b & ")")
+        Dim f As frmTmpEmp = Open(Of frmTmpEmp)("CommandBarButtonItem2")
+        Try
+            f.txt_PersonCode.Text = "SET-EMA"
+            Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Assert.Equal(CStr(a), f.tmpID)
+            ToolbarClick(f.tlbMenubar, 8)
+            Assert.Equal(CStr(b), f.tmpID)
+            Assert.Equal("SET-EMB", f.txt_PersonCode.Text)
+            ToolbarClick(f.tlbMenubar, 7)
+            Assert.Equal(CStr(a), f.tmpID)
+            ToolbarClick(f.tlbMenubar, 8)
+            ' The empty-code mistake: the search finds no one and the form stays on the employee shown.
+            f.txt_PersonCode.Text = ""
+            Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Assert.Equal(CStr(b), f.tmpID)
+            ToolbarClick(f.tlbMenubar, 2)
+            f.txt_New_Annal_D.Text = "6"
+            Ui.Messages.Clear()
+            ToolbarClick(f.tlbMenubar, 4)
+            Assert.Equal({Saved}, Ui.Messages)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal(6, CInt(SqlServerFixture.Scalar("select New_Annal_D from TAP_DataTime where PersonID = " & b)))
+        Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_DataTime where PersonID = " & b)))
+    End Sub
+
+    <Fact>
+    Public Sub The_password_is_changed_after_which_login_takes_the_new_one_and_a_weak_one_is_refused()
+        Dim kept As DataRow = SqlServerFixture.Table("select Pwd, Pwd2 from ADM_User where UserName = 'admin'").Rows(0)
+        Assert.NotEqual("", kept("Pwd2") & "")
+        SqlServerFixture.Run("UPDATE TAM_ConfigProgramTime SET PasswordStrong = 1, PasswordStrongChar = 6, PasswordStrongSpecialChar = 1")
+        Try
+            Dim said As New List(Of String)
+            Ui.WhileShown(Of frmChangePassword)(Sub() MenuClick("CommandBarButtonItem70"),
+                Sub(f)
+                    f.txtOldPassword.Text = "admin"
+                    f.txtNewPassword.Text = "admin12"
+                    f.txtComfirmPassword.Text = "admin12"
+                    said.Add(Click(f.Button1))
+                    f.txtNewPassword.Text = "adm!n12"
+                    f.txtComfirmPassword.Text = "adm!n12"
+                    said.Add(Click(f.Button1))
+                End Sub)
+            Assert.Equal({"ต้องมี อักษรพิเศษอย่างน้อย 1 ตัว", Saved}, said)
+            Assert.Equal(TMsg.รหัสผ่านไม่ถูกต้อง, New frmLogin_Telrovik().CheckUser("admin", "admin"))
+            SqlServerFixture.Login("admin", "adm!n12")
+        Finally
+            SqlServerFixture.Run("UPDATE TAM_ConfigProgramTime SET PasswordStrong = 0",
+                                 "UPDATE ADM_User SET Pwd = '" & kept("Pwd") & "', Pwd2 = '" & kept("Pwd2") & "' WHERE UserName = 'admin'")
+            SqlServerFixture.Login("admin", "admin")
+        End Try
+    End Sub
+
+    ' An employee of the company, working; sex "NULL" leaves it unknown.
+    Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
+                             "VALUES ('" & code & "', '" & code & "', 'ทดสอบ', '" & code & "', 1, 1, 1, " & sex & ", '2020-01-01')")
+        Return CInt(SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = '" & code & "'"))
+    End Function
+
+    ' Clicks the main-menu item and gives back the window it opened. (Mono's ToolStripItemCollection.Find does
+    ' not look into the items' drop-downs, so Ui.Item finds no nested item; the items are walked here.)
+    Private Function Open(Of T As Form)(ByVal name As String) As T
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        MenuClick(name)
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    Private Sub MenuClick(ByVal name As String)
+        Dim it As ToolStripItem = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items)).First(Function(x) x.Name = name)
+        it.Available = True
+        it.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Items(ByVal c As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        Return c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, Items(CType(x, ToolStripDropDownItem).DropDownItems), Enumerable.Empty(Of ToolStripItem))))
+    End Function
+
+    ' Clicks the tools panel's button (main menu CommandBarButtonItem31) and gives back the screen it opened.
+    Private Function FromTools(Of T As Form)(ByVal button As String) As T
+        Dim tools As frmtoolsconfig = Application.OpenForms.OfType(Of frmtoolsconfig)().FirstOrDefault()
+        If tools Is Nothing Then tools = Open(Of frmtoolsconfig)("CommandBarButtonItem31")
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        CType(Ui.AllControls(tools).First(Function(c) c.Name = button), Button).PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, button & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ' A new row of the grid with these column values, as typed in.
+    Private Shared Sub AddRow(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal ParamArray values() As Object)
+        grid.MoveToNewRecord()
+        For i As Integer = 0 To values.Length - 1 Step 2
+            grid.SetValue(values(i), values(i + 1))
+        Next
+        grid.UpdateData()
+    End Sub
+
+    ' The same row twice: the grid refuses it (the table takes the database's key when it is read) and the
+    ' user lets the row go.
+    Private Shared Sub Refused(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal ParamArray values() As Object)
+        Assert.Throws(Of ConstraintException)(Sub() AddRow(grid, values))
+        grid.BindingContext(grid.DataSource, grid.DataMember).CancelCurrentEdit()
+    End Sub
+
+    ' The text of the message box the click brought ("" when none).
+    Private Shared Function Click(ByVal button As Button) As String
+        Ui.Messages.Clear()
+        button.PerformClick()
+        Application.DoEvents()
+        Return String.Join(vbLf, Ui.Messages)
+    End Function
+
+    Private Shared Sub PickPerson(ByVal f As frmTableEdit, ByVal code As String)
+        f.txtPersonCode.Text = code
+        Raise(f.txtPersonCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Contains(code, f.lblPerson.Text)
+    End Sub
+
+    Private Shared Sub ToolbarClick(ByVal bar As ToolBar, ByVal tag As Integer)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
+        Assert.True(b.Enabled, "toolbar button " & tag & " is disabled")
+        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
+        Application.DoEvents()
+    End Sub
+
+    ' What the control does when the user presses a key on it or clicks it.
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+End Class
