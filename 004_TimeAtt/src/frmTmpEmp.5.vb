@@ -183,6 +183,8 @@ Partial Public Class frmTmpEmp
         LoadData_Detail(ID)
         tmpID = ID
         If Val(ID) > 0 Then saveData_SP1_3(0)
+        ' The values as loaded, which CkEditData compares with on save.
+        tmpData()
     End Sub
 
     ''' <summary>

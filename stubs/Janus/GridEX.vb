@@ -1065,9 +1065,14 @@ Namespace Janus.Windows.GridEX
                 Grid.DataSource = _ds
             End If
             ApplySort()
+            ' The current row follows the form's currency manager too (the form moves it: first, next, find).
+            If _cm IsNot Nothing Then RemoveHandler _cm.PositionChanged, AddressOf OnCurrentChanged
+            _cm = Manager()
+            AddHandler _cm.PositionChanged, AddressOf OnCurrentChanged
             OnCurrentChanged(Me, EventArgs.Empty)
             Bound()
         End Sub
+        Private _cm As CurrencyManager
         Protected Overridable Sub Bound()
         End Sub
         Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
@@ -1288,8 +1293,8 @@ Namespace Janus.Windows.GridEX
             Dim builds As Integer = _builds
             RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
             ' A column the handler names is made then and the grid's columns are built again: the row being
-            ' painted is no longer the grid's, so its painting stops and the grid paints again.
-            If _builds <> builds Then e.Handled = True : Grid.Invalidate()
+            ' painted is no longer the grid's, so its painting stops and the grid takes its rows again.
+            If _builds <> builds Then e.Handled = True : ResyncLater()
         End Sub
 
         Private Sub OnCellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)

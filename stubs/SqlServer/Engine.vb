@@ -470,6 +470,18 @@ Public Class Engine
         Dim toks = Tokenize(sql)
         Dim fromAt = IndexAtDepth0(toks, "FROM", 0)
         If fromAt < 0 Then Return rs
+        ' A column a subquery of the select list reads is an expression, as SQL Server reports it (SQLite gives it the
+        ' subquery's table): only tables the FROM clause names at its own level are base tables.
+        Dim named As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        Dim depth = 0
+        For i = fromAt To toks.Count - 1
+            If toks(i).Text = "(" Then depth += 1
+            If toks(i).Text = ")" Then depth -= 1
+            If depth = 0 AndAlso toks(i).IsName Then named.Add(toks(i).Text)
+        Next
+        For Each c In rs.Columns.Where(Function(x) x.Table <> "" AndAlso Not named.Contains(x.Table))
+            c.Table = "" : c.BaseColumn = "" : c.Key = False
+        Next
         Dim extra As New List(Of String)
         For Each table In rs.Columns.Where(Function(c) c.Table <> "").Select(Function(c) c.Table).Distinct(StringComparer.OrdinalIgnoreCase).ToList()
             Dim at = toks.FindIndex(fromAt, Function(x) x.IsName AndAlso x.Text.Equals(table, StringComparison.OrdinalIgnoreCase))

@@ -136,6 +136,7 @@ Public Class SettingsScreensTests
             Assert.Equal(CStr(b), f.tmpID)
             ToolbarClick(f.tlbMenubar, 2)
             f.txt_New_Annal_D.Text = "6"
+            Raise(f.txt_New_Annal_D, "OnValidating", New ComponentModel.CancelEventArgs())
             Ui.Messages.Clear()
             ToolbarClick(f.tlbMenubar, 4)
             Assert.Equal({Saved}, Ui.Messages)
