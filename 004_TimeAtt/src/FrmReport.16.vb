@@ -114,7 +114,7 @@ Partial Public Class FrmReport
 #End Region
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' With TypeProcess 381, the two export names write a workbook and return without opening a
-        ' report. Any other rpt_Name falls through to OpenReport_GARDENIA, the form's report builder.
+        ' report. Any other rpt_Name falls through to OpenReport.
         If LoginTime.TypeProcess = 381 Then
             If rpt_Name = "ExportExcel_Melrato_byPerson" Then
                 ExportExcel_แคททาเลอร์_byPerson()
@@ -126,7 +126,7 @@ Partial Public Class FrmReport
         End If
 
         Try
-            OpenReport_GARDENIA()
+            OpenReport()
         Catch ex As Exception
             MessageBox.Show("" & TMsg.ไม่สามารถเปิดรายงานได้ & Chr(13) & ex.Message & " " & ex.Message.GetHashCode(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -169,7 +169,8 @@ Partial Public Class FrmReport
 
     ''' <summary>
     ''' Opens on today's range with the caller's report name, then loads the group settings and the
-    ''' pickers, and builds the selection grids (NewTable also fills S_W through col_Name).
+    ''' pickers, builds the selection grids (NewTable also fills S_W through col_Name) and brings the
+    ''' report's own choices into the window.
     ''' </summary>
     Private Sub FrmReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ccb1.Value = Now
@@ -178,6 +179,7 @@ Partial Public Class FrmReport
         AddGroup()
         Load_DataSelect()
         NewTable()
+        ReportLayout()
     End Sub
 
     Sub Load_DataSelect()

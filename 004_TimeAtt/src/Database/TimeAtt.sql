@@ -1846,8 +1846,8 @@ GO
 
 CREATE TABLE [dbo].[TAM_GroupReport] (
 	[ID_Company] [numeric](18, 0) NULL,
-	[Group1] [numeric](18, 0) NULL,
-	[Group2] [numeric](18, 0) NULL,
+	[Group1] [nvarchar](250) NULL,
+	[Group2] [nvarchar](250) NULL,
 	[Group3] [nvarchar](250) NULL,
 	[P_Name] [nvarchar](250) NULL
 )
@@ -3881,4 +3881,70 @@ GO
 -- report read it): every tier "from,to,rounded" is 0,0,0, so nothing is rounded until it is set.
 INSERT INTO TAM_CutTime (ID_Company, CutLate1_D, CutLate1_P, CountLate1_P, CutBeforce1_D, CutBeforce1_P, CountBeforce1_P, CutOT1_D, CutLate2_D, CutLate2_P, CountLate2_P, CutBeforce2_D, CutBeforce2_P, CountBeforce2_P, CutOT2_D, CutLate3_D, CutLate3_P, CountLate3_P, CutBeforce3_D, CutBeforce3_P, CountBeforce3_P, CutOT3_D, CutLate4_D, CutLate4_P, CountLate4_P, CutBeforce4_D, CutBeforce4_P, CountBeforce4_P, CutOT4_D, CutLate5_D, CutLate5_P, CountLate5_P, CutBeforce5_D, CutBeforce5_P, CountBeforce5_P, CutOT5_D, CutLate6_D, CutLate6_P, CountLate6_P, CutBeforce6_D, CutBeforce6_P, CountBeforce6_P, CutOT6_D, CutLate7_D, CutLate7_P, CountLate7_P, CutBeforce7_D, CutBeforce7_P, CountBeforce7_P, CutOT7_D, CutLate8_D, CutLate8_P, CountLate8_P, CutBeforce8_D, CutBeforce8_P, CountBeforce8_P, CutOT8_D)
 VALUES (1, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0')
+GO
+
+-- The company's report grouping (FrmGroupReport edits it; FrmReport sorts and groups every report by the
+-- row it shows first): by the first organisation level (1 = PNM_Cmb1), no second or third level.
+-- FrmReport.AddGroup makes such rows only for the other editions.
+INSERT INTO [TAM_GroupReport] ([ID_Company], [Group1], [Group2], [Group3]) VALUES (1, '1', '', '')
+GO
+
+-- The kinds of punch (TAP_TimeInOut.ID_SInOut): 1 as the import of the time recorders writes every punch, 2 as
+-- a user adds one (frmAddTimePerson); the day process and the raw-data reports read punches joined to them.
+-- Neither cancels the meal money (ckPayShift) or the diligence allowance (CkpayDiligent).
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เครื่องบันทึกเวลา', 0, N'Time recorder')
+GO
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เพิ่มเวลา', 0, N'Added by a user')
+GO
+
+-- The rows FrmReport's preparation steps write for this computer (Com) and the reports read: one per
+-- person, N1 to N31, S1 to S3 and NNote as the step fills them.
+CREATE TABLE [dbo].[Tmp_Report] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[N1] [nvarchar](250) NULL,
+	[N2] [nvarchar](250) NULL,
+	[N3] [nvarchar](250) NULL,
+	[N4] [nvarchar](250) NULL,
+	[N5] [nvarchar](250) NULL,
+	[N6] [nvarchar](250) NULL,
+	[N7] [nvarchar](250) NULL,
+	[N8] [nvarchar](250) NULL,
+	[N9] [nvarchar](250) NULL,
+	[N10] [nvarchar](250) NULL,
+	[N11] [nvarchar](250) NULL,
+	[N12] [nvarchar](250) NULL,
+	[N13] [nvarchar](250) NULL,
+	[N14] [nvarchar](250) NULL,
+	[N15] [nvarchar](250) NULL,
+	[N16] [nvarchar](250) NULL,
+	[N17] [nvarchar](250) NULL,
+	[N18] [nvarchar](250) NULL,
+	[N19] [nvarchar](250) NULL,
+	[N20] [nvarchar](250) NULL,
+	[N21] [nvarchar](250) NULL,
+	[N22] [nvarchar](250) NULL,
+	[N23] [nvarchar](250) NULL,
+	[N24] [nvarchar](250) NULL,
+	[N25] [nvarchar](250) NULL,
+	[N26] [nvarchar](250) NULL,
+	[N27] [nvarchar](250) NULL,
+	[N28] [nvarchar](250) NULL,
+	[N29] [nvarchar](250) NULL,
+	[N30] [nvarchar](250) NULL,
+	[N31] [nvarchar](250) NULL,
+	[S1] [nvarchar](250) NULL,
+	[S2] [nvarchar](250) NULL,
+	[S3] [nvarchar](250) NULL,
+	[NNote] [nvarchar](250) NULL
+)
+GO
+
+-- Each person's count of normal work days (S) for FrmReport's cost-centre report, per computer (Com).
+CREATE TABLE [dbo].[TMP_ReportAgility] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[S] [int] NULL,
+	[B] [int] NULL
+)
 GO
