@@ -78,8 +78,12 @@ Namespace AxCrystal
             Else
                 lines.Add("SQL query: " & SQLQuery)
                 Try
+                    ' A query that starts at FROM keeps the report file's own column list, which is not
+                    ' read here: it reads every column.
+                    Dim query As String = SQLQuery
+                    If query.TrimStart().StartsWith("FROM", StringComparison.OrdinalIgnoreCase) Then query = "SELECT * " & query
                     Dim rows As New DataTable
-                    Using adapter As New OdbcDataAdapter(SQLQuery, Connect)
+                    Using adapter As New OdbcDataAdapter(query, Connect)
                         adapter.Fill(rows)
                     End Using
                     tables.Add(New KeyValuePair(Of String, DataTable)("SQLQuery", rows))

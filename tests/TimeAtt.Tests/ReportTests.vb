@@ -62,8 +62,8 @@ Public Class ReportTests
     ''' <summary>A day as the day process saves it: every count 0 but those named in others.</summary>
     Private Shared Sub Day(ByVal code As String, ByVal workDay As String, ByVal timeIn As String, ByVal timeOut As String, ByVal others As String)
         SqlServerFixture.Run("insert into TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TimeIN, TimeOut, TypeOT, Late_TimeIn, Beforce_TimeOut, ckNo_TimeIn, ckNo_TimeOut, " &
-            "OTH1, OTH2, OTH3, OTH4, OTH5, OTH6, LeaveI1, LeaveD1, TLeaveI, TLeaveD, C_DayAbs_D, C_DayInc_D) values (" & Id(code) & ", '" & workDay & "', '1', 'D', " &
-            If(timeIn Is Nothing, "null, null", "'" & timeIn & "', '" & timeOut & "'") & ", 'N', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 480)")
+            "OTH1, OTH2, OTH3, OTH4, OTH5, OTH6, LeaveI1, LeaveD1, TLeaveI, TLeaveD, C_DayAbs_D, C_DayInc_D, Ck_Day_Dec) values (" & Id(code) & ", '" & workDay & "', '1', 'D', " &
+            If(timeIn Is Nothing, "null, null", "'" & timeIn & "', '" & timeOut & "'") & ", 'N', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 480, 0)")
         If others <> "" Then SqlServerFixture.Run("update TAM_TimeDay set " & others & " where PersonID = " & Id(code) & " and WorkDay = '" & workDay & "'")
     End Sub
 
@@ -133,6 +133,23 @@ Public Class ReportTests
         v.Close()
         Assert.Equal(150, CInt(Assert.Single(days)("OTH1")))
     End Sub
+    <Fact>
+    Public Sub Report_control_reads_its_query_through_the_CPerson_data_source()
+        UseDataSource()
+        Dim days As List(Of DataRow) = Nothing
+        Ui.Messages.Clear()
+        Ui.WhileShown(Of frmExportCP)(Sub() Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = "ExportExcel_CP").PerformClick(),
+                                      Sub(f)
+                                          Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+                                          f.ccb1.Value = #3/3/2025#
+                                          f.ccb2.Value = #3/7/2025#
+                                          f.Button1.PerformClick()
+                                          days = Rows(Application.OpenForms.Cast(Of Form)().Last(Function(x) Not before.Contains(x)), "SQLQuery")
+                                      End Sub)
+        Assert.Empty(Ui.Messages)
+        Assert.Equal({"R002", "R001", "R001", "R001", "R001", "R001"}, days.Select(Function(r) r("PersonCode").ToString()).ToArray())
+    End Sub
+
     <Fact>
     Public Sub Word_merge_fills_a_template_from_the_CPerson_data_source()
         UseDataSource()
