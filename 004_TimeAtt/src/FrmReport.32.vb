@@ -336,6 +336,8 @@ Partial Public Class FrmReport
     Private Sub ReportLayout()
         Dim R As C_ReportName = ModulBut.Report_Name
         If rpt_Name = R.รายงานข้อมูลหลังการประมวลผลส่งระบบเงินเดือนตามเดือน Or rpt_Name = R.รายงานข้อมูลหลังการประมวลผลส่งระบบเงินเดือนตามพนักงาน Then
+            LoadTableMaster.TAM_Month(ds_Table)
+            mccMonth.SetDataBinding(ds_Table, "TAM_Month")
             GroupYearPeriod()
             Exit Sub
         End If
