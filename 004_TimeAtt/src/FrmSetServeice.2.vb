@@ -6,7 +6,7 @@ Partial Public Class FrmSetServeice
     Dim ds_Table As New DataSet
     Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' Pushes any cell still being edited into the DataSet, so that edit counts as a modified
         ' row below.
         GridEX1.UpdateData()
@@ -52,7 +52,7 @@ Partial Public Class FrmSetServeice
         f.ShowDialog()
     End Sub
 
-    Private Sub Button4_Click_1(sender As System.Object, e As System.EventArgs)
+    Private Sub Button4_Click_1(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         ' Val gives 0 for empty or non-numeric text, so a zero amount is never applied to all
         ' rows.
         If Val(TextBox22.Text & "") = 0 Then

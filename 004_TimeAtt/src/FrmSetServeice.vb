@@ -273,7 +273,7 @@ Partial Public Class FrmSetServeice
             ds_Table.Tables("Person").AcceptChanges()
         Loop
     End Sub
-    Private Sub btt3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btt3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btt3.Click
         ' Money_Service is not carried back to Person; moving someone back and forth loses their
         ' amount.
         Dim i As Integer = Me.BindingContext.Item(ds_Table, "TAM_SETService").Position
@@ -288,7 +288,7 @@ Partial Public Class FrmSetServeice
             ds_Table.Tables("TAM_SETService").AcceptChanges()
         End If
     End Sub
-    Private Sub btt4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btt4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btt4.Click
         ' Delete followed by AcceptChanges removes Rows(0) outright, so Count drops each pass and
         ' the loop ends when the list is empty.
         Do While ds_Table.Tables("TAM_SETService").Rows.Count > 0

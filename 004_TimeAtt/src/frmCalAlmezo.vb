@@ -784,7 +784,7 @@ Public Class frmCalAlmezo
         Load_DataOption()
     End Sub
 
-    Private Sub GridEX1_SelectionChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GridEX1_SelectionChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GridEX1.SelectionChanged
         CkloadData()
     End Sub
 

@@ -73,18 +73,18 @@ Partial Public Class frmConfigShift
     ''' <summary>
     ''' CTime runs on every key, so it also sees partly typed masks.
     ''' </summary>
-    Private Sub msk_TimeIn_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub msk_TimeIn_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles msk_TimeIn.KeyUp
         CTime()
     End Sub
 
-    Private Sub msk_Total_Break_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub msk_Total_Break_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles msk_Total_Break.KeyUp
         CTime()
     End Sub
-    Private Sub msk_TimeOut_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub msk_TimeOut_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles msk_TimeOut.KeyUp
         CTime()
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Only process type 33 passes this shift's code, times and the two shift text boxes to the
         ' dialog. Other types open frmSetLateUp60 with no shift context.
         If M_Declared.LoginTime.TypeProcess = 33 Then
@@ -110,7 +110,7 @@ Partial Public Class frmConfigShift
     ''' <summary>
     ''' A split shift hides the TimeF check boxes and total, so they cannot be set for it.
     ''' </summary>
-    Private Sub cksplitShift_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cksplitShift_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cksplitShift.Click
         If cksplitShift.Checked Then
             ckbTimeFIN.Visible = False
             ckbTimeFOut.Visible = False
@@ -124,12 +124,12 @@ Partial Public Class frmConfigShift
         End If
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         GroupBox12.Visible = False
         GroupBox13.Visible = False
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The filter starts with " and", so LoadNavigation must append it to an existing WHERE
         ' clause. An empty A loads every shift.
         Dim A As String = ""

@@ -251,7 +251,7 @@ Partial Public Class frmDiligent
 
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -274,7 +274,7 @@ Partial Public Class frmDiligent
         MsgBox(TMsg.บันทึกเสร็จเรียบร้อย)
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim f As New FrmSenTopayroll
         ' An empty month or period exits before anything is sent, and the form created above is
         ' never shown.
@@ -302,7 +302,7 @@ Partial Public Class frmDiligent
         f.ShowDialog()
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -320,7 +320,7 @@ Partial Public Class frmDiligent
         MsgBox(TMsg.บันทึกเสร็จเรียบร้อย)
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim f As New FrmSenTopayroll
         If mccMonth.Text = "" Then Exit Sub
         If ccmPeriod.Text = "" Then Exit Sub
@@ -333,12 +333,12 @@ Partial Public Class frmDiligent
         f.ShowDialog()
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim d As New frmDelenewSP
         d.ShowDialog()
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim f As New FrmSenTopayroll
         If mccMonth.Text = "" Then Exit Sub
         If ccmPeriod.Text = "" Then Exit Sub

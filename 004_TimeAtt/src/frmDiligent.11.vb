@@ -95,7 +95,7 @@ Partial Public Class frmDiligent
         End If
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Try
             Dim frmexport As New frmExportProcess
             Dim dts As New DataView(ds_Table.Tables("Person"))
@@ -121,7 +121,7 @@ Partial Public Class frmDiligent
     Private Sub mccMonth_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mccMonth.Click
 
     End Sub
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Try
             Dim frmexport As New frmExportProcess
             ' A DataTable can belong to only one DataSet, so a copy is added. Adding the Person
@@ -139,12 +139,12 @@ Partial Public Class frmDiligent
         End Try
     End Sub
 
-    Private Sub CKMD1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CKMD1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CKMD1.CheckedChanged
         Load_DataOption()
 
     End Sub
 
-    Private Sub CKMD2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CKMD2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CKMD2.CheckedChanged
         Load_DataOption()
     End Sub
 

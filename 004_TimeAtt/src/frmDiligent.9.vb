@@ -80,7 +80,7 @@ Partial Public Class frmDiligent
         CkloadData()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
         ' Pushes the pending grid edit into the table so it shows as a modified row.
         gexPerson.UpdateData()
@@ -162,7 +162,7 @@ Partial Public Class frmDiligent
         Load_DataOption()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If ccmYear.Text = "" Then
             MessageBox.Show(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.ปี, TMsg.คำเตือน)
             Exit Sub
@@ -241,17 +241,17 @@ Partial Public Class frmDiligent
         Return Replace(value & "", "'", "''")
     End Function
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         XpGradientPanel3.Visible = False
         XpGradientPanel4.Visible = False
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         XpGradientPanel3.Visible = True
         XpGradientPanel4.Visible = True
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         ' Equal dates count as not chosen; the panels are shown again so the user can set them.
         If CalendarCombo1.Value.Date = CalendarCombo2.Value.Date Then
             XpGradientPanel3.Visible = True
@@ -331,7 +331,7 @@ Partial Public Class frmDiligent
         SetEmp()
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If ccmYear.Text = "" Then
             MessageBox.Show(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.ปี, TMsg.คำเตือน)
             Exit Sub

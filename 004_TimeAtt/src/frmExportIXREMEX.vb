@@ -430,7 +430,7 @@ Public Class frmExportIXREMEX
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub mccE_Emp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mccE_Emp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mccE_Emp.Click
         SetEmp()
 
         rdb_IDEmp.Checked = True

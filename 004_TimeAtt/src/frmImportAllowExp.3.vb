@@ -60,7 +60,7 @@ Partial Public Class frmImportAllowExp
     ''' Exports appraisal results for the chosen month, year and round. Checks run in that order,
     ''' and the first empty one gets focus and stops the export.
     ''' </summary>
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         If ccmMonth.Text = "" Then
             MsgBox("กรุณาเลือกข้อมูล!!!", MsgBoxStyle.OkOnly)
             ccmMonth.Focus()
@@ -245,7 +245,7 @@ Partial Public Class frmImportAllowExp
     ''' Imports appraisal scores from a CSV for the chosen month, year and round. There is no Exit
     ''' Sub, so the ElseIf chain alone keeps the import from running until all three are filled.
     ''' </summary>
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
 
         If ccmMonth.Text = "" Then
             MsgBox("กรุณาเลือกข้อมูล!!!", MsgBoxStyle.OkOnly)
@@ -413,14 +413,14 @@ Partial Public Class frmImportAllowExp
         End If
 
     End Sub
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         ' Opens the evaluation setup dialog modally, centred on this form. Its result is not read.
         Dim FG As New FrmGsetEvaluation
         FG.StartPosition = FormStartPosition.CenterParent
         FG.ShowDialog()
     End Sub
 
-    Private Sub Button10_Click(sender As Object, e As EventArgs)
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
         ' Opens the ratio setup dialog modally, centred on this form. Its result is not read.
         Dim FG As New FGsetRatio
         FG.StartPosition = FormStartPosition.CenterParent

@@ -14,7 +14,7 @@ Partial Public Class frmImportAllowExp
     Public hevcc As String
     Dim hevid As Double
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         ' The label columns must exist before closeEva runs, because every statement there filters
         ' on Chk_close.
         GroupBox9.Visible = True
@@ -407,14 +407,14 @@ Partial Public Class frmImportAllowExp
 
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         GroupBox9.Visible = False
         GroupBox10.Visible = False
         Button13.Enabled = False
         Button15.Enabled = False
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         ' The close runs only after the user answers Yes.
         If MsgBox("ต้องการ ปิดการประเมินข้อมูลระบบ หรือไม่", MsgBoxStyle.YesNo, "") = MsgBoxResult.Yes Then
             closeEva()

@@ -16,7 +16,7 @@ Partial Public Class frmImportAllowExp
 
     Friend WithEvents Label14 As System.Windows.Forms.Label
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim pp As String
         Dim rwadddevchk, rwdev As DataRow
         ' pp holds the last PersonID processed. Zero matches no person, so the first row always

@@ -120,7 +120,7 @@ Partial Public Class frmImportAllowExp
     End Sub
 
 
-    Private Sub Button16_Click_1(sender As System.Object, e As System.EventArgs)
+    Private Sub Button16_Click_1(sender As System.Object, e As System.EventArgs) Handles Button16.Click
         Dim Str_set_id As Double
         Dim Str_grd_id As Double
         Dim i As Double
@@ -223,7 +223,7 @@ Partial Public Class frmImportAllowExp
         Me.Label14.Visible = False
     End Sub
 
-    Private Sub Button17_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button17_Click(sender As System.Object, e As System.EventArgs) Handles Button17.Click
         Dim f As New FrmTraintype
         f.StartPosition = FormStartPosition.CenterParent
         f.ShowDialog()
@@ -233,7 +233,7 @@ Partial Public Class frmImportAllowExp
     ''' CheckBox4, 5 and 6 act as one choice. Checking any of them clears the other two and forces
     ''' CheckBox1 on. Unchecking changes nothing else.
     ''' </summary>
-    Private Sub CheckBox4_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             CheckBox1.Checked = True
             CheckBox5.Checked = False
@@ -243,7 +243,7 @@ Partial Public Class frmImportAllowExp
         End If
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             CheckBox1.Checked = True
             CheckBox4.Checked = False
@@ -253,7 +253,7 @@ Partial Public Class frmImportAllowExp
         End If
     End Sub
 
-    Private Sub CheckBox6_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox6_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox6.CheckedChanged
         If CheckBox6.Checked = True Then
             CheckBox1.Checked = True
             CheckBox4.Checked = False
@@ -263,7 +263,7 @@ Partial Public Class frmImportAllowExp
         End If
     End Sub
 
-    Private Sub TextBox4_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox4_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox4.TextChanged
         ' Button13 and Button15 are enabled only by this exact text. Editing the text afterwards
         ' does not disable them again.
         If TextBox4.Text = "tiger" Then
@@ -278,7 +278,7 @@ Partial Public Class frmImportAllowExp
     ''' CheckBox7 sets CheckBox1 in both directions. Unchecking it clears CheckBox1 even while
     ''' CheckBox4, 5 or 6 is still checked.
     ''' </summary>
-    Private Sub CheckBox7_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox7_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox7.CheckedChanged
         If CheckBox7.Checked = True Then
             TextBox5.Visible = True
             CheckBox1.Checked = True
@@ -288,13 +288,13 @@ Partial Public Class frmImportAllowExp
         End If
     End Sub
 
-    Private Sub Button18_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button18_Click(sender As System.Object, e As System.EventArgs) Handles Button18.Click
         Dim f As New FrmSendmailRB
         f.StartPosition = FormStartPosition.CenterParent
         f.ShowDialog()
     End Sub
 
-    Private Sub Button19_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button19_Click(sender As System.Object, e As System.EventArgs) Handles Button19.Click
         Dim _rpt As New FrmReportView
         _rpt._ReportFile = New ReportClass
 
@@ -335,7 +335,7 @@ Partial Public Class frmImportAllowExp
         cry1.Reset()
     End Sub
 
-    Private Sub Button20_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button20_Click(sender As System.Object, e As System.EventArgs) Handles Button20.Click
         Dim _rpt As New FrmReportView
         _rpt._ReportFile = New ReportClass
 
@@ -371,7 +371,7 @@ Partial Public Class frmImportAllowExp
         cry1.Reset()
     End Sub
 
-    Private Sub Button21_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button21_Click(sender As System.Object, e As System.EventArgs) Handles Button21.Click
         Dim _rpt As New FrmReportView
         _rpt._ReportFile = New ReportClass
 

@@ -28,7 +28,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     ''' Imports scores from a comma-separated text file. Columns are: employee code, evaluator code,
     ''' set code, then fields 3 to 11 for the record.
     ''' </summary>
-    Private Sub Button13_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button13_Click(sender As System.Object, e As System.EventArgs) Handles Button13.Click
 
 
 
@@ -189,7 +189,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     ''' Imports scores from the first sheet of an Excel workbook through the ACE OLE DB provider.
     ''' The sheet is shown in the grid before rows are saved.
     ''' </summary>
-    Private Sub Button14_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button14_Click(sender As System.Object, e As System.EventArgs) Handles Button14.Click
 
 
         Dim set_id As Double, PersonID, PersonID2 As Long, evl As Double

@@ -10,7 +10,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     ''' already exists on a rerun, does not stop the later steps. The action can therefore be run
     ''' again and only adds what is missing.
     ''' </summary>
-    Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button15.Click
         Try
             ' New rows default to 0. The count views below include only rows where Friend = 0.
             cmdsqlStr = " ALTER TABLE EVM_PersonEvaluation   Add Friend  bit  default 0  "
@@ -274,7 +274,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
         Return Replace(value & "", "'", "''")
     End Function
 
-    Private Sub Button16_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button16.Click
 
         ' Takes names from PNM_Cmb1 that do not yet appear in EVM_Cmb1CP under the same cmb1nameT.
         sql = "select cmb1nameT ,cmb1nameE , Cmb1ID ,Cmb1code  from PNM_Cmb1 where cmb1nameT is not null and  not  exists (select * from EVM_Cmb1CP where PNM_Cmb1.cmb1nameT= EVM_Cmb1CP.cmb1nameT )"

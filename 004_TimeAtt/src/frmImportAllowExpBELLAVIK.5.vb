@@ -9,7 +9,7 @@ Imports System.Data.OleDb
 Partial Public Class frmImportAllowExpBELLAVIK
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
 
         ' Selects personnel categories whose Thai name has no exact match in the evaluation table.
         ' Rows with a null Thai name are excluded here, and blank ones are skipped in the loop.
@@ -92,7 +92,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
 
     End Sub
 
-    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click
 
         Dim frm As New frmAddevaPL_FnCP
         frm.StartPosition = FormStartPosition.CenterParent

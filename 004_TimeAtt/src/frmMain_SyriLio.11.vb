@@ -464,7 +464,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub ToolStripMenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem28.Click
         CkAlert.WelnoVioChangeShift(True)
     End Sub
 #End Region
@@ -546,32 +546,32 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem31.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "SV_1"
         frm.ShowDialog()
 
     End Sub
 
-    Private Sub ToolStripMenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem32.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "SV_2"
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem33.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "SV_3"
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem34.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "SV_4"
         frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem35.Click
         ' VelnoRio_SP has its own import form. Every other type uses the QuavoRo import.
         If LoginTime.TypeProcess = ProcessReport.VelnoRio_SP Then
             Dim frm As New frmImportVelnoRio
@@ -583,7 +583,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub ToolStripMenuItem36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem36.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "Soltazo1"
         frm.ShowDialog()
@@ -621,13 +621,13 @@ Partial Public Class frmMain_SyriLio
         frm.ShowDialog()
     End Sub
 
-    Private Sub MJ1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MJ1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MJ1.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "MJ1"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MJ2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MJ2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MJ2.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "MJ2"
         frm.ShowDialog()
@@ -712,7 +712,7 @@ Partial Public Class frmMain_SyriLio
     ''' Before that, PersonCode_Sys, Pass_Sys and HttpProcess_OnwebSys are still Nothing and the URL
     ''' starts with "?x=".
     ''' </summary>
-    Private Sub sysWebTime_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub sysWebTime_Click(ByVal sender As Object, ByVal e As EventArgs) Handles sysWebTime.Click
         Dim C As New Cipher("YOUR_CIPHER_KEY")
         ' Joins three fields with "|", for example "E001|abc|1|0|1" for person code E001 and
         ' password abc. Nothing escapes a "|" inside the person code or password, so either one
@@ -753,7 +753,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
 
-    Private Sub EvvivoActing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EvvivoActing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EvvivoActing.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "ActingEvvivo"
         frm.ShowDialog()
@@ -765,7 +765,7 @@ Partial Public Class frmMain_SyriLio
         frm2.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem40_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem40_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem40.Click
         Dim frm As New frmImportShifrAero
         frm.ShowDialog()
     End Sub
@@ -804,26 +804,26 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub ToolStripMenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem42.Click
         Dim fm As New frmImportLeave4
         fm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem43.Click
         Dim fm As New frmUnfinish
         fm.MdiParent = Me
         fm.Dock = DockStyle.Fill
         fm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem44.Click
         Dim fm As New frmCutOTTranfer
         fm.MdiParent = Me
         fm.Dock = DockStyle.Fill
         fm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem45.Click
         ' The same menu item opens unrelated forms per customer: profit sharing for Accord, a food
         ' list for zenritro, and a file-load check for everyone else.
         If LoginTime.TypeProcess = ProcessReport.Accord Then
@@ -847,7 +847,7 @@ Partial Public Class frmMain_SyriLio
         Frm.ShowDialog()
     End Sub
 
-    Private Sub MenuCar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuCar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCar.Click
         Dim fm As New frmsetCarNorrarix
         fm.ShowDialog()
     End Sub
@@ -858,7 +858,7 @@ Partial Public Class frmMain_SyriLio
         Frm.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem47.Click
         Dim Fm As New frmCKLeave_
         Fm.MdiParent = Me
         Fm.Dock = DockStyle.Fill

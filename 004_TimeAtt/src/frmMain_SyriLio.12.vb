@@ -124,41 +124,41 @@ Partial Public Class frmMain_SyriLio
         frm.Dock = DockStyle.Fill
     End Sub
 
-    Private Sub MJ3_Click(sender As Object, e As EventArgs)
+    Private Sub MJ3_Click(sender As Object, e As EventArgs) Handles MJ3.Click
         Dim frm As New FrmReport
         frm.rpt_Name = ModulBut.Report_Name.รายงานข้อมูลดิบแสดงวันที่ทุกวันที่ไม่ได้รูดบัตร
         frm.Code_Report = "MJ3"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MJ4_Click(sender As Object, e As EventArgs)
+    Private Sub MJ4_Click(sender As Object, e As EventArgs) Handles MJ4.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "รายงาน เงินโอที"
         frm.Code_Report = "MJ4"
         frm.ShowDialog()
     End Sub
 
-    Private Sub MJ5_Click(sender As Object, e As EventArgs)
+    Private Sub MJ5_Click(sender As Object, e As EventArgs) Handles MJ5.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "MJ5"
         frm.ShowDialog()
     End Sub
 
 
-    Private Sub ToolStripMenuItem50_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem50_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem50.Click
         Dim frm As New FrmReport
         frm.rpt_Name = ModulBut.Report_Name.ขอใช้_ไม่ใช้วันหยุดประจำปี
         frm.Code_Report = "4002"
         frm.ShowDialog()
     End Sub
 
-    Private Sub OBTEREL2_Click(sender As Object, e As EventArgs)
+    Private Sub OBTEREL2_Click(sender As Object, e As EventArgs) Handles OBTEREL2.Click
         Dim frm As New frmGroupSickListNA
         frm.ShowDialog()
 
     End Sub
 
-    Private Sub OBTEREL3_Click(sender As Object, e As EventArgs)
+    Private Sub OBTEREL3_Click(sender As Object, e As EventArgs) Handles OBTEREL3.Click
         Dim frm As New frmExportZENNERO
         frm.MdiParent = Me
         frm.Show()
@@ -185,13 +185,13 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
 
-    Private Sub Norrabex_Food1_Click(sender As Object, e As EventArgs)
+    Private Sub Norrabex_Food1_Click(sender As Object, e As EventArgs) Handles Norrabex_Food1.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "NorrabexFood"
         frm.ShowDialog()
     End Sub
 
-    Private Sub Norrabex_Food2_Click(sender As Object, e As EventArgs)
+    Private Sub Norrabex_Food2_Click(sender As Object, e As EventArgs) Handles Norrabex_Food2.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "NorrabexFood2"
         frm.ShowDialog()
@@ -221,7 +221,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub Norrabex_Food3_Click(sender As Object, e As EventArgs)
+    Private Sub Norrabex_Food3_Click(sender As Object, e As EventArgs) Handles Norrabex_Food3.Click
         Dim frm As New FrmReport
         frm.rpt_Name = "NorrabexFood3"
         frm.ShowDialog()
@@ -355,7 +355,7 @@ Partial Public Class frmMain_SyriLio
 
     End Sub
 
-    Private Sub mnu_security1_Click(sender As Object, e As EventArgs)
+    Private Sub mnu_security1_Click(sender As Object, e As EventArgs) Handles mnu_security1.Click
         Dim fm As New frm_ReportCostSecurity
 
         fm.ShowDialog()

@@ -198,7 +198,7 @@ Partial Public Class frmMain_SyriLio
         f.ShowDialog()
     End Sub
 
-    Private Sub CommandBarButtonItem112_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CommandBarButtonItem112_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem112.Click
         Dim f As New EV
         f.ShowDialog()
     End Sub
