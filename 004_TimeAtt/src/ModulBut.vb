@@ -82,6 +82,8 @@ Module ModulBut
             ' EXPORT" exports with tday 30.
             ckCommandLine = Environment.GetCommandLineArgs()
             If ckCommandLine.Length > 1 Then
+                ' The jobs below query with the settings, language and SQL parts that login sets.
+                ModulClass.LoadRegisty(False) : ModuleLang.LoadLang() : LoginTime.Lang_()
                 Dim ckFSymelin As String = Trim(ckCommandLine(1) + "")
                 If ckFSymelin = "CYDELOR" Then
                     ckTypeStartMain = "CYDELOR"
