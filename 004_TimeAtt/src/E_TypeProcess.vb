@@ -2,10 +2,10 @@
 ''' Process types (LoginTime.TypeProcess) whose web leave check reads summer leave its own way.
 ''' </summary>
 Public Enum E_TypeProcess
-    ' The numbers the installations store for these cases are not in the sources. Each member holds
-    ' a value that no LoginTime.TypeProcess setting takes, so its case-specific branch stays off until the real
-    ' number is written here.
-    SummerGarvator = -831
+    ' SummerGarvator is 48, the type that runs CalSummerGarvator (frmTmpEmp). The other numbers are
+    ' not in the sources: those members hold a value that no LoginTime.TypeProcess setting takes, so
+    ' their case-specific branches stay off until the real number is written here.
+    SummerGarvator = 48
     SummerTH_TY = -832
     SummerCyrirel = -833
     SummerJapanese = -834

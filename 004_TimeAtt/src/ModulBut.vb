@@ -538,18 +538,19 @@ L1:
 
 
     Enum Company
-        ' The numbers the installations store for these cases are not in the sources. Each member
-        ' holds a value that no setting takes, so its branch stays off until the real number is
-        ' written here.
+        ' The numbers the sources show next to a case's own form or class are written in (Garvoria:
+        ' frmIncomGarvoria, Nito: frmExportNito, Valleno: Cal_Valleno, Zalleto: its report folder).
+        ' The other numbers are not in the sources: those members hold a value that no setting
+        ' takes, so their branches stay off until the real number is written here.
         Pelteno = -1
         Ellatia = -2
         Sain = -3
-        Garvoria = -4
+        Garvoria = 224
         Fentavik = -5
         Panda = -6
         SEA = -7
         TelroTro = -8
-        Zalleto = -9
+        Zalleto = 306
         ISI = -10
         CyleBex = -11
         Ranbow = -12
@@ -558,14 +559,16 @@ L1:
         Mivomex = -15
         GARNORA = -16
         Brararen = -17
-        Valleno = -18
+        Valleno = 277
         DranoviaFood = -19
+        ' The sources disagree: Brilanix's own code sits beside TypeProcess 21 in some files and
+        ' 176 in others, so it keeps its placeholder.
         Brilanix = -20
         CenBkk = -21
         SanamTorrenix = -22
         TuAC = -23
         Project = -24
-        Nito = -25
+        Nito = 95
         ALTATEC = -26
         MET = -27
         Bith = -28

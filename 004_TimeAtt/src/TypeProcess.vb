@@ -3,13 +3,13 @@
 ''' treat apart.
 ''' </summary>
 Public Enum TypeProcess
-    ' The numbers the installations store for these cases are not in the sources. Each member holds
-    ' a value that no LoginTime.TypeProcess setting takes, so its case-specific branch stays off
-    ' until the real number is written here.
+    ' Dalbeza is 139, the type that loads TAP_Position_Dalbeza in the day process. The other numbers
+    ' are not in the sources: those members hold a value that no LoginTime.TypeProcess setting
+    ' takes, so their case-specific branches stay off until the real number is written here.
     Prineno = -1
     Talmevio = -2
     Elsavex = -3
-    Dalbeza = -4
+    Dalbeza = 139
     Melrorel = -5
     SPT = -6
     MTS_DDS_NorteNia = -7

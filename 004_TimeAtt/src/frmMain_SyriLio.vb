@@ -226,14 +226,14 @@ Partial Public Class frmMain_SyriLio
         zenritro = -21
     End Enum
     Enum Type_process
-        ' The numbers the installations store for these cases are not in the sources. Each member
-        ' holds a value that no setting takes, so its branch stays off until the real number is
-        ' written here.
-        Evtelor = -101
+        ' Evtelor is 20 (the day process's Hreal_Evtelor and TAM_ConFigEvteLorBonus) and DorraVel 198
+        ' (SaveEditData_DorraVel). The other numbers are not in the sources: those members hold a
+        ' value that no setting takes, so their branches stay off until the real number is written here.
+        Evtelor = 20
         PROGRE = -102
         FOOD = -103
         PELTETIX = -104
-        DorraVel = -105
+        DorraVel = 198
     End Enum
     ''' <summary>
     ''' frmWelnovioOTLeave.case_: 1 opens it as the leave-form check (ToolStripMenuItem29).

@@ -2,11 +2,12 @@
 ''' Process types (LoginTime.TypeProcess) whose summer-leave calculation differs.
 ''' </summary>
 Public Enum gtTypeProcess
-    ' The numbers the installations store for these cases are not in the sources. Each member holds
-    ' a value that no LoginTime.TypeProcess setting takes, so its case-specific branch stays off until the real
-    ' number is written here.
+    ' GarvaTor is 48, the type whose summer leave CalSummerGarvator works out (frmTmpEmp, FrmSummer).
+    ' The other numbers are not in the sources: those members hold a value that no
+    ' LoginTime.TypeProcess setting takes, so their branches stay off until the real number is
+    ' written here.
     DalvatoChilly = -811
     TorteRix = -812
     GaldevelFoods = -813
-    GarvaTor = -814
+    GarvaTor = 48
 End Enum
