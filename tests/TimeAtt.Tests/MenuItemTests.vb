@@ -1,0 +1,107 @@
+''' <summary>
+''' The main-menu items whose Click methods were joined open their windows, and the command-line export
+''' (TimeAtt.exe CYDELOR day EXPORT) writes its OT and diligence files.
+''' </summary>
+<Collection("db")>
+Public Class MenuItemTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    <Fact>
+    Public Sub Joined_main_menu_items_open_their_forms()
+        Dim items As New Dictionary(Of String, Type) From {
+            {"ToolStripMenuItem31", GetType(FrmReport)}, {"ToolStripMenuItem35", GetType(frmImportQuavoRo)},
+            {"MJ3", GetType(FrmReport)}, {"ToolStripMenuItem50", GetType(FrmReport)}, {"Norrabex_Food1", GetType(FrmReport)},
+            {"ToolStripMenuItem40", GetType(frmImportShifrAero)}, {"ToolStripMenuItem42", GetType(frmImportLeave4)},
+            {"ToolStripMenuItem43", GetType(frmUnfinish)}, {"ToolStripMenuItem44", GetType(frmCutOTTranfer)},
+            {"ToolStripMenuItem45", GetType(frmCheckLoadFileF)}, {"MenuCar", GetType(frmsetCarNorrarix)},
+            {"ToolStripMenuItem47", GetType(frmCKLeave_)}, {"OBTEREL2", GetType(frmGroupSickListNA)},
+            {"OBTEREL3", GetType(frmExportZENNERO)}, {"mnu_security1", GetType(frm_ReportCostSecurity)},
+            {"CommandBarButtonItem112", GetType(EV)},
+            {"ToolStripMenuItem32", GetType(FrmReport)}, {"ToolStripMenuItem33", GetType(FrmReport)}, {"ToolStripMenuItem34", GetType(FrmReport)},
+            {"ToolStripMenuItem36", GetType(FrmReport)}, {"MJ1", GetType(FrmReport)}, {"MJ2", GetType(FrmReport)}, {"MJ4", GetType(FrmReport)},
+            {"MJ5", GetType(FrmReport)}, {"EvvivoActing", GetType(FrmReport)}, {"Norrabex_Food2", GetType(FrmReport)}, {"Norrabex_Food3", GetType(FrmReport)}}
+        Dim failures As New List(Of String)
+        ' Questions are answered No/Cancel: only opening is tried here.
+        Ui.Agree = False
+        Try
+            For Each it In items
+                Try
+                    If Opened(it.Key, it.Value) Is Nothing Then failures.Add(it.Key & " opened no " & it.Value.Name)
+                Catch ex As Exception
+                    failures.Add(it.Key & ": " & ex.Message)
+                End Try
+            Next
+        Finally
+            Ui.Agree = True
+        End Try
+        Assert.True(failures.Count = 0, String.Join(vbLf, failures))
+    End Sub
+
+    ''' <summary>TimeAtt.exe CYDELOR (today) EXPORT, as the scheduled job runs it, on three people's day and diligence rows.</summary>
+    <Fact>
+    Public Sub The_command_line_export_writes_the_OT_and_diligence_files()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-sap-" & Guid.NewGuid().ToString("N"))
+        Dim te As New Date(Now.Year, Now.Month, 10)
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelCode, LevelNameT) VALUES ('XL1', 'OT')", "INSERT INTO PNM_Level (LevelCode, LevelNameT) VALUES ('XL3', 'Diligence')",
+            "INSERT INTO TAM_ConfigKIM (IDcompany, Shift1, Level1, Shift2, Level2, Level3, PathFile1, PathFile2) VALUES (1, 'XD', 'XL1', 'XN', 'XL2', 'XL3', '" & folder & "/ot', '" & folder & "/diligence')")
+        For Each p As String() In {New String() {"EX001", "XL1"}, New String() {"EX002", "XL1"}, New String() {"EX003", "XL3"}}
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, LevelID) SELECT '" & p(0) & "', 'Name', '" & p(0) & "', 1, 1, 1, LevelID FROM PNM_Level WHERE LevelCode = '" & p(1) & "'",
+                "INSERT INTO TAP_DataTime (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
+        Next
+        ' Day rows of the OT window (the 11th of last month to the 10th): 90 + 30 minutes of OT1 and 30 of OT2, 60 of OT5
+        For Each d As String() In {New String() {"EX001", "9", "90", "30", "0"}, New String() {"EX001", "10", "30", "0", "0"}, New String() {"EX002", "10", "0", "0", "60"}}
+            SqlServerFixture.Run("INSERT INTO TAM_TimeDay (PersonID, WorkDay, ShiftCode, Type_OT, OTH1, OTH2, OTH5) SELECT PersonID, '" & te.AddDays(CInt(d(1)) - 10).ToString("yyyy-MM-dd") & "', 'XD', 0, " & d(2) & ", " & d(3) & ", " & d(4) & " FROM PNT_Person WHERE PersonCode = '" & d(0) & "'")
+        Next
+        SqlServerFixture.Run("INSERT INTO TAP_Diligent (ID_Diligent, PersonID, Diligent_Year, Diligent_Month, Diligent_Period, B_Diligent) SELECT 9001, PersonID, " & Now.Year & ", " & Now.Month & ", 1, 500 FROM PNT_Person WHERE PersonCode = 'EX003'")
+        Try
+            Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " EXPORT") With {.UseShellExecute = False})
+                If Not p.WaitForExit(180000) Then p.Kill()
+            End Using
+            Dim ot As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(folder & "/ot", "*.SAP").Single())
+            Assert.Equal({"EX001|2110|2", "EX001|2112|0.5", "EX002|2113|1"}, ot.Where(Function(l) l.StartsWith("P2010")).Select(Function(l) l.Split("|"c)(1).Trim(""""c) & "|" & l.Split("|"c)(6).Trim(""""c) & "|" & l.Split("|"c)(19).Trim(""""c)))
+            Assert.Equal("TRAIL|""5", ot.Last())
+            Dim diligence As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(folder & "/diligence", "*.SAP").Single())
+            Assert.Equal({"P2010", """EX003", """3014", """500"}, diligence(1).Split("|"c).Where(Function(x, i) i = 0 Or i = 1 Or i = 6 Or i = 17))
+            Assert.Equal("TRAIL|""3", diligence.Last())
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1")
+            If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>Clicks the item and gives back the window of type t that it opened (modal or not), closed again.</summary>
+    Private Function Opened(ByVal name As String, ByVal t As Type) As Form
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim found As Form = Nothing
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) t.IsInstanceOfType(o) AndAlso Not before.Contains(o))
+                                    If f IsNot Nothing AndAlso f.Modal Then found = f : f.Close()
+                                End Sub
+        closer.Start()
+        Try
+            Dim it As ToolStripMenuItem = Find(Ui.AllControls(db.Main).OfType(Of MenuStrip)().First().Items, name)
+            it.Available = True
+            it.PerformClick()
+            Application.DoEvents()
+        Finally
+            closer.Stop()
+        End Try
+        If found Is Nothing Then found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) t.IsInstanceOfType(o) AndAlso Not before.Contains(o))
+        If found IsNot Nothing AndAlso Not found.IsDisposed Then found.Close()
+        Return found
+    End Function
+
+    ''' <summary>The menu item of that name at any depth (Mono's Items.Find does not look into drop-downs).</summary>
+    Private Shared Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
+        For Each it As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+            Dim found As ToolStripMenuItem = If(it.Name = name, it, Find(it.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+End Class
