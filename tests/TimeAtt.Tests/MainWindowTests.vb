@@ -54,6 +54,8 @@ Public Class MainWindowTests
                 ' CommandBarButtonItem113 opens frmDBF_LUW, which reads dBASE files through the Jet OleDb provider:
                 ' Windows only, and its half-made OleDbConnection takes the process down when collected.
                 If it.Name = "CommandBarButtonItem113" Then Continue For
+                ' sysWebTime hands the web address to the machine's browser (shown only for a user with a web login).
+                If it.Name = "sysWebTime" Then Continue For
                 current = it.Name & " '" & it.Text & "'"
                 ' LoadMain hides items per customer; every item is clicked here.
                 it.Available = True
