@@ -4,7 +4,7 @@ Partial Public Class FrmReport
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The days and pay period the report's own SQL reads, as @d1 to @d3, @y, @m and @p.
+    ''' The first and last day the report reads (@d1 and @d2; @d3 is the day after @d2).
     ''' </summary>
     Dim rD1, rD2 As Date
 
@@ -52,7 +52,7 @@ Partial Public Class FrmReport
 
         ' kind: Day = processed days (TAM_TimeDay), InOut = punches, InOutDay = each card's first and last
         ' punch of a day, Leave = leave forms, OT = OT requests, Sheet = the pay period's summary rows,
-        ' Tmp = the rows a preparation step wrote for this computer.
+        ' Tmp = only the rows a preparation step (prepare) wrote for this computer in its table (prepared).
         Dim rpt As String = ""
         Dim title As String = txtReportName.Text.Trim
         Dim kind As String = "Day"
@@ -67,6 +67,7 @@ Partial Public Class FrmReport
         ' The cases ticked in the report-case grid, or the report's own condition when none is ticked.
         Dim ticked As String = LeaveStr()
         Dim prepare As Action = Nothing
+        Dim prepared As String = "Tmp_Report"
         Dim consecutive As Boolean = False
 
         Select Case rpt_Name
@@ -251,6 +252,16 @@ Partial Public Class FrmReport
                 kind = "Tmp"
                 rpt = "rptCostCenter.rpt"
                 prepare = AddressOf TMP_ReportAgility_CostCenter
+                prepared = "TMP_ReportAgility"
+            Case "Dalbeza1"
+                kind = "Tmp"
+                rpt = "ByCustomer\Dalbeza\rptTimeAttendance.rpt"
+                prepare = AddressOf TmpReport_Dalbeza
+            Case "Mog2"
+                kind = "Tmp"
+                rpt = "ByCustomer\Mog\rptLeaveSummary.rpt"
+                prepare = AddressOf Load_Mog2
+                prepared = "Tmp_ReportLeave"
         End Select
         If rpt = "" Then Exit Sub
         ' A layout named by the report code has no suffix when the menu passes no code.
@@ -318,11 +329,7 @@ Partial Public Class FrmReport
             Case "Sheet"
                 ReportRows(_Report, "TAP_TimeSheet", "SELECT TAP_TimeSheet.* " & s_From & " INNER JOIN TAP_TimeSheet ON PNT_Person.PersonID = TAP_TimeSheet.PersonID " & Wh_NoResig & " " & wh & " and TAP_TimeSheet.TSYear = @y and TAP_TimeSheet.TSMonth = @m and TAP_TimeSheet.TSPeriod = @p " & order & ",PNT_Person.PersonCode ")
         End Select
-        If rpt_Name = "% Cost Center" Then
-            ReportRows(_Report, "TMP_ReportAgility", "SELECT * FROM TMP_ReportAgility WHERE Com = @c")
-        ElseIf prepare IsNot Nothing Then
-            ReportRows(_Report, "Tmp_Report", "SELECT * FROM Tmp_Report WHERE Com = @c")
-        End If
+        If prepare IsNot Nothing Then ReportRows(_Report, prepared, "SELECT * FROM " & prepared & " WHERE Com = @c")
 
         _Report.DisplayTree = False
         _Report.Show()

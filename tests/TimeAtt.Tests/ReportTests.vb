@@ -49,8 +49,8 @@ Public Class ReportTests
     End Sub
 
     Private Shared Sub Person(ByVal code As String, ByVal card As String, ByVal name As String, ByVal line As String)
-        SqlServerFixture.Run("insert into PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, FnameE, LnameE, ResignStatus, chkDeletePerson, CompanyID, StartDate, " &
-            "Cmb1ID, Cmb2ID, Cmb3ID, Cmb4ID, Cmb5ID, Cmb6ID, InitialID, PositionID) values ('" & code & "', '" & card & "', '" & name & "', 'Dee', '" & name & "', 'Dee', 1, 1, 1, '2020-01-01', " &
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, FnameE, LnameE, ResignStatus, chkDeletePerson, CompanyID, StartDate, TypeProcessSalary, " &
+            "Cmb1ID, Cmb2ID, Cmb3ID, Cmb4ID, Cmb5ID, Cmb6ID, InitialID, PositionID) values ('" & code & "', '" & card & "', '" & name & "', 'Dee', '" & name & "', 'Dee', 1, 1, 1, '2020-01-01', 'M', " &
             "(select max(Cmb1ID) from PNM_Cmb1 where Cmb1Code = '" & line & "'), (select max(Cmb2ID) from PNM_Cmb2), (select max(Cmb3ID) from PNM_Cmb3), (select max(Cmb4ID) from PNM_Cmb4), " &
             "(select max(Cmb5ID) from PNM_Cmb5), (select max(Cmb6ID) from PNM_Cmb6), (select max(InitialID) from PNM_Initial), (select max(PositionID) from PNM_Position))")
     End Sub
