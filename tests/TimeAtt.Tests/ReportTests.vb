@@ -151,6 +151,33 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Excel_export_of_the_makers_at_work_shows_their_names()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim before As New HashSet(Of String)(Directory.GetFiles(Path.GetTempPath(), "*.xlsx"))
+        Try
+            ' The workbook exports of process type 381: the day's approved OT requests, one row each.
+            LoginTime.TypeProcess = 381
+            Ui.WhileShown(Of FrmReport)(Sub() Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = "MenuExportExcel_Cattalor_byMaker").PerformClick(),
+                                        Sub(f)
+                                            f.ccb1.Value = #3/6/2025#
+                                            Try
+                                                f.Button1.PerformClick()
+                                            Catch ex As ComponentModel.Win32Exception
+                                                ' The saved workbook is handed to the program registered for .xlsx; there is none here.
+                                            End Try
+                                        End Sub)
+        Finally
+            LoginTime.TypeProcess = keepType
+        End Try
+        Dim made As String = Assert.Single(Directory.GetFiles(Path.GetTempPath(), "*.xlsx").Where(Function(x) Not before.Contains(x)))
+        Using wb As New ClosedXML.Excel.XLWorkbook(made)
+            Dim names = wb.Worksheet(1).Column("F").CellsUsed().Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("นายSomchai Dee", names)
+        End Using
+        File.Delete(made)
+    End Sub
+
+    <Fact>
     Public Sub Word_merge_fills_a_template_from_the_CPerson_data_source()
         UseDataSource()
         Dim keepType As Integer = LoginTime.TypeProcess
