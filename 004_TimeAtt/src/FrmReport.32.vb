@@ -305,7 +305,7 @@ Partial Public Class FrmReport
                 Dim days As DataTable = ReportRows(_Report, "TAM_TimeDay", "SELECT TAM_TimeDay.* " & s_Days & dayWh & order & ",PNT_Person.PersonCode,TAM_TimeDay.WorkDay ")
                 If consecutive Then KeepConsecutiveAbsence(days, Val(TextBox2.Text))
                 If rpt_Name = R.รายงานตรวจสอบการทำโอที Then ReportRows(_Report, "TAP_OTNormal", "SELECT TAP_OTNormal.* " & s_From & " INNER JOIN TAP_OTNormal ON PNT_Person.PersonID = TAP_OTNormal.PersonID " & Wh_NoResig & " " & wh & " and TAP_OTNormal.OT_Date BETWEEN @d1 AND @d2 and TAP_OTNormal.StatusDel = 0 ")
-                If rpt_Name = R.รายงานการทำโอทีแยกตามรหัส Then ReportRows(_Report, "TAM_JobOT", "SELECT * FROM TAM_JobOT")
+                If rpt_Name = R.รายงานการทำโอทีแยกตามรหัส Then ReportRows(_Report, "TAM_JobOT", "SELECT * FROM TAM_JobOT WHERE id_Company = @co")
                 If rpt_Name = R.รายงานการขอโอทีพิเศษ Then ReportRows(_Report, "TAP_OTSpecial", "SELECT TAP_OTSpecial.* " & s_From & " INNER JOIN TAP_OTSpecial ON PNT_Person.PersonID = TAP_OTSpecial.PersonID " & Wh_NoResig & " " & wh & " and TAP_OTSpecial.Date_OTSpecial BETWEEN @d1 AND @d2 and TAP_OTSpecial.StatusDel = 0 ")
                 If rpt_Name = R.รายงานตรวจสอบสิทธ์การงางาน Or rpt_Name = "รายงานสิทธิ์การลาคงเหลือใช้ไป" Then
                     ReportRows(_Report, "TAP_DataTime", "SELECT TAP_DataTime.* " & s_From & " INNER JOIN TAP_DataTime ON PNT_Person.PersonID = TAP_DataTime.PersonID " & Wh_NoResig & " " & wh)
@@ -324,7 +324,7 @@ Partial Public Class FrmReport
                 Dim typeOT As String = ""
                 If CheckBox7.Checked Xor CheckBox8.Checked Then typeOT = If(CheckBox7.Checked, " and TAP_OTNormal.TypeOT = 'E' ", " and TAP_OTNormal.TypeOT = 'S' ")
                 ReportRows(_Report, "TAP_OTNormal", "SELECT TAP_OTNormal.* " & s_From & " INNER JOIN TAP_OTNormal ON PNT_Person.PersonID = TAP_OTNormal.PersonID " & Wh_NoResig & " " & wh & " and TAP_OTNormal.OT_Date BETWEEN @d1 AND @d2 " & ApproveWhere("TAP_OTNormal") & typeOT & order & ",PNT_Person.PersonCode,TAP_OTNormal.OT_Date ")
-                ReportRows(_Report, "TAM_JobOT", "SELECT * FROM TAM_JobOT")
+                ReportRows(_Report, "TAM_JobOT", "SELECT * FROM TAM_JobOT WHERE id_Company = @co")
                 ReportRows(_Report, "TAM_TimeDay", "SELECT TAM_TimeDay.* " & s_Days & order & ",PNT_Person.PersonCode,TAM_TimeDay.WorkDay ")
             Case "Sheet"
                 ReportRows(_Report, "TAP_TimeSheet", "SELECT TAP_TimeSheet.* " & s_From & " INNER JOIN TAP_TimeSheet ON PNT_Person.PersonID = TAP_TimeSheet.PersonID " & Wh_NoResig & " " & wh & " and TAP_TimeSheet.TSYear = @y and TAP_TimeSheet.TSMonth = @m and TAP_TimeSheet.TSPeriod = @p " & order & ",PNT_Person.PersonCode ")
