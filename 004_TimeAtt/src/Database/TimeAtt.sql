@@ -167,32 +167,6 @@ CREATE TABLE [dbo].[COM_Company] (
 )
 GO
 
-CREATE TABLE [dbo].[ct_group] (
-	[Group_ID] [numeric](18, 0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[ct_making] (
-	[date_] [datetime] NULL,
-	[group_id] [numeric](18, 0) NULL,
-	[personid] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_PersonMaking] (
-	[Total_money] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[Date_] [datetime] NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_Product] (
-	[Group_ID] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
 CREATE TABLE [dbo].[Dalnolor_ConfigAcne] (
 	[CK_DEL] [int] NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
@@ -237,7 +211,7 @@ GO
 
 CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[cmb1nameT] [nvarchar](100) NULL,
-	[Cmb1ID] [numeric](18, 0) NULL,
+	[Cmb1ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[cmb1nameE] [nvarchar](250) NULL,
 	[Cmb1code] [nvarchar](250) NULL,
 	[GradeE] [numeric](18, 2) NULL,
@@ -260,15 +234,17 @@ CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[GradeGplus3] [numeric](18, 2) NULL,
 	[GradeG3] [numeric](18, 2) NULL,
 	[GradeP3] [numeric](18, 2) NULL,
-	[Gradei3] [numeric](18, 2) NULL
+	[Gradei3] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_Cmb1CP] PRIMARY KEY CLUSTERED ([Cmb1ID])
 )
 GO
 
 CREATE TABLE [dbo].[EVM_EvolutionHeader] (
-	[hev_id] [numeric](18, 0) NULL,
+	[hev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[hev_code] [nvarchar](250) NULL,
 	[hev_name] [nvarchar](250) NULL,
-	[Chk_close] [varchar](500) NULL
+	[Chk_close] [varchar](500) NULL,
+	CONSTRAINT [PK_EVM_EvolutionHeader] PRIMARY KEY CLUSTERED ([hev_id])
 )
 GO
 
@@ -296,9 +272,11 @@ CREATE TABLE [dbo].[EVM_GroupDetail] (
 GO
 
 CREATE TABLE [dbo].[EVM_GroupSetSUS] (
+	[GroupsetsusID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[kpitotal] [numeric](18, 2) NULL,
 	[Comtotal] [numeric](18, 2) NULL,
-	[timetotal] [float] NULL
+	[timetotal] [float] NULL,
+	CONSTRAINT [PK_EVM_GroupSetSUS] PRIMARY KEY CLUSTERED ([GroupsetsusID])
 )
 GO
 
@@ -317,7 +295,7 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[grd_id] [numeric](18, 0) NULL,
 	[BlockOutPL] [bit] NULL,
 	[pev_no] [float] NULL,
-	[pev_id] [numeric](18, 0) NULL,
+	[pev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Chk_close] [varchar](500) NULL,
 	[lBlockOutPL] [bit] NULL,
 	[set_rb_bel_id] [numeric](18, 2) NULL,
@@ -328,7 +306,8 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[Per1per] [numeric](18, 2) NULL,
 	[Per2per] [numeric](18, 2) NULL,
 	[Per3per] [numeric](18, 2) NULL,
-	[Per4per] [numeric](18, 2) NULL
+	[Per4per] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_PersonEvaluation] PRIMARY KEY CLUSTERED ([pev_id])
 )
 GO
 
@@ -441,10 +420,11 @@ CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_Htime] (
-	[PersonID] [numeric](18, 0) NULL,
-	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18, 0) NULL,
-	[mon_id] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[mev_no] [varchar](50) NOT NULL,
+	[yea_id] [numeric](18, 0) NOT NULL,
+	[mon_id] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_Htime] PRIMARY KEY CLUSTERED ([PersonID], [mev_no], [yea_id], [mon_id])
 )
 GO
 
@@ -617,6 +597,7 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -628,11 +609,13 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[mev_sumpoint] [numeric](18, 2) NULL,
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
-	[mev_code] [nvarchar](50) NULL
+	[mev_code] [nvarchar](50) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[mev_no] [varchar](50) NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -640,7 +623,8 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
 	[set_id] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
-	[personid] [numeric](18, 0) NULL
+	[personid] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeftSUS4] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
@@ -662,7 +646,8 @@ GO
 CREATE TABLE [dbo].[EVP_TIMEPIGEON] (
 	[TimePigeonPointFull] [float] NULL,
 	[TimePigeonPoint] [float] NULL,
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_TIMEPIGEON] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1143,7 +1128,8 @@ CREATE TABLE [dbo].[PNT_PersonDetail] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonOther] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_PNT_PersonOther] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1201,16 +1187,18 @@ CREATE TABLE [dbo].[PR_ConfigIncome] (
 GO
 
 CREATE TABLE [dbo].[PR_ConfigRound] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[RoundType] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[RoundType] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigRound] PRIMARY KEY CLUSTERED ([ID_Company], [RoundType])
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigSetPeriod] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[SetPeriodYear] [nvarchar](250) NULL,
-	[SetPeriodMonth] [nvarchar](250) NULL,
-	[SetPeriodPeriod] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[SetPeriodYear] [nvarchar](250) NOT NULL,
+	[SetPeriodMonth] [nvarchar](250) NOT NULL,
+	[SetPeriodPeriod] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigSetPeriod] PRIMARY KEY CLUSTERED ([ID_Company], [SetPeriodYear], [SetPeriodMonth], [SetPeriodPeriod])
 )
 GO
 
@@ -1228,9 +1216,10 @@ GO
 
 CREATE TABLE [dbo].[PRT_AmountFix] (
 	[AmountMoney] [numeric](18, 2) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[PeriodTotal] [numeric](18, 2) NULL
+	[IncomeAuto] [nvarchar](250) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[PeriodTotal] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_PRT_AmountFix] PRIMARY KEY CLUSTERED ([PersonID], [IncomeAuto])
 )
 GO
 
@@ -1845,20 +1834,22 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 GO
 
 CREATE TABLE [dbo].[TAM_GroupReport] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Group1] [numeric](18, 0) NULL,
-	[Group2] [numeric](18, 0) NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Group1] [nvarchar](250) NOT NULL,
+	[Group2] [nvarchar](250) NOT NULL,
 	[Group3] [nvarchar](250) NULL,
-	[P_Name] [nvarchar](250) NULL
+	[P_Name] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_GroupReport] PRIMARY KEY CLUSTERED ([ID_Company], [Group1], [Group2])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Holiday] (
 	[Holiday_Note] [nvarchar](250) NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[ID_Company] [numeric](18, 0) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[typeHoliday] [float] NULL
+	[ID_PlateHoliday] [numeric](18, 0) NOT NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Holiday_Date] [datetime] NOT NULL,
+	[typeHoliday] [float] NULL,
+	CONSTRAINT [PK_TAM_Holiday] PRIMARY KEY CLUSTERED ([ID_Company], [ID_PlateHoliday], [Holiday_Date])
 )
 GO
 
@@ -1912,17 +1903,18 @@ CREATE TABLE [dbo].[TAM_Machine] (
 GO
 
 CREATE TABLE [dbo].[TAM_Melrorel_SETOT] (
-	[CM1] [nvarchar](250) NULL,
-	[CM2] [nvarchar](250) NULL,
-	[CM3] [nvarchar](100) NULL,
-	[CM4] [nvarchar](100) NULL,
-	[PositionID] [numeric](18, 0) NULL,
+	[CM1] [nvarchar](250) NOT NULL,
+	[CM2] [nvarchar](250) NOT NULL,
+	[CM3] [nvarchar](100) NOT NULL,
+	[CM4] [nvarchar](100) NOT NULL,
+	[PositionID] [numeric](18, 0) NOT NULL,
 	[OTRate] [numeric](18, 2) NULL,
 	[CM5] [nvarchar](100) NULL,
 	[Cmb1ID] [numeric](18, 0) NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
 	[Cmb3ID] [numeric](18, 0) NULL,
-	[Cmb4ID] [numeric](18, 0) NULL
+	[Cmb4ID] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_Melrorel_SETOT] PRIMARY KEY CLUSTERED ([CM1], [CM2], [CM3], [CM4], [PositionID])
 )
 GO
 
@@ -2052,10 +2044,10 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 GO
 
 CREATE TABLE [dbo].[TAM_SETPayMent] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Pay_Year] [int] NULL,
-	[Pay_Month] [tinyint] NULL,
-	[Pay_Period] [int] NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Pay_Year] [int] NOT NULL,
+	[Pay_Month] [tinyint] NOT NULL,
+	[Pay_Period] [int] NOT NULL,
 	[Start_Date_D] [datetime] NULL,
 	[End_Date_D] [datetime] NULL,
 	[Start_OTDate_D] [datetime] NULL,
@@ -2063,7 +2055,8 @@ CREATE TABLE [dbo].[TAM_SETPayMent] (
 	[Start_Date_M] [datetime] NULL,
 	[End_Date_M] [datetime] NULL,
 	[Start_OTDate_M] [datetime] NULL,
-	[End_OTDate_M] [datetime] NULL
+	[End_OTDate_M] [datetime] NULL,
+	CONSTRAINT [PK_TAM_SETPayMent] PRIMARY KEY CLUSTERED ([ID_Company], [Pay_Year], [Pay_Month], [Pay_Period])
 )
 GO
 
@@ -2778,7 +2771,7 @@ GO
 CREATE TABLE [dbo].[TAP_DataTime] (
 	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Move_Annal_D] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[Move_Annal_M] [int] NULL,
@@ -2829,53 +2822,56 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP1] [float] NULL,
 	[RatOT6_SP2] [float] NULL,
 	[RatOT6_SP3] [float] NULL,
-	[CkTimeIn] [bit] NULL,
-	[CkTimeOut] [bit] NULL,
+	[CkTimeIn] [bit] NOT NULL DEFAULT (0),
+	[CkTimeOut] [bit] NOT NULL DEFAULT (0),
 	[ckExportEmptoAS400isuzu] [int] NULL,
-	[B_MoneyShiftFix3] [nvarchar](6) NULL,
-	[ShiftperDayRalmerex3] [nvarchar](50) NULL,
-	[B_MoneyShiftpersent] [float] NULL,
-	[B_OTPerHourCompare] [float] NULL,
-	[B_PerHourNormal] [float] NULL,
-	[B_PerHourSpecial] [float] NULL,
-	[Money_Food1] [float] NULL,
-	[Money_Food2] [float] NULL,
-	[Money_Food3] [float] NULL,
-	[Money_Food4] [float] NULL,
-	[Money_Food5] [float] NULL,
-	[Money_Food6] [float] NULL,
+	[CkLate] [bit] NOT NULL DEFAULT (0),
+	[CkBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayLate] [bit] NOT NULL DEFAULT (0),
+	[CkPayBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayShift] [bit] NOT NULL DEFAULT (0),
+	[CkPayFood] [bit] NOT NULL DEFAULT (0),
+	[CkPayOT] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPayB] [bit] NOT NULL DEFAULT (0),
+	[S_OT] [bit] NOT NULL DEFAULT (0),
+	[Money_Food1] [int] NULL,
+	[Money_Food2] [int] NULL,
+	[Money_Food3] [int] NULL,
+	[Money_Food4] [int] NULL,
+	[Money_Food5] [int] NULL,
+	[Money_Food6] [int] NULL,
 	[Special1] [float] NULL,
 	[Special2] [float] NULL,
 	[Special3] [float] NULL,
-	[S_OTB] [float] NULL,
+	[S_OTB] [int] NULL,
+	[B_MoneyShiftpersent] [float] NULL,
 	[OT_Break] [float] NULL,
-	[CKDeliNewH] [bit] NULL,
-	[CKDeliNewHD] [bit] NULL,
-	[CkNoMoney_Food] [bit] NULL,
-	[CkPayFood] [bit] NULL,
-	[CkPayShift] [bit] NULL,
-	[Ck_OTPerHourCompare] [bit] NULL,
-	[CutOTAgility] [bit] NULL,
-	[S_OT] [bit] NULL,
-	[ckNOSOTpShift] [bit] NULL,
-	[ckNoShift_B] [bit] NULL,
-	[ck_PerHour] [bit] NULL,
-	[Ck_CutOT] [bit] NULL,
-	[Ck_OTPayB] [bit] NULL,
-	[CkLate] [bit] NULL,
-	[CkBeforce] [bit] NULL,
-	[S_Shift1] [nvarchar](50) NULL,
-	[S_Shift2] [nvarchar](50) NULL,
+	[S_Shift1] [nvarchar](250) NULL,
+	[S_Shift2] [nvarchar](250) NULL,
+	[Shift_Code1] [nvarchar](250) NULL,
+	[Shift_Code2] [nvarchar](250) NULL,
+	[Shift_Code3] [nvarchar](250) NULL,
+	[Shift_Code4] [nvarchar](250) NULL,
+	[Shift_Code5] [nvarchar](250) NULL,
+	[Shift_Code6] [nvarchar](250) NULL,
+	[B_MoneyShiftFix3] [nvarchar](6) NULL,
+	[ShiftperDayRalmerex3] [nvarchar](50) NULL,
+	[B_OTPerHourCompare] [float] NULL,
+	[B_PerHourNormal] [float] NULL,
+	[B_PerHourSpecial] [float] NULL,
+	[CKDeliNewH] [bit] NOT NULL DEFAULT (0),
+	[CKDeliNewHD] [bit] NOT NULL DEFAULT (0),
+	[CkNoMoney_Food] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPerHourCompare] [bit] NOT NULL DEFAULT (0),
+	[CutOTAgility] [bit] NOT NULL DEFAULT (0),
+	[ckNOSOTpShift] [bit] NOT NULL DEFAULT (0),
+	[ckNoShift_B] [bit] NOT NULL DEFAULT (0),
+	[ck_PerHour] [bit] NOT NULL DEFAULT (0),
+	[Ck_CutOT] [bit] NOT NULL DEFAULT (0),
 	[Shift_PerHourSpecial] [nvarchar](250) NULL,
-	[Shift_Code1] [nvarchar](50) NULL,
-	[Shift_Code2] [nvarchar](50) NULL,
-	[Shift_Code3] [nvarchar](50) NULL,
-	[Shift_Code4] [nvarchar](50) NULL,
-	[Shift_Code5] [nvarchar](50) NULL,
-	[Shift_Code6] [nvarchar](50) NULL,
-	[Shift_Code7] [nvarchar](50) NULL,
-	[Shift_Code8] [nvarchar](50) NULL,
-	[Shift_Code9] [nvarchar](50) NULL,
+	[Shift_Code7] [nvarchar](250) NULL,
+	[Shift_Code8] [nvarchar](250) NULL,
+	[Shift_Code9] [nvarchar](250) NULL,
 	[Shift_B1] [float] NULL,
 	[Shift_B2] [float] NULL,
 	[Shift_B3] [float] NULL,
@@ -2884,7 +2880,8 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[Shift_B6] [float] NULL,
 	[Shift_B7] [float] NULL,
 	[Shift_B8] [float] NULL,
-	[Shift_B9] [float] NULL
+	[Shift_B9] [float] NULL,
+	CONSTRAINT [PK_TAP_DataTime] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3057,12 +3054,14 @@ CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikShift] (
+	[ID_ObmevikShift] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[Date_ObmevikShift] [datetime] NULL,
 	[Old_Shift] [varchar](6) NULL,
 	[New_Shift] [varchar](6) NULL,
 	[Memo_Shift] [varchar](200) NULL,
-	[Status_Del] [bit] NULL
+	[Status_Del] [bit] NULL,
+	CONSTRAINT [PK_TAP_ObmevikShift] PRIMARY KEY CLUSTERED ([ID_ObmevikShift])
 )
 GO
 
@@ -3084,7 +3083,8 @@ CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 GO
 
 CREATE TABLE [dbo].[TAP_OTAuto] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_OTAuto] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3142,7 +3142,8 @@ CREATE TABLE [dbo].[TAP_Person_NotPayHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_Position_Dalbeza] (
-	[ID_Company] [numeric](18, 0) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_Position_Dalbeza] PRIMARY KEY CLUSTERED ([ID_Company])
 )
 GO
 
@@ -3214,8 +3215,9 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 GO
 
 CREATE TABLE [dbo].[TAP_TDKCAMERA] (
-	[CarGrade] [nvarchar](250) NULL,
-	[Money] [int] NULL
+	[CarGrade] [nvarchar](250) NOT NULL,
+	[Money] [int] NULL,
+	CONSTRAINT [PK_TAP_TDKCAMERA] PRIMARY KEY CLUSTERED ([CarGrade])
 )
 GO
 
@@ -3739,14 +3741,8 @@ INSERT INTO [pnm_ckcom] ([ckCom], [ckcomFingerScanner], [IClockServerIP]) VALUES
 GO
 INSERT INTO [TN_Icom] ([icom]) VALUES ('')
 GO
--- The punch statuses the program writes itself: 1 a punch read from a clock file or machine, 2 a time
--- added on the after-processing screens, 3 a forgotten card (which diligence counts, CkpayDiligent).
--- The day process reads punches only through their status.
-INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'บันทึกเวลาจากเครื่อง', 0, N'Time recorder')
-GO
-INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เพิ่มเวลาหลังประมวลผล', 0, N'Added after processing')
-GO
-INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'ลืมบัตร', 1, N'Forgot card')
+-- The holiday format the annual holidays are kept under (frmConfigHoliday lists the formats to choose from).
+INSERT INTO [TAM_PlateHoliday] ([NamePlateHoliday]) VALUES (N'วันหยุดประจำปี')
 GO
 -- S_OTH1 to S_OTH6 are display columns the day-check forms add to their own results (frmShowDatabyday,
 -- frmAfterProcessDay, frmCkDataProcessDay); TAM_TimeDay holds only OTH1 to OTH6.
@@ -3951,4 +3947,74 @@ GO
 -- report read it): every tier "from,to,rounded" is 0,0,0 and every switch off, so nothing is rounded until it is set.
 INSERT INTO TAM_CutTime (Ck_FirstLate, ckOverLateTime, OverLateTime, CkLate_To_Abs, Late_absHour, ck_NoCountLate, ck_CutLateD, CutLate1_D, CutLate2_D, CutLate3_D, CutLate4_D, CutLate5_D, CutLate6_D, CutLate7_D, CutLate8_D, Ck_CutLateP, CutLate1_P, CutLate2_P, CutLate3_P, CutLate4_P, CutLate5_P, CutLate6_P, CutLate7_P, CutLate8_P, CkCountLate_P, Cklate_TimeorMoney, CountLate1_P, CountLate2_P, CountLate3_P, CountLate4_P, CountLate5_P, CountLate6_P, CountLate7_P, CountLate8_P, CkLateToPayroll, ck_CutLate, ck_CutBeforce, ckOverBeforce, OverBeforce, ckBeforce_To_Abs, Beforce_AbsHour, ck_NoCountBeforce, ck_CutBeforceD, CutBeforce1_D, CutBeforce2_D, CutBeforce3_D, CutBeforce4_D, CutBeforce5_D, CutBeforce6_D, CutBeforce7_D, CutBeforce8_D, Ck_CutBeforceP, CutBeforce1_P, CutBeforce2_P, CutBeforce3_P, CutBeforce4_P, CutBeforce5_P, CutBeforce6_P, CutBeforce7_P, CutBeforce8_P, ckCountBeforceP, ckBeforce_TimeorMoney, CountBeforce1_P, CountBeforce2_P, CountBeforce3_P, CountBeforce4_P, CountBeforce5_P, CountBeforce6_P, CountBeforce7_P, CountBeforce8_P, Ck_CutOT, Ck_CutAllTimeOT, CutOT1_D, CutOT2_D, CutOT3_D, CutOT4_D, CutOT5_D, CutOT6_D, CutOT7_D, CutOT8_D, CkBeforceToPayroll, ck_ProcessOTAll, CutOT9_D, CutOT10_D, CutOT11_D, CutOT12_D, CutOT1_P, CutOT2_P, CutOT3_P, CutOT4_P, CutOT5_P, CutOT6_P, CutOT7_P, CutOT8_P, CutOT9_P, CutOT10_P, CutOT11_P, CutOT12_P, CutLate21_D, CutLate22_D, CutLate23_D, CutLate24_D, CutLate25_D, CutLate26_D, CutLate27_D, CutLate28_D, Cut2OT1_D, Cut2OT2_D, Cut2OT3_D, Cut2OT4_D, Cut2OT5_D, Cut2OT6_D, Cut2OT7_D, Cut2OT8_D, Cut2OT9_D, Cut2OT10_D, Cut2OT11_D, Cut2OT12_D, CutOT_A1, CutOT_A2, CutOT_A3, CutOT_A4, CutOT_A5, CutOT_A6, CutOT_A7, CutOT_A8, CutOT_A9, CutOT_A10, CutOT_A11, CutOT_A12, CutOT_B1, CutOT_B2, CutOT_B3, CutOT_B4, CutOT_B5, CutOT_B6, CutOT_B7, CutOT_B8, CutOT_B9, CutOT_B10, CutOT_B11, CutOT_B12, ID_Company)
 VALUES (0, 0, 0, 0, 0, 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, 0, 0, 0, 0, 0, 0, 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 0, 0, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', 1)
+GO
+
+-- The company's report grouping (FrmGroupReport edits it; FrmReport sorts and groups every report by the
+-- row it shows first): by the first organisation level (1 = PNM_Cmb1), no second or third level.
+-- FrmReport.AddGroup makes such rows only for the other editions.
+INSERT INTO [TAM_GroupReport] ([ID_Company], [Group1], [Group2], [Group3]) VALUES (1, '1', '', '')
+GO
+
+-- The kinds of punch (TAP_TimeInOut.ID_SInOut): 1 as the import of the time recorders writes every punch, 2 as
+-- a user adds one (frmAddTimePerson); the day process and the raw-data reports read punches joined to them.
+-- Neither cancels the meal money (ckPayShift) or the diligence allowance (CkpayDiligent).
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เครื่องบันทึกเวลา', 0, N'Time recorder')
+GO
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เพิ่มเวลา', 0, N'Added by a user')
+GO
+-- 3 a forgotten card, which a user enters for a person (frmWorkOutside offers the kinds other than 1 and 2)
+-- and the diligence allowance counts against the person (CkpayDiligent; the month run's ck_Noinout).
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'ลืมบัตร', 1, N'Forgot card')
+GO
+
+-- The rows FrmReport's preparation steps write for this computer (Com) and the reports read: one per
+-- person, N1 to N31, S1 to S3 and NNote as the step fills them.
+CREATE TABLE [dbo].[Tmp_Report] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[N1] [nvarchar](250) NULL,
+	[N2] [nvarchar](250) NULL,
+	[N3] [nvarchar](250) NULL,
+	[N4] [nvarchar](250) NULL,
+	[N5] [nvarchar](250) NULL,
+	[N6] [nvarchar](250) NULL,
+	[N7] [nvarchar](250) NULL,
+	[N8] [nvarchar](250) NULL,
+	[N9] [nvarchar](250) NULL,
+	[N10] [nvarchar](250) NULL,
+	[N11] [nvarchar](250) NULL,
+	[N12] [nvarchar](250) NULL,
+	[N13] [nvarchar](250) NULL,
+	[N14] [nvarchar](250) NULL,
+	[N15] [nvarchar](250) NULL,
+	[N16] [nvarchar](250) NULL,
+	[N17] [nvarchar](250) NULL,
+	[N18] [nvarchar](250) NULL,
+	[N19] [nvarchar](250) NULL,
+	[N20] [nvarchar](250) NULL,
+	[N21] [nvarchar](250) NULL,
+	[N22] [nvarchar](250) NULL,
+	[N23] [nvarchar](250) NULL,
+	[N24] [nvarchar](250) NULL,
+	[N25] [nvarchar](250) NULL,
+	[N26] [nvarchar](250) NULL,
+	[N27] [nvarchar](250) NULL,
+	[N28] [nvarchar](250) NULL,
+	[N29] [nvarchar](250) NULL,
+	[N30] [nvarchar](250) NULL,
+	[N31] [nvarchar](250) NULL,
+	[S1] [nvarchar](250) NULL,
+	[S2] [nvarchar](250) NULL,
+	[S3] [nvarchar](250) NULL,
+	[NNote] [nvarchar](250) NULL
+)
+GO
+
+-- Each person's count of normal work days (S) for FrmReport's cost-centre report, per computer (Com).
+CREATE TABLE [dbo].[TMP_ReportAgility] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[S] [int] NULL,
+	[B] [int] NULL
+)
 GO
