@@ -47,8 +47,10 @@ Partial Public Class C_ProcessTimeDayNew
 
     ''' <summary>
     ''' Starts TDate over as a day with neither clock-in nor clock-out: a fresh record that keeps
-    ''' only the person, the day, the salary type and the note (English under LoginTime.Lang "E").
-    ''' Callers put back what they keep and save it.
+    ''' only the person, the day, the salary type and the note (English under LoginTime.Lang "E"),
+    ''' marked as a day deducted (Ck_Day_Dec 1: before the start date, after resignation, no valid
+    ''' shift), which the month run and the diligence count. Callers whose day is not deducted (Off,
+    ''' shutdown, an invalid shift code) set Ck_Day_Dec back to 0; they put back what they keep and save it.
     ''' </summary>
     Public Sub Nostart_Out(ByVal TDate As Date, ByVal NoteT As String, ByVal NoteE As String)
         Process_in_Day = New Process_Shift
@@ -59,6 +61,7 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.CkNO_TimeIn = True
         Process_in_Day.CkNO_TimeOut = True
         Process_in_Day.M_Note = If(LoginTime.Lang = "E", NoteE, NoteT)
+        Process_in_Day.Ck_Day_Dec = 1
     End Sub
 
     ''' <summary>

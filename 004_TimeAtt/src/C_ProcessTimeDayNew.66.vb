@@ -22,8 +22,6 @@ Partial Public Class C_ProcessTimeDayNew
     Function Ck_TranFreShift_NExT(ByVal TDate As Date, ByVal ShiftCode As String) As String
         Return ShiftCode
     End Function
-    Sub Shift_Cal(ByVal TDate As Date)
-    End Sub
     Sub Move_BirthDate(ByVal WorkDay As Date)
     End Sub
     Sub LoadTimeinoutbyProject(ByVal TS As Date, ByVal TE As Date)
@@ -38,11 +36,7 @@ Partial Public Class C_ProcessTimeDayNew
     End Sub
     Sub ck_shiftAB()
     End Sub
-    Sub ck_MemoLeave()
-    End Sub
     Sub Case_Modify()
-    End Sub
-    Sub CutLeave()
     End Sub
     Sub Special2_()
     End Sub
@@ -99,6 +93,69 @@ Partial Public Class C_ProcessTimeDayNew
     Sub ObmevikOT_ฟูจิอาหาร()
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' With Ck_TransferCMID, a shift another department asked the person to work (TAM_Work_request,
+    ''' read by Loadshift_TAM_Work_request) takes the place of the planned one, and that department
+    ''' is kept for the day (Work_request_CMS1/2, saved as CM2_User); a request for the next day
+    ''' becomes the next day's shift.
+    ''' </summary>
+    Sub Shift_Cal(ByVal TDate As Date)
+        Loadshift_TAM_Work_request(TDate, "")
+        If Work_request_S1 <> "" Then PersonID_Time.Shift_in_Day_1 = Work_request_S1
+        If Work_request_S2 <> "" Then PersonID_Time.Shift_in_Day_2 = Work_request_S2
+        Loadshift_TAM_Work_request(TDate.AddDays(1), "Next")
+        If Work_request_S1 <> "" Then PersonID_Time.Shift_Next_Day = Work_request_S1
+    End Sub
+
+    ''' <summary>
+    ''' The remarks of the day's leave forms (Leave_Memo, gathered per kind of leave in Memo_LeaveI
+    ''' and Memo_LeaveD) are added to the day's note when the company shows leave remarks
+    ''' (TAM_SETUPCompany.CK_NoteLeave, frmConfigCompany's box).
+    ''' </summary>
+    Sub ck_MemoLeave()
+        If drCompanySetup("CK_NoteLeave") & "" <> "True" Then Exit Sub
+        Dim Memo As String = ""
+        For i As Integer = 0 To Process_in_Day.Memo_LeaveI.Length - 1
+            For Each m As String In New String() {Process_in_Day.Memo_LeaveI(i), Process_in_Day.Memo_LeaveD(i)}
+                If Trim(m & "") <> "" Then Memo &= " " & Trim(m)
+            Next
+        Next
+        If Memo = "" Then Exit Sub
+        Process_in_Day.M_Note = Trim(Process_in_Day.M_Note & Memo)
+        Process_in_Day.M_Note2 = Trim(Process_in_Day.M_Note2 & Memo)
+    End Sub
+
+    ''' <summary>
+    ''' The company setting CkTimeLeave: the day does not show the times of leave taken by the hour.
+    ''' A clock-in or clock-out that is a leave's time (the punches CallLeaveP adds, status -1)
+    ''' gives way to the person's own first or last punch of the shift, or to none.
+    ''' </summary>
+    Sub CutLeave()
+        Dim Own As New List(Of DataRow)
+        If draTime IsNot Nothing Then Own.AddRange(draTime.Where(Function(r) Val(r("ID_SInOut") & "") <> -1))
+        Own.Sort(Function(a, b) CDate(a("DateInOut")).CompareTo(CDate(b("DateInOut"))))
+        If Val(Process_in_Day.STimeinout(1) & "") = -1 Then
+            Process_in_Day.Time_in = Nothing
+            Process_in_Day.STimeinout(1) = ""
+            Dim drIn As DataRow = Own.FirstOrDefault(Function(r) Process_in_Day.Time_Out = Nothing OrElse CDate(r("DateInOut")) < Process_in_Day.Time_Out)
+            If drIn IsNot Nothing Then
+                Process_in_Day.Time_in = drIn("DateInOut")
+                Process_in_Day.STimeinout(1) = drIn("ID_SInOut") & ""
+                Process_in_Day.SMachine(1) = drIn("MachineNo") & ""
+            End If
+        End If
+        If Val(Process_in_Day.STimeinout(2) & "") = -1 Then
+            Process_in_Day.Time_Out = Nothing
+            Process_in_Day.STimeinout(2) = ""
+            Dim drOut As DataRow = Own.LastOrDefault(Function(r) Process_in_Day.Time_in = Nothing OrElse CDate(r("DateInOut")) > Process_in_Day.Time_in)
+            If drOut IsNot Nothing Then
+                Process_in_Day.Time_Out = drOut("DateInOut")
+                Process_in_Day.STimeinout(2) = drOut("ID_SInOut") & ""
+                Process_in_Day.SMachine(2) = drOut("MachineNo") & ""
+            End If
+        End If
+    End Sub
 
     ''' <summary>
     ''' After the day is worked out, an employee who need not punch in (CkTimeIn off in the

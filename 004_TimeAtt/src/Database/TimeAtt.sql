@@ -2095,6 +2095,7 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[ck_Hosptial] [bit] NULL,
 	[ckLeaveDIV2] [bit] NULL,
 	[CKSumLateBeforcePeriod] [varchar](1) NULL,
+	[CK_NoteLeave] [bit] NULL,
 	CONSTRAINT [PK_TAM_SETUPCompany] PRIMARY KEY CLUSTERED ([ID_SetUpCompany])
 )
 GO
