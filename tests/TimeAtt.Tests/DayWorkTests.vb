@@ -1,0 +1,334 @@
+Imports System.Reflection
+Imports Xunit.Abstractions
+Imports Xunit.Sdk
+
+''' <summary>
+''' The day's work on the program-made database, as a new user does it from the main menu: the company
+''' settings, a shift and its work plan, the clock file, a punch added by hand, the rounding settings and
+''' then the day process for two employees (DW01 monthly, DW02 daily staff) over 1-2 Dec 2026. Each job
+''' goes on from what the one before it made, so the tests run in the order of their names.
+''' </summary>
+<Collection("db")>
+<TestCaseOrderer("TimeAtt.Tests.ByNameOrder", "TimeAtt.Tests")>
+Public Class DayWorkTests
+    Implements IClassFixture(Of DayWorkPeople)
+
+    Private ReadOnly db As SqlServerFixture
+    Private Const Saved As String = "บันทึกเสร็จเรียบร้อย"
+    Private Const Done As String = "เสร็จเรียบร้อย"
+
+    Public Sub New(ByVal db As SqlServerFixture, ByVal people As DayWorkPeople)
+        Me.db = db
+    End Sub
+
+    <Fact>
+    Public Sub A_company_settings_are_saved_and_kept()
+        Dim f As frmConfigCompany = FromTools(Of frmConfigCompany)("Button2")
+        ToolbarClick(f.tlbMenubar, 2)
+        f.mskHPD.Text = "07:00"
+        f.txtOT1.Text = "1.5" : f.txtOT2.Text = "2" : f.txtOT3.Text = "3"
+        f.ckLeaveDIV2.Checked = True
+        f.ckb_CK_NoteLeave.Checked = True
+        f.rdoCKCKSumLateBeforcePeriod2.Checked = True
+        Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
+        f.Close()
+
+        f = FromTools(Of frmConfigCompany)("Button2")
+        Try
+            Assert.Equal({"07:00", "1.5", "2", "3"}, {f.mskHPD.Text, f.txtOT1.Text, f.txtOT2.Text, f.txtOT3.Text})
+            Assert.True(f.ckLeaveDIV2.Checked AndAlso f.ckb_CK_NoteLeave.Checked AndAlso f.rdoCKCKSumLateBeforcePeriod2.Checked)
+            Assert.False(f.rdoCKCKSumLateBeforcePeriod1.Checked)
+        Finally
+            f.Close()
+        End Try
+        Dim r As DataRow = SqlServerFixture.Table("select HP_D, ckLeaveDIV2, CK_NoteLeave, CKSumLateBeforcePeriod from TAM_SETUPCompany where ID_Company = 1").Rows(0)
+        Assert.Equal({"07:00", "True", "True", "P"}, r.ItemArray.Select(Function(x) x & "").ToArray())
+        Assert.Equal(1.5, CDbl(SqlServerFixture.Scalar("select OT1 from PR_Configcompany where ID_Company = 1")))
+    End Sub
+
+    <Fact>
+    Public Sub B_a_shift_and_the_work_plan_of_two_employees_are_made()
+        Dim s As frmConfigShift = FromTools(Of frmConfigShift)("Button3")
+        Try
+            ToolbarClick(s.tlbMenubar, 1)
+            s.txt_Shift_Code.Text = "DW"
+            s.txt_Shift_Name.Text = "Day work"
+            s.rdb_1.Checked = True
+            s.msk_SinceIn.Text = "06:00" : s.msk_TimeIn.Text = "08:00" : s.msk_Sine_Late.Text = "08:01"
+            s.msk_TimebreakS.Text = "12:00" : s.msk_TimebreakE.Text = "13:00" : s.msk_Total_Break.Text = "01:00"
+            s.msk_TimeOut.Text = "17:00" : s.Msk_totalTime.Text = "08:00"
+            ' OT after the shift, 17:30-22:00, at 1.5 for monthly and daily staff, 3 on days off.
+            s.msk_Time1S.Text = "17:30" : s.msk_Time1E.Text = "22:00"
+            s.txtM_D1.Text = "1.5" : s.txtD_D1.Text = "1.5" : s.txtM_H1.Text = "3" : s.txtD_H1.Text = "3" : s.txtM_HD1.Text = "3" : s.txtD_HD1.Text = "3"
+            Assert.Equal(Done, Says(Sub() ToolbarClick(s.tlbMenubar, 4)))
+            ToolbarClick(s.tlbMenubar, 5)
+        Finally
+            s.Close()
+        End Try
+        Dim shift As DataRow = SqlServerFixture.Table("select SinceIn, TimeIn, SinceLate, TimeBreak_S, TimeBreak_E, TimeOut, OT_1 from TAM_Shift where Shift_Code = 'DW'").Rows(0)
+        Assert.Equal({"06:00", "08:00", "08:01", "12:00", "13:00", "17:00"}, shift.ItemArray.Take(6).Select(Function(x) x & "").ToArray())
+        Assert.StartsWith("17:30,22:00,1.5,3,3,1.5,3,3", shift("OT_1") & "")
+
+        Dim p As frmsetShift = Open(Of frmsetShift)("CommandBarButtonItem13")
+        Try
+            Dim first As Integer = New Date(2026, 12, 1).DayOfWeek
+            For Each code As String In {"DW01", "DW02"}
+                p.mcc_PersonID.Text = code
+                Raise(p.mcc_PersonID, "OnDropDownClosed", EventArgs.Empty)
+                p.mccYear.Text = "2026"
+                Raise(p.mccYear, "OnDropDownClosed", EventArgs.Empty)
+                p.Button14.PerformClick()
+                ToolbarClick(p.tlbMenubar, 2)
+                For d As Integer = 1 To 2
+                    ' The day boxes of December start at the weekday of the 1st; leaving a box writes it.
+                    Dim box As Control = p.Controls.Find("txtDS" & (first + d), True)(0)
+                    box.Text = "DW"
+                    box.DataBindings(0).WriteValue()
+                Next
+                Assert.Equal(Saved, Says(Sub() ToolbarClick(p.tlbMenubar, 4)))
+                ToolbarClick(p.tlbMenubar, 5)
+            Next
+        Finally
+            p.Close()
+        End Try
+        Dim plan As DataTable = SqlServerFixture.Table("select p.PersonCode, w.DS1, w.DS2, w.DS3 from TAM_Work w inner join PNT_Person p on p.PersonID = w.PersonID where p.PersonCode like 'DW0%' and w.Work_Year = 2026 and w.work_Month = 12 order by p.PersonCode")
+        Assert.Equal({"DW01 DW DW ", "DW02 DW DW "}, plan.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray.Select(Function(v) v & ""))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub C_the_clock_file_is_read_once_and_its_bad_line_listed()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-clock-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "clock.txt")
+        IO.File.WriteAllLines(file, {"91001 01/12/2026 07:50", "91001 01/12/2026 19:00", "91002 01/12/2026 08:00", "91002 01/12/2026 16:30",
+                                     "91001 02/12/2026 08:10", "91001 02/12/2026 17:00", "91002 02/12/2026 08:20", "91002 32/12/2026 17:30"})
+        ' The import lists the lines it cannot read beside the program and shows them with notepad.
+        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
+        IO.Directory.CreateDirectory(errors)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & folder & "/shown.txt'" & vbLf)
+        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Dim f As frmImportTime = Open(Of frmImportTime)("CommandBarButtonItem19")
+        Try
+            ToolbarClick(f.tlbMenubar, 1)
+            f.txt_Name_Machine.Text = "DW gate"
+            f.txt_S_IDCard.Text = "1" : f.txt_E_IDCard.Text = "5"
+            f.txt_S_Date.Text = "7" : f.txt_E_Date.Text = "8"
+            f.txt_S_Month.Text = "10" : f.txt_E_Month.Text = "11"
+            f.txt_S_Year.Text = "13" : f.txt_E_Year.Text = "16"
+            f.txt_S_Hour.Text = "18" : f.txt_E_Hour.Text = "19"
+            f.txt_S_Minute.Text = "21" : f.txt_E_Minute.Text = "22"
+            Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
+            ToolbarClick(f.tlbMenubar, 5)
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "DW gate")
+            Assert.Equal({"DW gate", "7", "8"}, {f.txt_Name_Machine.Text, f.txt_S_Date.Text, f.txt_E_Date.Text})
+
+            f.OpenFileDialog1.FileName = file
+            For i As Integer = 1 To 2
+                Assert.StartsWith(Done, Says(Sub() PickFile(Sub() f.Button1.PerformClick())))
+                Assert.Equal(7, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card in ('91001', '91002')")))
+            Next
+        Finally
+            f.Close()
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+        Dim bad As String = IO.File.ReadAllText(IO.Path.Combine(errors, "importError.txt"))
+        If madeErrors Then IO.Directory.Delete(errors, True)
+        Dim shown As String = IO.File.ReadAllText(IO.Path.Combine(folder, "shown.txt"))
+        IO.Directory.Delete(folder, True)
+        Assert.Equal("8 91002 32/12/2026 17:30 Conver time Error", bad.Trim())
+        Assert.Contains("importError.txt", shown)
+        Dim punches As DataTable = SqlServerFixture.Table("select ID_Card, DateInOut, ID_SInOut, StatusDel from TAP_TimeInOut where ID_Card = '91001' order by DateInOut")
+        Assert.Equal({#12/1/2026 7:50:00 AM#, #12/1/2026 7:00:00 PM#, #12/2/2026 8:10:00 AM#, #12/2/2026 5:00:00 PM#}, punches.Rows.Cast(Of DataRow).Select(Function(x) CDate(x(1))).ToArray())
+        Assert.All(punches.Rows.Cast(Of DataRow), Sub(x) Assert.Equal("1 False", x(2) & " " & x(3)))
+    End Sub
+
+    <Fact>
+    Public Sub D_a_forgotten_clock_out_is_added_for_one_employee()
+        Ui.WhileShown(Of frmWorkOutside)(Sub() Item("CommandBarButtonItem149").PerformClick(),
+            Sub(f)
+                f.txtEmp.Text = "DW02"
+                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                Assert.Contains("DW02", f.TextBox1.Text)
+                f.ccbDate.Value = New Date(2026, 12, 2)
+                f.mkeOT_TimeE.Text = "17:30"
+                f.mcc_StatusInout.Value = 3
+                f.TextBox2.Text = "forgot card"
+                f.Button1.PerformClick()
+            End Sub)
+        Dim added As DataRow = SqlServerFixture.Table("select DateInOut, ID_SInOut, AddMemo, StatusDel from TAP_TimeInOut where ID_Card = '91002' and ID_SInOut = 3").Rows(0)
+        Assert.Equal(#12/2/2026 5:30:00 PM#, CDate(added(0)))
+        Assert.Equal("3 forgot card False", added(1) & " " & added(2) & " " & added(3))
+        Assert.Equal("17:30 3", SqlServerFixture.Table("select i.TimeOut, i.ID_SInOut from TAP_TimeInput i inner join PNT_Person p on p.PersonID = i.PersonID where p.PersonCode = 'DW02'").Rows(0).ItemArray.Aggregate("", Function(a, x) (a & " " & x).Trim()))
+    End Sub
+
+    <Fact>
+    Public Sub E_rounding_settings_are_saved_and_kept()
+        Dim f As frmConfigCutTime = FromTools(Of frmConfigCutTime)("Button4")
+        ToolbarClick(f.tlbMenubar, 2)
+        ' Late of 1 to 5 minutes counts as none.
+        f.txtCutLate1_D1.Text = "1" : f.txtCutLate1_D2.Text = "5" : f.txtCutLate1_D3.Text = "0"
+        Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
+        f.Close()
+        f = FromTools(Of frmConfigCutTime)("Button4")
+        Try
+            Assert.Equal({"1", "5", "0"}, {f.txtCutLate1_D1.Text, f.txtCutLate1_D2.Text, f.txtCutLate1_D3.Text})
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("1,5,0", SqlServerFixture.Scalar("select CutLate1_D from TAM_CutTime where ID_Company = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub F_the_day_process_writes_each_days_times_late_early_work_and_OT()
+        ' DW01's approved OT request for 1 Dec after the shift (the OT screens are another job).
+        SqlServerFixture.Run("INSERT INTO TAP_OTNormal (PersonID, OT_Date, OT_TimeS, OT_TimeE, TypeOT, Approve, StatusDel, Type_OT) SELECT PersonID, '2026-12-01', '17:30', '19:00', 'E', 'A', 0, 0 FROM PNT_Person WHERE PersonCode = 'DW01'")
+        ' The run writes its check of the days beside the program.
+        Dim checks As String = IO.Path.Combine(Application.StartupPath, "TmpFileProcess")
+        Dim before As String() = If(IO.Directory.Exists(checks), IO.Directory.GetFiles(checks), {})
+        Ui.WhileShown(Of frmProcessDay)(Sub() Item("CommandBarButtonItem23").PerformClick(),
+            Sub(f)
+                f.ccb_S1.Value = New Date(2026, 12, 1)
+                f.ccb_S2.Value = New Date(2026, 12, 2)
+                f.rdb_IDEmp.Checked = True
+                f.txtEmp.Text = "DW01,DW02"
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Contains(Ui.Messages, Function(m) m.Contains("2 คน") AndAlso m.Contains("4 รายการ"))
+                Assert.Contains(Ui.Messages, Function(m) m.StartsWith("ประมวลผลวันทำงานเสร็จเรียบร้อย"))
+            End Sub)
+        For Each made As String In IO.Directory.GetFiles(checks).Except(before)
+            Assert.Equal(0, New IO.FileInfo(made).Length)
+            IO.File.Delete(made)
+        Next
+        Dim rows As DataTable = SqlServerFixture.Table("select p.PersonCode, d.WorkDay, d.ShiftCode, d.TimeIN, d.TimeOut, d.Late_TimeIn, d.Beforce_TimeOut, d.C_DayInc_D, d.C_DayAbs_D, d.OTH1, d.OTH2 " &
+            "from TAM_TimeDay d inner join PNT_Person p on p.PersonID = d.PersonID where p.PersonCode like 'DW0%' order by p.PersonCode, d.WorkDay")
+        Dim got As String() = rows.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1:dd} {2} {3:HH:mm}-{4:HH:mm} late {5} early {6} work {7} absent {8} OT {9}/{10}", r.ItemArray)).ToArray()
+        ' The shift 08:00-17:00 counts late from 08:01; monthly staff work 8 hours a day (HP_M), daily
+        ' staff 7 (HP_D, set in A); DW01's 90 minutes of OT fall under the company's rate 1.5 (OT1).
+        Assert.Equal({"DW01 01 DW 07:50-19:00 late 0 early 0 work 480 absent 0 OT 90/0",
+                      "DW01 02 DW 08:10-17:00 late 10 early 0 work 480 absent 0 OT 0/0",
+                      "DW02 01 DW 08:00-16:30 late 0 early 30 work 420 absent 0 OT 0/0",
+                      "DW02 02 DW 08:20-17:30 late 20 early 0 work 420 absent 0 OT 0/0"}, got)
+    End Sub
+
+    ' Clicks the tools panel's button (main menu CommandBarButtonItem31) and gives back the screen it opened.
+    Private Function FromTools(Of T As Form)(ByVal button As String) As T
+        Dim tools As frmtoolsconfig = Application.OpenForms.OfType(Of frmtoolsconfig)().FirstOrDefault()
+        If tools Is Nothing Then tools = Open(Of frmtoolsconfig)("CommandBarButtonItem31")
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        CType(Ui.AllControls(tools).First(Function(c) c.Name = button), Button).PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, button & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ' The main menu's item at any depth (Mono's Items.Find looks one level down), made available as
+    ' LoadMain makes it for the customers that have it.
+    Private Function Item(ByVal name As String) As ToolStripMenuItem
+        Dim all As IEnumerable(Of ToolStripItem) = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items))
+        Dim it As ToolStripMenuItem = all.OfType(Of ToolStripMenuItem)().First(Function(x) x.Name = name)
+        it.Available = True
+        Return it
+    End Function
+
+    Private Shared Function Items(ByVal c As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        Return c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, Items(CType(x, ToolStripDropDownItem).DropDownItems), Enumerable.Empty(Of ToolStripItem))))
+    End Function
+
+    Private Function Open(Of T As Form)(ByVal name As String) As T
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Item(name).PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ' The texts of the message boxes the step brought.
+    Private Shared Function Says(ByVal doIt As Action) As String
+        Ui.Messages.Clear()
+        doIt()
+        Application.DoEvents()
+        Return String.Join(vbLf, Ui.Messages)
+    End Function
+
+    Private Shared Sub ToolbarClick(ByVal bar As ToolBar, ByVal tag As Integer)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
+        Assert.True(b.Enabled, "toolbar button " & tag & " is disabled")
+        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
+    End Sub
+
+    ' What the control does when the user presses a key on it, closes its list or clicks it.
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        Dim m As MethodInfo = Nothing
+        Dim t As Type = c.GetType()
+        Do While m Is Nothing
+            m = t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        Loop
+        m.Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ' Runs open, which shows a file dialog on the file name set before, and presses the dialog's Open.
+    Private Shared Sub PickFile(ByVal open As Action)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               Dim d As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               Ui.AllControls(d).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub
+        t.Start()
+        Try
+            open()
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+End Class
+
+''' <summary>
+''' The two employees as the HR side keeps them (PNT_Person, TAP_DataTime with punches in and out and
+''' late and early leave counted, PRT_DataPay); at the end the rows the day's work made are taken out and
+''' the company's settings put back.
+''' </summary>
+Public Class DayWorkPeople
+    Implements IDisposable
+
+    Public Sub New()
+        ' Every other switch of the person's time settings is off.
+        Dim off As String = String.Concat(SqlServerFixture.Table("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'TAP_DataTime' AND DATA_TYPE = 'bit'").Rows.Cast(Of DataRow).
+            Select(Function(r) r(0) & "").Where(Function(n) Not {"CkTimeIn", "CkTimeOut", "CkLate", "CkBeforce"}.Contains(n)).Select(Function(n) ", " & n & " = 0"))
+        For Each p As String() In {New String() {"DW01", "91001", "M"}, New String() {"DW02", "91002", "D"}}
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, StartDate) VALUES ('" & p(0) & "', '" & p(1) & "', 'Name', '" & p(0) & "', 1, 1, 1, '" & p(2) & "', '2020-01-01')",
+                "INSERT INTO TAP_DataTime (PersonID, CkTimeIn, CkTimeOut, CkLate, CkBeforce) SELECT PersonID, 1, 1, 1, 1 FROM PNT_Person WHERE PersonCode = '" & p(0) & "'",
+                "UPDATE TAP_DataTime SET PersonID = PersonID" & off & " WHERE PersonID = (SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "')",
+                "INSERT INTO PRT_DataPay (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim mine As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('DW01', 'DW02'))"
+        SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID IN " & mine, "DELETE FROM TAP_OTNormal WHERE PersonID IN " & mine,
+            "DELETE FROM TAP_TimeInput WHERE PersonID IN " & mine, "DELETE FROM TAM_Work WHERE PersonID IN " & mine,
+            "DELETE FROM TAP_DataTime WHERE PersonID IN " & mine, "DELETE FROM PRT_DataPay WHERE PersonID IN " & mine,
+            "DELETE FROM PNT_Person WHERE PersonCode IN ('DW01', 'DW02')", "DELETE FROM TAP_TimeInOut WHERE ID_Card IN ('91001', '91002')",
+            "DELETE FROM TAM_Shift WHERE Shift_Code = 'DW'", "DELETE FROM TAM_Machine WHERE Name_Machine = 'DW gate'",
+            "UPDATE TAM_SETUPCompany SET HP_D = '08:00', ckLeaveDIV2 = 0, CK_NoteLeave = 0, CKSumLateBeforcePeriod = 'N' WHERE ID_Company = 1",
+            "UPDATE PR_Configcompany SET OT1 = 1, OT2 = 1, OT3 = 1 WHERE ID_Company = 1", "UPDATE TAM_CutTime SET CutLate1_D = '0,0,0' WHERE ID_Company = 1")
+    End Sub
+End Class
+
+''' <summary>Runs a class's tests in the order of their names.</summary>
+Public Class ByNameOrder
+    Implements ITestCaseOrderer
+
+    Public Function OrderTestCases(Of TTestCase As ITestCase)(ByVal testCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements ITestCaseOrderer.OrderTestCases
+        Return testCases.OrderBy(Function(t) t.TestMethod.Method.Name, StringComparer.Ordinal)
+    End Function
+End Class
