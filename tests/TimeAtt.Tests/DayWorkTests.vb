@@ -332,3 +332,167 @@ Public Class ByNameOrder
         Return testCases.OrderBy(Function(t) t.TestMethod.Method.Name, StringComparer.Ordinal)
     End Function
 End Class
+
+''' <summary>
+''' The rules the day process rests on, on the process class with one shift of 08:00-17:00 (clock-in from
+''' 06:00, late from 08:01, break 12:00-13:00, OT 17:00-22:00) on 1 Dec 2026: late, early leave, OT after the shift and the
+''' steps that finish the day (hourly leave off the clock times, leave remarks, other departments'
+''' shifts, days deducted).
+''' </summary>
+<Collection("db")>
+Public Class DayProcessRuleTests
+    Private Shared ReadOnly Day As Date = #12/1/2026#
+
+    Public Sub New(ByVal db As SqlServerFixture)
+    End Sub
+
+    <Theory>
+    <InlineData("08:00", "08:01", False, True, 0, False)>
+    <InlineData("08:10", "08:01", False, True, 10, False)>
+    <InlineData("08:10", "08:05", False, True, 6, False)>
+    <InlineData("08:10", "08:05", True, True, 10, False)>
+    <InlineData("12:30", "08:01", False, True, 0, True)>
+    <InlineData("08:10", "08:01", False, False, 0, False)>
+    Public Sub Late_runs_from_the_start_of_lateness_to_the_clock_in_before_the_break(ByVal clockIn As String, ByVal lateFrom As String, ByVal fromShiftStart As Boolean, ByVal counted As Boolean, ByVal late As Integer, ByVal noClockIn As Boolean)
+        Dim p As C_ProcessTimeDayNew = Process(fromShiftStart)
+        CType(Field(p, "Shift_in_Day1"), Shift_in_Day).Sine_Late = At(lateFrom)
+        p.Process_in_Day.CkTimeIn = True
+        p.Process_in_Day.CkLate = counted
+        p.Process_in_Day.Time_in = At(clockIn)
+        p.CalLate_Case1()
+        Assert.Equal(late, p.Process_in_Day.Late_Total)
+        Assert.Equal(noClockIn, p.Process_in_Day.CkNO_TimeIn)
+    End Sub
+
+    <Theory>
+    <InlineData("16:30", True, 30, False)>
+    <InlineData("17:00", True, 0, False)>
+    <InlineData("19:00", True, 0, False)>
+    <InlineData("12:30", True, 0, True)>
+    <InlineData("16:30", False, 0, False)>
+    Public Sub Early_leave_runs_from_the_clock_out_to_the_shift_end(ByVal clockOut As String, ByVal counted As Boolean, ByVal early As Integer, ByVal noClockOut As Boolean)
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        p.Process_in_Day.CkTimeOut = True
+        p.Process_in_Day.CkBeforce = counted
+        p.Process_in_Day.Time_in = At("07:55")
+        p.Process_in_Day.Time_Out = At(clockOut)
+        p.CalBeforce_Case1()
+        Assert.Equal(early, p.Process_in_Day.Beforce_Total)
+        Assert.Equal(noClockOut, p.Process_in_Day.CkNO_TimeOut)
+    End Sub
+
+    ' OT after the shift runs within the approved request ("E"), or with none from the shift's end when
+    ' the person's OT is planned for the day, and goes to the OT column whose company rate the shift's
+    ' band pays (band 17:00-22:00 at 1.5).
+    <Theory>
+    <InlineData("17:30-19:00", False, 1, 90)>
+    <InlineData("", False, 1, 0)>
+    <InlineData("", True, 1, 150)>
+    <InlineData("17:30-19:00", False, 2, 90)>
+    Public Sub OT_after_the_shift_follows_the_request_or_the_plan_and_the_company_rate(ByVal request As String, ByVal planned As Boolean, ByVal column As Integer, ByVal minutes As Integer)
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        Dim ot As DataTable = CType(Field(p, "ds_Table"), DataSet).Tables.Add("TAP_OTNormal")
+        For Each c As String In {"OT_Date", "OT_TimeS", "OT_TimeE", "TypeOT", "ID_JobOT", "Type_OT", "CK_ShiftOrder2"}
+            ot.Columns.Add(c, If(c = "OT_Date", GetType(Date), GetType(String)))
+        Next
+        If request <> "" Then ot.Rows.Add(Day, request.Split("-"c)(0), request.Split("-"c)(1), "E", "", "0")
+        p.Companysetup.OT(column) = 1.5
+        p.Companysetup.OT(3 - column) = 1
+        p.PersonID_Time = New Person_ShiftTime With {.CK_OT1 = planned}
+        Dim emp As New DataTable
+        emp.Columns.Add("CkTimeIn", GetType(Boolean)) : emp.Columns.Add("CkTimeOut", GetType(Boolean))
+        p.drEmp = emp.Rows.Add(True, True)
+        p.Process_in_Day.CkTimeIn = True : p.Process_in_Day.CkTimeOut = True
+        p.Process_in_Day.Time_in = At("07:55")
+        p.Process_in_Day.Time_Out = At("19:30")
+        p.CalOT(Day, "1")
+        Assert.Equal({If(column = 1, minutes, 0), If(column = 2, minutes, 0)}, {p.Process_in_Day.OTB1, p.Process_in_Day.OTB2})
+    End Sub
+
+    <Fact>
+    Public Sub Hourly_leave_is_taken_off_the_days_clock_in_and_out()
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        Dim punches As New DataTable
+        punches.Columns.Add("DateInOut", GetType(Date)) : punches.Columns.Add("ID_SInOut", GetType(Integer)) : punches.Columns.Add("MachineNo", GetType(String))
+        ' Leave 08:00-10:00 (the leave step's punches, status -1), then the person's own 10:05 and 17:02.
+        punches.Rows.Add(At("08:00"), -1, "") : punches.Rows.Add(At("10:00"), -1, "")
+        punches.Rows.Add(At("10:05"), 1, "A") : punches.Rows.Add(At("17:02"), 1, "A")
+        Field(p, "draTime", punches.Select())
+        With p.Process_in_Day
+            .Time_in = At("08:00") : .STimeinout(1) = "-1"
+            .Time_Out = At("17:02") : .STimeinout(2) = "1"
+        End With
+        p.CutLeave()
+        Assert.Equal({At("10:05"), At("17:02")}, {p.Process_in_Day.Time_in, p.Process_in_Day.Time_Out})
+        Assert.Equal("1 A", p.Process_in_Day.STimeinout(1) & " " & p.Process_in_Day.SMachine(1))
+    End Sub
+
+    <Theory>
+    <InlineData(True, "late bus sick")>
+    <InlineData(False, "late bus")>
+    Public Sub The_leave_remarks_join_the_days_note_when_the_company_shows_them(ByVal shown As Boolean, ByVal note As String)
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        Dim setup As New DataTable
+        setup.Columns.Add("CK_NoteLeave", GetType(Boolean))
+        p.drCompanySetup = setup.Rows.Add(shown)
+        p.Process_in_Day.M_Note = "late bus"
+        p.Process_in_Day.Memo_LeaveD(2) = "  sick"
+        p.ck_MemoLeave()
+        Assert.Equal(note, p.Process_in_Day.M_Note)
+    End Sub
+
+    <Fact>
+    Public Sub A_shift_another_department_asked_for_replaces_the_planned_one()
+        Dim flags As String() = (From k In {"CKH", "CKOTDS", "CKOTDB"} From d In Enumerable.Range(1, 31) Select k & d).ToArray()
+        SqlServerFixture.Run("INSERT INTO TAM_Work_request (Work_Year, work_Month, CMID, PersonID, DS1, DS2, " & String.Join(", ", flags) & ") VALUES (2026, 12, 7, 99901, 'N2', 'N3'" & String.Concat(flags.Select(Function(f) ", 0")) & ")")
+        Try
+            Dim p As C_ProcessTimeDayNew = Process(False)
+            p.TmpPersonID = 99901
+            p.PersonID_Time = New Person_ShiftTime With {.Shift_in_Day_1 = "DW", .Shift_Next_Day = "DW"}
+            p.Shift_Cal(Day)
+            Assert.Equal({"N2", "N3"}, {p.PersonID_Time.Shift_in_Day_1, p.PersonID_Time.Shift_Next_Day})
+            Assert.Equal(7.0, CDbl(Field(p, "Work_request_CMS1")))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAM_Work_request WHERE PersonID = 99901")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_day_before_the_start_or_after_resignation_counts_as_deducted()
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        Dim emp As New DataTable
+        emp.Columns.Add("TypeProcessSalary") : emp.Columns.Add("ID_PlateHoliday")
+        p.drEmp = emp.Rows.Add("M", DBNull.Value)
+        p.Nostart_Out(Day, "ยังไม่เริ่มงาน", "Not started")
+        Assert.Equal(1, p.Process_in_Day.Ck_Day_Dec)
+        Assert.True(p.Process_in_Day.CkNO_TimeIn AndAlso p.Process_in_Day.CkNO_TimeOut)
+    End Sub
+
+    ' The process class on the shift, with no rounding (Ck_FirstLate as given) and a person of 8 hours.
+    Private Shared Function Process(ByVal firstLate As Boolean) As C_ProcessTimeDayNew
+        Dim p As New C_ProcessTimeDayNew(True)
+        Dim ds As DataSet = CType(Field(p, "ds_Table"), DataSet)
+        ds.Tables.Add("TAM_CutTime").Columns.Add("Ck_FirstLate", GetType(Boolean))
+        ds.Tables("TAM_CutTime").Rows.Add(firstLate)
+        Field(p, "Shift_in_Day1", New Shift_in_Day With {.Shift_Type = True, .SinceIn = At("06:00"), .TimeIn = At("08:00"), .Sine_Late = At("08:01"),
+            .TimebreakS = At("12:00"), .TimebreakE = At("13:00"), .TimeOut = At("17:00"),
+            .R_OT1 = "17:00,22:00,1.5,3,3,1.5,3,3", .R_OT2 = "00:00,00:00,0,0,0,0,0,0", .R_OT3 = "00:00,00:00,0,0,0,0,0,0", .R_OT4 = "00:00,00:00,0,0,0,0,0,0",
+            .R_OT5 = "00:00,00:00,0,0,0,0,0,0", .R_OT6 = "00:00,00:00,0,0,0,0,0,0", .R_OT7 = "00:00,00:00,0,0,0,0,0,0", .R_OT8 = "00:00,00:00,0,0,0,0,0,0"})
+        Field(p, "Shift_in_Day2", New Shift_in_Day With {.SinceIn = At("06:00").AddDays(1), .TimeIn = At("08:00").AddDays(1)})
+        p.Companysetup = New Company_setup With {.HP_PersonID = 480}
+        p.Process_in_Day = New Process_Shift With {.WorkDay = Day, .TypeOT = "N", .Type_Emp = "M", .OrderShift_in_day = "1"}
+        Return p
+    End Function
+
+    Private Shared Function At(ByVal time As String) As Date
+        Return Day.Add(TimeSpan.Parse(time))
+    End Function
+
+    Private Shared Function Field(ByVal p As C_ProcessTimeDayNew, ByVal name As String) As Object
+        Return GetType(C_ProcessTimeDayNew).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p)
+    End Function
+
+    Private Shared Sub Field(ByVal p As C_ProcessTimeDayNew, ByVal name As String, ByVal value As Object)
+        GetType(C_ProcessTimeDayNew).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(p, value)
+    End Sub
+End Class
