@@ -235,7 +235,7 @@ Partial Public Class FrmReport2
     Private Sub ccb1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub ccb1_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ccb1_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccb1.CloseUp
         ckCCB()
     End Sub
 
@@ -260,7 +260,7 @@ Partial Public Class FrmReport2
     End Sub
 
 
-    Private Sub ccb2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ccb2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccb2.CloseUp
         ckCCB()
     End Sub
 End Class

@@ -12,6 +12,7 @@ Partial Public Class FrmReport2
     Private Sub FrmReport2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtReportName.Text = rpt_Name
         NewTable()
+        LoadGroups()
     End Sub
 
     Function _Wh() As String

@@ -270,7 +270,7 @@ Partial Public Class FrmReport2
         End Select
     End Function
 
-    Private Sub CheckBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox10.Click
         CheckBox10.Enabled = False
 
     End Sub
@@ -287,7 +287,7 @@ Partial Public Class FrmReport2
         frm.ShowDialog()
     End Sub
 
-    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' The VSTCS report opens the check-in picture viewer instead of frmsetRH.
         If rpt_Name = "VSTCS" Then
 

@@ -276,7 +276,7 @@ Public Class frmExportProcess
                 ttt = 0
                 For cnt = 0 To ColSpan - 1
                     If gdxExport.RootTable.Columns(cnt).Visible = True Then
-                        ttt = ttt + 0
+                        ttt = ttt + 1
                         ' For a drop-down column the exported text is the DisplayMember of the
                         ' first source row whose ValueMember equals the cell value. No matching
                         ' row leaves the cell empty.
@@ -602,7 +602,7 @@ Public Class frmExportProcess
                             If TypeOf gdxExport.GetValue(r) Is String Then
                                 sheet_.Cell(Rowx, (H_D + 1)).SetValue("" & gdxExport.GetValue(r))
                             Else
-                                sheet_.Cell(Rowx, (H_D + 1)).SetValue((gdxExport.GetValue(r)))
+                                sheet_.Cell(Rowx, (H_D + 1)).SetValue(ClosedXML.Excel.XLCellValue.FromObject(gdxExport.GetValue(r)))
                             End If
 
                         End If
@@ -1003,7 +1003,7 @@ Public Class frmExportProcess
                             If TypeOf gdxExport.GetValue(r) Is String Then
                                 sheet_.Cell(Rowx, H_D).SetValue("" & gdxExport.GetValue(r))
                             Else
-                                sheet_.Cell(Rowx, H_D).SetValue((gdxExport.GetValue(r)))
+                                sheet_.Cell(Rowx, H_D).SetValue(ClosedXML.Excel.XLCellValue.FromObject(gdxExport.GetValue(r)))
                             End If
 
                         End If

@@ -38,7 +38,8 @@ Public Class frmTableEdit
     End Sub
 
     Protected Sub LoadTable()
-        If ds.Tables.Contains(TableName) Then ds.Tables.Remove(TableName)
+        ' The table is refilled in place: the grid stays bound to it, so rows typed after a reload are saved.
+        If ds.Tables.Contains(TableName) Then ds.Tables(TableName).Clear()
         Dim sql As String = "select * from " & TableName
         ' The company is the login's number, so the select text takes it as it is.
         If CompanyColumn <> "" Then sql &= " where " & CompanyColumn & " = " & CInt(Val(LoginTime.ID_Company & ""))

@@ -1134,10 +1134,11 @@ CREATE TABLE [dbo].[PNT_Person] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonDetail] (
-	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Email] [nvarchar](250) NULL,
 	[NationalityID] [numeric](18, 0) NULL,
 	[Tel] [nvarchar](250) NULL,
+	[ScoreOfEachPart] [nvarchar](50) NULL,
 	CONSTRAINT [PK_PNT_PersonDetail] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -2070,9 +2071,9 @@ GO
 CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[ID_SetUpCompany] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[ID_Company] [numeric](18, 0) NULL,
-	[SumLeave1] [float] NULL,
+	[SumLeave1] [datetime] NULL,
 	[Year_SumHistory] [float] NULL,
-	[SumleaveOther] [float] NULL,
+	[SumleaveOther] [datetime] NULL,
 	[SpPRIROVEXOverOT1] [float] NULL,
 	[Sp1_ALNONO] [float] NULL,
 	[HP_D] [varchar](10) NULL,
@@ -3186,6 +3187,13 @@ CREATE TABLE [dbo].[TAP_TimeInOut] (
 )
 GO
 
+-- The punches whose card is neither an employee's card nor a spare card (the unknown-card report, rptNoCard).
+CREATE VIEW [dbo].[rptCardNotPerson] AS
+SELECT TAP_TimeInOut.* FROM TAP_TimeInOut
+WHERE TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM PNT_Person WHERE PersonCardID IS NOT NULL)
+	AND TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM TAP_SpareCard WHERE PersonCardID IS NOT NULL)
+GO
+
 CREATE TABLE [dbo].[TAP_TimeINOut_spa] (
 	[ID_Card] [varchar](20) NULL,
 	[DateInOut] [datetime] NULL,
@@ -3664,8 +3672,9 @@ GO
 INSERT INTO [COM_Company] ([Company_Code], [Company_NameT], [Company_NameE]) VALUES ('001', N'บริษัท', N'Company')
 GO
 -- HP_D and HP_M (working hours a day of daily and of monthly staff) must be "hh:mm": Load_Com
--- splits them on ":" outside any Try when the user logs in.
-INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth]) VALUES (1, '08:00', '08:00', 30)
+-- splits them on ":" outside any Try when the user logs in. SumLeave1 and SumleaveOther are the days the
+-- annual and the other leave are counted from (frmConfigLeaveTime), read as dates: the year's first day.
+INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [SumLeave1], [SumleaveOther]) VALUES (1, '08:00', '08:00', 30, DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0))
 GO
 INSERT INTO [ADM_User] ([UserName], [Pwd], [WH_Person]) VALUES ('admin', 'admin', '')
 GO

@@ -1,0 +1,223 @@
+Imports System.IO
+
+''' <summary>
+''' The report menu's screens beside FrmReport, on the fixture's database with two people of this
+''' file, their punches, leave and processed days (put in as ReportTests puts in its own): the shared
+''' Excel export, FrmReport2, the early-leaving screen, the unknown-card report and the exports that
+''' read the company's leave settings.
+''' </summary>
+<Collection("db")>
+Public Class ReportScreensTests
+    Private Shared s_Made As Boolean
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+        If s_Made Then Return
+        s_Made = True
+        Dim masters As New List(Of String)
+        For i As Integer = 1 To 6
+            masters.Add(String.Format("insert into PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) values ('SA', 'Shop', 'Shop')", i))
+        Next
+        masters.Add("insert into PNM_Initial (InitialT, InitialE) values ('นาง', 'Mrs.')")
+        masters.Add("insert into PNM_Position (PositionCode, PositionNameT, PositionNameE) values ('SP', 'Clerk', 'Clerk')")
+        masters.Add("insert into PNM_EmpType (EmpTypeCode, EmpTypeNameT, EmpTypeNameE) values ('SE', 'Staff', 'Staff')")
+        masters.Add("insert into TAM_Leave (Leave_NameT, Leave_NameE, Leave_Code) values ('ลากิจ', 'Errand', 'E')")
+        SqlServerFixture.Run(masters.ToArray())
+        Person("S001", "C8001", "Malee")
+        Person("S002", "C8002", "Wichai")
+        SqlServerFixture.Run(
+            "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('C8001', '2025-04-01', '2025-04-01 07:58', 1, 0)",
+            "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('C8001', '2025-04-01', '2025-04-01 17:02', 2, 0)",
+            "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('C8002', '2025-04-01', '2025-04-01 08:05', 1, 0)",
+            "insert into TAP_LeaveForm (PersonID, ID_Leave, Leave_DateS, Leave_DateE, Leave_TimeTotal, Approve, StatusDel) values (" & Id("S001") & ", (select max(ID_Leave) from TAM_Leave), '2025-04-02', '2025-04-02', 8, 'A', 0)",
+            "insert into TAP_LeaveForm (PersonID, ID_Leave, Leave_DateS, Leave_DateE, Leave_TimeTotal, Approve, StatusDel) values (" & Id("S002") & ", (select max(ID_Leave) from TAM_Leave), '2025-04-03', '2025-04-03', 4, 'A', 0)",
+            "insert into TAM_TimeDay (PersonID, WorkDay, ShiftCode, TimeIN, TimeOut, Late_TimeIn, C_Late, C_DayAbs_D, LeaveI2, LeaveD2, TypeOT) values (" & Id("S001") & ", '2025-04-01', 'D', '07:58', '17:02', 0, 0, 0, 0, 0, 'N')",
+            "insert into TAM_TimeDay (PersonID, WorkDay, ShiftCode, TimeIN, TimeOut, Late_TimeIn, C_Late, C_DayAbs_D, LeaveI2, LeaveD2, TypeOT) values (" & Id("S002") & ", '2025-04-01', 'D', '08:05', null, 5, 1, 0, 0, 0, 'N')")
+    End Sub
+
+    Private Shared Sub Person(ByVal code As String, ByVal card As String, ByVal name As String)
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, FnameE, LnameE, ResignStatus, chkDeletePerson, CompanyID, StartDate, BirthDate, TypeProcessSalary, " &
+            "Cmb1ID, Cmb2ID, Cmb3ID, Cmb4ID, Cmb5ID, Cmb6ID, InitialID, PositionID, EmpTypeID) values ('" & code & "', '" & card & "', '" & name & "', 'Suk', '" & name & "', 'Suk', 1, 1, 1, '2020-04-01', '1990-04-01', 'M', " &
+            "(select max(Cmb1ID) from PNM_Cmb1), (select max(Cmb2ID) from PNM_Cmb2), (select max(Cmb3ID) from PNM_Cmb3), (select max(Cmb4ID) from PNM_Cmb4), " &
+            "(select max(Cmb5ID) from PNM_Cmb5), (select max(Cmb6ID) from PNM_Cmb6), (select max(InitialID) from PNM_Initial), (select max(PositionID) from PNM_Position), (select max(EmpTypeID) from PNM_EmpType))")
+        SqlServerFixture.Run("insert into PNT_PersonDetail (PersonID, ScoreOfEachPart) values (" & Id(code) & ", '8.5')")
+    End Sub
+
+    Private Shared Function Id(ByVal code As String) As String
+        Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
+    End Function
+
+    Private Shared Function Items(ByVal list As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Return list.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) {m}.Concat(Items(m.DropDownItems)))
+    End Function
+
+    ''' <summary>Clicks the main-menu item (shown as for the customer whose menu holds it).</summary>
+    Private Sub Click(ByVal item As String)
+        Dim it As ToolStripMenuItem = Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = item)
+        it.Available = True
+        it.PerformClick()
+    End Sub
+
+    ''' <summary>The workbooks written while work ran: the temp folder's and the ClosedXML export's folder.</summary>
+    Private Shared Function Workbooks(ByVal work As Action) As List(Of String)
+        Dim folders As String() = {Path.GetTempPath(), Path.Combine(Application.StartupPath, "tmpExcel")}
+        Dim files = Function() folders.Where(AddressOf Directory.Exists).SelectMany(Function(d) Directory.GetFiles(d, "*.xlsx")).ToList()
+        Dim before As New HashSet(Of String)(files())
+        Dim stamps = files().ToDictionary(Function(f) f, Function(f) File.GetLastWriteTimeUtc(f))
+        work()
+        Return files().Where(Function(f) Not before.Contains(f) OrElse File.GetLastWriteTimeUtc(f) <> stamps(f)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Runs work, activating each window of type T once it is shown, as a desktop's window manager does
+    ''' (Xvfb has none, so Mono raises no Activated of its own).
+    ''' </summary>
+    Private Shared Sub Activating(Of T As Form)(ByVal work As Action)
+        Dim seen As New HashSet(Of Form)
+        Dim tick As New Timer With {.Interval = 100}
+        AddHandler tick.Tick, Sub()
+                                  For Each f As T In Application.OpenForms.OfType(Of T)().Where(Function(x) x.Visible AndAlso seen.Add(x)).ToList()
+                                      GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                  Next
+                              End Sub
+        tick.Start()
+        Try
+            work()
+        Finally
+            tick.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_shared_Excel_export_writes_the_grid_rows_to_a_workbook()
+        Ui.Messages.Clear()
+        Dim made As List(Of String) = Workbooks(
+            Sub() Ui.WhileShown(Of frmApexExcel)(Sub() Click("CommandBarButtonItem454"),
+                                                 Sub(f)
+                                                     f.ccb_S1.Value = #4/1/2025#
+                                                     f.ccb_S2.Value = #4/30/2025#
+                                                     f.Button3.PerformClick()
+                                                     Activating(Of frmExportProcess)(AddressOf f.Button1.PerformClick)
+                                                 End Sub))
+        Assert.Empty(Ui.Messages)
+        Using wb As New ClosedXML.Excel.XLWorkbook(Assert.Single(made))
+            Dim cells As IEnumerable(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToArray()
+            Assert.Equal(1, cells.Count(Function(c) c = "S001"))
+            Assert.Equal(1, cells.Count(Function(c) c = "S002"))
+        End Using
+        File.Delete(made(0))
+    End Sub
+
+    ''' <summary>The rows a report window shows for table (its own grid in the Crystal stand-in's viewer).</summary>
+    Private Shared Function Shown(ByVal view As Form, ByVal table As String) As DataTable
+        Dim grid As DataGridView = Ui.AllControls(view).OfType(Of DataGridView)().FirstOrDefault(Function(g) g.Parent.Text.StartsWith(table & " ("))
+        Assert.True(grid IsNot Nothing, "the report was handed no " & table)
+        Return CType(grid.DataSource, DataTable)
+    End Function
+
+    ''' <summary>The windows opened while work ran.</summary>
+    Private Shared Function Opened(ByVal work As Action) As List(Of Form)
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        work()
+        Return Application.OpenForms.Cast(Of Form)().Where(Function(x) Not before.Contains(x)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FrmReport2_previews_the_leave_forms_of_the_chosen_days()
+        Ui.Messages.Clear()
+        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of FrmReport2)(Sub() Click("CommandBarButtonItem213"),
+                                                                         Sub(f)
+                                                                             f.ccb1.Value = #4/1/2025#
+                                                                             f.ccb2.Value = #4/30/2025#
+                                                                             f.Button1.PerformClick()
+                                                                         End Sub))
+        Assert.Empty(Ui.Messages)
+        Dim v As Form = Assert.Single(views.OfType(Of FrmReportView)())
+        Dim mine As New Dictionary(Of String, String) From {{SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'S001'").ToString(), "S001"},
+                                                            {SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'S002'").ToString(), "S002"}}
+        Dim forms As List(Of DataRow) = Shown(v, "TAP_LeaveForm").Rows.Cast(Of DataRow)().Where(Function(r) mine.ContainsKey(r("PersonID").ToString())).ToList()
+        v.Close()
+        Assert.Equal({"S001 2025-04-02", "S002 2025-04-03"}, forms.Select(Function(r) mine(r("PersonID").ToString()) & " " & CDate(r("Leave_DateS")).ToString("yyyy-MM-dd")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Early_leaving_keeps_the_rows_typed_for_the_chosen_employee()
+        Dim f As frmCasino = Opened(Sub() Click("CommandBarButtonItem420")).OfType(Of frmCasino)().Single()
+        Ui.Messages.Clear()
+        Try
+            f.txtPersonCode.Text = "S001"
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtPersonCode, {New KeyEventArgs(Keys.Enter)})
+            Dim grid As DataGridView = Ui.AllControls(f.gexEdit).OfType(Of DataGridView)().First()
+            For Each typed As String() In {New String() {"2025-04-07", "01:30"}, New String() {"2025-04-08", "00:45"}}
+                f.gexEdit.MoveToNewRecord()
+                f.gexEdit.SetValue("Date_", CDate(typed(0)))
+                grid.CurrentCell = grid.Rows(f.gexEdit.Row).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.OwningColumn.DataPropertyName = "TotalTime")
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = typed(1)
+                grid.EndEdit()
+                f.gexEdit.UpdateData()
+            Next
+            f.btnSave.PerformClick()
+            Application.DoEvents()
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+        Dim saved As DataTable = SqlServerFixture.Table("select Date_, TotalTime, TotalMinute from TAP_CasinoBeforce where PersonID = " & Id("S001") & " order by Date_")
+        Assert.Equal({"2025-04-07 01:30 90", "2025-04-08 00:45 45"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) CDate(r("Date_")).ToString("yyyy-MM-dd") & " " & r("TotalTime") & " " & r("TotalMinute")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub The_unknown_card_report_lists_the_punches_of_cards_no_employee_has()
+        UseDataSource()
+        SqlServerFixture.Run("insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('X8999', '2025-04-01', '2025-04-01 07:45', 1, 0)",
+                             "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('X8999', '2025-04-01', '2025-04-01 16:50', 2, 0)",
+                             "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('X8999', '2025-05-02', '2025-05-02 07:40', 1, 0)")
+        Ui.Messages.Clear()
+        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of rptNoCard)(Sub() Click("CommandBarButtonItem232"),
+                                                                        Sub(f)
+                                                                            f.ccb1.Value = #4/1/2025#
+                                                                            f.ccb2.Value = #4/30/2025#
+                                                                            f.Button1.PerformClick()
+                                                                        End Sub))
+        Assert.Empty(Ui.Messages)
+        Dim v As Form = Assert.Single(views)
+        ' Every punch of April on a card that is no one's: this file's unknown card and no one's known card.
+        Dim punches As String() = Shown(v, "SQLQuery").Rows.Cast(Of DataRow)().Select(Function(r) r("ID_Card").ToString().Trim() & " " & CDate(r("DateInOut")).ToString("yyyy-MM-dd HH:mm")).ToArray()
+        v.Close()
+        Assert.Equal({"X8999 2025-04-01 07:45", "X8999 2025-04-01 16:50"}, punches.Where(Function(x) x.StartsWith("X8999") OrElse x.StartsWith("C")).OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub The_leave_statistics_export_opens_on_the_company_settings_of_a_new_database()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Try
+            ' The leave statistics of the menu open this export for its customer.
+            LoginTime.TypeProcess = ModulBut.Company.Sain
+            Dim f As frmExportSain = Opened(Sub() Click("CommandBarButtonItem395")).OfType(Of frmExportSain)().Single()
+            Dim start As Date = f.SumLeave1.Value
+            f.Close()
+            Assert.Equal(New Date(Now.Year, 1, 1), start)
+        Finally
+            LoginTime.TypeProcess = keepType
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The CPerson ODBC data source the report control reads, in an odbc.ini of the test's own that
+    ''' points FreeTDS (Debian's tdsodbc) at the fixture's server.
+    ''' </summary>
+    Private Shared Sub UseDataSource()
+        Dim b As New SqlConnectionStringBuilder(Sys.sqlcon)
+        Dim driver As String = Directory.GetDirectories("/usr/lib").Select(Function(d) Path.Combine(d, "odbc", "libtdsodbc.so")).FirstOrDefault(AddressOf File.Exists)
+        Assert.True(driver IsNot Nothing, "the FreeTDS ODBC driver (tdsodbc) is not installed")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "timeatt-odbc-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "odbc.ini"), "[CPerson]" & vbLf & "Driver=" & driver & vbLf & "Server=" & b.DataSource.Split(","c)(0) & vbLf &
+                          "Port=" & b.DataSource.Split(","c)(1) & vbLf & "Database=" & b.InitialCatalog & vbLf & "TDS_Version=7.4" & vbLf)
+        File.WriteAllText(Path.Combine(dir, "odbcinst.ini"), "")
+        Environment.SetEnvironmentVariable("ODBCINI", Path.Combine(dir, "odbc.ini"))
+        Environment.SetEnvironmentVariable("ODBCSYSINI", dir)
+    End Sub
+End Class
