@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 ''' The login dialog: user (ADM_User), password, company (COM_Company the user has an ADM_ckCompany
 ''' row for). With the password lock of the password policy on, wrong passwords are counted in
 ''' ADM_User.CountLock and the user is locked when the count reaches PasswordLockTime; a good login
-''' clears the count. A good login fills LoginTime and closes with OK; Cancel closes with No.
+''' clears the count. A good login fills LoginTime and closes with OK; Cancel or the close box closes with No.
 ''' </summary>
 Public Class frmLogin_Telrovik
     Private ds_Company As New DataSet
@@ -155,6 +155,11 @@ Public Class frmLogin_Telrovik
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         Me.DialogResult = DialogResult.No
+    End Sub
+
+    ''' <summary>The window's close box cancels as the Cancel button does.</summary>
+    Private Sub frmLogin_Telrovik_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If Me.DialogResult <> DialogResult.OK Then Me.DialogResult = DialogResult.No
     End Sub
 
     Private Sub frmLogin_Telrovik_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

@@ -3,8 +3,9 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Starts the SQL Server stand-in on a free port with an empty data folder, points
-''' ApproveForm.Sys.sqlcon at it and lays out the tables the tests use.
+''' Starts the SQL Server stand-in on a free port with an empty data folder and the program's script
+''' (004_TimeAtt/src/Database/TimeAtt.sql), points ApproveForm.Sys.sqlcon at it and sets the password
+''' policy; Item, the data-layer tests' own table, is the one table made here.
 ''' </summary>
 Public Class SqlServerFixture
     Implements IDisposable
@@ -24,7 +25,8 @@ Public Class SqlServerFixture
         m_Data = Path.Combine(Path.GetTempPath(), "approveform-tests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(m_Data)
         Dim exe As String = Path.Combine(root, "stubs", "SqlServer", "bin", "Debug", "SqlServer.exe")
-        m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim script As String = Path.Combine(root, "004_TimeAtt", "src", "Database", "TimeAtt.sql")
+        m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """ --init ""approve=" & script & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         m_Server.BeginOutputReadLine()
         Sys.adoConn = 1
         Sys.sqlcon = "Data Source=127.0.0.1," & port & ";Initial Catalog=approve;User ID=sa;Password=sa;Pooling=false"
@@ -40,21 +42,7 @@ Public Class SqlServerFixture
             End Try
         Loop
         Run("create table Item (ItemID int identity(1,1) primary key, Code nvarchar(20) not null, Amount numeric(18,2) null, Note nvarchar(50) null)",
-            "create table TAM_ConfigProgramTime (ID int primary key, ShowAllCompany bit null, PasswordStrong bit null, PasswordStrongChar tinyint null, PasswordStrongSpecialChar tinyint null)",
-            "insert into TAM_ConfigProgramTime values (1, 0, 1, 6, 1)",
-            "create table PNM_Initial (InitialID int primary key, InitialT nvarchar(20), InitialE nvarchar(20))",
-            "create table PNT_Person (PersonID numeric(18,0) primary key, PersonCode nvarchar(20), InitialID int, FnameT nvarchar(50), LnameT nvarchar(50), FnameE nvarchar(50), LnameE nvarchar(50), CompanyID int, ResignStatus bit, chkDeletePerson bit)",
-            "insert into PNM_Initial values (1, N'นาย', 'Mr.')",
-            "insert into PNT_Person values (11, 'E001', 1, N'สมชาย', N'ใจดี', 'Somchai', 'Jaidee', 1, 1, 1)",
-            "insert into PNT_Person values (12, 'E002', 1, N'สมศักดิ์', N'รักงาน', 'Somsak', 'Rakngan', 1, 1, 1)",
-            "create table TAM_SETUPCompany (id_company int primary key, CkHR_Alert bit null)",
-            "insert into TAM_SETUPCompany values (1, 0)",
-            "create table ADM_Menu (ID_Menu int primary key, Menu_Prog varchar(10), Menu_Code varchar(10))",
-            "create table ADM_ckMenu (ID_Menu int, ID_User int, ckadd bit, ckedit bit, ckdel bit)",
-            "create table TAM_ApproveLeaveGroup (groupid numeric(18,0) identity(1,1) primary key, groupcode nvarchar(50) not null, personid1 numeric(18,0) null, personid2 numeric(18,0) null, personid3 numeric(18,0) null, personid4 numeric(18,0) null, personid5 numeric(18,0) null, personid6 numeric(18,0) null, remark nvarchar(100) null, companyid int null, JALTELIXApprovePattern nvarchar(100) null)",
-            "create table TAM_ApproveLeaveCmb (groupid numeric(18,0) not null, cmbid numeric(18,0) not null, primary key (groupid, cmbid))",
-            "insert into TAM_ApproveLeaveGroup (groupcode, personid1, companyid) values ('G1', 11, 1)",
-            "insert into TAM_ApproveLeaveCmb values (1, 12)")
+            "update TAM_ConfigProgramTime set PasswordStrong = 1, PasswordStrongChar = 6, PasswordStrongSpecialChar = 1")
     End Sub
 
     ''' <summary>Runs statements straight through SqlClient, outside the code under test.</summary>

@@ -15,6 +15,7 @@ Public Class SqlServerFixture
     Private ReadOnly m_Server As Process
     Private ReadOnly m_Data As String
     Private ReadOnly m_KeptSettings As Dictionary(Of String, Object)
+    Private ReadOnly m_HadTiger As Boolean
     Private m_Main As frmMain_SyriLio
 
     ''' <summary>The key frmConfig saves the connection in (no Registry.tg: the machine's key).</summary>
@@ -37,9 +38,8 @@ Public Class SqlServerFixture
         m_Server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & port & " --data """ & m_Data & """" & init) With {.UseShellExecute = False, .RedirectStandardOutput = True})
 
         ' What frmConfig saves for this connection; the machine's own settings are put back at the end.
-        Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(SettingsKey)
-            If k IsNot Nothing Then m_KeptSettings = k.GetValueNames().ToDictionary(Function(n) n, Function(n) k.GetValue(n))
-        End Using
+        m_KeptSettings = KeepSettings()
+        m_HadTiger = Registry.LocalMachine.OpenSubKey("Software\Tiger") IsNot Nothing
         Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
             k.SetValue("TypeDatabase", "1")
             k.SetValue("ServerName", "127.0.0.1," & port)
@@ -121,17 +121,30 @@ Public Class SqlServerFixture
         Return New Mydata(1).GetDataTable(sql, "T")
     End Function
 
+    ''' <summary>The values of the settings key, or Nothing when there is no key.</summary>
+    Public Shared Function KeepSettings() As Dictionary(Of String, Object)
+        Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(SettingsKey)
+            If k Is Nothing Then Return Nothing
+            Return k.GetValueNames().ToDictionary(Function(n) n, Function(n) k.GetValue(n))
+        End Using
+    End Function
+
+    ''' <summary>Puts the settings key back as KeepSettings found it.</summary>
+    Public Shared Sub PutBack(ByVal kept As Dictionary(Of String, Object))
+        Registry.LocalMachine.DeleteSubKeyTree(SettingsKey, False)
+        If kept Is Nothing Then Return
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
+            For Each v In kept
+                k.SetValue(v.Key, v.Value)
+            Next
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Stop()
         If m_Main IsNot Nothing Then m_Main.Dispose()
-        Registry.LocalMachine.DeleteSubKeyTree(SettingsKey, False)
-        If m_KeptSettings IsNot Nothing Then
-            Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(SettingsKey)
-                For Each v In m_KeptSettings
-                    k.SetValue(v.Key, v.Value)
-                Next
-            End Using
-        End If
+        PutBack(m_KeptSettings)
+        If Not m_HadTiger Then Registry.LocalMachine.DeleteSubKeyTree("Software\Tiger", False)
         Try
             If Not m_Server.HasExited Then m_Server.Kill()
         Catch ex As InvalidOperationException

@@ -60,9 +60,19 @@ Public Module Ui
 
     ''' <summary>The main window's menu item of that name, shown as LoadMain would for this customer.</summary>
     Public Function Item(ByVal main As Form, ByVal name As String) As ToolStripMenuItem
-        Dim found As ToolStripItem() = AllControls(main).OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.Find(name, True)).ToArray()
-        Assert.True(found.Length > 0, "no menu item " & name)
-        Return CType(found(0), ToolStripMenuItem)
+        Dim found As ToolStripMenuItem = AllControls(main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items)).FirstOrDefault(Function(x) x.Name = name)
+        Assert.True(found IsNot Nothing, "no menu item " & name)
+        Return found
+    End Function
+
+    ''' <summary>The menu items and all that drop down from them (Mono's Items.Find looks only one level down).</summary>
+    Public Function Items(ByVal list As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
+        Dim l As New List(Of ToolStripMenuItem)
+        For Each m As ToolStripMenuItem In list.OfType(Of ToolStripMenuItem)()
+            l.Add(m)
+            l.AddRange(Items(m.DropDownItems))
+        Next
+        Return l
     End Function
 
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
@@ -73,12 +83,17 @@ Public Module Ui
         Return l
     End Function
 
-    ''' <summary>Clicks the main-menu item and gives back the window of type T that it opened.</summary>
-    Public Function Open(Of T As Form)(ByVal main As Form, ByVal name As String) As T
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+    ''' <summary>Clicks the main-menu item (shown first, as LoadMain shows it for the customer it is for).</summary>
+    Public Sub Click(ByVal main As Form, ByVal name As String)
         Dim it As ToolStripMenuItem = Item(main, name)
         it.Available = True
         it.PerformClick()
+    End Sub
+
+    ''' <summary>Clicks the main-menu item and gives back the window of type T that it opened.</summary>
+    Public Function Open(Of T As Form)(ByVal main As Form, ByVal name As String) As T
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Click(main, name)
         Application.DoEvents()
         Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
         Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)

@@ -2979,7 +2979,7 @@ CREATE TABLE [dbo].[TAP_LeaveHistory] (
 GO
 
 CREATE TABLE [dbo].[TAP_Logfile] (
-	[LUP] [nvarchar](250) NULL,
+	[LUP] [datetime] NULL,
 	[IdCompany] [numeric](18, 0) NULL,
 	[PersonCode] [nvarchar](50) NULL,
 	[EditType] [nvarchar](250) NULL,

@@ -1,0 +1,64 @@
+Imports System.Reflection
+
+''' <summary>
+''' The small file imports, each opened from the screen the main menu opens for its customer: the
+''' annual-leave refunds (frmAnnalRefund, Mic) and the card scans (frmImportTime, the FingerScult reader).
+''' </summary>
+<Collection("db")>
+Public Class ImportTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+        SqlServerFixture.Run("delete from PNT_Person where PersonCode = 'E010'",
+            "insert into PNT_Person (PersonCode, PersonCardID, CompanyID, ResignStatus, chkDeletePerson) values ('E010', 'C010', " & LoginTime.ID_Company & ", 1, 1)")
+    End Sub
+
+    ''' <summary>Picks the file as btnOpen does with the file chosen, then clicks Import; the message it shows.</summary>
+    Private Shared Function Import(ByVal f As frmImportFile, ByVal text As String) As String
+        Dim path As String = IO.Path.GetTempFileName() & ".csv"
+        IO.File.WriteAllText(path, text)
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(frmImportFile).GetField("Data", flags).SetValue(f, frmImportFile.ReadFile(path))
+        Ui.Messages.Clear()
+        CType(GetType(frmImportFile).GetProperty("btnImport", flags).GetValue(f), Button).PerformClick()
+        IO.File.Delete(path)
+        Return String.Join("|", Ui.Messages)
+    End Function
+
+    ''' <summary>Opens the screen with the main-menu item as the customer's process type shows it, and imports on the dialog its button opens.</summary>
+    Private Function ImportFrom(Of T As Form, D As frmImportFile)(ByVal typeProcess As Integer, ByVal item As String, ByVal button As String, ByVal text As String) As String
+        Dim keep As Integer = LoginTime.TypeProcess
+        Dim shown As String = Nothing
+        LoginTime.TypeProcess = typeProcess
+        Try
+            Using screen As T = Ui.Open(Of T)(db.Main, item)
+                Ui.WhileShown(Of D)(Sub() CType(screen.GetType().GetProperty(button, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(screen), Button).PerformClick(),
+                                    Sub(f) shown = Import(f, text))
+            End Using
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub An_annual_refund_amount_goes_on_the_unpaid_row_of_its_period_or_adds_one()
+        SqlServerFixture.Run("delete from TAP_RefundAnnal where PersonID = (select PersonID from PNT_Person where PersonCode = 'E010')",
+            "insert into TAP_RefundAnnal (PersonID, Year_, Month_, Period_, Status, Money_Refund, fL1) select PersonID, 2026, 12, 1, 0, 100, 'kept' from PNT_Person where PersonCode = 'E010'",
+            "insert into TAP_RefundAnnal (PersonID, Year_, Month_, Period_, Status, Money_Refund) select PersonID, 2026, 12, 1, 1, 50 from PNT_Person where PersonCode = 'E010'")
+        Assert.Equal("2 / 3", ImportFrom(Of frmAnnalRefund, FrmLoadAnnualMic)(ModulBut.Company.Mic, "CommandBarButtonItem465", "Button2",
+            "code,year,month,period,amount" & vbCrLf & "E010,2026,12,1,1500.5" & vbCrLf & "E010,2026,11,1,700" & vbCrLf & "X999,2026,12,1,1"))
+        Dim rows As DataTable = SqlServerFixture.Table("select Month_, Status, Money_Refund, fL1 from TAP_RefundAnnal where PersonID = (select PersonID from PNT_Person where PersonCode = 'E010') order by Month_, Status")
+        Assert.Equal("11 0 700 ,12 0 1500.5 kept,12 1 50 ", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & r(3))))
+    End Sub
+
+    <Fact>
+    Public Sub A_scan_from_the_file_is_added_once()
+        SqlServerFixture.Run("delete from TAP_TimeInOut where ID_Card = 'C010'")
+        ' -101: the FingerScult reader's customer, whose time import screen shows the file import (frmImportTime.3.vb).
+        Assert.Equal("2 / 2", ImportFrom(Of frmImportTime, frmImportTimeJalvodor)(-101, "CommandBarButtonItem19", "Button3",
+            "card,date,time,machine" & vbCrLf & "C010,2026-12-01,07.55,M1" & vbCrLf & "C010,2026-12-01,07:55,M1"))
+        Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card = 'C010' and DateInOut = '2026-12-01 07:55'")))
+    End Sub
+End Class

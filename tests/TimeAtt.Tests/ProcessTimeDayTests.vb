@@ -1,0 +1,42 @@
+Imports System.Reflection
+
+''' <summary>
+''' Overtime of the day process on a shift of 08:00-17:00 with a clock-out at 19:00 and an
+''' approved after-shift ("E") request of 17:00-20:00.
+''' </summary>
+<Collection("db")>
+Public Class ProcessTimeDayTests
+    Public Sub New(ByVal db As SqlServerFixture)
+        SqlServerFixture.Run("delete from TAP_OTNormal where PersonID = 901",
+            "insert into TAP_OTNormal (PersonID, OT_Date, OT_TimeS, OT_TimeE, TypeOT, Approve, StatusDel, ID_JobOT, Type_OT) values (901, '2026-03-02', '17:00', '20:00', 'E', 'A', 0, 0, 1)")
+    End Sub
+
+    <Fact>
+    Public Sub Overtime_after_the_shift_runs_from_shift_end_to_the_clock_out()
+        Dim day As Date = #3/2/2026#
+        Dim p As New C_ProcessTimeDayNew(True)
+        Dim shift As New Shift_in_Day With {.Shift_Type = True, .SinceIn = day.AddHours(6), .TimeIn = day.AddHours(8),
+            .TimebreakS = day.AddHours(12), .TimebreakE = day.AddHours(13), .TimeOut = day.AddHours(17)}
+        ' Band 1 is 17:00-23:59 at rate class 1; the other bands are off.
+        shift.R_OT1 = "17:00,23:59,1,1,1,1,1,1"
+        shift.R_OT2 = "00:00,00:00,0,0,0,0,0,0" : shift.R_OT3 = shift.R_OT2 : shift.R_OT4 = shift.R_OT2
+        shift.R_OT5 = shift.R_OT2 : shift.R_OT6 = shift.R_OT2 : shift.R_OT7 = shift.R_OT2 : shift.R_OT8 = shift.R_OT2
+        GetType(C_ProcessTimeDayNew).GetField("Shift_in_Day1", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(p, shift)
+        Dim ds As DataSet = GetType(C_ProcessTimeDayNew).GetField("ds_Table", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p)
+        Call New Mydata(1).GetDataset(ds, "select * from TAP_OTNormal where PersonID = 901 and Approve = 'A' and StatusDel = 0", "TAP_OTNormal", False)
+
+        p.Companysetup = New Company_setup
+        p.Companysetup.OT(1) = 1
+        p.PersonID_Time = New Person_ShiftTime
+        Dim emp As New DataTable
+        emp.Columns.Add("CkTimeIn", GetType(Boolean)) : emp.Columns.Add("CkTimeOut", GetType(Boolean))
+        p.drEmp = emp.Rows.Add(True, True)
+        p.Process_in_Day = New Process_Shift With {.WorkDay = day, .TypeOT = "N", .Type_Emp = "M",
+            .CkTimeIn = True, .CkTimeOut = True, .Time_in = day.AddHours(7).AddMinutes(55), .Time_Out = day.AddHours(19)}
+
+        p.CalOT(day, "1")
+
+        Assert.Equal(120, p.Process_in_Day.OTB1)
+        Assert.Equal(day.AddHours(20), p.Process_in_Day.RequiemOTE_Out)
+    End Sub
+End Class

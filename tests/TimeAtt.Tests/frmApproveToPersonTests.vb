@@ -1,0 +1,54 @@
+Imports System.Reflection
+
+''' <summary>
+''' The leave approval groups (main menu CommandBarButtonItem254, ApproveForm.frmApproveToPerson), with the
+''' company's approval groups set by employee (TAM_SETUPCompany.ApproveOtGroup 7): a group loads with its
+''' members and keeps a changed approver.
+''' </summary>
+<Collection("db")>
+Public Class frmApproveToPersonTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    Private Shared Function Member(ByVal frm As Object, ByVal name As String) As Object
+        Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm)
+    End Function
+
+    Private Shared Sub Click(ByVal frm As ApproveForm.frmApproveToPerson, ByVal tag As Integer)
+        Dim onClick As MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        onClick.Invoke(frm.tlbMenubar, {New ToolBarButtonClickEventArgs(frm.tlbMenubar.Buttons(tag - 1))})
+    End Sub
+
+    Private Shared Function ID(ByVal code As String) As Decimal
+        Return CDec(SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = '" & code & "'"))
+    End Function
+
+    <Fact>
+    Public Sub Approval_form_loads_the_groups_and_saves_a_changed_approver()
+        Dim company As Integer = LoginTime.ID_Company
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameT, CompanyID, ResignStatus, chkDeletePerson) values ('AP01', N'สมชาย', " & company & ", 1, 1)",
+            "insert into PNT_Person (PersonCode, FnameT, CompanyID, ResignStatus, chkDeletePerson) values ('AP02', N'สมศักดิ์', " & company & ", 1, 1)")
+        SqlServerFixture.Run(
+            "insert into TAM_ApproveLeaveGroup (groupcode, personid1, companyid) values ('G1', " & ID("AP01") & ", " & company & ")",
+            "insert into TAM_ApproveLeaveCmb (groupid, cmbid) select groupid, " & ID("AP02") & " from TAM_ApproveLeaveGroup where groupcode = 'G1'",
+            "update TAM_SETUPCompany set ApproveOtGroup = 7 where ID_Company = " & company)
+        Try
+            Using frm As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem254")
+                Assert.Equal(1, CType(Member(frm, "gexTree"), Janus.Windows.GridEX.GridEX).RowCount)
+                Assert.Equal("G1", CType(Member(frm, "txt_groupcode"), TextBox).Text)
+                Dim loaded As DataSet = CType(frm.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataSet)
+                Assert.Null(loaded.GetChanges())
+                Click(frm, 2)
+                CType(Member(frm, "mcc_PersonID2"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = ID("AP02")
+                Click(frm, 4)
+            End Using
+            Assert.Equal(ID("AP01") & "|" & ID("AP02"), SqlServerFixture.Scalar("select convert(varchar(10), personid1) + '|' + convert(varchar(10), personid2) from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAM_ApproveLeaveCmb where cmbid = " & ID("AP02"))))
+        Finally
+            SqlServerFixture.Run("update TAM_SETUPCompany set ApproveOtGroup = 1 where ID_Company = " & company)
+        End Try
+    End Sub
+End Class
