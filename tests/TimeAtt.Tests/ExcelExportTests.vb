@@ -40,6 +40,7 @@ Public Class ExcelExportTests
                                         End Sub)
         Finally
             LoginTime.TypeProcess = keepType
+            SqlServerFixture.Run("delete from TAP_OTNormal where PersonID in (select PersonID from PNT_Person where PersonCode = 'X001')", "delete from PNT_Person where PersonCode = 'X001'")
         End Try
 
         Dim made = IO.Directory.GetFiles(IO.Path.GetTempPath(), "*.xlsx").Where(Function(x) Not before.Contains(x)).ToList()

@@ -6,12 +6,17 @@ Imports System.Reflection
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
+    Implements IDisposable
     Private ReadOnly db As SqlServerFixture
 
     Public Sub New(ByVal db As SqlServerFixture)
         Me.db = db
-        SqlServerFixture.Run("delete from PNT_Person where PersonCode = 'E010'",
-            "insert into PNT_Person (PersonCode, PersonCardID, CompanyID, ResignStatus, chkDeletePerson) values ('E010', 'C010', " & LoginTime.ID_Company & ", 1, 1)")
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, PersonCardID, CompanyID, ResignStatus, chkDeletePerson) values ('E010', 'C010', " & LoginTime.ID_Company & ", 1, 1)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SqlServerFixture.Run("delete from TAP_RefundAnnal where PersonID in (select PersonID from PNT_Person where PersonCode = 'E010')",
+            "delete from TAP_TimeInOut where ID_Card = 'C010'", "delete from PNT_Person where PersonCode = 'E010'")
     End Sub
 
     ''' <summary>Picks the file as btnOpen does with the file chosen, then clicks Import; the message it shows.</summary>
@@ -44,8 +49,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub An_annual_refund_amount_goes_on_the_unpaid_row_of_its_period_or_adds_one()
-        SqlServerFixture.Run("delete from TAP_RefundAnnal where PersonID = (select PersonID from PNT_Person where PersonCode = 'E010')",
-            "insert into TAP_RefundAnnal (PersonID, Year_, Month_, Period_, Status, Money_Refund, fL1) select PersonID, 2026, 12, 1, 0, 100, 'kept' from PNT_Person where PersonCode = 'E010'",
+        SqlServerFixture.Run("insert into TAP_RefundAnnal (PersonID, Year_, Month_, Period_, Status, Money_Refund, fL1) select PersonID, 2026, 12, 1, 0, 100, 'kept' from PNT_Person where PersonCode = 'E010'",
             "insert into TAP_RefundAnnal (PersonID, Year_, Month_, Period_, Status, Money_Refund) select PersonID, 2026, 12, 1, 1, 50 from PNT_Person where PersonCode = 'E010'")
         Assert.Equal("2 / 3", ImportFrom(Of frmAnnalRefund, FrmLoadAnnualMic)(ModulBut.Company.Mic, "CommandBarButtonItem465", "Button2",
             "code,year,month,period,amount" & vbCrLf & "E010,2026,12,1,1500.5" & vbCrLf & "E010,2026,11,1,700" & vbCrLf & "X999,2026,12,1,1"))
@@ -55,7 +59,6 @@ Public Class ImportTests
 
     <Fact>
     Public Sub A_scan_from_the_file_is_added_once()
-        SqlServerFixture.Run("delete from TAP_TimeInOut where ID_Card = 'C010'")
         ' -101: the FingerScult reader's customer, whose time import screen shows the file import (frmImportTime.3.vb).
         Assert.Equal("2 / 2", ImportFrom(Of frmImportTime, frmImportTimeJalvodor)(-101, "CommandBarButtonItem19", "Button3",
             "card,date,time,machine" & vbCrLf & "C010,2026-12-01,07.55,M1" & vbCrLf & "C010,2026-12-01,07:55,M1"))

@@ -6,9 +6,14 @@ Imports System.Reflection
 ''' </summary>
 <Collection("db")>
 Public Class ProcessTimeDayTests
+    Implements IDisposable
+
     Public Sub New(ByVal db As SqlServerFixture)
-        SqlServerFixture.Run("delete from TAP_OTNormal where PersonID = 901",
-            "insert into TAP_OTNormal (PersonID, OT_Date, OT_TimeS, OT_TimeE, TypeOT, Approve, StatusDel, ID_JobOT, Type_OT) values (901, '2026-03-02', '17:00', '20:00', 'E', 'A', 0, 0, 1)")
+        SqlServerFixture.Run("insert into TAP_OTNormal (PersonID, OT_Date, OT_TimeS, OT_TimeE, TypeOT, Approve, StatusDel, ID_JobOT, Type_OT) values (901, '2026-03-02', '17:00', '20:00', 'E', 'A', 0, 0, 1)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SqlServerFixture.Run("delete from TAP_OTNormal where PersonID = 901")
     End Sub
 
     <Fact>

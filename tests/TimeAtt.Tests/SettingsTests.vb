@@ -4,19 +4,22 @@
 ''' </summary>
 <Collection("db")>
 Public Class SettingsTests
+    Implements IDisposable
     Private ReadOnly db As SqlServerFixture
 
     Public Sub New(ByVal db As SqlServerFixture)
         Me.db = db
         Dim company As Integer = LoginTime.ID_Company
-        SqlServerFixture.Run("delete from TAP_TimSheet_LogWork where PersonID in (select PersonID from PNT_Person where PersonCode in ('S001', 'S002'))",
-            "delete from TAP_TimSheet_LogWorkOT where PersonID in (select PersonID from PNT_Person where PersonCode in ('S001', 'S002'))",
-            "delete from TAP_DataTime where PersonID in (select PersonID from PNT_Person where PersonCode in ('S001', 'S002'))",
-            "delete from PNT_Person where PersonCode in ('S001', 'S002')",
-            "insert into PNT_Person (PersonCode, CompanyID, ResignStatus, chkDeletePerson, FnameT) values ('S001', " & company & ", 1, 1, N'สมชาย')",
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, CompanyID, ResignStatus, chkDeletePerson, FnameT) values ('S001', " & company & ", 1, 1, N'สมชาย')",
             "insert into PNT_Person (PersonCode, CompanyID, ResignStatus, chkDeletePerson, FnameT) values ('S002', " & company & ", 1, 1, N'สุดา')",
             "insert into TAP_DataTime (PersonID, Year_Annal, Move_Annal_D, Move_Annal_H, Move_Annal_M) select PersonID, '2026', 3, 2, 0 from PNT_Person where PersonCode = 'S001'",
             "insert into TAP_DataTime (PersonID, Year_Annal, Move_Annal_D, Move_Annal_H, Move_Annal_M) select PersonID, '2026', 0, 0, 0 from PNT_Person where PersonCode = 'S002'")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim people As String = " where PersonID in (select PersonID from PNT_Person where PersonCode in ('S001', 'S002'))"
+        SqlServerFixture.Run("delete from TAP_TimSheet_LogWork" & people, "delete from TAP_TimSheet_LogWorkOT" & people, "delete from TAP_DataTime" & people,
+            "delete from PNT_Person where PersonCode in ('S001', 'S002')")
     End Sub
 
     ''' <summary>The grid's row of the employee.</summary>

@@ -48,7 +48,9 @@ Public Class frmApproveToPersonTests
             Assert.Equal(ID("AP01") & "|" & ID("AP02"), SqlServerFixture.Scalar("select convert(varchar(10), personid1) + '|' + convert(varchar(10), personid2) from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
             Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAM_ApproveLeaveCmb where cmbid = " & ID("AP02"))))
         Finally
-            SqlServerFixture.Run("update TAM_SETUPCompany set ApproveOtGroup = 1 where ID_Company = " & company)
+            SqlServerFixture.Run("update TAM_SETUPCompany set ApproveOtGroup = 1 where ID_Company = " & company,
+                "delete from TAM_ApproveLeaveCmb where groupid in (select groupid from TAM_ApproveLeaveGroup where groupcode = 'G1')",
+                "delete from TAM_ApproveLeaveGroup where groupcode = 'G1'", "delete from PNT_Person where PersonCode in ('AP01', 'AP02')")
         End Try
     End Sub
 End Class
