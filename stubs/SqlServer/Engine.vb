@@ -39,7 +39,8 @@ Public Class Engine
             If Not DatabaseNames.Contains(name, StringComparer.OrdinalIgnoreCase) Then DatabaseNames.Add(name)
             Spid = nextSpid : nextSpid += 1
         End SyncLock
-        conn = New SqliteConnection("Data Source=" & DatabaseFile(name) & ";Default Timeout=30")
+        ' no pooling: each session starts on a SQLite connection of its own, without another session's temp views and tables
+        conn = New SqliteConnection("Data Source=" & DatabaseFile(name) & ";Default Timeout=30;Pooling=False")
         conn.Open()
         Values.Register(conn, Me)
         Run("PRAGMA journal_mode=WAL")
