@@ -241,9 +241,14 @@ Public Class Engine
                     Return
                 End If
                 Dim sql = Expr(u, Me)
-                Dim res = Run(sql)
-                If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
-                results.Add(res)
+                selectToks = If(first = "SELECT", u, Nothing)
+                Try
+                    Dim res = Run(sql)
+                    If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
+                    results.Add(res)
+                Finally
+                    selectToks = Nothing
+                End Try
             Case "INSERT"
                 If second = "BULK" Then
                     ' INSERT BULK table (columns): the rows follow in a bulk load message
@@ -676,9 +681,10 @@ Public Class Engine
             cmd.CommandText = sql
             If t IsNot Nothing Then cmd.Parameters.AddWithValue("@__t", t)
             If t2 IsNot Nothing Then cmd.Parameters.AddWithValue("@__u", t2)
-            For Each m As Match In Regex.Matches(sql, "@\w+")
+            ' an @ inside a string or a quoted name is text, not a variable
+            For Each m As Match In Regex.Matches(sql, "'(?:[^']|'')*'|""(?:[^""]|"""")*""|@\w+")
                 Dim n = m.Value
-                If cmd.Parameters.Contains(n) Then Continue For
+                If Not n.StartsWith("@") OrElse cmd.Parameters.Contains(n) Then Continue For
                 Dim v As Object
                 Select Case n.ToLowerInvariant()
                     Case "@__identity", "@__scope_identity" : v = identityValue
@@ -697,7 +703,7 @@ Public Class Engine
             Next
             Using r = cmd.ExecuteReader()
                 If r.FieldCount = 0 Then Return New StatementDone With {.Count = r.RecordsAffected}
-                If Not plain Then Return ReadResult(r)
+                If Not plain Then Return ReadResult(r, sql)
                 ' the server's own look-ups: values only
                 Dim rs As New ResultSet
                 While r.Read()
@@ -710,8 +716,13 @@ Public Class Engine
         End Using
     End Function
 
-    Private Function ReadResult(r As SqliteDataReader) As ResultSet
+    Private Function ReadResult(r As SqliteDataReader, sql As String) As ResultSet
         Dim rs As New ResultSet With {.Browse = Browse}
+        ' rows of DISTINCT, GROUP BY and UNION stand for no table's rows: SQL Server marks no key columns there
+        Dim noKeys = Regex.IsMatch(sql, "\b(DISTINCT|GROUP\s+BY|UNION)\b", RegexOptions.IgnoreCase)
+        ' a column of a table that an outer join adds may come back NULL
+        Dim outerTables = Regex.Matches(sql, "\b(?:LEFT|RIGHT|FULL)\s+(?:OUTER\s+)?JOIN\s+[(\s]*""?([\w#]+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList()
+        Dim allOuter = Regex.IsMatch(sql, "\b(RIGHT|FULL)\s+(OUTER\s+)?JOIN\b", RegexOptions.IgnoreCase)
         Dim schema = r.GetSchemaTable()
         Dim declared As New List(Of Boolean)
         Dim tables As New Dictionary(Of String, ResultSet)(StringComparer.OrdinalIgnoreCase)
@@ -730,9 +741,9 @@ Public Class Engine
             Dim info = If(c.Table = "", Nothing, tables(c.Table).Rows.Find(Function(x) CStr(x(0)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)))
             declared.Add(info IsNot Nothing AndAlso c.SetType(Values.ToText(info(1))))
             If declared(i) Then
-                c.Key = CLng(info(3)) > 0
+                c.Key = CLng(info(3)) > 0 AndAlso Not noKeys
                 c.Identity = TypeOf info(4) Is String AndAlso CStr(info(4)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
-                c.Nullable = Not (c.Key OrElse c.Identity OrElse CLng(info(2)) = 1)
+                c.Nullable = Not ((c.Key OrElse c.Identity OrElse CLng(info(2)) = 1) AndAlso Not (allOuter OrElse outerTables.Contains(c.Table, StringComparer.OrdinalIgnoreCase)))
             End If
             rs.Columns.Add(c)
         Next
@@ -743,11 +754,23 @@ Public Class Engine
                 rs.Rows.Add(vals)
             End While
         End If
+        Dim textNames As HashSet(Of String) = Nothing
         For i = 0 To rs.Columns.Count - 1
-            If Not declared(i) OrElse Not Fits(rs, i) Then rs.Columns(i).Infer(rs.Rows, i)
+            If Not declared(i) OrElse Not Fits(rs, i) Then
+                rs.Columns(i).Infer(rs.Rows, i)
+                ' no value to tell the type by: an item of strings joined by +, a string or a text function is text, as SQL Server types it
+                Dim k = i
+                If selectToks IsNot Nothing AndAlso rs.Rows.All(Function(row) Values.IsNull(row(k))) Then
+                    If textNames Is Nothing Then textNames = TextItems(selectToks, Me)
+                    If textNames.Contains(rs.Columns(k).Name) Then rs.Columns(k).Kind = ColKind.NVarChar : rs.Columns(k).Size = 8000
+                End If
+            End If
         Next
         Return rs
     End Function
+
+    ' the client's SELECT whose result is being read
+    Private selectToks As List(Of Tok)
 
     ''' <summary>Whether every value of a column can be sent as the column's declared type.</summary>
     Private Shared Function Fits(rs As ResultSet, i As Integer) As Boolean

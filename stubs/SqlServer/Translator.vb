@@ -298,6 +298,35 @@ Public Module Translator
         Return out
     End Function
 
+    ''' <summary>The names of the items of a SELECT's column list that are text by their form: strings joined by +, a string,
+    ''' a text function.</summary>
+    Public Function TextItems(toks As List(Of Tok), eng As Engine) As HashSet(Of String)
+        Dim names As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        Dim k = 1
+        While k < toks.Count AndAlso {"DISTINCT", "ALL", "TOP", "PERCENT"}.Contains(toks(k).U)
+            k += If(toks(k).U <> "TOP", 1, If(toks(k + 1).Text = "(", Closing(toks, k + 1) + 1 - k, 2))
+        End While
+        Dim e = k, depth = 0
+        While e < toks.Count AndAlso Not (depth = 0 AndAlso {"FROM", "INTO", "UNION"}.Contains(toks(e).U))
+            If toks(e).Text = "(" Then depth += 1
+            If toks(e).Text = ")" Then depth -= 1
+            e += 1
+        End While
+        For Each item In SplitCommas(toks.GetRange(k, e - k))
+            Dim n = item.Count, name = ""
+            If n > 2 AndAlso item(1).Text = "=" AndAlso item(0).IsName Then
+                name = item(0).Text : item = item.GetRange(2, n - 2)
+            ElseIf n > 2 AndAlso item(n - 2).U = "AS" Then
+                name = item(n - 1).Text : item = item.GetRange(0, n - 2)
+            ElseIf n > 1 AndAlso (item(n - 1).IsName OrElse item(n - 1).Kind = "s"c) AndAlso item(n - 2).Text <> "." AndAlso (item(n - 2).Kind <> "o"c OrElse item(n - 2).Text = ")") Then
+                name = item(n - 1).Text : item = item.GetRange(0, n - 1)
+            End If
+            Dim out = TranslateTokens(item, eng)
+            If (out.Count = 1 AndAlso out(0).IsText) OrElse out.Exists(Function(x) x.Text = "||") Then names.Add(name)
+        Next
+        Return names
+    End Function
+
     ''' <summary>(SELECT ...) UNION (SELECT ...): SQLite takes the parts of a compound SELECT without brackets.</summary>
     Private Function UnbracketSelects(toks As List(Of Tok)) As List(Of Tok)
         Dim drop As New HashSet(Of Integer)
