@@ -4,6 +4,19 @@ Partial Public Class DB_UpdateDB
     Dim code_(5000) As String
     Dim j As Double
     Public ck As Integer
+    ''' <summary>
+    ''' ModulClass.cExecute; each step makes a new one, and the one it replaces is let go with its connection,
+    ''' which a step that ends without Commit, Rollback or Close leaves open.
+    ''' </summary>
+    Private Property cExecute As connExecute
+        Get
+            Return ModulClass.cExecute
+        End Get
+        Set(ByVal value As connExecute)
+            If ModulClass.cExecute IsNot Nothing AndAlso ModulClass.cExecute IsNot value Then ModulClass.cExecute.Dispose()
+            ModulClass.cExecute = value
+        End Set
+    End Property
 #Region "Update TimeAtt Ver 13"
     ''' <summary>
     ''' Runs each update step whose threshold is at or above the stored version, so the step
