@@ -1,0 +1,76 @@
+''' <summary>
+''' Jobs of the program that rest on how the database answers: the second database update, the names that
+''' the lists join with +, and the group lists of employees who belong to no group.
+''' </summary>
+<Collection("db")>
+Public Class SqlStubTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    ''' <summary>An employee of the logged-in company; the name parts joined as the lists show them.</summary>
+    Private Shared Function AddPerson(ByVal code As String, ByVal first As String, ByVal last As String, ByVal cmb1 As String) As Object
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, InitialID, FnameT, LnameT, FnameE, LnameE, CompanyID, ResignStatus, chkDeletePerson, Cmb1ID) " &
+                             "VALUES ('" & code & "', '" & code & "', (SELECT max(InitialID) FROM PNM_Initial WHERE InitialT = N'Mr.'), N'" & first & "', N'" & last & "', '" & first & "', '" & last & "', " &
+                             LoginTime.ID_Company & ", 1, 1, " & cmb1 & ")")
+        Return SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'")
+    End Function
+
+    ''' <summary>The main menu's item of that name, shown. (Mono's ToolStripItemCollection.Find does not look into the
+    ''' drop-downs, where Ui.Item looks; the items are walked here.)</summary>
+    Private Function MenuItem(ByVal name As String) As ToolStripItem
+        Dim walk As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripItem)) = Nothing
+        walk = Function(c) c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, walk(CType(x, ToolStripDropDownItem).DropDownItems), {})))
+        Dim it As ToolStripItem = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) walk(m.Items)).First(Function(x) x.Name = name)
+        it.Available = True
+        Return it
+    End Function
+
+    <Fact>
+    Public Sub A_second_database_update_runs_on_an_updated_database()
+        ' frmUpdateDataBase's update button, again on the database the fixture updated: every step that
+        ' finds its column or table made fails and goes on to the next
+        Module_Telrovik.ckLase_UpdateinDataBase = 0
+        Call New DB_UpdateDB().UP_DB()
+        Assert.Equal(1L, CLng(SqlServerFixture.Scalar("SELECT count(*) FROM ADM_ExcelTAM WHERE Code_L = 101 AND Columns_Excel = 'TAP_DataTime.OT_per_Month'")))
+    End Sub
+
+    <Fact>
+    Public Sub Cost_by_day_shows_the_names_after_its_first_load_found_no_rows()
+        SqlServerFixture.Run("INSERT INTO PNM_Initial (InitialT, InitialE) VALUES (N'Mr.', 'Mr.')",
+                             "INSERT INTO PNM_Cmb2 (Cmb2Code, Cmb2NameT) VALUES ('CC9', N'Cost nine')")
+        Dim person As Object = AddPerson("Q901", "Somchai", "Jaidee", "NULL")
+        SqlServerFixture.Run("INSERT INTO TAP_CostCenter (WorkDate, personID, CMDID, WorkH) VALUES ('" & Now.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "', " &
+                             person & ", (SELECT max(Cmb2ID) FROM PNM_Cmb2 WHERE Cmb2Code = 'CC9'), 8)")
+        ' Load fills the list for the designer's dates (no rows) and then sets both dates to today;
+        ' choosing a date loads today's rows into the same table
+        Ui.WhileShown(Of frmCostByDay)(Sub() MenuItem("CommandBarButtonItem335").PerformClick(),
+                                       Sub(f)
+                                           f.Load_DataOption()
+                                           Dim t As DataTable = CType(f.grd_Detail.DataSource, DataSet).Tables(f.grd_Detail.DataMember)
+                                           Dim row As DataRow = t.Select("PersonCode = 'Q901'").Single()
+                                           Assert.Equal("Q901  Mr. Somchai Jaidee", row("NName"))
+                                           Assert.Equal("Cost nine", row("CostcenterName"))
+                                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OT_check_lists_the_groups_with_employees_in_no_group()
+        SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT) VALUES ('G91', N'Group ninety-one')")
+        AddPerson("Q911", "Anan", "Dee", "(SELECT max(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'G91')")
+        AddPerson("Q912", "Somsri", "Dee", "NULL")
+        MenuItem("CommandBarButtonItem264").PerformClick()
+        Application.DoEvents()
+        Dim f As frmckOTNormal = Application.OpenForms.OfType(Of frmckOTNormal)().Last()
+        Try
+            Dim t As DataTable = CType(f.mccS_Cm1.DataSource, DataSet).Tables(f.mccS_Cm1.DataMember)
+            ' SELECT DISTINCT over the outer join: the group, and one row of NULLs for those in none
+            Assert.Equal(1, t.Select("Cmb1Code = 'G91'").Length)
+            Assert.Equal(1, t.Select("Cmb1ID IS NULL").Length)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class
