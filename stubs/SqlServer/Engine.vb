@@ -823,22 +823,39 @@ Public Class Engine
         Return schemaName
     End Function
 
-    ''' <summary>The declared type of a column name, where every table that has it agrees ("" when they differ).</summary>
-    Public Function ColumnType(name As String) As String
+    ''' <summary>The declared type of a column: the named table's when it has the column, else where every table that has
+    ''' it agrees ("text" when they differ but all hold text, "" when they differ otherwise; untyped view columns tell nothing).</summary>
+    Public Function ColumnType(name As String, Optional table As String = Nothing) As String
+        ' another session may have changed the tables since they were read
+        Using cmd = conn.CreateCommand()
+            cmd.CommandText = "PRAGMA schema_version"
+            Dim version = CLng(cmd.ExecuteScalar())
+            If version <> textColumnsVersion Then textColumns = Nothing : textColumnsVersion = version
+        End Using
         If textColumns Is Nothing Then
             textColumns = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Dim rs = DirectCast(Run("SELECT p.name, lower(p.type) FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
+            Dim rs = DirectCast(Run("SELECT p.name, lower(p.type), m.name FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
             For Each row In rs.Rows
                 Dim n = CStr(row(0)), t = Values.ToText(row(1)).Replace(" real", "")
-                textColumns(n) = If(textColumns.ContainsKey(n) AndAlso textColumns(n) <> t, "", t)
+                textColumns(CStr(row(2)) & "." & n) = t
+                If t = "" Then Continue For
+                If textColumns.ContainsKey(n) AndAlso textColumns(n) <> t Then t = If(IsText(textColumns(n)) AndAlso IsText(t), "text", "")
+                textColumns(n) = t
             Next
         End If
         Dim r As String = Nothing
+        If table IsNot Nothing AndAlso textColumns.TryGetValue(table & "." & name, r) Then Return r
         Return If(textColumns.TryGetValue(name, r), r, "")
     End Function
 
-    Public Function IsTextColumn(name As String) As Boolean
-        Return Regex.IsMatch(ColumnType(name), "char|text")
+    Private textColumnsVersion As Long = -1
+
+    Private Shared Function IsText(type As String) As Boolean
+        Return Regex.IsMatch(type, "char|text")
+    End Function
+
+    Public Function IsTextColumn(name As String, Optional table As String = Nothing) As Boolean
+        Return IsText(ColumnType(name, table))
     End Function
 
     Public Function IsTextVariable(name As String) As Boolean

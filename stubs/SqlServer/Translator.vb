@@ -287,7 +287,8 @@ Public Module Translator
                 Case "o"c
                     out.Add(New Tok("o"c, If(t.Text = "!<", ">=", If(t.Text = "!>", "<=", t.Text))))
                 Case "w"c, "q"c
-                    out.Add(New Tok(t.Kind, t.Sql(), hasPlus AndAlso eng.IsTextColumn(t.Text)))
+                    ' table.column is typed by that table where it is one (not an alias)
+                    out.Add(New Tok(t.Kind, t.Sql(), hasPlus AndAlso eng.IsTextColumn(t.Text, If(i > 1 AndAlso toks(i - 1).Text = "." AndAlso toks(i - 2).IsName, toks(i - 2).Text, Nothing))))
                 Case Else
                     out.Add(New Tok(t.Kind, t.Sql(), t.IsText))
             End Select
@@ -407,7 +408,7 @@ Public Module Translator
                 parts.Add(If(args.Count > 2 AndAlso name.ToUpperInvariant() <> "CAST", Expr(args(2), eng), "NULL"))
                 ' a column's own type, so that a decimal keeps its scale as text
                 If value.Count > 0 AndAlso value(value.Count - 1).IsName AndAlso (value.Count = 1 OrElse (value.Count = 3 AndAlso value(1).Text = ".")) Then
-                    parts.Add("'" & eng.ColumnType(value(value.Count - 1).Text) & "'")
+                    parts.Add("'" & eng.ColumnType(value(value.Count - 1).Text, If(value.Count = 3, value(0).Text, Nothing)) & "'")
                 End If
                 isText = type.ToLowerInvariant().Contains("char")
             Case Else
