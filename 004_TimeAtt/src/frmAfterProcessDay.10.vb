@@ -67,10 +67,10 @@ Partial Public Class frmAfterProcessDay
 
     End Function
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         CkloadData()
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim s As New frmTmpEmp
 
         s.FormBorderStyle = FormBorderStyle.FixedSingle
@@ -103,7 +103,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
         DELGX()
     End Sub
     ''' <summary>
@@ -115,7 +115,7 @@ Partial Public Class frmAfterProcessDay
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
 
 
         Dim s As New frmLeaveForm
@@ -139,7 +139,7 @@ Partial Public Class frmAfterProcessDay
         s.Show()
 
     End Sub
-    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
 
         Dim s As New frmSaveMemo
 
@@ -150,7 +150,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         Dim s As New frmBeforeProcess
 
         s.FormBorderStyle = FormBorderStyle.FixedSingle
@@ -168,7 +168,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
     ''Setting Ca
-    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         Dim s As New frmsetShift
 
         s.FormBorderStyle = FormBorderStyle.FixedSingle
@@ -184,7 +184,7 @@ Partial Public Class frmAfterProcessDay
         s.StartPosition = FormStartPosition.CenterScreen
         s.Show()
     End Sub
-    Private Sub gexTime_InitCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.InitCustomEditEventArgs)
+    Private Sub gexTime_InitCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.InitCustomEditEventArgs) Handles gexTime.InitCustomEdit
         Dim parts() As String
         Select Case e.Column.Key
             Case "S_OTH1", "S_OTH2", "S_OTH3", "S_OTH4", "S_OTH5", "S_OTH6"
@@ -231,7 +231,7 @@ Partial Public Class frmAfterProcessDay
         End Select
     End Sub
 
-    Private Sub gexTime_EndCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.EndCustomEditEventArgs)
+    Private Sub gexTime_EndCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.EndCustomEditEventArgs) Handles gexTime.EndCustomEdit
         Dim parts() As String
         Dim ma As Double
 
@@ -379,7 +379,7 @@ Partial Public Class frmAfterProcessDay
 
 
     End Sub
-    Private Sub gexTime_Error(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ErrorEventArgs)
+    Private Sub gexTime_Error(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ErrorEventArgs) Handles gexTime.[Error]
 
         ' Grid errors are swallowed and no message is shown to the user.
         e.DisplayErrorMessage = False
@@ -387,7 +387,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
     ''QUan ly va Dang ky tn le
-    Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
 
         Dim s As New frmObmevikHoliday
 
@@ -410,7 +410,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
     ''Show Gx
-    Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
         Dim frm As New frmShowGridAfDay
         frm.Gx = gexTime
         frm.Fromname = Me.Name
@@ -458,7 +458,7 @@ Partial Public Class frmAfterProcessDay
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Dim frm As New frmExportProcess
 
         ' The export form receives a copy of the table, so changes made there do not reach the
@@ -474,7 +474,7 @@ Partial Public Class frmAfterProcessDay
         ckTh()
     End Sub
 
-    Private Sub MenuItem26_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MenuItem26_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem26.Click
         Dim s As New frmTAP_TmpSpecial
         s.IDEmp = tmpID
         ' Only the date parts of the range are passed; time of day is dropped.
@@ -484,7 +484,7 @@ Partial Public Class frmAfterProcessDay
         s.Show()
     End Sub
 
-    Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
 
         Dim frm As New frmOT_old
         frm.lblName.Text = " " + lblName.Text
@@ -493,7 +493,7 @@ Partial Public Class frmAfterProcessDay
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
 
 
         If M_Declared.LoginTime.TypeProcess = 224 Then

@@ -16,7 +16,7 @@ Partial Public Class frmAfterProcessDay
     ''' again. DoEvents lets pending messages, such as the combo's own selection, finish before the
     ''' binding reads the controls.
     ''' </summary>
-    Private Sub mcc_PersonID_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mcc_PersonID_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_PersonID.Click
         If ckcomboEmp = False Then
             Application.DoEvents()
             SetDataBindings()
@@ -25,11 +25,11 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
 
-    Private Sub ccbStart_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ccbStart_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbStart.CloseUp
         CkloadData()
     End Sub
 
-    Private Sub ccbEnd_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ccbEnd_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbEnd.CloseUp
         CkloadData()
     End Sub
 
@@ -45,7 +45,7 @@ Partial Public Class frmAfterProcessDay
     Private frmCkBrilanix_ As frmCkBrilanix
 
 
-    Private Sub MenuItem29_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem29_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
 
         If frHD Is Nothing Then
             frHD = New frmholidaybyEmp
@@ -70,11 +70,11 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         gexTime.GroupByBoxVisible = True
     End Sub
 
-    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         If frmM1 Is Nothing Then
             frmM1 = New TranferShift
         ElseIf frmM1.IsDisposed Then
@@ -85,7 +85,7 @@ Partial Public Class frmAfterProcessDay
         frmM1.ShowDialog()
     End Sub
 
-    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         Dim frmOT As New frmWorkDay_ShutdownByUser
         frmOT.TextBox1.Text = " " & lblName.Text
         ' The row count is checked first because Position is -1 when DataLoad has no rows.
@@ -100,7 +100,7 @@ Partial Public Class frmAfterProcessDay
         frmOT.ShowDialog()
     End Sub
 
-    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
         If frmM Is Nothing Then
             frmM = New frm_Mission1
         ElseIf frmM.IsDisposed Then
@@ -111,7 +111,7 @@ Partial Public Class frmAfterProcessDay
         frmM.Show()
     End Sub
 
-    Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
         If frmM2 Is Nothing Then
             frmM2 = New frm_Mission2
         ElseIf frmM2.IsDisposed Then
@@ -122,13 +122,13 @@ Partial Public Class frmAfterProcessDay
         frmM2.Show()
     End Sub
 
-    Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
         Dim fr As New frmAddFoodFanN
         fr.IDEmp = tmpID
         fr.ShowDialog()
     End Sub
 
-    Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         Dim fr As New frmGraph
         Dim td As DataTable
         ' The chart table is added to ds_DataLoad only once. On later clicks, Tables.Add throws
@@ -192,7 +192,7 @@ Partial Public Class frmAfterProcessDay
         fr.ShowDialog()
     End Sub
 
-    Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         ' LoginTime.TypeProcess picks which dialog this button opens; other menu handlers branch
         ' on it the same way.
         If LoginTime.TypeProcess = 21 Then
@@ -226,7 +226,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         If LoginTime.TypeProcess = 136 Then
             Dim fr As New frmckTimeCar
             fr.IDEmp = tmpID
@@ -239,7 +239,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         'ใบงาน
         If LoginTime.TypeProcess = 244 Then
             Dim fr As New frmWorkProjectFenvabex
@@ -278,7 +278,7 @@ Partial Public Class frmAfterProcessDay
     ''' The change-time dialog opens on the selected row's WorkDay, or on today when the list is
     ''' empty.
     ''' </summary>
-    Private Sub MenuItem40_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem40_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem40.Click
         Dim frm As New frmChangeTimeInout
         If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
             frm.TTime = CDate(ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("WorkDay"))
@@ -290,7 +290,7 @@ Partial Public Class frmAfterProcessDay
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
         If LoginTime.TypeProcess = 281 Then
             Dim frm As New frmCostbyUser
             frm.TextBox1.Text = lblName.Text
@@ -315,7 +315,7 @@ Partial Public Class frmAfterProcessDay
     ''' The grid's hierarchy mode is switched before the reload so that the data loads into the
     ''' matching layout.
     ''' </summary>
-    Private Sub CkworkCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CkworkCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CkworkCenter.Click
         If CkworkCenter.Checked = True Then
             gexTime.Hierarchical = True
         Else
@@ -329,7 +329,7 @@ Partial Public Class frmAfterProcessDay
     ''' This restores the small icon size and hides the GXP3 panel. The sizes here must stay paired
     ''' with the enlarged values in MouseMove.
     ''' </summary>
-    Private Sub PictureBox5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox5.MouseLeave
         PictureBox5.Left = CkworkCenter.Left - 70
         PictureBox5.Width = 66
         PictureBox5.Height = 67
@@ -339,7 +339,7 @@ Partial Public Class frmAfterProcessDay
     ''' <summary>
     ''' On hover, the icon grows to 200 by 215 and GXP3 is placed 15 pixels inside it.
     ''' </summary>
-    Private Sub PictureBox5_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox5_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
         PictureBox5.Left = CkworkCenter.Left - 205
         PictureBox5.Width = 200
         PictureBox5.Height = 215
@@ -351,7 +351,7 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
         If LoginTime.TypeProcess = 176 Then
             Dim fr As New frmRequest_Special1
             fr.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -367,14 +367,14 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub MenuItem43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem43.Click
         Dim frm As New frmShiftbyEmp
         frm.PersonID = tmpID
         frm.PersonCode = lblName.Text
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem44.Click
         Dim fr As New frmTransferbyUser
         fr.TextBox1.Text = lblName.Text
         fr.IDEmp = tmpID
@@ -386,7 +386,7 @@ Partial Public Class frmAfterProcessDay
     ''' fixed 560 by 670 size. These settings are reapplied on every click because the instance may
     ''' be reused.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If frm_PayrollSys Is Nothing Then
             frm_PayrollSys = New frmPayroll_process
         ElseIf frm_PayrollSys.IsDisposed Then
@@ -412,7 +412,7 @@ Partial Public Class frmAfterProcessDay
     ''' ShowDialog blocks, so CkloadData runs only after the delete dialog closes and then shows any
     ''' changes.
     ''' </summary>
-    Private Sub MPTA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MPTA1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MPTA1.Click
         Dim fr As New frmDelDay
         fr.PersonID = tmpID
         fr.TName = lblName.Text
@@ -427,7 +427,7 @@ Partial Public Class frmAfterProcessDay
     ''' Clearing the combo text before the reloads keeps a person picked in the other mode from
     ''' staying selected.
     ''' </summary>
-    Private Sub MenuItem46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem46.Click
         'Emp
         ckRe = ""
         mcc_PersonID.Text = ""
@@ -438,7 +438,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
 
-    Private Sub MenuItem47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem47.Click
         'Res
         ckRe = "R"
         mcc_PersonID.Text = ""
@@ -447,7 +447,7 @@ Partial Public Class frmAfterProcessDay
         ButtonBar1.Groups(0).Text = "ประวัติพนักงานลาออก"
     End Sub
 
-    Private Sub MenuItem48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
         If LoginTime.TypeProcess = 176 Then
             Dim frmC As New frmAddTimePersonBus
             ' This branch needs a WorkDay from the selected row, so nothing opens when the list is
@@ -485,7 +485,7 @@ Partial Public Class frmAfterProcessDay
     ''' <summary>
     ''' The menu text always shows the value that the next click will set.
     ''' </summary>
-    Private Sub MenuItem49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem49.Click
         If gexTime.GroupByBoxVisible = True Then
             gexTime.GroupByBoxVisible = False
             MenuItem49.Text = "GroupByBoxVisible = True"
@@ -494,7 +494,7 @@ Partial Public Class frmAfterProcessDay
             MenuItem49.Text = "GroupByBoxVisible = False"
         End If
     End Sub
-    Private Sub MenuItem50_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub MenuItem50_Click(sender As System.Object, e As System.EventArgs) Handles MenuItem50.Click
         If frML Is Nothing Then
             frML = New frmMaternity_leave
         ElseIf frML.IsDisposed Then
@@ -514,7 +514,7 @@ Partial Public Class frmAfterProcessDay
     ''' This reuses the meal-cost dialog for special adjustments. It uses a different temporary
     ''' table, and the time field is hidden and preset to "00:00" so it still holds a valid time.
     ''' </summary>
-    Private Sub MenuItem51_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub MenuItem51_Click(sender As System.Object, e As System.EventArgs) Handles MenuItem51.Click
 
         Dim fr As New frmAddFoodFanN
         fr.tmpTable = "tmpFandT_FoodL20"

@@ -10,7 +10,7 @@ Partial Public Class frmAfterProcessDay
     ''' <summary>
     ''' Used by QuateRio to fill the permission query dataset.
     ''' </summary>
-    Dim da_Navigation As Mydata 'Data Navigation Record
+    Dim da_Navigation As New Mydata(adoConn, "", "") 'Data Navigation Record
 
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem

@@ -7,7 +7,7 @@ Imports Janus.Windows.CalendarCombo
 Imports ClosedXML.Excel
 Partial Public Class frmAfterProcessDay
     Inherits System.Windows.Forms.Form
-    Private Sub frmAfterProcessDay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmAfterProcessDay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If M_Declared.LoginTime.Type_OpenMenu = 1 Then
             Try
                 ' Any failure in the permission check leaves Button1 in its designer state.

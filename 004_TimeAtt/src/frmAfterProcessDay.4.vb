@@ -4,10 +4,10 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Partial Public Class frmAfterProcessDay
     Inherits System.Windows.Forms.Form
 
-    Dim ds_Navigation As DataSet
-    Dim ds_Table As DataSet
-    Dim da_Table As Mydata
-    Dim ds_DataLoad As DataSet
+    Dim ds_Navigation As New DataSet
+    Dim ds_Table As New DataSet
+    Dim da_Table As New Mydata(adoConn, "", "")
+    Dim ds_DataLoad As New DataSet
     Dim ckRe As String
 
     Friend WithEvents StatusBarPanel5 As System.Windows.Forms.StatusBarPanel
@@ -293,11 +293,11 @@ Partial Public Class frmAfterProcessDay
 
     End Sub
 
-    Private Sub gexTime_CellValueChanged(ByVal sender As System.Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs)
+    Private Sub gexTime_CellValueChanged(ByVal sender As System.Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gexTime.CellValueChanged
 
     End Sub
 
-    Private Sub gexTime_FormattingRow(ByVal sender As System.Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs)
+    Private Sub gexTime_FormattingRow(ByVal sender As System.Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexTime.FormattingRow
     End Sub
     Public Sub CheckShow()
         ' Only TypeProcess 322 or 138 changes these columns. For other values Special1 and OTP1

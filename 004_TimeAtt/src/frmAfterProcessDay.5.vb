@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmAfterProcessDay
     Inherits System.Windows.Forms.Form
 
-    Dim da_DataLoad As Mydata
+    Dim da_DataLoad As New Mydata(adoConn, "", "")
 
     Private tmpID As String
     Private tmpIDCard As String

@@ -4,12 +4,12 @@ Partial Public Class frmAfterProcessDay
     Dim CkAED As String
     Dim ckEdit As Boolean
 
-    Dim frHD As frmholidaybyEmp
-    Dim fR_frmOTbyUser As frmOTbyUser
+    Dim frHD As New frmholidaybyEmp
+    Dim fR_frmOTbyUser As New frmOTbyUser
 
-    Dim frmM As frm_Mission1
-    Dim frmM1 As TranferShift
-    Dim frmM2 As frm_Mission2
+    Dim frmM As New frm_Mission1
+    Dim frmM1 As New TranferShift
+    Dim frmM2 As New frm_Mission2
     Dim frm_CkJobWork As frmCkJobWork
     Private frm_PayrollSys As frmPayroll_process
 
@@ -270,47 +270,47 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
 
-    Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         gexTree.RootTable.Groups.Clear()
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         GroupBy = "PositionNameT"
         SetGroup()
     End Sub
-    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         GroupBy = "Cmb1NameT"
         SetGroup()
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
 
         GroupBy = "Cmb2NameT"
         SetGroup()
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
 
         GroupBy = "Cmb3NameT"
         SetGroup()
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         GroupBy = "Cmb4NameT"
         SetGroup()
     End Sub
 
-    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
         GroupBy = "Cmb5NameT"
         SetGroup()
     End Sub
 
-    Private Sub MenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         GroupBy = "Cmb6NameT"
         SetGroup()
     End Sub
 
-    Private Sub gexTree_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs)
+    Private Sub gexTree_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexTree.FormattingRow
         Dim GRow As Janus.Windows.GridEX.GridEXRow
         If e.Row.RowType = Janus.Windows.GridEX.RowType.GroupHeader Then
             GRow = e.Row
@@ -327,7 +327,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
 
-    Private Sub gexTree_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gexTree_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexTree.Click
         CkloadData()
         ' The search box is cleared after loading so it does not keep an old code.
         mcc_PersonID.Text = ""
@@ -343,13 +343,13 @@ Partial Public Class frmAfterProcessDay
             MessageBox.Show(TMsg.ไม่พบข้อมูลที่ค้นหา, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
     End Sub
-    Private Sub mcc_PersonID_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mcc_PersonID_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_PersonID.CloseUp
         If gexTree.Find(gexTree.RootTable.Columns(2), Janus.Windows.GridEX.ConditionOperator.Equal, mcc_PersonID.Text, -1, 1) Then
             CkloadData()
         End If
     End Sub
 
-    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         Select Case e.Button.Tag
             Case 1  'รายการ
                 Exit Sub

@@ -5,12 +5,12 @@ Imports Janus.Windows.GridEX
 Partial Public Class frmAfterProcessDay
     Inherits System.Windows.Forms.Form
 
-    Dim CkDateTimeProcess() As Date
+    Dim CkDateTimeProcess(2) As Date
 
     Friend WithEvents xgp2 As mdobler.XPCommonControls.XPGradientPanel
     Friend WithEvents gxp2 As mdobler.XPCommonControls.XPGradientPanel
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         Select Case ComboBox1.SelectedIndex
             Case 0
                 gexTime.View = Janus.Windows.GridEX.View.Table
@@ -21,7 +21,7 @@ Partial Public Class frmAfterProcessDay
         End Select
     End Sub
 
-    Private Sub gexTime_ColumnButtonClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs)
+    Private Sub gexTime_ColumnButtonClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gexTime.ColumnButtonClick
         Dim fr As New frmCkProcessDay
         ' Appending "" turns Nothing into a string first. Val gives 0 for empty or non-numeric
         ' text, so nothing opens until an employee is loaded.
@@ -34,21 +34,21 @@ Partial Public Class frmAfterProcessDay
         fr.Close()
     End Sub
 
-    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         gexTree.View = Janus.Windows.GridEX.View.SingleCard
         gexTree.RootTable.Columns("PersonPic").Visible = True
     End Sub
 
-    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         gexTree.View = Janus.Windows.GridEX.View.Table
         gexTree.RootTable.Columns("PersonPic").Visible = False
     End Sub
 
-    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         EXGrid.SaveLayout(gexTime, Me.Name)
     End Sub
 
-    Private Sub mcc_PersonID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub mcc_PersonID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mcc_PersonID.KeyPress
         ' Only the Enter key (code 13) starts the search.
         If Asc(e.KeyChar) <> 13 Then Exit Sub
         If gexTree.Find(gexTree.RootTable.Columns(2), ConditionOperator.Equal, mcc_PersonID.Text, -1, 1) = False Then
@@ -58,7 +58,7 @@ Partial Public Class frmAfterProcessDay
         CkloadData()
     End Sub
 
-    Private Sub MenuItem13_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem13_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
         If M_Declared.LoginTime.TypeProcess = 6 Then
             Dim frm As New frmAddTimePerson2
             If ds_DataLoad.Tables("DataLoad").Rows.Count <= 0 Then Exit Sub
@@ -80,11 +80,11 @@ Partial Public Class frmAfterProcessDay
         End If
     End Sub
 
-    Private Sub frmAfterProcessDay_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmAfterProcessDay_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ModulBut.FMain.Text = ModulClass.TMsg.ระบบเวลา
     End Sub
 
-    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         Dim frm As New frmAddSp3ByDay
         If ds_DataLoad.Tables("DataLoad").Rows.Count <= 0 Then Exit Sub
         frm.TmpPersonID = tmpID
@@ -93,7 +93,7 @@ Partial Public Class frmAfterProcessDay
         frm.ShowDialog()
     End Sub
 
-    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
         ' One OT window is reused across clicks. It is only recreated when it was never made or
         ' has been closed and disposed.
         If fR_frmOTbyUser Is Nothing OrElse fR_frmOTbyUser.IsDisposed Then
@@ -116,7 +116,7 @@ Partial Public Class frmAfterProcessDay
         fR_frmOTbyUser.Show()
     End Sub
 
-    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         Dim Fr As New frmPrintGrex
         Fr.HStr_ = lblName.Text & "            ( " & ConvertDate(ccbStart.Value.Date) & " - " & ConvertDate(ccbEnd.Value.Date) & ")    Print time:   " & Now
 
@@ -124,14 +124,14 @@ Partial Public Class frmAfterProcessDay
         Fr.ShowDialog()
     End Sub
 
-    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim Fr As New frmPrintGrex
         Fr.Ojb = gexTree
         Fr.ShowDialog()
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
@@ -226,7 +226,7 @@ Partial Public Class frmAfterProcessDay
         Me.gexTime.SetDataBinding(ds_DataLoad, "DataLoad")
     End Sub
 
-    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Dim frm As New frmOTbyUsersp
         frm.TextBox1.Text = "" & lblName.Text.Trim
         If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then

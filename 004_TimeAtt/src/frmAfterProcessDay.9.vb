@@ -10,7 +10,7 @@ Partial Public Class frmAfterProcessDay
     ''' Saves one edited grid cell for the selected person and day. What is written to the database
     ''' depends on which column changed.
     ''' </summary>
-    Private Sub gexTime_CellUpdated(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs)
+    Private Sub gexTime_CellUpdated(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.ColumnActionEventArgs) Handles gexTime.CellUpdated
         Try
             Select Case e.Column.Key
                 Case "TimeIN", "TimeOut", "TimeOut_Break", "TimeIn_Break"
