@@ -1059,8 +1059,9 @@ Namespace Janus.Windows.GridEX
             BuildColumns()
             If BindingContext IsNot Nothing Then
                 Grid.DataSource = Nothing
-                Grid.DataMember = _dm
+                ' Mono's grid forgets its DataMember when DataSource is set, so the member goes second.
                 Grid.DataSource = _ds
+                Grid.DataMember = _dm
             End If
             ApplySort()
             OnCurrentChanged(Me, EventArgs.Empty)
@@ -1077,8 +1078,8 @@ Namespace Janus.Windows.GridEX
         Private Sub Resync()
             If Grid.DataSource Is Nothing OrElse Grid.Rows.Count = RowCount + If(Grid.AllowUserToAddRows, 1, 0) Then Return
             Grid.DataSource = Nothing
-            Grid.DataMember = _dm
             Grid.DataSource = _ds
+            Grid.DataMember = _dm
         End Sub
         Private Sub ResyncLater()
             If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Resync)) Else Resync()
