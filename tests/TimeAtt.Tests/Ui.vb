@@ -60,9 +60,14 @@ Public Module Ui
 
     ''' <summary>The main window's menu item of that name, shown as LoadMain would for this customer.</summary>
     Public Function Item(ByVal main As Form, ByVal name As String) As ToolStripMenuItem
-        Dim found As ToolStripItem() = AllControls(main).OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.Find(name, True)).ToArray()
+        Dim found As ToolStripItem() = AllControls(main).OfType(Of MenuStrip)().SelectMany(Function(m) Find(m.Items, name)).ToArray()
         Assert.True(found.Length > 0, "no menu item " & name)
         Return CType(found(0), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>The items of that name, drop-down items included (Mono's Items.Find(name, True) does not look into them).</summary>
+    Private Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As IEnumerable(Of ToolStripItem)
+        Return items.Cast(Of ToolStripItem)().SelectMany(Function(i) If(i.Name = name, {i}, If(TypeOf i Is ToolStripDropDownItem, Find(CType(i, ToolStripDropDownItem).DropDownItems, name), {})))
     End Function
 
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)

@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+''' <summary>
+''' The check after the day process (frmAfterProcessDay, main menu CommandBarButtonItem24): the employee tree,
+''' an employee's processed days (TAM_TimeDay) over the chosen dates, and the ways on from the days grid.
+''' </summary>
+<Collection("db")>
+Public Class AfterProcessDayTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    ''' <summary>What a click, a key or a toolbar button does to a control: its own On... method.</summary>
+    Private Shared Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>An employee and the days the day process saved for him (TAM_TimeDay, the columns its save writes).</summary>
+    Private Shared Function PutEmployee(ByVal code As String, ByVal name As String, ByVal ParamArray days() As String) As Decimal
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID) " &
+                             "VALUES ('" & code & "', '" & code & "', N'" & name & "', N'ทดสอบ', 1, 1, 1, 1)")
+        Dim id As Decimal = SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'")
+        For Each d As String In days
+            ' d: "date|in|out|late minutes|OT1 minutes"
+            Dim v() As String = d.Split("|"c)
+            SqlServerFixture.Run("INSERT INTO TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TimeIN, TimeOut, Late_TimeIn, Beforce_TimeOut, " &
+                                 "TypeOT, OTH1, OTH2, OTH3, OTH4, OTH5, OTH6, C_DayInc_D, STin, STout) VALUES (" & id & ", '" & v(0) & "', '1', 'D1', '" &
+                                 v(0) & " " & v(1) & "', '" & v(0) & " " & v(2) & "', " & v(3) & ", 0, 'N', " & v(4) & ", 0, 0, 0, 0, 0, 480, '08:00', '17:00')")
+        Next
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub The_menu_item_shows_the_chosen_employees_processed_days_and_its_grid_leads_on()
+        PutEmployee("AP01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
+        Dim b As Decimal = PutEmployee("AP02", "สมหญิง", "2024-03-04|07:55|19:00|0|90", "2024-03-05|08:20|17:10|20|0", "2024-03-09|08:00|17:00|0|0")
+
+        Dim f As frmAfterProcessDay = Ui.Open(Of frmAfterProcessDay)(db.Main, "CommandBarButtonItem24")
+        Try
+            ' AP02 picked in the employee tree, and the dates
+            Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, b, -1, 1))
+            Raise(f.gexTree, "OnClick", EventArgs.Empty)
+            f.ccbStart.Value = #3/4/2024#
+            f.ccbEnd.Value = #3/8/2024#
+            f.Button2.PerformClick()
+            Assert.StartsWith("AP02", f.lblName.Text)
+            Dim rows = f.gexTime.GetRows()
+            Assert.Equal({#3/4/2024#, #3/5/2024#}, rows.Select(Function(r) CDate(r.Cells("WorkDay").Value)).ToArray())
+            Assert.Equal({90.0, 0.0}, rows.Select(Function(r) CDbl(r.Cells("OTH1").Value)).ToArray())
+            Assert.Equal({"0:0", "0:20"}, rows.Select(Function(r) r.Cells("S_Late_TimeIn").Value & "").ToArray())
+
+            ' a code no employee has, typed in the code box: a warning, AP02 stays
+            Ui.Messages.Clear()
+            f.mcc_PersonID.Text = "ZZ99"
+            Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Assert.Equal({ModulClass.TMsg.ไม่พบข้อมูลที่ค้นหา}, Ui.Messages)
+            Assert.StartsWith("AP02", f.lblName.Text)
+
+            ' the toolbar's first-employee button: AP01 and his one day
+            Raise(f.tlbMenubar, "OnButtonClick", New ToolBarButtonClickEventArgs(f.tlbMenubar.Buttons(5)))
+            Assert.StartsWith("AP01", f.lblName.Text)
+            Assert.Equal({#3/4/2024#}, f.gexTime.GetRows().Select(Function(r) CDate(r.Cells("WorkDay").Value)).ToArray())
+
+            ' a menu item of the days grid
+            f.MenuItem49.PerformClick()
+            Assert.True(f.gexTime.GroupByBoxVisible)
+
+            ' the day's button in the grid runs the day process for that day in test mode (frmCkProcessDay)
+            Ui.Messages.Clear()
+            Dim grid As DataGridView = f.gexTime.Controls.OfType(Of DataGridView).First()
+            Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("WorkDay").Index, 0))
+            Assert.NotEmpty(Ui.Messages)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+End Class
