@@ -1058,8 +1058,10 @@ Namespace Janus.Windows.GridEX
             If Not _fixedColumns Then AddDataColumns()
             BuildColumns()
             If BindingContext IsNot Nothing Then
+                ' Mono's grid forgets its DataMember when DataSource is set and reads the old member against a new
+                ' source, so the member is emptied first and given last.
                 Grid.DataSource = Nothing
-                ' Mono's grid forgets its DataMember when DataSource is set, so the member goes second.
+                Grid.DataMember = ""
                 Grid.DataSource = _ds
                 Grid.DataMember = _dm
             End If
@@ -1078,6 +1080,7 @@ Namespace Janus.Windows.GridEX
         Private Sub Resync()
             If Grid.DataSource Is Nothing OrElse Grid.Rows.Count = RowCount + If(Grid.AllowUserToAddRows, 1, 0) Then Return
             Grid.DataSource = Nothing
+            Grid.DataMember = ""
             Grid.DataSource = _ds
             Grid.DataMember = _dm
         End Sub

@@ -67,11 +67,22 @@ Public Class AfterProcessDayTests
             f.MenuItem49.PerformClick()
             Assert.True(f.gexTime.GroupByBoxVisible)
 
-            ' the day's button in the grid runs the day process for that day in test mode (frmCkProcessDay)
+            ' the day's button in the grid runs the day process for that day in test mode: frmCkProcessDay shows what it
+            ' worked out, or the run says it found nothing for the day
             Ui.Messages.Clear()
             Dim grid As DataGridView = f.gexTime.Controls.OfType(Of DataGridView).First()
-            Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("WorkDay").Index, 0))
-            Assert.NotEmpty(Ui.Messages)
+            Dim shown As String = ""
+            Using closer As New Timer With {.Interval = 150}
+                AddHandler closer.Tick, Sub()
+                                            Dim c As frmCkProcessDay = Application.OpenForms.OfType(Of frmCkProcessDay)().FirstOrDefault(Function(x) x.Visible)
+                                            If c Is Nothing Then Return
+                                            shown = c.lblPerson.Text
+                                            c.DialogResult = DialogResult.Cancel
+                                        End Sub
+                closer.Start()
+                Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("WorkDay").Index, 0))
+            End Using
+            Assert.True(shown.StartsWith("AP01") OrElse Ui.Messages.Contains("ไม่มีข้อมูล"), shown & " / " & String.Join(" / ", Ui.Messages))
         Finally
             f.Close()
         End Try
