@@ -1060,12 +1060,9 @@ Namespace Janus.Windows.GridEX
             If Not _fixedColumns Then AddDataColumns()
             BuildColumns()
             If BindingContext IsNot Nothing Then
-                ' Mono's grid forgets its DataMember when DataSource is set and reads the old member against a new
-                ' source, so the member is emptied first and given last.
                 Grid.DataSource = Nothing
-                Grid.DataMember = ""
-                Grid.DataSource = _ds
                 Grid.DataMember = _dm
+                Grid.DataSource = _ds
             End If
             ApplySort()
             ' The current row follows the form's currency manager too (the form moves it: first, next, find).
@@ -1087,9 +1084,8 @@ Namespace Janus.Windows.GridEX
         Private Sub Resync()
             If Grid.DataSource Is Nothing OrElse Grid.Rows.Count = RowCount + If(Grid.AllowUserToAddRows, 1, 0) Then Return
             Grid.DataSource = Nothing
-            Grid.DataMember = ""
-            Grid.DataSource = _ds
             Grid.DataMember = _dm
+            Grid.DataSource = _ds
         End Sub
         Private Sub ResyncLater()
             If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Resync)) Else Resync()

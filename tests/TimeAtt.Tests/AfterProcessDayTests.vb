@@ -17,10 +17,12 @@ Public Class AfterProcessDayTests
         c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    ''' <summary>An employee and the days the day process saved for him (TAM_TimeDay, the columns its save writes).</summary>
+    ''' <summary>An employee in department AP (each level) and the days the day process saved for him (TAM_TimeDay, the columns its save writes).</summary>
     Private Shared Function PutEmployee(ByVal code As String, ByVal name As String, ByVal ParamArray days() As String) As Decimal
-        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID) " &
-                             "VALUES ('" & code & "', '" & code & "', N'" & name & "', N'ทดสอบ', 1, 1, 1, 1)")
+        Dim levels As String = String.Join(", ", Enumerable.Range(1, 6).Select(Function(i) String.Format("(SELECT MAX(Cmb{0}ID) FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP')", i)))
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, " &
+                             "Cmb1ID, Cmb2ID, Cmb3ID, Cmb4ID, Cmb5ID, Cmb6ID, PositionID) VALUES ('" & code & "', '" & code & "', N'" & name & "', N'ทดสอบ', 1, 1, 1, 1, " &
+                             levels & ", (SELECT MAX(PositionID) FROM PNM_Position WHERE PositionCode = 'AP'))")
         Dim id As Decimal = SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'")
         For Each d As String In days
             ' d: "date|in|out|late minutes|OT1 minutes"
@@ -34,6 +36,10 @@ Public Class AfterProcessDayTests
 
     <Fact>
     Public Sub The_menu_item_shows_the_chosen_employees_processed_days_and_its_grid_leads_on()
+        For i As Integer = 1 To 6
+            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
+        Next
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
         PutEmployee("AP01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
         Dim b As Decimal = PutEmployee("AP02", "สมหญิง", "2024-03-04|07:55|19:00|0|90", "2024-03-05|08:20|17:10|20|0", "2024-03-09|08:00|17:00|0|0")
 

@@ -64,9 +64,9 @@ Public Class GraphTests
 
     <Fact>
     Public Sub Show_Graph_draws_a_column_per_analysis_row_changes_type_and_saves_the_picture()
-        ' approved one-day leaves: two on Monday 1 July 2019, one on Wednesday the 3rd, three on Friday the 5th
+        ' approved one-day leaves (the analysis counts them by weekday, whoever took them): two on Monday 1 July 2019, one on Wednesday the 3rd, three on Friday the 5th
         For Each d As String In {"2019-07-01", "2019-07-01", "2019-07-03", "2019-07-05", "2019-07-05", "2019-07-05"}
-            SqlServerFixture.Run("INSERT INTO TAP_LeaveForm (PersonID, Approve, Leave_DateS, Leave_DateE, StatusDel) VALUES (1, 'A', '" & d & "', '" & d & "', 0)")
+            SqlServerFixture.Run("INSERT INTO TAP_LeaveForm (Approve, Leave_DateS, Leave_DateE, StatusDel) VALUES ('A', '" & d & "', '" & d & "', 0)")
         Next
         Dim pie As Byte() = Nothing
         Dim file As String = Path.Combine(Path.GetTempPath(), "timeatt-graph-" & Guid.NewGuid().ToString("N") & ".png")
