@@ -71,12 +71,7 @@ Public Class GraphTests
         Dim pie As Byte() = Nothing
         Dim file As String = Path.Combine(Path.GetTempPath(), "timeatt-graph-" & Guid.NewGuid().ToString("N") & ".png")
         Try
-            Ui.WhileShown(Of FrmShowAnalyLeave)(
-                Sub()
-                    Dim it As ToolStripMenuItem = Ui.Item(db.Main, "CommandBarButtonItem293")
-                    it.Available = True
-                    it.PerformClick()
-                End Sub,
+            Ui.WhileShown(Of FrmShowAnalyLeave)(Sub() Ui.Click(db.Main, "CommandBarButtonItem293"),
                 Sub(analysis)
                     analysis.ccb1.Value = #7/1/2019#
                     analysis.ccb2.Value = #7/7/2019#
