@@ -38,7 +38,7 @@ Public Class frmTableEdit
     End Sub
 
     Protected Sub LoadTable()
-        ' The table is refilled in place: the grid stays bound to it, so rows typed after a reload are saved.
+        ' Emptied and filled again, not removed: the grid's binding (the form's currency manager) keeps this table.
         If ds.Tables.Contains(TableName) Then ds.Tables(TableName).Clear()
         Dim sql As String = "select * from " & TableName
         ' The company is the login's number, so the select text takes it as it is.
