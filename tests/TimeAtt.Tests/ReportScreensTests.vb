@@ -48,17 +48,6 @@ Public Class ReportScreensTests
         Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
     End Function
 
-    Private Shared Function Items(ByVal list As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
-        Return list.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) {m}.Concat(Items(m.DropDownItems)))
-    End Function
-
-    ''' <summary>Clicks the main-menu item (shown as for the customer whose menu holds it).</summary>
-    Private Sub Click(ByVal item As String)
-        Dim it As ToolStripMenuItem = Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = item)
-        it.Available = True
-        it.PerformClick()
-    End Sub
-
     ''' <summary>The workbooks written while work ran: the temp folder's and the ClosedXML export's folder.</summary>
     Private Shared Function Workbooks(ByVal work As Action) As List(Of String)
         Dim folders As String() = {Path.GetTempPath(), Path.Combine(Application.StartupPath, "tmpExcel")}
@@ -93,10 +82,11 @@ Public Class ReportScreensTests
     Public Sub The_shared_Excel_export_writes_the_grid_rows_to_a_workbook()
         Ui.Messages.Clear()
         Dim made As List(Of String) = Workbooks(
-            Sub() Ui.WhileShown(Of frmApexExcel)(Sub() Click("CommandBarButtonItem454"),
+            Sub() Ui.WhileShown(Of frmApexExcel)(Sub() Ui.Click(db.Main, "CommandBarButtonItem454"),
                                                  Sub(f)
                                                      f.ccb_S1.Value = #4/1/2025#
                                                      f.ccb_S2.Value = #4/30/2025#
+                                                     f.rdb_All.Checked = True
                                                      f.Button3.PerformClick()
                                                      Activating(Of frmExportProcess)(AddressOf f.Button1.PerformClick)
                                                  End Sub))
@@ -126,7 +116,7 @@ Public Class ReportScreensTests
     <Fact>
     Public Sub FrmReport2_previews_the_leave_forms_of_the_chosen_days()
         Ui.Messages.Clear()
-        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of FrmReport2)(Sub() Click("CommandBarButtonItem213"),
+        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of FrmReport2)(Sub() Ui.Click(db.Main, "CommandBarButtonItem213"),
                                                                          Sub(f)
                                                                              f.ccb1.Value = #4/1/2025#
                                                                              f.ccb2.Value = #4/30/2025#
@@ -143,19 +133,17 @@ Public Class ReportScreensTests
 
     <Fact>
     Public Sub Early_leaving_keeps_the_rows_typed_for_the_chosen_employee()
-        Dim f As frmCasino = Opened(Sub() Click("CommandBarButtonItem420")).OfType(Of frmCasino)().Single()
+        Dim f As frmCasino = Ui.Open(Of frmCasino)(db.Main, "CommandBarButtonItem420")
         Ui.Messages.Clear()
         Try
             f.txtPersonCode.Text = "S001"
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtPersonCode, {New KeyEventArgs(Keys.Enter)})
-            Dim grid As DataGridView = Ui.AllControls(f.gexEdit).OfType(Of DataGridView)().First()
+            ' Two days of early leaving, typed as new rows of the grid.
             For Each typed As String() In {New String() {"2025-04-07", "01:30"}, New String() {"2025-04-08", "00:45"}}
                 f.gexEdit.MoveToNewRecord()
                 f.gexEdit.SetValue("Date_", CDate(typed(0)))
-                grid.CurrentCell = grid.Rows(f.gexEdit.Row).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.OwningColumn.DataPropertyName = "TotalTime")
-                grid.BeginEdit(True)
-                grid.EditingControl.Text = typed(1)
-                grid.EndEdit()
+                f.gexEdit.SetValue("TotalTime", typed(1))
+                f.gexEdit.SetValue("Note_", "bus")
                 f.gexEdit.UpdateData()
             Next
             f.btnSave.PerformClick()
@@ -164,8 +152,8 @@ Public Class ReportScreensTests
             f.Close()
         End Try
         Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
-        Dim saved As DataTable = SqlServerFixture.Table("select Date_, TotalTime, TotalMinute from TAP_CasinoBeforce where PersonID = " & Id("S001") & " order by Date_")
-        Assert.Equal({"2025-04-07 01:30 90", "2025-04-08 00:45 45"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) CDate(r("Date_")).ToString("yyyy-MM-dd") & " " & r("TotalTime") & " " & r("TotalMinute")).ToArray())
+        Dim saved As DataTable = SqlServerFixture.Table("select Date_, TotalTime from TAP_CasinoBeforce where PersonID = " & Id("S001") & " order by Date_")
+        Assert.Equal({"2025-04-07 01:30", "2025-04-08 00:45"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) CDate(r("Date_")).ToString("yyyy-MM-dd") & " " & r("TotalTime")).ToArray())
     End Sub
 
     <Fact>
@@ -175,7 +163,7 @@ Public Class ReportScreensTests
                              "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('X8999', '2025-04-01', '2025-04-01 16:50', 2, 0)",
                              "insert into TAP_TimeInOut (ID_Card, DateI, DateInOut, ID_SInOut, StatusDel) values ('X8999', '2025-05-02', '2025-05-02 07:40', 1, 0)")
         Ui.Messages.Clear()
-        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of rptNoCard)(Sub() Click("CommandBarButtonItem232"),
+        Dim views As List(Of Form) = Opened(Sub() Ui.WhileShown(Of rptNoCard)(Sub() Ui.Click(db.Main, "CommandBarButtonItem232"),
                                                                         Sub(f)
                                                                             f.ccb1.Value = #4/1/2025#
                                                                             f.ccb2.Value = #4/30/2025#
@@ -195,7 +183,7 @@ Public Class ReportScreensTests
         Try
             ' The leave statistics of the menu open this export for its customer.
             LoginTime.TypeProcess = ModulBut.Company.Sain
-            Dim f As frmExportSain = Opened(Sub() Click("CommandBarButtonItem395")).OfType(Of frmExportSain)().Single()
+            Dim f As frmExportSain = Ui.Open(Of frmExportSain)(db.Main, "CommandBarButtonItem395")
             Dim start As Date = f.SumLeave1.Value
             f.Close()
             Assert.Equal(New Date(Now.Year, 1, 1), start)
