@@ -91,7 +91,9 @@ Public Class ReportScreensTests
                                                      Activating(Of frmExportProcess)(AddressOf f.Button1.PerformClick)
                                                  End Sub))
         Assert.Empty(Ui.Messages)
-        Using wb As New ClosedXML.Excel.XLWorkbook(Assert.Single(made))
+        ' Excel (the Office stand-in) wrote it, not the ClosedXML export kept for machines without Excel.
+        Assert.StartsWith("Book", Path.GetFileName(Assert.Single(made)))
+        Using wb As New ClosedXML.Excel.XLWorkbook(made(0))
             Dim cells As IEnumerable(Of String) = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToArray()
             Assert.Equal(1, cells.Count(Function(c) c = "S001"))
             Assert.Equal(1, cells.Count(Function(c) c = "S002"))
