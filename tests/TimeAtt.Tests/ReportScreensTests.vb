@@ -48,10 +48,10 @@ Public Class ReportScreensTests
         Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
     End Function
 
-    ''' <summary>The workbooks written while work ran: the temp folder's and the ClosedXML export's folder.</summary>
+    ''' <summary>The workbooks written while work ran: Excel's (BookN in the temp folder) and the ClosedXML export's.</summary>
     Private Shared Function Workbooks(ByVal work As Action) As List(Of String)
-        Dim folders As String() = {Path.GetTempPath(), Path.Combine(Application.StartupPath, "tmpExcel")}
-        Dim files = Function() folders.Where(AddressOf Directory.Exists).SelectMany(Function(d) Directory.GetFiles(d, "*.xlsx")).ToList()
+        Dim folders As String()() = {New String() {Path.GetTempPath(), "Book*.xlsx"}, New String() {Path.Combine(Application.StartupPath, "tmpExcel"), "*.xlsx"}}
+        Dim files = Function() folders.Where(Function(d) Directory.Exists(d(0))).SelectMany(Function(d) Directory.GetFiles(d(0), d(1))).ToList()
         Dim before As New HashSet(Of String)(files())
         Dim stamps = files().ToDictionary(Function(f) f, Function(f) File.GetLastWriteTimeUtc(f))
         work()
@@ -173,7 +173,7 @@ Public Class ReportScreensTests
                                                                         End Sub))
         Assert.Empty(Ui.Messages)
         Dim v As Form = Assert.Single(views)
-        ' Every punch of April on a card that is no one's: this file's unknown card and no one's known card.
+        ' April's punches of cards that are no one's: this file's unknown card, and none of the employees' cards.
         Dim punches As String() = Shown(v, "SQLQuery").Rows.Cast(Of DataRow)().Select(Function(r) r("ID_Card").ToString().Trim() & " " & CDate(r("DateInOut")).ToString("yyyy-MM-dd HH:mm")).ToArray()
         v.Close()
         Assert.Equal({"X8999 2025-04-01 07:45", "X8999 2025-04-01 16:50"}, punches.Where(Function(x) x.StartsWith("X8999") OrElse x.StartsWith("C")).OrderBy(Function(x) x).ToArray())
