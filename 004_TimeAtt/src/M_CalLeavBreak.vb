@@ -34,7 +34,7 @@ select @s as ShiftCode ",
                              ), Nothing)
 
         dtb = cnn.GetDataTable(
-       String.Format("select total_break,Total_TimeinShift,TimeBreak_S,TimeBreak_E,shift_type from TAM_Shift where Shift_Code = '{1}' and TAM_Shift.ID_Company=(select CompanyID from pnt_person where PersonID={0})", xPersonID, Replace(codeShift, "'", "''")), Nothing, CommandBehavior.Default)
+       String.Format("select total_break,Total_TimeinShift,TimeBreak_S,TimeBreak_E,shift_type from TAM_Shift where Shift_Code = '{1}' and TAM_Shift.ID_Company=(select CompanyID from pnt_person where PersonID={0})", xPersonID, Replace(codeShift & "", "'", "''")), Nothing, CommandBehavior.Default)
 
         ' If no shift row is found, the defaults stay: no break and type "1", so the full duration
         ' is returned.

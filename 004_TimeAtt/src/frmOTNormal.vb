@@ -1,8 +1,8 @@
 Partial Class frmOTNormal
     Inherits System.Windows.Forms.Form
 
-    Private ds_Table As DataSet
-    Private da_Table As Mydata
+    Private ds_Table As New DataSet
+    Private da_Table As New Mydata(adoConn, "", "")
     Private CkAED As String
     Private ckcomboEmp As Boolean
     Private Ck_codeMenu As String
@@ -132,7 +132,7 @@ Partial Class frmOTNormal
     ''' LoadLang runs after this block and, when its own Lang check passes, sets Label9 and the
     ''' ID_JobOT and OT_comment captions again, so its values replace the ones set here.
     ''' </summary>
-    Private Sub frmOTNormal_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmOTNormal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If LoginTime.TypeProcess = 381 Then
             Label8.Text = "Maker"
             Label9.Text = "รายละเอียดงาน"
@@ -148,8 +148,6 @@ Partial Class frmOTNormal
         LoadLang()
 
         FMain.Text = TMsg.ระบบเวลา & "[" & TMsg.การขอโอทีแบบปกติ & "]"
-        ' Load uses ds_Table and da_Table without creating them, so both must be set before the
-        ' form loads.
         Dim dtb As New DataTable
         AddConditionalFormatting()
 

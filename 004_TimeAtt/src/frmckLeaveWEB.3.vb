@@ -71,6 +71,28 @@ Partial Public Class frmckLeaveWEB
     End Sub
 
     ''' <summary>
+    ''' Saves the ticked requests: CkApp approves ('A'), CkNOApp refuses ('N'), with the HR user and
+    ''' time, as the other web approval windows save theirs; then the pending list is read again.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If Not ds_Table.Tables.Contains("TmpTime") Then Exit Sub
+        Dim c As New connExecute("")
+        Try
+            For Each r As DataRow In ds_Table.Tables("TmpTime").Rows
+                Dim app As Boolean = (r("CkApp") & "").ToLower = "true"
+                If Not app And (r("CkNOApp") & "").ToLower <> "true" Then Continue For
+                c.ExecuteNonQuery("Update TAP_LeaveForm set Meno_AppHR1=@u, HR_approvedate=getdate(), Approve=@a Where ID_LeaveForm=@id", _
+                    New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@u", LoginTime.L_User & "   " & Now), _
+                    New SqlClient.SqlParameter("@a", If(app, "A", "N")), New SqlClient.SqlParameter("@id", r("ID_LeaveForm"))})
+            Next
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        LoadRL()
+    End Sub
+
+    ''' <summary>
     ''' Clears the not-approved mark on every listed request.
     ''' </summary>
     Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click

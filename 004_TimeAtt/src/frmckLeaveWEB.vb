@@ -2,12 +2,12 @@ Partial Public Class frmckLeaveWEB
     Inherits System.Windows.Forms.Form
 
     Public ds_Table As DataSet
-    Dim da_Table As Mydata
-    Public ds_T As DataSet
+    Dim da_Table As New Mydata(adoConn, "", "")
+    Public ds_T As New DataSet
     Dim dr As DataRow
     Private HP As Integer
-    Dim LoadTableMaster As ConnLoadTableMaster
-    Dim Leave_N() As String
+    Dim LoadTableMaster As New ConnLoadTableMaster
+    Dim Leave_N(4) As String
     Dim tmpID As String
     Private LeaveL1, LeaveL4 As Double
     Dim ck_processLeavSave As Boolean

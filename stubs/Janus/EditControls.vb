@@ -152,6 +152,8 @@ Namespace Janus.Windows.GridEX.EditControls
                 End If
                 _setting = True
                 SelectedIndex = i
+                ' a box emptied by Text = "" keeps its index: the picked row is shown again
+                If i >= 0 AndAlso Text <> GetItemText(Items(i)) Then Text = GetItemText(Items(i))
                 If i < 0 AndAlso DropDownStyle <> ComboBoxStyle.DropDownList Then Text = ""
                 _setting = False
                 RaiseEvent ValueChanged(Me, EventArgs.Empty)

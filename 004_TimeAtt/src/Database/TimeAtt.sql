@@ -2901,9 +2901,9 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Leave_DateS] [datetime] NULL,
 	[Leave_DateE] [datetime] NULL,
 	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_DateTotal] [datetime] NULL,
+	[Leave_DateTotal] [float] NULL,
 	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Leave_TimeTotal] [nvarchar](250) NULL,
 	[Type_Money] [bit] NULL,
 	[Leave_Memo] [nvarchar](250) NULL,
 	[Document_No] [nvarchar](250) NULL,
@@ -3036,7 +3036,7 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[DateSave_P] [datetime] NULL,
 	[OT_TimeS] [varchar](5) NULL,
 	[OT_TimeE] [varchar](5) NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
+	[OT_TotalTime] [varchar](5) NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[OT_Date] [datetime] NULL,
 	[TypeOT] [nvarchar](20) NULL,
@@ -3442,6 +3442,20 @@ CREATE TABLE [dbo].[TAP_TmpSummerGarvator] (
 	[Date_] [datetime] NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[oldSummer] [nvarchar](50) NULL
+)
+GO
+
+-- The work owed or carried over (frm_Mission1, frmUnfinish); DB_UpdateDB makes it without NoLate, which
+-- both forms save.
+CREATE TABLE [dbo].[TAP_Unfinish_Work] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Date_] [datetime] NOT NULL,
+	[Shift_] [nvarchar](1) NOT NULL,
+	[Note_] [nvarchar](150) NULL,
+	[Time_] [nvarchar](10) NULL,
+	[Type_] [bit] NULL,
+	[NoLate] [bit] NULL,
+	CONSTRAINT [PK_TAP_Unfinish_Work] PRIMARY KEY CLUSTERED ([PersonID], [Date_], [Shift_])
 )
 GO
 

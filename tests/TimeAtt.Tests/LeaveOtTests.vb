@@ -1,0 +1,201 @@
+Imports System.Reflection
+
+''' <summary>
+''' Leave, OT and approval screens, each opened from the main menu on the fixture's database, with
+''' employees put in by the test: saves read back from their tables and one harmless mistake each.
+''' </summary>
+<Collection("db")>
+Public Class LeaveOtTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    ''' <summary>An employee of the login's company (with group Cmb1 when group is given) and his time settings.</summary>
+    Private Shared Function AddPerson(ByVal code As String, Optional ByVal group As String = Nothing) As Integer
+        Dim cmb As String = "NULL"
+        If group IsNot Nothing Then
+            SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT, Cmb1NameE) VALUES ('" & group & "', N'" & group & "', '" & group & "')")
+            cmb = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1").ToString()
+        End If
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, ResignStatus, chkDeletePerson, Cmb1ID, TypeProcessSalary, StartDate) " &
+                             "VALUES ('" & code & "', '" & code & "', N'ชื่อ" & code & "', N'สกุล', 1, 1, 1, " & cmb & ", 'M', '2020-01-01')")
+        Dim id As Integer = CInt(SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'"))
+        SqlServerFixture.Run("INSERT INTO TAP_DataTime (PersonID) VALUES (" & id & ")")
+        Return id
+    End Function
+
+    ''' <summary>
+    ''' Clicks the main-menu item of that name and gives back the window of type T it opened (Ui.Item's
+    ''' ToolStripItemCollection.Find does not reach submenu items under Mono).
+    ''' </summary>
+    Private Shared Function Open(Of T As Form)(ByVal main As Form, ByVal name As String) As T
+        Dim it As ToolStripItem = Item(main, name)
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        it.PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ''' <summary>The main-menu item of that name, shown.</summary>
+    Private Shared Function Item(ByVal main As Form, ByVal name As String) As ToolStripItem
+        Dim all As New List(Of ToolStripItem)
+        Dim walk As Action(Of ToolStripItemCollection) = Sub(items)
+                                                             For Each x As ToolStripItem In items
+                                                                 all.Add(x)
+                                                                 If TypeOf x Is ToolStripDropDownItem Then walk(CType(x, ToolStripDropDownItem).DropDownItems)
+                                                             Next
+                                                         End Sub
+        For Each m As MenuStrip In Ui.AllControls(main).OfType(Of MenuStrip)()
+            walk(m.Items)
+        Next
+        If Not all.Any(Function(x) x.Name = name) Then Console.WriteLine("DBG " & name & " all=" & all.Count & " 69=" & String.Join(",", all.Where(Function(x) x.Name = "CommandBarButtonItem69").Select(Function(x) CType(x, ToolStripDropDownItem).DropDownItems.Count)) & " strips=" & Ui.AllControls(main).OfType(Of MenuStrip)().Count())
+        Dim it As ToolStripItem = all.First(Function(x) x.Name = name)
+        it.Available = True
+        Return it
+    End Function
+
+    ''' <summary>Clicks the toolbar button whose Tag is that M_Num.mDBType.</summary>
+    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal kind As M_Num.mDBType)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = kind)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a control's protected On... event method, as a user's key or click would.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Leave_form_saves_a_whole_day_and_an_hourly_leave_and_lists_their_totals()
+        Dim id As Integer = AddPerson("LV01")
+        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลาพักร้อน', 'A1', 0)")
+        Dim kind As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(ID_Leave) FROM TAM_Leave"))
+        Dim f As frmLeaveForm = Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
+        Try
+            f.mcc_PersonID.Text = "LV01"
+            Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
+            Assert.Equal(id.ToString(), f.tmpID)
+
+            ' Saved without a leave kind: the form asks for one.
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.NEW)
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Contains(TMsg.ยังไม่ได้เลือกความประสงค์ขอลา, Ui.Messages)
+
+            ' Two whole days
+            f.mcc_Type_Leave.Value = kind
+            f.mccType_Leave.Value = 1
+            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            f.ccbLeave_DateS.Value = #3/2/2026#
+            f.ccbLeave_DateE.Value = #3/3/2026#
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+
+            ' 09:00 to 11:30 on one day
+            f.mcc_Type_Leave.Value = kind
+            f.mccType_Leave.Value = 2
+            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            f.ccbLeave_DateS.Value = #3/5/2026#
+            f.txt_leave_TimeS.Text = "09:00"
+            f.txt_leave_TimeE.Text = "11:30"
+            Raise(f.txt_leave_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+            Assert.Equal("02:30", f.txt_leave_TimeTotal.Text)
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+
+            Dim rows As DataTable = SqlServerFixture.Table("SELECT Leave_type, Leave_DateTotal, Leave_TimeTotal FROM TAP_LeaveForm WHERE PersonID = " & id & " ORDER BY Leave_DateS")
+            Assert.Equal(2, rows.Rows.Count)
+            Assert.Equal(2.0, CDbl(rows.Rows(0)("Leave_DateTotal")))
+            Assert.Equal("02:30", rows.Rows(1)("Leave_TimeTotal"))
+            Assert.Equal(2, f.gexLeaveForm.RowCount)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Waiting_leave_and_OT_requests_are_approved_from_their_notices()
+        Dim id As Integer = AddPerson("AP01")
+        ' Nothing waits for approval yet: the OT notice says so.
+        Ui.Messages.Clear()
+        Item(db.Main, "CommandBarButtonItem267").PerformClick()
+        Application.DoEvents()
+        Assert.Contains(TMsg.ไม่มีข้อมูลที่ต้องอนุมัติ, Ui.Messages)
+
+        SqlServerFixture.Run("INSERT INTO TAP_LeaveForm (PersonID, ID_Leave, Leave_type, Leave_DateS, Leave_DateE, Leave_DateTotal, Leave_TimeS, Leave_TimeE, Leave_TimeTotal, Type_Money, StatusDel, Approve, Doc_Sick, Data_Save, Shift_Order) " &
+                             "VALUES (" & id & ", 1, 1, '2026-04-06', '2026-04-06', 1, '  :', '  :', '  :', 1, 0, 'P', 0, '2026-04-01', 1)",
+                             "INSERT INTO TAP_OTNormal (PersonID, TypeOT, OT_Date, OT_TimeS, OT_TimeE, OT_TotalTime, Approve, StatusDel) VALUES (" & id & ", 'E', '2026-04-07', '17:00', '19:00', '02:00', 'P', 0)")
+
+        Dim leave As frmckLeaveWEB = Open(Of frmckLeaveWEB)(db.Main, "CommandBarButtonItem251")
+        Try
+            Dim rows As DataRow() = leave.ds_Table.Tables("TmpTime").Select("PersonID = " & id)
+            Assert.Single(rows)
+            rows(0)("CkApp") = True
+            Ui.Messages.Clear()
+            leave.Button2.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            leave.Dispose()
+        End Try
+        Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_LeaveForm WHERE PersonID = " & id))
+
+        Dim ot As frmckOTWEB = Open(Of frmckOTWEB)(db.Main, "CommandBarButtonItem267")
+        Try
+            Dim rows As DataRow() = ot.ds_Table.Tables("OTweb").Select("PersonID = " & id)
+            Assert.Single(rows)
+            rows(0)("CkApp") = True
+            Ui.Messages.Clear()
+            ot.btnSave.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            ot.Dispose()
+        End Try
+        Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_OTNormal WHERE PersonID = " & id))
+    End Sub
+
+    <Fact>
+    Public Sub OT_is_entered_for_an_employee_and_the_OT_form_lists_the_people()
+        Dim id As Integer = AddPerson("OT01")
+        Ui.WhileShown(Of frmOTbyUser)(Sub() Item(db.Main, "CommandBarButtonItem99").PerformClick(),
+            Sub(f)
+                f.ccbDate.Value = #4/8/2026#
+                f.ccbEDate.Value = #4/8/2026#
+                f.txtEmp.Text = "OT01"
+                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                f.mcc_TypeOT.Value = "E"
+                f.mkeOT_TimeS.Text = "17:00"
+                f.mkeOT_TimeE.Text = "19:30"
+                Raise(f.mkeOT_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+                ' The same day again: the form says it is there already.
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Contains(TMsg.มีข้อมูลซ้ำ, Ui.Messages)
+                Assert.Equal(1, f.gexTime.RowCount)
+            End Sub)
+        Dim rows As DataTable = SqlServerFixture.Table("SELECT OT_TimeS, OT_TimeE, OT_TotalTime, TypeOT FROM TAP_OTNormal WHERE PersonID = " & id)
+        Assert.Equal(1, rows.Rows.Count)
+        Assert.Equal("02:30", rows.Rows(0)("OT_TotalTime"))
+
+        Dim normal As frmOTNormal = Open(Of frmOTNormal)(db.Main, "CommandBarButtonItem10")
+        Try
+            normal.rdb_All.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(normal.gexPerson.GetRows(), Function(r) r.Cells("PersonCode").Value & "" = "OT01")
+        Finally
+            normal.Dispose()
+        End Try
+    End Sub
+End Class
