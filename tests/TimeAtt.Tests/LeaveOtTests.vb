@@ -198,4 +198,61 @@ Public Class LeaveOtTests
             normal.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub OT_check_annual_leave_and_job_screens_work_on_people_with_and_without_a_group()
+        Dim grouped As Integer = AddPerson("GR01", "G1")
+        Dim loose As Integer = AddPerson("GR02")
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'L1', N'ระดับ 1')")
+        SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & grouped & ", " & loose & ")")
+        ' A job (GRP_Job) is a Cmb6 value of the same id that people belong to.
+        Dim job As Integer = 0, cmb6 As Integer = 0
+        Do Until job > 0 AndAlso job = cmb6
+            If job <= cmb6 Then
+                SqlServerFixture.Run("INSERT INTO grp_job (remark) VALUES ('')")
+                job = CInt(SqlServerFixture.Scalar("SELECT MAX(jobid) FROM grp_job"))
+            Else
+                SqlServerFixture.Run("INSERT INTO PNM_Cmb6 (Cmb6Code, Cmb6NameT) VALUES ('J" & (cmb6 + 1) & "', N'งาน')")
+                cmb6 = CInt(SqlServerFixture.Scalar("SELECT MAX(Cmb6ID) FROM PNM_Cmb6"))
+            End If
+        Loop
+        SqlServerFixture.Run("UPDATE PNT_Person SET Cmb6ID = " & job & " WHERE PersonID IN (" & grouped & ", " & loose & ")",
+                             "INSERT INTO GRP_JobPerson (PersonID, JobID) VALUES (" & grouped & ", " & job & ")")
+        Dim errors As New List(Of String)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception.ToString())
+        AddHandler Application.ThreadException, onError
+        Dim keepJob As Boolean = LoginTime.security_Ck24
+        Try
+            Dim ck As frmckOTNormal = Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
+            Assert.Contains(ck.mccS_Cm1.Items.Cast(Of DataRowView), Function(r) r("Cmb1Code") & "" = "G1")
+            ck.Dispose()
+
+            Dim summer As FrmSummer = Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
+            summer.ccMStop.Value = New Date(Now.Year, 12, 31)
+            Ui.Messages.Clear()
+            summer.Button1.PerformClick()
+            Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
+            Dim listed As Integer = summer.gexPerson.RowCount
+            summer.Dispose()
+            Assert.Equal(2, listed)
+            Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & grouped & ", " & loose & ")")))
+
+            ' The cost-centre jobs (frmJob) are this customer's menu item.
+            LoginTime.security_Ck24 = True
+            Dim jobs As frmJob = Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
+            Assert.Equal(1, jobs.grdPerson.RowCount)
+            Tool(jobs.tlbMenubar, M_Num.mDBType.Edit)
+            jobs.txt_remark.Text = "หน้างาน A"
+            jobs.Ck_status.Text = "-"
+            Ui.Messages.Clear()
+            Tool(jobs.tlbMenubar, M_Num.mDBType.Save)
+            jobs.Dispose()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+            Assert.Equal("หน้างาน A|-", SqlServerFixture.Scalar("SELECT remark + '|' + Ck_status FROM grp_job WHERE jobid = " & job))
+        Finally
+            LoginTime.security_Ck24 = keepJob
+            RemoveHandler Application.ThreadException, onError
+        End Try
+        Assert.Empty(errors)
+    End Sub
 End Class

@@ -695,12 +695,12 @@ CREATE TABLE [dbo].[grp_job] (
 	[startdate] [datetime] NULL,
 	[enddate] [datetime] NULL,
 	[budget] [float] NULL,
-	[JobCostName_1] [numeric](18, 2) NULL,
-	[JobCostName_2] [numeric](18, 2) NULL,
-	[JobCostName_3] [numeric](18, 2) NULL,
-	[JobCostName_4] [numeric](18, 2) NULL,
-	[JobCostName_5] [numeric](18, 2) NULL,
-	[JobCostName_6] [numeric](18, 2) NULL,
+	[JobCostName_1] [nvarchar](250) NULL,
+	[JobCostName_2] [nvarchar](250) NULL,
+	[JobCostName_3] [nvarchar](250) NULL,
+	[JobCostName_4] [nvarchar](250) NULL,
+	[JobCostName_5] [nvarchar](250) NULL,
+	[JobCostName_6] [nvarchar](250) NULL,
 	[JobCost_1] [numeric](18, 2) NULL,
 	[JobCost_2] [numeric](18, 2) NULL,
 	[JobCost_3] [numeric](18, 2) NULL,
@@ -709,7 +709,7 @@ CREATE TABLE [dbo].[grp_job] (
 	[JobCost_6] [numeric](18, 2) NULL,
 	[CancelDate] [datetime] NULL,
 	[Email] [nvarchar](250) NULL,
-	[Ck_status] [int] NULL,
+	[Ck_status] [nvarchar](250) NULL,
 	[SocialRateMoney_bydep] [numeric](18, 2) NULL,
 	[RateMoney_bydepPer12] [numeric](18, 2) NULL,
 	CONSTRAINT [PK_grp_job] PRIMARY KEY CLUSTERED ([jobid])
@@ -718,8 +718,7 @@ GO
 
 CREATE TABLE [dbo].[GRP_JobPerson] (
 	[PersonID] [numeric](18, 0) NULL,
-	[JobID] [numeric](18, 0) NULL,
-	[companyid] [numeric](18, 0) NULL
+	[JobID] [numeric](18, 0) NULL
 )
 GO
 
@@ -3152,7 +3151,8 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 	[MoveSummer] [nvarchar](50) NULL,
 	[TotalMoveSummer] [nvarchar](50) NULL,
 	[TTotalMoveSummer] [nvarchar](50) NULL,
-	[New_Annal_AVG] [float] NULL
+	[New_Annal_AVG] [float] NULL,
+	[CkMoveSummer] [bit] NULL
 )
 GO
 
