@@ -167,6 +167,8 @@ Partial Public Class frmApproveToPerson
                     drNew("code") = found.Rows(0)("code")
                     drNew("name") = found.Rows(0)("name")
                     drNew("cmbid") = found.Rows(0)("personid")
+                    ' the group shown; SaveData writes the members under the saved group's id
+                    drNew("groupid") = GetGropID
                     ds_DataLoad.Tables("TAM_ApprovecmbShow").Rows.Add(drNew)
                 End If
                 row += 1

@@ -12,7 +12,7 @@ Partial Public Class frmMain_SyriLio
     ''' value falls back to frmcarset. Whichever form is chosen opens as a non-modal MDI child that
     ''' fills the main window.
     ''' </summary>
-    Private Sub ToolStripMenuItem48_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem48_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem48.Click
         If LoginTime.TypeProcess = 302 Then
             Dim frm As New frmcarsetEX
             frm.MdiParent = Me

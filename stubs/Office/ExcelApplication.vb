@@ -122,8 +122,8 @@ Namespace Microsoft.Office.Interop.Excel
             Xl.SaveAs(FullName)
         End Sub
 
-        ''' <summary>Closes the workbook without saving it.</summary>
-        Public Sub Close()
+        ''' <summary>Closes the workbook without saving it (SaveChanges, as Excel's Close(False) passes it, changes nothing).</summary>
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
             _owner.Items.Remove(Me)
             Xl.Dispose()
         End Sub

@@ -255,4 +255,108 @@ Public Class LeaveOtTests
         End Try
         Assert.Empty(errors)
     End Sub
+
+    <Fact>
+    Public Sub OT_approvers_are_imported_from_Excel_and_the_saved_group_reopens_with_them()
+        Dim boss As Integer = AddPerson("XB01")
+        AddPerson("XA01")
+        AddPerson("XA02")
+        ' Which approval groups the web uses is not set yet: the menu item says where to set it.
+        SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = 0 WHERE ID_Company = 1")
+        Ui.Messages.Clear()
+        Item(db.Main, "CommandBarButtonItem252").PerformClick()
+        Application.DoEvents()
+        Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาตั้งค่า"))
+        ' Groups of persons (7)
+        SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = 7 WHERE ID_Company = 1")
+
+        Dim book As String = IO.Path.Combine(IO.Path.GetTempPath(), "approvers-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Sheet1")
+            ws.Cell(1, 1).Value = "PersonCode"
+            ws.Cell(2, 1).Value = "XA01"
+            ws.Cell(3, 1).Value = "XA02"
+            ws.Cell(4, 1).Value = "X999"
+            wb.SaveAs(book)
+        End Using
+        Dim f As ApproveForm.frmApproveToPerson = Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Try
+            Tool(f.tlbMenubar, M_Num.mDBType.Add)
+            CType(Member(f, "txt_groupcode"), TextBox).Text = "OTG1"
+            CType(Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
+            ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
+            Assert.Equal({"XA01", "XA02"}, Codes(f))
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            f.Dispose()
+            IO.File.Delete(book)
+        End Try
+
+        Dim again As ApproveForm.frmApproveToPerson = Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Try
+            Dim tree As Janus.Windows.GridEX.GridEX = CType(Member(again, "gexTree"), Janus.Windows.GridEX.GridEX)
+            tree.Find(tree.RootTable.Columns("groupcode"), Janus.Windows.GridEX.ConditionOperator.Equal, "OTG1", -1, 1)
+            Application.DoEvents()
+            Assert.Equal({"XA01", "XA02"}, Codes(again))
+        Finally
+            again.Dispose()
+        End Try
+        Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'OTG1'"))
+    End Sub
+
+    ''' <summary>Runs click, which opens a file dialog, and picks file there (typed into its name box, then Open).</summary>
+    Private Shared Sub ChooseFile(ByVal file As String, ByVal click As Action)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               Dim d As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso TypeOf x.AcceptButton Is Button)
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               CType(d.AcceptButton, Button).PerformClick()
+                           End Sub
+        t.Start()
+        Try
+            click()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
+    End Function
+
+    ''' <summary>The person codes in the approval group's member grid.</summary>
+    Private Shared Function Codes(ByVal f As ApproveForm.frmApproveToPerson) As String()
+        Dim data As DataSet = CType(f.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataSet)
+        Return data.Tables("TAM_ApprovecmbShow").Select("", "code").Select(Function(r) r("code").ToString()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Bus_screen_opens_from_its_menu_item_with_the_days_rows()
+        Dim id As Integer = AddPerson("BS01")
+        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('B1', '12')")
+        Dim bus As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(BusID) FROM PNT_Bus"))
+        Dim today As String = Format(Now.Date, "yyyy-MM-dd")
+        SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, Ptype) VALUES (1, " & id & ", '" & today & "', 1, 'BS01', N'ชื่อBS01', 'B1', '08:00', 'I')",
+                             "INSERT INTO tmp_ShuttleServiceTotal (IDCompany, Date_, Bus_NO, T1) VALUES (1, '" & today & "', 'B1', '1')",
+                             "INSERT INTO TAP_BusChange (DateI, PersonID, BusIdNew, StatusDel) VALUES ('" & today & "', " & id & ", " & bus & ", 0)")
+        ' The bus screen of this customer (process 302).
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 302
+        Try
+            Dim f As frmcarsetEX = Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Try
+                Assert.Equal(1, f.gexTime.RowCount)
+                Assert.Equal(1, f.grdBus.RowCount)
+                Assert.Equal(1, f.grdObmevikBus.RowCount)
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+    End Sub
 End Class

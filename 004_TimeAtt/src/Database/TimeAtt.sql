@@ -2730,6 +2730,25 @@ CREATE TABLE [dbo].[TAP_Bio_Nitto] (
 )
 GO
 
+-- The bus changes of a day (frmcarsetEX, frmcarsetBeltalio); DB_UpdateDB makes the table without the stop
+-- (StationID, Station) that both forms save and list.
+CREATE TABLE [dbo].[TAP_BusChange] (
+	[BusChangeID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[DateI] [datetime] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[BusIdOld] [numeric](18, 0) NULL,
+	[BusIdNew] [numeric](18, 0) NULL,
+	[StatusDel] [bit] NOT NULL,
+	[DataSave] [datetime] NULL,
+	[CreateBy] [numeric](18, 0) NULL,
+	[DataDelete] [datetime] NULL,
+	[DeleteBy] [numeric](18, 0) NULL,
+	[StationID] [numeric](18, 0) NULL,
+	[Station] [nvarchar](50) NULL,
+	CONSTRAINT [PK_TAP_BusChange] PRIMARY KEY CLUSTERED ([BusChangeID])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_CalRam] (
 	[Year_] [int] NULL,
 	[Period_] [int] NULL,
