@@ -359,4 +359,22 @@ Public Class LeaveOtTests
             LoginTime.TypeProcess = keep
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Work_owed_is_saved_with_its_no_late_mark()
+        Dim id As Integer = AddPerson("MS01")
+        Ui.WhileShown(Of frm_Mission1)(Sub() Item(db.Main, "CommandBarButtonItem271").PerformClick(),
+            Sub(f)
+                f.txtEmp.Text = "MS01"
+                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                f.DateS.Value = Now.Date
+                f.txtNote.Text = "เวรค้าง"
+                f.CheckBox1.Checked = True
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+                Assert.Equal(1, f.gexTime.RowCount)
+            End Sub)
+        Assert.Equal("เวรค้าง|08:00|True", SqlServerFixture.Table("SELECT Note_, Time_, NoLate FROM TAP_Unfinish_Work WHERE PersonID = " & id).Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1) & "|" & r(2)).Single())
+    End Sub
 End Class
