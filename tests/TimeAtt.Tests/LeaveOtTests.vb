@@ -6,10 +6,19 @@ Imports System.Reflection
 ''' </summary>
 <Collection("db")>
 Public Class LeaveOtTests
+    Implements IDisposable
     Private ReadOnly db As SqlServerFixture
+    ''' <summary>Exceptions the screens' event handlers let out (unhandled, they would close the main window).</summary>
+    Private ReadOnly errors As New List(Of String)
+    Private ReadOnly onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception.ToString())
 
     Public Sub New(ByVal db As SqlServerFixture)
         Me.db = db
+        AddHandler Application.ThreadException, onError
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, onError
     End Sub
 
     ''' <summary>An employee of the login's company (with group Cmb1 when group is given) and his time settings.</summary>
@@ -52,7 +61,6 @@ Public Class LeaveOtTests
         For Each m As MenuStrip In Ui.AllControls(main).OfType(Of MenuStrip)()
             walk(m.Items)
         Next
-        If Not all.Any(Function(x) x.Name = name) Then Console.WriteLine("DBG " & name & " all=" & all.Count & " 69=" & String.Join(",", all.Where(Function(x) x.Name = "CommandBarButtonItem69").Select(Function(x) CType(x, ToolStripDropDownItem).DropDownItems.Count)) & " strips=" & Ui.AllControls(main).OfType(Of MenuStrip)().Count())
         Dim it As ToolStripItem = all.First(Function(x) x.Name = name)
         it.Available = True
         Return it
@@ -119,6 +127,7 @@ Public Class LeaveOtTests
         Finally
             f.Dispose()
         End Try
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
@@ -161,6 +170,7 @@ Public Class LeaveOtTests
             ot.Dispose()
         End Try
         Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_OTNormal WHERE PersonID = " & id))
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
@@ -197,6 +207,7 @@ Public Class LeaveOtTests
         Finally
             normal.Dispose()
         End Try
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
@@ -218,9 +229,6 @@ Public Class LeaveOtTests
         Loop
         SqlServerFixture.Run("UPDATE PNT_Person SET Cmb6ID = " & job & " WHERE PersonID IN (" & grouped & ", " & loose & ")",
                              "INSERT INTO GRP_JobPerson (PersonID, JobID) VALUES (" & grouped & ", " & job & ")")
-        Dim errors As New List(Of String)
-        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception.ToString())
-        AddHandler Application.ThreadException, onError
         Dim keepJob As Boolean = LoginTime.security_Ck24
         Try
             Dim ck As frmckOTNormal = Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
@@ -251,7 +259,6 @@ Public Class LeaveOtTests
             Assert.Equal("หน้างาน A|-", SqlServerFixture.Scalar("SELECT remark + '|' + Ck_status FROM grp_job WHERE jobid = " & job))
         Finally
             LoginTime.security_Ck24 = keepJob
-            RemoveHandler Application.ThreadException, onError
         End Try
         Assert.Empty(errors)
     End Sub
@@ -304,6 +311,7 @@ Public Class LeaveOtTests
             again.Dispose()
         End Try
         Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'OTG1'"))
+        Assert.Empty(errors)
     End Sub
 
     ''' <summary>Runs click, which opens a file dialog, and picks file there (typed into its name box, then Open).</summary>
@@ -358,6 +366,7 @@ Public Class LeaveOtTests
         Finally
             LoginTime.TypeProcess = keep
         End Try
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
@@ -376,5 +385,6 @@ Public Class LeaveOtTests
                 Assert.Equal(1, f.gexTime.RowCount)
             End Sub)
         Assert.Equal("เวรค้าง|08:00|True", SqlServerFixture.Table("SELECT Note_, Time_, NoLate FROM TAP_Unfinish_Work WHERE PersonID = " & id).Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1) & "|" & r(2)).Single())
+        Assert.Empty(errors)
     End Sub
 End Class
