@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Leave, OT and approval screens, each opened from the main menu on the fixture's database, with
-''' employees put in by the test: saves read back from their tables and one harmless mistake each.
+''' employees put in by the test: saves read back from their tables, and a harmless mistake where the
+''' screen has a message for it.
 ''' </summary>
 <Collection("db")>
 Public Class LeaveOtTests
