@@ -167,32 +167,6 @@ CREATE TABLE [dbo].[COM_Company] (
 )
 GO
 
-CREATE TABLE [dbo].[ct_group] (
-	[Group_ID] [numeric](18, 0) NULL
-)
-GO
-
-CREATE TABLE [dbo].[ct_making] (
-	[date_] [datetime] NULL,
-	[group_id] [numeric](18, 0) NULL,
-	[personid] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_PersonMaking] (
-	[Total_money] [numeric](18, 2) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[Date_] [datetime] NULL
-)
-GO
-
-CREATE TABLE [dbo].[CT_Product] (
-	[Group_ID] [numeric](18, 0) NULL,
-	[ProductWeight] [nvarchar](250) NULL
-)
-GO
-
 CREATE TABLE [dbo].[Dalnolor_ConfigAcne] (
 	[CK_DEL] [int] NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
@@ -237,7 +211,7 @@ GO
 
 CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[cmb1nameT] [nvarchar](100) NULL,
-	[Cmb1ID] [numeric](18, 0) NULL,
+	[Cmb1ID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[cmb1nameE] [nvarchar](250) NULL,
 	[Cmb1code] [nvarchar](250) NULL,
 	[GradeE] [numeric](18, 2) NULL,
@@ -260,15 +234,17 @@ CREATE TABLE [dbo].[EVM_Cmb1CP] (
 	[GradeGplus3] [numeric](18, 2) NULL,
 	[GradeG3] [numeric](18, 2) NULL,
 	[GradeP3] [numeric](18, 2) NULL,
-	[Gradei3] [numeric](18, 2) NULL
+	[Gradei3] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_Cmb1CP] PRIMARY KEY CLUSTERED ([Cmb1ID])
 )
 GO
 
 CREATE TABLE [dbo].[EVM_EvolutionHeader] (
-	[hev_id] [numeric](18, 0) NULL,
+	[hev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[hev_code] [nvarchar](250) NULL,
 	[hev_name] [nvarchar](250) NULL,
-	[Chk_close] [varchar](500) NULL
+	[Chk_close] [varchar](500) NULL,
+	CONSTRAINT [PK_EVM_EvolutionHeader] PRIMARY KEY CLUSTERED ([hev_id])
 )
 GO
 
@@ -296,9 +272,11 @@ CREATE TABLE [dbo].[EVM_GroupDetail] (
 GO
 
 CREATE TABLE [dbo].[EVM_GroupSetSUS] (
+	[GroupsetsusID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[kpitotal] [numeric](18, 2) NULL,
 	[Comtotal] [numeric](18, 2) NULL,
-	[timetotal] [float] NULL
+	[timetotal] [float] NULL,
+	CONSTRAINT [PK_EVM_GroupSetSUS] PRIMARY KEY CLUSTERED ([GroupsetsusID])
 )
 GO
 
@@ -317,7 +295,7 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[grd_id] [numeric](18, 0) NULL,
 	[BlockOutPL] [bit] NULL,
 	[pev_no] [float] NULL,
-	[pev_id] [numeric](18, 0) NULL,
+	[pev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[Chk_close] [varchar](500) NULL,
 	[lBlockOutPL] [bit] NULL,
 	[set_rb_bel_id] [numeric](18, 2) NULL,
@@ -328,7 +306,8 @@ CREATE TABLE [dbo].[EVM_PersonEvaluation] (
 	[Per1per] [numeric](18, 2) NULL,
 	[Per2per] [numeric](18, 2) NULL,
 	[Per3per] [numeric](18, 2) NULL,
-	[Per4per] [numeric](18, 2) NULL
+	[Per4per] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_EVM_PersonEvaluation] PRIMARY KEY CLUSTERED ([pev_id])
 )
 GO
 
@@ -441,10 +420,11 @@ CREATE TABLE [dbo].[EVP_Header_SetEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_Htime] (
-	[PersonID] [numeric](18, 0) NULL,
-	[mev_no] [varchar](50) NULL,
-	[yea_id] [numeric](18, 0) NULL,
-	[mon_id] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[mev_no] [varchar](50) NOT NULL,
+	[yea_id] [numeric](18, 0) NOT NULL,
+	[mon_id] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_Htime] PRIMARY KEY CLUSTERED ([PersonID], [mev_no], [yea_id], [mon_id])
 )
 GO
 
@@ -617,6 +597,7 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -628,11 +609,13 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[mev_sumpoint] [numeric](18, 2) NULL,
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
-	[mev_code] [nvarchar](50) NULL
+	[mev_code] [nvarchar](50) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[mev_no] [varchar](50) NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -640,7 +623,8 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeftSUS4] (
 	[set_id] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
-	[personid] [numeric](18, 0) NULL
+	[personid] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeftSUS4] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
@@ -662,7 +646,8 @@ GO
 CREATE TABLE [dbo].[EVP_TIMEPIGEON] (
 	[TimePigeonPointFull] [float] NULL,
 	[TimePigeonPoint] [float] NULL,
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_EVP_TIMEPIGEON] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1142,7 +1127,8 @@ CREATE TABLE [dbo].[PNT_PersonDetail] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonOther] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_PNT_PersonOther] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -1200,16 +1186,18 @@ CREATE TABLE [dbo].[PR_ConfigIncome] (
 GO
 
 CREATE TABLE [dbo].[PR_ConfigRound] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[RoundType] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[RoundType] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigRound] PRIMARY KEY CLUSTERED ([ID_Company], [RoundType])
 )
 GO
 
 CREATE TABLE [dbo].[PR_ConfigSetPeriod] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[SetPeriodYear] [nvarchar](250) NULL,
-	[SetPeriodMonth] [nvarchar](250) NULL,
-	[SetPeriodPeriod] [nvarchar](250) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[SetPeriodYear] [nvarchar](250) NOT NULL,
+	[SetPeriodMonth] [nvarchar](250) NOT NULL,
+	[SetPeriodPeriod] [nvarchar](250) NOT NULL,
+	CONSTRAINT [PK_PR_ConfigSetPeriod] PRIMARY KEY CLUSTERED ([ID_Company], [SetPeriodYear], [SetPeriodMonth], [SetPeriodPeriod])
 )
 GO
 
@@ -1227,9 +1215,10 @@ GO
 
 CREATE TABLE [dbo].[PRT_AmountFix] (
 	[AmountMoney] [numeric](18, 2) NULL,
-	[IncomeAuto] [nvarchar](250) NULL,
-	[PersonID] [numeric](18, 0) NULL,
-	[PeriodTotal] [numeric](18, 2) NULL
+	[IncomeAuto] [nvarchar](250) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[PeriodTotal] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_PRT_AmountFix] PRIMARY KEY CLUSTERED ([PersonID], [IncomeAuto])
 )
 GO
 
@@ -1844,20 +1833,22 @@ CREATE TABLE [dbo].[TAM_CutTime] (
 GO
 
 CREATE TABLE [dbo].[TAM_GroupReport] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Group1] [numeric](18, 0) NULL,
-	[Group2] [numeric](18, 0) NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Group1] [nvarchar](250) NOT NULL,
+	[Group2] [nvarchar](250) NOT NULL,
 	[Group3] [nvarchar](250) NULL,
-	[P_Name] [nvarchar](250) NULL
+	[P_Name] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_GroupReport] PRIMARY KEY CLUSTERED ([ID_Company], [Group1], [Group2])
 )
 GO
 
 CREATE TABLE [dbo].[TAM_Holiday] (
 	[Holiday_Note] [nvarchar](250) NULL,
-	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[ID_Company] [numeric](18, 0) NULL,
-	[Holiday_Date] [datetime] NULL,
-	[typeHoliday] [float] NULL
+	[ID_PlateHoliday] [numeric](18, 0) NOT NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Holiday_Date] [datetime] NOT NULL,
+	[typeHoliday] [float] NULL,
+	CONSTRAINT [PK_TAM_Holiday] PRIMARY KEY CLUSTERED ([ID_Company], [ID_PlateHoliday], [Holiday_Date])
 )
 GO
 
@@ -1911,17 +1902,18 @@ CREATE TABLE [dbo].[TAM_Machine] (
 GO
 
 CREATE TABLE [dbo].[TAM_Melrorel_SETOT] (
-	[CM1] [nvarchar](250) NULL,
-	[CM2] [nvarchar](250) NULL,
-	[CM3] [nvarchar](100) NULL,
-	[CM4] [nvarchar](100) NULL,
-	[PositionID] [numeric](18, 0) NULL,
+	[CM1] [nvarchar](250) NOT NULL,
+	[CM2] [nvarchar](250) NOT NULL,
+	[CM3] [nvarchar](100) NOT NULL,
+	[CM4] [nvarchar](100) NOT NULL,
+	[PositionID] [numeric](18, 0) NOT NULL,
 	[OTRate] [numeric](18, 2) NULL,
 	[CM5] [nvarchar](100) NULL,
 	[Cmb1ID] [numeric](18, 0) NULL,
 	[Cmb2ID] [numeric](18, 0) NULL,
 	[Cmb3ID] [numeric](18, 0) NULL,
-	[Cmb4ID] [numeric](18, 0) NULL
+	[Cmb4ID] [numeric](18, 0) NULL,
+	CONSTRAINT [PK_TAM_Melrorel_SETOT] PRIMARY KEY CLUSTERED ([CM1], [CM2], [CM3], [CM4], [PositionID])
 )
 GO
 
@@ -2051,10 +2043,10 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 GO
 
 CREATE TABLE [dbo].[TAM_SETPayMent] (
-	[ID_Company] [numeric](18, 0) NULL,
-	[Pay_Year] [int] NULL,
-	[Pay_Month] [tinyint] NULL,
-	[Pay_Period] [int] NULL,
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	[Pay_Year] [int] NOT NULL,
+	[Pay_Month] [tinyint] NOT NULL,
+	[Pay_Period] [int] NOT NULL,
 	[Start_Date_D] [datetime] NULL,
 	[End_Date_D] [datetime] NULL,
 	[Start_OTDate_D] [datetime] NULL,
@@ -2062,7 +2054,8 @@ CREATE TABLE [dbo].[TAM_SETPayMent] (
 	[Start_Date_M] [datetime] NULL,
 	[End_Date_M] [datetime] NULL,
 	[Start_OTDate_M] [datetime] NULL,
-	[End_OTDate_M] [datetime] NULL
+	[End_OTDate_M] [datetime] NULL,
+	CONSTRAINT [PK_TAM_SETPayMent] PRIMARY KEY CLUSTERED ([ID_Company], [Pay_Year], [Pay_Month], [Pay_Period])
 )
 GO
 
@@ -2791,7 +2784,7 @@ GO
 CREATE TABLE [dbo].[TAP_DataTime] (
 	[ID_Shifttemplate] [numeric](18, 0) NULL,
 	[ID_PlateHoliday] [numeric](18, 0) NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Move_Annal_D] [int] NULL,
 	[Move_Annal_H] [int] NULL,
 	[Move_Annal_M] [int] NULL,
@@ -2843,9 +2836,45 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP1] [float] NULL,
 	[RatOT6_SP2] [float] NULL,
 	[RatOT6_SP3] [float] NULL,
-	[CkTimeIn] [bit] NULL,
-	[CkTimeOut] [bit] NULL,
-	[ckExportEmptoAS400isuzu] [int] NULL
+	[CkTimeIn] [bit] NOT NULL DEFAULT (0),
+	[CkTimeOut] [bit] NOT NULL DEFAULT (0),
+	[ckExportEmptoAS400isuzu] [int] NULL,
+	[CkLate] [bit] NOT NULL DEFAULT (0),
+	[CkBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayLate] [bit] NOT NULL DEFAULT (0),
+	[CkPayBeforce] [bit] NOT NULL DEFAULT (0),
+	[CkPayShift] [bit] NOT NULL DEFAULT (0),
+	[CkPayFood] [bit] NOT NULL DEFAULT (0),
+	[CkPayOT] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPayB] [bit] NOT NULL DEFAULT (0),
+	[S_OT] [bit] NOT NULL DEFAULT (0),
+	[Money_Food1] [int] NULL,
+	[Money_Food2] [int] NULL,
+	[Money_Food3] [int] NULL,
+	[Money_Food4] [int] NULL,
+	[Money_Food5] [int] NULL,
+	[Money_Food6] [int] NULL,
+	[Special1] [float] NULL,
+	[Special2] [float] NULL,
+	[Special3] [float] NULL,
+	[S_OTB] [int] NULL,
+	[B_MoneyShiftpersent] [float] NULL,
+	[OT_Break] [float] NULL,
+	[S_Shift1] [nvarchar](250) NULL,
+	[S_Shift2] [nvarchar](250) NULL,
+	[Shift_Code1] [nvarchar](250) NULL,
+	[Shift_Code2] [nvarchar](250) NULL,
+	[Shift_Code3] [nvarchar](250) NULL,
+	[Shift_Code4] [nvarchar](250) NULL,
+	[Shift_Code5] [nvarchar](250) NULL,
+	[Shift_Code6] [nvarchar](250) NULL,
+	[Shift_B1] [float] NULL,
+	[Shift_B2] [float] NULL,
+	[Shift_B3] [float] NULL,
+	[Shift_B4] [float] NULL,
+	[Shift_B5] [float] NULL,
+	[Shift_B6] [float] NULL,
+	CONSTRAINT [PK_TAP_DataTime] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3018,12 +3047,14 @@ CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_ObmevikShift] (
+	[ID_ObmevikShift] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[Date_ObmevikShift] [datetime] NULL,
 	[Old_Shift] [varchar](6) NULL,
 	[New_Shift] [varchar](6) NULL,
 	[Memo_Shift] [varchar](200) NULL,
-	[Status_Del] [bit] NULL
+	[Status_Del] [bit] NULL,
+	CONSTRAINT [PK_TAP_ObmevikShift] PRIMARY KEY CLUSTERED ([ID_ObmevikShift])
 )
 GO
 
@@ -3045,7 +3076,8 @@ CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 GO
 
 CREATE TABLE [dbo].[TAP_OTAuto] (
-	[PersonID] [numeric](18, 0) NULL
+	[PersonID] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_OTAuto] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
 
@@ -3103,7 +3135,8 @@ CREATE TABLE [dbo].[TAP_Person_NotPayHoliday] (
 GO
 
 CREATE TABLE [dbo].[TAP_Position_Dalbeza] (
-	[ID_Company] [numeric](18, 0) NULL
+	[ID_Company] [numeric](18, 0) NOT NULL,
+	CONSTRAINT [PK_TAP_Position_Dalbeza] PRIMARY KEY CLUSTERED ([ID_Company])
 )
 GO
 
@@ -3176,8 +3209,9 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 GO
 
 CREATE TABLE [dbo].[TAP_TDKCAMERA] (
-	[CarGrade] [nvarchar](250) NULL,
-	[Money] [int] NULL
+	[CarGrade] [nvarchar](250) NOT NULL,
+	[Money] [int] NULL,
+	CONSTRAINT [PK_TAP_TDKCAMERA] PRIMARY KEY CLUSTERED ([CarGrade])
 )
 GO
 
@@ -3711,6 +3745,9 @@ INSERT INTO [pnm_ckcom] ([ckCom], [ckcomFingerScanner], [IClockServerIP]) VALUES
 GO
 INSERT INTO [TN_Icom] ([icom]) VALUES ('')
 GO
+-- The holiday format the annual holidays are kept under (frmConfigHoliday lists the formats to choose from).
+INSERT INTO [TAM_PlateHoliday] ([NamePlateHoliday]) VALUES (N'วันหยุดประจำปี')
+GO
 -- S_OTH1 to S_OTH6 are display columns the day-check forms add to their own results (frmShowDatabyday,
 -- frmAfterProcessDay, frmCkDataProcessDay); TAM_TimeDay holds only OTH1 to OTH6.
 ALTER TABLE [dbo].[TAM_TimeDay] DROP COLUMN [S_OTH1], [S_OTH2], [S_OTH3], [S_OTH4], [S_OTH5], [S_OTH6]
@@ -3914,4 +3951,70 @@ GO
 -- report read it): every tier "from,to,rounded" is 0,0,0, so nothing is rounded until it is set.
 INSERT INTO TAM_CutTime (ID_Company, CutLate1_D, CutLate1_P, CountLate1_P, CutBeforce1_D, CutBeforce1_P, CountBeforce1_P, CutOT1_D, CutLate2_D, CutLate2_P, CountLate2_P, CutBeforce2_D, CutBeforce2_P, CountBeforce2_P, CutOT2_D, CutLate3_D, CutLate3_P, CountLate3_P, CutBeforce3_D, CutBeforce3_P, CountBeforce3_P, CutOT3_D, CutLate4_D, CutLate4_P, CountLate4_P, CutBeforce4_D, CutBeforce4_P, CountBeforce4_P, CutOT4_D, CutLate5_D, CutLate5_P, CountLate5_P, CutBeforce5_D, CutBeforce5_P, CountBeforce5_P, CutOT5_D, CutLate6_D, CutLate6_P, CountLate6_P, CutBeforce6_D, CutBeforce6_P, CountBeforce6_P, CutOT6_D, CutLate7_D, CutLate7_P, CountLate7_P, CutBeforce7_D, CutBeforce7_P, CountBeforce7_P, CutOT7_D, CutLate8_D, CutLate8_P, CountLate8_P, CutBeforce8_D, CutBeforce8_P, CountBeforce8_P, CutOT8_D)
 VALUES (1, '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0', '0,0,0')
+GO
+
+-- The company's report grouping (FrmGroupReport edits it; FrmReport sorts and groups every report by the
+-- row it shows first): by the first organisation level (1 = PNM_Cmb1), no second or third level.
+-- FrmReport.AddGroup makes such rows only for the other editions.
+INSERT INTO [TAM_GroupReport] ([ID_Company], [Group1], [Group2], [Group3]) VALUES (1, '1', '', '')
+GO
+
+-- The kinds of punch (TAP_TimeInOut.ID_SInOut): 1 as the import of the time recorders writes every punch, 2 as
+-- a user adds one (frmAddTimePerson); the day process and the raw-data reports read punches joined to them.
+-- Neither cancels the meal money (ckPayShift) or the diligence allowance (CkpayDiligent).
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เครื่องบันทึกเวลา', 0, N'Time recorder')
+GO
+INSERT INTO [TAM_StatusInout] ([ckPayShift], [DetailT], [CkpayDiligent], [DetailE]) VALUES (0, N'เพิ่มเวลา', 0, N'Added by a user')
+GO
+
+-- The rows FrmReport's preparation steps write for this computer (Com) and the reports read: one per
+-- person, N1 to N31, S1 to S3 and NNote as the step fills them.
+CREATE TABLE [dbo].[Tmp_Report] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[N1] [nvarchar](250) NULL,
+	[N2] [nvarchar](250) NULL,
+	[N3] [nvarchar](250) NULL,
+	[N4] [nvarchar](250) NULL,
+	[N5] [nvarchar](250) NULL,
+	[N6] [nvarchar](250) NULL,
+	[N7] [nvarchar](250) NULL,
+	[N8] [nvarchar](250) NULL,
+	[N9] [nvarchar](250) NULL,
+	[N10] [nvarchar](250) NULL,
+	[N11] [nvarchar](250) NULL,
+	[N12] [nvarchar](250) NULL,
+	[N13] [nvarchar](250) NULL,
+	[N14] [nvarchar](250) NULL,
+	[N15] [nvarchar](250) NULL,
+	[N16] [nvarchar](250) NULL,
+	[N17] [nvarchar](250) NULL,
+	[N18] [nvarchar](250) NULL,
+	[N19] [nvarchar](250) NULL,
+	[N20] [nvarchar](250) NULL,
+	[N21] [nvarchar](250) NULL,
+	[N22] [nvarchar](250) NULL,
+	[N23] [nvarchar](250) NULL,
+	[N24] [nvarchar](250) NULL,
+	[N25] [nvarchar](250) NULL,
+	[N26] [nvarchar](250) NULL,
+	[N27] [nvarchar](250) NULL,
+	[N28] [nvarchar](250) NULL,
+	[N29] [nvarchar](250) NULL,
+	[N30] [nvarchar](250) NULL,
+	[N31] [nvarchar](250) NULL,
+	[S1] [nvarchar](250) NULL,
+	[S2] [nvarchar](250) NULL,
+	[S3] [nvarchar](250) NULL,
+	[NNote] [nvarchar](250) NULL
+)
+GO
+
+-- Each person's count of normal work days (S) for FrmReport's cost-centre report, per computer (Com).
+CREATE TABLE [dbo].[TMP_ReportAgility] (
+	[Com] [nvarchar](250) NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[S] [int] NULL,
+	[B] [int] NULL
+)
 GO
