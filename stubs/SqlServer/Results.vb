@@ -71,8 +71,7 @@ Public Class Column
             If TypeOf v Is String Then maxLen = Math.Max(maxLen, CStr(v).Length)
         Next
         If Not seen Then
-            ' no value to tell by: text, which takes whatever the caller later puts in the column
-            Kind = ColKind.NVarChar : Size = 8000
+            Kind = ColKind.Int : Size = 4
         ElseIf anyBlob Then
             Kind = ColKind.Image
         ElseIf allInt Then
