@@ -12,59 +12,39 @@ Public Class LeaveOtTests
     ''' <summary>Exceptions the screens' event handlers let out (unhandled, they would close the main window).</summary>
     Private ReadOnly errors As New List(Of String)
     Private ReadOnly onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception.ToString())
+    ''' <summary>Statements that take out the test's own rows besides its employees' (run before those go).</summary>
+    Private ReadOnly takeOut As New List(Of String)
 
     Public Sub New(ByVal db As SqlServerFixture)
         Me.db = db
         AddHandler Application.ThreadException, onError
     End Sub
 
+    ''' <summary>Takes out the employees the test put in (codes LO..) with their rows, and the test's other rows.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         RemoveHandler Application.ThreadException, onError
+        Dim ids As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'LO%')"
+        Dim sql As New List(Of String)(takeOut)
+        For Each t As String In {"TAP_DataTime", "TAP_LeaveForm", "TAP_OTNormal", "TAP_SUMMER", "TAP_Unfinish_Work", "TAP_BusChange", "tmp_ShuttleService", "GRP_JobPerson"}
+            sql.Add("DELETE FROM " & t & " WHERE PersonID IN " & ids)
+        Next
+        sql.Add("DELETE FROM PNT_Person WHERE PersonCode LIKE 'LO%'")
+        SqlServerFixture.Run(sql.ToArray())
     End Sub
 
     ''' <summary>An employee of the login's company (with group Cmb1 when group is given) and his time settings.</summary>
-    Private Shared Function AddPerson(ByVal code As String, Optional ByVal group As String = Nothing) As Integer
+    Private Function AddPerson(ByVal code As String, Optional ByVal group As String = Nothing) As Integer
         Dim cmb As String = "NULL"
         If group IsNot Nothing Then
             SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT, Cmb1NameE) VALUES ('" & group & "', N'" & group & "', '" & group & "')")
             cmb = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1").ToString()
+            takeOut.Add("DELETE FROM PNM_Cmb1 WHERE Cmb1Code = '" & group & "'")
         End If
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, ResignStatus, chkDeletePerson, Cmb1ID, TypeProcessSalary, StartDate) " &
                              "VALUES ('" & code & "', '" & code & "', N'ชื่อ" & code & "', N'สกุล', 1, 1, 1, " & cmb & ", 'M', '2020-01-01')")
         Dim id As Integer = CInt(SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'"))
         SqlServerFixture.Run("INSERT INTO TAP_DataTime (PersonID) VALUES (" & id & ")")
         Return id
-    End Function
-
-    ''' <summary>
-    ''' Clicks the main-menu item of that name and gives back the window of type T it opened (Ui.Item's
-    ''' ToolStripItemCollection.Find does not reach submenu items under Mono).
-    ''' </summary>
-    Private Shared Function Open(Of T As Form)(ByVal main As Form, ByVal name As String) As T
-        Dim it As ToolStripItem = Item(main, name)
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        it.PerformClick()
-        Application.DoEvents()
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
-    ''' <summary>The main-menu item of that name, shown.</summary>
-    Private Shared Function Item(ByVal main As Form, ByVal name As String) As ToolStripItem
-        Dim all As New List(Of ToolStripItem)
-        Dim walk As Action(Of ToolStripItemCollection) = Sub(items)
-                                                             For Each x As ToolStripItem In items
-                                                                 all.Add(x)
-                                                                 If TypeOf x Is ToolStripDropDownItem Then walk(CType(x, ToolStripDropDownItem).DropDownItems)
-                                                             Next
-                                                         End Sub
-        For Each m As MenuStrip In Ui.AllControls(main).OfType(Of MenuStrip)()
-            walk(m.Items)
-        Next
-        Dim it As ToolStripItem = all.First(Function(x) x.Name = name)
-        it.Available = True
-        Return it
     End Function
 
     ''' <summary>Clicks the toolbar button whose Tag is that M_Num.mDBType.</summary>
@@ -82,12 +62,13 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub Leave_form_saves_a_whole_day_and_an_hourly_leave_and_lists_their_totals()
-        Dim id As Integer = AddPerson("LV01")
-        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลาพักร้อน', 'A1', 0)")
+        Dim id As Integer = AddPerson("LO01")
+        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลาพักร้อน', 'LOA1', 0)")
+        takeOut.Add("DELETE FROM TAM_Leave WHERE Leave_Code = 'LOA1'")
         Dim kind As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(ID_Leave) FROM TAM_Leave"))
-        Dim f As frmLeaveForm = Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
+        Dim f As frmLeaveForm = Ui.Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
         Try
-            f.mcc_PersonID.Text = "LV01"
+            f.mcc_PersonID.Text = "LO01"
             Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
             Assert.Equal(id.ToString(), f.tmpID)
 
@@ -133,10 +114,10 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub Waiting_leave_and_OT_requests_are_approved_from_their_notices()
-        Dim id As Integer = AddPerson("AP01")
+        Dim id As Integer = AddPerson("LO11")
         ' Nothing waits for approval yet: the OT notice says so.
         Ui.Messages.Clear()
-        Item(db.Main, "CommandBarButtonItem267").PerformClick()
+        Ui.Click(db.Main, "CommandBarButtonItem267")
         Application.DoEvents()
         Assert.Contains(TMsg.ไม่มีข้อมูลที่ต้องอนุมัติ, Ui.Messages)
 
@@ -144,7 +125,7 @@ Public Class LeaveOtTests
                              "VALUES (" & id & ", 1, 1, '2026-04-06', '2026-04-06', 1, '  :', '  :', '  :', 1, 0, 'P', 0, '2026-04-01', 1)",
                              "INSERT INTO TAP_OTNormal (PersonID, TypeOT, OT_Date, OT_TimeS, OT_TimeE, OT_TotalTime, Approve, StatusDel) VALUES (" & id & ", 'E', '2026-04-07', '17:00', '19:00', '02:00', 'P', 0)")
 
-        Dim leave As frmckLeaveWEB = Open(Of frmckLeaveWEB)(db.Main, "CommandBarButtonItem251")
+        Dim leave As frmckLeaveWEB = Ui.Open(Of frmckLeaveWEB)(db.Main, "CommandBarButtonItem251")
         Try
             Dim rows As DataRow() = leave.ds_Table.Tables("TmpTime").Select("PersonID = " & id)
             Assert.Single(rows)
@@ -158,7 +139,7 @@ Public Class LeaveOtTests
         End Try
         Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_LeaveForm WHERE PersonID = " & id))
 
-        Dim ot As frmckOTWEB = Open(Of frmckOTWEB)(db.Main, "CommandBarButtonItem267")
+        Dim ot As frmckOTWEB = Ui.Open(Of frmckOTWEB)(db.Main, "CommandBarButtonItem267")
         Try
             Dim rows As DataRow() = ot.ds_Table.Tables("OTweb").Select("PersonID = " & id)
             Assert.Single(rows)
@@ -176,12 +157,12 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub OT_is_entered_for_an_employee_and_the_OT_form_lists_the_people()
-        Dim id As Integer = AddPerson("OT01")
-        Ui.WhileShown(Of frmOTbyUser)(Sub() Item(db.Main, "CommandBarButtonItem99").PerformClick(),
+        Dim id As Integer = AddPerson("LO21")
+        Ui.WhileShown(Of frmOTbyUser)(Sub() Ui.Click(db.Main, "CommandBarButtonItem99"),
             Sub(f)
                 f.ccbDate.Value = #4/8/2026#
                 f.ccbEDate.Value = #4/8/2026#
-                f.txtEmp.Text = "OT01"
+                f.txtEmp.Text = "LO21"
                 Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
                 f.mcc_TypeOT.Value = "E"
                 f.mkeOT_TimeS.Text = "17:00"
@@ -200,11 +181,11 @@ Public Class LeaveOtTests
         Assert.Equal(1, rows.Rows.Count)
         Assert.Equal("02:30", rows.Rows(0)("OT_TotalTime"))
 
-        Dim normal As frmOTNormal = Open(Of frmOTNormal)(db.Main, "CommandBarButtonItem10")
+        Dim normal As frmOTNormal = Ui.Open(Of frmOTNormal)(db.Main, "CommandBarButtonItem10")
         Try
             normal.rdb_All.PerformClick()
             Application.DoEvents()
-            Assert.Contains(normal.gexPerson.GetRows(), Function(r) r.Cells("PersonCode").Value & "" = "OT01")
+            Assert.Contains(normal.gexPerson.GetRows(), Function(r) r.Cells("PersonCode").Value & "" = "LO21")
         Finally
             normal.Dispose()
         End Try
@@ -213,30 +194,34 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub OT_check_annual_leave_and_job_screens_work_on_people_with_and_without_a_group()
-        Dim grouped As Integer = AddPerson("GR01", "G1")
-        Dim loose As Integer = AddPerson("GR02")
-        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'L1', N'ระดับ 1')")
+        Dim grouped As Integer = AddPerson("LO31", "LOG1")
+        Dim loose As Integer = AddPerson("LO32")
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL1', N'ระดับ 1')")
+        takeOut.Add("DELETE FROM PNM_Level WHERE LevelCode = 'LOL1'")
         SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & grouped & ", " & loose & ")")
         ' A job (GRP_Job) is a Cmb6 value of the same id that people belong to.
-        Dim job As Integer = 0, cmb6 As Integer = 0
+        Dim job As Integer = 0, cmb6 As Integer = 0, first As Integer = 0
         Do Until job > 0 AndAlso job = cmb6
             If job <= cmb6 Then
                 SqlServerFixture.Run("INSERT INTO grp_job (remark) VALUES ('')")
                 job = CInt(SqlServerFixture.Scalar("SELECT MAX(jobid) FROM grp_job"))
+                If first = 0 Then first = job
             Else
-                SqlServerFixture.Run("INSERT INTO PNM_Cmb6 (Cmb6Code, Cmb6NameT) VALUES ('J" & (cmb6 + 1) & "', N'งาน')")
+                SqlServerFixture.Run("INSERT INTO PNM_Cmb6 (Cmb6Code, Cmb6NameT) VALUES ('LOJ" & (cmb6 + 1) & "', N'งาน')")
                 cmb6 = CInt(SqlServerFixture.Scalar("SELECT MAX(Cmb6ID) FROM PNM_Cmb6"))
             End If
         Loop
+        takeOut.Add("DELETE FROM grp_job WHERE jobid BETWEEN " & first & " AND " & job)
+        takeOut.Add("DELETE FROM PNM_Cmb6 WHERE Cmb6Code LIKE 'LOJ%'")
         SqlServerFixture.Run("UPDATE PNT_Person SET Cmb6ID = " & job & " WHERE PersonID IN (" & grouped & ", " & loose & ")",
                              "INSERT INTO GRP_JobPerson (PersonID, JobID) VALUES (" & grouped & ", " & job & ")")
         Dim keepJob As Boolean = LoginTime.security_Ck24
         Try
-            Dim ck As frmckOTNormal = Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
-            Assert.Contains(ck.mccS_Cm1.Items.Cast(Of DataRowView), Function(r) r("Cmb1Code") & "" = "G1")
+            Dim ck As frmckOTNormal = Ui.Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
+            Assert.Contains(ck.mccS_Cm1.Items.Cast(Of DataRowView), Function(r) r("Cmb1Code") & "" = "LOG1")
             ck.Dispose()
 
-            Dim summer As FrmSummer = Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
+            Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
             summer.ccMStop.Value = New Date(Now.Year, 12, 31)
             Ui.Messages.Clear()
             summer.Button1.PerformClick()
@@ -248,7 +233,7 @@ Public Class LeaveOtTests
 
             ' The cost-centre jobs (frmJob) are this customer's menu item.
             LoginTime.security_Ck24 = True
-            Dim jobs As frmJob = Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
+            Dim jobs As frmJob = Ui.Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
             Assert.Equal(1, jobs.grdPerson.RowCount)
             Tool(jobs.tlbMenubar, M_Num.mDBType.Edit)
             jobs.txt_remark.Text = "หน้างาน A"
@@ -266,13 +251,17 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub OT_approvers_are_imported_from_Excel_and_the_saved_group_reopens_with_them()
-        Dim boss As Integer = AddPerson("XB01")
-        AddPerson("XA01")
-        AddPerson("XA02")
+        Dim boss As Integer = AddPerson("LO41")
+        AddPerson("LO42")
+        AddPerson("LO43")
         ' Which approval groups the web uses is not set yet: the menu item says where to set it.
+        Dim kept As Object = SqlServerFixture.Scalar("SELECT ApproveOtGroup FROM TAM_SETUPCompany WHERE ID_Company = 1")
+        takeOut.Add("UPDATE TAM_SETUPCompany SET ApproveOtGroup = " & If(IsDBNull(kept), "NULL", kept.ToString()) & " WHERE ID_Company = 1")
+        takeOut.Add("DELETE FROM TAM_ApproveCmb WHERE groupid IN (SELECT groupid FROM TAM_ApproveGroup WHERE groupcode = 'LOOT')")
+        takeOut.Add("DELETE FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'")
         SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = 0 WHERE ID_Company = 1")
         Ui.Messages.Clear()
-        Item(db.Main, "CommandBarButtonItem252").PerformClick()
+        Ui.Click(db.Main, "CommandBarButtonItem252")
         Application.DoEvents()
         Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาตั้งค่า"))
         ' Groups of persons (7)
@@ -282,18 +271,18 @@ Public Class LeaveOtTests
         Using wb As New ClosedXML.Excel.XLWorkbook()
             Dim ws = wb.Worksheets.Add("Sheet1")
             ws.Cell(1, 1).Value = "PersonCode"
-            ws.Cell(2, 1).Value = "XA01"
-            ws.Cell(3, 1).Value = "XA02"
-            ws.Cell(4, 1).Value = "X999"
+            ws.Cell(2, 1).Value = "LO42"
+            ws.Cell(3, 1).Value = "LO43"
+            ws.Cell(4, 1).Value = "LO99"
             wb.SaveAs(book)
         End Using
-        Dim f As ApproveForm.frmApproveToPerson = Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Dim f As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
         Try
             Tool(f.tlbMenubar, M_Num.mDBType.Add)
-            CType(Member(f, "txt_groupcode"), TextBox).Text = "OTG1"
+            CType(Member(f, "txt_groupcode"), TextBox).Text = "LOOT"
             CType(Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
             ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
-            Assert.Equal({"XA01", "XA02"}, Codes(f))
+            Assert.Equal({"LO42", "LO43"}, Codes(f))
             Ui.Messages.Clear()
             Tool(f.tlbMenubar, M_Num.mDBType.Save)
             Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
@@ -302,16 +291,16 @@ Public Class LeaveOtTests
             IO.File.Delete(book)
         End Try
 
-        Dim again As ApproveForm.frmApproveToPerson = Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Dim again As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
         Try
             Dim tree As Janus.Windows.GridEX.GridEX = CType(Member(again, "gexTree"), Janus.Windows.GridEX.GridEX)
-            tree.Find(tree.RootTable.Columns("groupcode"), Janus.Windows.GridEX.ConditionOperator.Equal, "OTG1", -1, 1)
+            tree.Find(tree.RootTable.Columns("groupcode"), Janus.Windows.GridEX.ConditionOperator.Equal, "LOOT", -1, 1)
             Application.DoEvents()
-            Assert.Equal({"XA01", "XA02"}, Codes(again))
+            Assert.Equal({"LO42", "LO43"}, Codes(again))
         Finally
             again.Dispose()
         End Try
-        Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'OTG1'"))
+        Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'"))
         Assert.Empty(errors)
     End Sub
 
@@ -345,18 +334,20 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub Bus_screen_opens_from_its_menu_item_with_the_days_rows()
-        Dim id As Integer = AddPerson("BS01")
-        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('B1', '12')")
+        Dim id As Integer = AddPerson("LO51")
+        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('LOB1', '12')")
+        takeOut.Add("DELETE FROM PNT_Bus WHERE BusCode = 'LOB1'")
+        takeOut.Add("DELETE FROM tmp_ShuttleServiceTotal WHERE Bus_NO = 'LOB1'")
         Dim bus As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(BusID) FROM PNT_Bus"))
         Dim today As String = Format(Now.Date, "yyyy-MM-dd")
-        SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, Ptype) VALUES (1, " & id & ", '" & today & "', 1, 'BS01', N'ชื่อBS01', 'B1', '08:00', 'I')",
-                             "INSERT INTO tmp_ShuttleServiceTotal (IDCompany, Date_, Bus_NO, T1) VALUES (1, '" & today & "', 'B1', '1')",
+        SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, Ptype) VALUES (1, " & id & ", '" & today & "', 1, 'LO51', N'ชื่อLO51', 'LOB1', '08:00', 'I')",
+                             "INSERT INTO tmp_ShuttleServiceTotal (IDCompany, Date_, Bus_NO, T1) VALUES (1, '" & today & "', 'LOB1', '1')",
                              "INSERT INTO TAP_BusChange (DateI, PersonID, BusIdNew, StatusDel) VALUES ('" & today & "', " & id & ", " & bus & ", 0)")
         ' The bus screen of this customer (process 302).
         Dim keep As Integer = LoginTime.TypeProcess
         LoginTime.TypeProcess = 302
         Try
-            Dim f As frmcarsetEX = Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Dim f As frmcarsetEX = Ui.Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
             Try
                 Assert.Equal(1, f.gexTime.RowCount)
                 Assert.Equal(1, f.grdBus.RowCount)
@@ -372,10 +363,10 @@ Public Class LeaveOtTests
 
     <Fact>
     Public Sub Work_owed_is_saved_with_its_no_late_mark()
-        Dim id As Integer = AddPerson("MS01")
-        Ui.WhileShown(Of frm_Mission1)(Sub() Item(db.Main, "CommandBarButtonItem271").PerformClick(),
+        Dim id As Integer = AddPerson("LO61")
+        Ui.WhileShown(Of frm_Mission1)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"),
             Sub(f)
-                f.txtEmp.Text = "MS01"
+                f.txtEmp.Text = "LO61"
                 Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
                 f.DateS.Value = Now.Date
                 f.txtNote.Text = "เวรค้าง"
