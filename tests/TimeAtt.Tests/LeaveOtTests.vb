@@ -193,7 +193,7 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
-    Public Sub OT_check_annual_leave_and_job_screens_work_on_people_with_and_without_a_group()
+    Public Sub Annual_leave_run_and_job_screen_work_on_people_with_and_without_a_group()
         Dim grouped As Integer = AddPerson("LO31", "LOG1")
         Dim loose As Integer = AddPerson("LO32")
         SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL1', N'ระดับ 1')")
@@ -217,10 +217,7 @@ Public Class LeaveOtTests
                              "INSERT INTO GRP_JobPerson (PersonID, JobID) VALUES (" & grouped & ", " & job & ")")
         Dim keepJob As Boolean = LoginTime.security_Ck24
         Try
-            Dim ck As frmckOTNormal = Ui.Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
-            Assert.Contains(ck.mccS_Cm1.Items.Cast(Of DataRowView), Function(r) r("Cmb1Code") & "" = "LOG1")
-            ck.Dispose()
-
+            ' (frmckOTNormal's group list with employees in no group: SqlStubTests)
             Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
             summer.ccMStop.Value = New Date(Now.Year, 12, 31)
             Ui.Messages.Clear()
