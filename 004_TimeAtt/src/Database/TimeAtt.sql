@@ -680,12 +680,12 @@ CREATE TABLE [dbo].[grp_job] (
 	[startdate] [datetime] NULL,
 	[enddate] [datetime] NULL,
 	[budget] [float] NULL,
-	[JobCostName_1] [numeric](18, 2) NULL,
-	[JobCostName_2] [numeric](18, 2) NULL,
-	[JobCostName_3] [numeric](18, 2) NULL,
-	[JobCostName_4] [numeric](18, 2) NULL,
-	[JobCostName_5] [numeric](18, 2) NULL,
-	[JobCostName_6] [numeric](18, 2) NULL,
+	[JobCostName_1] [nvarchar](250) NULL,
+	[JobCostName_2] [nvarchar](250) NULL,
+	[JobCostName_3] [nvarchar](250) NULL,
+	[JobCostName_4] [nvarchar](250) NULL,
+	[JobCostName_5] [nvarchar](250) NULL,
+	[JobCostName_6] [nvarchar](250) NULL,
 	[JobCost_1] [numeric](18, 2) NULL,
 	[JobCost_2] [numeric](18, 2) NULL,
 	[JobCost_3] [numeric](18, 2) NULL,
@@ -694,7 +694,7 @@ CREATE TABLE [dbo].[grp_job] (
 	[JobCost_6] [numeric](18, 2) NULL,
 	[CancelDate] [datetime] NULL,
 	[Email] [nvarchar](250) NULL,
-	[Ck_status] [int] NULL,
+	[Ck_status] [nvarchar](250) NULL,
 	[SocialRateMoney_bydep] [numeric](18, 2) NULL,
 	[RateMoney_bydepPer12] [numeric](18, 2) NULL,
 	CONSTRAINT [PK_grp_job] PRIMARY KEY CLUSTERED ([jobid])
@@ -703,8 +703,7 @@ GO
 
 CREATE TABLE [dbo].[GRP_JobPerson] (
 	[PersonID] [numeric](18, 0) NULL,
-	[JobID] [numeric](18, 0) NULL,
-	[companyid] [numeric](18, 0) NULL
+	[JobID] [numeric](18, 0) NULL
 )
 GO
 
@@ -2725,6 +2724,25 @@ CREATE TABLE [dbo].[TAP_Bio_Nitto] (
 )
 GO
 
+-- The bus changes of a day (frmcarsetEX, frmcarsetBeltalio); DB_UpdateDB makes the table without the stop
+-- (StationID, Station) that both forms save and list.
+CREATE TABLE [dbo].[TAP_BusChange] (
+	[BusChangeID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[DateI] [datetime] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[BusIdOld] [numeric](18, 0) NULL,
+	[BusIdNew] [numeric](18, 0) NULL,
+	[StatusDel] [bit] NOT NULL,
+	[DataSave] [datetime] NULL,
+	[CreateBy] [numeric](18, 0) NULL,
+	[DataDelete] [datetime] NULL,
+	[DeleteBy] [numeric](18, 0) NULL,
+	[StationID] [numeric](18, 0) NULL,
+	[Station] [nvarchar](50) NULL,
+	CONSTRAINT [PK_TAP_BusChange] PRIMARY KEY CLUSTERED ([BusChangeID])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_CalRam] (
 	[Year_] [int] NULL,
 	[Period_] [int] NULL,
@@ -2931,9 +2949,9 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Leave_DateS] [datetime] NULL,
 	[Leave_DateE] [datetime] NULL,
 	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_DateTotal] [datetime] NULL,
+	[Leave_DateTotal] [float] NULL,
 	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Leave_TimeTotal] [nvarchar](250) NULL,
 	[Type_Money] [bit] NULL,
 	[Leave_Memo] [nvarchar](250) NULL,
 	[Document_No] [nvarchar](250) NULL,
@@ -3069,7 +3087,7 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[DateSave_P] [datetime] NULL,
 	[OT_TimeS] [varchar](5) NULL,
 	[OT_TimeE] [varchar](5) NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
+	[OT_TotalTime] [varchar](5) NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[OT_Date] [datetime] NULL,
 	[TypeOT] [nvarchar](20) NULL,
@@ -3186,7 +3204,8 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 	[MoveSummer] [nvarchar](50) NULL,
 	[TotalMoveSummer] [nvarchar](50) NULL,
 	[TTotalMoveSummer] [nvarchar](50) NULL,
-	[New_Annal_AVG] [float] NULL
+	[New_Annal_AVG] [float] NULL,
+	[CkMoveSummer] [bit] NULL
 )
 GO
 
@@ -3484,6 +3503,20 @@ CREATE TABLE [dbo].[TAP_TmpSummerGarvator] (
 	[Date_] [datetime] NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[oldSummer] [nvarchar](50) NULL
+)
+GO
+
+-- The work owed or carried over (frm_Mission1, frmUnfinish); DB_UpdateDB makes it without NoLate, which
+-- both forms save.
+CREATE TABLE [dbo].[TAP_Unfinish_Work] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Date_] [datetime] NOT NULL,
+	[Shift_] [nvarchar](1) NOT NULL,
+	[Note_] [nvarchar](150) NULL,
+	[Time_] [nvarchar](10) NULL,
+	[Type_] [bit] NULL,
+	[NoLate] [bit] NULL,
+	CONSTRAINT [PK_TAP_Unfinish_Work] PRIMARY KEY CLUSTERED ([PersonID], [Date_], [Shift_])
 )
 GO
 
