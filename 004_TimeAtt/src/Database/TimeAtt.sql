@@ -1235,11 +1235,17 @@ CREATE TABLE [dbo].[PRT_AmountFix] (
 GO
 
 CREATE TABLE [dbo].[PRT_DataPay] (
-	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Period] [int] NULL,
 	[HourMProcess] [float] NULL,
 	[MonthProcessOT] [float] NULL,
 	[HourMProcessOT] [float] NULL,
+	[Period1] [bit] NULL,
+	[Period2] [bit] NULL,
+	[Period3] [bit] NULL,
+	[Period4] [bit] NULL,
+	[Period5] [bit] NULL,
+	[PeriodSP] [bit] NULL,
 	CONSTRAINT [PK_PRT_DataPay] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -2097,6 +2103,7 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[Name_Special1] [nvarchar](250) NULL,
 	[Name_Special2] [nvarchar](250) NULL,
 	[Name_Special3] [nvarchar](250) NULL,
+	[CKSumLateBeforcePeriod] [varchar](1) NULL,
 	CONSTRAINT [PK_TAM_SETUPCompany] PRIMARY KEY CLUSTERED ([ID_SetUpCompany])
 )
 GO
@@ -2827,7 +2834,11 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[RatOT6_SP3] [float] NULL,
 	[CkTimeIn] [bit] NULL,
 	[CkTimeOut] [bit] NULL,
-	[ckExportEmptoAS400isuzu] [int] NULL
+	[ckExportEmptoAS400isuzu] [int] NULL,
+	[ck_PerHour] [bit] NULL,
+	[CkPayOT] [bit] NULL,
+	[CkPayLate] [bit] NULL,
+	[Ck_OTPerHourCompare] [bit] NULL
 )
 GO
 
@@ -3236,7 +3247,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[StatusType] [int] NULL,
+	[StatusType] [varchar](1) NULL,
 	[Tmp2] [int] NULL,
 	[Tmp3] [float] NULL,
 	[Tmp4] [float] NULL,
@@ -3279,7 +3290,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Tmp_Audit3] [float] NULL,
 	[Tmp_Audit4] [float] NULL,
 	[Tmp_Audit5] [float] NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[Tmp_Audit] [nvarchar](250) NULL,
@@ -3355,7 +3366,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Special3] [float] NULL,
 	[Special4] [float] NULL,
 	[SDate] [datetime] NULL,
-	[TDate] [nvarchar](200) NULL,
+	[TDate] [datetime] NULL,
 	[OTTDK_03H] [float] NULL,
 	[OTTDK_03M] [nvarchar](250) NULL,
 	[OTTDK_05H] [float] NULL,
@@ -3665,7 +3676,9 @@ INSERT INTO [COM_Company] ([Company_Code], [Company_NameT], [Company_NameE]) VAL
 GO
 -- HP_D and HP_M (working hours a day of daily and of monthly staff) must be "hh:mm": Load_Com
 -- splits them on ":" outside any Try when the user logs in.
-INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth]) VALUES (1, '08:00', '08:00', 30)
+-- CKSumLateBeforcePeriod 'N': the month run counts lateness in the period's part before a salary change
+-- (frmConfigCompany's default, "ก่อนปรับ"); it compares the value outside any Try.
+INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [CKSumLateBeforcePeriod]) VALUES (1, '08:00', '08:00', 30, 'N')
 GO
 INSERT INTO [ADM_User] ([UserName], [Pwd], [WH_Person]) VALUES ('admin', 'admin', '')
 GO
