@@ -33,12 +33,13 @@ Public Class frmCalDiligent
         For i As Integer = 1 To 20
             If Trim(LoginTime.Leave(i) & "") <> "-" Then C_Diligent.ck_countLeave += 1
         Next
-        C_Diligent._Year(1) = CInt(numYear.Value)
-        C_Diligent._Month(1) = CInt(numMonth.Value)
-        C_Diligent._Period(1) = CInt(numPeriod.Value)
-        C_Diligent._Year(2) = CInt(numYear1.Value)
-        C_Diligent._Month(2) = CInt(numMonth1.Value)
-        C_Diligent._Period(2) = CInt(numPeriod1.Value)
+        ' Index 2 is the period worked out and saved, index 1 the one before it (its level is read)
+        C_Diligent._Year(2) = CInt(numYear.Value)
+        C_Diligent._Month(2) = CInt(numMonth.Value)
+        C_Diligent._Period(2) = CInt(numPeriod.Value)
+        C_Diligent._Year(1) = CInt(numYear1.Value)
+        C_Diligent._Month(1) = CInt(numMonth1.Value)
+        C_Diligent._Period(1) = CInt(numPeriod1.Value)
         ProgressBar1.Maximum = Math.Max(dtPerson.Rows.Count, 1)
         ProgressBar1.Value = 0
         For Each drEmp As DataRow In dtPerson.Rows

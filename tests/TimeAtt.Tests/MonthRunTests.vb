@@ -19,7 +19,7 @@ Public Class MonthRunTests
         For Each code As String In {"MR001", "MR002"}
             SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate, EmpTypeID) " &
                 "SELECT '" & code & "', 'Name', '" & code & "', 1, 1, 1, 'D', 400, '2020-01-01', EmpTypeID FROM PNM_EmpType WHERE EmpTypeCode = 'MR'",
-                "INSERT INTO TAP_DataTime (PersonID, ck_PerHour, CkPayOT, CkPayLate, Ck_OTPerHourCompare) SELECT PersonID, 0, 0, 0, 0 FROM PNT_Person WHERE PersonCode = '" & code & "'",
+                "INSERT INTO TAP_DataTime (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'",
                 "INSERT INTO PRT_DataPay (PersonID, Period1, Period2, Period3, Period4, Period5, PeriodSP) SELECT PersonID, 1, 1, 0, 0, 0, 0 FROM PNT_Person WHERE PersonCode = '" & code & "'")
         Next
         ' Day rows as the day process writes them (minutes): worked C_DayInc_D, late Late_TimeIn(_Cut), OT OTH1/OTH2, leave LeaveI1/LeaveD1
@@ -29,6 +29,59 @@ Public Class MonthRunTests
                 New String() {"MR002", "3", "480", "30", "0", "90", "0"}, New String() {"MR002", "4", "480", "0", "0", "0", "0"}}
             SqlServerFixture.Run(DayRow(d(0), New Date(2025, 11, CInt(d(1))), d(2), d(3), d(4), d(5), d(6)))
         Next
+    End Sub
+
+    ''' <summary>The MDI window of type T that the main-menu item opens.</summary>
+    Private Function Opened(Of T As Form)(ByVal name As String) As T
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Menu(name).PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ''' <summary>Clicks the toolbar button with that Tag (1 add, 2 edit, 4 save ...).</summary>
+    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal tag As Integer)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
+    End Sub
+
+    Private Shared Function Work(Of T As Form)(ByVal action As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(CType(f, T)))
+    End Function
+
+    ''' <summary>
+    ''' Runs click and works on the modal windows it shows, one after another in the order given; each is closed
+    ''' after its work if still open. A failure in a work is thrown here.
+    ''' </summary>
+    Private Shared Sub Dialogs(ByVal click As Action, ByVal ParamArray works() As KeyValuePair(Of Type, Action(Of Form)))
+        Dim pending As New Queue(Of KeyValuePair(Of Type, Action(Of Form)))(works)
+        Dim failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               Dim w = pending.Peek()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) w.Key.IsInstanceOfType(x) AndAlso x.Visible AndAlso x.Modal)
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               pending.Dequeue()
+                               Try
+                                   w.Value.Invoke(f)
+                               Catch ex As Exception
+                                   failure = ex
+                               End Try
+                               If f.Visible Then f.Close()
+                               If pending.Count > 0 Then t.Start()
+                           End Sub
+        t.Start()
+        Try
+            click()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.True(pending.Count = 0, "not shown: " & String.Join(", ", pending.Select(Function(w) w.Key.Name)))
     End Sub
 
     ''' <summary>The main menu's item of that name at any depth (Mono's Items.Find does not look into drop-downs), made available.</summary>
@@ -77,5 +130,47 @@ Public Class MonthRunTests
         Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, StatusType, WorkD, WorkH, OT1N_H, OT2N_H, OT2N_M, LateM, L1, LeaveIM FROM TAP_TimeSheet INNER JOIN PNT_Person ON TAP_TimeSheet.PersonID = PNT_Person.PersonID " &
             "WHERE TSYear = '2025' AND TSMonth = '11' AND TSPeriod = '1' ORDER BY PNT_Person.PersonCode")
         Assert.Equal({"MR001|N|3|0|2|0|0|15|480", "MR002|N|2|0|0|1|30|30|0"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Take(9))))
+    End Sub
+
+    <Fact>
+    Public Sub A_diligence_rule_is_saved_and_worked_out_for_both_employees()
+        People()
+        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Dim rule As DataRow
+        Try
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, 1)
+            f.TXT_DiligentName.Text = "MR no leave 1"
+            f.rdb1.Checked = True
+            f.txt_FF1.Text = "500"
+            f.CheckBox1.Checked = True
+            Tool(f.tlbMenubar, 4)
+            Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+            rule = SqlServerFixture.Table("SELECT ID_Diligent, Diligent_Type, Diligent_B1, ck_L1 FROM TAM_SetDiligent WHERE Diligent_Name = 'MR no leave 1'").Rows(0)
+            Assert.Equal({"F", "500", "True"}, {rule("Diligent_Type") & "", rule("Diligent_B1") & "", rule("ck_L1") & ""})
+            ' Button1: the employees without a rule are given this one (frmselectDiligent), then the period is worked out
+            Ui.Messages.Clear()
+            Dialogs(Sub() f.Button1.PerformClick(),
+                Work(Of frmselectDiligent)(Sub(d)
+                                               d.Button1.PerformClick()
+                                               d.mccShift.Value = rule("ID_Diligent")
+                                               d.Button1.PerformClick()
+                                           End Sub),
+                Work(Of frmCalDiligent)(Sub(d)
+                                            d.ccbStart.Value = New Date(2025, 11, 1)
+                                            d.ccbEnd.Value = New Date(2025, 11, 15)
+                                            d.numYear.Value = 2025 : d.numMonth.Value = 11 : d.numPeriod.Value = 1
+                                            d.numYear1.Value = 2025 : d.numMonth1.Value = 10 : d.numPeriod1.Value = 1
+                                            d.btnProcess.PerformClick()
+                                        End Sub))
+            Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาเลือกกลุ่มเบี้ยขยัน"))
+            Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, TAP_Diligent.ID_Diligent, B_Diligent FROM TAP_Diligent INNER JOIN PNT_Person ON TAP_Diligent.PersonID = PNT_Person.PersonID " &
+            "WHERE Diligent_Year = 2025 AND Diligent_Month = 11 AND Diligent_Period = 1 AND PNT_Person.PersonCode LIKE 'MR%' ORDER BY PNT_Person.PersonCode")
+        Assert.Equal({"MR001|0", "MR002|500"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(2)))
+        Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(rule("ID_Diligent"), r(1)))
     End Sub
 End Class

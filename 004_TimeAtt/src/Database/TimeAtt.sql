@@ -1950,8 +1950,8 @@ GO
 CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ID_Company] [numeric](18, 0) NULL,
 	[Diligent_Name] [nvarchar](250) NULL,
-	[ID_Diligent] [numeric](18, 0) NULL,
-	[Diligent_Type] [float] NULL,
+	[ID_Diligent] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Diligent_Type] [varchar](2) NULL,
 	[Diligent_B1] [float] NULL,
 	[Diligent_B2] [float] NULL,
 	[Diligent_B3] [float] NULL,
@@ -1964,26 +1964,26 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[Diligent_B10] [float] NULL,
 	[Diligent_B11] [float] NULL,
 	[Diligent_B12] [float] NULL,
-	[ck_L1] [int] NULL,
-	[ck_L2] [int] NULL,
-	[ck_L3] [int] NULL,
-	[ck_L4] [int] NULL,
-	[ck_L5] [int] NULL,
-	[ck_L6] [int] NULL,
-	[ck_L7] [int] NULL,
-	[ck_L8] [int] NULL,
-	[ck_L9] [int] NULL,
-	[ck_L10] [int] NULL,
-	[ck_L11] [int] NULL,
-	[ck_L12] [int] NULL,
-	[ck_L13] [int] NULL,
-	[ck_L14] [int] NULL,
-	[ck_L15] [int] NULL,
-	[ck_L16] [int] NULL,
-	[ck_L17] [int] NULL,
-	[ck_L18] [int] NULL,
-	[ck_L19] [int] NULL,
-	[ck_L20] [int] NULL,
+	[ck_L1] [bit] NULL,
+	[ck_L2] [bit] NULL,
+	[ck_L3] [bit] NULL,
+	[ck_L4] [bit] NULL,
+	[ck_L5] [bit] NULL,
+	[ck_L6] [bit] NULL,
+	[ck_L7] [bit] NULL,
+	[ck_L8] [bit] NULL,
+	[ck_L9] [bit] NULL,
+	[ck_L10] [bit] NULL,
+	[ck_L11] [bit] NULL,
+	[ck_L12] [bit] NULL,
+	[ck_L13] [bit] NULL,
+	[ck_L14] [bit] NULL,
+	[ck_L15] [bit] NULL,
+	[ck_L16] [bit] NULL,
+	[ck_L17] [bit] NULL,
+	[ck_L18] [bit] NULL,
+	[ck_L19] [bit] NULL,
+	[ck_L20] [bit] NULL,
 	[ck_Absent] [bit] NULL,
 	[Ck_Early] [bit] NULL,
 	[Ck_Earlybreak] [bit] NULL,
@@ -2053,7 +2053,8 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ManchineNopay] [float] NULL,
 	[LimitOT] [nvarchar](250) NULL,
 	[L] [float] NULL,
-	[_B] [nvarchar](250) NULL
+	[_B] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_SetDiligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
 )
 GO
 
@@ -2835,20 +2836,20 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[CkTimeIn] [bit] NULL,
 	[CkTimeOut] [bit] NULL,
 	[ckExportEmptoAS400isuzu] [int] NULL,
-	[ck_PerHour] [bit] NULL,
-	[CkPayOT] [bit] NULL,
-	[CkPayLate] [bit] NULL,
-	[Ck_OTPerHourCompare] [bit] NULL
+	[ck_PerHour] [bit] NOT NULL DEFAULT (0),
+	[CkPayOT] [bit] NOT NULL DEFAULT (0),
+	[CkPayLate] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPerHourCompare] [bit] NOT NULL DEFAULT (0)
 )
 GO
 
 CREATE TABLE [dbo].[TAP_Diligent] (
 	[ID_Diligent] [numeric](18, 0) NOT NULL,
 	[B_Diligent] [float] NULL,
-	[Diligent_Year] [int] NULL,
-	[Diligent_Period] [int] NULL,
-	[Diligent_Month] [int] NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[Diligent_Year] [int] NOT NULL,
+	[Diligent_Period] [int] NOT NULL,
+	[Diligent_Month] [int] NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
 	[Note2] [nvarchar](250) NULL,
@@ -2856,7 +2857,7 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[L] [float] NULL,
 	[LB] [float] NULL,
 	[C1] [float] NULL,
-	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
+	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([PersonID], [Diligent_Year], [Diligent_Month], [Diligent_Period])
 )
 GO
 
