@@ -173,4 +173,54 @@ Public Class MonthRunTests
         Assert.Equal({"MR001|0", "MR002|500"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(2)))
         Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(rule("ID_Diligent"), r(1)))
     End Sub
+
+    <Fact>
+    Public Sub The_payroll_transfer_writes_the_holiday_diligence_of_both_employees()
+        People()
+        ' Holiday diligence (ElnoZo_Sp2) of period 2 as the diligence calculation writes it, and the payroll's items
+        SqlServerFixture.Run("INSERT INTO PR_ConfigIncome (IncomeAuto, IncomeCode, ID_Company, IncomeShow, IncomeCodeFix, IncomeType, IncomeNameT) VALUES ('MRI', 'MRI', 1, 1, '1', 'A', 'Holiday diligence')",
+            "INSERT INTO PR_ConfigIncome (IncomeAuto, IncomeCode, ID_Company, IncomeShow, IncomeCodeFix, IncomeType, IncomeNameT) VALUES ('MRE', 'MRE', 1, 1, '1', 'E', 'Other deduction')")
+        For Each p As String() In {New String() {"MR001", "350"}, New String() {"MR002", "125.5"}}
+            SqlServerFixture.Run("INSERT INTO TAP_Diligent (PersonID, Diligent_Year, Diligent_Month, Diligent_Period, ID_Diligent, B_Diligent, B_Level, Note1, Note2, SP_Brilanix, ElnoZo_Sp1, ElnoZo_Sp2) " &
+                "SELECT PersonID, 2025, 11, 2, 0, 0, 0, '', '', 0, 0, " & p(1) & " FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
+        Next
+        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Try
+            f.ccmYear.Value = New Date(2025, 11, 1)
+            f.mccMonth.Value = 11
+            f.ccmPeriod.Text = "2"
+            f.rdb_All.Checked = True
+            f.TabControl1.SelectedTab = f.TabPage4
+            Ui.Messages.Clear()
+            Dialogs(Sub() f.Button9.PerformClick(),
+                Work(Of FrmSenTopayroll)(Sub(d)
+                                             d.Button1.PerformClick()
+                                             Assert.Equal(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.เดือน, Ui.Messages.Last())
+                                             ' The income item ticked and kept as this transfer's setting
+                                             d.ds_Table.Tables("Incom").Select("IncomeAuto = 'MRI'")(0)("ck") = True
+                                             d.Button2.PerformClick()
+                                             Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+                                             Assert.Equal({"MRI"}, d.ds_Table.Tables("Incom").Rows.Cast(Of DataRow).Select(Function(r) r("IncomeAuto") & ""))
+                                             d.ccmYear1.Value = New Date(2025, 11, 1)
+                                             d.mccMonth1.Value = 11
+                                             d.ccmPeriod1.Text = "2"
+                                             d.ckTypeClr.Checked = True
+                                             d.Button1.PerformClick()
+                                             d.Button1.PerformClick()
+                                             Assert.Equal("MR001 350|MR002 125.5", Amounts())
+                                             d.ckTypeAdd.Checked = True
+                                             d.Button1.PerformClick()
+                                             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+                                         End Sub))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("MR001 700|MR002 251", Amounts())
+    End Sub
+
+    ''' <summary>PRT_AMount's MRI amounts of 2025/11 period 2.</summary>
+    Private Shared Function Amounts() As String
+        Return String.Join("|", SqlServerFixture.Table("SELECT PNT_Person.PersonCode, Amountmoney FROM PRT_AMount INNER JOIN PNT_Person ON PRT_AMount.PersonID = PNT_Person.PersonID " &
+            "WHERE AmountYear = 2025 AND AmountMonth = 11 AND AmountPeriod = 2 AND IncomeAuto = 'MRI' ORDER BY PNT_Person.PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1))))
+    End Function
 End Class
