@@ -6,6 +6,22 @@ Partial Public Class FrmSetServeice
     Dim ds_Table As New DataSet
     Dim da_Table As New Mydata(ModulClass.adoConn, "", "")
 
+    ''' <summary>
+    ''' Shows the company's service settings and its working employees in two lists: those not yet
+    ''' paid service (Person) and those who are (TAM_SETService), which btt1 to btt4 move between.
+    ''' </summary>
+    Private Sub FrmSetServeice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LoadData()
+        sqlStr = LoginTime.sqlPersonName_Only & ", TAM_SETService.Money_Service " & LoginTime.sqlForm & _
+            " INNER JOIN TAM_SETService ON PNT_Person.PersonID = TAM_SETService.PersonID " & LoginTime.L_Wh & " Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_SETService", False)
+        sqlStr = LoginTime.sqlPersonName_Only & LoginTime.sqlForm & LoginTime.L_Wh & _
+            " and PNT_Person.PersonID NOT IN (SELECT PersonID FROM TAM_SETService) Order by PNT_Person.PersonCode"
+        da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        gexPerson.SetDataBinding(ds_Table, "Person")
+        GridEX1.SetDataBinding(ds_Table, "TAM_SETService")
+    End Sub
+
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' Pushes any cell still being edited into the DataSet, so that edit counts as a modified
         ' row below.
@@ -47,7 +63,7 @@ Partial Public Class FrmSetServeice
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         Dim f As FrmSetBeh = New FrmSetBeh
         f.ShowDialog()
     End Sub
@@ -69,7 +85,7 @@ Partial Public Class FrmSetServeice
         Next
     End Sub
 
-    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         Me.Close()
     End Sub
 

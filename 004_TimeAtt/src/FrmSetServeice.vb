@@ -399,7 +399,7 @@ Partial Public Class FrmSetServeice
     ''' <summary>
     ''' Closing the form writes the five TAM_Service flags.
     ''' </summary>
-    Private Sub FrmSetServeice_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmSetServeice_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Save()
     End Sub
     ''' <summary>

@@ -5,7 +5,7 @@ Partial Public Class frmCalService
     Friend WithEvents CalendarCombo2 As Janus.Windows.CalendarCombo.CalendarCombo
     Friend WithEvents XtraProgressBar1 As GotXtraCC.XtraProgressBar
 
-    Dim L() As Double
+    Dim L(4) As Double
 
     Sub Cal_PTK()
         Dim Tcak As String

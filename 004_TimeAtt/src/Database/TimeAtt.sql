@@ -3001,6 +3001,22 @@ CREATE TABLE [dbo].[TAP_Logfile] (
 )
 GO
 
+-- UP_DB creates TAP_MainService (the service-pay run's month row) without Total_Dec, which frmCalService
+-- writes after each run and reads back; here with UP_DB's columns and Total_Dec.
+CREATE TABLE [dbo].[TAP_MainService] (
+	[MY_Service] [nvarchar](5) NOT NULL,
+	[MM_Service] [nvarchar](5) NOT NULL,
+	[PersonCount] [nvarchar](5) NULL,
+	[MoneyAll] [nvarchar](50) NULL,
+	[MoneyEmp] [nvarchar](50) NULL,
+	[M_Note] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[Day_base] [numeric](18, 0) NULL,
+	[Total_Dec] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_TAP_MainService] PRIMARY KEY CLUSTERED ([MY_Service], [MM_Service])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_ObmevikHoliday] (
 	[PersonID] [numeric](18, 0) NOT NULL,
 	[DateObmevik] [datetime] NOT NULL,
