@@ -252,7 +252,7 @@ Partial Public Class frmAddevaPL_FnCP
     ''' active person of the unit picked in MultiColumnCombo1, or of the whole company when none is picked.
     ''' </summary>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Dim sSQl As String = "SELECT PersonID FROM PNT_Person Where ResignStatus = 1 and ChkDeletePerson = 1 and ID_Company = " & LoginTime.ID_Company
+        Dim sSQl As String = "SELECT PersonID FROM PNT_Person Where ResignStatus = 1 and ChkDeletePerson = 1 and CompanyID = " & LoginTime.ID_Company
         If Trim(MultiColumnCombo1.Value & "") <> "" Then sSQl &= " and Cmb1ID = " & Val(MultiColumnCombo1.Value & "")
         For Each dr As DataRow In LoadCpTable("CPPerson", sSQl).Rows
             CAlautotimeCP(CInt(dr("PersonID")), LoginTime.ID_Company)

@@ -170,6 +170,33 @@ Partial Public Class frmImportAllowExp0
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the evaluation years, months and forms (EVM_Year, EVM_Month, EVM_SetEvolution) that the
+    ''' imports and exports are chosen by.
+    ''' </summary>
+    Private Sub frmImportAllowExp0_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        da_table.GetDataset(ds_table, "SELECT * FROM EVM_Year ORDER BY yea_nameT", "EVM_Year", False)
+        da_table.GetDataset(ds_table, "SELECT * FROM EVM_Month ORDER BY mon_id", "EVM_Month", False)
+        da_table.GetDataset(ds_table, "SELECT * FROM EVM_SetEvolution ORDER BY set_CODE", "EVM_SetEvolution", False)
+        cmbYear.SetDataBinding(ds_table, "EVM_Year")
+        MultiColumnCombo2.SetDataBinding(ds_table, "EVM_Year")
+        ccmMonth.SetDataBinding(ds_table, "EVM_Month")
+        MultiColumnCombo1.SetDataBinding(ds_table, "EVM_Month")
+        MultiColumnCombo3.SetDataBinding(ds_table, "EVM_SetEvolution")
+    End Sub
+
+    ''' <summary>
+    ''' The menu's "Import Excel KPI": the round to import for (GroupBox14) and the KPI import
+    ''' (GroupBox11) take the left-hand area.
+    ''' </summary>
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
+        GroupBox2.Visible = False
+        GroupBox9.Visible = False
+        GroupBox13.Visible = False
+        GroupBox14.Visible = True
+        GroupBox11.Visible = True
+    End Sub
+
     Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
@@ -204,6 +231,7 @@ Partial Public Class frmImportAllowExp0
             ' This renames the code in every row that has it, across all months, years and rounds,
             ' not only the ones shown.
             sql = "update  EVP_MainEvolutionBySeft set mev_code = '" & TextBox1.Text.Replace("'", "''") & "' Where mev_code ='" & MccOrga.Text.Replace("'", "''") & "'"
+            cExecute = New connExecute("")
             cExecute.sqlStr = sql
             cExecute.cmdConnection()
             cExecute.Transaction()
@@ -451,6 +479,7 @@ Partial Public Class frmImportAllowExp0
         End If
         If MessageBox.Show("ต้องการลบข้อมูลใช่ หรือไม่", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         Try
+            cExecute = New connExecute("")
             If CheckBox7.Checked Then
                 cExecute.sqlStr = " delete from EVP_Htime "
                 cExecute.cmdConnection()

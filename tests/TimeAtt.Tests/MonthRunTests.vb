@@ -47,31 +47,42 @@ Public Class MonthRunTests
         GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
     End Sub
 
-    Private Shared Function Work(Of T As Form)(ByVal action As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
-        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(CType(f, T)))
+    ''' <summary>A modal window to wait for and what to do on it.</summary>
+    Private Class [Step]
+        Public Name As String
+        Public Match As Func(Of Form, Boolean)
+        Public Work As Action(Of Form)
+    End Class
+
+    Private Shared Function Work(Of T As Form)(ByVal action As Action(Of T)) As [Step]
+        Return New [Step] With {.Name = GetType(T).Name, .Match = Function(f) TypeOf f Is T, .Work = Sub(f) action(CType(f, T))}
+    End Function
+
+    ''' <summary>The file dialog's own window, answered Open (its accept button) on the FileName the caller set on the dialog.</summary>
+    Private Shared Function FileChosen() As [Step]
+        Return New [Step] With {.Name = "file dialog", .Match = Function(f) f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm", .Work = Sub(f) f.AcceptButton.PerformClick()}
     End Function
 
     ''' <summary>
-    ''' Runs click and works on the modal windows it shows, one after another in the order given; each is closed
-    ''' after its work if still open. A failure in a work is thrown here.
+    ''' Runs click and works on the modal windows it shows, one after another in the order given (a work may open
+    ''' the next); each is closed after its work if still open. A failure in a work is thrown here.
     ''' </summary>
-    Private Shared Sub Dialogs(ByVal click As Action, ByVal ParamArray works() As KeyValuePair(Of Type, Action(Of Form)))
-        Dim pending As New Queue(Of KeyValuePair(Of Type, Action(Of Form)))(works)
+    Private Shared Sub Dialogs(ByVal click As Action, ByVal ParamArray steps() As [Step])
+        Dim pending As New Queue(Of [Step])(steps)
         Dim failure As Exception = Nothing
         Dim t As New Timer With {.Interval = 150}
         AddHandler t.Tick, Sub()
-                               Dim w = pending.Peek()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) w.Key.IsInstanceOfType(x) AndAlso x.Visible AndAlso x.Modal)
+                               If pending.Count = 0 Then Return
+                               Dim w As [Step] = pending.Peek()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) w.Match(x) AndAlso x.Visible AndAlso x.Modal)
                                If f Is Nothing Then Return
-                               t.Stop()
                                pending.Dequeue()
                                Try
-                                   w.Value.Invoke(f)
+                                   w.Work.Invoke(f)
                                Catch ex As Exception
-                                   failure = ex
+                                   If failure Is Nothing Then failure = ex
                                End Try
-                               If f.Visible Then f.Close()
-                               If pending.Count > 0 Then t.Start()
+                               If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.Close()
                            End Sub
         t.Start()
         Try
@@ -81,7 +92,7 @@ Public Class MonthRunTests
             t.Dispose()
         End Try
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-        Assert.True(pending.Count = 0, "not shown: " & String.Join(", ", pending.Select(Function(w) w.Key.Name)))
+        Assert.True(pending.Count = 0, "not shown: " & String.Join(", ", pending.Select(Function(w) w.Name)))
     End Sub
 
     ''' <summary>The main menu's item of that name at any depth (Mono's Items.Find does not look into drop-downs), made available.</summary>
@@ -262,5 +273,54 @@ Public Class MonthRunTests
             "WHERE Y_Service = '2025' AND M_Service = '11' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
         Dim m As DataRow = SqlServerFixture.Table("SELECT PersonCount, MoneyAll, MoneyEmp, Total_Dec FROM TAP_MainService WHERE MY_Service = '2025' AND MM_Service = '11'").Rows(0)
         Assert.Equal({"2", "12000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
+    End Sub
+
+    <Fact>
+    Public Sub An_evaluation_file_is_imported_for_both_employees()
+        People()
+        ' The evaluation system's year, month and form that the file names
+        SqlServerFixture.Run("INSERT INTO EVM_Year (yea_id, yea_nameT) VALUES (68, '2568')", "INSERT INTO EVM_Month (mon_id, mon_nameT) VALUES (11, 'พฤศจิกายน')",
+            "INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('KPI staff', 'MRK')")
+        ' In a folder of its own: the file dialog's view has no other files to go through
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-kpi-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "kpi.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("KPI")
+            Dim rows As Object()() = {
+                New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
+                New Object() {"MR001", "MR002", "MRK", "K1", "Attendance", 4, 50, 5, 200, "good", "t1", "m1"},
+                New Object() {"MR002", "MR001", "MRK", "K1", "Attendance", 3, 50, 5, 150, "fair", "t2", "m2"}}
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Try
+            Ui.Messages.Clear()
+            Dialogs(Sub() Menu("CommandBarButtonItem301").PerformClick(),
+                Work(Of EV)(Sub(ev)
+                                Dialogs(Sub() ev.Button6.PerformClick(),
+                                    Work(Of frmImportAllowExp0)(Sub(d)
+                                                                    d.Button27.PerformClick()
+                                                                    d.Button6.PerformClick()
+                                                                    Assert.Equal("กรุณาเลือกข้อมูล!!!", Ui.Messages.Last())
+                                                                    d.ccmMonth.Value = 11
+                                                                    d.cmbYear.Value = 68
+                                                                    d.Txtno.Text = "1"
+                                                                    d.OpenFileDialog1.FileName = file
+                                                                    Dialogs(Sub() d.Button6.PerformClick(), FileChosen())
+                                                                    Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
+                                                                End Sub))
+                            End Sub))
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+        Assert.Equal("MR001<MR002 K1 4 50 5 200 good|MR002<MR001 K1 3 50 5 150 fair", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, hes_point, hes_weigth, hev_Target, mev_sumpoint, Mev_remark " &
+            "FROM EVP_MainEvolutionBySeft m INNER JOIN PNT_Person p ON m.PersonID = p.PersonID INNER JOIN PNT_Person e ON m.mev_evl = e.PersonID " &
+            "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id WHERE s.set_CODE = 'MRK' AND m.yea_id = 68 AND m.mon_id = 11 AND m.mev_no = '1' ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & "<" & r(1) & " " & r(2) & " " & CDbl(r(3)) & " " & CDbl(r(4)) & " " & CDbl(r(5)) & " " & CDbl(r(6)) & " " & r(7))))
     End Sub
 End Class

@@ -617,6 +617,7 @@ CREATE TABLE [dbo].[EVP_MainEvolution] (
 GO
 
 CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
+	[mev_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[yea_id] [numeric](18, 0) NULL,
 	[mev_no] [varchar](50) NULL,
 	[mon_id] [numeric](18, 0) NULL,
@@ -628,7 +629,21 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[mev_sumpoint] [numeric](18, 2) NULL,
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
-	[mev_code] [nvarchar](50) NULL
+	[mev_code] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[mev_ceoapprove] [bit] NULL,
+	[mev_managerapprove] [bit] NULL,
+	[headname] [nvarchar](250) NULL,
+	[hev_Target] [numeric](18, 2) NULL,
+	[Mev_remark] [varchar](500) NULL,
+	[Tarmemo] [nvarchar](500) NULL,
+	[Ckmemo] [nvarchar](500) NULL,
+	[ex5] [nvarchar](250) NULL,
+	[ve4] [nvarchar](250) NULL,
+	[me3] [nvarchar](250) NULL,
+	[be2] [nvarchar](250) NULL,
+	[un1] [nvarchar](250) NULL,
+	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
 
