@@ -86,13 +86,13 @@ Partial Public Class frmAddevaPL_FnPHL
 #Region "ส่งอีเมล์ อีก เช็ค "
 
     Private Sub emailAddresses_Validated(ByVal sender As Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles txtFrom.Validated
 
         Me.erpEmailAddresses.SetError(CType(sender, TextBox), "")
     End Sub
 
     Private Sub emailAddresses_Validating(ByVal sender As Object, _
-        ByVal e As System.ComponentModel.CancelEventArgs)
+        ByVal e As System.ComponentModel.CancelEventArgs) Handles txtFrom.Validating
 
         Dim email As TextBox = CType(sender, TextBox)
         Try

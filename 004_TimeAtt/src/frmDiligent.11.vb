@@ -151,7 +151,7 @@ Partial Public Class frmDiligent
     Private Sub mcc_SelectGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_SelectGroup.Click
     End Sub
 
-    Private Sub CK_reduceLevel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CK_reduceLevel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_reduceLevel.CheckedChanged
         ' Only type 242 swaps the groups. Other types ignore this check box.
         If LoginTime.TypeProcess = 242 Then
             LoadSukichi()
