@@ -1301,7 +1301,7 @@ CREATE TABLE [dbo].[PRT_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[WorkB] [float] NULL,
