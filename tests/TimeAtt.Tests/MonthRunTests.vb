@@ -138,9 +138,9 @@ Public Class MonthRunTests
                 f.Button1.PerformClick()
                 Assert.Equal(TMsg.ประมวลผลวันทำงานสรุปต่องวดเสร็จเรียบร้อย, Ui.Messages.Last())
             End Sub)
-        Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, StatusType, WorkD, WorkH, OT1N_H, OT2N_H, OT2N_M, LateM, L1, LeaveIM FROM TAP_TimeSheet INNER JOIN PNT_Person ON TAP_TimeSheet.PersonID = PNT_Person.PersonID " &
+        Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, StatusType, WorkD, WorkH, OT1N_H, OT2N_H, OT2N_M, LateM, L1 FROM TAP_TimeSheet INNER JOIN PNT_Person ON TAP_TimeSheet.PersonID = PNT_Person.PersonID " &
             "WHERE TSYear = '2025' AND TSMonth = '11' AND TSPeriod = '1' ORDER BY PNT_Person.PersonCode")
-        Assert.Equal({"MR001|N|3|0|2|0|0|15|480", "MR002|N|2|0|0|1|30|30|0"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Take(9))))
+        Assert.Equal({"MR001|N|3|0|2|0|0|15|480", "MR002|N|2|0|0|1|30|30|0"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Sub
 
     <Fact>
