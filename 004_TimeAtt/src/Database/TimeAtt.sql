@@ -610,6 +610,19 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[mev_ceoapprove] [bit] NULL,
+	[mev_managerapprove] [bit] NULL,
+	[headname] [nvarchar](250) NULL,
+	[hev_Target] [numeric](18, 2) NULL,
+	[Mev_remark] [varchar](500) NULL,
+	[Tarmemo] [nvarchar](500) NULL,
+	[Ckmemo] [nvarchar](500) NULL,
+	[ex5] [nvarchar](250) NULL,
+	[ve4] [nvarchar](250) NULL,
+	[me3] [nvarchar](250) NULL,
+	[be2] [nvarchar](250) NULL,
+	[un1] [nvarchar](250) NULL,
 	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
@@ -1224,11 +1237,17 @@ CREATE TABLE [dbo].[PRT_AmountFix] (
 GO
 
 CREATE TABLE [dbo].[PRT_DataPay] (
-	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Period] [int] NULL,
 	[HourMProcess] [float] NULL,
 	[MonthProcessOT] [float] NULL,
 	[HourMProcessOT] [float] NULL,
+	[Period1] [bit] NULL,
+	[Period2] [bit] NULL,
+	[Period3] [bit] NULL,
+	[Period4] [bit] NULL,
+	[Period5] [bit] NULL,
+	[PeriodSP] [bit] NULL,
 	CONSTRAINT [PK_PRT_DataPay] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -1282,7 +1301,7 @@ CREATE TABLE [dbo].[PRT_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[WorkB] [float] NULL,
@@ -1936,8 +1955,8 @@ GO
 CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ID_Company] [numeric](18, 0) NULL,
 	[Diligent_Name] [nvarchar](250) NULL,
-	[ID_Diligent] [numeric](18, 0) NULL,
-	[Diligent_Type] [float] NULL,
+	[ID_Diligent] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Diligent_Type] [varchar](2) NULL,
 	[Diligent_B1] [float] NULL,
 	[Diligent_B2] [float] NULL,
 	[Diligent_B3] [float] NULL,
@@ -1950,26 +1969,26 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[Diligent_B10] [float] NULL,
 	[Diligent_B11] [float] NULL,
 	[Diligent_B12] [float] NULL,
-	[ck_L1] [int] NULL,
-	[ck_L2] [int] NULL,
-	[ck_L3] [int] NULL,
-	[ck_L4] [int] NULL,
-	[ck_L5] [int] NULL,
-	[ck_L6] [int] NULL,
-	[ck_L7] [int] NULL,
-	[ck_L8] [int] NULL,
-	[ck_L9] [int] NULL,
-	[ck_L10] [int] NULL,
-	[ck_L11] [int] NULL,
-	[ck_L12] [int] NULL,
-	[ck_L13] [int] NULL,
-	[ck_L14] [int] NULL,
-	[ck_L15] [int] NULL,
-	[ck_L16] [int] NULL,
-	[ck_L17] [int] NULL,
-	[ck_L18] [int] NULL,
-	[ck_L19] [int] NULL,
-	[ck_L20] [int] NULL,
+	[ck_L1] [bit] NULL,
+	[ck_L2] [bit] NULL,
+	[ck_L3] [bit] NULL,
+	[ck_L4] [bit] NULL,
+	[ck_L5] [bit] NULL,
+	[ck_L6] [bit] NULL,
+	[ck_L7] [bit] NULL,
+	[ck_L8] [bit] NULL,
+	[ck_L9] [bit] NULL,
+	[ck_L10] [bit] NULL,
+	[ck_L11] [bit] NULL,
+	[ck_L12] [bit] NULL,
+	[ck_L13] [bit] NULL,
+	[ck_L14] [bit] NULL,
+	[ck_L15] [bit] NULL,
+	[ck_L16] [bit] NULL,
+	[ck_L17] [bit] NULL,
+	[ck_L18] [bit] NULL,
+	[ck_L19] [bit] NULL,
+	[ck_L20] [bit] NULL,
 	[ck_Absent] [bit] NULL,
 	[Ck_Early] [bit] NULL,
 	[Ck_Earlybreak] [bit] NULL,
@@ -2039,7 +2058,8 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ManchineNopay] [float] NULL,
 	[LimitOT] [nvarchar](250) NULL,
 	[L] [float] NULL,
-	[_B] [nvarchar](250) NULL
+	[_B] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_SetDiligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
 )
 GO
 
@@ -2090,6 +2110,7 @@ CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[Name_Special1] [nvarchar](250) NULL,
 	[Name_Special2] [nvarchar](250) NULL,
 	[Name_Special3] [nvarchar](250) NULL,
+	[CKSumLateBeforcePeriod] [varchar](1) NULL,
 	CONSTRAINT [PK_TAM_SETUPCompany] PRIMARY KEY CLUSTERED ([ID_SetUpCompany])
 )
 GO
@@ -2875,6 +2896,8 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[Shift_B4] [float] NULL,
 	[Shift_B5] [float] NULL,
 	[Shift_B6] [float] NULL,
+	[ck_PerHour] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPerHourCompare] [bit] NOT NULL DEFAULT (0),
 	CONSTRAINT [PK_TAP_DataTime] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -2882,10 +2905,10 @@ GO
 CREATE TABLE [dbo].[TAP_Diligent] (
 	[ID_Diligent] [numeric](18, 0) NOT NULL,
 	[B_Diligent] [float] NULL,
-	[Diligent_Year] [int] NULL,
-	[Diligent_Period] [int] NULL,
-	[Diligent_Month] [int] NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[Diligent_Year] [int] NOT NULL,
+	[Diligent_Period] [int] NOT NULL,
+	[Diligent_Month] [int] NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
 	[Note2] [nvarchar](250) NULL,
@@ -2893,7 +2916,7 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[L] [float] NULL,
 	[LB] [float] NULL,
 	[C1] [float] NULL,
-	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
+	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([PersonID], [Diligent_Year], [Diligent_Month], [Diligent_Period])
 )
 GO
 
@@ -3034,6 +3057,22 @@ CREATE TABLE [dbo].[TAP_Logfile] (
 	[OldValue] [nvarchar](250) NULL,
 	[NewValue] [nvarchar](250) NULL,
 	[UserName] [nvarchar](250) NULL
+)
+GO
+
+-- UP_DB creates TAP_MainService (the service-pay run's month row) without Total_Dec, which frmCalService
+-- writes after each run and reads back; here with UP_DB's columns and Total_Dec.
+CREATE TABLE [dbo].[TAP_MainService] (
+	[MY_Service] [nvarchar](5) NOT NULL,
+	[MM_Service] [nvarchar](5) NOT NULL,
+	[PersonCount] [nvarchar](5) NULL,
+	[MoneyAll] [nvarchar](50) NULL,
+	[MoneyEmp] [nvarchar](50) NULL,
+	[M_Note] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[Day_base] [numeric](18, 0) NULL,
+	[Total_Dec] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_TAP_MainService] PRIMARY KEY CLUSTERED ([MY_Service], [MM_Service])
 )
 GO
 
@@ -3297,7 +3336,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[StatusType] [int] NULL,
+	[StatusType] [varchar](1) NULL,
 	[Tmp2] [int] NULL,
 	[Tmp3] [float] NULL,
 	[Tmp4] [float] NULL,
@@ -3340,7 +3379,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Tmp_Audit3] [float] NULL,
 	[Tmp_Audit4] [float] NULL,
 	[Tmp_Audit5] [float] NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[Tmp_Audit] [nvarchar](250) NULL,
@@ -3416,7 +3455,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Special3] [float] NULL,
 	[Special4] [float] NULL,
 	[SDate] [datetime] NULL,
-	[TDate] [nvarchar](200) NULL,
+	[TDate] [datetime] NULL,
 	[OTTDK_03H] [float] NULL,
 	[OTTDK_03M] [nvarchar](250) NULL,
 	[OTTDK_05H] [float] NULL,
@@ -3741,7 +3780,9 @@ GO
 -- HP_D and HP_M (working hours a day of daily and of monthly staff) must be "hh:mm": Load_Com
 -- splits them on ":" outside any Try when the user logs in. SumLeave1 and SumleaveOther are the days the
 -- annual and the other leave are counted from (frmConfigLeaveTime), read as dates: the year's first day.
-INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [SumLeave1], [SumleaveOther]) VALUES (1, '08:00', '08:00', 30, DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0))
+-- CKSumLateBeforcePeriod 'N': the month run counts lateness in the period's part before a salary change
+-- (frmConfigCompany's default, "ก่อนปรับ"); it compares the value outside any Try.
+INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [SumLeave1], [SumleaveOther], [CKSumLateBeforcePeriod]) VALUES (1, '08:00', '08:00', 30, DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), 'N')
 GO
 INSERT INTO [ADM_User] ([UserName], [Pwd], [WH_Person]) VALUES ('admin', 'admin', '')
 GO

@@ -1,0 +1,326 @@
+''' <summary>
+''' The month run, diligence, service pay, the payroll transfer and the allowance import, tried from the
+''' main menu on two employees of November 2025 (period 1, the 1st to the 15th).
+''' </summary>
+<Collection("db")>
+Public Class MonthRunTests
+    Private ReadOnly db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+    End Sub
+
+    ''' <summary>Two daily-paid employees MR001 and MR002 with their time and pay settings, once a run.</summary>
+    Private Shared Sub People()
+        If SqlServerFixture.Scalar("SELECT COUNT(*) FROM PNT_Person WHERE PersonCode LIKE 'MR%'") > 0 Then Return
+        SqlServerFixture.Run("INSERT INTO PNM_EmpType (EmpTypeCode, EmpTypeNameT) VALUES ('MR', 'Daily')",
+            "INSERT INTO TAM_SETPayMent (ID_Company, Pay_Year, Pay_Month, Pay_Period, Start_Date_D, End_Date_D, Start_OTDate_D, End_OTDate_D, Start_Date_M, End_Date_M, Start_OTDate_M, End_OTDate_M) " &
+            "VALUES (1, 2025, 11, 1, '2025-11-01', '2025-11-15', '2025-11-01', '2025-11-15', '2025-11-01', '2025-11-30', '2025-11-01', '2025-11-30')")
+        For Each code As String In {"MR001", "MR002"}
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate, EmpTypeID) " &
+                "SELECT '" & code & "', 'Name', '" & code & "', 1, 1, 1, 'D', 400, '2020-01-01', EmpTypeID FROM PNM_EmpType WHERE EmpTypeCode = 'MR'",
+                "INSERT INTO TAP_DataTime (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'",
+                "INSERT INTO PRT_DataPay (PersonID, Period1, Period2, Period3, Period4, Period5, PeriodSP) SELECT PersonID, 1, 1, 0, 0, 0, 0 FROM PNT_Person WHERE PersonCode = '" & code & "'")
+        Next
+        ' Day rows as the day process writes them (minutes): worked C_DayInc_D, late Late_TimeIn(_Cut), OT OTH1/OTH2, leave LeaveI1/LeaveD1
+        For Each d As String() In {
+                New String() {"MR001", "3", "480", "0", "120", "0", "0"}, New String() {"MR001", "4", "480", "15", "0", "0", "0"},
+                New String() {"MR001", "5", "480", "0", "0", "0", "0"}, New String() {"MR001", "6", "0", "0", "0", "0", "480"},
+                New String() {"MR002", "3", "480", "30", "0", "90", "0"}, New String() {"MR002", "4", "480", "0", "0", "0", "0"}}
+            SqlServerFixture.Run(DayRow(d(0), New Date(2025, 11, CInt(d(1))), d(2), d(3), d(4), d(5), d(6)))
+        Next
+    End Sub
+
+    ''' <summary>The MDI window of type T that the main-menu item opens.</summary>
+    Private Function Opened(Of T As Form)(ByVal name As String) As T
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Menu(name).PerformClick()
+        Application.DoEvents()
+        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
+        Return f
+    End Function
+
+    ''' <summary>Clicks the toolbar button with that Tag (1 add, 2 edit, 4 save ...).</summary>
+    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal tag As Integer)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
+    End Sub
+
+    ''' <summary>A modal window to wait for and what to do on it.</summary>
+    Private Class [Step]
+        Public Name As String
+        Public Match As Func(Of Form, Boolean)
+        Public Work As Action(Of Form)
+    End Class
+
+    Private Shared Function Work(Of T As Form)(ByVal action As Action(Of T)) As [Step]
+        Return New [Step] With {.Name = GetType(T).Name, .Match = Function(f) TypeOf f Is T, .Work = Sub(f) action(CType(f, T))}
+    End Function
+
+    ''' <summary>The file dialog's own window, answered Open (its accept button) on the FileName the caller set on the dialog.</summary>
+    Private Shared Function FileChosen() As [Step]
+        Return New [Step] With {.Name = "file dialog", .Match = Function(f) f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm", .Work = Sub(f) f.AcceptButton.PerformClick()}
+    End Function
+
+    ''' <summary>
+    ''' Runs click and works on the modal windows it shows, one after another in the order given (a work may open
+    ''' the next); each is closed after its work if still open. A failure in a work is thrown here.
+    ''' </summary>
+    Private Shared Sub Dialogs(ByVal click As Action, ByVal ParamArray steps() As [Step])
+        Dim pending As New Queue(Of [Step])(steps)
+        Dim failure As Exception = Nothing
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               If pending.Count = 0 Then Return
+                               Dim w As [Step] = pending.Peek()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) w.Match(x) AndAlso x.Visible AndAlso x.Modal)
+                               If f Is Nothing Then Return
+                               pending.Dequeue()
+                               Try
+                                   w.Work.Invoke(f)
+                               Catch ex As Exception
+                                   If failure Is Nothing Then failure = ex
+                               End Try
+                               If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.Close()
+                           End Sub
+        t.Start()
+        Try
+            click()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.True(pending.Count = 0, "not shown: " & String.Join(", ", pending.Select(Function(w) w.Name)))
+    End Sub
+
+    ''' <summary>The main menu's item of that name at any depth (Mono's Items.Find does not look into drop-downs), made available.</summary>
+    Private Function Menu(ByVal name As String) As ToolStripMenuItem
+        Dim it As ToolStripMenuItem = Find(Ui.AllControls(db.Main).OfType(Of MenuStrip)().First().Items, name)
+        Assert.True(it IsNot Nothing, "no menu item " & name)
+        it.Available = True
+        Return it
+    End Function
+
+    Private Shared Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
+        For Each it As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+            Dim found As ToolStripMenuItem = If(it.Name = name, it, Find(it.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function DayRow(ByVal code As String, ByVal day As Date, ByVal work As String, ByVal late As String, ByVal ot1 As String, ByVal ot2 As String, ByVal leave As String) As String
+        Dim zeros As String() = {"Late_TimeIn_Break", "Beforce_TimeOut", "Beforce_TimeOut_Break", "ckNo_TimeIn", "ckNo_TimeOut", "OTH3", "OTH4", "OTH5", "OTH6", "OTHB",
+            "LeaveI2", "LeaveD2", "LeaveI3", "LeaveD3", "LeaveI4", "LeaveD4", "LeaveI5", "LeaveD5", "TLeaveI", "C_DayH_D", "C_DayAbs_D", "Day_Food", "Day_Wages",
+            "Day_FoodOT", "Day_Food_OverOT", "Beforce_TimeOut_Cut", "C_Late", "C_Beforce", "Special1", "Special2", "Special3", "Special4", "Ck_Day_Dec"}
+        Return "INSERT INTO TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TypeOT, C_DayInc_D, Late_TimeIn, Late_TimeIn_Cut, OTH1, OTH2, LeaveI1, LeaveD1, TLeaveD, " & String.Join(", ", zeros) & ") " &
+            "SELECT PersonID, '" & day.ToString("yyyy-MM-dd") & "', '1', 'D1', 'N', " &
+            work & ", " & late & ", " & late & ", " & ot1 & ", " & ot2 & ", " & leave & ", 0, " & leave & ", " & String.Join(", ", zeros.Select(Function(z) "0")) & " FROM PNT_Person WHERE PersonCode = '" & code & "'"
+    End Function
+
+    <Fact>
+    Public Sub The_month_run_sums_the_day_rows_into_the_time_sheet()
+        People()
+        Ui.Messages.Clear()
+        Ui.WhileShown(Of frmProcessMonth)(Sub() Menu("CommandBarButtonItem26").PerformClick(),
+            Sub(f)
+                f.ccmYear.Value = New Date(2025, 11, 1)
+                f.Button1.PerformClick()
+                Assert.Contains(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.เดือน, Ui.Messages)
+                f.mccMonth.Value = 11
+                f.ccmPeriod.SelectedIndex = 0
+                Assert.Equal(New Date(2025, 11, 15), f.ccb_D2.Value.Date)
+                f.rdb_IDEmp.Checked = True
+                f.txtEmp.Text = "MR001,MR002"
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal(TMsg.ประมวลผลวันทำงานสรุปต่องวดเสร็จเรียบร้อย, Ui.Messages.Last())
+            End Sub)
+        Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, StatusType, WorkD, WorkH, OT1N_H, OT2N_H, OT2N_M, LateM, L1 FROM TAP_TimeSheet INNER JOIN PNT_Person ON TAP_TimeSheet.PersonID = PNT_Person.PersonID " &
+            "WHERE TSYear = '2025' AND TSMonth = '11' AND TSPeriod = '1' ORDER BY PNT_Person.PersonCode")
+        Assert.Equal({"MR001|N|3|0|2|0|0|15|480", "MR002|N|2|0|0|1|30|30|0"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+    End Sub
+
+    <Fact>
+    Public Sub A_diligence_rule_is_saved_and_worked_out_for_both_employees()
+        People()
+        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Dim rule As DataRow
+        Try
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, 1)
+            f.TXT_DiligentName.Text = "MR no leave 1"
+            f.rdb1.Checked = True
+            f.txt_FF1.Text = "500"
+            f.CheckBox1.Checked = True
+            Tool(f.tlbMenubar, 4)
+            Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+            rule = SqlServerFixture.Table("SELECT ID_Diligent, Diligent_Type, Diligent_B1, ck_L1 FROM TAM_SetDiligent WHERE Diligent_Name = 'MR no leave 1'").Rows(0)
+            Assert.Equal({"F", "500", "True"}, {rule("Diligent_Type") & "", rule("Diligent_B1") & "", rule("ck_L1") & ""})
+            ' Button1: the employees without a rule are given this one (frmselectDiligent), then the period is worked out
+            Ui.Messages.Clear()
+            Dialogs(Sub() f.Button1.PerformClick(),
+                Work(Of frmselectDiligent)(Sub(d)
+                                               d.Button1.PerformClick()
+                                               d.mccShift.Value = rule("ID_Diligent")
+                                               d.Button1.PerformClick()
+                                           End Sub),
+                Work(Of frmCalDiligent)(Sub(d)
+                                            d.ccbStart.Value = New Date(2025, 11, 1)
+                                            d.ccbEnd.Value = New Date(2025, 11, 15)
+                                            d.numYear.Value = 2025 : d.numMonth.Value = 11 : d.numPeriod.Value = 1
+                                            d.numYear1.Value = 2025 : d.numMonth1.Value = 10 : d.numPeriod1.Value = 1
+                                            d.btnProcess.PerformClick()
+                                        End Sub))
+            Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาเลือกกลุ่มเบี้ยขยัน"))
+            Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+        Finally
+            f.Close()
+        End Try
+        Dim t As DataTable = SqlServerFixture.Table("SELECT PNT_Person.PersonCode, TAP_Diligent.ID_Diligent, B_Diligent FROM TAP_Diligent INNER JOIN PNT_Person ON TAP_Diligent.PersonID = PNT_Person.PersonID " &
+            "WHERE Diligent_Year = 2025 AND Diligent_Month = 11 AND Diligent_Period = 1 AND PNT_Person.PersonCode LIKE 'MR%' ORDER BY PNT_Person.PersonCode")
+        Assert.Equal({"MR001|0", "MR002|500"}, t.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(2)))
+        Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(rule("ID_Diligent"), r(1)))
+    End Sub
+
+    <Fact>
+    Public Sub The_payroll_transfer_writes_the_holiday_diligence_of_both_employees()
+        People()
+        ' Holiday diligence (ElnoZo_Sp2) of period 2 as the diligence calculation writes it, and the payroll's items
+        SqlServerFixture.Run("INSERT INTO PR_ConfigIncome (IncomeAuto, IncomeCode, ID_Company, IncomeShow, IncomeCodeFix, IncomeType, IncomeNameT) VALUES ('MRI', 'MRI', 1, 1, '1', 'A', 'Holiday diligence')",
+            "INSERT INTO PR_ConfigIncome (IncomeAuto, IncomeCode, ID_Company, IncomeShow, IncomeCodeFix, IncomeType, IncomeNameT) VALUES ('MRE', 'MRE', 1, 1, '1', 'E', 'Other deduction')")
+        For Each p As String() In {New String() {"MR001", "350"}, New String() {"MR002", "125.5"}}
+            SqlServerFixture.Run("INSERT INTO TAP_Diligent (PersonID, Diligent_Year, Diligent_Month, Diligent_Period, ID_Diligent, B_Diligent, B_Level, Note1, Note2, SP_Brilanix, ElnoZo_Sp1, ElnoZo_Sp2) " &
+                "SELECT PersonID, 2025, 11, 2, 0, 0, 0, '', '', 0, 0, " & p(1) & " FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
+        Next
+        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Try
+            f.ccmYear.Value = New Date(2025, 11, 1)
+            f.mccMonth.Value = 11
+            f.ccmPeriod.Text = "2"
+            f.rdb_All.Checked = True
+            f.TabControl1.SelectedTab = f.TabPage4
+            Ui.Messages.Clear()
+            Dialogs(Sub() f.Button9.PerformClick(),
+                Work(Of FrmSenTopayroll)(Sub(d)
+                                             d.Button1.PerformClick()
+                                             Assert.Equal(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.เดือน, Ui.Messages.Last())
+                                             ' The income item ticked and kept as this transfer's setting
+                                             d.ds_Table.Tables("Incom").Select("IncomeAuto = 'MRI'")(0)("ck") = True
+                                             d.Button2.PerformClick()
+                                             Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+                                             Assert.Equal({"MRI"}, d.ds_Table.Tables("Incom").Rows.Cast(Of DataRow).Select(Function(r) r("IncomeAuto") & ""))
+                                             d.ccmYear1.Value = New Date(2025, 11, 1)
+                                             d.mccMonth1.Value = 11
+                                             d.ccmPeriod1.Text = "2"
+                                             d.ckTypeClr.Checked = True
+                                             d.Button1.PerformClick()
+                                             d.Button1.PerformClick()
+                                             Assert.Equal("MR001 350|MR002 125.5", Amounts())
+                                             d.ckTypeAdd.Checked = True
+                                             d.Button1.PerformClick()
+                                             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+                                         End Sub))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("MR001 700|MR002 251", Amounts())
+    End Sub
+
+    ''' <summary>PRT_AMount's MRI amounts of 2025/11 period 2.</summary>
+    Private Shared Function Amounts() As String
+        Return String.Join("|", SqlServerFixture.Table("SELECT PNT_Person.PersonCode, Amountmoney FROM PRT_AMount INNER JOIN PNT_Person ON PRT_AMount.PersonID = PNT_Person.PersonID " &
+            "WHERE AmountYear = 2025 AND AmountMonth = 11 AND AmountPeriod = 2 AND IncomeAuto = 'MRI' ORDER BY PNT_Person.PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1))))
+    End Function
+
+    <Fact>
+    Public Sub The_service_pay_run_splits_the_money_less_each_ones_late_and_leave_minutes()
+        People()
+        Dim f As frmCalService = Opened(Of frmCalService)("CommandBarButtonItem150")
+        Try
+            ' Button2 (FrmSetServeice): MR001 and MR002 are paid service, less their late and leave minutes
+            Dialogs(Sub() f.Button2.PerformClick(),
+                Work(Of FrmSetServeice)(Sub(d)
+                                            Dim cm As CurrencyManager = CType(d.BindingContext(d.gexPerson.DataSource, d.gexPerson.DataMember), CurrencyManager)
+                                            For Each code As String In {"MR001", "MR002"}
+                                                cm.Position = cm.List.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("PersonCode") & "" = code)
+                                                d.btt1.PerformClick()
+                                            Next
+                                            d.ckLate.Checked = True
+                                            d.ckLeave.Checked = True
+                                        End Sub))
+            Assert.Equal("MR001 MR002", String.Join(" ", SqlServerFixture.Table("SELECT PersonCode FROM TAM_SETService INNER JOIN PNT_Person ON TAM_SETService.PersonID = PNT_Person.PersonID WHERE PersonCode LIKE 'MR%' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            f.ccmYear.Value = New Date(2025, 11, 1)
+            f.mccMonth.Value = 11
+            f.CalendarCombo1.Value = New Date(2025, 11, 1)
+            f.CalendarCombo2.Value = New Date(2025, 11, 15)
+            f.TextBox1.Text = "12000"
+            f.TextBox3.Text = "30"
+            f.TextBox5.Text = "218.75"
+            f.rdb_IDEmp.Checked = True
+            f.mccS_Emp.Text = "MR001"
+            f.mccE_Emp.Text = "MR002"
+            Ui.Messages.Clear()
+            f.Button1.PerformClick()
+            Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+        Finally
+            f.Close()
+        End Try
+        ' 6000 each; a minute is 6000 / 30 days / 480 minutes: MR001 15 late + 480 leave, MR002 30 late
+        Assert.Equal("MR001 5793.75|MR002 5987.5", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, Money_Service FROM TMP_Service INNER JOIN PNT_Person ON TMP_Service.PersonID = PNT_Person.PersonID " &
+            "WHERE Y_Service = '2025' AND M_Service = '11' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
+        Dim m As DataRow = SqlServerFixture.Table("SELECT PersonCount, MoneyAll, MoneyEmp, Total_Dec FROM TAP_MainService WHERE MY_Service = '2025' AND MM_Service = '11'").Rows(0)
+        Assert.Equal({"2", "12000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
+    End Sub
+
+    <Fact>
+    Public Sub An_evaluation_file_is_imported_for_both_employees()
+        People()
+        ' The evaluation system's year, month and form that the file names
+        SqlServerFixture.Run("INSERT INTO EVM_Year (yea_id, yea_nameT) VALUES (68, '2568')", "INSERT INTO EVM_Month (mon_id, mon_nameT) VALUES (11, 'พฤศจิกายน')",
+            "INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('KPI staff', 'MRK')")
+        ' In a folder of its own: the file dialog's view has no other files to go through
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-kpi-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "kpi.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("KPI")
+            Dim rows As Object()() = {
+                New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
+                New Object() {"MR001", "MR002", "MRK", "K1", "Attendance", 4, 50, 5, 200, "good", "t1", "m1"},
+                New Object() {"MR002", "MR001", "MRK", "K1", "Attendance", 3, 50, 5, 150, "fair", "t2", "m2"}}
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Try
+            Ui.Messages.Clear()
+            Dialogs(Sub() Menu("CommandBarButtonItem301").PerformClick(),
+                Work(Of EV)(Sub(ev)
+                                Dialogs(Sub() ev.Button6.PerformClick(),
+                                    Work(Of frmImportAllowExp0)(Sub(d)
+                                                                    d.Button27.PerformClick()
+                                                                    d.Button6.PerformClick()
+                                                                    Assert.Equal("กรุณาเลือกข้อมูล!!!", Ui.Messages.Last())
+                                                                    d.ccmMonth.Value = 11
+                                                                    d.cmbYear.Value = 68
+                                                                    d.Txtno.Text = "1"
+                                                                    d.OpenFileDialog1.FileName = file
+                                                                    Dialogs(Sub() d.Button6.PerformClick(), FileChosen())
+                                                                    Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
+                                                                End Sub))
+                            End Sub))
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+        Assert.Equal("MR001<MR002 K1 4 50 5 200 good|MR002<MR001 K1 3 50 5 150 fair", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, hes_point, hes_weigth, hev_Target, mev_sumpoint, Mev_remark " &
+            "FROM EVP_MainEvolutionBySeft m INNER JOIN PNT_Person p ON m.PersonID = p.PersonID INNER JOIN PNT_Person e ON m.mev_evl = e.PersonID " &
+            "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id WHERE s.set_CODE = 'MRK' AND m.yea_id = 68 AND m.mon_id = 11 AND m.mev_no = '1' ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & "<" & r(1) & " " & r(2) & " " & CDbl(r(3)) & " " & CDbl(r(4)) & " " & CDbl(r(5)) & " " & CDbl(r(6)) & " " & r(7))))
+    End Sub
+End Class
