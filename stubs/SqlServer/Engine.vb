@@ -39,7 +39,8 @@ Public Class Engine
             If Not DatabaseNames.Contains(name, StringComparer.OrdinalIgnoreCase) Then DatabaseNames.Add(name)
             Spid = nextSpid : nextSpid += 1
         End SyncLock
-        conn = New SqliteConnection("Data Source=" & DatabaseFile(name) & ";Default Timeout=30")
+        ' no pooling: each session starts on a SQLite connection of its own, without another session's temp views and tables
+        conn = New SqliteConnection("Data Source=" & DatabaseFile(name) & ";Default Timeout=30;Pooling=False")
         conn.Open()
         Values.Register(conn, Me)
         Run("PRAGMA journal_mode=WAL")
@@ -240,9 +241,14 @@ Public Class Engine
                     Return
                 End If
                 Dim sql = Expr(u, Me)
-                Dim res = Run(sql)
-                If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
-                results.Add(res)
+                selectToks = If(first = "SELECT", u, Nothing)
+                Try
+                    Dim res = Run(sql)
+                    If Browse AndAlso TypeOf res Is ResultSet Then res = WithHiddenKeys(sql, DirectCast(res, ResultSet))
+                    results.Add(res)
+                Finally
+                    selectToks = Nothing
+                End Try
             Case "INSERT"
                 If second = "BULK" Then
                     ' INSERT BULK table (columns): the rows follow in a bulk load message
@@ -687,9 +693,10 @@ Public Class Engine
             cmd.CommandText = sql
             If t IsNot Nothing Then cmd.Parameters.AddWithValue("@__t", t)
             If t2 IsNot Nothing Then cmd.Parameters.AddWithValue("@__u", t2)
-            For Each m As Match In Regex.Matches(sql, "@\w+")
+            ' an @ inside a string or a quoted name is text, not a variable
+            For Each m As Match In Regex.Matches(sql, "'(?:[^']|'')*'|""(?:[^""]|"""")*""|@\w+")
                 Dim n = m.Value
-                If cmd.Parameters.Contains(n) Then Continue For
+                If Not n.StartsWith("@") OrElse cmd.Parameters.Contains(n) Then Continue For
                 Dim v As Object
                 Select Case n.ToLowerInvariant()
                     Case "@__identity", "@__scope_identity" : v = identityValue
@@ -708,7 +715,7 @@ Public Class Engine
             Next
             Using r = cmd.ExecuteReader()
                 If r.FieldCount = 0 Then Return New StatementDone With {.Count = r.RecordsAffected}
-                If Not plain Then Return ReadResult(r)
+                If Not plain Then Return ReadResult(r, sql)
                 ' the server's own look-ups: values only
                 Dim rs As New ResultSet
                 While r.Read()
@@ -721,8 +728,13 @@ Public Class Engine
         End Using
     End Function
 
-    Private Function ReadResult(r As SqliteDataReader) As ResultSet
+    Private Function ReadResult(r As SqliteDataReader, sql As String) As ResultSet
         Dim rs As New ResultSet With {.Browse = Browse}
+        ' rows of DISTINCT, GROUP BY and UNION stand for no table's rows: SQL Server marks no key columns there
+        Dim noKeys = Regex.IsMatch(sql, "\b(DISTINCT|GROUP\s+BY|UNION)\b", RegexOptions.IgnoreCase)
+        ' a column of a table that an outer join adds may come back NULL
+        Dim outerTables = Regex.Matches(sql, "\b(?:LEFT|RIGHT|FULL)\s+(?:OUTER\s+)?JOIN\s+[(\s]*""?([\w#]+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList()
+        Dim allOuter = Regex.IsMatch(sql, "\b(RIGHT|FULL)\s+(OUTER\s+)?JOIN\b", RegexOptions.IgnoreCase)
         Dim schema = r.GetSchemaTable()
         Dim declared As New List(Of Boolean)
         Dim tables As New Dictionary(Of String, ResultSet)(StringComparer.OrdinalIgnoreCase)
@@ -741,9 +753,9 @@ Public Class Engine
             Dim info = If(c.Table = "", Nothing, tables(c.Table).Rows.Find(Function(x) CStr(x(0)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)))
             declared.Add(info IsNot Nothing AndAlso c.SetType(Values.ToText(info(1))))
             If declared(i) Then
-                c.Key = CLng(info(3)) > 0
+                c.Key = CLng(info(3)) > 0 AndAlso Not noKeys
                 c.Identity = TypeOf info(4) Is String AndAlso CStr(info(4)).Equals(c.BaseColumn, StringComparison.OrdinalIgnoreCase)
-                c.Nullable = Not (c.Key OrElse c.Identity OrElse CLng(info(2)) = 1)
+                c.Nullable = Not ((c.Key OrElse c.Identity OrElse CLng(info(2)) = 1) AndAlso Not (allOuter OrElse outerTables.Contains(c.Table, StringComparer.OrdinalIgnoreCase)))
             End If
             rs.Columns.Add(c)
         Next
@@ -754,11 +766,23 @@ Public Class Engine
                 rs.Rows.Add(vals)
             End While
         End If
+        Dim textNames As HashSet(Of String) = Nothing
         For i = 0 To rs.Columns.Count - 1
-            If Not declared(i) OrElse Not Fits(rs, i) Then rs.Columns(i).Infer(rs.Rows, i)
+            If Not declared(i) OrElse Not Fits(rs, i) Then
+                rs.Columns(i).Infer(rs.Rows, i)
+                ' no value to tell the type by: an item of strings joined by +, a string or a text function is text, as SQL Server types it
+                Dim k = i
+                If selectToks IsNot Nothing AndAlso rs.Rows.All(Function(row) Values.IsNull(row(k))) Then
+                    If textNames Is Nothing Then textNames = TextItems(selectToks, Me)
+                    If textNames.Contains(rs.Columns(k).Name) Then rs.Columns(k).Kind = ColKind.NVarChar : rs.Columns(k).Size = 8000
+                End If
+            End If
         Next
         Return rs
     End Function
+
+    ' the client's SELECT whose result is being read
+    Private selectToks As List(Of Tok)
 
     ''' <summary>Whether every value of a column can be sent as the column's declared type.</summary>
     Private Shared Function Fits(rs As ResultSet, i As Integer) As Boolean
@@ -811,22 +835,39 @@ Public Class Engine
         Return schemaName
     End Function
 
-    ''' <summary>The declared type of a column name, where every table that has it agrees ("" when they differ).</summary>
-    Public Function ColumnType(name As String) As String
+    ''' <summary>The declared type of a column: the named table's when it has the column, else where every table that has
+    ''' it agrees ("text" when they differ but all hold text, "" when they differ otherwise; untyped view columns tell nothing).</summary>
+    Public Function ColumnType(name As String, Optional table As String = Nothing) As String
+        ' another session may have changed the tables since they were read
+        Using cmd = conn.CreateCommand()
+            cmd.CommandText = "PRAGMA schema_version"
+            Dim version = CLng(cmd.ExecuteScalar())
+            If version <> textColumnsVersion Then textColumns = Nothing : textColumnsVersion = version
+        End Using
         If textColumns Is Nothing Then
             textColumns = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Dim rs = DirectCast(Run("SELECT p.name, lower(p.type) FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
+            Dim rs = DirectCast(Run("SELECT p.name, lower(p.type), m.name FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')", True), ResultSet)
             For Each row In rs.Rows
                 Dim n = CStr(row(0)), t = Values.ToText(row(1)).Replace(" real", "")
-                textColumns(n) = If(textColumns.ContainsKey(n) AndAlso textColumns(n) <> t, "", t)
+                textColumns(CStr(row(2)) & "." & n) = t
+                If t = "" Then Continue For
+                If textColumns.ContainsKey(n) AndAlso textColumns(n) <> t Then t = If(IsText(textColumns(n)) AndAlso IsText(t), "text", "")
+                textColumns(n) = t
             Next
         End If
         Dim r As String = Nothing
+        If table IsNot Nothing AndAlso textColumns.TryGetValue(table & "." & name, r) Then Return r
         Return If(textColumns.TryGetValue(name, r), r, "")
     End Function
 
-    Public Function IsTextColumn(name As String) As Boolean
-        Return Regex.IsMatch(ColumnType(name), "char|text")
+    Private textColumnsVersion As Long = -1
+
+    Private Shared Function IsText(type As String) As Boolean
+        Return Regex.IsMatch(type, "char|text")
+    End Function
+
+    Public Function IsTextColumn(name As String, Optional table As String = Nothing) As Boolean
+        Return IsText(ColumnType(name, table))
     End Function
 
     Public Function IsTextVariable(name As String) As Boolean

@@ -610,6 +610,19 @@ CREATE TABLE [dbo].[EVP_MainEvolutionBySeft] (
 	[hes_weigth] [numeric](18, 2) NULL,
 	[hes_point] [numeric](18, 2) NULL,
 	[mev_code] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[mev_ceoapprove] [bit] NULL,
+	[mev_managerapprove] [bit] NULL,
+	[headname] [nvarchar](250) NULL,
+	[hev_Target] [numeric](18, 2) NULL,
+	[Mev_remark] [varchar](500) NULL,
+	[Tarmemo] [nvarchar](500) NULL,
+	[Ckmemo] [nvarchar](500) NULL,
+	[ex5] [nvarchar](250) NULL,
+	[ve4] [nvarchar](250) NULL,
+	[me3] [nvarchar](250) NULL,
+	[be2] [nvarchar](250) NULL,
+	[un1] [nvarchar](250) NULL,
 	CONSTRAINT [PK_EVP_MainEvolutionBySeft] PRIMARY KEY CLUSTERED ([mev_id])
 )
 GO
@@ -680,12 +693,12 @@ CREATE TABLE [dbo].[grp_job] (
 	[startdate] [datetime] NULL,
 	[enddate] [datetime] NULL,
 	[budget] [float] NULL,
-	[JobCostName_1] [numeric](18, 2) NULL,
-	[JobCostName_2] [numeric](18, 2) NULL,
-	[JobCostName_3] [numeric](18, 2) NULL,
-	[JobCostName_4] [numeric](18, 2) NULL,
-	[JobCostName_5] [numeric](18, 2) NULL,
-	[JobCostName_6] [numeric](18, 2) NULL,
+	[JobCostName_1] [nvarchar](250) NULL,
+	[JobCostName_2] [nvarchar](250) NULL,
+	[JobCostName_3] [nvarchar](250) NULL,
+	[JobCostName_4] [nvarchar](250) NULL,
+	[JobCostName_5] [nvarchar](250) NULL,
+	[JobCostName_6] [nvarchar](250) NULL,
 	[JobCost_1] [numeric](18, 2) NULL,
 	[JobCost_2] [numeric](18, 2) NULL,
 	[JobCost_3] [numeric](18, 2) NULL,
@@ -694,7 +707,7 @@ CREATE TABLE [dbo].[grp_job] (
 	[JobCost_6] [numeric](18, 2) NULL,
 	[CancelDate] [datetime] NULL,
 	[Email] [nvarchar](250) NULL,
-	[Ck_status] [int] NULL,
+	[Ck_status] [nvarchar](250) NULL,
 	[SocialRateMoney_bydep] [numeric](18, 2) NULL,
 	[RateMoney_bydepPer12] [numeric](18, 2) NULL,
 	CONSTRAINT [PK_grp_job] PRIMARY KEY CLUSTERED ([jobid])
@@ -703,8 +716,7 @@ GO
 
 CREATE TABLE [dbo].[GRP_JobPerson] (
 	[PersonID] [numeric](18, 0) NULL,
-	[JobID] [numeric](18, 0) NULL,
-	[companyid] [numeric](18, 0) NULL
+	[JobID] [numeric](18, 0) NULL
 )
 GO
 
@@ -1119,10 +1131,11 @@ CREATE TABLE [dbo].[PNT_Person] (
 GO
 
 CREATE TABLE [dbo].[PNT_PersonDetail] (
-	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Email] [nvarchar](250) NULL,
 	[NationalityID] [numeric](18, 0) NULL,
 	[Tel] [nvarchar](250) NULL,
+	[ScoreOfEachPart] [nvarchar](50) NULL,
 	CONSTRAINT [PK_PNT_PersonDetail] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -1224,11 +1237,17 @@ CREATE TABLE [dbo].[PRT_AmountFix] (
 GO
 
 CREATE TABLE [dbo].[PRT_DataPay] (
-	[PersonID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[Period] [int] NULL,
 	[HourMProcess] [float] NULL,
 	[MonthProcessOT] [float] NULL,
 	[HourMProcessOT] [float] NULL,
+	[Period1] [bit] NULL,
+	[Period2] [bit] NULL,
+	[Period3] [bit] NULL,
+	[Period4] [bit] NULL,
+	[Period5] [bit] NULL,
+	[PeriodSP] [bit] NULL,
 	CONSTRAINT [PK_PRT_DataPay] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -1282,7 +1301,7 @@ CREATE TABLE [dbo].[PRT_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[WorkB] [float] NULL,
@@ -1936,8 +1955,8 @@ GO
 CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ID_Company] [numeric](18, 0) NULL,
 	[Diligent_Name] [nvarchar](250) NULL,
-	[ID_Diligent] [numeric](18, 0) NULL,
-	[Diligent_Type] [float] NULL,
+	[ID_Diligent] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[Diligent_Type] [varchar](2) NULL,
 	[Diligent_B1] [float] NULL,
 	[Diligent_B2] [float] NULL,
 	[Diligent_B3] [float] NULL,
@@ -1950,26 +1969,26 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[Diligent_B10] [float] NULL,
 	[Diligent_B11] [float] NULL,
 	[Diligent_B12] [float] NULL,
-	[ck_L1] [int] NULL,
-	[ck_L2] [int] NULL,
-	[ck_L3] [int] NULL,
-	[ck_L4] [int] NULL,
-	[ck_L5] [int] NULL,
-	[ck_L6] [int] NULL,
-	[ck_L7] [int] NULL,
-	[ck_L8] [int] NULL,
-	[ck_L9] [int] NULL,
-	[ck_L10] [int] NULL,
-	[ck_L11] [int] NULL,
-	[ck_L12] [int] NULL,
-	[ck_L13] [int] NULL,
-	[ck_L14] [int] NULL,
-	[ck_L15] [int] NULL,
-	[ck_L16] [int] NULL,
-	[ck_L17] [int] NULL,
-	[ck_L18] [int] NULL,
-	[ck_L19] [int] NULL,
-	[ck_L20] [int] NULL,
+	[ck_L1] [bit] NULL,
+	[ck_L2] [bit] NULL,
+	[ck_L3] [bit] NULL,
+	[ck_L4] [bit] NULL,
+	[ck_L5] [bit] NULL,
+	[ck_L6] [bit] NULL,
+	[ck_L7] [bit] NULL,
+	[ck_L8] [bit] NULL,
+	[ck_L9] [bit] NULL,
+	[ck_L10] [bit] NULL,
+	[ck_L11] [bit] NULL,
+	[ck_L12] [bit] NULL,
+	[ck_L13] [bit] NULL,
+	[ck_L14] [bit] NULL,
+	[ck_L15] [bit] NULL,
+	[ck_L16] [bit] NULL,
+	[ck_L17] [bit] NULL,
+	[ck_L18] [bit] NULL,
+	[ck_L19] [bit] NULL,
+	[ck_L20] [bit] NULL,
 	[ck_Absent] [bit] NULL,
 	[Ck_Early] [bit] NULL,
 	[Ck_Earlybreak] [bit] NULL,
@@ -2039,7 +2058,8 @@ CREATE TABLE [dbo].[TAM_SetDiligent] (
 	[ManchineNopay] [float] NULL,
 	[LimitOT] [nvarchar](250) NULL,
 	[L] [float] NULL,
-	[_B] [nvarchar](250) NULL
+	[_B] [nvarchar](250) NULL,
+	CONSTRAINT [PK_TAM_SetDiligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
 )
 GO
 
@@ -2063,9 +2083,9 @@ GO
 CREATE TABLE [dbo].[TAM_SETUPCompany] (
 	[ID_SetUpCompany] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[ID_Company] [numeric](18, 0) NULL,
-	[SumLeave1] [float] NULL,
+	[SumLeave1] [datetime] NULL,
 	[Year_SumHistory] [float] NULL,
-	[SumleaveOther] [float] NULL,
+	[SumleaveOther] [datetime] NULL,
 	[SpPRIROVEXOverOT1] [float] NULL,
 	[Sp1_ALNONO] [float] NULL,
 	[HP_D] [varchar](10) NULL,
@@ -2333,7 +2353,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[Special4] [float] NULL,
 	[TypeOT] [nvarchar](20) NULL,
 	[ShiftInDay_TimeOut] [datetime] NULL,
-	[Beforce_TimeOut_Break] [float] NULL,
+	[Beforce_TimeOut_Break] [int] NULL,
 	[OTHB1] [float] NULL,
 	[OTHB2] [float] NULL,
 	[OTHB3] [float] NULL,
@@ -2351,11 +2371,11 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[C_DayAbs_D] [float] NULL,
 	[ckNo_TimeIn] [int] NULL,
 	[ckNo_TimeOut] [int] NULL,
-	[OTH1] [float] NULL,
-	[OTH2] [float] NULL,
-	[OTH3] [float] NULL,
-	[OTH4] [float] NULL,
-	[OTH5] [float] NULL,
+	[OTH1] [int] NULL,
+	[OTH2] [int] NULL,
+	[OTH3] [int] NULL,
+	[OTH4] [int] NULL,
+	[OTH5] [int] NULL,
 	[C_DayInc_D] [float] NULL,
 	[Beforce_TimeOut] [int] NULL,
 	[TLeaveI] [float] NULL,
@@ -2369,7 +2389,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[LeaveI] [float] NULL,
 	[LeaveD] [varchar](10) NULL,
 	[TLeaveD] [float] NULL,
-	[OTH6] [float] NULL,
+	[OTH6] [int] NULL,
 	[Special1] [float] NULL,
 	[Type_OT] [float] NULL,
 	[fn] [nvarchar](250) NULL,
@@ -2390,7 +2410,7 @@ CREATE TABLE [dbo].[TAM_TimeDay] (
 	[LateBeforce] [nvarchar](250) NULL,
 	[Leave] [bit] NULL,
 	[TAM_TimeDay_Pritara] [float] NULL,
-	[Late_TimeIn_Break] [float] NULL,
+	[Late_TimeIn_Break] [int] NULL,
 	[ckNo_TimeBreakS] [int] NULL,
 	[ckNo_TimeBreakE] [int] NULL,
 	[OTH6B] [float] NULL,
@@ -2730,6 +2750,25 @@ CREATE TABLE [dbo].[TAP_Bio_Nitto] (
 )
 GO
 
+-- The bus changes of a day (frmcarsetEX, frmcarsetBeltalio); DB_UpdateDB makes the table without the stop
+-- (StationID, Station) that both forms save and list.
+CREATE TABLE [dbo].[TAP_BusChange] (
+	[BusChangeID] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
+	[DateI] [datetime] NULL,
+	[PersonID] [numeric](18, 0) NULL,
+	[BusIdOld] [numeric](18, 0) NULL,
+	[BusIdNew] [numeric](18, 0) NULL,
+	[StatusDel] [bit] NOT NULL,
+	[DataSave] [datetime] NULL,
+	[CreateBy] [numeric](18, 0) NULL,
+	[DataDelete] [datetime] NULL,
+	[DeleteBy] [numeric](18, 0) NULL,
+	[StationID] [numeric](18, 0) NULL,
+	[Station] [nvarchar](50) NULL,
+	CONSTRAINT [PK_TAP_BusChange] PRIMARY KEY CLUSTERED ([BusChangeID])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_CalRam] (
 	[Year_] [int] NULL,
 	[Period_] [int] NULL,
@@ -2863,11 +2902,9 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[CKDeliNewH] [bit] NOT NULL DEFAULT (0),
 	[CKDeliNewHD] [bit] NOT NULL DEFAULT (0),
 	[CkNoMoney_Food] [bit] NOT NULL DEFAULT (0),
-	[Ck_OTPerHourCompare] [bit] NOT NULL DEFAULT (0),
 	[CutOTAgility] [bit] NOT NULL DEFAULT (0),
 	[ckNOSOTpShift] [bit] NOT NULL DEFAULT (0),
 	[ckNoShift_B] [bit] NOT NULL DEFAULT (0),
-	[ck_PerHour] [bit] NOT NULL DEFAULT (0),
 	[Ck_CutOT] [bit] NOT NULL DEFAULT (0),
 	[Shift_PerHourSpecial] [nvarchar](250) NULL,
 	[Shift_Code7] [nvarchar](250) NULL,
@@ -2882,6 +2919,8 @@ CREATE TABLE [dbo].[TAP_DataTime] (
 	[Shift_B7] [float] NULL,
 	[Shift_B8] [float] NULL,
 	[Shift_B9] [float] NULL,
+	[ck_PerHour] [bit] NOT NULL DEFAULT (0),
+	[Ck_OTPerHourCompare] [bit] NOT NULL DEFAULT (0),
 	CONSTRAINT [PK_TAP_DataTime] PRIMARY KEY CLUSTERED ([PersonID])
 )
 GO
@@ -2889,10 +2928,10 @@ GO
 CREATE TABLE [dbo].[TAP_Diligent] (
 	[ID_Diligent] [numeric](18, 0) NOT NULL,
 	[B_Diligent] [float] NULL,
-	[Diligent_Year] [int] NULL,
-	[Diligent_Period] [int] NULL,
-	[Diligent_Month] [int] NULL,
-	[PersonID] [numeric](18, 0) NULL,
+	[Diligent_Year] [int] NOT NULL,
+	[Diligent_Period] [int] NOT NULL,
+	[Diligent_Month] [int] NOT NULL,
+	[PersonID] [numeric](18, 0) NOT NULL,
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
 	[Note2] [nvarchar](250) NULL,
@@ -2900,7 +2939,7 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[L] [float] NULL,
 	[LB] [float] NULL,
 	[C1] [float] NULL,
-	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([ID_Diligent])
+	CONSTRAINT [PK_TAP_Diligent] PRIMARY KEY CLUSTERED ([PersonID], [Diligent_Year], [Diligent_Month], [Diligent_Period])
 )
 GO
 
@@ -2956,9 +2995,9 @@ CREATE TABLE [dbo].[TAP_LeaveForm] (
 	[Leave_DateS] [datetime] NULL,
 	[Leave_DateE] [datetime] NULL,
 	[Leave_TimeS] [nvarchar](250) NULL,
-	[Leave_DateTotal] [datetime] NULL,
+	[Leave_DateTotal] [float] NULL,
 	[Leave_TimeE] [nvarchar](250) NULL,
-	[Leave_TimeTotal] [numeric](18, 2) NULL,
+	[Leave_TimeTotal] [nvarchar](250) NULL,
 	[Type_Money] [bit] NULL,
 	[Leave_Memo] [nvarchar](250) NULL,
 	[Document_No] [nvarchar](250) NULL,
@@ -3034,13 +3073,29 @@ CREATE TABLE [dbo].[TAP_LeaveHistory] (
 GO
 
 CREATE TABLE [dbo].[TAP_Logfile] (
-	[LUP] [nvarchar](250) NULL,
+	[LUP] [datetime] NULL,
 	[IdCompany] [numeric](18, 0) NULL,
 	[PersonCode] [nvarchar](50) NULL,
 	[EditType] [nvarchar](250) NULL,
 	[OldValue] [nvarchar](250) NULL,
 	[NewValue] [nvarchar](250) NULL,
 	[UserName] [nvarchar](250) NULL
+)
+GO
+
+-- UP_DB creates TAP_MainService (the service-pay run's month row) without Total_Dec, which frmCalService
+-- writes after each run and reads back; here with UP_DB's columns and Total_Dec.
+CREATE TABLE [dbo].[TAP_MainService] (
+	[MY_Service] [nvarchar](5) NOT NULL,
+	[MM_Service] [nvarchar](5) NOT NULL,
+	[PersonCount] [nvarchar](5) NULL,
+	[MoneyAll] [nvarchar](50) NULL,
+	[MoneyEmp] [nvarchar](50) NULL,
+	[M_Note] [nvarchar](50) NULL,
+	[ID_Company] [numeric](18, 0) NULL,
+	[Day_base] [numeric](18, 0) NULL,
+	[Total_Dec] [numeric](18, 2) NULL,
+	CONSTRAINT [PK_TAP_MainService] PRIMARY KEY CLUSTERED ([MY_Service], [MM_Service])
 )
 GO
 
@@ -3094,7 +3149,7 @@ CREATE TABLE [dbo].[TAP_OTNormal] (
 	[DateSave_P] [datetime] NULL,
 	[OT_TimeS] [varchar](5) NULL,
 	[OT_TimeE] [varchar](5) NULL,
-	[OT_TotalTime] [numeric](18, 2) NULL,
+	[OT_TotalTime] [varchar](5) NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[OT_Date] [datetime] NULL,
 	[TypeOT] [nvarchar](20) NULL,
@@ -3211,7 +3266,8 @@ CREATE TABLE [dbo].[TAP_SUMMER] (
 	[MoveSummer] [nvarchar](50) NULL,
 	[TotalMoveSummer] [nvarchar](50) NULL,
 	[TTotalMoveSummer] [nvarchar](50) NULL,
-	[New_Annal_AVG] [float] NULL
+	[New_Annal_AVG] [float] NULL,
+	[CkMoveSummer] [bit] NULL
 )
 GO
 
@@ -3244,6 +3300,13 @@ CREATE TABLE [dbo].[TAP_TimeInOut] (
 	[AddMemo] [varchar](200) NULL,
 	CONSTRAINT [PK_TAP_TimeInOut] PRIMARY KEY CLUSTERED ([ID_Card], [DateInOut])
 )
+GO
+
+-- The punches whose card is neither an employee's card nor a spare card (the unknown-card report, rptNoCard).
+CREATE VIEW [dbo].[rptCardNotPerson] AS
+SELECT TAP_TimeInOut.* FROM TAP_TimeInOut
+WHERE TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM PNT_Person WHERE PersonCardID IS NOT NULL)
+	AND TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM TAP_SpareCard WHERE PersonCardID IS NOT NULL)
 GO
 
 CREATE TABLE [dbo].[TAP_TimeINOut_spa] (
@@ -3296,7 +3359,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[TSYear] [varchar](4) NULL,
 	[TSMonth] [varchar](4) NULL,
 	[TSPeriod] [varchar](4) NULL,
-	[StatusType] [int] NULL,
+	[StatusType] [varchar](1) NULL,
 	[Tmp2] [int] NULL,
 	[Tmp3] [float] NULL,
 	[Tmp4] [float] NULL,
@@ -3339,7 +3402,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Tmp_Audit3] [float] NULL,
 	[Tmp_Audit4] [float] NULL,
 	[Tmp_Audit5] [float] NULL,
-	[WorkD] [datetime] NULL,
+	[WorkD] [float] NULL,
 	[WorkH] [float] NULL,
 	[WorkM] [float] NULL,
 	[Tmp_Audit] [nvarchar](250) NULL,
@@ -3415,7 +3478,7 @@ CREATE TABLE [dbo].[TAP_TimeSheet] (
 	[Special3] [float] NULL,
 	[Special4] [float] NULL,
 	[SDate] [datetime] NULL,
-	[TDate] [nvarchar](200) NULL,
+	[TDate] [datetime] NULL,
 	[OTTDK_03H] [float] NULL,
 	[OTTDK_03M] [nvarchar](250) NULL,
 	[OTTDK_05H] [float] NULL,
@@ -3502,6 +3565,20 @@ CREATE TABLE [dbo].[TAP_TmpSummerGarvator] (
 	[Date_] [datetime] NULL,
 	[PersonID] [numeric](18, 0) NULL,
 	[oldSummer] [nvarchar](50) NULL
+)
+GO
+
+-- The work owed or carried over (frm_Mission1, frmUnfinish); DB_UpdateDB makes it without NoLate, which
+-- both forms save.
+CREATE TABLE [dbo].[TAP_Unfinish_Work] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Date_] [datetime] NOT NULL,
+	[Shift_] [nvarchar](1) NOT NULL,
+	[Note_] [nvarchar](150) NULL,
+	[Time_] [nvarchar](10) NULL,
+	[Type_] [bit] NULL,
+	[NoLate] [bit] NULL,
+	CONSTRAINT [PK_TAP_Unfinish_Work] PRIMARY KEY CLUSTERED ([PersonID], [Date_], [Shift_])
 )
 GO
 
@@ -3724,9 +3801,11 @@ GO
 INSERT INTO [COM_Company] ([Company_Code], [Company_NameT], [Company_NameE]) VALUES ('001', N'บริษัท', N'Company')
 GO
 -- HP_D and HP_M (working hours a day of daily and of monthly staff) must be "hh:mm": Load_Com
--- splits them on ":" outside any Try when the user logs in. CKSumLateBeforcePeriod: the month run
--- counts late/early in the part of a split period before the adjustment ("N") or after it ("P").
-INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [CKSumLateBeforcePeriod]) VALUES (1, '08:00', '08:00', 30, 'N')
+-- splits them on ":" outside any Try when the user logs in. SumLeave1 and SumleaveOther are the days the
+-- annual and the other leave are counted from (frmConfigLeaveTime), read as dates: the year's first day.
+-- CKSumLateBeforcePeriod 'N': the month run counts lateness in the period's part before a salary change
+-- (frmConfigCompany's default, "ก่อนปรับ"); it compares the value outside any Try.
+INSERT INTO [TAM_SETUPCompany] ([ID_Company], [HP_D], [HP_M], [DperMonth], [SumLeave1], [SumleaveOther], [CKSumLateBeforcePeriod]) VALUES (1, '08:00', '08:00', 30, DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), DATEADD(year, DATEDIFF(year, 0, GETDATE()), 0), 'N')
 GO
 -- The company's OT rates (frmConfigCompany's defaults), which the day process files each OT under.
 INSERT INTO [PR_Configcompany] ([OT1], [OT2], [OT3], [OT4], [OT5], [ID_Company]) VALUES (1, 1, 1, 1, 1, 1)

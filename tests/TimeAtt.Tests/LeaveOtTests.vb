@@ -1,0 +1,379 @@
+Imports System.Reflection
+
+''' <summary>
+''' Leave, OT and approval screens, each opened from the main menu on the fixture's database, with
+''' employees put in by the test: saves read back from their tables, and a harmless mistake where the
+''' screen has a message for it.
+''' </summary>
+<Collection("db")>
+Public Class LeaveOtTests
+    Implements IDisposable
+    Private ReadOnly db As SqlServerFixture
+    ''' <summary>Exceptions the screens' event handlers let out (unhandled, they would close the main window).</summary>
+    Private ReadOnly errors As New List(Of String)
+    Private ReadOnly onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception.ToString())
+    ''' <summary>Statements that take out the test's own rows besides its employees' (run before those go).</summary>
+    Private ReadOnly takeOut As New List(Of String)
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        Me.db = db
+        AddHandler Application.ThreadException, onError
+    End Sub
+
+    ''' <summary>Takes out the employees the test put in (codes LO..) with their rows, and the test's other rows.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, onError
+        Dim ids As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'LO%')"
+        Dim sql As New List(Of String)(takeOut)
+        For Each t As String In {"TAP_DataTime", "TAP_LeaveForm", "TAP_OTNormal", "TAP_SUMMER", "TAP_Unfinish_Work", "TAP_BusChange", "tmp_ShuttleService", "GRP_JobPerson"}
+            sql.Add("DELETE FROM " & t & " WHERE PersonID IN " & ids)
+        Next
+        sql.Add("DELETE FROM PNT_Person WHERE PersonCode LIKE 'LO%'")
+        SqlServerFixture.Run(sql.ToArray())
+    End Sub
+
+    ''' <summary>An employee of the login's company (with group Cmb1 when group is given) and his time settings.</summary>
+    Private Function AddPerson(ByVal code As String, Optional ByVal group As String = Nothing) As Integer
+        Dim cmb As String = "NULL"
+        If group IsNot Nothing Then
+            SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT, Cmb1NameE) VALUES ('" & group & "', N'" & group & "', '" & group & "')")
+            cmb = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1").ToString()
+            takeOut.Add("DELETE FROM PNM_Cmb1 WHERE Cmb1Code = '" & group & "'")
+        End If
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, ResignStatus, chkDeletePerson, Cmb1ID, TypeProcessSalary, StartDate) " &
+                             "VALUES ('" & code & "', '" & code & "', N'ชื่อ" & code & "', N'สกุล', 1, 1, 1, " & cmb & ", 'M', '2020-01-01')")
+        Dim id As Integer = CInt(SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'"))
+        SqlServerFixture.Run("INSERT INTO TAP_DataTime (PersonID) VALUES (" & id & ")")
+        Return id
+    End Function
+
+    ''' <summary>Clicks the toolbar button whose Tag is that M_Num.mDBType.</summary>
+    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal kind As M_Num.mDBType)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = kind)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a control's protected On... event method, as a user's key or click would.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Leave_form_saves_a_whole_day_and_an_hourly_leave_and_lists_their_totals()
+        Dim id As Integer = AddPerson("LO01")
+        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลาพักร้อน', 'LOA1', 0)")
+        takeOut.Add("DELETE FROM TAM_Leave WHERE Leave_Code = 'LOA1'")
+        Dim kind As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(ID_Leave) FROM TAM_Leave"))
+        Dim f As frmLeaveForm = Ui.Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
+        Try
+            f.mcc_PersonID.Text = "LO01"
+            Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
+            Assert.Equal(id.ToString(), f.tmpID)
+
+            ' Saved without a leave kind: the form asks for one.
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.NEW)
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Contains(TMsg.ยังไม่ได้เลือกความประสงค์ขอลา, Ui.Messages)
+
+            ' Two whole days
+            f.mcc_Type_Leave.Value = kind
+            f.mccType_Leave.Value = 1
+            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            f.ccbLeave_DateS.Value = #3/2/2026#
+            f.ccbLeave_DateE.Value = #3/3/2026#
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+
+            ' 09:00 to 11:30 on one day
+            f.mcc_Type_Leave.Value = kind
+            f.mccType_Leave.Value = 2
+            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            f.ccbLeave_DateS.Value = #3/5/2026#
+            f.txt_leave_TimeS.Text = "09:00"
+            f.txt_leave_TimeE.Text = "11:30"
+            Raise(f.txt_leave_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+            Assert.Equal("02:30", f.txt_leave_TimeTotal.Text)
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+
+            Dim rows As DataTable = SqlServerFixture.Table("SELECT Leave_type, Leave_DateTotal, Leave_TimeTotal FROM TAP_LeaveForm WHERE PersonID = " & id & " ORDER BY Leave_DateS")
+            Assert.Equal(2, rows.Rows.Count)
+            Assert.Equal(2.0, CDbl(rows.Rows(0)("Leave_DateTotal")))
+            Assert.Equal("02:30", rows.Rows(1)("Leave_TimeTotal"))
+            Assert.Equal(2, f.gexLeaveForm.RowCount)
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Waiting_leave_and_OT_requests_are_approved_from_their_notices()
+        Dim id As Integer = AddPerson("LO11")
+        ' Nothing waits for approval yet: the OT notice says so.
+        Ui.Messages.Clear()
+        Ui.Click(db.Main, "CommandBarButtonItem267")
+        Application.DoEvents()
+        Assert.Contains(TMsg.ไม่มีข้อมูลที่ต้องอนุมัติ, Ui.Messages)
+
+        SqlServerFixture.Run("INSERT INTO TAP_LeaveForm (PersonID, ID_Leave, Leave_type, Leave_DateS, Leave_DateE, Leave_DateTotal, Leave_TimeS, Leave_TimeE, Leave_TimeTotal, Type_Money, StatusDel, Approve, Doc_Sick, Data_Save, Shift_Order) " &
+                             "VALUES (" & id & ", 1, 1, '2026-04-06', '2026-04-06', 1, '  :', '  :', '  :', 1, 0, 'P', 0, '2026-04-01', 1)",
+                             "INSERT INTO TAP_OTNormal (PersonID, TypeOT, OT_Date, OT_TimeS, OT_TimeE, OT_TotalTime, Approve, StatusDel) VALUES (" & id & ", 'E', '2026-04-07', '17:00', '19:00', '02:00', 'P', 0)")
+
+        Dim leave As frmckLeaveWEB = Ui.Open(Of frmckLeaveWEB)(db.Main, "CommandBarButtonItem251")
+        Try
+            Dim rows As DataRow() = leave.ds_Table.Tables("TmpTime").Select("PersonID = " & id)
+            Assert.Single(rows)
+            rows(0)("CkApp") = True
+            Ui.Messages.Clear()
+            leave.Button2.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            leave.Dispose()
+        End Try
+        Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_LeaveForm WHERE PersonID = " & id))
+
+        Dim ot As frmckOTWEB = Ui.Open(Of frmckOTWEB)(db.Main, "CommandBarButtonItem267")
+        Try
+            Dim rows As DataRow() = ot.ds_Table.Tables("OTweb").Select("PersonID = " & id)
+            Assert.Single(rows)
+            rows(0)("CkApp") = True
+            Ui.Messages.Clear()
+            ot.btnSave.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            ot.Dispose()
+        End Try
+        Assert.Equal("A", SqlServerFixture.Scalar("SELECT Approve FROM TAP_OTNormal WHERE PersonID = " & id))
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub OT_is_entered_for_an_employee_and_the_OT_form_lists_the_people()
+        Dim id As Integer = AddPerson("LO21")
+        Ui.WhileShown(Of frmOTbyUser)(Sub() Ui.Click(db.Main, "CommandBarButtonItem99"),
+            Sub(f)
+                f.ccbDate.Value = #4/8/2026#
+                f.ccbEDate.Value = #4/8/2026#
+                f.txtEmp.Text = "LO21"
+                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                f.mcc_TypeOT.Value = "E"
+                f.mkeOT_TimeS.Text = "17:00"
+                f.mkeOT_TimeE.Text = "19:30"
+                Raise(f.mkeOT_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+                ' The same day again: the form says it is there already.
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Contains(TMsg.มีข้อมูลซ้ำ, Ui.Messages)
+                Assert.Equal(1, f.gexTime.RowCount)
+            End Sub)
+        Dim rows As DataTable = SqlServerFixture.Table("SELECT OT_TimeS, OT_TimeE, OT_TotalTime, TypeOT FROM TAP_OTNormal WHERE PersonID = " & id)
+        Assert.Equal(1, rows.Rows.Count)
+        Assert.Equal("02:30", rows.Rows(0)("OT_TotalTime"))
+
+        Dim normal As frmOTNormal = Ui.Open(Of frmOTNormal)(db.Main, "CommandBarButtonItem10")
+        Try
+            normal.rdb_All.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(normal.gexPerson.GetRows(), Function(r) r.Cells("PersonCode").Value & "" = "LO21")
+        Finally
+            normal.Dispose()
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Annual_leave_run_and_job_screen_work_on_people_with_and_without_a_group()
+        Dim grouped As Integer = AddPerson("LO31", "LOG1")
+        Dim loose As Integer = AddPerson("LO32")
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL1', N'ระดับ 1')")
+        takeOut.Add("DELETE FROM PNM_Level WHERE LevelCode = 'LOL1'")
+        SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & grouped & ", " & loose & ")")
+        ' A job (GRP_Job) is a Cmb6 value of the same id that people belong to.
+        Dim job As Integer = 0, cmb6 As Integer = 0, first As Integer = 0
+        Do Until job > 0 AndAlso job = cmb6
+            If job <= cmb6 Then
+                SqlServerFixture.Run("INSERT INTO grp_job (remark) VALUES ('')")
+                job = CInt(SqlServerFixture.Scalar("SELECT MAX(jobid) FROM grp_job"))
+                If first = 0 Then first = job
+            Else
+                SqlServerFixture.Run("INSERT INTO PNM_Cmb6 (Cmb6Code, Cmb6NameT) VALUES ('LOJ" & (cmb6 + 1) & "', N'งาน')")
+                cmb6 = CInt(SqlServerFixture.Scalar("SELECT MAX(Cmb6ID) FROM PNM_Cmb6"))
+            End If
+        Loop
+        takeOut.Add("DELETE FROM grp_job WHERE jobid BETWEEN " & first & " AND " & job)
+        takeOut.Add("DELETE FROM PNM_Cmb6 WHERE Cmb6Code LIKE 'LOJ%'")
+        SqlServerFixture.Run("UPDATE PNT_Person SET Cmb6ID = " & job & " WHERE PersonID IN (" & grouped & ", " & loose & ")",
+                             "INSERT INTO GRP_JobPerson (PersonID, JobID) VALUES (" & grouped & ", " & job & ")")
+        Dim keepJob As Boolean = LoginTime.security_Ck24
+        Try
+            ' (frmckOTNormal's group list with employees in no group: SqlStubTests)
+            Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
+            summer.ccMStop.Value = New Date(Now.Year, 12, 31)
+            Ui.Messages.Clear()
+            summer.Button1.PerformClick()
+            Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
+            Dim listed As Integer = summer.gexPerson.RowCount
+            summer.Dispose()
+            Assert.Equal(2, listed)
+            Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & grouped & ", " & loose & ")")))
+
+            ' The cost-centre jobs (frmJob) are this customer's menu item.
+            LoginTime.security_Ck24 = True
+            Dim jobs As frmJob = Ui.Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
+            Assert.Equal(1, jobs.grdPerson.RowCount)
+            Tool(jobs.tlbMenubar, M_Num.mDBType.Edit)
+            jobs.txt_remark.Text = "หน้างาน A"
+            jobs.Ck_status.Text = "-"
+            Ui.Messages.Clear()
+            Tool(jobs.tlbMenubar, M_Num.mDBType.Save)
+            jobs.Dispose()
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+            Assert.Equal("หน้างาน A|-", SqlServerFixture.Scalar("SELECT remark + '|' + Ck_status FROM grp_job WHERE jobid = " & job))
+        Finally
+            LoginTime.security_Ck24 = keepJob
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub OT_approvers_are_imported_from_Excel_and_the_saved_group_reopens_with_them()
+        Dim boss As Integer = AddPerson("LO41")
+        AddPerson("LO42")
+        AddPerson("LO43")
+        ' Which approval groups the web uses is not set yet: the menu item says where to set it.
+        Dim kept As Object = SqlServerFixture.Scalar("SELECT ApproveOtGroup FROM TAM_SETUPCompany WHERE ID_Company = 1")
+        takeOut.Add("UPDATE TAM_SETUPCompany SET ApproveOtGroup = " & If(IsDBNull(kept), "NULL", kept.ToString()) & " WHERE ID_Company = 1")
+        takeOut.Add("DELETE FROM TAM_ApproveCmb WHERE groupid IN (SELECT groupid FROM TAM_ApproveGroup WHERE groupcode = 'LOOT')")
+        takeOut.Add("DELETE FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'")
+        SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = 0 WHERE ID_Company = 1")
+        Ui.Messages.Clear()
+        Ui.Click(db.Main, "CommandBarButtonItem252")
+        Application.DoEvents()
+        Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาตั้งค่า"))
+        ' Groups of persons (7)
+        SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = 7 WHERE ID_Company = 1")
+
+        Dim book As String = IO.Path.Combine(IO.Path.GetTempPath(), "approvers-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Sheet1")
+            ws.Cell(1, 1).Value = "PersonCode"
+            ws.Cell(2, 1).Value = "LO42"
+            ws.Cell(3, 1).Value = "LO43"
+            ws.Cell(4, 1).Value = "LO99"
+            wb.SaveAs(book)
+        End Using
+        Dim f As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Try
+            Tool(f.tlbMenubar, M_Num.mDBType.Add)
+            CType(Member(f, "txt_groupcode"), TextBox).Text = "LOOT"
+            CType(Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
+            ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
+            Assert.Equal({"LO42", "LO43"}, Codes(f))
+            Ui.Messages.Clear()
+            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
+        Finally
+            f.Dispose()
+            IO.File.Delete(book)
+        End Try
+
+        Dim again As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
+        Try
+            Dim tree As Janus.Windows.GridEX.GridEX = CType(Member(again, "gexTree"), Janus.Windows.GridEX.GridEX)
+            tree.Find(tree.RootTable.Columns("groupcode"), Janus.Windows.GridEX.ConditionOperator.Equal, "LOOT", -1, 1)
+            Application.DoEvents()
+            Assert.Equal({"LO42", "LO43"}, Codes(again))
+        Finally
+            again.Dispose()
+        End Try
+        Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'"))
+        Assert.Empty(errors)
+    End Sub
+
+    ''' <summary>Runs click, which opens a file dialog, and picks file there (typed into its name box, then Open).</summary>
+    Private Shared Sub ChooseFile(ByVal file As String, ByVal click As Action)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               Dim d As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso TypeOf x.AcceptButton Is Button)
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               CType(d.AcceptButton, Button).PerformClick()
+                           End Sub
+        t.Start()
+        Try
+            click()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
+    End Function
+
+    ''' <summary>The person codes in the approval group's member grid.</summary>
+    Private Shared Function Codes(ByVal f As ApproveForm.frmApproveToPerson) As String()
+        Dim data As DataSet = CType(f.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataSet)
+        Return data.Tables("TAM_ApprovecmbShow").Select("", "code").Select(Function(r) r("code").ToString()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Bus_screen_opens_from_its_menu_item_with_the_days_rows()
+        Dim id As Integer = AddPerson("LO51")
+        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('LOB1', '12')")
+        takeOut.Add("DELETE FROM PNT_Bus WHERE BusCode = 'LOB1'")
+        takeOut.Add("DELETE FROM tmp_ShuttleServiceTotal WHERE Bus_NO = 'LOB1'")
+        Dim bus As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(BusID) FROM PNT_Bus"))
+        Dim today As String = Format(Now.Date, "yyyy-MM-dd")
+        SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, Ptype) VALUES (1, " & id & ", '" & today & "', 1, 'LO51', N'ชื่อLO51', 'LOB1', '08:00', 'I')",
+                             "INSERT INTO tmp_ShuttleServiceTotal (IDCompany, Date_, Bus_NO, T1) VALUES (1, '" & today & "', 'LOB1', '1')",
+                             "INSERT INTO TAP_BusChange (DateI, PersonID, BusIdNew, StatusDel) VALUES ('" & today & "', " & id & ", " & bus & ", 0)")
+        ' The bus screen of this customer (process 302).
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 302
+        Try
+            Dim f As frmcarsetEX = Ui.Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Try
+                Assert.Equal(1, f.gexTime.RowCount)
+                Assert.Equal(1, f.grdBus.RowCount)
+                Assert.Equal(1, f.grdObmevikBus.RowCount)
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Work_owed_is_saved_with_its_no_late_mark()
+        Dim id As Integer = AddPerson("LO61")
+        Ui.WhileShown(Of frm_Mission1)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"),
+            Sub(f)
+                f.txtEmp.Text = "LO61"
+                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                f.DateS.Value = Now.Date
+                f.txtNote.Text = "เวรค้าง"
+                f.CheckBox1.Checked = True
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+                Assert.Equal(1, f.gexTime.RowCount)
+            End Sub)
+        Assert.Equal("เวรค้าง|08:00|True", SqlServerFixture.Table("SELECT Note_, Time_, NoLate FROM TAP_Unfinish_Work WHERE PersonID = " & id).Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1) & "|" & r(2)).Single())
+        Assert.Empty(errors)
+    End Sub
+End Class
