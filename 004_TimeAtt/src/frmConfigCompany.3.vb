@@ -117,8 +117,6 @@ Partial Public Class frmConfigCompany
         da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAM_SETUPCompany", False)
         If ds_DataLoad.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
             ShowRow(CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns), ds_DataLoad.Tables("TAM_SETUPCompany").Rows(0))
-        End If
-        If ds_DataLoad.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
             ' "N": the month run counts late/early before the period's adjustment, "P": after it.
             rdoCKCKSumLateBeforcePeriod2.Checked = ds_DataLoad.Tables("TAM_SETUPCompany").Rows(0)("CKSumLateBeforcePeriod") & "" = "P"
             rdoCKCKSumLateBeforcePeriod1.Checked = Not rdoCKCKSumLateBeforcePeriod2.Checked
@@ -143,9 +141,7 @@ Partial Public Class frmConfigCompany
         If ds_DataLoad.Tables("TAM_SETUPCompany") IsNot Nothing Then
             Dim map As Dictionary(Of String, Control) = CompanyControls(ds_DataLoad.Tables("TAM_SETUPCompany").Columns)
             SaveRow("TAM_SETUPCompany", map, map.Keys, Val(LoginTime.ID_Company & ""))
-            If ds_DataLoad.Tables("TAM_SETUPCompany").Columns.Contains("CKSumLateBeforcePeriod") Then
-                SaveValues("TAM_SETUPCompany", New Dictionary(Of String, Object) From {{"CKSumLateBeforcePeriod", If(rdoCKCKSumLateBeforcePeriod2.Checked, "P", "N")}}, Val(LoginTime.ID_Company & ""))
-            End If
+            SaveValues("TAM_SETUPCompany", New Dictionary(Of String, Object) From {{"CKSumLateBeforcePeriod", If(rdoCKCKSumLateBeforcePeriod2.Checked, "P", "N")}}, Val(LoginTime.ID_Company & ""))
         End If
         If ds_DataLoad.Tables("TAM_ConfigProgramTime") IsNot Nothing Then
             Dim map As Dictionary(Of String, Control) = ProgramControls(ds_DataLoad.Tables("TAM_ConfigProgramTime").Columns)
