@@ -125,9 +125,8 @@ Public Class DayWorkTests
             f.TreeView1.SelectedNode = f.TreeView1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "DW gate")
             Assert.Equal({"DW gate", "7", "8"}, {f.txt_Name_Machine.Text, f.txt_S_Date.Text, f.txt_E_Date.Text})
 
-            f.OpenFileDialog1.FileName = file
             For i As Integer = 1 To 2
-                Assert.StartsWith(Done, Says(Sub() PickFile(Sub() f.Button1.PerformClick())))
+                Assert.StartsWith(Done, Says(Sub() Ui.ChooseFile(file, Sub() f.Button1.PerformClick())))
                 Assert.Equal(7, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card in ('91001', '91002')")))
             Next
         Finally
@@ -275,21 +274,6 @@ Public Class DayWorkTests
     End Sub
 
     ' Runs open, which shows a file dialog on the file name set before, and presses the dialog's Open.
-    Private Shared Sub PickFile(ByVal open As Action)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               Dim d As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               Ui.AllControls(d).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                           End Sub
-        t.Start()
-        Try
-            open()
-        Finally
-            t.Stop()
-        End Try
-    End Sub
 End Class
 
 ''' <summary>

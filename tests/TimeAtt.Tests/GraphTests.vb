@@ -95,11 +95,7 @@ Public Class GraphTests
                                     Assert.NotEqual(columns, pie)
 
                                     ' Save ("S"): the picture goes where the save dialog says
-                                    WhileShownFromDialog(Of Form)(Sub() graph.Button2.PerformClick(),
-                                        Sub(dialog)
-                                            Ui.AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                            CType(dialog.AcceptButton, Button).PerformClick()
-                                        End Sub)
+                                    Ui.ChooseFile(file, Sub() graph.Button2.PerformClick())
                                 End Sub)
                         End Sub)
                 End Sub)

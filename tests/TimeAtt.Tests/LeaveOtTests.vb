@@ -278,7 +278,7 @@ Public Class LeaveOtTests
             Tool(f.tlbMenubar, M_Num.mDBType.Add)
             CType(Member(f, "txt_groupcode"), TextBox).Text = "LOOT"
             CType(Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
-            ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
+            Ui.ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
             Assert.Equal({"LO42", "LO43"}, Codes(f))
             Ui.Messages.Clear()
             Tool(f.tlbMenubar, M_Num.mDBType.Save)
@@ -299,24 +299,6 @@ Public Class LeaveOtTests
         End Try
         Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'"))
         Assert.Empty(errors)
-    End Sub
-
-    ''' <summary>Runs click, which opens a file dialog, and picks file there (typed into its name box, then Open).</summary>
-    Private Shared Sub ChooseFile(ByVal file As String, ByVal click As Action)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               Dim d As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso TypeOf x.AcceptButton Is Button)
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                               CType(d.AcceptButton, Button).PerformClick()
-                           End Sub
-        t.Start()
-        Try
-            click()
-        Finally
-            t.Dispose()
-        End Try
     End Sub
 
     Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object

@@ -58,11 +58,6 @@ Public Class MonthRunTests
         Return New [Step] With {.Name = GetType(T).Name, .Match = Function(f) TypeOf f Is T, .Work = Sub(f) action(CType(f, T))}
     End Function
 
-    ''' <summary>The file dialog's own window, answered Open (its accept button) on the FileName the caller set on the dialog.</summary>
-    Private Shared Function FileChosen() As [Step]
-        Return New [Step] With {.Name = "file dialog", .Match = Function(f) f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm", .Work = Sub(f) f.AcceptButton.PerformClick()}
-    End Function
-
     ''' <summary>
     ''' Runs click and works on the modal windows it shows, one after another in the order given (a work may open
     ''' the next); each is closed after its work if still open. A failure in a work is thrown here.
@@ -310,8 +305,7 @@ Public Class MonthRunTests
                                                                     d.ccmMonth.Value = 11
                                                                     d.cmbYear.Value = 68
                                                                     d.Txtno.Text = "1"
-                                                                    d.OpenFileDialog1.FileName = file
-                                                                    Dialogs(Sub() d.Button6.PerformClick(), FileChosen())
+                                                                    Ui.ChooseFile(file, Sub() d.Button6.PerformClick())
                                                                     Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
                                                                 End Sub))
                             End Sub))

@@ -13,6 +13,8 @@ Public Module Ui
     Private m_Work As Action(Of Form)
     Private m_WorkType As Type
     Private m_Failure As Exception
+    Private m_File As String
+    Private ReadOnly m_Since As New Dictionary(Of Form, Date)
 
     Public Sub Start()
         Boxes.Start()
@@ -24,6 +26,23 @@ Public Module Ui
 
     Private Sub Boxes_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Boxes.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ' a modal window nobody answers would hold the whole run: after five minutes it is cancelled
+            If Not f.Visible OrElse Not f.Modal Then
+                m_Since.Remove(f)
+            ElseIf Not m_Since.ContainsKey(f) Then
+                m_Since(f) = Now
+            ElseIf Now > m_Since(f).AddMinutes(5) Then
+                Messages.Add("left open: " & f.Text)
+                f.DialogResult = DialogResult.Cancel
+            End If
+            If m_File IsNot Nothing AndAlso f.GetType().Name = "DialogForm" AndAlso f.Visible AndAlso TypeOf f.AcceptButton Is Button Then
+                Dim name As ComboBox = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                If name Is Nothing Then Continue For
+                name.Text = m_File
+                m_File = Nothing
+                ' Open/Save after this tick: a message box it shows is then answered by the next one
+                f.BeginInvoke(New MethodInvoker(AddressOf CType(f.AcceptButton, Button).PerformClick))
+            End If
             If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             Messages.Add(f.GetType().GetField("msgbox_text", flags).GetValue(f) & "")
@@ -56,6 +75,18 @@ Public Module Ui
         Catch ex As Exception
             m_Failure = ex
         End Try
+    End Sub
+
+    ''' <summary>Runs click, which shows a file dialog (Open or Save), and answers it with file, typed into its name box.</summary>
+    Public Sub ChooseFile(ByVal file As String, ByVal click As Action)
+        m_File = file
+        Try
+            click()
+        Finally
+            file = m_File
+            m_File = Nothing
+        End Try
+        Assert.True(file Is Nothing, "no file dialog was shown")
     End Sub
 
     ''' <summary>The main window's menu item of that name, shown as LoadMain would for this customer.</summary>
