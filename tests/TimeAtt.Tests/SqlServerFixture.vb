@@ -66,6 +66,9 @@ Public Class SqlServerFixture
             End Try
         Loop
 
+        ' Mono's file dialogs open in the desktop folder and take no file where it is missing, as on a bare CI machine
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.GetTempPath())
+
         ' frmUpdateDataBase's update button on a database older than the program
         Module_Telrovik.ckLase_UpdateinDataBase = 0
         Call New DB_UpdateDB().UP_DB()
