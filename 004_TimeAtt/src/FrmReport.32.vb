@@ -139,6 +139,9 @@ Partial Public Class FrmReport
             Case R.รายงานตรวจสอบชั่วโมงการทำงาน_เดือน
                 rpt = "rptTimeProcessHourMonth.rpt"
                 title = T.รายงานตรวจสอบชั่วโมงการทำงาน_เดือน
+            Case "rptTotalMonth"
+                ' The monthly summary: the menu passes the layout's own name, as for its table forms above.
+                rpt = "rptTotalMonth.rpt"
             Case R.รายงานตรวจสอบการทำงาน_ต่อ_สัปดาห์
                 rpt = "rptTimeProcessHourWeek.rpt"
                 title = T.รายงานตรวจสอบการทำงาน_ต่อ_สัปดาห์

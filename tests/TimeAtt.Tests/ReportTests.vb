@@ -119,6 +119,15 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Monthly_summary_reads_each_processed_day_of_the_chosen_days()
+        ' The menu passes the layout's name (rptTotalMonth) instead of a report name.
+        Dim v As Form = Preview("ToolStripMenuItem52")
+        Dim days As List(Of DataRow) = Rows(v, "TAM_TimeDay")
+        v.Close()
+        Assert.Equal(6, days.Count)
+    End Sub
+
+    <Fact>
     Public Sub Leave_report_shows_the_day_of_leave()
         Dim v As Form = Preview("CommandBarButtonItem63")
         Dim days As List(Of DataRow) = Rows(v, "TAM_TimeDay")
