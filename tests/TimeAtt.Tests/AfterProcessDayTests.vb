@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The check after the day process (frmAfterProcessDay, main menu CommandBarButtonItem24): the employee tree,
 ''' an employee's processed days (TAM_TimeDay) over the chosen dates, and the ways on from the days grid.
@@ -10,11 +8,6 @@ Public Class AfterProcessDayTests
 
     Public Sub New(ByVal db As SqlServerFixture)
         Me.db = db
-    End Sub
-
-    ''' <summary>What a click, a key or a toolbar button does to a control: its own On... method.</summary>
-    Private Shared Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
     ''' <summary>An employee in department AP (each level) and the days the day process saved for him (TAM_TimeDay, the columns its save writes).</summary>
@@ -47,7 +40,7 @@ Public Class AfterProcessDayTests
         Try
             ' AP02 picked in the employee tree, and the dates
             Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, b, -1, 1))
-            Raise(f.gexTree, "OnClick", EventArgs.Empty)
+            Ui.Raise(f.gexTree, "OnClick", EventArgs.Empty)
             f.ccbStart.Value = #3/4/2024#
             f.ccbEnd.Value = #3/8/2024#
             f.Button2.PerformClick()
@@ -60,12 +53,12 @@ Public Class AfterProcessDayTests
             ' a code no employee has, typed in the code box: a warning, AP02 stays
             Ui.Messages.Clear()
             f.mcc_PersonID.Text = "ZZ99"
-            Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Ui.Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
             Assert.Equal({ModulClass.TMsg.ไม่พบข้อมูลที่ค้นหา}, Ui.Messages)
             Assert.StartsWith("AP02", f.lblName.Text)
 
             ' the toolbar's first-employee button: AP01 and his one day
-            Raise(f.tlbMenubar, "OnButtonClick", New ToolBarButtonClickEventArgs(f.tlbMenubar.Buttons(5)))
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.MoveFirst)
             Assert.StartsWith("AP01", f.lblName.Text)
             Assert.Equal({#3/4/2024#}, f.gexTime.GetRows().Select(Function(r) CDate(r.Cells("WorkDay").Value)).ToArray())
 
@@ -86,7 +79,7 @@ Public Class AfterProcessDayTests
                                             c.DialogResult = DialogResult.Cancel
                                         End Sub
                 closer.Start()
-                Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("WorkDay").Index, 0))
+                Ui.Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns("WorkDay").Index, 0))
             End Using
             Assert.True(shown.StartsWith("AP01") OrElse Ui.Messages.Contains("ไม่มีข้อมูล"), shown & " / " & String.Join(" / ", Ui.Messages))
         Finally

@@ -23,17 +23,17 @@ Public Class DayWorkTests
 
     <Fact>
     Public Sub A_company_settings_are_saved_and_kept()
-        Dim f As frmConfigCompany = FromTools(Of frmConfigCompany)("Button2")
-        ToolbarClick(f.tlbMenubar, 2)
+        Dim f As frmConfigCompany = Ui.FromTools(Of frmConfigCompany)(db.Main, "Button2")
+        Ui.ToolbarClick(f.tlbMenubar, 2)
         f.mskHPD.Text = "07:00"
         f.txtOT1.Text = "1.5" : f.txtOT2.Text = "2" : f.txtOT3.Text = "3"
         f.ckLeaveDIV2.Checked = True
         f.ckb_CK_NoteLeave.Checked = True
         f.rdoCKCKSumLateBeforcePeriod2.Checked = True
-        Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
+        Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
         f.Close()
 
-        f = FromTools(Of frmConfigCompany)("Button2")
+        f = Ui.FromTools(Of frmConfigCompany)(db.Main, "Button2")
         Try
             Assert.Equal({"07:00", "1.5", "2", "3"}, {f.mskHPD.Text, f.txtOT1.Text, f.txtOT2.Text, f.txtOT3.Text})
             Assert.True(f.ckLeaveDIV2.Checked AndAlso f.ckb_CK_NoteLeave.Checked AndAlso f.rdoCKCKSumLateBeforcePeriod2.Checked)
@@ -48,9 +48,9 @@ Public Class DayWorkTests
 
     <Fact>
     Public Sub B_a_shift_and_the_work_plan_of_two_employees_are_made()
-        Dim s As frmConfigShift = FromTools(Of frmConfigShift)("Button3")
+        Dim s As frmConfigShift = Ui.FromTools(Of frmConfigShift)(db.Main, "Button3")
         Try
-            ToolbarClick(s.tlbMenubar, 1)
+            Ui.ToolbarClick(s.tlbMenubar, 1)
             s.txt_Shift_Code.Text = "DW"
             s.txt_Shift_Name.Text = "Day work"
             s.rdb_1.Checked = True
@@ -60,8 +60,8 @@ Public Class DayWorkTests
             ' OT after the shift, 17:30-22:00, at 1.5 for monthly and daily staff, 3 on days off.
             s.msk_Time1S.Text = "17:30" : s.msk_Time1E.Text = "22:00"
             s.txtM_D1.Text = "1.5" : s.txtD_D1.Text = "1.5" : s.txtM_H1.Text = "3" : s.txtD_H1.Text = "3" : s.txtM_HD1.Text = "3" : s.txtD_HD1.Text = "3"
-            Assert.Equal(Done, Says(Sub() ToolbarClick(s.tlbMenubar, 4)))
-            ToolbarClick(s.tlbMenubar, 5)
+            Assert.Equal(Done, Ui.Says(Sub() Ui.ToolbarClick(s.tlbMenubar, 4)))
+            Ui.ToolbarClick(s.tlbMenubar, 5)
         Finally
             s.Close()
         End Try
@@ -69,24 +69,24 @@ Public Class DayWorkTests
         Assert.Equal({"06:00", "08:00", "08:01", "12:00", "13:00", "17:00"}, shift.ItemArray.Take(6).Select(Function(x) x & "").ToArray())
         Assert.StartsWith("17:30,22:00,1.5,3,3,1.5,3,3", shift("OT_1") & "")
 
-        Dim p As frmsetShift = Open(Of frmsetShift)("CommandBarButtonItem13")
+        Dim p As frmsetShift = Ui.Open(Of frmsetShift)(db.Main, "CommandBarButtonItem13")
         Try
             Dim first As Integer = New Date(2026, 12, 1).DayOfWeek
             For Each code As String In {"DW01", "DW02"}
                 p.mcc_PersonID.Text = code
-                Raise(p.mcc_PersonID, "OnDropDownClosed", EventArgs.Empty)
+                Ui.Raise(p.mcc_PersonID, "OnDropDownClosed", EventArgs.Empty)
                 p.mccYear.Text = "2026"
-                Raise(p.mccYear, "OnDropDownClosed", EventArgs.Empty)
+                Ui.Raise(p.mccYear, "OnDropDownClosed", EventArgs.Empty)
                 p.Button14.PerformClick()
-                ToolbarClick(p.tlbMenubar, 2)
+                Ui.ToolbarClick(p.tlbMenubar, 2)
                 For d As Integer = 1 To 2
                     ' The day boxes of December start at the weekday of the 1st; leaving a box writes it.
                     Dim box As Control = p.Controls.Find("txtDS" & (first + d), True)(0)
                     box.Text = "DW"
                     box.DataBindings(0).WriteValue()
                 Next
-                Assert.Equal(Saved, Says(Sub() ToolbarClick(p.tlbMenubar, 4)))
-                ToolbarClick(p.tlbMenubar, 5)
+                Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(p.tlbMenubar, 4)))
+                Ui.ToolbarClick(p.tlbMenubar, 5)
             Next
         Finally
             p.Close()
@@ -110,9 +110,9 @@ Public Class DayWorkTests
         IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & folder & "/shown.txt'" & vbLf)
         Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
-        Dim f As frmImportTime = Open(Of frmImportTime)("CommandBarButtonItem19")
+        Dim f As frmImportTime = Ui.Open(Of frmImportTime)(db.Main, "CommandBarButtonItem19")
         Try
-            ToolbarClick(f.tlbMenubar, 1)
+            Ui.ToolbarClick(f.tlbMenubar, 1)
             f.txt_Name_Machine.Text = "DW gate"
             f.txt_S_IDCard.Text = "1" : f.txt_E_IDCard.Text = "5"
             f.txt_S_Date.Text = "7" : f.txt_E_Date.Text = "8"
@@ -120,13 +120,13 @@ Public Class DayWorkTests
             f.txt_S_Year.Text = "13" : f.txt_E_Year.Text = "16"
             f.txt_S_Hour.Text = "18" : f.txt_E_Hour.Text = "19"
             f.txt_S_Minute.Text = "21" : f.txt_E_Minute.Text = "22"
-            Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
-            ToolbarClick(f.tlbMenubar, 5)
+            Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
+            Ui.ToolbarClick(f.tlbMenubar, 5)
             f.TreeView1.SelectedNode = f.TreeView1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "DW gate")
             Assert.Equal({"DW gate", "7", "8"}, {f.txt_Name_Machine.Text, f.txt_S_Date.Text, f.txt_E_Date.Text})
 
             For i As Integer = 1 To 2
-                Assert.StartsWith(Done, Says(Sub() Ui.ChooseFile(file, Sub() f.Button1.PerformClick())))
+                Assert.StartsWith(Done, Ui.Says(Sub() Ui.ChooseFile(file, Sub() f.Button1.PerformClick())))
                 Assert.Equal(7, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card in ('91001', '91002')")))
             Next
         Finally
@@ -146,10 +146,10 @@ Public Class DayWorkTests
 
     <Fact>
     Public Sub D_a_forgotten_clock_out_is_added_for_one_employee()
-        Ui.WhileShown(Of frmWorkOutside)(Sub() Item("CommandBarButtonItem149").PerformClick(),
+        Ui.WhileShown(Of frmWorkOutside)(Sub() Ui.Click(db.Main, "CommandBarButtonItem149"),
             Sub(f)
                 f.txtEmp.Text = "DW02"
-                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                 Assert.Contains("DW02", f.TextBox1.Text)
                 f.ccbDate.Value = New Date(2026, 12, 2)
                 f.mkeOT_TimeE.Text = "17:30"
@@ -165,13 +165,13 @@ Public Class DayWorkTests
 
     <Fact>
     Public Sub E_rounding_settings_are_saved_and_kept()
-        Dim f As frmConfigCutTime = FromTools(Of frmConfigCutTime)("Button4")
-        ToolbarClick(f.tlbMenubar, 2)
+        Dim f As frmConfigCutTime = Ui.FromTools(Of frmConfigCutTime)(db.Main, "Button4")
+        Ui.ToolbarClick(f.tlbMenubar, 2)
         ' Late of 1 to 5 minutes counts as none.
         f.txtCutLate1_D1.Text = "1" : f.txtCutLate1_D2.Text = "5" : f.txtCutLate1_D3.Text = "0"
-        Assert.Equal(Saved, Says(Sub() ToolbarClick(f.tlbMenubar, 4)))
+        Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
         f.Close()
-        f = FromTools(Of frmConfigCutTime)("Button4")
+        f = Ui.FromTools(Of frmConfigCutTime)(db.Main, "Button4")
         Try
             Assert.Equal({"1", "5", "0"}, {f.txtCutLate1_D1.Text, f.txtCutLate1_D2.Text, f.txtCutLate1_D3.Text})
         Finally
@@ -187,7 +187,7 @@ Public Class DayWorkTests
         ' The run writes its check of the days beside the program.
         Dim checks As String = IO.Path.Combine(Application.StartupPath, "TmpFileProcess")
         Dim before As String() = If(IO.Directory.Exists(checks), IO.Directory.GetFiles(checks), {})
-        Ui.WhileShown(Of frmProcessDay)(Sub() Item("CommandBarButtonItem23").PerformClick(),
+        Ui.WhileShown(Of frmProcessDay)(Sub() Ui.Click(db.Main, "CommandBarButtonItem23"),
             Sub(f)
                 f.ccb_S1.Value = New Date(2026, 12, 1)
                 f.ccb_S2.Value = New Date(2026, 12, 2)
@@ -212,68 +212,6 @@ Public Class DayWorkTests
                       "DW02 01 DW 08:00-16:30 late 0 early 30 work 420 absent 0 OT 0/0",
                       "DW02 02 DW 08:20-17:30 late 20 early 0 work 420 absent 0 OT 0/0"}, got)
     End Sub
-
-    ' Clicks the tools panel's button (main menu CommandBarButtonItem31) and gives back the screen it opened.
-    Private Function FromTools(Of T As Form)(ByVal button As String) As T
-        Dim tools As frmtoolsconfig = Application.OpenForms.OfType(Of frmtoolsconfig)().FirstOrDefault()
-        If tools Is Nothing Then tools = Open(Of frmtoolsconfig)("CommandBarButtonItem31")
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        CType(Ui.AllControls(tools).First(Function(c) c.Name = button), Button).PerformClick()
-        Application.DoEvents()
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, button & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
-    ' The main menu's item at any depth (Mono's Items.Find looks one level down), made available as
-    ' LoadMain makes it for the customers that have it.
-    Private Function Item(ByVal name As String) As ToolStripMenuItem
-        Dim all As IEnumerable(Of ToolStripItem) = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items))
-        Dim it As ToolStripMenuItem = all.OfType(Of ToolStripMenuItem)().First(Function(x) x.Name = name)
-        it.Available = True
-        Return it
-    End Function
-
-    Private Shared Function Items(ByVal c As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
-        Return c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, Items(CType(x, ToolStripDropDownItem).DropDownItems), Enumerable.Empty(Of ToolStripItem))))
-    End Function
-
-    Private Function Open(Of T As Form)(ByVal name As String) As T
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Item(name).PerformClick()
-        Application.DoEvents()
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
-    ' The texts of the message boxes the step brought.
-    Private Shared Function Says(ByVal doIt As Action) As String
-        Ui.Messages.Clear()
-        doIt()
-        Application.DoEvents()
-        Return String.Join(vbLf, Ui.Messages)
-    End Function
-
-    Private Shared Sub ToolbarClick(ByVal bar As ToolBar, ByVal tag As Integer)
-        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
-        Assert.True(b.Enabled, "toolbar button " & tag & " is disabled")
-        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
-    End Sub
-
-    ' What the control does when the user presses a key on it, closes its list or clicks it.
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        Dim m As MethodInfo = Nothing
-        Dim t As Type = c.GetType()
-        Do While m Is Nothing
-            m = t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-            t = t.BaseType
-        Loop
-        m.Invoke(c, {e})
-        Application.DoEvents()
-    End Sub
-
-    ' Runs open, which shows a file dialog on the file name set before, and presses the dialog's Open.
 End Class
 
 ''' <summary>

@@ -28,33 +28,6 @@ Public Class GraphTests
         Return 0
     End Function
 
-    ''' <summary>
-    ''' Ui.WhileShown for a dialog that a dialog opens while work is done on it, with a timer of its own: Mono's timer
-    ''' does not tick again while its own tick runs.
-    ''' </summary>
-    Private Shared Sub WhileShownFromDialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim failure As Exception = Nothing, done As Boolean = False
-        Using timer As New Timer With {.Interval = 150}
-            AddHandler timer.Tick, Sub()
-                                       Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not before.Contains(x))
-                                       If f Is Nothing Then Return
-                                       timer.Stop()
-                                       Try
-                                           work(f)
-                                       Catch ex As Exception
-                                           failure = ex
-                                       End Try
-                                       done = True
-                                       If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
-                                   End Sub
-            timer.Start()
-            open()
-        End Using
-        Assert.True(done, "no " & GetType(T).Name & " was shown")
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     ''' <summary>The chart's picture as its Save writes a .png.</summary>
     Private Shared Function Drawing(ByVal c As Chart) As Byte()
         Dim m As New MemoryStream
@@ -75,10 +48,10 @@ Public Class GraphTests
                 Sub(analysis)
                     analysis.ccb1.Value = #7/1/2019#
                     analysis.ccb2.Value = #7/7/2019#
-                    WhileShownFromDialog(Of frmShowExcelandSave)(Sub() analysis.Button1.PerformClick(),
+                    Ui.WhileShownNested(Of frmShowExcelandSave)(Sub() analysis.Button1.PerformClick(),
                         Sub(grid)
                             Assert.Equal(3, grid.gdxExport.RowCount)
-                            WhileShownFromDialog(Of frmGraph)(Sub() grid.Button6.PerformClick(),
+                            Ui.WhileShownNested(Of frmGraph)(Sub() grid.Button6.PerformClick(),
                                 Sub(graph)
                                     Application.DoEvents()
                                     Assert.Equal("Expr1", graph.Chart1.Series(0).XValueMember)

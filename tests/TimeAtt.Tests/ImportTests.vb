@@ -26,7 +26,7 @@ Public Class ImportTests
         Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         GetType(frmImportFile).GetField("Data", flags).SetValue(f, frmImportFile.ReadFile(path))
         Ui.Messages.Clear()
-        CType(GetType(frmImportFile).GetProperty("btnImport", flags).GetValue(f), Button).PerformClick()
+        CType(Ui.Member(f, "btnImport"), Button).PerformClick()
         IO.File.Delete(path)
         Return String.Join("|", Ui.Messages)
     End Function
@@ -38,7 +38,7 @@ Public Class ImportTests
         LoginTime.TypeProcess = typeProcess
         Try
             Using screen As T = Ui.Open(Of T)(db.Main, item)
-                Ui.WhileShown(Of D)(Sub() CType(screen.GetType().GetProperty(button, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(screen), Button).PerformClick(),
+                Ui.WhileShown(Of D)(Sub() CType(Ui.Member(screen, button), Button).PerformClick(),
                                     Sub(f) shown = Import(f, text))
             End Using
         Finally

@@ -47,19 +47,6 @@ Public Class LeaveOtTests
         Return id
     End Function
 
-    ''' <summary>Clicks the toolbar button whose Tag is that M_Num.mDBType.</summary>
-    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal kind As M_Num.mDBType)
-        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = kind)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Raises a control's protected On... event method, as a user's key or click would.</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub Leave_form_saves_a_whole_day_and_an_hourly_leave_and_lists_their_totals()
         Dim id As Integer = AddPerson("LO01")
@@ -69,36 +56,36 @@ Public Class LeaveOtTests
         Dim f As frmLeaveForm = Ui.Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
         Try
             f.mcc_PersonID.Text = "LO01"
-            Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
+            Ui.Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
             Assert.Equal(id.ToString(), f.tmpID)
 
             ' Saved without a leave kind: the form asks for one.
             Ui.Messages.Clear()
-            Tool(f.tlbMenubar, M_Num.mDBType.NEW)
-            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.NEW)
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Save)
             Assert.Contains(TMsg.ยังไม่ได้เลือกความประสงค์ขอลา, Ui.Messages)
 
             ' Two whole days
             f.mcc_Type_Leave.Value = kind
             f.mccType_Leave.Value = 1
-            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            Ui.Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
             f.ccbLeave_DateS.Value = #3/2/2026#
             f.ccbLeave_DateE.Value = #3/3/2026#
             Ui.Messages.Clear()
-            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Save)
             Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
 
             ' 09:00 to 11:30 on one day
             f.mcc_Type_Leave.Value = kind
             f.mccType_Leave.Value = 2
-            Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+            Ui.Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
             f.ccbLeave_DateS.Value = #3/5/2026#
             f.txt_leave_TimeS.Text = "09:00"
             f.txt_leave_TimeE.Text = "11:30"
-            Raise(f.txt_leave_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+            Ui.Raise(f.txt_leave_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
             Assert.Equal("02:30", f.txt_leave_TimeTotal.Text)
             Ui.Messages.Clear()
-            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Save)
             Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
 
             Dim rows As DataTable = SqlServerFixture.Table("SELECT Leave_type, Leave_DateTotal, Leave_TimeTotal FROM TAP_LeaveForm WHERE PersonID = " & id & " ORDER BY Leave_DateS")
@@ -163,11 +150,11 @@ Public Class LeaveOtTests
                 f.ccbDate.Value = #4/8/2026#
                 f.ccbEDate.Value = #4/8/2026#
                 f.txtEmp.Text = "LO21"
-                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
                 f.mcc_TypeOT.Value = "E"
                 f.mkeOT_TimeS.Text = "17:00"
                 f.mkeOT_TimeE.Text = "19:30"
-                Raise(f.mkeOT_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                Ui.Raise(f.mkeOT_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
                 Ui.Messages.Clear()
                 f.Button1.PerformClick()
                 Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
@@ -232,11 +219,11 @@ Public Class LeaveOtTests
             LoginTime.security_Ck24 = True
             Dim jobs As frmJob = Ui.Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
             Assert.Equal(1, jobs.grdPerson.RowCount)
-            Tool(jobs.tlbMenubar, M_Num.mDBType.Edit)
+            Ui.ToolbarClick(jobs.tlbMenubar, M_Num.mDBType.Edit)
             jobs.txt_remark.Text = "หน้างาน A"
             jobs.Ck_status.Text = "-"
             Ui.Messages.Clear()
-            Tool(jobs.tlbMenubar, M_Num.mDBType.Save)
+            Ui.ToolbarClick(jobs.tlbMenubar, M_Num.mDBType.Save)
             jobs.Dispose()
             Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
             Assert.Equal("หน้างาน A|-", SqlServerFixture.Scalar("SELECT remark + '|' + Ck_status FROM grp_job WHERE jobid = " & job))
@@ -275,13 +262,13 @@ Public Class LeaveOtTests
         End Using
         Dim f As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
         Try
-            Tool(f.tlbMenubar, M_Num.mDBType.Add)
-            CType(Member(f, "txt_groupcode"), TextBox).Text = "LOOT"
-            CType(Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
-            Ui.ChooseFile(book, Sub() CType(Member(f, "btnImportExcel"), Button).PerformClick())
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Add)
+            CType(Ui.Member(f, "txt_groupcode"), TextBox).Text = "LOOT"
+            CType(Ui.Member(f, "mcc_PersonID1"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = CDec(boss)
+            Ui.ChooseFile(book, Sub() CType(Ui.Member(f, "btnImportExcel"), Button).PerformClick())
             Assert.Equal({"LO42", "LO43"}, Codes(f))
             Ui.Messages.Clear()
-            Tool(f.tlbMenubar, M_Num.mDBType.Save)
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Save)
             Assert.Contains(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages)
         Finally
             f.Dispose()
@@ -290,7 +277,7 @@ Public Class LeaveOtTests
 
         Dim again As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem252")
         Try
-            Dim tree As Janus.Windows.GridEX.GridEX = CType(Member(again, "gexTree"), Janus.Windows.GridEX.GridEX)
+            Dim tree As Janus.Windows.GridEX.GridEX = CType(Ui.Member(again, "gexTree"), Janus.Windows.GridEX.GridEX)
             tree.Find(tree.RootTable.Columns("groupcode"), Janus.Windows.GridEX.ConditionOperator.Equal, "LOOT", -1, 1)
             Application.DoEvents()
             Assert.Equal({"LO42", "LO43"}, Codes(again))
@@ -300,10 +287,6 @@ Public Class LeaveOtTests
         Assert.Equal(CDec(boss), SqlServerFixture.Scalar("SELECT personid1 FROM TAM_ApproveGroup WHERE groupcode = 'LOOT'"))
         Assert.Empty(errors)
     End Sub
-
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Return o.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
-    End Function
 
     ''' <summary>The person codes in the approval group's member grid.</summary>
     Private Shared Function Codes(ByVal f As ApproveForm.frmApproveToPerson) As String()
@@ -346,7 +329,7 @@ Public Class LeaveOtTests
         Ui.WhileShown(Of frm_Mission1)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"),
             Sub(f)
                 f.txtEmp.Text = "LO61"
-                Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
                 f.DateS.Value = Now.Date
                 f.txtNote.Text = "เวรค้าง"
                 f.CheckBox1.Checked = True

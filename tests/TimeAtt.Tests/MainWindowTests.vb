@@ -41,12 +41,7 @@ Public Class MainWindowTests
                                     End Sub
             closer.Start()
 
-            Dim items As New List(Of ToolStripMenuItem)
-            For Each m As MenuStrip In Ui.AllControls(main).OfType(Of MenuStrip)()
-                For Each it As ToolStripItem In m.Items
-                    Collect(it, items)
-                Next
-            Next
+            Dim items As List(Of ToolStripMenuItem) = Ui.AllControls(main).OfType(Of MenuStrip)().SelectMany(Function(m) Ui.Items(m.Items)).ToList()
             Assert.NotEmpty(items)
             For Each it As ToolStripMenuItem In items
                 ' CommandBarButtonItem9 closes the main window (Exit).
@@ -85,13 +80,4 @@ Public Class MainWindowTests
         Next
         Return ex.GetType().Name & ": " & ex.Message & " @ " & frame
     End Function
-
-    Private Shared Sub Collect(ByVal it As ToolStripItem, ByVal acc As List(Of ToolStripMenuItem))
-        Dim m As ToolStripMenuItem = TryCast(it, ToolStripMenuItem)
-        If m Is Nothing Then Return
-        acc.Add(m)
-        For Each c As ToolStripItem In m.DropDownItems
-            Collect(c, acc)
-        Next
-    End Sub
 End Class

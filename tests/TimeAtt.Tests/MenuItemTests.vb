@@ -84,9 +84,7 @@ Public Class MenuItemTests
                                 End Sub
         closer.Start()
         Try
-            Dim it As ToolStripMenuItem = Find(Ui.AllControls(db.Main).OfType(Of MenuStrip)().First().Items, name)
-            it.Available = True
-            it.PerformClick()
+            Ui.Click(db.Main, name)
             Application.DoEvents()
         Finally
             closer.Stop()
@@ -94,14 +92,5 @@ Public Class MenuItemTests
         If found Is Nothing Then found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) t.IsInstanceOfType(o) AndAlso Not before.Contains(o))
         If found IsNot Nothing AndAlso Not found.IsDisposed Then found.Close()
         Return found
-    End Function
-
-    ''' <summary>The menu item of that name at any depth (Mono's Items.Find does not look into drop-downs).</summary>
-    Private Shared Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
-        For Each it As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
-            Dim found As ToolStripMenuItem = If(it.Name = name, it, Find(it.DropDownItems, name))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
     End Function
 End Class

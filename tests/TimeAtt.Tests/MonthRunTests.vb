@@ -31,81 +31,6 @@ Public Class MonthRunTests
         Next
     End Sub
 
-    ''' <summary>The MDI window of type T that the main-menu item opens.</summary>
-    Private Function Opened(Of T As Form)(ByVal name As String) As T
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Menu(name).PerformClick()
-        Application.DoEvents()
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
-    ''' <summary>Clicks the toolbar button with that Tag (1 add, 2 edit, 4 save ...).</summary>
-    Private Shared Sub Tool(ByVal bar As ToolBar, ByVal tag As Integer)
-        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(b)})
-    End Sub
-
-    ''' <summary>A modal window to wait for and what to do on it.</summary>
-    Private Class [Step]
-        Public Name As String
-        Public Match As Func(Of Form, Boolean)
-        Public Work As Action(Of Form)
-    End Class
-
-    Private Shared Function Work(Of T As Form)(ByVal action As Action(Of T)) As [Step]
-        Return New [Step] With {.Name = GetType(T).Name, .Match = Function(f) TypeOf f Is T, .Work = Sub(f) action(CType(f, T))}
-    End Function
-
-    ''' <summary>
-    ''' Runs click and works on the modal windows it shows, one after another in the order given (a work may open
-    ''' the next); each is closed after its work if still open. A failure in a work is thrown here.
-    ''' </summary>
-    Private Shared Sub Dialogs(ByVal click As Action, ByVal ParamArray steps() As [Step])
-        Dim pending As New Queue(Of [Step])(steps)
-        Dim failure As Exception = Nothing
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               If pending.Count = 0 Then Return
-                               Dim w As [Step] = pending.Peek()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) w.Match(x) AndAlso x.Visible AndAlso x.Modal)
-                               If f Is Nothing Then Return
-                               pending.Dequeue()
-                               Try
-                                   w.Work.Invoke(f)
-                               Catch ex As Exception
-                                   If failure Is Nothing Then failure = ex
-                               End Try
-                               If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.Close()
-                           End Sub
-        t.Start()
-        Try
-            click()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-        Assert.True(pending.Count = 0, "not shown: " & String.Join(", ", pending.Select(Function(w) w.Name)))
-    End Sub
-
-    ''' <summary>The main menu's item of that name at any depth (Mono's Items.Find does not look into drop-downs), made available.</summary>
-    Private Function Menu(ByVal name As String) As ToolStripMenuItem
-        Dim it As ToolStripMenuItem = Find(Ui.AllControls(db.Main).OfType(Of MenuStrip)().First().Items, name)
-        Assert.True(it IsNot Nothing, "no menu item " & name)
-        it.Available = True
-        Return it
-    End Function
-
-    Private Shared Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
-        For Each it As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
-            Dim found As ToolStripMenuItem = If(it.Name = name, it, Find(it.DropDownItems, name))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function DayRow(ByVal code As String, ByVal day As Date, ByVal work As String, ByVal late As String, ByVal ot1 As String, ByVal ot2 As String, ByVal leave As String) As String
         Dim zeros As String() = {"Late_TimeIn_Break", "Beforce_TimeOut", "Beforce_TimeOut_Break", "ckNo_TimeIn", "ckNo_TimeOut", "OTH3", "OTH4", "OTH5", "OTH6", "OTHB",
             "LeaveI2", "LeaveD2", "LeaveI3", "LeaveD3", "LeaveI4", "LeaveD4", "LeaveI5", "LeaveD5", "TLeaveI", "C_DayH_D", "C_DayAbs_D", "Day_Food", "Day_Wages",
@@ -119,7 +44,7 @@ Public Class MonthRunTests
     Public Sub The_month_run_sums_the_day_rows_into_the_time_sheet()
         People()
         Ui.Messages.Clear()
-        Ui.WhileShown(Of frmProcessMonth)(Sub() Menu("CommandBarButtonItem26").PerformClick(),
+        Ui.WhileShown(Of frmProcessMonth)(Sub() Ui.Click(db.Main, "CommandBarButtonItem26"),
             Sub(f)
                 f.ccmYear.Value = New Date(2025, 11, 1)
                 f.Button1.PerformClick()
@@ -141,34 +66,35 @@ Public Class MonthRunTests
     <Fact>
     Public Sub A_diligence_rule_is_saved_and_worked_out_for_both_employees()
         People()
-        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Dim f As frmDiligent = Ui.Open(Of frmDiligent)(db.Main, "CommandBarButtonItem72")
         Dim rule As DataRow
         Try
             Ui.Messages.Clear()
-            Tool(f.tlbMenubar, 1)
+            Ui.ToolbarClick(f.tlbMenubar, 1)
             f.TXT_DiligentName.Text = "MR no leave 1"
             f.rdb1.Checked = True
             f.txt_FF1.Text = "500"
             f.CheckBox1.Checked = True
-            Tool(f.tlbMenubar, 4)
+            Ui.ToolbarClick(f.tlbMenubar, 4)
             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
             rule = SqlServerFixture.Table("SELECT ID_Diligent, Diligent_Type, Diligent_B1, ck_L1 FROM TAM_SetDiligent WHERE Diligent_Name = 'MR no leave 1'").Rows(0)
             Assert.Equal({"F", "500", "True"}, {rule("Diligent_Type") & "", rule("Diligent_B1") & "", rule("ck_L1") & ""})
             ' Button1: the employees without a rule are given this one (frmselectDiligent), then the period is worked out
             Ui.Messages.Clear()
-            Dialogs(Sub() f.Button1.PerformClick(),
-                Work(Of frmselectDiligent)(Sub(d)
-                                               d.Button1.PerformClick()
-                                               d.mccShift.Value = rule("ID_Diligent")
-                                               d.Button1.PerformClick()
-                                           End Sub),
-                Work(Of frmCalDiligent)(Sub(d)
-                                            d.ccbStart.Value = New Date(2025, 11, 1)
-                                            d.ccbEnd.Value = New Date(2025, 11, 15)
-                                            d.numYear.Value = 2025 : d.numMonth.Value = 11 : d.numPeriod.Value = 1
-                                            d.numYear1.Value = 2025 : d.numMonth1.Value = 10 : d.numPeriod1.Value = 1
-                                            d.btnProcess.PerformClick()
-                                        End Sub))
+            Ui.WhileShown(Of frmCalDiligent)(
+                Sub() Ui.WhileShownNested(Of frmselectDiligent)(Sub() f.Button1.PerformClick(),
+                    Sub(d)
+                        d.Button1.PerformClick()
+                        d.mccShift.Value = rule("ID_Diligent")
+                        d.Button1.PerformClick()
+                    End Sub),
+                Sub(d)
+                    d.ccbStart.Value = New Date(2025, 11, 1)
+                    d.ccbEnd.Value = New Date(2025, 11, 15)
+                    d.numYear.Value = 2025 : d.numMonth.Value = 11 : d.numPeriod.Value = 1
+                    d.numYear1.Value = 2025 : d.numMonth1.Value = 10 : d.numPeriod1.Value = 1
+                    d.btnProcess.PerformClick()
+                End Sub)
             Assert.Contains(Ui.Messages, Function(m) m.StartsWith("กรุณาเลือกกลุ่มเบี้ยขยัน"))
             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
         Finally
@@ -190,7 +116,7 @@ Public Class MonthRunTests
             SqlServerFixture.Run("INSERT INTO TAP_Diligent (PersonID, Diligent_Year, Diligent_Month, Diligent_Period, ID_Diligent, B_Diligent, B_Level, Note1, Note2, SP_Brilanix, ElnoZo_Sp1, ElnoZo_Sp2) " &
                 "SELECT PersonID, 2025, 11, 2, 0, 0, 0, '', '', 0, 0, " & p(1) & " FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
         Next
-        Dim f As frmDiligent = Opened(Of frmDiligent)("CommandBarButtonItem72")
+        Dim f As frmDiligent = Ui.Open(Of frmDiligent)(db.Main, "CommandBarButtonItem72")
         Try
             f.ccmYear.Value = New Date(2025, 11, 1)
             f.mccMonth.Value = 11
@@ -198,26 +124,26 @@ Public Class MonthRunTests
             f.rdb_All.Checked = True
             f.TabControl1.SelectedTab = f.TabPage4
             Ui.Messages.Clear()
-            Dialogs(Sub() f.Button9.PerformClick(),
-                Work(Of FrmSenTopayroll)(Sub(d)
-                                             d.Button1.PerformClick()
-                                             Assert.Equal(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.เดือน, Ui.Messages.Last())
-                                             ' The income item ticked and kept as this transfer's setting
-                                             d.ds_Table.Tables("Incom").Select("IncomeAuto = 'MRI'")(0)("ck") = True
-                                             d.Button2.PerformClick()
-                                             Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
-                                             Assert.Equal({"MRI"}, d.ds_Table.Tables("Incom").Rows.Cast(Of DataRow).Select(Function(r) r("IncomeAuto") & ""))
-                                             d.ccmYear1.Value = New Date(2025, 11, 1)
-                                             d.mccMonth1.Value = 11
-                                             d.ccmPeriod1.Text = "2"
-                                             d.ckTypeClr.Checked = True
-                                             d.Button1.PerformClick()
-                                             d.Button1.PerformClick()
-                                             Assert.Equal("MR001 350|MR002 125.5", Amounts())
-                                             d.ckTypeAdd.Checked = True
-                                             d.Button1.PerformClick()
-                                             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
-                                         End Sub))
+            Ui.WhileShown(Of FrmSenTopayroll)(Sub() f.Button9.PerformClick(),
+                Sub(d)
+                    d.Button1.PerformClick()
+                    Assert.Equal(TMsg.เลือกรายการข้อมูลก่อน & " --> " & TMsg.เดือน, Ui.Messages.Last())
+                    ' The income item ticked and kept as this transfer's setting
+                    d.ds_Table.Tables("Incom").Select("IncomeAuto = 'MRI'")(0)("ck") = True
+                    d.Button2.PerformClick()
+                    Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+                    Assert.Equal({"MRI"}, d.ds_Table.Tables("Incom").Rows.Cast(Of DataRow).Select(Function(r) r("IncomeAuto") & ""))
+                    d.ccmYear1.Value = New Date(2025, 11, 1)
+                    d.mccMonth1.Value = 11
+                    d.ccmPeriod1.Text = "2"
+                    d.ckTypeClr.Checked = True
+                    d.Button1.PerformClick()
+                    d.Button1.PerformClick()
+                    Assert.Equal("MR001 350|MR002 125.5", Amounts())
+                    d.ckTypeAdd.Checked = True
+                    d.Button1.PerformClick()
+                    Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
+                End Sub)
         Finally
             f.Close()
         End Try
@@ -233,19 +159,19 @@ Public Class MonthRunTests
     <Fact>
     Public Sub The_service_pay_run_splits_the_money_less_each_ones_late_and_leave_minutes()
         People()
-        Dim f As frmCalService = Opened(Of frmCalService)("CommandBarButtonItem150")
+        Dim f As frmCalService = Ui.Open(Of frmCalService)(db.Main, "CommandBarButtonItem150")
         Try
             ' Button2 (FrmSetServeice): MR001 and MR002 are paid service, less their late and leave minutes
-            Dialogs(Sub() f.Button2.PerformClick(),
-                Work(Of FrmSetServeice)(Sub(d)
-                                            Dim cm As CurrencyManager = CType(d.BindingContext(d.gexPerson.DataSource, d.gexPerson.DataMember), CurrencyManager)
-                                            For Each code As String In {"MR001", "MR002"}
-                                                cm.Position = cm.List.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("PersonCode") & "" = code)
-                                                d.btt1.PerformClick()
-                                            Next
-                                            d.ckLate.Checked = True
-                                            d.ckLeave.Checked = True
-                                        End Sub))
+            Ui.WhileShown(Of FrmSetServeice)(Sub() f.Button2.PerformClick(),
+                Sub(d)
+                    Dim cm As CurrencyManager = CType(d.BindingContext(d.gexPerson.DataSource, d.gexPerson.DataMember), CurrencyManager)
+                    For Each code As String In {"MR001", "MR002"}
+                        cm.Position = cm.List.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("PersonCode") & "" = code)
+                        d.btt1.PerformClick()
+                    Next
+                    d.ckLate.Checked = True
+                    d.ckLeave.Checked = True
+                End Sub)
             Assert.Equal("MR001 MR002", String.Join(" ", SqlServerFixture.Table("SELECT PersonCode FROM TAM_SETService INNER JOIN PNT_Person ON TAM_SETService.PersonID = PNT_Person.PersonID WHERE PersonCode LIKE 'MR%' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
             f.ccmYear.Value = New Date(2025, 11, 1)
             f.mccMonth.Value = 11
@@ -295,20 +221,20 @@ Public Class MonthRunTests
         End Using
         Try
             Ui.Messages.Clear()
-            Dialogs(Sub() Menu("CommandBarButtonItem301").PerformClick(),
-                Work(Of EV)(Sub(ev)
-                                Dialogs(Sub() ev.Button6.PerformClick(),
-                                    Work(Of frmImportAllowExp0)(Sub(d)
-                                                                    d.Button27.PerformClick()
-                                                                    d.Button6.PerformClick()
-                                                                    Assert.Equal("กรุณาเลือกข้อมูล!!!", Ui.Messages.Last())
-                                                                    d.ccmMonth.Value = 11
-                                                                    d.cmbYear.Value = 68
-                                                                    d.Txtno.Text = "1"
-                                                                    Ui.ChooseFile(file, Sub() d.Button6.PerformClick())
-                                                                    Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
-                                                                End Sub))
-                            End Sub))
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev)
+                    Ui.WhileShownNested(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                        Sub(d)
+                            d.Button27.PerformClick()
+                            d.Button6.PerformClick()
+                            Assert.Equal("กรุณาเลือกข้อมูล!!!", Ui.Messages.Last())
+                            d.ccmMonth.Value = 11
+                            d.cmbYear.Value = 68
+                            d.Txtno.Text = "1"
+                            Ui.ChooseFile(file, Sub() d.Button6.PerformClick())
+                            Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
+                        End Sub)
+                End Sub)
         Finally
             IO.Directory.Delete(folder, True)
         End Try

@@ -44,10 +44,6 @@ Public Class ReportScreensTests
         SqlServerFixture.Run("insert into PNT_PersonDetail (PersonID, ScoreOfEachPart) values (" & Id(code) & ", '8.5')")
     End Sub
 
-    Private Shared Function Id(ByVal code As String) As String
-        Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
-    End Function
-
     ''' <summary>The workbooks written while work ran: Excel's (BookN in the temp folder) and the ClosedXML export's.</summary>
     Private Shared Function Workbooks(ByVal work As Action) As List(Of String)
         Dim folders As String()() = {New String() {Path.GetTempPath(), "Book*.xlsx"}, New String() {Path.Combine(Application.StartupPath, "tmpExcel"), "*.xlsx"}}
@@ -57,26 +53,6 @@ Public Class ReportScreensTests
         work()
         Return files().Where(Function(f) Not before.Contains(f) OrElse File.GetLastWriteTimeUtc(f) <> stamps(f)).ToList()
     End Function
-
-    ''' <summary>
-    ''' Runs work, activating each window of type T once it is shown, as a desktop's window manager does
-    ''' (Xvfb has none, so Mono raises no Activated of its own).
-    ''' </summary>
-    Private Shared Sub Activating(Of T As Form)(ByVal work As Action)
-        Dim seen As New HashSet(Of Form)
-        Dim tick As New Timer With {.Interval = 100}
-        AddHandler tick.Tick, Sub()
-                                  For Each f As T In Application.OpenForms.OfType(Of T)().Where(Function(x) x.Visible AndAlso seen.Add(x)).ToList()
-                                      GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-                                  Next
-                              End Sub
-        tick.Start()
-        Try
-            work()
-        Finally
-            tick.Dispose()
-        End Try
-    End Sub
 
     <Fact>
     Public Sub The_shared_Excel_export_writes_the_grid_rows_to_a_workbook()
@@ -88,7 +64,8 @@ Public Class ReportScreensTests
                                                      f.ccb_S2.Value = #4/30/2025#
                                                      f.rdb_All.Checked = True
                                                      f.Button3.PerformClick()
-                                                     Activating(Of frmExportProcess)(AddressOf f.Button1.PerformClick)
+                                                     ' activated once shown, as a desktop's window manager does (Xvfb has none, so Mono raises no Activated of its own)
+                                                     Ui.WhileShownNested(Of frmExportProcess)(AddressOf f.Button1.PerformClick, Sub(p) Ui.Raise(p, "OnActivated", EventArgs.Empty))
                                                  End Sub))
         Assert.Empty(Ui.Messages)
         ' Excel (the Office stand-in) wrote it, not the ClosedXML export kept for machines without Excel.
@@ -100,13 +77,6 @@ Public Class ReportScreensTests
         End Using
         File.Delete(made(0))
     End Sub
-
-    ''' <summary>The rows a report window shows for table (its own grid in the Crystal stand-in's viewer).</summary>
-    Private Shared Function Shown(ByVal view As Form, ByVal table As String) As DataTable
-        Dim grid As DataGridView = Ui.AllControls(view).OfType(Of DataGridView)().FirstOrDefault(Function(g) g.Parent.Text.StartsWith(table & " ("))
-        Assert.True(grid IsNot Nothing, "the report was handed no " & table)
-        Return CType(grid.DataSource, DataTable)
-    End Function
 
     ''' <summary>The windows opened while work ran.</summary>
     Private Shared Function Opened(ByVal work As Action) As List(Of Form)
@@ -128,7 +98,7 @@ Public Class ReportScreensTests
         Dim v As Form = Assert.Single(views.OfType(Of FrmReportView)())
         Dim mine As New Dictionary(Of String, String) From {{SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'S001'").ToString(), "S001"},
                                                             {SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'S002'").ToString(), "S002"}}
-        Dim forms As List(Of DataRow) = Shown(v, "TAP_LeaveForm").Rows.Cast(Of DataRow)().Where(Function(r) mine.ContainsKey(r("PersonID").ToString())).ToList()
+        Dim forms As List(Of DataRow) = Ui.Shown(v, "TAP_LeaveForm").Rows.Cast(Of DataRow)().Where(Function(r) mine.ContainsKey(r("PersonID").ToString())).ToList()
         v.Close()
         Assert.Equal({"S001 2025-04-02", "S002 2025-04-03"}, forms.Select(Function(r) mine(r("PersonID").ToString()) & " " & CDate(r("Leave_DateS")).ToString("yyyy-MM-dd")).ToArray())
     End Sub
@@ -139,7 +109,7 @@ Public Class ReportScreensTests
         Ui.Messages.Clear()
         Try
             f.txtPersonCode.Text = "S001"
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtPersonCode, {New KeyEventArgs(Keys.Enter)})
+            Ui.Raise(f.txtPersonCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
             ' Two days of early leaving, typed as new rows of the grid.
             For Each typed As String() In {New String() {"2025-04-07", "01:30"}, New String() {"2025-04-08", "00:45"}}
                 f.gexEdit.MoveToNewRecord()
@@ -174,7 +144,7 @@ Public Class ReportScreensTests
         Assert.Empty(Ui.Messages)
         Dim v As Form = Assert.Single(views)
         ' April's punches of cards that are no one's: this file's unknown card, and none of the employees' cards.
-        Dim punches As String() = Shown(v, "SQLQuery").Rows.Cast(Of DataRow)().Select(Function(r) r("ID_Card").ToString().Trim() & " " & CDate(r("DateInOut")).ToString("yyyy-MM-dd HH:mm")).ToArray()
+        Dim punches As String() = Ui.Shown(v, "SQLQuery").Rows.Cast(Of DataRow)().Select(Function(r) r("ID_Card").ToString().Trim() & " " & CDate(r("DateInOut")).ToString("yyyy-MM-dd HH:mm")).ToArray()
         v.Close()
         Assert.Equal({"X8999 2025-04-01 07:45", "X8999 2025-04-01 16:50"}, punches.Where(Function(x) x.StartsWith("X8999") OrElse x.StartsWith("C")).OrderBy(Function(x) x).ToArray())
     End Sub
@@ -192,22 +162,5 @@ Public Class ReportScreensTests
         Finally
             LoginTime.TypeProcess = keepType
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' The CPerson ODBC data source the report control reads, in an odbc.ini of the test's own that
-    ''' points FreeTDS (Debian's tdsodbc) at the fixture's server.
-    ''' </summary>
-    Private Shared Sub UseDataSource()
-        Dim b As New SqlConnectionStringBuilder(Sys.sqlcon)
-        Dim driver As String = Directory.GetDirectories("/usr/lib").Select(Function(d) Path.Combine(d, "odbc", "libtdsodbc.so")).FirstOrDefault(AddressOf File.Exists)
-        Assert.True(driver IsNot Nothing, "the FreeTDS ODBC driver (tdsodbc) is not installed")
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "timeatt-odbc-" & Process.GetCurrentProcess().Id)
-        Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "odbc.ini"), "[CPerson]" & vbLf & "Driver=" & driver & vbLf & "Server=" & b.DataSource.Split(","c)(0) & vbLf &
-                          "Port=" & b.DataSource.Split(","c)(1) & vbLf & "Database=" & b.InitialCatalog & vbLf & "TDS_Version=7.4" & vbLf)
-        File.WriteAllText(Path.Combine(dir, "odbcinst.ini"), "")
-        Environment.SetEnvironmentVariable("ODBCINI", Path.Combine(dir, "odbc.ini"))
-        Environment.SetEnvironmentVariable("ODBCSYSINI", dir)
     End Sub
 End Class

@@ -55,10 +55,6 @@ Public Class ReportTests
             "(select max(Cmb5ID) from PNM_Cmb5), (select max(Cmb6ID) from PNM_Cmb6), (select max(InitialID) from PNM_Initial), (select max(PositionID) from PNM_Position))")
     End Sub
 
-    Private Shared Function Id(ByVal code As String) As String
-        Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
-    End Function
-
     ''' <summary>A day as the day process saves it: every count 0 but those named in others.</summary>
     Private Shared Sub Day(ByVal code As String, ByVal workDay As String, ByVal timeIn As String, ByVal timeOut As String, ByVal others As String)
         SqlServerFixture.Run("insert into TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TimeIN, TimeOut, TypeOT, Late_TimeIn, Beforce_TimeOut, ckNo_TimeIn, ckNo_TimeOut, " &
@@ -71,9 +67,7 @@ Public Class ReportTests
     Private Function Preview(ByVal item As String) As Form
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Ui.Messages.Clear()
-        Dim it As ToolStripMenuItem = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items)).First(Function(x) x.Name = item)
-        it.Available = True
-        Ui.WhileShown(Of FrmReport)(Sub() it.PerformClick(),
+        Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, item),
                                     Sub(f)
                                         f.ccb1.Value = #3/3/2025#
                                         f.ccb2.Value = #3/7/2025#
@@ -84,16 +78,9 @@ Public Class ReportTests
         Return v
     End Function
 
-    ''' <summary>The menu items and, under each, the items of its drop-down.</summary>
-    Private Shared Function Items(ByVal list As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
-        Return list.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) {m}.Concat(Items(m.DropDownItems)))
-    End Function
-
     ''' <summary>The rows the report window's viewer shows for table, of this test's two people.</summary>
     Private Shared Function Rows(ByVal view As Form, ByVal table As String) As List(Of DataRow)
-        Dim grid As DataGridView = Ui.AllControls(view).OfType(Of DataGridView)().FirstOrDefault(Function(g) g.Parent.Text.StartsWith(table & " ("))
-        Assert.True(grid IsNot Nothing, "the report was handed no " & table)
-        Dim t As DataTable = CType(grid.DataSource, DataTable)
+        Dim t As DataTable = Ui.Shown(view, table)
         Dim key As String = If(t.Columns.Contains("ID_Card"), "ID_Card", "PersonID")
         Dim mine As New List(Of String) From {"C9001", "C9002", SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'R001'").ToString(),
                                               SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = 'R002'").ToString()}
@@ -138,7 +125,7 @@ Public Class ReportTests
         UseDataSource()
         Dim days As List(Of DataRow) = Nothing
         Ui.Messages.Clear()
-        Ui.WhileShown(Of frmExportCP)(Sub() Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = "ExportExcel_CP").PerformClick(),
+        Ui.WhileShown(Of frmExportCP)(Sub() Ui.Click(db.Main, "ExportExcel_CP"),
                                       Sub(f)
                                           Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
                                           f.ccb1.Value = #3/3/2025#
@@ -157,7 +144,7 @@ Public Class ReportTests
         Try
             ' The workbook exports of process type 381: the day's approved OT requests, one row each.
             LoginTime.TypeProcess = 381
-            Ui.WhileShown(Of FrmReport)(Sub() Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = "MenuExportExcel_Cattalor_byMaker").PerformClick(),
+            Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, "MenuExportExcel_Cattalor_byMaker"),
                                         Sub(f)
                                             f.ccb1.Value = #3/6/2025#
                                             Try
@@ -198,7 +185,7 @@ Public Class ReportTests
             End Using
             File.Delete(merged)
             Ui.Messages.Clear()
-            Ui.WhileShown(Of frmDBF_WordTime)(Sub() Items(db.Main.CustomizableMenuStrip1.Items).First(Function(x) x.Name = "CommandBarButtonItem130").PerformClick(),
+            Ui.WhileShown(Of frmDBF_WordTime)(Sub() Ui.Click(db.Main, "CommandBarButtonItem130"),
                                               Sub(f)
                                                   f.CalendarCombo1.Value = #3/3/2025#
                                                   f.Button6.PerformClick()
@@ -220,22 +207,5 @@ Public Class ReportTests
             File.Delete(merged)
             If madeFolder Then Directory.Delete(lanvavia, True)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' The CPerson ODBC data source the merges and the report control read, in an odbc.ini of the test's
-    ''' own that points FreeTDS (Debian's tdsodbc) at the fixture's server.
-    ''' </summary>
-    Private Shared Sub UseDataSource()
-        Dim b As New SqlConnectionStringBuilder(Sys.sqlcon)
-        Dim driver As String = Directory.GetDirectories("/usr/lib").Select(Function(d) Path.Combine(d, "odbc", "libtdsodbc.so")).FirstOrDefault(AddressOf File.Exists)
-        Assert.True(driver IsNot Nothing, "the FreeTDS ODBC driver (tdsodbc) is not installed")
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "timeatt-odbc-" & Process.GetCurrentProcess().Id)
-        Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "odbc.ini"), "[CPerson]" & vbLf & "Driver=" & driver & vbLf & "Server=" & b.DataSource.Split(","c)(0) & vbLf &
-                          "Port=" & b.DataSource.Split(","c)(1) & vbLf & "Database=" & b.InitialCatalog & vbLf & "TDS_Version=7.4" & vbLf)
-        File.WriteAllText(Path.Combine(dir, "odbcinst.ini"), "")
-        Environment.SetEnvironmentVariable("ODBCINI", Path.Combine(dir, "odbc.ini"))
-        Environment.SetEnvironmentVariable("ODBCSYSINI", dir)
     End Sub
 End Class

@@ -13,18 +13,18 @@ Public Class SettingsScreensTests
 
     <Fact>
     Public Sub Two_holidays_are_kept_on_reopening_and_the_same_day_twice_is_refused()
-        Dim f As frmConfigHoliday = FromTools(Of frmConfigHoliday)("Button7")
+        Dim f As frmConfigHoliday = Ui.FromTools(Of frmConfigHoliday)(db.Main, "Button7")
         Try
             Assert.True(f.cboPlate.Items.Count > 0, "no holiday format to choose")
             f.numYear.Value = 2031
             AddRow(f.gexHoliday, "Holiday_Date", #4/13/2031#, "Holiday_Note", "สงกรานต์")
             AddRow(f.gexHoliday, "Holiday_Date", #12/5/2031#, "Holiday_Note", "วันพ่อ")
-            Assert.Equal(Saved, Click(f.btnSave))
+            Assert.Equal(Saved, Ui.Says(AddressOf f.btnSave.PerformClick))
             Refused(f.gexHoliday, "Holiday_Date", #4/13/2031#, "Holiday_Note", "again")
         Finally
             f.Close()
         End Try
-        f = FromTools(Of frmConfigHoliday)("Button7")
+        f = Ui.FromTools(Of frmConfigHoliday)(db.Main, "Button7")
         Try
             f.numYear.Value = 2031
             Assert.Equal(2, f.gexHoliday.RowCount)
@@ -38,16 +38,16 @@ Public Class SettingsScreensTests
 
     <Fact>
     Public Sub A_pay_period_is_kept_on_reopening_and_the_same_period_twice_is_refused()
-        Dim f As frmConfigPeriod = FromTools(Of frmConfigPeriod)("Button6")
+        Dim f As frmConfigPeriod = Ui.FromTools(Of frmConfigPeriod)(db.Main, "Button6")
         Try
             f.numYear.Value = 2031
             AddRow(f.gexPeriod, "Pay_Month", 1, "Pay_Period", 1, "Start_Date_D", #1/1/2031#, "End_Date_D", #1/31/2031#)
-            Assert.Equal(Saved, Click(f.btnSave))
+            Assert.Equal(Saved, Ui.Says(AddressOf f.btnSave.PerformClick))
             Refused(f.gexPeriod, "Pay_Month", 1, "Pay_Period", 1)
         Finally
             f.Close()
         End Try
-        f = FromTools(Of frmConfigPeriod)("Button6")
+        f = Ui.FromTools(Of frmConfigPeriod)(db.Main, "Button6")
         Try
             f.numYear.Value = 2031
             Assert.Equal(1, f.gexPeriod.RowCount)
@@ -62,11 +62,11 @@ Public Class SettingsScreensTests
     <Fact>
     Public Sub An_employees_automatic_OT_is_kept_and_a_second_row_for_him_is_refused()
         Dim id As Integer = NewPerson("SET-OTA")
-        Dim f As frmOTAuto = Open(Of frmOTAuto)("CommandBarButtonItem12")
+        Dim f As frmOTAuto = Ui.Open(Of frmOTAuto)(db.Main, "CommandBarButtonItem12")
         Try
             PickPerson(f, "SET-OTA")
             AddRow(f.gexEdit, "OTAutoBeforecMinute", 30, "CK_OTAutoBeforec", True)
-            Assert.Equal(Saved, Click(f.btnSave))
+            Assert.Equal(Saved, Ui.Says(AddressOf f.btnSave.PerformClick))
             Refused(f.gexEdit, "OTAutoBeforecMinute", 45)
         Finally
             f.Close()
@@ -79,15 +79,15 @@ Public Class SettingsScreensTests
     <Fact>
     Public Sub An_employees_shift_change_is_kept()
         Dim id As Integer = NewPerson("SET-SHF")
-        Dim f As frmObmevikShift = Open(Of frmObmevikShift)("CommandBarButtonItem15")
+        Dim f As frmObmevikShift = Ui.Open(Of frmObmevikShift)(db.Main, "CommandBarButtonItem15")
         Try
             ' Saving before an employee is picked keeps nothing.
             AddRow(f.gexEdit, "Date_ObmevikShift", #3/2/2031#, "Old_Shift", "A", "New_Shift", "B")
-            Click(f.btnSave)
+            Ui.Says(AddressOf f.btnSave.PerformClick)
             Assert.Equal(0, CInt(SqlServerFixture.Scalar("select count(*) from TAP_ObmevikShift where Date_ObmevikShift = '2031-03-02'")))
             PickPerson(f, "SET-SHF")
             AddRow(f.gexEdit, "Date_ObmevikShift", #3/2/2031#, "Old_Shift", "A", "New_Shift", "B")
-            Assert.Equal(Saved, Click(f.btnSave))
+            Assert.Equal(Saved, Ui.Says(AddressOf f.btnSave.PerformClick))
         Finally
             f.Close()
         End Try
@@ -100,10 +100,10 @@ Public Class SettingsScreensTests
     <Fact>
     Public Sub A_days_piece_rate_pay_is_kept_where_the_month_process_reads_it()
         Dim id As Integer = NewPerson("SET-CT")
-        Dim f As frmCT = Open(Of frmCT)("CommandBarButtonItem295")
+        Dim f As frmCT = Ui.Open(Of frmCT)(db.Main, "CommandBarButtonItem295")
         Try
             AddRow(f.gexEdit, "PersonID", id, "Total_money", 350)
-            Assert.Equal(Saved, Click(f.btnSave))
+            Assert.Equal(Saved, Ui.Says(AddressOf f.btnSave.PerformClick))
             Refused(f.gexEdit, "PersonID", id, "Total_money", 1)
         Finally
             f.Close()
@@ -119,26 +119,26 @@ Public Class SettingsScreensTests
         Dim a As Integer = NewPerson("SET-EMA")
         Dim b As Integer = NewPerson("SET-EMB", "NULL")
         SqlServerFixture.Run("INSERT INTO TAP_DataTime (PersonID) VALUES (" & a & ")", "INSERT INTO TAP_DataTime (PersonID) VALUES (" & b & ")")
-        Dim f As frmTmpEmp = Open(Of frmTmpEmp)("CommandBarButtonItem2")
+        Dim f As frmTmpEmp = Ui.Open(Of frmTmpEmp)(db.Main, "CommandBarButtonItem2")
         Try
             f.txt_PersonCode.Text = "SET-EMA"
-            Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Ui.Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
             Assert.Equal(CStr(a), f.tmpID)
-            ToolbarClick(f.tlbMenubar, 8)
+            Ui.ToolbarClick(f.tlbMenubar, 8)
             Assert.Equal(CStr(b), f.tmpID)
             Assert.Equal("SET-EMB", f.txt_PersonCode.Text)
-            ToolbarClick(f.tlbMenubar, 7)
+            Ui.ToolbarClick(f.tlbMenubar, 7)
             Assert.Equal(CStr(a), f.tmpID)
-            ToolbarClick(f.tlbMenubar, 8)
+            Ui.ToolbarClick(f.tlbMenubar, 8)
             ' The empty-code mistake: the search finds no one and the form stays on the employee shown.
             f.txt_PersonCode.Text = ""
-            Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Ui.Raise(f.txt_PersonCode, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
             Assert.Equal(CStr(b), f.tmpID)
-            ToolbarClick(f.tlbMenubar, 2)
+            Ui.ToolbarClick(f.tlbMenubar, 2)
             f.txt_New_Annal_D.Text = "6"
-            Raise(f.txt_New_Annal_D, "OnValidating", New ComponentModel.CancelEventArgs())
+            Ui.Raise(f.txt_New_Annal_D, "OnValidating", New ComponentModel.CancelEventArgs())
             Ui.Messages.Clear()
-            ToolbarClick(f.tlbMenubar, 4)
+            Ui.ToolbarClick(f.tlbMenubar, 4)
             Assert.Equal({Saved}, Ui.Messages)
         Finally
             f.Close()
@@ -154,15 +154,15 @@ Public Class SettingsScreensTests
         SqlServerFixture.Run("UPDATE TAM_ConfigProgramTime SET PasswordStrong = 1, PasswordStrongChar = 6, PasswordStrongSpecialChar = 1")
         Try
             Dim said As New List(Of String)
-            Ui.WhileShown(Of frmChangePassword)(Sub() MenuClick("CommandBarButtonItem70"),
+            Ui.WhileShown(Of frmChangePassword)(Sub() Ui.Click(db.Main, "CommandBarButtonItem70"),
                 Sub(f)
                     f.txtOldPassword.Text = "admin"
                     f.txtNewPassword.Text = "admin12"
                     f.txtComfirmPassword.Text = "admin12"
-                    said.Add(Click(f.Button1))
+                    said.Add(Ui.Says(AddressOf f.Button1.PerformClick))
                     f.txtNewPassword.Text = "adm!n12"
                     f.txtComfirmPassword.Text = "adm!n12"
-                    said.Add(Click(f.Button1))
+                    said.Add(Ui.Says(AddressOf f.Button1.PerformClick))
                 End Sub)
             Assert.Equal({"ต้องมี อักษรพิเศษอย่างน้อย 1 ตัว", Saved}, said)
             Assert.Equal(TMsg.รหัสผ่านไม่ถูกต้อง, New frmLogin_Telrovik().CheckUser("admin", "admin"))
@@ -181,39 +181,6 @@ Public Class SettingsScreensTests
         Return CInt(SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = '" & code & "'"))
     End Function
 
-    ' Clicks the main-menu item and gives back the window it opened. (Mono's ToolStripItemCollection.Find does
-    ' not look into the items' drop-downs, so Ui.Item finds no nested item; the items are walked here.)
-    Private Function Open(Of T As Form)(ByVal name As String) As T
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        MenuClick(name)
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
-    Private Sub MenuClick(ByVal name As String)
-        Dim it As ToolStripItem = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) Items(m.Items)).First(Function(x) x.Name = name)
-        it.Available = True
-        it.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function Items(ByVal c As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
-        Return c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, Items(CType(x, ToolStripDropDownItem).DropDownItems), Enumerable.Empty(Of ToolStripItem))))
-    End Function
-
-    ' Clicks the tools panel's button (main menu CommandBarButtonItem31) and gives back the screen it opened.
-    Private Function FromTools(Of T As Form)(ByVal button As String) As T
-        Dim tools As frmtoolsconfig = Application.OpenForms.OfType(Of frmtoolsconfig)().FirstOrDefault()
-        If tools Is Nothing Then tools = Open(Of frmtoolsconfig)("CommandBarButtonItem31")
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        CType(Ui.AllControls(tools).First(Function(c) c.Name = button), Button).PerformClick()
-        Application.DoEvents()
-        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-        Assert.True(f IsNot Nothing, button & " opened no " & GetType(T).Name)
-        Return f
-    End Function
-
     ' A new row of the grid with these column values, as typed in.
     Private Shared Sub AddRow(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal ParamArray values() As Object)
         grid.MoveToNewRecord()
@@ -230,30 +197,9 @@ Public Class SettingsScreensTests
         grid.BindingContext(grid.DataSource, grid.DataMember).CancelCurrentEdit()
     End Sub
 
-    ' The text of the message box the click brought ("" when none).
-    Private Shared Function Click(ByVal button As Button) As String
-        Ui.Messages.Clear()
-        button.PerformClick()
-        Application.DoEvents()
-        Return String.Join(vbLf, Ui.Messages)
-    End Function
-
     Private Shared Sub PickPerson(ByVal f As frmTableEdit, ByVal code As String)
         f.txtPersonCode.Text = code
-        Raise(f.txtPersonCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Ui.Raise(f.txtPersonCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Contains(code, f.lblPerson.Text)
-    End Sub
-
-    Private Shared Sub ToolbarClick(ByVal bar As ToolBar, ByVal tag As Integer)
-        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
-        Assert.True(b.Enabled, "toolbar button " & tag & " is disabled")
-        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
-        Application.DoEvents()
-    End Sub
-
-    ' What the control does when the user presses a key on it or clicks it.
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
-        Application.DoEvents()
     End Sub
 End Class

@@ -18,16 +18,6 @@ Public Class SqlStubTests
         Return SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & code & "'")
     End Function
 
-    ''' <summary>The main menu's item of that name, shown. (Mono's ToolStripItemCollection.Find does not look into the
-    ''' drop-downs, where Ui.Item looks; the items are walked here.)</summary>
-    Private Function MenuItem(ByVal name As String) As ToolStripItem
-        Dim walk As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripItem)) = Nothing
-        walk = Function(c) c.Cast(Of ToolStripItem).SelectMany(Function(x) New ToolStripItem() {x}.Concat(If(TypeOf x Is ToolStripDropDownItem, walk(CType(x, ToolStripDropDownItem).DropDownItems), {})))
-        Dim it As ToolStripItem = Ui.AllControls(db.Main).OfType(Of MenuStrip)().SelectMany(Function(m) walk(m.Items)).First(Function(x) x.Name = name)
-        it.Available = True
-        Return it
-    End Function
-
     <Fact>
     Public Sub A_second_database_update_runs_on_an_updated_database()
         ' frmUpdateDataBase's update button, again on the database the fixture updated: every step that
@@ -46,7 +36,7 @@ Public Class SqlStubTests
                              person & ", (SELECT max(Cmb2ID) FROM PNM_Cmb2 WHERE Cmb2Code = 'CC9'), 8)")
         ' Load fills the list for the designer's dates (no rows) and then sets both dates to today;
         ' choosing a date loads today's rows into the same table
-        Ui.WhileShown(Of frmCostByDay)(Sub() MenuItem("CommandBarButtonItem335").PerformClick(),
+        Ui.WhileShown(Of frmCostByDay)(Sub() Ui.Click(db.Main, "CommandBarButtonItem335"),
                                        Sub(f)
                                            f.Load_DataOption()
                                            Dim t As DataTable = CType(f.grd_Detail.DataSource, DataSet).Tables(f.grd_Detail.DataMember)
@@ -61,9 +51,7 @@ Public Class SqlStubTests
         SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT) VALUES ('G91', N'Group ninety-one')")
         AddPerson("Q911", "Anan", "Dee", "(SELECT max(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'G91')")
         AddPerson("Q912", "Somsri", "Dee", "NULL")
-        MenuItem("CommandBarButtonItem264").PerformClick()
-        Application.DoEvents()
-        Dim f As frmckOTNormal = Application.OpenForms.OfType(Of frmckOTNormal)().Last()
+        Dim f As frmckOTNormal = Ui.Open(Of frmckOTNormal)(db.Main, "CommandBarButtonItem264")
         Try
             Dim t As DataTable = CType(f.mccS_Cm1.DataSource, DataSet).Tables(f.mccS_Cm1.DataMember)
             ' SELECT DISTINCT over the outer join: the group, and one row of NULLs for those in none

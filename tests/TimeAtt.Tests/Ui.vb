@@ -106,6 +106,7 @@ Public Module Ui
         Return l
     End Function
 
+    ''' <summary>The control and all the controls inside it.</summary>
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Dim l As New List(Of Control) From {c}
         For Each x As Control In c.Controls
@@ -123,12 +124,49 @@ Public Module Ui
 
     ''' <summary>Clicks the main-menu item and gives back the window of type T that it opened.</summary>
     Public Function Open(Of T As Form)(ByVal main As Form, ByVal name As String) As T
+        Return Opened(Of T)(Sub() Click(main, name), name)
+    End Function
+
+    ''' <summary>Clicks the tools panel's button (main menu CommandBarButtonItem31) and gives back the screen it opened.</summary>
+    Public Function FromTools(Of T As Form)(ByVal main As Form, ByVal button As String) As T
+        Dim tools As frmtoolsconfig = Application.OpenForms.OfType(Of frmtoolsconfig)().FirstOrDefault()
+        If tools Is Nothing Then tools = Open(Of frmtoolsconfig)(main, "CommandBarButtonItem31")
+        Return Opened(Of T)(AddressOf CType(AllControls(tools).First(Function(c) c.Name = button), Button).PerformClick, button)
+    End Function
+
+    Private Function Opened(Of T As Form)(ByVal click As Action, ByVal name As String) As T
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Click(main, name)
+        click()
         Application.DoEvents()
         Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
         Assert.True(f IsNot Nothing, name & " opened no " & GetType(T).Name)
         Return f
+    End Function
+
+    ''' <summary>The texts of the message boxes that doIt brought, one a line ("" when none).</summary>
+    Public Function Says(ByVal doIt As Action) As String
+        Messages.Clear()
+        doIt()
+        Application.DoEvents()
+        Return String.Join(vbLf, Messages)
+    End Function
+
+    ''' <summary>Runs a control's protected On... method with e, as the user's key, click or choice raises it.</summary>
+    Public Sub Raise(ByVal c As Object, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks the (enabled) toolbar button whose Tag is tag (M_Num.mDBType: 1 add, 2 edit, 4 save ...).</summary>
+    Public Sub ToolbarClick(ByVal bar As ToolBar, ByVal tag As Integer)
+        Dim b As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(x) Val(x.Tag & "") = tag)
+        Assert.True(b.Enabled, "toolbar button " & tag & " is disabled")
+        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(b))
+    End Sub
+
+    ''' <summary>A property of o by name, public or not (a form's control that the form keeps Friend).</summary>
+    Public Function Member(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(o)
     End Function
 
     ''' <summary>
@@ -153,5 +191,55 @@ Public Module Ui
             DoWork(f)
         End If
         If m_Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(m_Failure).Throw()
+    End Sub
+
+    ''' <summary>WhileShown on a timer of its own, for a modal window shown inside another WhileShown (whose timer Mono does not tick inside its own tick).</summary>
+    Public Sub WhileShownNested(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim failure As Exception = Nothing, done As Boolean = False
+        Using timer As New Timer With {.Interval = 150}
+            AddHandler timer.Tick, Sub()
+                                       Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not before.Contains(x))
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       Try
+                                           work(f)
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
+                                       done = True
+                                       If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Sub
+            timer.Start()
+            open()
+        End Using
+        Assert.True(done, "no " & GetType(T).Name & " was shown")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>The rows a report window shows for table (its own grid in the Crystal stand-in's viewer).</summary>
+    Public Function Shown(ByVal view As Form, ByVal table As String) As DataTable
+        Dim grid As DataGridView = AllControls(view).OfType(Of DataGridView)().FirstOrDefault(Function(g) g.Parent.Text.StartsWith(table & " ("))
+        Assert.True(grid IsNot Nothing, "the report was handed no " & table)
+        Return CType(grid.DataSource, DataTable)
+    End Function
+
+    ''' <summary>The SQL that finds the PersonID of the employee with that code.</summary>
+    Public Function Id(ByVal code As String) As String
+        Return "(select PersonID from PNT_Person where PersonCode = '" & code & "')"
+    End Function
+
+    ''' <summary>The CPerson ODBC data source that the merges and the report control read: FreeTDS (tdsodbc) at the fixture's server.</summary>
+    Public Sub UseDataSource()
+        Dim b As New SqlConnectionStringBuilder(Sys.sqlcon)
+        Dim driver As String = IO.Directory.GetDirectories("/usr/lib").Select(Function(d) IO.Path.Combine(d, "odbc", "libtdsodbc.so")).FirstOrDefault(AddressOf IO.File.Exists)
+        Assert.True(driver IsNot Nothing, "the FreeTDS ODBC driver (tdsodbc) is not installed")
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-odbc-" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "odbc.ini"), "[CPerson]" & vbLf & "Driver=" & driver & vbLf & "Server=" & b.DataSource.Split(","c)(0) & vbLf &
+                             "Port=" & b.DataSource.Split(","c)(1) & vbLf & "Database=" & b.InitialCatalog & vbLf & "TDS_Version=7.4" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "odbcinst.ini"), "")
+        Environment.SetEnvironmentVariable("ODBCINI", IO.Path.Combine(dir, "odbc.ini"))
+        Environment.SetEnvironmentVariable("ODBCSYSINI", dir)
     End Sub
 End Module

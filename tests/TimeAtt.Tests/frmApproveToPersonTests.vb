@@ -13,15 +13,6 @@ Public Class frmApproveToPersonTests
         Me.db = db
     End Sub
 
-    Private Shared Function Member(ByVal frm As Object, ByVal name As String) As Object
-        Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm)
-    End Function
-
-    Private Shared Sub Click(ByVal frm As ApproveForm.frmApproveToPerson, ByVal tag As Integer)
-        Dim onClick As MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic)
-        onClick.Invoke(frm.tlbMenubar, {New ToolBarButtonClickEventArgs(frm.tlbMenubar.Buttons(tag - 1))})
-    End Sub
-
     Private Shared Function ID(ByVal code As String) As Decimal
         Return CDec(SqlServerFixture.Scalar("select PersonID from PNT_Person where PersonCode = '" & code & "'"))
     End Function
@@ -37,13 +28,13 @@ Public Class frmApproveToPersonTests
             "update TAM_SETUPCompany set ApproveOtGroup = 7 where ID_Company = " & company)
         Try
             Using frm As ApproveForm.frmApproveToPerson = Ui.Open(Of ApproveForm.frmApproveToPerson)(db.Main, "CommandBarButtonItem254")
-                Assert.Equal(1, CType(Member(frm, "gexTree"), Janus.Windows.GridEX.GridEX).RowCount)
-                Assert.Equal("G1", CType(Member(frm, "txt_groupcode"), TextBox).Text)
+                Assert.Equal(1, CType(Ui.Member(frm, "gexTree"), Janus.Windows.GridEX.GridEX).RowCount)
+                Assert.Equal("G1", CType(Ui.Member(frm, "txt_groupcode"), TextBox).Text)
                 Dim loaded As DataSet = CType(frm.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataSet)
                 Assert.Null(loaded.GetChanges())
-                Click(frm, 2)
-                CType(Member(frm, "mcc_PersonID2"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = ID("AP02")
-                Click(frm, 4)
+                Ui.ToolbarClick(frm.tlbMenubar, M_Num.mDBType.Edit)
+                CType(Ui.Member(frm, "mcc_PersonID2"), Janus.Windows.GridEX.EditControls.MultiColumnCombo).Value = ID("AP02")
+                Ui.ToolbarClick(frm.tlbMenubar, M_Num.mDBType.Save)
             End Using
             Assert.Equal(ID("AP01") & "|" & ID("AP02"), SqlServerFixture.Scalar("select convert(varchar(10), personid1) + '|' + convert(varchar(10), personid2) from TAM_ApproveLeaveGroup where groupcode = 'G1'"))
             Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAM_ApproveLeaveCmb where cmbid = " & ID("AP02"))))
