@@ -68,7 +68,10 @@ Public Class MenuItemTests
             Assert.Equal({"P2010", """EX003", """3014", """500"}, diligence(1).Split("|"c).Where(Function(x, i) i = 0 Or i = 1 Or i = 6 Or i = 17))
             Assert.Equal("TRAIL|""3", diligence.Last())
         Finally
-            SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1")
+            ' The rows this test put in
+            Dim people As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('EX001', 'EX002', 'EX003'))"
+            SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1", "DELETE FROM TAP_Diligent WHERE PersonID IN " & people, "DELETE FROM TAM_TimeDay WHERE PersonID IN " & people,
+                "DELETE FROM TAP_DataTime WHERE PersonID IN " & people, "DELETE FROM PNT_Person WHERE PersonCode IN ('EX001', 'EX002', 'EX003')", "DELETE FROM PNM_Level WHERE LevelCode IN ('XL1', 'XL3')")
             If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         End Try
     End Sub
