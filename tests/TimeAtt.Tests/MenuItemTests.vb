@@ -68,7 +68,10 @@ Public Class MenuItemTests
             Assert.Equal({"P2010", """EX003", """3014", """500"}, diligence(1).Split("|"c).Where(Function(x, i) i = 0 Or i = 1 Or i = 6 Or i = 17))
             Assert.Equal("TRAIL|""3", diligence.Last())
         Finally
-            SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1")
+            ' The rows this test put in
+            Dim people As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('EX001', 'EX002', 'EX003'))"
+            SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1", "DELETE FROM TAP_Diligent WHERE PersonID IN " & people, "DELETE FROM TAM_TimeDay WHERE PersonID IN " & people,
+                "DELETE FROM TAP_DataTime WHERE PersonID IN " & people, "DELETE FROM PNT_Person WHERE PersonCode IN ('EX001', 'EX002', 'EX003')", "DELETE FROM PNM_Level WHERE LevelCode IN ('XL1', 'XL3')")
             If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         End Try
     End Sub
@@ -84,9 +87,7 @@ Public Class MenuItemTests
                                 End Sub
         closer.Start()
         Try
-            Dim it As ToolStripMenuItem = Find(Ui.AllControls(db.Main).OfType(Of MenuStrip)().First().Items, name)
-            it.Available = True
-            it.PerformClick()
+            Ui.Click(db.Main, name)
             Application.DoEvents()
         Finally
             closer.Stop()
@@ -94,14 +95,5 @@ Public Class MenuItemTests
         If found Is Nothing Then found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) t.IsInstanceOfType(o) AndAlso Not before.Contains(o))
         If found IsNot Nothing AndAlso Not found.IsDisposed Then found.Close()
         Return found
-    End Function
-
-    ''' <summary>The menu item of that name at any depth (Mono's Items.Find does not look into drop-downs).</summary>
-    Private Shared Function Find(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripMenuItem
-        For Each it As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
-            Dim found As ToolStripMenuItem = If(it.Name = name, it, Find(it.DropDownItems, name))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
     End Function
 End Class
