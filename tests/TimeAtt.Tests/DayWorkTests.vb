@@ -243,6 +243,8 @@ Public Class DayWorkPeople
             "DELETE FROM TAM_Shift WHERE Shift_Code = 'DW'", "DELETE FROM TAM_Machine WHERE Name_Machine = 'DW gate'",
             "UPDATE TAM_SETUPCompany SET HP_D = '08:00', ckLeaveDIV2 = 0, CK_NoteLeave = 0, CKSumLateBeforcePeriod = 'N' WHERE ID_Company = 1",
             "UPDATE PR_Configcompany SET OT1 = 1, OT2 = 1, OT3 = 1 WHERE ID_Company = 1", "UPDATE TAM_CutTime SET CutLate1_D = '0,0,0' WHERE ID_Company = 1")
+        ' the company settings the program holds since the login, read again as the next login reads them
+        SqlServerFixture.Login("admin", "admin")
     End Sub
 End Class
 
