@@ -84,6 +84,12 @@ Public Class AfterProcessDayTests
             Assert.True(shown.StartsWith("AP01") OrElse Ui.Messages.Contains("ไม่มีข้อมูล"), shown & " / " & String.Join(" / ", Ui.Messages))
         Finally
             f.Close()
+            Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02'))"
+            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID" & mine, "DELETE FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02')",
+                                 "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
+            For i As Integer = 1 To 6
+                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
+            Next
         End Try
     End Sub
 End Class

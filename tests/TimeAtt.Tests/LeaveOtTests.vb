@@ -218,6 +218,9 @@ Public Class LeaveOtTests
             ' The cost-centre jobs (frmJob) are this customer's menu item.
             LoginTime.security_Ck24 = True
             Dim jobs As frmJob = Ui.Open(Of frmJob)(db.Main, "CostCenterToolStripMenuItem")
+            ' this test's job in the job list (other tests' people may stand under jobs listed before it)
+            jobs.gexTree.Find(jobs.gexTree.RootTable.Columns!jobid, Janus.Windows.GridEX.ConditionOperator.Equal, CDec(job), -1, 1)
+            Application.DoEvents()
             Assert.Equal(1, jobs.grdPerson.RowCount)
             Ui.ToolbarClick(jobs.tlbMenubar, M_Num.mDBType.Edit)
             jobs.txt_remark.Text = "หน้างาน A"
