@@ -404,12 +404,17 @@ Partial Public Class FrmReport
     ''' (N), waiting (P and the approval steps), and deleted forms only when CheckBox9 is ticked.
     ''' </summary>
     Private Function ApproveWhere(ByVal table As String) As String
+        Return ApproveWhere(table, ckL1.Checked, ckL2.Checked, ckL3.Checked, CheckBox9.Checked)
+    End Function
+
+    ''' <summary>ApproveWhere on the boxes' values, for the report forms that have the same boxes (FrmReport2).</summary>
+    Friend Shared Function ApproveWhere(ByVal table As String, ByVal approved As Boolean, ByVal notApproved As Boolean, ByVal waiting As Boolean, ByVal withDeleted As Boolean) As String
         Dim s As New List(Of String)
-        If ckL1.Checked Then s.Add(table & ".Approve = 'A'")
-        If ckL2.Checked Then s.Add(table & ".Approve = 'N'")
-        If ckL3.Checked Then s.Add(table & ".Approve in ('P','1','2','3','4','5','6','B')")
+        If approved Then s.Add(table & ".Approve = 'A'")
+        If notApproved Then s.Add(table & ".Approve = 'N'")
+        If waiting Then s.Add(table & ".Approve in ('P','1','2','3','4','5','6','B')")
         Dim w As String = If(s.Count > 0, " and (" & String.Join(" or ", s) & ") ", "")
-        If Not CheckBox9.Checked Then w &= " and " & table & ".StatusDel = 0 "
+        If Not withDeleted Then w &= " and " & table & ".StatusDel = 0 "
         Return w
     End Function
 

@@ -145,12 +145,6 @@ Partial Public Class FrmReport2
     ''' approval steps), and deleted forms only when CheckBox9 is ticked.
     ''' </summary>
     Private Function ApproveWhere(ByVal table As String) As String
-        Dim s As New List(Of String)
-        If ckL1.Checked Then s.Add(table & ".Approve = 'A'")
-        If ckL2.Checked Then s.Add(table & ".Approve = 'N'")
-        If ckL3.Checked Then s.Add(table & ".Approve in ('P','1','2','3','4','5','6','B')")
-        Dim w As String = If(s.Count > 0, " and (" & String.Join(" or ", s) & ") ", "")
-        If Not CheckBox9.Checked Then w &= " and " & table & ".StatusDel = 0 "
-        Return w
+        Return FrmReport.ApproveWhere(table, ckL1.Checked, ckL2.Checked, ckL3.Checked, CheckBox9.Checked)
     End Function
 End Class
