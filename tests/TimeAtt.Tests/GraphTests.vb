@@ -48,10 +48,10 @@ Public Class GraphTests
                 Sub(analysis)
                     analysis.ccb1.Value = #7/1/2019#
                     analysis.ccb2.Value = #7/7/2019#
-                    Ui.WhileShownNested(Of frmShowExcelandSave)(Sub() analysis.Button1.PerformClick(),
+                    Ui.WhileShown(Of frmShowExcelandSave)(Sub() analysis.Button1.PerformClick(),
                         Sub(grid)
                             Assert.Equal(3, grid.gdxExport.RowCount)
-                            Ui.WhileShownNested(Of frmGraph)(Sub() grid.Button6.PerformClick(),
+                            Ui.WhileShown(Of frmGraph)(Sub() grid.Button6.PerformClick(),
                                 Sub(graph)
                                     Application.DoEvents()
                                     Assert.Equal("Expr1", graph.Chart1.Series(0).XValueMember)

@@ -82,7 +82,7 @@ Public Class MonthRunTests
             ' Button1: the employees without a rule are given this one (frmselectDiligent), then the period is worked out
             Ui.Messages.Clear()
             Ui.WhileShown(Of frmCalDiligent)(
-                Sub() Ui.WhileShownNested(Of frmselectDiligent)(Sub() f.Button1.PerformClick(),
+                Sub() Ui.WhileShown(Of frmselectDiligent)(Sub() f.Button1.PerformClick(),
                     Sub(d)
                         d.Button1.PerformClick()
                         d.mccShift.Value = rule("ID_Diligent")
@@ -223,7 +223,7 @@ Public Class MonthRunTests
             Ui.Messages.Clear()
             Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
                 Sub(ev)
-                    Ui.WhileShownNested(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                    Ui.WhileShown(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
                         Sub(d)
                             d.Button27.PerformClick()
                             d.Button6.PerformClick()

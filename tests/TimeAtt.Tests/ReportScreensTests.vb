@@ -65,7 +65,7 @@ Public Class ReportScreensTests
                                                      f.rdb_All.Checked = True
                                                      f.Button3.PerformClick()
                                                      ' activated once shown, as a desktop's window manager does (Xvfb has none, so Mono raises no Activated of its own)
-                                                     Ui.WhileShownNested(Of frmExportProcess)(AddressOf f.Button1.PerformClick, Sub(p) Ui.Raise(p, "OnActivated", EventArgs.Empty))
+                                                     Ui.WhileShown(Of frmExportProcess)(AddressOf f.Button1.PerformClick, Sub(p) Ui.Raise(p, "OnActivated", EventArgs.Empty))
                                                  End Sub))
         Assert.Empty(Ui.Messages)
         ' Excel (the Office stand-in) wrote it, not the ClosedXML export kept for machines without Excel.

@@ -9,10 +9,6 @@ Public Module Ui
     Public Agree As Boolean = True
 
     Private WithEvents Boxes As New Timer With {.Interval = 100}
-    Private WithEvents Dialogs As New Timer With {.Interval = 150}
-    Private m_Work As Action(Of Form)
-    Private m_WorkType As Type
-    Private m_Failure As Exception
     Private m_File As String
     Private ReadOnly m_Since As New Dictionary(Of Form, Date)
 
@@ -57,24 +53,6 @@ Public Module Ui
             End Select
             f.DialogResult = If(Agree, has(0), has(has.Length - 1))
         Next
-    End Sub
-
-    Private Sub Dialogs_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Dialogs.Tick
-        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) m_WorkType.IsInstanceOfType(x) AndAlso x.Visible AndAlso x.Modal)
-        If f Is Nothing Then Return
-        Dialogs.Stop()
-        DoWork(f)
-        If f.Visible Then f.DialogResult = DialogResult.Cancel
-    End Sub
-
-    Private Sub DoWork(ByVal f As Form)
-        Dim work As Action(Of Form) = m_Work
-        m_Work = Nothing
-        Try
-            work(f)
-        Catch ex As Exception
-            m_Failure = ex
-        End Try
     End Sub
 
     ''' <summary>Runs click, which shows a file dialog (Open or Save), and answers it with file, typed into its name box.</summary>
@@ -172,48 +150,37 @@ Public Module Ui
     ''' <summary>
     ''' Runs open (a click that shows a window of type T, modal or not) and does work on that window while
     ''' it is shown; a modal window still open after the work is cancelled. A failure in work is thrown here.
+    ''' Each call has a timer of its own, as Mono does not tick a timer again inside its own tick: a window
+    ''' shown inside another's work is found too.
     ''' </summary>
     Public Sub WhileShown(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        m_Work = Sub(f) work(CType(f, T))
-        m_WorkType = GetType(T)
-        m_Failure = Nothing
-        Dialogs.Start()
-        Try
-            open()
-            Application.DoEvents()
-        Finally
-            Dialogs.Stop()
-        End Try
-        If m_Work IsNot Nothing Then
-            Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
-            Assert.True(f IsNot Nothing, "no " & GetType(T).Name & " was shown")
-            DoWork(f)
-        End If
-        If m_Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(m_Failure).Throw()
-    End Sub
-
-    ''' <summary>WhileShown on a timer of its own, for a modal window shown inside another WhileShown (whose timer Mono does not tick inside its own tick).</summary>
-    Public Sub WhileShownNested(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
-        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim failure As Exception = Nothing, done As Boolean = False
+        Dim workOn = Sub(f As T)
+                         done = True
+                         Try
+                             work(f)
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                     End Sub
         Using timer As New Timer With {.Interval = 150}
             AddHandler timer.Tick, Sub()
-                                       Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not before.Contains(x))
+                                       Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                        If f Is Nothing Then Return
                                        timer.Stop()
-                                       Try
-                                           work(f)
-                                       Catch ex As Exception
-                                           failure = ex
-                                       End Try
-                                       done = True
+                                       workOn(f)
                                        If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
                                    End Sub
             timer.Start()
             open()
+            Application.DoEvents()
         End Using
-        Assert.True(done, "no " & GetType(T).Name & " was shown")
+        If Not done Then
+            Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) Not before.Contains(x))
+            Assert.True(f IsNot Nothing, "no " & GetType(T).Name & " was shown")
+            workOn(f)
+        End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
