@@ -67,6 +67,9 @@ Public Class GraphTests
                                     pie = Drawing(graph.Chart1)
                                     Assert.NotEqual(columns, pie)
 
+                                    ' the harmless mistake: Save, then Cancel in its dialog writes nothing
+                                    Ui.WhileShown(Of Form)(Sub() graph.Button2.PerformClick(), Sub(d) Assert.Equal("DialogForm", d.GetType().Name))
+                                    Assert.False(IO.File.Exists(file))
                                     ' Save ("S"): the picture goes where the save dialog says
                                     Ui.ChooseFile(file, Sub() graph.Button2.PerformClick())
                                 End Sub)
