@@ -140,7 +140,9 @@ Partial Public Module M_Num
 
     ''' <summary>
     ''' Switches the thread to English (Gregorian) formats, e.g. before an export or a process run;
-    ''' ckTh switches back to Thai. Times keep the 24-hour pattern the program starts with.
+    ''' ckTh switches back to Thai. Times keep the 24-hour pattern the program starts with, and years
+    ''' stay Gregorian in both: a table keeps the culture it was made in, and reads the date filters
+    ''' written in the other.
     ''' </summary>
     Public Sub ckTE()
         SetCulture("en-US")
@@ -152,6 +154,16 @@ Partial Public Module M_Num
 
     Private Sub SetCulture(ByVal Name As String)
         Dim C As New CultureInfo(Name)
+        If Not TypeOf C.DateTimeFormat.Calendar Is GregorianCalendar Then
+            ' Mono's th-TH takes no other calendar than the Buddhist one: its names and date patterns on Gregorian years
+            Dim T As DateTimeFormatInfo = C.DateTimeFormat
+            Dim G As DateTimeFormatInfo = CType(CIEn.DateTimeFormat.Clone(), DateTimeFormatInfo)
+            G.MonthNames = T.MonthNames : G.AbbreviatedMonthNames = T.AbbreviatedMonthNames
+            G.MonthGenitiveNames = T.MonthGenitiveNames : G.AbbreviatedMonthGenitiveNames = T.AbbreviatedMonthGenitiveNames
+            G.DayNames = T.DayNames : G.AbbreviatedDayNames = T.AbbreviatedDayNames
+            G.ShortDatePattern = T.ShortDatePattern : G.LongDatePattern = T.LongDatePattern
+            C.DateTimeFormat = G
+        End If
         C.DateTimeFormat.ShortTimePattern = "HH:mm:ss"
         C.DateTimeFormat.LongTimePattern = "HH:mm:ss"
         System.Threading.Thread.CurrentThread.CurrentCulture = C

@@ -317,7 +317,7 @@ Partial Public Class frmAfterProcessDay
             ' The group caption gets the record count of that group appended.
             GRow.GroupCaption = e.Row.GroupCaption & " (" & e.Row.GetRecordCount(e.Row.Table) & " " & TMsg.คน & ")"
         ElseIf e.Row.RowType = Janus.Windows.GridEX.RowType.Record Then
-            ' A SexID of 1 selects image 2. Any other value, including empty, selects image 4.
+            ' A SexID of 1 selects image 2, any other number image 4.
             If e.Row.Cells("SexID").Value = 1 Then
                 e.Row.Cells("Icon").ImageIndex = 2
             Else

@@ -5,7 +5,8 @@ Imports Xunit.Sdk
 ''' <summary>
 ''' The day's work on the program-made database, as a new user does it from the main menu: the company
 ''' settings, a shift and its work plan, the clock file, a punch added by hand, the rounding settings and
-''' then the day process for two employees (DW01 monthly, DW02 daily staff) over 1-2 Dec 2026. Each job
+''' then the day process for two employees (DW01 monthly, DW02 daily staff) over 1-2 Dec 2026, and an edit
+''' of a processed day, which Save writes to TAP_TmpSpecial and the day process puts back. Each job
 ''' goes on from what the one before it made, so the tests run in the order of their names.
 ''' </summary>
 <Collection("db")>
@@ -192,6 +193,10 @@ Public Class DayWorkTests
                 f.ccb_S1.Value = New Date(2026, 12, 1)
                 f.ccb_S2.Value = New Date(2026, 12, 2)
                 f.rdb_IDEmp.Checked = True
+                ' The harmless mistake first: a run with no employee chosen processes no one.
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Contains(Ui.Messages, Function(m) m.Contains("ทั้งหมด 0 คน") AndAlso m.Contains("0 รายการ"))
                 f.txtEmp.Text = "DW01,DW02"
                 Ui.Messages.Clear()
                 f.Button1.PerformClick()
@@ -212,6 +217,35 @@ Public Class DayWorkTests
                       "DW02 01 DW 08:00-16:30 late 0 early 30 work 420 absent 0 OT 0/0",
                       "DW02 02 DW 08:20-17:30 late 20 early 0 work 420 absent 0 OT 0/0"}, got)
     End Sub
+
+    <Fact>
+    Public Sub G_an_edit_of_a_processed_days_late_minutes_is_kept_after_Save_and_on_reopening()
+        Dim id As Decimal = SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = 'DW01'")
+        For Each edit As Boolean In {True, False}
+            Dim f As frmAfterProcessDay = Ui.Open(Of frmAfterProcessDay)(db.Main, "CommandBarButtonItem24")
+            Try
+                Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, id, -1, 1))
+                Ui.Raise(f.gexTree, "OnClick", EventArgs.Empty)
+                f.ccbStart.Value = #12/1/2026#
+                f.ccbEnd.Value = #12/2/2026#
+                f.Button2.PerformClick()
+                Dim day2 As Janus.Windows.GridEX.GridEXRow = f.gexTime.GetRows()(1)
+                If Not edit Then
+                    Assert.Equal(5, CInt(day2.Cells("Late_TimeIn").Value))
+                    Exit For
+                End If
+                Assert.Equal(10, CInt(day2.Cells("Late_TimeIn").Value))
+                Ui.ToolbarClick(f.tlbMenubar, 2)
+                day2.Cells("Late_TimeIn").Value = 5
+                ' Save runs the day process again for the edited day, which takes the edit in
+                Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
+                Assert.Equal(5, CInt(f.gexTime.GetRows()(1).Cells("Late_TimeIn").Value))
+            Finally
+                f.Close()
+            End Try
+        Next
+        Assert.Equal({"0", "5"}, SqlServerFixture.Table("SELECT Late_TimeIn FROM TAM_TimeDay WHERE PersonID = " & id & " ORDER BY WorkDay").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "").ToArray())
+    End Sub
 End Class
 
 ''' <summary>
@@ -227,7 +261,7 @@ Public Class DayWorkPeople
         Dim off As String = String.Concat(SqlServerFixture.Table("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'TAP_DataTime' AND DATA_TYPE = 'bit'").Rows.Cast(Of DataRow).
             Select(Function(r) r(0) & "").Where(Function(n) Not {"CkTimeIn", "CkTimeOut", "CkLate", "CkBeforce"}.Contains(n)).Select(Function(n) ", " & n & " = 0"))
         For Each p As String() In {New String() {"DW01", "91001", "M"}, New String() {"DW02", "91002", "D"}}
-            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, StartDate) VALUES ('" & p(0) & "', '" & p(1) & "', 'Name', '" & p(0) & "', 1, 1, 1, '" & p(2) & "', '2020-01-01')",
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, StartDate, SexID) VALUES ('" & p(0) & "', '" & p(1) & "', 'Name', '" & p(0) & "', 1, 1, 1, '" & p(2) & "', '2020-01-01', 1)",
                 "INSERT INTO TAP_DataTime (PersonID, CkTimeIn, CkTimeOut, CkLate, CkBeforce) SELECT PersonID, 1, 1, 1, 1 FROM PNT_Person WHERE PersonCode = '" & p(0) & "'",
                 "UPDATE TAP_DataTime SET PersonID = PersonID" & off & " WHERE PersonID = (SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "')",
                 "INSERT INTO PRT_DataPay (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
@@ -236,7 +270,7 @@ Public Class DayWorkPeople
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim mine As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('DW01', 'DW02'))"
-        SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID IN " & mine, "DELETE FROM TAP_OTNormal WHERE PersonID IN " & mine,
+        SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID IN " & mine, "DELETE FROM TAP_TmpSpecial WHERE PersonID IN " & mine, "DELETE FROM TAP_OTNormal WHERE PersonID IN " & mine,
             "DELETE FROM TAP_TimeInput WHERE PersonID IN " & mine, "DELETE FROM TAM_Work WHERE PersonID IN " & mine,
             "DELETE FROM TAP_DataTime WHERE PersonID IN " & mine, "DELETE FROM PRT_DataPay WHERE PersonID IN " & mine,
             "DELETE FROM PNT_Person WHERE PersonCode IN ('DW01', 'DW02')", "DELETE FROM TAP_TimeInOut WHERE ID_Card IN ('91001', '91002')",

@@ -3542,6 +3542,41 @@ CREATE TABLE [dbo].[TAP_tmpReportLanleNex] (
 )
 GO
 
+-- UP_DB creates TAP_TmpSpecial (frmAfterProcessDay's edits of a processed day, which the day process puts
+-- back) with the OT and special columns only; frmAfterProcessDay's save also writes the pay, food, late,
+-- early and OT-B columns. Here with UP_DB's columns and those; UP_DB adds the rest and rekeys it by shift.
+CREATE TABLE [dbo].[TAP_TmpSpecial] (
+	[PersonID] [numeric](18, 0) NOT NULL,
+	[Date_OTSpecial] [datetime] NOT NULL,
+	[OT1] [float] NULL,
+	[OT2] [float] NULL,
+	[OT3] [float] NULL,
+	[OT4] [float] NULL,
+	[OT5] [float] NULL,
+	[OT6] [float] NULL,
+	[Special1] [float] NULL,
+	[Special2] [float] NULL,
+	[Special3] [float] NULL,
+	[Special4] [float] NULL,
+	[UserObmevik] [varchar](100) NULL,
+	[CK_ShiftOrder2] [varchar](1) NULL,
+	[Day_Wages] [float] NULL,
+	[Day_WagesOT] [float] NULL,
+	[Day_Wages_OverOT] [float] NULL,
+	[Day_Food] [float] NULL,
+	[Day_FoodOT] [float] NULL,
+	[Day_Food_OverOT] [float] NULL,
+	[Day_Special] [float] NULL,
+	[Late_TimeIn] [int] NULL,
+	[Beforce_TimeOut] [int] NULL,
+	[OTH6B] [float] NULL,
+	[OTHB] [float] NULL,
+	[Beforce_TimeOut_Break] [int] NULL,
+	[Late_TimeIn_Break] [int] NULL,
+	CONSTRAINT [PK_TAP_TmpSpecial] PRIMARY KEY CLUSTERED ([PersonID], [Date_OTSpecial])
+)
+GO
+
 CREATE TABLE [dbo].[TAP_TmpSummer] (
 	[L3D] [float] NULL,
 	[L3H] [float] NULL,
