@@ -612,11 +612,11 @@ Partial Public Class FrmSummer
 
 
     ''' <summary>
-    ''' Entitlement entered for month row M (1 to 12) in service band B (1 to 12): T_1 to T_10,
-    ''' T_111 and T_112 hold the twelve month boxes of bands 1 to 12.
+    ''' Entitlement entered for month M (1 to 12) in service band B (1 to 12): T_1 to T_10, T_111
+    ''' and T_112 hold the boxes of months 1 to 12, one per band, as AddGB and SaveEdit lay them out.
     ''' </summary>
     Function NewData(ByVal M As Integer, ByVal B As Integer) As Double
-        Dim Band() As ArrayList = {T_1, T_2, T_3, T_4, T_5, T_6, T_7, T_8, T_9, T_10, T_111, T_112}
-        Return Val(Band(B - 1)(M - 1).Text & "")
+        Dim Months() As ArrayList = {T_1, T_2, T_3, T_4, T_5, T_6, T_7, T_8, T_9, T_10, T_111, T_112}
+        Return Val(Months(M - 1)(B - 1).Text & "")
     End Function
 End Class

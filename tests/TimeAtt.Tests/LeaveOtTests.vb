@@ -185,7 +185,8 @@ Public Class LeaveOtTests
         Dim loose As Integer = AddPerson("LO32")
         SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL1', N'ระดับ 1')")
         takeOut.Add("DELETE FROM PNM_Level WHERE LevelCode = 'LOL1'")
-        SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & grouped & ", " & loose & ")")
+        SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & grouped & ", " & loose & ")",
+                             "UPDATE PNT_Person SET StartDate = '2024-03-01' WHERE PersonID = " & loose)
         ' A job (GRP_Job) is a Cmb6 value of the same id that people belong to.
         Dim job As Integer = 0, cmb6 As Integer = 0, first As Integer = 0
         Do Until job > 0 AndAlso job = cmb6
@@ -206,14 +207,27 @@ Public Class LeaveOtTests
         Try
             ' (frmckOTNormal's group list with employees in no group: SqlStubTests)
             Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
-            summer.ccMStop.Value = New Date(Now.Year, 12, 31)
+            ' Band 1 (0 to 1 year of service) 3 days, band 2 (1 to 99 years) 6 days, for every start month
+            summer.txt_CutOT1_D1.Text = "0" : summer.txt_CutOT1_D2.Text = "1"
+            summer.txt_CutOT2_D1.Text = "1" : summer.txt_CutOT2_D2.Text = "99"
+            For m As Integer = 1 To 12
+                CType(Ui.Member(summer, "Txt_1" & m), TextBox).Text = "3"
+                CType(Ui.Member(summer, "Txt_2" & m), TextBox).Text = "6"
+            Next
+            summer.ccMStop.Value = New Date(2026, 12, 31)
+            ' Asked whether to run, No: nothing is worked out.
+            Ui.Agree = False
+            summer.Button1.PerformClick()
+            Ui.Agree = True
+            Assert.Equal(0, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & grouped & ", " & loose & ")")))
             Ui.Messages.Clear()
             summer.Button1.PerformClick()
             Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
             Dim listed As Integer = summer.gexPerson.RowCount
             summer.Dispose()
             Assert.Equal(2, listed)
-            Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & grouped & ", " & loose & ")")))
+            ' Started January 2020 and March 2024: both in band 2 at the end of 2026
+            Assert.Equal("6|6", String.Join("|", SqlServerFixture.Table("SELECT NewSummer FROM TAP_SUMMER WHERE PersonID IN (" & grouped & ", " & loose & ") ORDER BY PersonID").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0)))))
 
             ' The cost-centre jobs (frmJob) are this customer's menu item.
             LoginTime.security_Ck24 = True
@@ -232,6 +246,7 @@ Public Class LeaveOtTests
             Assert.Equal("หน้างาน A|-", SqlServerFixture.Scalar("SELECT remark + '|' + Ck_status FROM grp_job WHERE jobid = " & job))
         Finally
             LoginTime.security_Ck24 = keepJob
+            Ui.Agree = True
         End Try
         Assert.Empty(errors)
     End Sub

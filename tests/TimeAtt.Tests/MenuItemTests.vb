@@ -1,6 +1,7 @@
 ''' <summary>
-''' The main-menu items whose Click methods were joined open their windows, and the command-line export
-''' (TimeAtt.exe CYDELOR day EXPORT) writes its OT and diligence files.
+''' The main-menu items whose Click methods were joined open their windows, the command-line export
+''' (TimeAtt.exe CYDELOR day EXPORT) writes its OT and diligence files, and the command-line import
+''' (CYDELOR day IMPORT) takes in the leave files.
 ''' </summary>
 <Collection("db")>
 Public Class MenuItemTests
@@ -73,6 +74,41 @@ Public Class MenuItemTests
             SqlServerFixture.Run("DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1", "DELETE FROM TAP_Diligent WHERE PersonID IN " & people, "DELETE FROM TAM_TimeDay WHERE PersonID IN " & people,
                 "DELETE FROM TAP_DataTime WHERE PersonID IN " & people, "DELETE FROM PNT_Person WHERE PersonCode IN ('EX001', 'EX002', 'EX003')", "DELETE FROM PNM_Level WHERE LevelCode IN ('XL1', 'XL3')")
             If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' TimeAtt.exe CYDELOR (today) IMPORT: the customer's program (stubs/Symelin) is started on the configured
+    ''' folder, then the leave .csv there is imported, its line for an unknown person logged, and the file kept in BkupData.
+    ''' </summary>
+    <Fact>
+    Public Sub The_command_line_import_takes_in_the_leave_file_and_logs_its_bad_line()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-leave-" & Guid.NewGuid().ToString("N"))
+        Dim logs As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmExportSymelin).Assembly.Location), "tmpImportLeave")
+        Dim before As String() = If(IO.Directory.Exists(logs), IO.Directory.GetFiles(logs), {})
+        SqlServerFixture.Run("INSERT INTO TAM_ConfigKIM (IDcompany, PathImportLeave) VALUES (1, '" & folder & "')", "INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลากิจ', '97', 0)",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus) VALUES ('IM001', 'Name', 'IM001', 1, 1, 1)",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus) VALUES ('IM002', 'Name', 'IM002', 1, 1, 1)")
+        IO.Directory.CreateDirectory(folder)
+        ' person, document, leave code, saved, memo, leave type, from, to, days, time from, to, total, money type, 0 = add
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "leave.csv"), {"IM001,D1,97,2026-12-01,trip,1,2026-12-07,2026-12-07,1,  :,  :,  :,1,0",
+            "IM002,D2,97,2026-12-01,home,1,2026-12-08,2026-12-09,2,  :,  :,  :,1,0", "IM999,D3,97,2026-12-01,who,1,2026-12-10,2026-12-10,1,  :,  :,  :,1,0"})
+        Dim people As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('IM001', 'IM002'))"
+        Try
+            Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " IMPORT") With {.UseShellExecute = False})
+                If Not p.WaitForExit(180000) Then p.Kill()
+            End Using
+            Assert.Equal("IM001 2026-12-07 1 D1|IM002 2026-12-08 2 D2", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, Leave_DateS, Leave_DateTotal, Document_No FROM TAP_LeaveForm INNER JOIN PNT_Person ON TAP_LeaveForm.PersonID = PNT_Person.PersonID " &
+                "WHERE TAP_LeaveForm.PersonID IN " & people & " ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDate(r(1)).ToString("yyyy-MM-dd") & " " & CDbl(r(2)) & " " & r(3))))
+            Dim log As String = IO.Directory.GetFiles(logs).Except(before).Single()
+            Assert.StartsWith("IM999,D3", IO.File.ReadAllLines(log).Single().TrimStart(ChrW(&HFEFF)))
+            IO.File.Delete(log)
+            Assert.Empty(IO.Directory.GetFiles(folder, "*.csv"))
+            Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(folder, "BkupData"), "*-leave.csv"))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAP_LeaveForm WHERE PersonID IN " & people, "DELETE FROM PNT_Person WHERE PersonCode IN ('IM001', 'IM002')",
+                "DELETE FROM TAM_Leave WHERE Leave_Code = '97'", "DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1")
+            IO.Directory.Delete(folder, True)
         End Try
     End Sub
 

@@ -199,9 +199,8 @@ Public Class MonthRunTests
     <Fact>
     Public Sub An_evaluation_file_is_imported_for_both_employees()
         People()
-        ' The evaluation system's year, month and form that the file names
-        SqlServerFixture.Run("INSERT INTO EVM_Year (yea_id, yea_nameT) VALUES (68, '2568')", "INSERT INTO EVM_Month (mon_id, mon_nameT) VALUES (11, 'พฤศจิกายน')",
-            "INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('KPI staff', 'MRK')")
+        ' The evaluation form that the file names (the years and months are the new database's)
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('KPI staff', 'MRK')")
         ' In a folder of its own: the file dialog's view has no other files to go through
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-kpi-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
@@ -228,8 +227,8 @@ Public Class MonthRunTests
                             d.Button27.PerformClick()
                             d.Button6.PerformClick()
                             Assert.Equal("กรุณาเลือกข้อมูล!!!", Ui.Messages.Last())
-                            d.ccmMonth.Value = 11
-                            d.cmbYear.Value = 68
+                            d.ccmMonth.SelectedIndex = d.ccmMonth.FindStringExact("พฤศจิกายน")
+                            d.cmbYear.SelectedIndex = d.cmbYear.FindStringExact("2568")
                             d.Txtno.Text = "1"
                             Ui.ChooseFile(file, Sub() d.Button6.PerformClick())
                             Assert.Equal("บันทึกเรียบร้อย", Ui.Messages.Last())
@@ -240,7 +239,7 @@ Public Class MonthRunTests
         End Try
         Assert.Equal("MR001<MR002 K1 4 50 5 200 good|MR002<MR001 K1 3 50 5 150 fair", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, hes_point, hes_weigth, hev_Target, mev_sumpoint, Mev_remark " &
             "FROM EVP_MainEvolutionBySeft m INNER JOIN PNT_Person p ON m.PersonID = p.PersonID INNER JOIN PNT_Person e ON m.mev_evl = e.PersonID " &
-            "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id WHERE s.set_CODE = 'MRK' AND m.yea_id = 68 AND m.mon_id = 11 AND m.mev_no = '1' ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
+            "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id INNER JOIN EVM_Year y ON m.yea_id = y.yea_id WHERE s.set_CODE = 'MRK' AND y.yea_nameT = '2568' AND m.mon_id = 11 AND m.mev_no = '1' ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
                 Function(r) r(0) & "<" & r(1) & " " & r(2) & " " & CDbl(r(3)) & " " & CDbl(r(4)) & " " & CDbl(r(5)) & " " & CDbl(r(6)) & " " & r(7))))
     End Sub
 End Class

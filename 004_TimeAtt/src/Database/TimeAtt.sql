@@ -13,7 +13,8 @@
 --
 -- Seed: company 1, user "admin" with password "admin" (plain in ADM_User.Pwd, which the login
 -- dialog compares while Pwd2 is empty), TAM_SETUPCompany, PR_Configcompany and TAM_ConfigProgramTime
--- rows for the company, and empty pnm_ckcom and TN_Icom rows. No licence key or registration code is stored.
+-- rows for the company, empty pnm_ckcom and TN_Icom rows, and the evaluation months and years (EVM_Month,
+-- EVM_Year). No licence key or registration code is stored.
 
 CREATE TABLE [dbo].[ADM_ckCompany] (
 	[ID_User] [numeric](18, 0) NOT NULL,
@@ -382,10 +383,11 @@ CREATE TABLE [dbo].[EVM_Train] (
 GO
 
 CREATE TABLE [dbo].[EVM_Year] (
-	[yea_id] [numeric](18, 0) NULL,
+	[yea_id] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[yea_nameT] [nvarchar](250) NULL,
 	[year1] [float] NULL,
-	[yea_nameE] [nvarchar](250) NULL
+	[yea_nameE] [nvarchar](250) NULL,
+	CONSTRAINT [PK_EVM_Year] PRIMARY KEY CLUSTERED ([yea_id])
 )
 GO
 
@@ -3820,6 +3822,13 @@ GO
 INSERT INTO [pnm_ckcom] ([ckCom], [ckcomFingerScanner], [IClockServerIP]) VALUES ('', '', '')
 GO
 INSERT INTO [TN_Icom] ([icom]) VALUES ('')
+GO
+-- The months and years the evaluation screens are chosen by (frmImportAllowExp0 and the evaluation reports list
+-- EVM_Month and EVM_Year; nothing in the program adds months). Years as frmImportAllowExp0's block for one
+-- customer inserts them: yea_nameT the Buddhist year, yea_nameE the year AD, yea_id given by the table.
+INSERT INTO [EVM_Month] ([mon_id], [mon_nameT]) VALUES (1, N'มกราคม'), (2, N'กุมภาพันธ์'), (3, N'มีนาคม'), (4, N'เมษายน'), (5, N'พฤษภาคม'), (6, N'มิถุนายน'), (7, N'กรกฎาคม'), (8, N'สิงหาคม'), (9, N'กันยายน'), (10, N'ตุลาคม'), (11, N'พฤศจิกายน'), (12, N'ธันวาคม')
+GO
+INSERT INTO [EVM_Year] ([yea_nameT], [yea_nameE]) VALUES ('2558', '2015'), ('2559', '2016'), ('2560', '2017'), ('2561', '2018'), ('2562', '2019'), ('2563', '2020'), ('2564', '2021'), ('2565', '2022'), ('2566', '2023'), ('2567', '2024'), ('2568', '2025'), ('2569', '2026'), ('2570', '2027'), ('2571', '2028'), ('2572', '2029'), ('2573', '2030'), ('2574', '2031'), ('2575', '2032'), ('2576', '2033'), ('2577', '2034'), ('2578', '2035')
 GO
 -- The holiday format the annual holidays are kept under (frmConfigHoliday lists the formats to choose from).
 INSERT INTO [TAM_PlateHoliday] ([NamePlateHoliday]) VALUES (N'วันหยุดประจำปี')
