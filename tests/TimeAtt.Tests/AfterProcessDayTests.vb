@@ -27,6 +27,17 @@ Public Class AfterProcessDayTests
         Return id
     End Function
 
+    ''' <summary>The menu item's form with the employee picked in its tree and his days from first to last shown.</summary>
+    Friend Shared Function Days(ByVal main As Form, ByVal personId As Decimal, ByVal first As Date, ByVal last As Date) As frmAfterProcessDay
+        Dim f As frmAfterProcessDay = Ui.Open(Of frmAfterProcessDay)(main, "CommandBarButtonItem24")
+        Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, personId, -1, 1))
+        Ui.Raise(f.gexTree, "OnClick", EventArgs.Empty)
+        f.ccbStart.Value = first
+        f.ccbEnd.Value = last
+        f.Button2.PerformClick()
+        Return f
+    End Function
+
     <Fact>
     Public Sub The_menu_item_shows_the_chosen_employees_processed_days_and_its_grid_leads_on()
         For i As Integer = 1 To 6
@@ -36,14 +47,10 @@ Public Class AfterProcessDayTests
         PutEmployee("AP01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
         Dim b As Decimal = PutEmployee("AP02", "สมหญิง", "2024-03-04|07:55|19:00|0|90", "2024-03-05|08:20|17:10|20|0", "2024-03-09|08:00|17:00|0|0")
 
-        Dim f As frmAfterProcessDay = Ui.Open(Of frmAfterProcessDay)(db.Main, "CommandBarButtonItem24")
+        Dim f As frmAfterProcessDay = Nothing
         Try
             ' AP02 picked in the employee tree, and the dates
-            Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, b, -1, 1))
-            Ui.Raise(f.gexTree, "OnClick", EventArgs.Empty)
-            f.ccbStart.Value = #3/4/2024#
-            f.ccbEnd.Value = #3/8/2024#
-            f.Button2.PerformClick()
+            f = Days(db.Main, b, #3/4/2024#, #3/8/2024#)
             Assert.StartsWith("AP02", f.lblName.Text)
             Dim rows = f.gexTime.GetRows()
             Assert.Equal({#3/4/2024#, #3/5/2024#}, rows.Select(Function(r) CDate(r.Cells("WorkDay").Value)).ToArray())
@@ -83,7 +90,7 @@ Public Class AfterProcessDayTests
             End Using
             Assert.True(shown.StartsWith("AP01") OrElse Ui.Messages.Contains("ไม่มีข้อมูล"), shown & " / " & String.Join(" / ", Ui.Messages))
         Finally
-            f.Close()
+            If f IsNot Nothing Then f.Close()
             Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02'))"
             SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID" & mine, "DELETE FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02')",
                                  "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")

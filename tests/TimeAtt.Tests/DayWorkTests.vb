@@ -221,29 +221,24 @@ Public Class DayWorkTests
     <Fact>
     Public Sub G_an_edit_of_a_processed_days_late_minutes_is_kept_after_Save_and_on_reopening()
         Dim id As Decimal = SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = 'DW01'")
-        For Each edit As Boolean In {True, False}
-            Dim f As frmAfterProcessDay = Ui.Open(Of frmAfterProcessDay)(db.Main, "CommandBarButtonItem24")
-            Try
-                Assert.True(f.gexTree.Find(f.gexTree.RootTable.Columns("PersonID"), Janus.Windows.GridEX.ConditionOperator.Equal, id, -1, 1))
-                Ui.Raise(f.gexTree, "OnClick", EventArgs.Empty)
-                f.ccbStart.Value = #12/1/2026#
-                f.ccbEnd.Value = #12/2/2026#
-                f.Button2.PerformClick()
-                Dim day2 As Janus.Windows.GridEX.GridEXRow = f.gexTime.GetRows()(1)
-                If Not edit Then
-                    Assert.Equal(5, CInt(day2.Cells("Late_TimeIn").Value))
-                    Exit For
-                End If
-                Assert.Equal(10, CInt(day2.Cells("Late_TimeIn").Value))
-                Ui.ToolbarClick(f.tlbMenubar, 2)
-                day2.Cells("Late_TimeIn").Value = 5
-                ' Save runs the day process again for the edited day, which takes the edit in
-                Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
-                Assert.Equal(5, CInt(f.gexTime.GetRows()(1).Cells("Late_TimeIn").Value))
-            Finally
-                f.Close()
-            End Try
-        Next
+        Dim f As frmAfterProcessDay = AfterProcessDayTests.Days(db.Main, id, #12/1/2026#, #12/2/2026#)
+        Try
+            Dim day2 As Janus.Windows.GridEX.GridEXRow = f.gexTime.GetRows()(1)
+            Assert.Equal(10, CInt(day2.Cells("Late_TimeIn").Value))
+            Ui.ToolbarClick(f.tlbMenubar, 2)
+            day2.Cells("Late_TimeIn").Value = 5
+            ' Save runs the day process again for the edited day, which takes the edit in
+            Assert.Equal(Saved, Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
+            Assert.Equal(5, CInt(f.gexTime.GetRows()(1).Cells("Late_TimeIn").Value))
+        Finally
+            f.Close()
+        End Try
+        f = AfterProcessDayTests.Days(db.Main, id, #12/1/2026#, #12/2/2026#)
+        Try
+            Assert.Equal(5, CInt(f.gexTime.GetRows()(1).Cells("Late_TimeIn").Value))
+        Finally
+            f.Close()
+        End Try
         Assert.Equal({"0", "5"}, SqlServerFixture.Table("SELECT Late_TimeIn FROM TAM_TimeDay WHERE PersonID = " & id & " ORDER BY WorkDay").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "").ToArray())
     End Sub
 End Class

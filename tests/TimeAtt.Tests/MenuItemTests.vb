@@ -59,9 +59,7 @@ Public Class MenuItemTests
         Next
         SqlServerFixture.Run("INSERT INTO TAP_Diligent (ID_Diligent, PersonID, Diligent_Year, Diligent_Month, Diligent_Period, B_Diligent) SELECT 9001, PersonID, " & Now.Year & ", " & Now.Month & ", 1, 500 FROM PNT_Person WHERE PersonCode = 'EX003'")
         Try
-            Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " EXPORT") With {.UseShellExecute = False})
-                If Not p.WaitForExit(180000) Then p.Kill()
-            End Using
+            RunCydelor("EXPORT")
             Dim ot As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(folder & "/ot", "*.SAP").Single())
             Assert.Equal({"EX001|2110|2", "EX001|2112|0.5", "EX002|2113|1"}, ot.Where(Function(l) l.StartsWith("P2010")).Select(Function(l) l.Split("|"c)(1).Trim(""""c) & "|" & l.Split("|"c)(6).Trim(""""c) & "|" & l.Split("|"c)(19).Trim(""""c)))
             Assert.Equal("TRAIL|""5", ot.Last())
@@ -95,9 +93,7 @@ Public Class MenuItemTests
             "IM002,D2,97,2026-12-01,home,1,2026-12-08,2026-12-09,2,  :,  :,  :,1,0", "IM999,D3,97,2026-12-01,who,1,2026-12-10,2026-12-10,1,  :,  :,  :,1,0"})
         Dim people As String = "(SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('IM001', 'IM002'))"
         Try
-            Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " IMPORT") With {.UseShellExecute = False})
-                If Not p.WaitForExit(180000) Then p.Kill()
-            End Using
+            RunCydelor("IMPORT")
             Assert.Equal("IM001 2026-12-07 1 D1|IM002 2026-12-08 2 D2", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, Leave_DateS, Leave_DateTotal, Document_No FROM TAP_LeaveForm INNER JOIN PNT_Person ON TAP_LeaveForm.PersonID = PNT_Person.PersonID " &
                 "WHERE TAP_LeaveForm.PersonID IN " & people & " ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDate(r(1)).ToString("yyyy-MM-dd") & " " & CDbl(r(2)) & " " & r(3))))
             Dim log As String = IO.Directory.GetFiles(logs).Except(before).Single()
@@ -110,6 +106,13 @@ Public Class MenuItemTests
                 "DELETE FROM TAM_Leave WHERE Leave_Code = '97'", "DELETE FROM TAM_ConfigKIM WHERE IDcompany = 1")
             IO.Directory.Delete(folder, True)
         End Try
+    End Sub
+
+    ''' <summary>TimeAtt.exe CYDELOR (today) job, as the scheduled job starts it.</summary>
+    Private Shared Sub RunCydelor(ByVal job As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " " & job) With {.UseShellExecute = False})
+            If Not p.WaitForExit(180000) Then p.Kill()
+        End Using
     End Sub
 
     ''' <summary>Clicks the item and gives back the window of type t that it opened (modal or not), closed again.</summary>
