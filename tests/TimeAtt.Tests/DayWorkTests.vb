@@ -225,6 +225,13 @@ Public Class DayWorkTests
         Try
             Dim day2 As Janus.Windows.GridEX.GridEXRow = f.gexTime.GetRows()(1)
             Assert.Equal(10, CInt(day2.Cells("Late_TimeIn").Value))
+            ' The harmless mistake first: an edit cancelled keeps nothing and shows the stored value again
+            Ui.ToolbarClick(f.tlbMenubar, 2)
+            day2.Cells("Late_TimeIn").Value = 7
+            Assert.Equal("", Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 5)))
+            day2 = f.gexTime.GetRows()(1)
+            Assert.Equal(10, CInt(day2.Cells("Late_TimeIn").Value))
+            Assert.Equal(0, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_TmpSpecial WHERE PersonID = " & id)))
             Ui.ToolbarClick(f.tlbMenubar, 2)
             day2.Cells("Late_TimeIn").Value = 5
             ' Save runs the day process again for the edited day, which takes the edit in
