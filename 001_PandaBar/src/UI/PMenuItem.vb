@@ -22,6 +22,8 @@ Public Class PMenuItem
     ''' </summary>
     Shared iconSize As Integer = SystemInformation.SmallIconSize.Width + 5
     Shared doColorUpdate As Boolean = False
+    Shared colorUpdateCount As Integer = 0
+    Private appliedColorUpdate As Integer = colorUpdateCount
 
     ' Small bitmaps (at your option)
 
@@ -64,12 +66,15 @@ Public Class PMenuItem
             ElseIf Me.Shortcut = Keys.Delete Then
                 ' Yeah, I know, this hack sucks.
                 sb.Append("Del")
+            ElseIf key >= Keys.D0 And key <= Keys.D9 Then
+                ' Digit keys show the digit itself
+                sb.Append(ChrW(key))
             Else
                 ' Otherwise show the key without the top byte
-                sb.Append(key)
+                sb.Append(CType(key, Keys).ToString())
             End If
             ' Keep a copy of the shortcut text for OnDraw
-            Me.shortcuttext = Me.Text.ToString
+            Me.shortcuttext = sb.ToString
         End If
 
         ' Separators get a fixed 8 by 4 size and return before any text is measured.
@@ -93,10 +98,11 @@ Public Class PMenuItem
         ' Top-level items show no shortcut, so it is left out of the measured width.
         If istoplevel Then fullshortcut = ""
 
+        sb = New System.Text.StringBuilder(Me.Text)
         sb.Append(fullshortcut)
 
         Dim fullwidth As Integer
-        fullwidth = CType(e.Graphics.MeasureString(sb.ToString, System.Windows.Forms.SystemInformation.MenuFont).Width, Integer)
+        fullwidth = CType(e.Graphics.MeasureString(sb.ToString, Me.Font).Width, Integer)
 
         Dim padding As Integer
         padding = 4
@@ -167,7 +173,7 @@ Public Class PMenuItem
 
     Protected Overrides Sub OnDrawItem(ByVal e As System.Windows.Forms.DrawItemEventArgs)
         ' Applies a refresh requested through UpdateMenuColors before anything is painted.
-        If doColorUpdate Then
+        If doColorUpdate AndAlso appliedColorUpdate <> colorUpdateCount Then
             Me.DoUpdateMenuColors()
         End If
         MyBase.OnDrawItem(e)
@@ -231,12 +237,13 @@ Public Class PMenuItem
     ''' </summary>
     Public Shared Sub UpdateMenuColors()
         doColorUpdate = True
+        colorUpdateCount += 1
     End Sub
 
     Private Sub DoUpdateMenuColors()
         ' Recolor with new color
         Me.menuTheme = Me.UpdateTheme
-        doColorUpdate = False
+        appliedColorUpdate = colorUpdateCount
     End Sub
 
     Private menuTheme As RichTheme
@@ -262,8 +269,10 @@ Public Class PMenuItem
                             MenuGlyph.Checkmark)
 
         ' Draw border around
-        g.DrawRectangle(New Pen(Me.menuTheme.BorderColor), CType(width, Integer) - 1, _
-                        CType(height, Integer) - 1, BITMAP_SIZE + 1, BITMAP_SIZE + 1)
+        Using p As New Pen(Me.menuTheme.BorderColor)
+            g.DrawRectangle(p, CType(width, Integer) - 1, _
+                            CType(height, Integer) - 1, BITMAP_SIZE + 1, BITMAP_SIZE + 1)
+        End Using
 
     End Sub
 
@@ -313,8 +322,10 @@ Public Class PMenuItem
 
         ' Draw separator from the beginning of the text
         ' and horizontally centered
-        g.DrawLine(New Pen(SystemColors.ControlDark), bounds.X + iconSize + 7, _
-                    height, bounds.X + bounds.Width - 2, height)
+        Using p As New Pen(SystemColors.ControlDark)
+            g.DrawLine(p, bounds.X + iconSize + 7, _
+                        height, bounds.X + bounds.Width - 2, height)
+        End Using
 
     End Sub
 
@@ -342,25 +353,35 @@ Public Class PMenuItem
                 ' below it.
                 bounds.Inflate(-1, 0)
                 ' Draw background
-                g.FillRectangle(New SolidBrush(Me.menuTheme.StripeColor), bounds)
+                Using b As New SolidBrush(Me.menuTheme.StripeColor)
+                    g.FillRectangle(b, bounds)
+                End Using
                 ControlPaint.DrawBorder3D(g, bounds.Left, bounds.Top, bounds.Width, bounds.Height, _
                   Border3DStyle.Flat, Border3DSide.Top Or Border3DSide.Left Or Border3DSide.Right)
             Else
                 ' Otherwise it's a drop down menu item
                 If enabled Then
                     ' Draw background
-                    g.FillRectangle(New SolidBrush(Me.menuTheme.SelectionColor), bounds)
+                    Using b As New SolidBrush(Me.menuTheme.SelectionColor)
+                        g.FillRectangle(b, bounds)
+                    End Using
                     ' Width - 1 and Height - 1 keep the one-pixel outline inside the item.
-                    g.DrawRectangle(New Pen(Me.menuTheme.BorderColor), bounds.X, bounds.Y, _
+                    Using p As New Pen(Me.menuTheme.BorderColor)
+                        g.DrawRectangle(p, bounds.X, bounds.Y, _
                                 bounds.Width - 1, bounds.Height - 1)
+                    End Using
                 Else
                     ' Draw stripe of default control color
-                    g.FillRectangle(New SolidBrush(Me.menuTheme.StripeColor), bounds)
+                    Using b As New SolidBrush(Me.menuTheme.StripeColor)
+                        g.FillRectangle(b, bounds)
+                    End Using
                     ' A disabled highlighted item is painted like an unhighlighted one: stripe,
                     ' then the back color to its right.
                     bounds.X = bounds.X + STRIPE_WIDTH
                     bounds.Width = bounds.Width - STRIPE_WIDTH
-                    g.FillRectangle(New SolidBrush(m_BackColor), bounds)
+                    Using b As New SolidBrush(m_BackColor)
+                        g.FillRectangle(b, bounds)
+                    End Using
                 End If
             End If
         Else
@@ -369,11 +390,15 @@ Public Class PMenuItem
             If Not toplevel Then
 
                 ' Draw stripe of default control color
-                g.FillRectangle(New SolidBrush(Me.menuTheme.StripeColor), bounds)
+                Using b As New SolidBrush(Me.menuTheme.StripeColor)
+                    g.FillRectangle(b, bounds)
+                End Using
                 bounds.X = bounds.X + STRIPE_WIDTH
                 bounds.Width = bounds.Width - STRIPE_WIDTH
                 ' Draw rectangle of background color
-                g.FillRectangle(New SolidBrush(m_BackColor), bounds)
+                Using b As New SolidBrush(m_BackColor)
+                    g.FillRectangle(b, bounds)
+                End Using
             Else
 
                 ' Otherwise fill the background with default color
@@ -448,6 +473,9 @@ Public Class PMenuItem
             g.DrawString(shortcut, Me.Font, brush, _
                 CType(bounds.Width - 10, Integer), bounds.Top + padding, sf)
         End If
+
+        brush.Dispose()
+        sf.Dispose()
 
     End Sub
 
