@@ -219,7 +219,9 @@ Public Class DayCell
         rect.Y = _position.Y
         rect.Width = _size.Width
         rect.Height = _size.Height
-        g.FillRectangle(New LinearGradientBrush(rect, Color.White, _fillColor, LinearGradientMode.ForwardDiagonal), rect)
+        Using fillBrush As New LinearGradientBrush(rect, Color.White, _fillColor, LinearGradientMode.ForwardDiagonal)
+            g.FillRectangle(fillBrush, rect)
+        End Using
 
         ' A Nothing caption equals String.Empty in Visual Basic, so it is skipped too.
         Select Case Text
@@ -238,7 +240,9 @@ Public Class DayCell
         rect.Y = _position.Y
         rect.Width = _size.Width
         rect.Height = _size.Height
-        g.FillRectangle(New LinearGradientBrush(rect, Color.White, _fillColor, LinearGradientMode.ForwardDiagonal), rect)
+        Using fillBrush As New LinearGradientBrush(rect, Color.White, _fillColor, LinearGradientMode.ForwardDiagonal)
+            g.FillRectangle(fillBrush, rect)
+        End Using
         Select Case Text
             Case String.Empty
             Case Else
