@@ -478,6 +478,7 @@ Public Property DataSource() As DataSet
 						' current year.
 						If CType(_year, Integer) = CDate(dr(mDate)).Year Then
 							dc = _yearTable.GetCell(dr(mDate))
+							If dc Is Nothing Then Continue For
 
 							If Not IsDBNull(dr(mRemark)) Then dc.Remark = CStr(dr(mRemark))
 							' The type column must convert to a byte matching StopDateType; a
@@ -532,6 +533,7 @@ Public Property DataSource() As DataSet
 		If m_show = "Y" Then
 			' The day font grows with the control width; the month view reuses whatever font the
 			' last year-view paint chose.
+			If m_dcfont IsNot Nothing Then m_dcfont.Dispose()
 			If Me.Width < 700 Then
 				m_dcfont = New Font("Microsoft Sans Serif", 8)
 			ElseIf Me.Width < 750 Then
@@ -685,6 +687,8 @@ Public Property DataSource() As DataSet
 			m_olddc.LineWidth = m_oldlinewidth
 			m_olddc.LineColor = m_oldcolor
 		End If
+		' A day of another month in the month view has no cell; it is outlined once its month is shown.
+		If mCurdc Is Nothing Then Me.Invalidate() : Exit Sub
 		m_olddc = mCurdc
 		m_oldcolor = mCurdc.LineColor
 		m_oldlinewidth = CInt(mCurdc.LineWidth)
@@ -796,6 +800,8 @@ Public Property DataSource() As DataSet
         ' Both device contexts are released here; neither Graphics object can be drawn on while
         ' its HDC is held.
         memGraphics.ReleaseHdc(memDC)
+        memGraphics.Dispose()
+        frmGraphics.Dispose()
     End Sub
 
 End Class
