@@ -13,6 +13,7 @@ Public Class YearTable
 		Dim i As Integer = 0
 		Dim ii As Integer = 0
 		Clear()
+		Array.Clear(month_arr, 0, month_arr.Length)
 
 		Dim rec As DayCell = Nothing
 		Dim [date] As DateTime
