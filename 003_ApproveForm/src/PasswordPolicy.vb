@@ -21,7 +21,7 @@ Public Class PasswordPolicy
     Private _TrainingCareerPath As Boolean = False
     ''' <summary>
     ''' Loads the single settings row; if the connection, query or read fails, the outer Catch
-    ''' leaves every field at its declared default, so policies that are off by default stay off.
+    ''' passes the error on to the caller instead of returning a policy with every field at its default.
     ''' </summary>
     Public Sub New()
         Try
@@ -118,13 +118,12 @@ Public Class PasswordPolicy
                 End Using
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
     ''' Builds the policy from the database on first use and returns that same object afterwards;
-    ''' _Instance is never replaced, so later Save calls do not change what IsStrongPassword checks
-    ''' against.
+    ''' Save clears _Instance, so the next IsStrongPassword call reloads the saved policy.
     ''' </summary>
     Private Shared Function Instance() As PasswordPolicy
         If _Instance Is Nothing Then
@@ -278,6 +277,7 @@ Public Class PasswordPolicy
         Using conn As New connExecute
             conn.ExecuteNonQuery(xsql)
         End Using
+        _Instance = Nothing
     End Sub
     ''' <summary>
     ''' Checks a password against the cached policy's length and special-character minimums.
