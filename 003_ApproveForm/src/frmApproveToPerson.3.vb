@@ -404,6 +404,7 @@ Partial Public Class frmApproveToPerson
                 Catch ex As Exception
                 End Try
                 frm.ShowDialog()
+                frm.Dispose()
             End If
         End If
     End Sub
