@@ -423,6 +423,7 @@ Partial Public Class frmApproveToPerson
             Catch ex As DBConcurrencyException
 
                 cExecuteTrans.Rollback()
+                Throw ex
             Catch ex As Exception
                 cExecuteTrans.Rollback()
                 Throw ex
@@ -509,7 +510,7 @@ Partial Public Class frmApproveToPerson
 
                 If Me.pos_na.Count > 0 Then
                     If Me.chkPos_noEvent = False Then
-                        Me.ckEditData_FormTextBox()
+                        If Me.ckEditData_FormTextBox() = True Then Exit Sub
                     End If
                     LoadData()
 
