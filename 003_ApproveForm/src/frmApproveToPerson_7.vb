@@ -158,19 +158,19 @@ Partial Public Class frmApproveToPerson
                 ' next group's button.
                 personCode = ""
                 ' Only the lowest-numbered matching slot is named, so a group with several flagged
-                ' approvers shows just the first one. DBNull & "" yields "", so a slot with no
-                ' joined person row also takes its branch.
-                If iP1ResignStatus = False OrElse iP1chkDeletePerson = False OrElse rowGroup("p1personcode") & "" = "" Then
+                ' approvers shows just the first one. DBNull & "" yields "", so a slot with a
+                ' PersonID but no joined person row also takes its branch; unassigned slots are skipped.
+                If Not IsDBNull(rowGroup("personid1")) AndAlso (iP1ResignStatus = False OrElse iP1chkDeletePerson = False OrElse rowGroup("p1personcode") & "" = "") Then
                     personCode = rowGroup("p1personcode") & " " & rowGroup("p1fnamet")
-                ElseIf iP2ResignStatus = False OrElse iP2chkDeletePerson = False OrElse rowGroup("p2personcode") & "" = "" Then
+                ElseIf Not IsDBNull(rowGroup("personid2")) AndAlso (iP2ResignStatus = False OrElse iP2chkDeletePerson = False OrElse rowGroup("p2personcode") & "" = "") Then
                     personCode = rowGroup("p2personcode") & " " & rowGroup("p2fnamet")
-                ElseIf iP3ResignStatus = False OrElse iP3chkDeletePerson = False OrElse rowGroup("p3personcode") & "" = "" Then
+                ElseIf Not IsDBNull(rowGroup("personid3")) AndAlso (iP3ResignStatus = False OrElse iP3chkDeletePerson = False OrElse rowGroup("p3personcode") & "" = "") Then
                     personCode = rowGroup("p3personcode") & " " & rowGroup("p3fnamet")
-                ElseIf iP4ResignStatus = False OrElse iP4chkDeletePerson = False OrElse rowGroup("p4personcode") & "" = "" Then
+                ElseIf Not IsDBNull(rowGroup("personid4")) AndAlso (iP4ResignStatus = False OrElse iP4chkDeletePerson = False OrElse rowGroup("p4personcode") & "" = "") Then
                     personCode = rowGroup("p4personcode") & " " & rowGroup("p4fnamet")
-                ElseIf iP5ResignStatus = False OrElse iP5chkDeletePerson = False OrElse rowGroup("p5personcode") & "" = "" Then
+                ElseIf Not IsDBNull(rowGroup("personid5")) AndAlso (iP5ResignStatus = False OrElse iP5chkDeletePerson = False OrElse rowGroup("p5personcode") & "" = "") Then
                     personCode = rowGroup("p5personcode") & " " & rowGroup("p5fnamet")
-                ElseIf iP6ResignStatus = False OrElse iP6chkDeletePerson = False OrElse rowGroup("p6personcode") & "" = "" Then
+                ElseIf Not IsDBNull(rowGroup("personid6")) AndAlso (iP6ResignStatus = False OrElse iP6chkDeletePerson = False OrElse rowGroup("p6personcode") & "" = "") Then
                     personCode = rowGroup("p6personcode") & " " & rowGroup("p6fnamet")
                 End If
                 ' Option Compare Text applies here too, so "e" also selects the English text.
