@@ -47,6 +47,7 @@ Public Class C_Export
         Dim Docs, In_Shift, Out_Shift As String
         ' Encoding.Default writes in the system ANSI code page, not UTF-8.
         Dim SW As New System.IO.StreamWriter(FSt, System.Text.Encoding.Default)
+        Try
 
         Dim tempD As Date
         tempD = DT
@@ -516,10 +517,9 @@ Public Class C_Export
             Else
                 tempD = DT
             End If
-            ' The written date comes from tempD, not from WorkDay. It starts at DT, moves one day
-            ' forward per record, and goes back to DT after reaching ET. With DT = the 1st and ET
-            ' = the 3rd, five rows get the 1st, 2nd, 3rd, 1st and 2nd in that order.
-            Dim WDate As String = Format(tempD, "yyyyMMdd")
+            ' The written date comes from WorkDay of the record. tempD starts at DT, moves one day
+            ' forward per record, and goes back to DT after reaching ET.
+            Dim WDate As String = Format(dr("WorkDay"), "yyyyMMdd")
             ' Each record is fixed width only while the fields fit: line code padded to 6, shift
             ' code 2, PersonCode 10, date 8 (yyyyMMdd), then clock-in 4 and clock-out 4. PadRight
             ' pads but never cuts, so a longer line code or PersonCode is written whole and every
@@ -534,7 +534,9 @@ Public Class C_Export
 
         Next
 
+        Finally
         SW.Close()
         FSt.Close()
+        End Try
     End Function
 End Class
