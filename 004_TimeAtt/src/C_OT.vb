@@ -110,8 +110,8 @@ Public Class C_OT
             C_TimeE(i) = Val(sTime(0)) * 60 + Val(sTime(1))
         Next i
         'phuc vu tinh tang ca theo cong thuc - binh duong
-        If LoginTime.TypeProcess = 4 Then
-            ' Only TypeProcess 4 loads the list here. On failure OTTDK keeps whatever it held
+        If LoginTime.TypeProcess = 4 Or LoginTime.TypeProcess = 34 Then
+            ' Only TypeProcess 4 and 34 load the list here. On failure OTTDK keeps whatever it held
             ' before.
             Try
                 OTTDK = Split((OT_(2)(8)) & "", "-")
@@ -271,13 +271,13 @@ Public Class C_OT
 
     ''' <summary>
     ''' Overrides band y's rate class from OTTDK for the second hospital shift. R_ot is returned
-    ''' unchanged when fields 0, 3, 6, 9, 12 and 15 are all blank, or when the field index is out of
-    ''' range.
+    ''' unchanged when OTTDK is missing or has fewer than 16 fields, when fields 0, 3, 6, 9, 12 and
+    ''' 15 are all blank, or when the field index is out of range.
     ''' </summary>
     Function Find_OT_Ram(ByVal R_ot As Integer, ByVal y As Integer, ByVal EmpType As String) As Integer
         'O.k
-        If OTTDK(0).Trim = "" And OTTDK(6).Trim = "" And OTTDK(12).Trim = "" And _
-               OTTDK(3).Trim = "" And OTTDK(9).Trim = "" And OTTDK(15).Trim = "" Then
+        If OTTDK Is Nothing OrElse UBound(OTTDK) < 15 OrElse (OTTDK(0).Trim = "" And OTTDK(6).Trim = "" And OTTDK(12).Trim = "" And _
+               OTTDK(3).Trim = "" And OTTDK(9).Trim = "" And OTTDK(15).Trim = "") Then
             Find_OT_Ram = R_ot
         Else
             Dim i, ts As Integer ' tang se =0;6;12,18,24,30 cai 12TS
