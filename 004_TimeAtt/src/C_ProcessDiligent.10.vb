@@ -684,6 +684,7 @@ Partial Public Class C_ProcessDiligent
             ' on or before TDate(1) lifts level 1 to 2; a later PassDate forces level 1.
             If M_Declared.LoginTime.C_HR_Openspace.C_DorbeLioCaseProcess = 6 Then
                 If drDiligent("Diligent_Type") = "C" Then
+                    Try
                     If drEmp("PassDate").date <= TDate(1).Date Then
                         If C_Diligent.B_Level = 1 Then
                             C_Diligent.B_Level = 2
@@ -693,6 +694,9 @@ Partial Public Class C_ProcessDiligent
                         C_Diligent.B_Level = 1
                         tmpDbl = Val(drDiligent("Diligent_B1") & "")
                     End If
+                    Catch ex As Exception
+
+                    End Try
                 End If
             Else
 
@@ -1238,7 +1242,7 @@ L:
                         End If
                     Case "FP"
                         If drEmp("TypeProcessSalary") = "M" Then
-                            tmpDbl = drEmp("Salary") / M_Declared.LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                            tmpDbl = drEmp("Salary") / M_Declared.LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                         Else
                             If Val(drDiligent("Diligent_B2") & "") > 0 Then
                                 tmpDbl = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
