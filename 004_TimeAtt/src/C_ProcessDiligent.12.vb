@@ -59,7 +59,7 @@ Partial Public Class C_ProcessDiligent
 
             If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
                 ' Val turns a null SUM (no matching days) into 0.
-                TmpHourLeave = TmpHourLeave + Val(ds_Table.Tables("ckLeave").Rows(0).Item("L"))
+                TmpHourLeave = TmpHourLeave + Val(ds_Table.Tables("ckLeave").Rows(0).Item("L") & "")
             End If
 
         End If
