@@ -27,7 +27,8 @@ Partial Public Class C_ProcessDiligent
 
         Try
             ' A joiner whose StartDate falls after TDate(1) and on or before TDate(2) gets a zero
-            ' bonus. Any exception here, such as a null StartDate, exits without saving.
+            ' bonus. Any exception here, such as a null StartDate, skips this check and the period
+            ' is processed as usual.
             If (drEmp("StartDate").date > TDate(1).Date And drEmp("StartDate").date <= TDate(2).Date) Then
                 C_Diligent.ID_Diligent = drEmp("ID_Diligent")
                 C_Diligent.Diligent_Month = _Month(2)
@@ -39,7 +40,6 @@ Partial Public Class C_ProcessDiligent
                 Return
             End If
         Catch ex As Exception
-            Return
         End Try
 
         ck_DayDEC()
@@ -286,7 +286,7 @@ Partial Public Class C_ProcessDiligent
 
             MaxL = Val(drDiligent("Diligent_B3") & "")
 
-        ElseIf Y_BToS >= Val(drDiligent("Diligent_B5")) And Y_BToS <= Val(drDiligent("Diligent_B2")) Then
+        ElseIf Y_BToS >= Val(drDiligent("Diligent_B5") & "") And Y_BToS <= Val(drDiligent("Diligent_B2") & "") Then
             TmpStr = TmpStr & ",[2.2]" & " ลา " & Y_BToS
 
             MaxL = Val(drDiligent("Diligent_B3") & "")
@@ -296,7 +296,7 @@ Partial Public Class C_ProcessDiligent
             TmpStr = TmpStr & ",[2.3]" & " ขอลาสาย+ออก่อน  " & numDW
             MaxL = Val(drDiligent("Diligent_B3") & "")
 
-        ElseIf ((Y_BToM < Val(drDiligent("Diligent_B4") & "")) AndAlso (NumD <= Val(drDiligent("Diligent_B5")))) Then
+        ElseIf ((Y_BToM < Val(drDiligent("Diligent_B4") & "")) AndAlso (NumD <= Val(drDiligent("Diligent_B5") & ""))) Then
             MaxL = Val(drDiligent("Diligent_B6") & "")
         End If
 
