@@ -78,7 +78,7 @@ Partial Public Class C_ProcessDiligent
                 End If
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
-                    TmpSalary = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    TmpSalary = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                 Else
 
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
