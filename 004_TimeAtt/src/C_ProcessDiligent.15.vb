@@ -22,7 +22,7 @@ Partial Public Class C_ProcessDiligent
         sqlStr = "SELECT   sum(LeaveI" & p & "  + LeaveD" & p & ") as L " & _
         " From TAM_TimeDay Where Personid=" & TmpPersonID & LeaveStr
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
-        If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+        If ds_Table.Tables("ckLeave").Rows.Count > 0 AndAlso Not IsDBNull(ds_Table.Tables("ckLeave").Rows(0).Item("L")) Then
             C_Diligent.ck_Leave(p) = True
             C_Diligent.C_Leave(p) = Val(ds_Table.Tables("ckLeave").Rows(0).Item("L") & "")
             TmpStr &= "" & M_Declared.LoginTime.Leave(p) & "(" & ds_Table.Tables("ckLeave").Rows.Count & ")"
@@ -38,7 +38,7 @@ Partial Public Class C_ProcessDiligent
         sqlStr = "SELECT sum(LeaveI" & p & "  + LeaveD" & p & ") as L " & _
         " From TAM_TimeDay Where Personid=" & TmpPersonID & LeaveStr
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
-        If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+        If ds_Table.Tables("ckLeave").Rows.Count > 0 AndAlso Not IsDBNull(ds_Table.Tables("ckLeave").Rows(0).Item("L")) Then
             C_Diligent.ck_Leave(p) = True
             C_Diligent.C_Leave(p) = Val(ds_Table.Tables("ckLeave").Rows(0).Item("L") & "")
             TmpStr &= "" & M_Declared.LoginTime.Leave(p) & "(" & ds_Table.Tables("ckLeave").Rows.Count & ")"
@@ -99,7 +99,7 @@ Partial Public Class C_ProcessDiligent
             sp_str &= " ออกระหว่างงวด "
             If drEmp.Item("StartDate").date >= TDate(1).Date And drEmp.Item("StartDate").date <= TDate(2).Date Then
                 sp_str = " เข้าระหว่างงวด-" & sp_str
-                ElnoZo_Sp1 = (ElnoZo_Sp1 / 30) * (DateDiff(DateInterval.Day, drEmp.Item("StartDate").date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate")))
+                ElnoZo_Sp1 = (ElnoZo_Sp1 / 30) * (DateDiff(DateInterval.Day, drEmp.Item("StartDate").date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate")) + 1)
                 ' ck_Abs and ck_Late are called here only for employees who join or leave
                 ' mid-period.
                 ck_Abs()
