@@ -229,11 +229,11 @@ Partial Public Class C_ProcessDiligent
 
                     If Val(drDiligent("L" & n & "_B") & "") > 0 Then
                         Dim C_2Leave As Double = 0
-                        ' Integer division turns leave hours into whole days at WH hours a day,
+                        ' Leave hours are turned into whole days at WH hours a day,
                         ' and a remainder of at least half a day adds 0.5. For example, WH=8 and
                         ' SumLeave=20 gives 2, and the remainder 4 makes it 2.5 days.
-                        C_2Leave = Val(ds_Table.Tables("ckLeave").Rows(0) _
-                                                      ("SumLeave") & "") \ WH
+                        C_2Leave = Math.Floor(Val(ds_Table.Tables("ckLeave").Rows(0) _
+                                                      ("SumLeave") & "") / WH)
                         If (Val(ds_Table.Tables("ckLeave").Rows(0) _
                                                       ("SumLeave") & "") Mod WH) >= (WH / 2) Then
                             C_2Leave = C_2Leave + 0.5
