@@ -272,7 +272,11 @@ Next_Name:
                 If drEmp("TypeProcessSalary") = "M" Then
                     ' For monthly staff Diligent_B2 is a divisor, not a percentage. Example: 30000
                     ' / 30 / 7 is about 142.86 before Diligent_B1 is added.
-                    B1 = (drEmp("Salary") / LoginTime.D_PM) * (1 / Val(drDiligent("Diligent_B2") & "")) 'แบ่ง จำนวนวันต่อเดือน /7 วัน
+                    If Val(drDiligent("Diligent_B2") & "") > 0 Then
+                        B1 = (drEmp("Salary") / LoginTime.D_PM) * (1 / Val(drDiligent("Diligent_B2") & "")) 'แบ่ง จำนวนวันต่อเดือน /7 วัน
+                    Else
+                        B1 = 0
+                    End If
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         B1 = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100) 'Cal แบบ ร้อยละ
@@ -494,17 +498,16 @@ Next_Name:
             Else
                 B1 = 0
             End If
+        End If
 
-            If drDiligent("cK_NoOut") = True And C_Diligent.ck_NoOut Then
-                If Val(drDiligent("NoOut_B") & "") > 0 Then
-                    If C_Diligent.C_NoOut >= Val(drDiligent("NoOut_B") & "") Then
-                        B1 = 0
-                    End If
-                Else
+        If drDiligent("cK_NoOut") = True And C_Diligent.ck_NoOut Then
+            If Val(drDiligent("NoOut_B") & "") > 0 Then
+                If C_Diligent.C_NoOut >= Val(drDiligent("NoOut_B") & "") Then
                     B1 = 0
                 End If
+            Else
+                B1 = 0
             End If
-
         End If
 
         '---------ถ้าระบุ จำนวน เข้าออก ใน ตำแหน่ง งาน จะกำหนด
