@@ -80,8 +80,8 @@ Partial Public Class C_ProcessDiligent
                     End If
                 Case "FP"
                     If drEmp("TypeProcessSalary") = "M" Then
-                        ' With salary 15000, D_PM 30 and B2 of 20, this gives 500 × 1/20 = 25.
-                        B_Diligent = (drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & "")))
+                        ' With salary 15000, D_PM 30 and B2 of 20, this gives 500 × 0.20 = 100.
+                        B_Diligent = (drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100))
                     ElseIf Val(drDiligent("Diligent_B2") & "") > 0 Then
 
                         B_Diligent = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
@@ -401,7 +401,7 @@ Partial Public Class C_ProcessDiligent
                         C_Diligent.B_Level = LevelBC
                         If drEmp("TypeProcessSalary") = "M" Then
                             B_Diligent = (Val(drEmp("Salary") & "") / LoginTime.D_PM) * B_Diligent
-                        ElseIf Val(drDiligent("Diligent_B1") & "") > 0 Then
+                        ElseIf B_Diligent > 0 Then
 
                             B_Diligent = Val(drEmp("Salary") & "") * B_Diligent
                         Else
