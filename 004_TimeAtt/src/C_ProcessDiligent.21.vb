@@ -63,9 +63,9 @@ Partial Public Class C_ProcessDiligent
                     End If
                 Case "FP"
                     If (drEmp("TypeProcessSalary") = "M") Then
-                        ' Here B2 is used as a divisor, not a percent. For example, 15000 / 30 *
-                        ' (1 / 2) = 250.
-                        diligentCut = drEmp("Salary") / M_Declared.LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                        ' Monthly-paid staff get Salary / D_PM * B2%. For example, 15000 / 30 *
+                        ' 50% = 250.
+                        diligentCut = drEmp("Salary") / M_Declared.LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                     Else
                         If (Val(drDiligent("Diligent_B2") & "") > 0) Then
                             diligentCut = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
