@@ -84,7 +84,11 @@ Partial Public Class C_ProcessDiligent
                 If drEmp("TypeProcessSalary") = "M" Then
                     ' Example: a day rate of 15000 / 30 = 500 with Diligent_B2 of 2 gives 250, and
                     ' the fixed Diligent_B1 is then added.
-                    B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    If Val(drDiligent("Diligent_B2") & "") <> 0 Then
+                        B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    Else
+                        B_DiligentJ = 0
+                    End If
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         B_DiligentJ = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
