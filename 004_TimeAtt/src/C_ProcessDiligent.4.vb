@@ -69,9 +69,9 @@ Partial Public Class C_ProcessDiligent
             Case "FP"
                 '*****เบี้ยขยัน  *1   % (เบี้ยขยัน*1)*(ฐานเงินเดือน+Absent+Late_inter)+BNB
                 If drEmp("TypeProcessSalary") = "M" Then
-                    ' Unlike "P", this divides by B2 instead of taking B2 percent. Salary 15000,
-                    ' D_PM 30 and B2 2 give 500 / 2 = 250, and B1 is then added.
-                    TmpValue = (drEmp("Salary") / LoginTime.D_PM) * (1.0 / Val(drDiligent("Diligent_B2") & ""))
+                    ' Like "P", this takes B2 percent of the daily rate. Salary 15000,
+                    ' D_PM 30 and B2 2 give 500 * 0.02 = 10, and B1 is then added.
+                    TmpValue = (drEmp("Salary") / LoginTime.D_PM) * (Val(drDiligent("Diligent_B2") & "") / 100)
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         TmpValue = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
@@ -262,8 +262,8 @@ Partial Public Class C_ProcessDiligent
 
         If drDiligent("cK_Early") = True Then
             ck_Early()
-            ' An early-leave zero is not final: a late and leave count of 1 to 3 further down
-            ' replaces TmpValue with a flat amount from CaseZalneTor.
+            ' An early-leave zero is applied again after the late and leave count further down,
+            ' so a flat amount from CaseZalneTor does not replace it.
             If C_Diligent.ck_Early = True Then
                 TmpValue = 0
             End If
@@ -381,6 +381,7 @@ Partial Public Class C_ProcessDiligent
                 TmpValue = 0
                 C_Diligent.B_Level = 0
         End Select
+        If drDiligent("cK_Early") = True AndAlso C_Diligent.ck_Early = True Then TmpValue = 0
 
         If CK_Resign() = True Then
             sp_str = sp_str & " ออกระหว่างงวด "
