@@ -31,7 +31,7 @@ Partial Public Class C_ProcessDiligent
         Try
             ' An employee who started after TDate(1) and on or before TDate(2) joined during the
             ' period and gets zero. If this check throws, for example on a null StartDate, the
-            ' method exits with nothing saved.
+            ' error is passed on to the caller with nothing saved.
             If drEmp("StartDate").date > TDate(1).Date And drEmp("StartDate").date <= TDate(2).Date Then
                 C_Diligent.ID_Diligent = drEmp("ID_Diligent")
                 C_Diligent.Diligent_Month = _Month(2)
@@ -47,7 +47,7 @@ Partial Public Class C_ProcessDiligent
 
             End If
         Catch ex As Exception
-            Exit Sub
+            Throw
         End Try
 
 
@@ -99,7 +99,11 @@ Partial Public Class C_ProcessDiligent
             ' 250, and then B1 is added. For other pay types, B2 is a percent of Salary.
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
-                    B = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    If Val(drDiligent("Diligent_B2") & "") > 0 Then
+                        B = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    Else
+                        B = 0
+                    End If
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         B = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
