@@ -82,7 +82,11 @@ Partial Public Class C_ProcessDiligent
                 If drEmp("TypeProcessSalary") = "M" Then
                     ' Here B2 is a divisor, not a percent as in the non-monthly branch. For
                     ' example, 30000 / 30 * (1 / 4) = 250.
-                    B_dilig = drEmp("Salary") / M_Declared.LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    If Val(drDiligent("Diligent_B2") & "") > 0 Then
+                        B_dilig = drEmp("Salary") / M_Declared.LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    Else
+                        B_dilig = 0
+                    End If
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         B_dilig = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
