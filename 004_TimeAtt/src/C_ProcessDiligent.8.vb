@@ -54,7 +54,7 @@ Partial Public Class C_ProcessDiligent
                 End If
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
-                    C = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                    C = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                 ElseIf Val(drDiligent("Diligent_B2") & "") > 0 Then
                     C = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
                 Else
