@@ -37,6 +37,7 @@ Partial Public Class C_ProcessDiligent
         file1 = New System.IO.FileStream(GUID_File, System.IO.FileMode.Create, System.IO.FileAccess.Write, _
                                             System.IO.FileShare.ReadWrite)
         W1 = New System.IO.StreamWriter(file1)
+        Try
         If LoginTime.TypeProcess = 46 Then
             Try
                 ' On the first run the table is not yet in the DataSet, so Tables returns Nothing
@@ -55,6 +56,10 @@ Partial Public Class C_ProcessDiligent
                 SumLeave_Date = ds_Table.Tables("TAM_SETUPCompany").Rows(0).Item("SumLeave1")
             End If
         End If
+        Catch
+            _Close()
+            Throw
+        End Try
     End Sub
     Public Sub _Close()
         Try
