@@ -911,7 +911,7 @@ Public Class C_ProcessPayrollSys
             cExecute.sqlParameter_Value("@p4", "NV", Trim(V_Year))
             cExecute.sqlParameter_Value("@p5", "NV", dr("IncomeAuto"))
             cExecute.sqlParameter_Value("@p6", "DO", Format(dr("Amount"), "0.00"))
-            cExecute.sqlParameter_Value("@p7", "DO", Val(dr("Salary") & ""))
+            cExecute.sqlParameter_Value("@p7", "DO", V_Salary)
             cExecute.sqlParameter_Value("@p8", "B", dr("ChkTax"))
             cExecute.sqlParameter_Value("@p9", "B", dr("ChkSSF"))
             cExecute.sqlParameter_Value("@p10", "B", dr("ChkPF"))
