@@ -302,9 +302,9 @@ Lo:
                         DtTime1 = CDateTime(dtTime2.AddDays(1), dr("OT_TimeE"))
                     Else
                         DtTime1 = CDateTime(dtTime2, dr("OT_TimeE"))
-                        ' This pushes the end forward a day when its day of month is before the
-                        ' TimeOut day.
-                        If DtTime1.Day < Shift_in_Day1.TimeOut.Day Then
+                        ' This pushes the end forward a day when its date is before the
+                        ' TimeOut date.
+                        If DtTime1.Date < Shift_in_Day1.TimeOut.Date Then
                             DtTime1 = DtTime1.AddDays(1)
                         End If
                     End If
