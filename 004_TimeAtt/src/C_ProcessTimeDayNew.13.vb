@@ -16,7 +16,7 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.Beforce_Total = 0
 
         ' For this type, an out punch at or after 18:00 on WorkDay leaves Beforce_Total at 0.
-        If LoginTime.TypeProcess = 250 AndAlso Process_in_Day.Time_Out >= New Date(Process_in_Day.WorkDay.Year, Process_in_Day.WorkDay.Month, Process_in_Day.WorkDay.Day, 18, 0, 0) Then Return
+        Dim Out250After18 As Boolean = LoginTime.TypeProcess = 250 AndAlso Process_in_Day.Time_Out >= New Date(Process_in_Day.WorkDay.Year, Process_in_Day.WorkDay.Month, Process_in_Day.WorkDay.Day, 18, 0, 0)
         If LoginTime.TypeProcess = 262 Then 'Them 3h OT
             If Process_in_Day.CkTimeOut = True Then
                 ' An out time equal to CDate("00:00") means no out punch; it is flagged as
@@ -123,6 +123,7 @@ Partial Public Class C_ProcessTimeDayNew
                 ' Late minutes are subtracted only when early leave exceeds them: 90 early and 30
                 ' late gives 60; 20 early and 30 late stays 20.
                 If Process_in_Day.Late_Total > 0 And Process_in_Day.Beforce_Total > Process_in_Day.Late_Total Then Process_in_Day.Beforce_Total = Process_in_Day.Beforce_Total - Process_in_Day.Late_Total
+                If Out250After18 Then Process_in_Day.Beforce_Total = 0
             End If
             If Shift_in_Day1.Shift_Type = True Then
                 '20120611 truy trong the nhanh truong hop lam 1/2 va truy nhoc
@@ -368,7 +369,7 @@ Partial Public Class C_ProcessTimeDayNew
                                         ' it. With a shift break of 12:00 to 13:00, out at 11:30
                                         ' and back at 13:30, this gives 30 + 30 = 60.
                                         Process_in_Day.Beforce_Total = DateDiff(DateInterval.Minute, Process_in_Day.TimebreakS, Shift_in_Day1.TimebreakS)
-                                        Process_in_Day.Beforce_Total += DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, Process_in_Day.TimebreakE)
+                                        If Process_in_Day.TimebreakE > Shift_in_Day1.TimebreakE Then Process_in_Day.Beforce_Total += DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, Process_in_Day.TimebreakE)
                                     End If
 
                                 End If
