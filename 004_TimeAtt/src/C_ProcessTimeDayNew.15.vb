@@ -152,7 +152,7 @@ Partial Public Class C_ProcessTimeDayNew
                         If ds_SKI.Tables("TimeinCar").Rows.Count > 0 Then
                             Process_in_Day.Time_in = ds_SKI.Tables("TimeinCar").Rows(0).Item("DateInOut")
                             Process_in_Day.M_Note = Process_in_Day.M_Note & TMsg.ทำงานนอกสถานที่ค้างคืน & "[" & ds_SKI.Tables("Time").Rows(0).Item("JobID") & " " & ds_SKI.Tables("Time").Rows(0).Item("BranchName") & "]"
-                            Process_in_Day.M_Note2 = Process_in_Day.M_Note2 & TMsgE.ทำงานนอกสถานที่ & " [Driver " & ds_SKI.Tables("Time").Rows(0).Item("JobID") & " " & ds_SKI.Tables("TimeinCar").Rows(0).Item("PersonCode") & " " & ds_SKI.Tables("TimeinCar").Rows(0).Item("FnameE") & "]"
+                            Process_in_Day.M_Note2 = Process_in_Day.M_Note2 & TMsgE.ทำงานนอกสถานที่ค้างคืน & "[" & ds_SKI.Tables("Time").Rows(0).Item("JobID") & " " & ds_SKI.Tables("Time").Rows(0).Item("BranchName") & "]"
                         End If
                     End If
             End Select
