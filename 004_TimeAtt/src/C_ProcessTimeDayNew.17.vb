@@ -228,7 +228,8 @@ Partial Public Class C_ProcessTimeDayNew
         If InStr("" & GalveVexShift, Process_in_Day.ShiftDay) = Nothing Then Exit Sub
 
         Dim SumOT As Integer = Process_in_Day.OTB1 + Process_in_Day.OTB2 + _
-                        Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5
+                        Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 + _
+                        Process_in_Day.OTB6
         ' A first threshold of 0 turns the tiers off.
         If GalveVexS(1) = 0 Then Exit Sub
         ' All OTB buckets, including OTB6, are replaced by one tier amount in OTB1. Example:
