@@ -301,7 +301,7 @@ L10:
 
         If Process_in_Day.TypeOT <> "N" Then
             If LoginTime.TypeProcess = TypeCase.telrovik Then
-                If TmpTimeIn > Shift_in_Day1.TimeIn And Format(Shift_in_Day1.TimeIn, "HH:mm") = "00:00" Then
+                If TmpTimeIn > Shift_in_Day1.TimeOut And Format(Shift_in_Day1.TimeIn, "HH:mm") = "00:00" Then
                     TmpTimeIn = TmpTimeIn.AddDays(-1)
                     If TmpTimeIn <= Shift_in_Day1.TimeIn Then TmpTimeIn = Shift_in_Day1.TimeIn
                 End If
@@ -482,7 +482,7 @@ L10:
                 TmpTimeOut = CDateTime(TmpTimeIn.AddDays(1), dr("OT_TimeE"))
             Else
                 TmpTimeOut = CDateTime(TmpTimeIn, dr("OT_TimeE"))
-                If TmpTimeOut.Day < Shift_in_Day1.TimeOut.Day Then
+                If TmpTimeOut.Date < Shift_in_Day1.TimeOut.Date Then
                     TmpTimeOut = TmpTimeOut.AddDays(1)
                 End If
             End If
