@@ -11,7 +11,7 @@ Partial Public Class C_ProcessTimeDayNew
         Dim n As Long
         If M_Declared.LoginTime.TypeProcess = Add_On.Beltanix Then
 
-            n = (DateDiff(DateInterval.Minute, Me.Shift_in_Day1.TimeIn, CaseOT) Mod 60)
+            n = (DateDiff(DateInterval.Minute, T2, CaseOT) Mod 60)
             ' Bands are tried in order, 1 to 4. The first band that matches wins, so overlapping
             ' bands resolve to the lower number. If no band matches, CaseOT is returned unchanged.
             If n >= CLng(Val(drBeltanix("S1") & "")) AndAlso n <= CLng(Val(drBeltanix("E1") & "")) Then
