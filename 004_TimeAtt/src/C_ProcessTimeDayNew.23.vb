@@ -1548,11 +1548,12 @@ NewSearch:
                             GoTo NewSearch
                         Else
                             ' For a first-shift lookup on the next day, a leave code there is
-                            ' replaced by the day's own shift and searched again.
+                            ' replaced by the day's own shift and searched again, once.
                             If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.CK_TypeLeaveCode = 1 Then
                                 If Process_in_Day.WorkDay.AddDays(1).Date = TDate.Date Then
-                                    If Ck_CodeLeave(sFind, True) > 0 Then
+                                    If Ck_CodeLeave(sFind, True) > 0 And ckSearch = False Then
                                         sFind = Process_in_Day.ShiftDay
+                                        ckSearch = True
                                         GoTo NewSearch
                                     End If
                                 End If
