@@ -142,7 +142,7 @@ Partial Public Class C_ProcessTimeDayNew
         Ck_CodeLeaveAB = t
 
         If M_Declared.LoginTime.TypeProcess = 164 Then '' Truong hop rieng
-            If t >= 0 Then
+            If t > 0 Then
                 If M_Declared.LoginTime.CkNopayLeave(t) Then
                     ' Half-day leave adds half of HP_PersonID with +=. Two half-day codes on the
                     ' same type sum to a full day, e.g. 8 gives 4 + 4.
@@ -253,7 +253,7 @@ B:
         ' = 2.5 h falls in a 2–3 band. A value that matches no row adds nothing.
         Process_in_Day.OTH6B = 0
         For Each dr In ds_ck.Tables("TAM_ConfigBonusBrilanix").Rows
-            If (Process_in_Day.OTH1 / 60 >= dr("BFrom")) And (Process_in_Day.OTH1 / 60 < dr("BTo")) Then Process_in_Day.OTH6B = dr("BRate")
+            If (Process_in_Day.OTH1 / 60 >= dr("BFrom")) And (Process_in_Day.OTH1 / 60 < dr("BTo")) Then Process_in_Day.OTH6B += dr("BRate")
             If (Process_in_Day.OTH2 / 60 >= dr("BFrom")) And (Process_in_Day.OTH2 / 60 < dr("BTo")) Then Process_in_Day.OTH6B += dr("BRate")
             If (Process_in_Day.OTH3 / 60 >= dr("BFrom")) And (Process_in_Day.OTH3 / 60 < dr("BTo")) Then Process_in_Day.OTH6B += dr("BRate")
             If (Process_in_Day.OTH4 / 60 >= dr("BFrom")) And (Process_in_Day.OTH4 / 60 < dr("BTo")) Then Process_in_Day.OTH6B += dr("BRate")
