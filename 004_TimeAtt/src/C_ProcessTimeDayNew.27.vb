@@ -357,7 +357,7 @@ Pay_Day:
         ' example, 12.30 becomes 12 and 12.50 becomes 13.
         Dim Baht, Satang As Double
         Try
-            Baht = CLng(caseB * 100) \ 100
+            Baht = CLng(Fix(caseB * 100)) \ 100
             Satang = caseB * 100 Mod 100
             If Satang >= 0 And Satang <= 49 Then
                 Cut_SBVelvevex = Baht
@@ -399,7 +399,8 @@ Pay_Day:
                         Ck_ShiftClass = ds_Table.Tables("ShiftB").Rows(0)("ShiftBahtD")
                     End If
                     ' The class amount is paid only when total OTH minutes reach CkOTAllperDay. A
-                    ' missing column or a DBNull makes the Catch return 0.
+                    ' missing column (TAM_ShiftClass as DB_UpdateDB makes it has none) or a DBNull
+                    ' leaves the amount already taken.
                     If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6 < ds_Table.Tables("ShiftB").Rows(0)("CkOTAllperDay") Then
                         Ck_ShiftClass = 0
                     End If
