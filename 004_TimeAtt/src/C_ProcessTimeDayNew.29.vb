@@ -332,7 +332,7 @@ Partial Public Class C_ProcessTimeDayNew
                 Else
                     strABN = GetAbNormal()
                     Process_in_Day.M_NoteE = "0,0,"
-                    CASE_Break = 1
+                    CASE_Break = 0
                 End If
 
             End If
@@ -367,7 +367,11 @@ Partial Public Class C_ProcessTimeDayNew
         End If
 
 
-        et = Process_in_Day.TimebreakE.Subtract(Process_in_Day.TimebreakS)
+        If Process_in_Day.TimebreakE <> Nothing Then
+            et = Process_in_Day.TimebreakE.Subtract(Process_in_Day.TimebreakS)
+        Else
+            et = New TimeSpan
+        End If
         ' Hours excludes whole days; a 70-minute break prints as "01:10".
         SCREWUP5 = et.Hours.ToString("00") + ":" + et.Minutes.ToString("00")
 
