@@ -98,12 +98,14 @@ Partial Public Class C_ProcessTimeDayNew
                 " and ID_Company=" & LoginTime.ID_Company & _
                 " and ID_Leave =2"
             da_ck.GetDataset(ds_ck, sqlStr, "L", False)
-            ' Only a matching config row turns Curr into a remainder. Without one, Curr keeps the
-            ' summed amount taken.
+            ' Only a matching config row gives an entitlement. Without one, the entitlement is
+            ' zero and Curr becomes the summed amount taken, negated.
             If ds_ck.Tables("L").Rows.Count > 0 Then
                 Curr = Val(ds_ck.Tables("L").Rows(0).Item("LeaveD") & "") * Companysetup.HP_PersonID + _
                     Val(ds_ck.Tables("L").Rows(0).Item("LeaveH") & "") * 60 + _
                     Val(ds_ck.Tables("L").Rows(0).Item("LeaveM") & "") - Curr
+            Else
+                Curr = -Curr
             End If
             ' The split below follows the same three cases as type 1, applied to types 2 and 3.
             If Curr <= 0 Then
@@ -118,13 +120,14 @@ Partial Public Class C_ProcessTimeDayNew
             Else
                 If Curr - (Process_in_Day.LeaveD(2) + Process_in_Day.LeaveI(2) + Process_in_Day.LeaveD(3) + Process_in_Day.LeaveI(3)) <= 0 Then
                     If Process_in_Day.LeaveD(2) + Process_in_Day.LeaveI(2) > 0 Then
-                        Process_in_Day.LeaveD(2) = Process_in_Day.LeaveD(2) + Process_in_Day.LeaveI(2) - Curr
-                        Process_in_Day.LeaveI(2) = Curr
+                        Process_in_Day.LeaveD(2) = Process_in_Day.LeaveD(2) + Process_in_Day.LeaveI(2)
+                        Process_in_Day.LeaveI(2) = Math.Min(Curr, Process_in_Day.LeaveD(2))
+                        Process_in_Day.LeaveD(2) = Process_in_Day.LeaveD(2) - Process_in_Day.LeaveI(2)
                     End If
 
                     If Process_in_Day.LeaveD(3) + Process_in_Day.LeaveI(3) > 0 Then
-                        Process_in_Day.LeaveD(3) = Process_in_Day.LeaveD(3) + Process_in_Day.LeaveI(3) - Curr
-                        Process_in_Day.LeaveI(3) = Curr
+                        Process_in_Day.LeaveD(3) = Process_in_Day.LeaveD(3) + Process_in_Day.LeaveI(3) - (Curr - Process_in_Day.LeaveI(2))
+                        Process_in_Day.LeaveI(3) = Curr - Process_in_Day.LeaveI(2)
                     End If
 
                     If Curr - (Process_in_Day.LeaveD(2) + Process_in_Day.LeaveI(2) + Process_in_Day.LeaveD(3) + Process_in_Day.LeaveI(3)) <> 0 Then
@@ -145,10 +148,9 @@ Partial Public Class C_ProcessTimeDayNew
         For i = 6 To 20
 
             If Process_in_Day.LeaveD(i) + Process_in_Day.LeaveI(i) > 0 Then
-                ' This tests leave 7 whatever i is. With TypeProcess 21 and any type 7 leave that
-                ' day, every type in the loop counts usage over the 120 days before WorkDay
+                ' With TypeProcess 21, leave type 7 counts usage over the 120 days before WorkDay
                 ' instead of from Date_Leave2_21.
-                If LoginTime.TypeProcess = 21 And Process_in_Day.LeaveD(7) + Process_in_Day.LeaveI(7) > 0 Then
+                If LoginTime.TypeProcess = 21 And i = 7 Then
                     Try
                         ds_ck.Tables("L").Clear()
                     Catch ex As Exception
@@ -178,7 +180,7 @@ Partial Public Class C_ProcessTimeDayNew
                     ds_ck.Tables("L").Clear()
                 Catch ex As Exception
                 End Try
-                sqlStr = " SELECT  TAM_ConfigLeave.* FROM TAM_ConfigLeave  where Leave_Level =" & drEmp.Item("LeaveLevel") & _
+                sqlStr = " SELECT  TAM_ConfigLeave.* FROM TAM_ConfigLeave  where Leave_Level =" & Val(drEmp.Item("LeaveLevel") & "") & _
                     " and ID_Company=" & LoginTime.ID_Company & _
                     " and ID_Leave =" & i
                 da_ck.GetDataset(ds_ck, sqlStr, "L", False)
@@ -188,6 +190,8 @@ Partial Public Class C_ProcessTimeDayNew
                     Curr = Val(ds_ck.Tables("L").Rows(0).Item("LeaveD") & "") * Companysetup.HP_PersonID + _
                         Val(ds_ck.Tables("L").Rows(0).Item("LeaveH") & "") * 60 + _
                         Val(ds_ck.Tables("L").Rows(0).Item("LeaveM") & "") - Curr
+                Else
+                    Curr = -Curr
                 End If
                 If Curr <= 0 Then
                     Process_in_Day.LeaveD(i) = Process_in_Day.LeaveD(i) + Process_in_Day.LeaveI(i)
