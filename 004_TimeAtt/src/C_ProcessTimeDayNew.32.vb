@@ -185,8 +185,12 @@ Partial Public Class C_ProcessTimeDayNew
                         End If
 
 
-                        ' This case never clears OTP1–OTP5 and has no above-zero check, so every
-                        ' job gets a row.
+                        Process_in_Day.OTP1 = 0
+                        Process_in_Day.OTP2 = 0
+                        Process_in_Day.OTP3 = 0
+                        Process_in_Day.OTP4 = 0
+                        Process_in_Day.OTP5 = 0
+                        ' This case has no above-zero check, so every job gets a row.
                         If t_End >= Shift_in_Day1.TimeOut Then
                             Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("TimeStart"), dr("TimeEnd"))
