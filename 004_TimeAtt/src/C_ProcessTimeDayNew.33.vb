@@ -89,7 +89,7 @@ Partial Public Class C_ProcessTimeDayNew
                 ' with the day's overtime. Here sqlStr only holds the start time text. Example:
                 ' shift end 17:00, break 12:00 to 13:00, last end 10:00. DateDiff gives 120 before
                 ' the break and 240 after it, each less CutBreakGalderex.
-                If timeisOver <= Shift_in_Day1.TimeOut Then
+                If timeisOver < Shift_in_Day1.TimeOut Then
                     sqlStr = (Format(timeisOver, "HH:mm").Replace("00:00", ""))
                     NumberMin = 0
                     If timeisOver <= Shift_in_Day1.TimebreakS Then
@@ -143,17 +143,17 @@ Partial Public Class C_ProcessTimeDayNew
                                     timeisOver = Shift_in_Day1.TimebreakE
                                 End If
                             End If
-                            ' The allowance is decided by the first job row, Rows(0), not by dr,
-                            ' so every pass of the loop applies the same job's position and
+                            ' The allowance is decided by the current job row, dr, so each pass
+                            ' of the loop applies that job's position and
                             ' branch. A job spanning one or more days calls Cal_MoneySKI only on
                             ' days before its DateEnd, so its last day gets no allowance from
                             ' here. A same-day job calls Cal_MoneySKI_inDay.
-                            If DateDiff(DateInterval.Day, ds_SKI.Tables("Time").Rows(0).Item("DateStart"), ds_SKI.Tables("Time").Rows(0).Item("DateEnd")) >= 1 Then
-                                If Process_in_Day.WorkDay.Date < ds_SKI.Tables("Time").Rows(0).Item("DateEnd") Then
-                                    Cal_MoneySKI(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0).Item("BranchID"))
+                            If DateDiff(DateInterval.Day, dr("DateStart"), dr("DateEnd")) >= 1 Then
+                                If Process_in_Day.WorkDay.Date < dr("DateEnd") Then
+                                    Cal_MoneySKI(drEmp("PositionID"), dr("BranchID"))
                                 End If
                             Else
-                                Cal_MoneySKI_inDay(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0).Item("BranchID"))
+                                Cal_MoneySKI_inDay(drEmp("PositionID"), dr("BranchID"))
                             End If
                             If timeisOver >= Shift_in_Day1.TimeOut Then
                                 timeisOver = Shift_in_Day1.TimeOut
@@ -228,13 +228,13 @@ Partial Public Class C_ProcessTimeDayNew
                             End If
                         End If
 
-                        If DateDiff(DateInterval.Day, ds_SKI.Tables("Time").Rows(0).Item("DateStart"), ds_SKI.Tables("Time").Rows(0).Item("DateEnd")) >= 1 Then
-                            If Process_in_Day.WorkDay.Date < ds_SKI.Tables("Time").Rows(0).Item("DateEnd") Then
-                                Cal_MoneySKI(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0).Item("BranchID"))
+                        If DateDiff(DateInterval.Day, dr("DateStart"), dr("DateEnd")) >= 1 Then
+                            If Process_in_Day.WorkDay.Date < dr("DateEnd") Then
+                                Cal_MoneySKI(drEmp("PositionID"), dr("BranchID"))
                             End If
                         Else
 
-                            Cal_MoneySKI_inDay(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0).Item("BranchID"))
+                            Cal_MoneySKI_inDay(drEmp("PositionID"), dr("BranchID"))
                         End If
 
                         If timeisOver >= Shift_in_Day1.TimeOut Then
