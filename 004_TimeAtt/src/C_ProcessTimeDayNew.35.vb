@@ -224,7 +224,7 @@ L_Jump1:
                         Process_in_Day.Late_Total = 0
                         Process_in_Day.Beforce_Total = 0
                         Process_in_Day.LateBreak_Total = 0
-                        Process_in_Day.LateBreak_Total = 0
+                        Process_in_Day.BeforceBreak_Total = 0
                     End If
                 End If
             Catch ex As Exception
@@ -512,7 +512,7 @@ L_Jump1:
                                 TmpEnd = TmpStart.AddMinutes(T(2) / 2)
                             End If
                         Else
-                            TmpEnd = Process_in_Day.Time_in.AddMinutes(T(2) / 2)
+                            TmpEnd = TmpStart.AddMinutes(T(2) / 2)
                         End If
                         If Process_in_Day.Time_Out <= TmpEnd Then
                             TmpEnd = Process_in_Day.Time_Out
@@ -669,7 +669,7 @@ L_Jump1:
                                 If Process_in_Day.Time_in < Shift_in_Day1.TimeIn Then
                                     SS(1) = Shift_in_Day1.TimeIn
                                 Else
-                                    SS(1) = Shift_in_Day1.TimeOut
+                                    SS(1) = Process_in_Day.Time_in
                                 End If
                                 If DateDiff(DateInterval.Minute, SS(1), Process_in_Day.Time_Out) < CInt(ckCase("02")) Then
                                     Process_in_Day.Special1 = 0
