@@ -347,7 +347,7 @@ Partial Public Class C_ProcessTimeDayNew
                 If Process_in_Day.LateOT > 0 Then
                     Process_in_Day.Day_Food = 0
                 Else
-                    If Process_in_Day.OTB1 + Process_in_Day.OTB2 + Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 >= 240 And Process_in_Day.OTB1 + Process_in_Day.OTB2 + Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 < 719 Then
+                    If Process_in_Day.OTB1 + Process_in_Day.OTB2 + Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 >= 240 And Process_in_Day.OTB1 + Process_in_Day.OTB2 + Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 < 720 Then
                         Process_in_Day.Day_Food += Val(Shift_in_Day1.Compart1 & "")
                     End If
                     If Process_in_Day.OTB1 + Process_in_Day.OTB2 + Process_in_Day.OTB3 + Process_in_Day.OTB4 + Process_in_Day.OTB5 >= 720 Then
