@@ -78,7 +78,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
 
             If Process_in_Day.C_Dec >= Companysetup.HP_PersonID / 2 Then
-                md = md - 0.5
+                md = Math.Max(0, md - 0.5)
             End If
         Else
             Exit Sub
@@ -87,8 +87,8 @@ Partial Public Class C_ProcessTimeDayNew
         For Each drSP As DataRow In ds_Table.Tables("SP").Rows
             Dim tienSP As Double = Val(drSP("SP_Money") & "")
             If tienSP > 0 Then
-                ' Only md of 0 or 0.5 changes the amount. Any other value, including a negative
-                ' one from the C_Dec step, leaves the full SP_Money.
+                ' Only md of 0 or 0.5 changes the amount. Any other value leaves the full
+                ' SP_Money.
                 If md = 0 Then tienSP = 0
                 If md = 0.5 Then
                     Select Case Val(drSP("SP_Type") & "")
@@ -160,7 +160,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
 
             If Process_in_Day.C_Dec >= Companysetup.HP_PersonID / 2 Then
-                md = md - 0.5
+                md = Math.Max(0, md - 0.5)
             End If
         Else
             Exit Sub
