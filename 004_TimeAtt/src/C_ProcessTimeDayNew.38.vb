@@ -213,7 +213,7 @@ Partial Public Class C_ProcessTimeDayNew
             ' five calendar years later, gives 5, which is corrected to 4.
             I_Time1 = DateDiff(DateInterval.Year, CDate(drEmp("StartDate")), Process_in_Day.WorkDay)
             Dim StartDate As Date = CDate(drEmp("StartDate"))
-            StartDate = New Date(Process_in_Day.WorkDay.Year, StartDate.Month, StartDate.Day)
+            StartDate = StartDate.AddYears(Process_in_Day.WorkDay.Year - StartDate.Year)
             If Process_in_Day.WorkDay.Date < StartDate.Date Then
                 I_Time1 = I_Time1 - 1
             End If
@@ -306,7 +306,7 @@ Partial Public Class C_ProcessTimeDayNew
                             I_Time1 = 0
                         Else
                             RLA_ADM_Use = Total_TimeMinute(ds_Table.Tables("TAP_Unfinish_Work_Use").Rows(0).Item("Shift_"))
-                            If RLA_ADM_Use > I_Time1 Then
+                            If RLA_ADM_Use >= I_Time1 Then
                                 RLA_ADM_Use = I_Time1
                                 I_Time1 = 0
                             End If
