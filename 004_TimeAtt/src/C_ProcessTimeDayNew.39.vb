@@ -132,10 +132,10 @@ Partial Public Class C_ProcessTimeDayNew
 
         If LoginTime.TypeProcess = 120 Then
 
-            ' This filter has no ID_SInOut test, and the break-start ID is not set here.
+            ' This filter takes only positive punch IDs, and the break-start ID is set with its time.
             If Process_in_Day.Time_in <> Nothing And Process_in_Day.TimebreakS = Nothing And Process_in_Day.TimebreakE <> Nothing Then
                 Dv_Check = New DataView(draTime.CopyToDataTable())
-                Dv_Check.RowFilter = " DateInOuT> " & ConvertDateTimeRowFilter(Process_in_Day.Time_in) & _
+                Dv_Check.RowFilter = " ID_SInOut >0 and " & " DateInOuT> " & ConvertDateTimeRowFilter(Process_in_Day.Time_in) & _
                 "  and " & " DateInOuT< " & ConvertDateTimeRowFilter(Process_in_Day.TimebreakE) & _
                     " "
 
@@ -143,6 +143,7 @@ Partial Public Class C_ProcessTimeDayNew
                 If Dv_Check.Count > 0 Then
 
                     Process_in_Day.TimebreakS = Dv_Check(0)("DateInOuT")
+                    Process_in_Day.STimeinout(3) = Dv_Check(0)("ID_SInOut")
                     Call CalBeforceBreak_Case1()
 
                 End If
