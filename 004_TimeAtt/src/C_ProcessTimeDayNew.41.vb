@@ -117,6 +117,7 @@ Partial Public Class C_ProcessTimeDayNew
                     TimeS = CDateTime(TDate, dr("OT_TimeS"))
                 End If
                 TimeI = Shift_in_Day1.TimeIn
+                If Process_in_Day.Time_in = Nothing Then GoTo l1
                 ' In both branches the pre-shift window starts at the arrival punch.
                 If Process_in_Day.Time_in <= TimeS Then
                     TimeS = Process_in_Day.Time_in
@@ -162,7 +163,7 @@ l1:
                     TimeE = CDateTime(TimeS.AddDays(1), dr("OT_TimeE"))
                 Else
                     TimeE = CDateTime(TimeS, dr("OT_TimeE"))
-                    If TimeE.Day < Shift_in_Day1.TimeOut.Day Then
+                    If TimeE.Date < Shift_in_Day1.TimeOut.Date Then
                         TimeE = TimeE.AddDays(1)
                     End If
                 End If
@@ -200,7 +201,7 @@ l1:
                         Cal_OT_person.Cal_ROT_Plan(TimeS, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                         TimeS = Shift_in_Day1.TimebreakE
                     Else
-                        TimeS = Shift_in_Day1.TimebreakE
+                        If TimeS < Shift_in_Day1.TimebreakE Then TimeS = Shift_in_Day1.TimebreakE
                     End If
                     Cal_OT_person.Cal_ROT_Plan(TimeS, TimeE, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                 End If
@@ -240,8 +241,8 @@ l1:
             Dim ShiftTimeIn As String = Format(Shift_in_Day1.TimeIn, "HH:mm")
             Dim TimeI, TimeS, TimeE As DateTime
             If dr("OT_TimeS") > ShiftTimeIn Then
-                Dim d As Date = TDate.AddDays(1)
-                TimeS = CDateTime(d.AddDays(-1), dr("OT_TimeS"))
+                Dim d As Date = TDate.AddDays(-1)
+                TimeS = CDateTime(d, dr("OT_TimeS"))
             Else
                 TimeS = CDateTime(TDate, dr("OT_TimeS"))
             End If
@@ -262,6 +263,7 @@ l1:
                 Cal_OT_person.Cal_ROT_Plan(TimeS, TimeE, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
             End If
         Catch ex As Exception
+            Throw
         End Try
 
 l1:
