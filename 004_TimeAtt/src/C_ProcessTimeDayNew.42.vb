@@ -113,11 +113,15 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
                 Extra = DateDiff(DateInterval.Minute, SumdateExtra(1), SumdateExtra(2))
                 'Get Time เบรค
-                If Process_in_Day.Time_Out > Shift_in_Day1.TimebreakS Then
+                If Process_in_Day.Time_Out > Shift_in_Day1.TimebreakS AndAlso SumdateExtra(1) < Shift_in_Day1.TimebreakE Then
+                    Dim BreakStart As Date = Shift_in_Day1.TimebreakS
+                    If SumdateExtra(1) > BreakStart Then
+                        BreakStart = SumdateExtra(1)
+                    End If
                     If Process_in_Day.Time_Out > Shift_in_Day1.TimebreakE Then
-                        Extra -= DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakS, Shift_in_Day1.TimebreakE)
+                        Extra -= DateDiff(DateInterval.Minute, BreakStart, Shift_in_Day1.TimebreakE)
                     Else
-                        Extra -= DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakS, Process_in_Day.Time_Out)
+                        Extra -= DateDiff(DateInterval.Minute, BreakStart, Process_in_Day.Time_Out)
                     End If
                 End If
             End If
