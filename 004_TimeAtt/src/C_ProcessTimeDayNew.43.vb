@@ -59,7 +59,7 @@ Partial Public Class C_ProcessTimeDayNew
                     Dim temp1() As String = Split(draLeave(0)("Leave_TimeTotal"), ":")
                     ' The total is expected as hours and minutes. For example, "7.30" becomes
                     ' "7:30", which is 7 * 60 + 30 = 450 minutes.
-                    Dim Cal_MinutesI As Integer = (Val(temp1(0)) * 60) + Val(temp1(1))
+                    Dim Cal_MinutesI As Integer = (Val(temp1(0)) * 60) + If(temp1.Length > 1, Val(temp1(1)), 0)
 
                     Process_in_Day.M_Note += "-มีการยื่นใบลาพักร้อน-"
                     Process_in_Day.M_Note2 += "- vacation leave request has been submitted.-"
@@ -188,8 +188,8 @@ Partial Public Class C_ProcessTimeDayNew
                         ' day's processing.
                         Try
 
-                            temp = Split(dr("Leave_TimeTotal"), ":")
-                            Cal_MinutesI = Val(temp(0)) * 60 + Val(temp(1))
+                            temp = Split((draLeave(0)("Leave_TimeTotal") & "").Replace(".", ":"), ":")
+                            Cal_MinutesI = Val(temp(0)) * 60 + If(temp.Length > 1, Val(temp(1)), 0)
 
                         Catch ex As Exception
                             Cal_MinutesI = 0
@@ -345,45 +345,45 @@ Partial Public Class C_ProcessTimeDayNew
             If Process_in_Day.OTH5 > 0 Then
                 If Process_in_Day.OTH5 >= Late_Total Then
                     Process_in_Day.OTH5 = Process_in_Day.OTH5 - Late_Total
-                    dec_OT = Late_Total
+                    dec_OT += Late_Total
                     ck_DecDone = True
                 Else
                     Late_Total = Late_Total - Process_in_Day.OTH5
-                    Process_in_Day.OTH5 = 0
                     dec_OT += Process_in_Day.OTH5
+                    Process_in_Day.OTH5 = 0
                 End If
             End If
             If Not ck_DecDone AndAlso Process_in_Day.OTH4 > 0 Then
                 If Process_in_Day.OTH4 >= Late_Total Then
                     Process_in_Day.OTH4 = Process_in_Day.OTH4 - Late_Total
-                    dec_OT = Late_Total
+                    dec_OT += Late_Total
                     ck_DecDone = True
                 Else
                     Late_Total = Late_Total - Process_in_Day.OTH4
-                    Process_in_Day.OTH4 = 0
                     dec_OT += Process_in_Day.OTH4
+                    Process_in_Day.OTH4 = 0
                 End If
             End If
             If Not ck_DecDone AndAlso Process_in_Day.OTH3 > 0 Then
                 If Process_in_Day.OTH3 >= Late_Total Then
                     Process_in_Day.OTH3 = Process_in_Day.OTH3 - Late_Total
-                    dec_OT = Late_Total
+                    dec_OT += Late_Total
                     ck_DecDone = True
                 Else
                     Late_Total = Late_Total - Process_in_Day.OTH3
-                    Process_in_Day.OTH3 = 0
                     dec_OT += Process_in_Day.OTH3
+                    Process_in_Day.OTH3 = 0
                 End If
             End If
 
             If Not ck_DecDone AndAlso Process_in_Day.OTH2 > 0 Then
                 If Process_in_Day.OTH2 >= Late_Total Then
                     Process_in_Day.OTH2 = Process_in_Day.OTH2 - Late_Total
-                    dec_OT = Late_Total
+                    dec_OT += Late_Total
                 Else
                     Late_Total = Late_Total - Process_in_Day.OTH2
-                    Process_in_Day.OTH2 = 0
                     dec_OT += Process_in_Day.OTH2
+                    Process_in_Day.OTH2 = 0
                 End If
             End If
             ' The minutes taken off are added to the lowest bucket that still has overtime. For
