@@ -40,6 +40,7 @@ Partial Public Class C_ProcessTimeDayNew
             If Process_in_Day.OTH1 > 0 Then Process_in_Day.OTH1 = tgian : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
             If Process_in_Day.OTH2 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = tgian : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
             If Process_in_Day.OTH3 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = tgian : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
+            If Process_in_Day.OTH4 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = tgian : Process_in_Day.OTH5 = 0
             Process_in_Day.OTH5 = OT_HK - tgian
         End If
 
@@ -68,7 +69,9 @@ Partial Public Class C_ProcessTimeDayNew
             If Process_in_Day.OTH1 > 0 Then Process_in_Day.OTH1 = tgian : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
             If Process_in_Day.OTH2 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = tgian : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
             If Process_in_Day.OTH3 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = tgian : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = 0
-            Process_in_Day.OTH4 = OT_HK - tgian
+            If Process_in_Day.OTH4 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = tgian : Process_in_Day.OTH5 = 0
+            If Process_in_Day.OTH5 > 0 Then Process_in_Day.OTH1 = 0 : Process_in_Day.OTH2 = 0 : Process_in_Day.OTH3 = 0 : Process_in_Day.OTH4 = 0 : Process_in_Day.OTH5 = tgian
+            Process_in_Day.OTH4 += OT_HK - tgian
         End If
 
     End Sub
