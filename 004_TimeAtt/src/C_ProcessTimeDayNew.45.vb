@@ -1047,7 +1047,7 @@ Partial Public Class C_ProcessTimeDayNew
                     cExeSaveDB.sqlParameter_Value("@p166", "NV", Process_in_Day.Unfinish_Work)
                 Case EmName_VB.P24_Brilanix_Zenranix
                     If Process_in_Day.Unfinish_Work.Length > 100 Then
-                        Process_in_Day.Unfinish_Work = Process_in_Day.Unfinish_Work.Substring(0, 99)
+                        Process_in_Day.Unfinish_Work = Process_in_Day.Unfinish_Work.Substring(0, 100)
                     End If
 
                     cExeSaveDB.sqlParameter_Value("@p166", "NV", Process_in_Day.Unfinish_Work)
