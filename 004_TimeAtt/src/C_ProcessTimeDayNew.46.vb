@@ -16,6 +16,7 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.OTP3 = 0
         Process_in_Day.OTP4 = 0
         Process_in_Day.OTP5 = 0
+        Process_in_Day.OTP6 = 0
 
         'ต้องไม่มาสาย อู้
         If Process_in_Day.TypeOT = "N" Then
