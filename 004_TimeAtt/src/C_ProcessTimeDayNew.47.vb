@@ -74,7 +74,11 @@ Partial Public Class C_ProcessTimeDayNew
                         T2_NoteE = " [Break 1] "
                         Process_in_Day.M_Note &= str_note
                         Process_in_Day.M_Note2 &= T2_NoteE
-                        Process_in_Day.TimebreakE = Process_in_Day.TimebreakS.AddMinutes(rnd.Next(29) + 30)
+                        If Process_in_Day.TimebreakS = #12:00:00 AM# Then
+                            Process_in_Day.TimebreakS = Process_in_Day.TimebreakE.AddMinutes(-(rnd.Next(29) + 30))
+                        Else
+                            Process_in_Day.TimebreakE = Process_in_Day.TimebreakS.AddMinutes(rnd.Next(29) + 30)
+                        End If
 
                     Else
                         'เข้า2เวลา   เท่า หรือ มากกว่า  แสดงว่าทำงาน ที่นึง   หรือ ไม่ได้ระบุช่วงเวลา
@@ -84,7 +88,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                         Else
                             Process_in_Day.M_NoteE = "0,0,"
-                            T1 = 1
+                            T1 = 0
                         End If
 
                     End If
