@@ -195,7 +195,7 @@ Partial Public Class C_ProcessTimeDayNew
                 Process_in_Day.C_inc = CInt(DateDiff(DateInterval.Minute, Arr_tmp_DT(1), Arr_tmp_DT(2)))
             Else
                 If Arr_tmp_DT(1) <= Shift_in_Day1.TimebreakS Then
-                    Process_in_Day.C_inc = CInt(DateDiff(DateInterval.Minute, Arr_tmp_DT(1), Shift_in_Day1.TimebreakS))
+                    Process_in_Day.C_inc = CInt(DateDiff(DateInterval.Minute, Arr_tmp_DT(1), If(Arr_tmp_DT(2) < Shift_in_Day1.TimebreakS, Arr_tmp_DT(2), Shift_in_Day1.TimebreakS)))
                     Arr_tmp_DT(1) = Shift_in_Day1.TimebreakE
                 Else
                     ' Arriving during the break counts from break end.
@@ -204,7 +204,7 @@ Partial Public Class C_ProcessTimeDayNew
                     End If
                 End If
 
-                Process_in_Day.C_inc += CInt(DateDiff(DateInterval.Minute, Arr_tmp_DT(1), Arr_tmp_DT(2)))
+                If Arr_tmp_DT(2) > Arr_tmp_DT(1) Then Process_in_Day.C_inc += CInt(DateDiff(DateInterval.Minute, Arr_tmp_DT(1), Arr_tmp_DT(2)))
             End If
             ' Hours are not zero-padded: 485 shows as "8:05". Zero or less leaves C_incS empty.
             If Process_in_Day.C_inc > 0 Then Process_in_Day.C_incS = "" & Process_in_Day.C_inc \ 60 & ":" & Format(Process_in_Day.C_inc Mod 60, "00")
