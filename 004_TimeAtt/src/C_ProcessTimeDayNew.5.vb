@@ -29,7 +29,7 @@ Partial Public Class C_ProcessTimeDayNew
             sqlStr = "SELECT  TAM_Shift.* FROM TAM_Shift Where  ( CK_ViCountShift is null  or CK_ViCountShift=0)   and  Shift_Code not in ('VL','SL','PL','S','T','ML','MLWP','LWP' ) and  ID_Company=" & LoginTime.ID_Company & " Order by ID_Shift"
         End If
         da_Table.GetDataset(ds_Table, sqlStr, "TAM_Shift", False) 'shift
-        If ds_Table.Tables("TAM_Shift").Rows.Count < 0 Then Throw New Exception(TMsg.ไม่มีการตั้งค่าบริษัท_เรื่องกะงาน)
+        If ds_Table.Tables("TAM_Shift").Rows.Count = 0 Then Throw New Exception(TMsg.ไม่มีการตั้งค่าบริษัท_เรื่องกะงาน)
         'Load Shift CK_ViCountShift
         If LoginTime.TypeProcess = 240 Then
             Try
@@ -223,11 +223,19 @@ Partial Public Class C_ProcessTimeDayNew
 
         End If
         If LoginTime.TypeProcess = 244 Then
+            Try
+                ds_Table.Tables("ManchineNoforWorkCenter").Clear()
+            Catch ex As Exception
+            End Try
             sqlStr = "select  TAM_GroupProduct1ID as ID  ,Code_ as  ManchineNoforWorkCenter   from TAM_GroupProduct1"
             da_Table.GetDataset(ds_Table, sqlStr, "ManchineNoforWorkCenter", False)
         End If
 
         If LoginTime.TypeProcess = 241 Then
+            Try
+                ds_Table.Tables("ManchineNoforWorkCenter").Clear()
+            Catch ex As Exception
+            End Try
 
             ' This is an overlap test: a serial range is kept if it starts on or before the day
             ' after TE and ends on or after TS.
@@ -314,7 +322,7 @@ Partial Public Class C_ProcessTimeDayNew
                 ds_ck.Tables("TAP_Bio_Nitto").Clear()
             Catch ex As Exception
             End Try
-            sqlStr = "SELECT    TAP_Bio_Nitto.*   FROM  TAP_Bio_Nitto  where    PersonID = " & LoginTime.ID_Company & " and ( DateS BETWEEN '" & ConvertDate(TS) & "' AND '" & ConvertDate(TE) & "')    "
+            sqlStr = "SELECT    TAP_Bio_Nitto.*   FROM  TAP_Bio_Nitto  where    PersonID in (SELECT PNT_Person.PersonID FROM PNT_Person Where PNT_Person.CompanyID = " & LoginTime.ID_Company & ") and ( DateS BETWEEN '" & ConvertDate(TS) & "' AND '" & ConvertDate(TE) & "')    "
             da_ck.GetDataset(ds_ck, sqlStr, "TAP_Bio_Nitto", False)
         End If
         Select Case LoginTime.TypeProcess
