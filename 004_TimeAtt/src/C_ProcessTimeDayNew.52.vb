@@ -276,13 +276,20 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
                 dv.Sort = "ManchineNoforWorkCenter"
                 dv.RowFilter = "ManchineNoforWorkCenter like '%|" & PrintCkMatric & "|%'"
-                ' Unlike segments closed in the loop, the last segment skips the numeric
-                ' machine fallbacks and goes straight to iCost_Card when its machine is
-                ' unmapped.
+                ' As for segments closed in the loop, an unmapped machine falls back to its
+                ' number, then to the number without "R", then to iCost_Card.
                 If dv.Count > 0 And PrintCkMatric <> "" Then
                     draT("TAM_GroupProduct1ID") = dv(0)("ID")
                 Else
-                    draT("TAM_GroupProduct1ID") = iCost_Card
+                    If Val(PrintCkMatric & "") > 0 Then
+                        draT("TAM_GroupProduct1ID") = Val(PrintCkMatric & "")
+                    Else
+                        If Val(PrintCkMatric.Replace("R", "") & "") > 0 Then
+                            draT("TAM_GroupProduct1ID") = Val(PrintCkMatric.Replace("R", "") & "")
+                        Else
+                            draT("TAM_GroupProduct1ID") = iCost_Card
+                        End If
+                    End If
                 End If
                 draT("TAM_GroupProduct2ID") = TypeCutSplitTime
                 TypeCutSplitTime = TypeCutSplitTime + 1
@@ -439,6 +446,9 @@ Partial Public Class C_ProcessTimeDayNew
                             If T_out > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                 If T_in < Shift_in_Day1.TimeOut Then
                                     T_in = Shift_in_Day1.TimeOut
+                                End If
+                                If T_in < Process_in_Day.RequiemOTE_In Then
+                                    T_in = Process_in_Day.RequiemOTE_In
                                 End If
                                 T_out2 = T_out
                                 If T_out2 > Process_in_Day.RequiemOTE_Out Then
@@ -730,6 +740,7 @@ Partial Public Class C_ProcessTimeDayNew
         Dim AC_Rate As Double = 0
 
         Dim AC_RateType As String = ""
+        Dim insertError As Exception = Nothing
         cExecute = New connExecute(adoConn)
 
         Try
@@ -814,6 +825,7 @@ Partial Public Class C_ProcessTimeDayNew
         Catch ex As Exception
 
             cExecute.Rollback()
+            insertError = ex
         End Try
 
         ' Reached after both commit and rollback.
@@ -827,6 +839,10 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.OTP3 = 0
         Process_in_Day.OTP4 = 0
         Process_in_Day.OTP5 = 0
+
+        If insertError IsNot Nothing Then
+            Throw insertError
+        End If
 
     End Sub
 
