@@ -974,7 +974,7 @@ Partial Public Class C_ProcessTimeDayNew
                     If Process_in_Day.TypeOT <> "N" Then
                         ' On non-N days InCom1 is shared by in-shift minutes (WH) over all work
                         ' and OT minutes.
-                        If Process_in_Day.Special4 > 0 And Val(dr("WH") & "") > 0 Then dr("InCom1") = Format(Val(dr("WH") & "") / (tong_time_work + tong_time_ot) * Process_in_Day.Special4, "#.0000")
+                        If Process_in_Day.Special4 > 0 And Val(dr("WH") & "") > 0 And (tong_time_work + tong_time_ot) > 0 Then dr("InCom1") = Format(Val(dr("WH") & "") / (tong_time_work + tong_time_ot) * Process_in_Day.Special4, "#.0000")
                     Else
                         If Process_in_Day.Special4 > 0 And tong_time_work > 0 Then dr("InCom1") = Format(Val(dr("WorkH") & "") / tong_time_work * Process_in_Day.Special4, "#.0000")
                     End If
@@ -1139,6 +1139,8 @@ Partial Public Class C_ProcessTimeDayNew
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            cExecute.Close()
+            Throw
         End Try
         cExecute.Close()
         cExecute = Nothing
