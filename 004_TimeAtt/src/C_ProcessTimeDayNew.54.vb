@@ -144,7 +144,7 @@ Partial Public Class C_ProcessTimeDayNew
                         ' used as the ID itself; then the memo with "R" removed (e.g. "R12" gives
                         ' 12); otherwise 0. Val reads only the leading digits, so "12A" also gives
                         ' 12.
-                        If dv.Count > 0 And ManchinNo_T <> "" Then drNew("TAM_GroupProduct1ID") = dv(0)("ID") Else If Val(ManchinNo_T & "") > 0 Then drNew("TAM_GroupProduct1ID") = ManchinNo_T Else If Val(ManchinNo_T.Replace("R", "") & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T.Replace("R", "") & "") Else drNew("TAM_GroupProduct1ID") = 0
+                        If dv.Count > 0 And ManchinNo_T <> "" Then drNew("TAM_GroupProduct1ID") = dv(0)("ID") Else If Val(ManchinNo_T & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T & "") Else If Val(ManchinNo_T.Replace("R", "") & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T.Replace("R", "") & "") Else drNew("TAM_GroupProduct1ID") = 0
                         drNew("TAM_GroupProduct2ID") = douB
                         douB += 1
                         ds_Table.Tables("TAP_WorkPigeon").Rows.Add(drNew)
@@ -172,7 +172,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                         dv.Sort = "ManchineNoforWorkCenter"
                         dv.RowFilter = "ManchineNoforWorkCenter like '%|" & ManchinNo_T & "|%' and  ( " & M_Num.ConvertDateTimeRowFilter(Process_in_Day.WorkDay.Date) & " >=  SN_SDate    and  " & M_Num.ConvertDateTimeRowFilter(Process_in_Day.WorkDay.Date) & " <= SN_EDate    )"
-                        If dv.Count > 0 And ManchinNo_T <> "" Then drNew("TAM_GroupProduct1ID") = dv(0)("ID") Else If Val(ManchinNo_T & "") > 0 Then drNew("TAM_GroupProduct1ID") = ManchinNo_T Else If Val(ManchinNo_T.Replace("R", "") & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T.Replace("R", "") & "") Else drNew("TAM_GroupProduct1ID") = 0
+                        If dv.Count > 0 And ManchinNo_T <> "" Then drNew("TAM_GroupProduct1ID") = dv(0)("ID") Else If Val(ManchinNo_T & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T & "") Else If Val(ManchinNo_T.Replace("R", "") & "") > 0 Then drNew("TAM_GroupProduct1ID") = Val(ManchinNo_T.Replace("R", "") & "") Else drNew("TAM_GroupProduct1ID") = 0
                         drNew("TAM_GroupProduct2ID") = douB
                         douB += 1
                         ds_Table.Tables("TAP_WorkPigeon").Rows.Add(drNew)
@@ -348,7 +348,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 If _OTinTime1 < Shift_in_Day1.TimeOut Then _OTinTime1 = Shift_in_Day1.TimeOut
                                 _OTinTime2x = _OTinTime2
                                 If _OTinTime2x > Process_in_Day.RequiemOTE_Out Then _OTinTime2 = Process_in_Day.RequiemOTE_Out
-                                If _OTinTime1 < _OTinTime2x Then
+                                If _OTinTime1 < _OTinTime2 Then
                                     Cal_OT_person.Cal_ROT_Plan(_OTinTime1, _OTinTime2, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     drRow("TypeOT") = "4"
                                 End If
