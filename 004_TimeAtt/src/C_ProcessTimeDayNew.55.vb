@@ -444,12 +444,11 @@ Partial Public Class C_ProcessTimeDayNew
 
                                     dtmOut11 = dtmOut
 
-                                    ' The capped end goes into dtmOut, which the call below
-                                    ' uses. dtmOut11 keeps the uncapped segment end for the
-                                    ' check.
+                                    ' The capped end goes into dtmOut, which the check and the
+                                    ' call below use. dtmOut11 keeps the uncapped segment end.
                                     If dtmOut11 > Process_in_Day.RequiemOTE_Out Then dtmOut = Process_in_Day.RequiemOTE_Out
 
-                                    If dtmIn11 < dtmOut11 Then
+                                    If dtmIn11 < dtmOut Then
                                         Cal_OT_person.Cal_ROT_Plan(dtmIn11, dtmOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                         drW("TypeOT") = "4"
                                     End If
@@ -817,7 +816,7 @@ Partial Public Class C_ProcessTimeDayNew
                             ModulClass.cExecute.sqlParameter_Value("@p19", "F", 0)
                         End If
 
-                        If Val(Process_in_Day.tmp_6 & "") > 0 Then
+                        If Val(Process_in_Day.tmp_6 & "") > 0 And (Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6) > 0 Then
                             sM2 = Process_in_Day.tmp_6 / (Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6)
                         End If
                         ModulClass.cExecute.sqlParameter_Value("@p20", "F", Format(Val(dr("OT1H") & "") * sM2, CkDigi))
