@@ -366,7 +366,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                                 T2 = T2O
                                 If T2 > Process_in_Day.RequiemOTE_Out Then T2O = Process_in_Day.RequiemOTE_Out
-                                If T1 < T2 Then
+                                If T1 < T2O Then
                                     Cal_OT_person.Cal_ROT_Plan(T1, T2O, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     drNew("TypeOT") = "4"
                                 End If
