@@ -110,7 +110,7 @@ Partial Public Class C_ProcessTimeDayNew
                         drw("TimeReal_In") = DateInOut_In
                         drw("TimeReal_Out") = DateInOutE_In
                         tbManchineNoforWorkCenter.Sort = "ManchineNoforWorkCenter"
-                        If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '|" & Trim(strMachineNo & "") & "|' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
+                        If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & Trim(strMachineNo & "") & "|%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
                         If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = strMachineNo Else drw("TAM_GroupProduct1ID") = CMID
                         drw("TAM_GroupProduct2ID") = ii
                         ii += 1
@@ -269,7 +269,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 If TimeReal_In < Shift_in_Day1.TimeOut Then TimeReal_In = Shift_in_Day1.TimeOut
                                 TimeReal_Out_ = TimeReal_Out
                                 If TimeReal_Out_ > Process_in_Day.RequiemOTE_Out Then TimeReal_Out = Process_in_Day.RequiemOTE_Out
-                                If TimeReal_In < TimeReal_Out_ Then
+                                If TimeReal_In < TimeReal_Out Then
                                     Call Cal_OT_person.Cal_ROT_Plan(TimeReal_In, TimeReal_Out, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     drTmp("TypeOT") = "4"
                                 End If
@@ -684,6 +684,8 @@ Partial Public Class C_ProcessTimeDayNew
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            cExecute.Close()
+            Throw
         End Try
         cExecute.Close()
         cExecute = Nothing
