@@ -186,12 +186,12 @@ Partial Public Class C_ProcessTimeDayNew
             ' With a clock-in but no clock-out, the period ends at the break start.
             If Process_in_Day.Time_in <> #12:00:00 AM# Then
                 TimeOutDM = Shift_in_Day1.TimebreakS
-                sqlStr = "  DateInOut = '" & ConvertDateTimeF(Shift_in_Day1.TimeOut) & "'  "
+                sqlStr = "  DateInOut = '" & ConvertDateTimeF(Shift_in_Day1.TimebreakS) & "'  "
                 draTime = ds_.Tables("TAP_TimeInOut").Select(sqlStr, "DateInOut")
                 If draTime.Count = 0 Then
                     draT = ds_.Tables("TAP_TimeInOut").NewRow
-                    draT("DateI") = Shift_in_Day1.TimeOut.Date
-                    draT("DateInout") = Shift_in_Day1.TimeOut
+                    draT("DateI") = Shift_in_Day1.TimebreakS.Date
+                    draT("DateInout") = Shift_in_Day1.TimebreakS
                     draT("MachineNo") = ""
                     ds_.Tables("TAP_TimeInOut").Rows.Add(draT)
                 End If
