@@ -461,7 +461,7 @@ Ct_OT_Normal:
                                     If PersonID_Time.Ck_CompanyHoliday_NextDay = True Then sqlStr = "HD"
                                     dtNextDay = New DateTime(dtIn1.AddDays(1).Year, dtIn1.AddDays(1).Month, dtIn1.AddDays(1).Day, 0, 0, 0)
                                 End If
-                                If dtStrttime < dtEndtime Then
+                                If dtIn1 < cdtOut Then
                                     Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtNextDay, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     Cal_OT_person.Cal_ROT_Plan(CType(dtNextDay, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, sqlStr)
                                 End If
@@ -720,11 +720,11 @@ CT_Row_OT:
             '============== Add Row
             If ds_Table.Tables("TAP_WorkPigeon").Rows.Count = 1 Then
                 dr = ds_Table.Tables("TAP_WorkPigeon").Rows(0)
-                dr("OT1H") = chkin
-                dr("OT2H") = chkOT
-                dr("OT3H") = chkOut
-                dr("OT4H") = chkMach
-                dr("OT5H") = chkOT5
+                dr("OT1H") = Val(dr("OT1H") & "") + chkin
+                dr("OT2H") = Val(dr("OT2H") & "") + chkOT
+                dr("OT3H") = Val(dr("OT3H") & "") + chkOut
+                dr("OT4H") = Val(dr("OT4H") & "") + chkMach
+                dr("OT5H") = Val(dr("OT5H") & "") + chkOT5
             Else
                 ' With several rows, the whole difference goes to one row when only one row has
                 ' any OT at all.
