@@ -35,7 +35,7 @@ Partial Public Class C_ProcessTimeDayNew
         If CkMachint = 0 Then
             ' Minutes are stored as hours.minutes, so 135 minutes becomes 2 + 15/100 = 2.15; M_
             ' below keeps the raw value.
-            cExecute.sqlParameter_Value("@D_", "F", CLng(val_) \ 60 + (val_ Mod 60) / 100)
+            cExecute.sqlParameter_Value("@D_", "F", CLng(Fix(val_)) \ 60 + (val_ Mod 60) / 100)
         Else
             ' Here the value is only scaled down by 100, so 215 becomes 2.15.
             cExecute.sqlParameter_Value("@D_", "F", val_ / 100)
