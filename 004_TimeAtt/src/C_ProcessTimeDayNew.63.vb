@@ -97,15 +97,15 @@ Partial Public Class C_ProcessTimeDayNew
                         TimeIn2(1) = Process_in_Day.Time_in
                     End If
                     ' For a 08:00-17:00 shift with a 12:00-13:00 break, a 08:10 clock-in and a
-                    ' 17:00 clock-out give 230 + 240 = 470 minutes. A clock-in after the break
-                    ' start makes this first part negative, which lowers the total.
-                    Process_in_Day.C_inc = DateDiff(DateInterval.Minute, TimeIn2(1), Shift_in_Day1.TimebreakS)
+                    ' 17:00 clock-out give 230 + 240 = 470 minutes. A part that falls inside
+                    ' the break counts as zero.
+                    Process_in_Day.C_inc = Max(0L, DateDiff(DateInterval.Minute, TimeIn2(1), Shift_in_Day1.TimebreakS))
                     If Process_in_Day.Time_Out >= Shift_in_Day1.TimeOut Then
                         TimeIn2(2) = Shift_in_Day1.TimeOut
                     Else
                         TimeIn2(2) = Process_in_Day.Time_Out
                     End If
-                    Process_in_Day.C_inc = Process_in_Day.C_inc + DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, TimeIn2(2))
+                    Process_in_Day.C_inc = Process_in_Day.C_inc + Max(0L, DateDiff(DateInterval.Minute, Shift_in_Day1.TimebreakE, TimeIn2(2)))
                 End If
 
                 If Process_in_Day.C_inc > 0 Then
@@ -316,7 +316,7 @@ Partial Public Class C_ProcessTimeDayNew
     End Sub
     Public Function BaseOTperHour_Minute() As Double
         Dim int1 As Double = 0
-        If M_Declared.LoginTime.TypeProcess = 95 And M_Declared.LoginTime.TypeProcess = 115 Then
+        If M_Declared.LoginTime.TypeProcess = 95 Or M_Declared.LoginTime.TypeProcess = 115 Then
             Try
                 ds_Table.Tables("ChangeSalaly").Clear()
                 FileSystem.Reset()
