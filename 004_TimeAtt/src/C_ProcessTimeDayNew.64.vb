@@ -140,8 +140,8 @@ Partial Public Class C_ProcessTimeDayNew
                     End If
                     If x < y Then
                         Process_in_Day.tmp_7 = DateDiff(DateInterval.Minute, x, y)
-                        x = Shift_in_Day1.TimebreakE
                     End If
+                    x = Shift_in_Day1.TimebreakE
                     y = TimeOut1
                     If y >= Shift_in_Day1.TimeOut Then
                         y = Shift_in_Day1.TimeOut
