@@ -255,9 +255,9 @@ Partial Public Class C_ProcessTimeDayNew
                     End Try
 
                     Try
-                        ' D(2) is only lowered when the card ends before TE. A card ending on TE+1
-                        ' or TE+2 keeps the full TE+2 bound.
-                        If dr1("Spare_DateE") < TE Then
+                        ' D(2) is lowered whenever the card ends before TE+2. A card ending on
+                        ' TE+2 or later keeps the full TE+2 bound.
+                        If dr1("Spare_DateE") < D(2) Then
                             D(2) = dr1("Spare_DateE")
                         End If
                     Catch ex As Exception
@@ -272,7 +272,7 @@ Partial Public Class C_ProcessTimeDayNew
                         ' That is the only column telling the two kinds of rows apart once they
                         ' sit in TAP_TimeInOut. The card ID comes from the spare-card row, not
                         ' from drEmp.
-                        sqlStr = "SELECT  TAP_TimeInOut.* , 1 as SpareCard,TAM_StatusInout.ckPayShift,TAM_StatusInout.DetailT AS TDetail,TAM_StatusInout.CkpayDiligent" _
+                        sqlStr = "SELECT  TAP_TimeInOut.* , 1 as SpareCard,TAM_StatusInout.ckPayShift,TAM_StatusInout." & IIf(LoginTime.Lang = "T", "DetailT", "DetailE") & " AS TDetail,TAM_StatusInout.CkpayDiligent ,TAM_StatusInout.CkService" _
                         & " FROM   TAP_TimeInOut INNER JOIN " _
                         & "  TAM_StatusInout ON TAP_TimeInOut.ID_SInOut =  TAM_StatusInout.ID_SInout  " _
                         & "  Where TAP_TimeInOut.ID_Card ='" & QuoteSqlText(dr1("PersonCardID")) & "' and " _
@@ -451,7 +451,7 @@ Partial Public Class C_ProcessTimeDayNew
             Catch ex As Exception
             End Try
 
-            sqlStr = "SELECT   *  FROM TAP_Position_Cyretix Where PositionID= " & drEmp("PositionID") & "  and  ID_Company=" & LoginTime.ID_Company
+            sqlStr = "SELECT   *  FROM TAP_Position_Cyretix Where PositionID= " & Val(drEmp("PositionID") & "") & "  and  ID_Company=" & LoginTime.ID_Company
             da_ck.GetDataset(ds_ck, sqlStr, "TAP_Position_Cyretix", False)
 
 
@@ -786,8 +786,8 @@ Partial Public Class C_ProcessTimeDayNew
             End Try
 
             ' The table name is built from iCm_Cost, so the same code reads PNM_Cmb1, PNM_Cmb2 and
-            ' so on. The ID alias here is always Cmb3ID.
-            sqlStr = "select  Cmb3ID as  ID ,  *  from PNM_Cmb" & LoginTime.iCm_Cost & " "
+            ' so on. The ID alias follows the same level.
+            sqlStr = "select  Cmb" & LoginTime.iCm_Cost & "ID as  ID ,  *  from PNM_Cmb" & LoginTime.iCm_Cost & " "
             da_Table.GetDataset(ds_Table, sqlStr, "ManchineNoforWorkCenter", False)
             For Each dr1 As DataRow In ds_Table.Tables("ManchineNoforWorkCenter").Rows
                 If dr1("ManchineNoforWorkCenter") & "" <> "" Then
@@ -833,6 +833,11 @@ Partial Public Class C_ProcessTimeDayNew
 
         Select Case LoginTime.TypeProcess
             Case 290
+                Try
+                    ds_Table.Tables("ManchineNoforWorkCenter").Clear()
+                Catch ex As Exception
+
+                End Try
                 sqlStr = "select  Cmb" & LoginTime.iCm_Cost & "ID as ID  , ManchineNoforWorkCenter   from PNM_Cmb" & LoginTime.iCm_Cost
                 da_Table.GetDataset(ds_Table, sqlStr, "ManchineNoforWorkCenter", False)
                 For Each dr1 As DataRow In ds_Table.Tables("ManchineNoforWorkCenter").Rows
