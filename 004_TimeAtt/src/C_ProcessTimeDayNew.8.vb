@@ -72,9 +72,9 @@ Partial Public Class C_ProcessTimeDayNew
         End If
 
         ' Wraps the list in commas and removes spaces, so "A, B" becomes ",A,B,".
-        If drEmp("ShiftperDayRalmerex") & "" <> "" Then drEmp("ShiftperDayRalmerex") = (("," & drEmp("ShiftperDayRalmerex")) & ",").ToString.Replace(" ", "")
-        If drEmp("ShiftperDayRalmerex2") & "" <> "" Then drEmp("ShiftperDayRalmerex2") = (("," & drEmp("ShiftperDayRalmerex2")) & ",").ToString.Replace(" ", "")
-        If drEmp("ShiftperDayRalmerex3") & "" <> "" Then drEmp("ShiftperDayRalmerex3") = (("," & drEmp("ShiftperDayRalmerex3")) & ",").ToString.Replace(" ", "")
+        If drEmp("ShiftperDayRalmerex") & "" <> "" Then drEmp("ShiftperDayRalmerex") = "," & (drEmp("ShiftperDayRalmerex") & "").Replace(" ", "").Trim(","c) & ","
+        If drEmp("ShiftperDayRalmerex2") & "" <> "" Then drEmp("ShiftperDayRalmerex2") = "," & (drEmp("ShiftperDayRalmerex2") & "").Replace(" ", "").Trim(","c) & ","
+        If drEmp("ShiftperDayRalmerex3") & "" <> "" Then drEmp("ShiftperDayRalmerex3") = "," & (drEmp("ShiftperDayRalmerex3") & "").Replace(" ", "").Trim(","c) & ","
     End Function
 
     Function Shifttemplate(ByVal TDate As Date) As Double
