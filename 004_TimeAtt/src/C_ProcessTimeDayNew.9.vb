@@ -121,7 +121,9 @@ Partial Public Class C_ProcessTimeDayNew
                                 Process_in_Day.ShiftDay = "H"
                                 SaveData_inDataBase()
 
-                                ProcessWorkDay("2", TDate, PersonID_Time.Shift_in_Day_2, TDate.AddDays(1), PersonID_Time.Shift_Next_Day)
+                                ' FindShift saves shift 2 as "VI" and throws; with no shift
+                                ' tomorrow it is ordered against itself, as in the shift 2 path.
+                                ProcessWorkDay("2", TDate, PersonID_Time.Shift_in_Day_2, TDate.AddDays(1), If(PersonID_Time.Shift_Next_Day = "", PersonID_Time.Shift_in_Day_2, PersonID_Time.Shift_Next_Day))
                                 Throw New Exception(TMsg.ไม่พบการตั้งกะงาน)
                             End If
                         End If
@@ -612,7 +614,7 @@ Exit_Cal1:
                                     Process_in_Day.Shift1_Hospital = Shift1_Hospital
 
                                     Process_in_Day.Shift2_Hospital = Shift2_Hospital
-                                    Process_in_Day.Type_Emp = drEmp("TypeProcessSalary")
+                                    Process_in_Day.Type_Emp = drEmp("TypeProcessSalary") & ""
                                     PersonID_Time.Ck_Holiday_in_Day = False
 
                                     If PersonID_Time.Shift_Next_Day = "" Then
@@ -686,7 +688,7 @@ Exit_Cal1:
 
                         Process_in_Day.Shift2_Hospital = Shift2_Hospital
 
-                        Process_in_Day.Type_Emp = drEmp("TypeProcessSalary")
+                        Process_in_Day.Type_Emp = drEmp("TypeProcessSalary") & ""
                         If M_Declared.LoginTime.TypeProcess = 46 Then
                             ' A transfer note left on shift 1 with Ck_JuratTranShift = 2 is
                             ' carried into both notes of shift 2.
