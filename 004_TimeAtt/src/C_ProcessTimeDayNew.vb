@@ -133,6 +133,7 @@ Partial Public Class C_ProcessTimeDayNew
         Dim ckShift As Double
         Dim ckShiftarr() As String
         Dim TimeIn(), TimeOut() As String
+        Dim ckShiftCode() As String
 
         If Trim(drEmp("Shift_D1") & "") = "" Then
             CalShift_Auto = ""
@@ -144,6 +145,7 @@ Partial Public Class C_ProcessTimeDayNew
         ReDim ckShiftarr(7)
         ReDim TimeIn(7)
         ReDim TimeOut(7)
+        ReDim ckShiftCode(7)
         CalShift_Auto = drEmp("Shift_D1")
         Try
             ' Any error from clearing is ignored, so the lookup still runs when the table cannot
@@ -228,6 +230,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D1"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D1") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -238,6 +241,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D2"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D2") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -248,6 +252,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D3"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D3") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -258,6 +263,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D4"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D4") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -268,6 +274,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D5"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D5") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -278,6 +285,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D6"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D6") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -288,6 +296,7 @@ Partial Public Class C_ProcessTimeDayNew
                 dv.Sort = "Shift_Code"
                 ckShift = dv.Find(drEmp("Shift_D7"))
                 If ckShift >= 0 Then
+                    ckShiftCode(i) = drEmp("Shift_D7") & ""
                     ckShiftarr(i) = dv(ckShift)("SinceIn")
                     TimeIn(i) = dv(ckShift)("Timein")
                     TimeOut(i) = dv(ckShift)("TimeOut")
@@ -296,44 +305,44 @@ Partial Public Class C_ProcessTimeDayNew
             End If
             'input   sqlStr  Time  แบบ String
             'ckShiftarr  =  Time  แบบ  STR   ของแต่ละกะ
-            If i > -1 Then
+            If i > 0 Then
                 ' Each later match overwrites the earlier one, so the result is the last listed
                 ' shift whose SinceIn is at or before the first punch. This only gives the nearest
                 ' shift when Shift_D1 to Shift_D7 are listed in rising SinceIn order. Example:
                 ' SinceIn 05:00, 13:00, 21:00 and a first punch at 14:10 give Shift_D2. A punch at
                 ' 04:00 matches nothing, so the default stays.
                 If sqlStr >= ckShiftarr(0) Then
-                    CalShift_Auto = drEmp("Shift_D1")
+                    CalShift_Auto = ckShiftCode(0)
                 End If
             End If
             If i > 1 Then
                 If sqlStr >= ckShiftarr(1) Then
-                    CalShift_Auto = drEmp("Shift_D2")
+                    CalShift_Auto = ckShiftCode(1)
                 End If
             End If
             If i > 2 Then
                 If sqlStr >= ckShiftarr(2) Then
-                    CalShift_Auto = drEmp("Shift_D3")
+                    CalShift_Auto = ckShiftCode(2)
                 End If
             End If
             If i > 3 Then
                 If sqlStr >= ckShiftarr(3) Then
-                    CalShift_Auto = drEmp("Shift_D4")
+                    CalShift_Auto = ckShiftCode(3)
                 End If
             End If
             If i > 4 Then
                 If sqlStr >= ckShiftarr(4) Then
-                    CalShift_Auto = drEmp("Shift_D5")
+                    CalShift_Auto = ckShiftCode(4)
                 End If
             End If
             If i > 5 Then
                 If sqlStr >= ckShiftarr(5) Then
-                    CalShift_Auto = drEmp("Shift_D6")
+                    CalShift_Auto = ckShiftCode(5)
                 End If
             End If
             If i > 6 Then
                 If sqlStr >= ckShiftarr(6) Then
-                    CalShift_Auto = drEmp("Shift_D7")
+                    CalShift_Auto = ckShiftCode(6)
                 End If
             End If
 
@@ -357,32 +366,32 @@ Partial Public Class C_ProcessTimeDayNew
                     sqlStr = Format(TimeIn1, "HH:mm")
                     If i > 1 Then
                         If sqlStr >= ckShiftarr(1) Then
-                            CalShift_Auto = drEmp("Shift_D2")
+                            CalShift_Auto = ckShiftCode(1)
                         End If
                     End If
                     If i > 2 Then
                         If sqlStr >= ckShiftarr(2) Then
-                            CalShift_Auto = drEmp("Shift_D3")
+                            CalShift_Auto = ckShiftCode(2)
                         End If
                     End If
                     If i > 3 Then
                         If sqlStr >= ckShiftarr(3) Then
-                            CalShift_Auto = drEmp("Shift_D4")
+                            CalShift_Auto = ckShiftCode(3)
                         End If
                     End If
                     If i > 4 Then
                         If sqlStr >= ckShiftarr(4) Then
-                            CalShift_Auto = drEmp("Shift_D5")
+                            CalShift_Auto = ckShiftCode(4)
                         End If
                     End If
                     If i > 5 Then
                         If sqlStr >= ckShiftarr(5) Then
-                            CalShift_Auto = drEmp("Shift_D6")
+                            CalShift_Auto = ckShiftCode(5)
                         End If
                     End If
                     If i > 6 Then
                         If sqlStr >= ckShiftarr(6) Then
-                            CalShift_Auto = drEmp("Shift_D7")
+                            CalShift_Auto = ckShiftCode(6)
                         End If
                     End If
                 End If
