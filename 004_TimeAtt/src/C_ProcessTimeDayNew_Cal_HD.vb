@@ -269,9 +269,9 @@ Partial Public Class C_ProcessTimeDayNew
                         OTAfter = DateDiff(DateInterval.Minute, _date, Process_in_Day.Time_Out)
 
                         Dim _ABreak() As String
-                        ' Total_Break must hold hours and minutes separated by a colon, or
-                        ' _ABreak(1) does not exist.
-                        _ABreak = Split(Shift_in_Day1.Total_Break & "", ":")
+                        ' Total_Break holds hours and minutes separated by a colon. A missing
+                        ' minutes part counts as 0.
+                        _ABreak = Split(Shift_in_Day1.Total_Break & ":", ":")
                         OTAfter = OTAfter - (Val(_ABreak(0)) * 60 + Val(_ABreak(1)))
 
                         If OTAfter >= CInt(ckCase("02")) Then
