@@ -171,7 +171,7 @@ Partial Public Class C_ProcessTimeDayNew
                     Shift_in_Day2.Sine_Late = Shift_in_Day2.Sine_Late.AddDays(1)
                     Shift_in_Day2.TimebreakS = Shift_in_Day2.TimebreakS.AddDays(1)
                     Shift_in_Day2.TimebreakE = Shift_in_Day2.TimebreakE.AddDays(1)
-                    Shift_in_Day2.TimeOut = Shift_in_Day2.TimeIn.AddDays(1)
+                    Shift_in_Day2.TimeOut = Shift_in_Day2.TimeOut.AddDays(1)
                 End If
                 ' On the second pass, a second shift with the same SinceIn and TimeIn as the first
                 ' would select the same punches, so it is moved forward one day.
@@ -182,7 +182,7 @@ Partial Public Class C_ProcessTimeDayNew
                     Shift_in_Day2.Sine_Late = Shift_in_Day2.Sine_Late.AddDays(1)
                     Shift_in_Day2.TimebreakS = Shift_in_Day2.TimebreakS.AddDays(1)
                     Shift_in_Day2.TimebreakE = Shift_in_Day2.TimebreakE.AddDays(1)
-                    Shift_in_Day2.TimeOut = Shift_in_Day2.TimeIn.AddDays(1)
+                    Shift_in_Day2.TimeOut = Shift_in_Day2.TimeOut.AddDays(1)
 
                 End If
             End If
