@@ -71,6 +71,8 @@ Partial Public Class C_Process_Month
             _PeriodID.OT4N_M = Val(dr("OT4") & "") Mod 60
             _PeriodID.OT5N_H = Val(dr("OT5") & "") \ 60
             _PeriodID.OT5N_M = Val(dr("OT5") & "") Mod 60
+            _PeriodID.OT6N_H = Val(dr("OT6") & "") \ 60
+            _PeriodID.OT6N_M = Val(dr("OT6") & "") Mod 60
 
         End If
 
