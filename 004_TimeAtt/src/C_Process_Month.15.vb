@@ -160,7 +160,7 @@ Partial Public Class C_Process_Month
 
         ' Only normal days (TypeOT 'N') count. Any lateness, early leave, absence or leave type 4,
         ' 5 or 9 in the period forfeits both bonuses.
-        sqlStr = "  SELECT     SUM(Late_TimeIn + Beforce_TimeOut + C_DayAbs_D + LeaveI4 + LeaveI5 + LeaveI9 + LeaveD4 + LeaveD5) AS C  " & _
+        sqlStr = "  SELECT     SUM(Late_TimeIn + Beforce_TimeOut + C_DayAbs_D + LeaveI4 + LeaveI5 + LeaveI9 + LeaveD4 + LeaveD5 + LeaveD9) AS C  " & _
                 " ,  Sum(TLeaveD +TLeaveI) as LeaveAll  " & _
                 "   FROM TAM_TimeDay " & _
                 "Where  TAM_TimeDay.TypeOT='N' and " & _
