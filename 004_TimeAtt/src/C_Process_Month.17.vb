@@ -411,8 +411,8 @@ Partial Public Class C_Process_Month
             End If
             Return Total_chai
         Catch ex As Exception
-            ' Any error returns 0, not the VelnoRio_Food value alone.
-            Return 0
+            ' Any error is passed on to the caller.
+            Throw
         End Try
     End Function
 
