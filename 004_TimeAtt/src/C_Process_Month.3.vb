@@ -259,39 +259,39 @@ Partial Public Class C_Process_Month
 
                     ' Q1 to Q6 start at 0 and collect the other centres' rounded overtime shares
                     ' for the remainder row.
-                    Q1 = Q1 + Format(Val(drt_CMDID("OT_1")) / X1, "#.0000")
-                    Q2 = Q2 + Format(Val(drt_CMDID("OT_2")) / X2, "#.0000")
-                    Q3 = Q3 + Format(Val(drt_CMDID("OT_3")) / X3, "#.0000")
-                    Q4 = Q4 + Format(Val(drt_CMDID("OT_4")) / X4, "#.0000")
-                    Q5 = Q5 + Format(Val(drt_CMDID("OT_5")) / X5, "#.0000")
-                    Q6 = Q6 + Format(Val(drt_CMDID("OT_6")) / X6, "#.0000")
+                    Q1 = Q1 + Format(If(X1 = 0, 0.0, Val(drt_CMDID("OT_1")) / X1), "#.0000")
+                    Q2 = Q2 + Format(If(X2 = 0, 0.0, Val(drt_CMDID("OT_2")) / X2), "#.0000")
+                    Q3 = Q3 + Format(If(X3 = 0, 0.0, Val(drt_CMDID("OT_3")) / X3), "#.0000")
+                    Q4 = Q4 + Format(If(X4 = 0, 0.0, Val(drt_CMDID("OT_4")) / X4), "#.0000")
+                    Q5 = Q5 + Format(If(X5 = 0, 0.0, Val(drt_CMDID("OT_5")) / X5), "#.0000")
+                    Q6 = Q6 + Format(If(X6 = 0, 0.0, Val(drt_CMDID("OT_6")) / X6), "#.0000")
 
 
                     ' Each overtime type is stored as the period total in minutes, this centre's
                     ' hours, and this centre's share.
                     cExecute.sqlParameter_Value("@P9", "F", X1)
                     cExecute.sqlParameter_Value("@P10", "F", Val((drt_CMDID("OT_1") / 60) & ""))
-                    cExecute.sqlParameter_Value("@P11", "F", Val(Format(Val(drt_CMDID("OT_1")) / X1, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P11", "F", Val(Format(If(X1 = 0, 0.0, Val(drt_CMDID("OT_1")) / X1), "#.0000") & ""))
 
                     cExecute.sqlParameter_Value("@P12", "F", X2)
                     cExecute.sqlParameter_Value("@P13", "F", Val((drt_CMDID("OT_2") / 60) & ""))
-                    cExecute.sqlParameter_Value("@P14", "F", Val(Format(Val(drt_CMDID("OT_2")) / X2, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P14", "F", Val(Format(If(X2 = 0, 0.0, Val(drt_CMDID("OT_2")) / X2), "#.0000") & ""))
 
                     cExecute.sqlParameter_Value("@P15", "F", X3)
                     cExecute.sqlParameter_Value("@P16", "F", Val((drt_CMDID("OT_3") / 60) & ""))
-                    cExecute.sqlParameter_Value("@P17", "F", Val(Format(Val(drt_CMDID("OT_3")) / X3, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P17", "F", Val(Format(If(X3 = 0, 0.0, Val(drt_CMDID("OT_3")) / X3), "#.0000") & ""))
 
                     cExecute.sqlParameter_Value("@P18", "F", X4)
                     cExecute.sqlParameter_Value("@P19", "F", Val((drt_CMDID("OT_4") / 60) & ""))
-                    cExecute.sqlParameter_Value("@P20", "F", Val(Format(Val(drt_CMDID("OT_4")) / X4, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P20", "F", Val(Format(If(X4 = 0, 0.0, Val(drt_CMDID("OT_4")) / X4), "#.0000") & ""))
 
                     cExecute.sqlParameter_Value("@P21", "F", X5)
                     cExecute.sqlParameter_Value("@P22", "F", Val((Val(drt_CMDID("OT_5") / 60) & "")))
-                    cExecute.sqlParameter_Value("@P23", "F", Val(Format(Val(drt_CMDID("OT_5")) / X5, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P23", "F", Val(Format(If(X5 = 0, 0.0, Val(drt_CMDID("OT_5")) / X5), "#.0000") & ""))
 
                     cExecute.sqlParameter_Value("@P24", "F", X6)
                     cExecute.sqlParameter_Value("@P25", "F", Val((Val(drt_CMDID("OT_6") / 60) & "")))
-                    cExecute.sqlParameter_Value("@P26", "F", Val(Format(Val(drt_CMDID("OT_6")) / X6, "#.0000") & ""))
+                    cExecute.sqlParameter_Value("@P26", "F", Val(Format(If(X6 = 0, 0.0, Val(drt_CMDID("OT_6")) / X6), "#.0000") & ""))
 
                     ' Text forms are zero-padded, e.g. month 3 becomes "03".
                     cExecute.sqlParameter_Value("@P27", "NV", Format(Val(_PeriodID.TSYear), "0000"))
