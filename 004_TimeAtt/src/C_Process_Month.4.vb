@@ -200,8 +200,8 @@ Partial Public Class C_Process_Month
                         End If
                     End If
                     ' A change on the first day clamps D(2), and the jump skips DeducH, the type
-                    ' 215 check, the second lookup and the type 141 count. ckP stays True, so the
-                    ' second part is still saved.
+                    ' 215 check and the second lookup. ckP stays True, so the second part is still
+                    ' saved.
                     If D(2) < D(1) Then
                         D(2) = D(1)
                         GoTo L1
@@ -250,6 +250,7 @@ Partial Public Class C_Process_Month
                     End If
                 End If
             End If
+L1:
             If M_Declared.LoginTime.TypeProcess = 141 Then
                 ' SumInout counts type-3 in/out records from DateSumLateperYear up to the day
                 ' before the period, plus Night_OT_VelnoRio. Cal_NoinoutGarbeno uses it as the
@@ -262,7 +263,6 @@ Partial Public Class C_Process_Month
                 End Try
             End If
         End If
-L1:
         _PeriodID.StatusType = "N"
 
         ' Leave always covers the whole unsplit range and is calculated only for the first part.
