@@ -63,7 +63,7 @@ Partial Public Class C_Process_Month
                        " sum(Day_WagesOT) as WOT, sum(Day_FoodOT) as FOT, Sum(Day_Food_OverOT) as FVOT, Sum(Day_Wages_OverOT) as WVOT " & _
                        ", " & _
                        "  sum(Day_Special) as Dy, " & _
-                       "  sum(OTH1) as OT1, Sum(OTH6) as OT2, sum(OTH3) as OT3, sum(OTH4) as OT4, Sum(OTH5) as OT5, 0 as OT6, Sum(OTHB) OTB, Sum(OTH6B) as OT6B , Sum(OTP1) as OTP1B , Sum(OTP2) as OTP2B, Sum(OTP3) as OTP3B  , Sum(OTP4) as OTP4B , Sum(OTP5) as OTP5B   " & _
+                       "  sum(OTH1) as OT1, Sum(OTH2) as OT2, sum(OTH3) as OT3, sum(OTH4) as OT4, Sum(OTH5) as OT5, 0 as OT6, Sum(OTHB) OTB, Sum(OTH6B) as OT6B , Sum(OTP1) as OTP1B , Sum(OTP2) as OTP2B, Sum(OTP3) as OTP3B  , Sum(OTP4) as OTP4B , Sum(OTP5) as OTP5B   " & _
                        "    FROM TAM_TimeDay Where TAM_TimeDay.PersonID=" & TmpPersonID & " " & arrFilter1(1) & " " & _
                        "  and  TAM_TimeDay.WorkDay Between '" & M_Num.ConvertDate(Tdate1) & "' AND '" & M_Num.ConvertDate(Tdate2) & "'  " & cut_time & ""
         Else
@@ -184,6 +184,7 @@ Partial Public Class C_Process_Month
             _PeriodID.OT6N_M = Val(drOT("OT6") & "") Mod 60
             _PeriodID.ShiftN = _PeriodID.ShiftN + Val(drOT("DW") & "")
             _PeriodID.FoodN = _PeriodID.FoodN + Val(drOT("DF") & "")
+            _PeriodID.ShifOT = _PeriodID.ShifOT + Val(drOT("WOT") & "")
             _PeriodID.FoodOT = _PeriodID.FoodOT + Val(drOT("FOT") & "")
             _PeriodID.ShifOVOT = _PeriodID.ShifOVOT + Val(drOT("WVOT") & "")
             _PeriodID.FoodOVOT = _PeriodID.FoodOVOT + Val(drOT("FVOT") & "")
