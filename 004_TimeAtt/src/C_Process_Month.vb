@@ -157,7 +157,7 @@ Partial Public Class C_Process_Month
             ' CLng rounds caseB*100 to the nearest Long, and the integer division by 100 leaves
             ' the whole part.
             B1 = CLng(caseB * 100) \ 100
-            B2 = caseB * 100 Mod 100
+            B2 = CLng(caseB * 100) Mod 100
             If B2 >= 0 And B2 <= 49 Then
                 Cut_SBVelvevex = B1
             Else
@@ -180,12 +180,12 @@ Partial Public Class C_Process_Month
         Dim B1, B2 As Double
         Try
             B1 = CLng(caseB * 100) \ 100
-            B2 = caseB * 100 Mod 100
+            B2 = CLng(caseB * 100) Mod 100
 
-            ' And does not short-circuit, so all four conditions read sp1(0) to sp4(0) whatever SP
-            ' is. A set that is not loaded makes the call fall to the Catch and return caseB
+            ' AndAlso short-circuits, so each condition reads only the set that SP names. If that
+            ' set is not loaded the call falls to the Catch and returns caseB
             ' unchanged. A set whose first "from" value is 0 or blank is treated as switched off.
-            If SP = 1 And Val(sp1(0) & "") > 0 Then
+            If SP = 1 AndAlso Val(sp1(0) & "") > 0 Then
                 Select Case B2
                     ' A set with fewer than 15 values throws only when the Select reaches a
                     ' missing index. That returns caseB.
@@ -201,7 +201,7 @@ Partial Public Class C_Process_Month
                         B2 = Val(sp1(14) & "")
                 End Select
             End If
-            If SP = 2 And Val(sp2(0) & "") > 0 Then
+            If SP = 2 AndAlso Val(sp2(0) & "") > 0 Then
                 Select Case B2
                     Case Val(sp2(0) & "") To Val(sp2(1) & "")
                         B2 = Val(sp2(2) & "")
@@ -215,7 +215,7 @@ Partial Public Class C_Process_Month
                         B2 = Val(sp2(14) & "")
                 End Select
             End If
-            If SP = 3 And Val(sp3(0) & "") > 0 Then
+            If SP = 3 AndAlso Val(sp3(0) & "") > 0 Then
                 Select Case B2
                     Case Val(sp3(0) & "") To Val(sp3(1) & "")
                         B2 = Val(sp3(2) & "")
@@ -229,7 +229,7 @@ Partial Public Class C_Process_Month
                         B2 = Val(sp3(14) & "")
                 End Select
             End If
-            If SP = 4 And Val(sp4(0) & "") > 0 Then
+            If SP = 4 AndAlso Val(sp4(0) & "") > 0 Then
                 Select Case B2
                     Case Val(sp4(0) & "") To Val(sp4(1) & "")
                         B2 = Val(sp4(2) & "")
