@@ -178,9 +178,11 @@ Public Class C_ServeceHotel
                 End If
             End If
             DecLast = 0
+            DayStart = 0
             If ckprorate Then
-                If RowServiceTemp.Item("StartDate").date > CalendarCombo2.Date Then
+                If Trim(RowServiceTemp.Item("StartDate") & "") <> "" AndAlso RowServiceTemp.Item("StartDate").date > CalendarCombo2.Date Then
                     Save_Data2(RowServiceTemp.Item("PersonID"), 0, "0", "0", "0", "0", "", "", "", "", 0)
+                    Continue For
                 Else
                     If Trim(RowServiceTemp.Item("StartDate") & "") <> "" Then
                         If RowServiceTemp.Item("StartDate").date > CalendarCombo1.Date And RowServiceTemp.Item("StartDate").date <= CalendarCombo2.Date Then
@@ -204,9 +206,14 @@ Public Class C_ServeceHotel
                                        & "   )  "
                     da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                     If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                        DayResign = DateDiff(DateInterval.Day, CalendarCombo1.Date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
-                        DedecMoneySalary = DedecMoneySalary / (DateDiff(DateInterval.Day, CalendarCombo1.Date, CalendarCombo2.Date) + 1) * DayResign
-                        DecLast += MoneyServiceALL - DedecMoneySalary
+                        If DayStart > 0 Then
+                            DayResign = DateDiff(DateInterval.Day, RowServiceTemp.Item("StartDate").date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
+                            DedecMoneySalary = DedecMoneySalary / DayStart * DayResign
+                        Else
+                            DayResign = DateDiff(DateInterval.Day, CalendarCombo1.Date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
+                            DedecMoneySalary = DedecMoneySalary / (DateDiff(DateInterval.Day, CalendarCombo1.Date, CalendarCombo2.Date) + 1) * DayResign
+                        End If
+                        DecLast = MoneyServiceALL - DedecMoneySalary
                         sumNote += "ออกงานในรอบ " & Format(ds_Table.Tables("Resign").Rows(0).Item("Resigndate"), "dd/MM/yy") & " = " & DayResign & " วัน"
                     End If
                 End If
@@ -380,7 +387,7 @@ Public Class C_ServeceHotel
 
                 End Try
 
-                If RowServiceTemp.Item("StartDate").date > CalendarCombo1.Date And RowServiceTemp.Item("StartDate").date <= CalendarCombo2.Date Then
+                If Trim(RowServiceTemp.Item("StartDate") & "") <> "" AndAlso (RowServiceTemp.Item("StartDate").date > CalendarCombo1.Date And RowServiceTemp.Item("StartDate").date <= CalendarCombo2.Date) Then
                     CountDayWork = DateDiff(DateInterval.Day, RowServiceTemp.Item("StartDate").date, CalendarCombo2.Date) + 1
                 End If
                 Try
@@ -587,7 +594,7 @@ Public Class C_ServeceHotel
         cExecute = New connExecute("")
         Try
             cmdsqlStr = "Update  TAP_MainService   set  Total_Dec = " & Val(TotalDec) & _
-                      "    Where MY_Service='" & Y_Service & "' and MM_Service ='" & M_Service & "' "
+                      "    Where MY_Service='" & Y_Service & "' and MM_Service ='" & M_Service & "' and ID_Company=" & IDCompany & " "
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -616,7 +623,7 @@ Public Class C_ServeceHotel
         cExecute = New connExecute("")
         Try
             cmdsqlStr = " INSERT INTO TAP_MainService(MY_Service,MM_Service,PersonCount,MoneyAll,MoneyEmp,M_Note,ID_Company,Day_base ) " _
-                & " VALUES('" & Y_Service & "','" & M_Service & "','" & CountPerson & "','" & Format(Val(Money_Service), CkDigi) & "','" & Format(M, CkDigi) & "','','" _
+                & " VALUES('" & Y_Service & "','" & M_Service & "','" & CountPerson & "','" & Format(Val(Money_Service), CkDigi) & "','" & Format(M, CkDigi) & "',''," _
                 & IDCompany & "," & Val(Count_Day) _
                 & "  )"
 
