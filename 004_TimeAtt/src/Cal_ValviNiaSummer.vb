@@ -123,7 +123,7 @@ Module Cal_ValviNiaSummer
             End If
         End If
         ' Example: Vsum 6 and I_M 9 give 4 when type_case is 0, otherwise 4.5.
-        If type_case = 0 Then I_M = I_M - 1
+        If type_case = 0 And I_M > 0 Then I_M = I_M - 1
         Vsum = (Vsum / 12) * I_M
         ' The Double is rounded to Integer with banker's rounding, so 4.5 with HP 1 returns 4.
         CalSummer_TordeRel = Vsum * HP
