@@ -229,7 +229,7 @@ Partial Public Class DB_UpdateDB
         ' order.
         code_(add_J) = "frmChangePassword,2,ผู้ใช้,User"
         code_(add_J) = "frmChangePassword,3,รหัสผ่านเก่า,Old Password"
-        code_(add_J) = "frmChangePassword,4,รหัสผ่านเก่า,New Password"
+        code_(add_J) = "frmChangePassword,4,รหัสผ่านใหม่,New Password"
         code_(add_J) = "frmChangePassword,5,ยืนยันรหัสผ่าน,Confirm Password"
         code_(add_J) = "frmChangePassword,6,บันทึก,Save"
         code_(add_J) = "frmChangePassword,7,ยกเลิก,Close"
@@ -465,7 +465,7 @@ Partial Public Class DB_UpdateDB
         code_(add_J) = "frmConfigPeriod,8,งวด,Period"
         code_(add_J) = "frmConfigPeriod,9,เริ่มวันทำงาน (รายเดือน),Starting date (monthly)"
         code_(add_J) = "frmConfigPeriod,10,ถึงวันที่,Ending date"
-        code_(add_J) = "frmConfigPeriod,11,เริ่มวันทำโอที (รายเดือน),Starting date (monthly)"
+        code_(add_J) = "frmConfigPeriod,11,เริ่มวันทำโอที (รายเดือน),OT starting date (monthly)"
         code_(add_J) = "frmConfigPeriod,12,ถึงวันที่,Ending date"
         code_(add_J) = "frmConfigPeriod,13,ตั้งค่างวดการจ่ายเงิน,Setting Period Payment"
         ''frmConfigPeriod
@@ -954,7 +954,7 @@ Partial Public Class DB_UpdateDB
         code_(add_J) = "frmOTbyUsersp,7,บันทึก,Save"
         code_(add_J) = "frmOTbyUsersp,8,ลบ,Delete"
         code_(add_J) = "frmOTbyUsersp,9,หมายเหตุ,Note"
-        code_(add_J) = "frmOTbyUsersp,10,ขอโอทีพิเศษ,frmOTbyUsersp"
+        code_(add_J) = "frmOTbyUsersp,10,ขอโอทีพิเศษ,Special OT Asking"
         code_(add_J) = "frmOTbyUsersp,11,กะ1,Shift 1"
         code_(add_J) = "frmOTbyUsersp,12,กะ2,Shift 2"
         ''frmOTbyUsersp
@@ -1497,8 +1497,8 @@ Partial Public Class DB_UpdateDB
         code_(add_J) = "frmTotalLeave,2,สิทธ์การลา,Statutory of leave"
         code_(add_J) = "frmTotalLeave,3,ใช้ไป,Used"
         code_(add_J) = "frmTotalLeave,4,สิทธิ์คงเหลือ,Statutory Remain"
-        code_(add_J) = "frmTotalLeave,5,ลาหักเงิน,Leave with pay"
-        code_(add_J) = "frmTotalLeave,6,ลาไม่หักเงิน,Leave without pay"
+        code_(add_J) = "frmTotalLeave,5,ลาหักเงิน,Leave without pay"
+        code_(add_J) = "frmTotalLeave,6,ลาไม่หักเงิน,Leave with pay"
         code_(add_J) = "frmTotalLeave,7,พิมพ์,Print"
         code_(add_J) = "frmTotalLeave,8,ออก,Close"
         ''frmTotalLeave
