@@ -35,7 +35,7 @@ Partial Public Class DB_UpdateDB
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
-                    cmdsqlStr = " INSERT INTO TAP_Label(  Frm_,Code_,Text_Thai,Text_Eng) VALUES( '" & ss(0) & "' ," & ss(1) & ",'" & ss(2) & "','" & ss(3) & "')"
+                    cmdsqlStr = " INSERT INTO TAP_Label(  Frm_,Code_,Text_Thai,Text_Eng) VALUES( '" & ss(0) & "' ," & ss(1) & ",'" & Replace(ss(2), "'", "''") & "','" & Replace(ss(3), "'", "''") & "')"
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
