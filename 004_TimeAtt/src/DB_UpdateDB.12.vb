@@ -403,6 +403,7 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As System.Exception
+                cExecute.Rollback()
             End Try
         End If
     End Sub
