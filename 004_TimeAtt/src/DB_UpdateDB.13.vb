@@ -43,6 +43,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -56,6 +57,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             ' InsertMenu_Telrovik is not inside a Try. Any exception it raises leaves the procedure and
             ' skips every later step, including the 344 and 345 blocks.
@@ -103,6 +105,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             cExecute = New connExecute("")
             Try
                 cmdsqlStr = "ALTER TABLE tmp_ShuttleService Add  Ckount [nvarchar](1) NULL"
@@ -112,6 +115,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             cExecute = New connExecute("")
             Try
                 cmdsqlStr = "ALTER TABLE tmp_ShuttleService Add  Station [nvarchar](50) NULL"
@@ -121,6 +125,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             cExecute = New connExecute("")
             Try
                 cmdsqlStr = "ALTER TABLE tmp_ShuttleService Add  Mobile_ [nvarchar](20) NULL"
@@ -130,6 +135,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             cExecute = New connExecute("")
             Try
@@ -191,6 +197,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
 
         End If
@@ -280,6 +287,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             ' The SHP, OTP, CM1 and CM2 steps must come after the CREATE TABLE above. Where
             ' tmp_CostJob already existed, the create fails quietly and these columns are still
@@ -296,6 +304,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -309,6 +318,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -322,6 +332,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -335,6 +346,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -350,6 +362,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -363,6 +376,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -376,6 +390,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
 
 
