@@ -103,50 +103,42 @@ Partial Public Class DB_UpdateDB
         ' The seven display flags are added as nullable. They become 1 only through the UPDATE at
         ' the end of this block.
         If ckLase_UpdateinDataBase <= 300 Then
-            Try
-                cExecute = New connExecute("")
+            ' Each column is added in its own transaction and Try. If one ALTER fails, for example
+            ' because the column already exists, the other columns are still added.
+            Dim addedCols As String = ""
+            For Each colName As String In New String() {"ot_show_s", "ot_show_e", "ot_show_b", "leave_show_full", "leave_show_rang", "leave_show_half1", "leave_show_half2"}
+                Try
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = " Alter table  TAM_SETUPCompany  add " & colName & " bit null "
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
+                    addedCols &= If(addedCols = "", "", ",") & colName & "=1"
+                Catch ex As Exception
+                    cExecute.Rollback()
+                End Try
+            Next
 
-                ' Unlike the other steps, this block runs without a transaction and holds every
-                ' statement in one Try. If any ALTER fails, for example because the column already
-                ' exists, the later ALTERs and the UPDATE are all skipped.
-                cmdsqlStr = " Alter table  TAM_SETUPCompany  add ot_show_s bit null "
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.ExecuteNonQuery()
-                ' The later statements reuse the same connExecute and call cmdTxt instead of
-                ' cmdConnection.
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add ot_show_e  bit null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add ot_show_b  bit null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_full bit  null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_rang  bit null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_half1  bit null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-
-                cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_half2  bit null "
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-
-                ' This has no WHERE clause, so it sets every row to 1. It is reached only when all
-                ' seven ALTERs above succeeded, so on a rerun where the columns already exist,
-                ' stored values are left untouched.
-                cExecute.sqlStr = " update TAM_SETUPCompany  set ot_show_s=1,ot_show_e=1,ot_show_b=1, leave_show_full=1, leave_show_rang=1, leave_show_half1=1, leave_show_half2=1"
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
-            Catch ex As Exception
-
-            End Try
+            ' This has no WHERE clause, so it sets every row to 1, but only for the columns that
+            ' were newly added above. On a rerun where the columns already exist, stored values
+            ' are left untouched.
+            If addedCols <> "" Then
+                Try
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = " update TAM_SETUPCompany  set " & addedCols
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
+                Catch ex As Exception
+                    cExecute.Rollback()
+                End Try
+            End If
 
         End If
         ' The four steps in this block are independent. A failure in one does not undo or skip the
