@@ -40,6 +40,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -53,6 +54,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -66,6 +68,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
         If ckLase_UpdateinDataBase <= 290 Then
             Try
@@ -150,8 +153,8 @@ Partial Public Class DB_UpdateDB
                     Catch ex As Exception
                         cExecute.Rollback()
                     End Try
+                    cExecute.Close()
                 Next
-                cExecute.Close()
             End If
         End If
     End Sub
@@ -195,6 +198,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -208,6 +212,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
         End If
 
@@ -349,6 +354,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -364,6 +370,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
         End If
     End Sub
@@ -385,6 +392,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -399,6 +407,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
         If ckLase_UpdateinDataBase <= 281 Then
             Try
@@ -413,8 +422,9 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-
+                cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
     End Sub
     ''' <summary>
@@ -445,6 +455,7 @@ Partial Public Class DB_UpdateDB
                 Catch ex As Exception
                     cExecute.Rollback()
                 End Try
+                cExecute.Close()
             End If
 
             Try
@@ -458,8 +469,9 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-
+                cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
 
         If ckLase_UpdateinDataBase <= 279 Then
@@ -475,8 +487,9 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-
+                cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -488,8 +501,9 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-
+                cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
 
 
