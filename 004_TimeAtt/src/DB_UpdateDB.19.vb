@@ -174,7 +174,7 @@ Partial Public Class DB_UpdateDB
                             "RETURNS varchar(10)" & _
                             " AS " & _
                             " BEGIN   " & _
-                            " if  @d1=null or  @d1<=0 " & _
+                            " if  @d1 is null or  @d1<=0 " & _
                             " begin  return ''   End" & _
                             " return  " & _
                             " CONVERT(varchar(10), (@d1 / 60) )+ ':' " & _
