@@ -220,7 +220,11 @@ Partial Public Class DB_UpdateDB
                 cExecute.BeginTransaction()
                 ' If this drop fails while the old key is still in place, the add below fails too,
                 ' since a second primary key is not allowed.
-                cmdsqlStr = "ALTER TABLE  TAP_TranferShift  DROP CONSTRAINT PK_TAP_TranferShift  "
+                cmdsqlStr = "ALTER TABLE  TAP_TranferShift  DROP CONSTRAINT PK_TAP_TranferShift  " & _
+                        "ALTER TABLE  TAP_TranferShift ADD CONSTRAINT  PK_TAP_TranferShift_1 PRIMARY KEY CLUSTERED  ( " & _
+                        vbTab & "PersonID," & _
+                        vbTab & "Date_," & _
+                        vbTab & "OrderShift" & vbTab & ") WITH( STATISTICS_NORECOMPUTE = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS = ON, ALLOW_PAGE_LOCKS = ON) ON [PRIMARY] "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -234,8 +238,8 @@ Partial Public Class DB_UpdateDB
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 ' Needs the existing rows to be unique and non-NULL across PersonID, Date_ and
-                ' OrderShift. The drop above has already committed in its own transaction, so a
-                ' failure here does not bring the old key back. IGNORE_DUP_KEY = OFF makes a
+                ' OrderShift. The step above drops the old key and adds this one in a single
+                ' transaction, so if that add fails the drop is rolled back. IGNORE_DUP_KEY = OFF makes a
                 ' duplicate insert raise an error instead of being discarded.
                 cmdsqlStr = "ALTER TABLE  TAP_TranferShift ADD CONSTRAINT  PK_TAP_TranferShift_1 PRIMARY KEY CLUSTERED  ( " & _
                         vbTab & "PersonID," & _
