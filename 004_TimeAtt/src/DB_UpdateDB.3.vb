@@ -69,6 +69,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             ' This is a separate step so the default is still attempted when the CREATE above
             ' failed because the table exists. It must come after the CREATE, since the constraint
@@ -86,6 +87,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
         End If
 
@@ -107,6 +109,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
 
         If ckLase_UpdateinDataBase <= 469 Then
@@ -124,6 +127,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             ' This is kept apart from the CREATE so the column is still added when TAM_JobTypeOT
             ' already exists. Existing TAP_OTNormal rows get NULL in the new column.
@@ -139,6 +143,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
 
     End Sub
@@ -435,6 +440,7 @@ Partial Public Class DB_UpdateDB
                 Catch ex As Exception
                     cExecute.Rollback()
                 End Try
+                cExecute.Close()
             Next
         End If
     End Sub
