@@ -472,6 +472,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -486,6 +487,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -500,6 +502,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -514,6 +517,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         End If
 
 
