@@ -26,6 +26,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Dim ds As New DataSet
             Dim mydata As New Mydata(adoConn, "", "")
             sqlStr = "SELECT * FROM  TAM_BeltanixCUTOT "
@@ -64,6 +65,7 @@ Partial Public Class DB_UpdateDB
                 cExecute.sqlParameter_Value("@p23", "NV", "0")
                 cExecute.sqlParameter_Value("@p24", "NV", "0")
                 cExecute.ExecuteNonQuery()
+                cExecute.Close()
             End If
 
             Try
@@ -79,6 +81,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             Try
                 cExecute = New connExecute("")
@@ -94,6 +97,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
 
             Try
