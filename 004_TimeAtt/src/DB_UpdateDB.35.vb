@@ -41,7 +41,7 @@ Partial Public Class DB_UpdateDB
         Ex_(" CREATE INDEX  IX_TAP_LeaveForm  ON TAP_LeaveForm ( PersonID, Leave_DateS, Leave_DateE, Approve )")
         Ex_(" CREATE INDEX  IX_TAP_TimeSheet  ON  TAP_TimeSheet  (PersonID, TYMP, TSYear, TSMonth, TSPeriod )")
         Ex_(" CREATE INDEX  IX_TAP_OTNormal  ON  TAP_OTNormal  ( PersonID, TypeOT, OT_Date  )")
-        Ex_(" CREATE INDEX  IX_TAM_Work   ON  TAP_OTNormal  ( PersonID, Work_Year, work_Month )")
+        Ex_(" CREATE INDEX  IX_TAM_Work   ON  TAM_Work  ( PersonID, Work_Year, work_Month )")
         Ex_(" CREATE INDEX  IX_TAM_ShifttemplateDetail   ON  TAM_ShifttemplateDetail  ( ID_Shifttemplate, Work_Year, work_Month )")
         Ex_(" CREATE INDEX  IX_TAM_Holiday   ON   TAM_Holiday (  ID_PlateHoliday, ID_Company, Holiday_Date )")
         Ex_(" CREATE INDEX  IX_TAP_OTSpecial  ON   TAP_OTSpecial ( PersonID, Date_OTSpecial )")
