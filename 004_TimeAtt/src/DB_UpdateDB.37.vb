@@ -210,8 +210,12 @@ Partial Public Class DB_UpdateDB
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
-            ' This step has no adoConn branch. The bracketed syntax is sent whatever the engine.
-            cmdsqlStr = " CREATE TABLE [TAP_LerCALSUMLeave] ([Y_Sum] [int] NOT NULL ,[M_Sum] [int] NOT NULL ,[PersonID] [numeric](18, 0) NOT NULL ,[SumLeave] [nvarchar] (50) COLLATE Thai_CI_AS NULL ,[Sum_Bath] [float] NULL ,CONSTRAINT [PK_TAP_LerCALSUMLeave] PRIMARY KEY  CLUSTERED ([Y_Sum],[M_Sum],[PersonID])  ON [PRIMARY] ) ON [PRIMARY]"
+            ' Any adoConn value other than 1 takes the Else branch and gets the DBA-owned form.
+            If (adoConn = 1) Then
+                cmdsqlStr = " CREATE TABLE [TAP_LerCALSUMLeave] ([Y_Sum] [int] NOT NULL ,[M_Sum] [int] NOT NULL ,[PersonID] [numeric](18, 0) NOT NULL ,[SumLeave] [nvarchar] (50) COLLATE Thai_CI_AS NULL ,[Sum_Bath] [float] NULL ,CONSTRAINT [PK_TAP_LerCALSUMLeave] PRIMARY KEY  CLUSTERED ([Y_Sum],[M_Sum],[PersonID])  ON [PRIMARY] ) ON [PRIMARY]"
+            Else
+                cmdsqlStr = "CREATE TABLE DBA.TAP_LerCALSUMLeave (Y_Sum integer NOT NULL,M_Sum integer NOT NULL,PersonID numeric(30,0) NOT NULL,SumLeave varchar(50) NULL,Sum_Bath float NULL,PRIMARY KEY ( Y_Sum, M_Sum, PersonID ));"
+            End If
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.Transaction()
