@@ -38,8 +38,8 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         Next
-        cExecute.Close()
 
         '****************
 
