@@ -33,6 +33,14 @@ Partial Public Class DB_UpdateDB
                     ")  ON [PRIMARY]  " & _
                     ") ON [PRIMARY]"
             End If
+            If adoConn = 2 Then
+                cmdsqlStr = "  CREATE TABLE DBA.TAP_TotalTimeMachine (" & _
+                        "Y_ integer NOT NULL,M_ integer NOT NULL,P_ integer NOT NULL," & _
+                        "personID numeric(30,0) NOT NULL," & _
+                        "OT1 float NULL,OT2 float NULL,OT3 float NULL,OT4 float NULL,OT5 float NULL,OT6 float NULL," & _
+                        "MachineNo varchar(5) NOT NULL,TimeTotal float NULL," & _
+                        "PRIMARY KEY ( Y_, M_, P_, personID, MachineNo ));"
+            End If
 
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
