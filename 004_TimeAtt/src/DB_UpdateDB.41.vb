@@ -78,7 +78,7 @@ Partial Public Class DB_UpdateDB
                             "personID numeric(18,0) NULL," & _
                             "Y_ varchar(50) NULL,M_ varchar(50) NULL,Period_ varchar(50) NULL," & _
                             vbTab & _
-                            "OT1 varchar(6) NULL,OT2 varchar(6) NULL,OT3 varchar(6) NULL,OT4 varchar(1) NULL," & _
+                            "OT1 varchar(6) NULL,OT2 varchar(6) NULL,OT3 varchar(6) NULL,OT4 varchar(6) NULL," & _
                             "OT5 varchar(6) NULL,OT6 varchar(6) NULL,Note_ varchar(250) NULL," & vbTab & _
                             "Shift_D float NULL," & vbTab & _
                             "Shift_B float NULL," & vbTab & _
@@ -247,6 +247,7 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
             cExecute.Rollback()
         End Try
+        cExecute.Close()
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -261,6 +262,7 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
             cExecute.Rollback()
         End Try
+        cExecute.Close()
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -274,6 +276,7 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
             cExecute.Rollback()
         End Try
+        cExecute.Close()
         ' The two tables in this block are created only when TypeProcess equals 23; for any other
         ' value they are not created here at all.
         If LoginTime.TypeProcess = 23 Then
@@ -496,5 +499,6 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
             cExecute.Rollback()
         End Try
+        cExecute.Close()
     End Sub
 End Class
