@@ -23,6 +23,7 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
             cExecute.Rollback()
         End Try
+        cExecute.Close()
         ' Each insert commits on its own, so one failed case does not stop the others.
         For i As Integer = 1 To 3
             Try
@@ -39,6 +40,7 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
         Next
 
         Try
