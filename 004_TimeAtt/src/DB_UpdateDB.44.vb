@@ -64,6 +64,7 @@ Partial Public Class DB_UpdateDB
                            "Config10 varchar(50) NULL,	" & _
                            "Config11 varchar(50) NULL,	" & _
                            "Config12 varchar(50) NULL,	" & _
+                           "ConfigMoneyDe varchar(50) NULL,	" & _
                            "TopDeMoney varchar(50) NULL,L1 integer NULL,L2 integer NULL,L3 integer NULL,L4 integer NULL,L5 integer NULL,L6 integer NULL,PRIMARY KEY ( CompanyID ) ); "
             End If
 
