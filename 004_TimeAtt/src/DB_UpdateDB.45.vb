@@ -66,7 +66,8 @@ Partial Public Class DB_UpdateDB
 
                 cExecute.Commit()
             Catch ex As Exception
-
+                cExecute.Rollback()
+                cExecute.Close()
             End Try
 
         End If
@@ -88,6 +89,8 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
+                cExecute.Rollback()
+                cExecute.Close()
             End Try
 
             Try
@@ -248,7 +251,7 @@ Partial Public Class DB_UpdateDB
         Catch ex As Exception
         End Try
         ' An existing row with the same Code_L and Columns_Excel means this entry is skipped.
-        sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & Find_Code(0) & "  and Columns_Excel='" & Find_Code(2) & "'"
+        sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & Find_Code(0) & "  and Columns_Excel='" & Find_Code(2).Replace("|", ",") & "'"
         MydataNew.GetDataset(ds, sqlStr, "ADM_Menu", False)
         If ds.Tables("ADM_Menu").Rows.Count > 0 Then
 
@@ -290,7 +293,7 @@ Partial Public Class DB_UpdateDB
                 ds.Tables("ADM_Menu").Clear()
             Catch ex As Exception
             End Try
-            sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & Find_Code(0) & "  and Columns_Excel='" & Find_Code(2) & "'"
+            sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & Find_Code(0) & "  and Columns_Excel='" & Find_Code(2).Replace("|", ",") & "'"
             MydataNew.GetDataset(ds, sqlStr, "ADM_Menu", False)
             If ds.Tables("ADM_Menu").Rows.Count > 0 Then
 
