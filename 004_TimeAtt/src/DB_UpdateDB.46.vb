@@ -200,7 +200,7 @@ Partial Public Class DB_UpdateDB
         code_(add_J()) = "2463,TA,รายงานโบนัส พิเศษ"
         code_(add_J()) = "2464,TA,รายงานตรวจสอบการใช้งาน Web "
         code_(add_J()) = "2465,TA,รายงานขอสับเปลี่ยนวันหยุด"
-        code_(add_J()) = "247,รายงานค่าอาหาร/เดือน"
+        code_(add_J()) = "247,TA,รายงานค่าอาหาร/เดือน"
 
         code_(add_J()) = "300,TA,Department is productive non productive hours report"
         code_(add_J()) = "301,TA,Employee Work Hours Summary By Detailed Employees"
