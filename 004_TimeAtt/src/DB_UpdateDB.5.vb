@@ -173,7 +173,7 @@ Partial Public Class DB_UpdateDB
 
 
                 Catch ex As Exception
-
+                    cExecute.Rollback()
                 End Try
 
             End If
