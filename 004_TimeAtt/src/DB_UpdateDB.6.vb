@@ -277,11 +277,12 @@ Partial Public Class DB_UpdateDB
             cExecute.cmdConnection()
             cExecute.Transaction()
             ' CREATE TRIGGER must be the only statement in its batch, so it runs alone. On a
-            ' re-run the trigger already exists, and the resulting error is swallowed by the empty
-            ' Catch.
+            ' re-run the trigger already exists, and the resulting error is rolled back and ignored
+            ' in the Catch.
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
+            cExecute.Rollback()
         End Try
 
     End Sub
@@ -533,6 +534,7 @@ Partial Public Class DB_UpdateDB
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
+                    cExecute.Rollback()
                 End Try
             End If
         End If
@@ -547,6 +549,7 @@ Partial Public Class DB_UpdateDB
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
+                cExecute.Rollback()
             End Try
         End If
     End Sub
@@ -617,6 +620,7 @@ Partial Public Class DB_UpdateDB
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
+                    cExecute.Rollback()
                 End Try
                 Dim myd As Mydata
                 Dim _DsCheckKey As DataSet
