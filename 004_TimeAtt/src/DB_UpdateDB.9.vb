@@ -426,7 +426,7 @@ Partial Public Class DB_UpdateDB
             Case 35
                 insertSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ','ไม่จ่ายเงิน ถ้าทำงานไม่ครบ',240,35,'01')"
                 insertSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าค่าอาหาร','ไม่จ่ายเงิน ถ้าทำงานไม่ครบ',240,35,'02')"
-                nVal = 3
+                nVal = 2
                 nCase = 35
         End Select
 
@@ -500,11 +500,11 @@ Partial Public Class DB_UpdateDB
             Catch ex As Exception
 
             End Try
-            ' Existing rows are matched by CustomerCase and the two-digit form of ck, e.g. ck = 1
-            ' gives '01'.
+            ' Existing rows are matched by CustomerCase and the FunctionCase written at the end of
+            ' insertSql(ck), e.g. ck = 1 gives '01' and ck = 4 gives '11'.
             sqlStr = "SELECT TAM_FoodShiftCase.FunctionCase FROM  TAM_FoodShiftCase" &
                       " WHERE  CustomerCase ='" & nCase & "' " &
-                     " and FunctionCase='" & Format(ck, "00") & "'"
+                     " and FunctionCase='" & insertSql(ck).Substring(insertSql(ck).Length - 4, 2) & "'"
             ' The result goes into the "ck" table, and its row count decides whether the insert
             ' runs.
             mydb.GetDataset(ds, sqlStr, "ck", False)
