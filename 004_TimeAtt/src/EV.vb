@@ -209,7 +209,7 @@ Public Class EV
                 If (SumvalueProcess * 100) Mod 100 <= 50 Then
                     SumvalueProcess = CLng(SumvalueProcess * 100) \ 100
                 Else
-                    SumvalueProcess = (CLng(SumvalueProcess * 100) \ 100) + 1
+                    SumvalueProcess = (CLng(Fix(SumvalueProcess * 100)) \ 100) + 1
                 End If
                 TmpstrReport = TmpstrReport & " * ลารวม = " & CStr(SumvalueProcess) & vbCr
                 ' Type 1 bands. The rounded total is whole, so each band up to 10 holds one value
@@ -296,7 +296,7 @@ Public Class EV
                 If (SumvalueProcess * 100) Mod 100 <= 50 Then
                     SumvalueProcess = CLng(SumvalueProcess * 100) \ 100
                 Else
-                    SumvalueProcess = (CLng(SumvalueProcess * 100) \ 100) + 1
+                    SumvalueProcess = (CLng(Fix(SumvalueProcess * 100)) \ 100) + 1
                 End If
                 ' Type 2 starts at the full 20, which only a rounded total of zero keeps. 1 to 4
                 ' days give 19.5, down to 5.5 for 21 days or more.
@@ -402,6 +402,7 @@ Public Class EV
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Continue For
             End Try
 
             Try
@@ -409,7 +410,7 @@ Public Class EV
             Catch ex As Exception
             End Try
             ' ค้นหา ID
-            sqlStr = " SELECT  * From EVP_MainEvolution   Where  PersonID = " & rows.Item("personid") _
+            sqlStr = " SELECT  * From EVP_MainEvolution   Where  yea_id=" & MultiColumnCombo1.Value & "  and  mon_id =" & MultiColumnCombo2.Value & "  and  PersonID = " & rows.Item("personid") _
                         & " and set_id =" & mcc_GroupReport.Value
             da_Table.GetDataset(ds_Table, sqlStr, "ckP", False)
             If ds_Table.Tables("ckP").Rows.Count > 0 Then
