@@ -432,6 +432,7 @@ Public Class FGsetRatio
         ' latest run.
         FileWriter = New System.IO.FileStream(Application.StartupPath & "\Error.txt", System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
         SW = New System.IO.StreamWriter(FileWriter)
+        Try
         'GroupsetsusID
         sql = "select * from EVM_SetEvolution where GroupsetsusID = " & NumericLiteral(GridEX1.GetValue(0)) & " and chk_close is null "
         Try
@@ -468,7 +469,7 @@ Public Class FGsetRatio
             End If
 
             Try
-                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & ccl & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
+                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & NumericLiteral(ccl) & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
                 With cExecute
                     .sqlStr = cmdsqlStr
                     .cmdConnection()
@@ -485,7 +486,7 @@ Public Class FGsetRatio
 
             End If
             Try
-                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & fcl & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
+                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & NumericLiteral(fcl) & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
                 With cExecute
                     .sqlStr = cmdsqlStr
                     .cmdConnection()
@@ -501,7 +502,7 @@ Public Class FGsetRatio
 
             End If
             Try
-                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & mcl & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
+                cmdsqlStr = " update  EVP_Header_SetEvolution set hes_weigth = " & NumericLiteral(mcl) & " where hev_id in( " & GraidstrToTal & " ) and set_id = " & dr("set_id") & ""
                 With cExecute
                     .sqlStr = cmdsqlStr
                     .cmdConnection()
@@ -554,7 +555,9 @@ Public Class FGsetRatio
             End Try
 
         Next
-        SW.Close()
+        Finally
+            SW.Close()
+        End Try
         FileWriter.Close()
 
         Dim info As New System.IO.FileInfo(Application.StartupPath & "\Error.txt")
@@ -581,7 +584,7 @@ Public Class FGsetRatio
                     .ExecuteNonQuery()
                 End With
             Catch ex As Exception
-
+                MsgBox("msgSaveUnComplete")
             End Try
         End If
 
