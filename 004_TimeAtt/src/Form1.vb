@@ -104,7 +104,9 @@ Public Class Form1
 
         ' The Integer target rounds the quotient to a whole number, ties to even, so the bands
         ' below compare whole units; e.g. 1200 / 480 = 2.5 stores 2.
-        CountAbsent = CountAbsent / HP_D
+        If HP_D <> 0 Then
+            CountAbsent = CountAbsent / HP_D
+        End If
 
 
         ' Score bands: 0 to 3 gives 10, each unit up to 10 costs 0.5, then each two units cost 1,
@@ -193,6 +195,7 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             tmpfilewater = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
+            Try
 
             sr = New StreamReader(tmpfilewater, System.Text.Encoding.Default)
             ' FileMode.Create overwrites any earlier output, and the TmpFileTime folder must
@@ -222,7 +225,9 @@ Public Class Form1
             tmpfile.Close()
 
             sr.Close()
-            tmpfilewater.Close()
+            Finally
+                tmpfilewater.Close()
+            End Try
             MessageBox.Show("โอนข้อมูลเสร็จเรียบร้อย", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Dim fi As New FileInfo(Application.StartupPath + "\TmpFileTime\importSpError.txt")
