@@ -60,7 +60,8 @@ Public Class FrmAbsence_RB
             exe.cmdConnection()
             exe.ExecuteNonQuery()
             dt = exe.GetDataTable("select * from TAM_Email_BrireRo", Nothing, CommandBehavior.Default)
-        ElseIf dt.Rows.Count = 0 Then
+        End If
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             ' Seeds the single row that the Rows(0) reads depend on. The threshold update has no
             ' WHERE clause and sets every row.
             cmdsqlStr = "insert into tam_email_brirero (day) values(1)"
@@ -160,7 +161,11 @@ Public Class FrmAbsence_RB
         Catch ex As Exception
             chkSSL.Checked = False
         End Try
-        numPort.Text = Val(ds_Table.Tables("TAM_SETUPCompany").Rows(0).Item("smtpPort") & "")
+        If ds_Table.Tables("TAM_SETUPCompany").Rows(0).Item("smtpPort") & "" = "" Then
+            numPort.Text = ""
+        Else
+            numPort.Text = Val(ds_Table.Tables("TAM_SETUPCompany").Rows(0).Item("smtpPort") & "")
+        End If
 
     End Sub
     Private Sub Evadata()
@@ -326,8 +331,11 @@ Public Class FrmAbsence_RB
         End If
 
         If txtFrom.Text.Trim <> "" Then
-            ' The From address is the SMTP login name. No credentials are set when it is blank.
-            Smtp_Server.Credentials = New System.Net.NetworkCredential(txtFrom.Text.Trim, txtPassword.Text.Trim)
+            ' The SMTP user name is the login name, or the From address when it is blank. No
+            ' credentials are set when the From address is blank.
+            Dim smtpUser As String = txtUsername.Text.Trim
+            If smtpUser = "" Then smtpUser = txtFrom.Text.Trim
+            Smtp_Server.Credentials = New System.Net.NetworkCredential(smtpUser, txtPassword.Text.Trim)
         End If
 
         If numPort.Text.Trim = "" Then
@@ -357,7 +365,7 @@ Public Class FrmAbsence_RB
             ' A blank e-mail still counts toward progress but is not sent.
             If drRecord("email") & "" = "" Then Continue For
 
-            dr = ds_Table.Tables("tmp").Select("email='" & drRecord("email") & "'")
+            dr = ds_Table.Tables("tmp").Select("email='" & (drRecord("email") & "").Replace("'", "''") & "'")
             Dim txt As String = "<table style='border-collapse: collapse;width:600px;'>"
             txt += "<tr width='60%' align='left'><th>ชื่อสกุลพนักงาน</th><th width='40%' align='center'>"
             If RadioButton1.Checked Then
@@ -405,6 +413,7 @@ Public Class FrmAbsence_RB
                 MessageBox.Show("Error: " & ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Next
+        Smtp_Server.Dispose()
         xgp1.Visible = False
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
