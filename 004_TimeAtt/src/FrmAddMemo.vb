@@ -111,14 +111,13 @@ Public Class FrmAddMemo
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Me.Load_DataOption()
-
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 Rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 Rdb_IDEmp.Checked = True
         End Select
+        Me.Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Load_DataOption()
@@ -276,7 +275,7 @@ Public Class FrmAddMemo
 
             ModifyTb = New DataView
             ModifyTb = New DataView(ds_Table.Tables("Person"))
-            ' Only rows edited since the last load are written. Rows that Button3 fills count as
+            ' Only rows edited since the last load or save are written. Rows that Button3 fills count as
             ' edited, so a fill-all followed by Save writes every loaded row.
             ModifyTb.RowStateFilter = DataViewRowState.ModifiedCurrent
             cExecute = New connExecute("")
@@ -300,6 +299,7 @@ Public Class FrmAddMemo
                         ' other row is updated in place.
                         If Val(ModifyTb(i).Row("Y_", DataRowVersion.Original) & "") = 0 Then
                             cmdsqlStr = "insert into tmp_sysReport ( Note_,Y_,M_,P_,Personid) values('" & Replace(ModifyTb(i).Item("Note_") & "", "'", "''") & "'," & Y_ & "," & M_ & "," & P_ & "," & ModifyTb(i).Item("Personid") & ")"
+                            ModifyTb(i).Row("Y_") = Y_
 
                         Else
                             cmdsqlStr = "Update tmp_sysReport set Note_='" & Replace(ModifyTb(i).Item("Note_") & "", "'", "''") & "'  Where PersonID=" & ModifyTb(i).Item("Personid") & " and Y_ =" & Y_ & "  and  M_ =" & M_ & " and   P_   = " & P_
@@ -314,6 +314,7 @@ Public Class FrmAddMemo
 
             Next
             cExecute.Commit()
+            ds_Table.Tables("Person").AcceptChanges()
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
@@ -331,10 +332,13 @@ Public Class FrmAddMemo
 
         ' Fills every loaded row in memory only. Nothing reaches the database until Button1 is
         ' pressed.
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         For Each dr In ds_Table.Tables("Person").Rows
             Select Case Me._Case
                 Case 1
                     dr("Rrp_Note") = Me.txtB.Text.Trim & ""
+                Case 3
+                    dr("Note_") = Me.txtB.Text.Trim & ""
                 Case 2
                     ' An empty holiday selection is stored as 0 through Val.
                     dr("ID_PlateHoliday") = Val(Me.mcc_Holiday.Value & "")
