@@ -63,6 +63,10 @@ Public Class FrmAppDayTopayroll
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ' With no month chosen LoadData has not created the table yet, so there is nothing to export.
+        If ds_Table.Tables("TAM_WorkApprove_Family") Is Nothing Then
+            Exit Sub
+        End If
         Dim FormExport As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so a copy is added; adding the bound table
         ' itself would throw.
