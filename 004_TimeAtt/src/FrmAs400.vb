@@ -47,6 +47,7 @@ Public Class FrmAs400
         ' that code page. The other exports use the StreamWriter default, UTF-8. Substring widths
         ' count characters, not bytes.
         W1 = New StreamWriter(file1, System.Text.Encoding.Default)
+        Try
 
         Try
             ' Clear throws on the first run, before the table exists. Clearing keeps the columns
@@ -80,6 +81,8 @@ Public Class FrmAs400
                 ' writes "1".
                 If dr("CkTimeIn") Or dr("CkTimeOut") Then
                     Cmddata(7) = "0"
+                Else
+                    Cmddata(7) = "1"
                 End If
             Catch ex As Exception
                 Cmddata(7) = "1"
@@ -163,11 +166,11 @@ Public Class FrmAs400
                     Cmddata(6) = "1"
                     W1.WriteLine(Cmddata(1).Substring(0, 5) & Cmddata(2).Substring(0, 5) & Cmddata(3).Substring(0, 15) & Cmddata(4).Substring(0, 20) _
                               & Cmddata(5).Substring(0, 1) & Cmddata(6).Substring(0, 1) _
-                              & Cmddata(7).Substring(0, 1) & Cmddata(8).Substring(0, 30) & Cmddata(9).Substring(0, 8))
+                              & Cmddata(7).Substring(0, 1) & Cmddata(8).Substring(0, 30) & Cmddata(9).Substring(0, 8) & Cmddata(10).Substring(0, 2))
                     Cmddata(6) = "2"
                     W1.WriteLine(Cmddata(1).Substring(0, 5) & Cmddata(2).Substring(0, 5) & Cmddata(3).Substring(0, 15) & Cmddata(4).Substring(0, 20) _
                           & Cmddata(5).Substring(0, 1) & Cmddata(6).Substring(0, 1) _
-                          & Cmddata(7).Substring(0, 1) & Cmddata(8).Substring(0, 30) & Cmddata(9).Substring(0, 8))
+                          & Cmddata(7).Substring(0, 1) & Cmddata(8).Substring(0, 30) & Cmddata(9).Substring(0, 8) & Cmddata(10).Substring(0, 2))
 
                     Try
                         cExecute = New connExecute("")
@@ -199,8 +202,10 @@ Public Class FrmAs400
                
             End If
         Next
-        W1.Close()
-        file1.Close()
+        Finally
+            W1.Close()
+            file1.Close()
+        End Try
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         ckTh()
     End Sub
@@ -429,7 +434,7 @@ Public Class FrmAs400
         W1.WriteLine(Format(Me.CmdoldY.Value, "yyyy") & Space(4) & "OK" & Format(Now.Day, "00") & "  " & Format(Now, "MM") & "  " & Format(Now, "yy"))
 
         For Each dr In ds_Table.Tables("Data").Rows
-            Cmddata(1) = Trim("" & dr("PersonCode")) & "" & Space(5)
+            Cmddata(1) = Trim("" & dr("PersonCode")) & "" & Space(8)
 
             Try
                 ds_Table.Tables("S1").Clear()
@@ -485,8 +490,8 @@ Public Class FrmAs400
 
                 Cmddata(3) = Cmddata(3) & Cmddata(2).Substring(0, 4)
             Next
-            ' Cmddata(1) holds PersonCode plus 5 spaces, so a code shorter than 3 characters gives
-            ' fewer than 8 characters and Substring(0, 8) throws. Longer codes are cut to 8.
+            ' Cmddata(1) holds PersonCode plus 8 spaces, so a short code is padded to 8
+            ' characters. Longer codes are cut to 8.
             W1.WriteLine(Cmddata(1).Substring(0, 8) & Format(cmdOldM.Value, "00") & Cmddata(3))
         Next
         W1.Close()
