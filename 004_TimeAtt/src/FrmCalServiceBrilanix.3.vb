@@ -143,6 +143,7 @@ Partial Public Class FrmCalServiceBrilanix
         Dim tb As DataView
 
         Dim i As Integer
+        cExecute = Nothing
         Try
             tb = New DataView
             ' ModifiedCurrent picks only rows edited since the last AcceptChanges. Untouched
@@ -169,14 +170,18 @@ Partial Public Class FrmCalServiceBrilanix
                 cExecute.Commit()
             End If
         Catch ex As Exception
+            If cExecute IsNot Nothing Then cExecute.Rollback()
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
+        Finally
+            If cExecute IsNot Nothing Then cExecute.Close()
         End Try
         ' Reached only after a successful commit or when nothing was modified. It clears the
         ' Modified state so the same rows are not updated again on the next save.
         ds_Table.Tables("TAM_BrilanixService").AcceptChanges()
 
 
+        cExecute = Nothing
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -223,7 +228,11 @@ Partial Public Class FrmCalServiceBrilanix
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            cExecute.Rollback()
+            If cExecute IsNot Nothing Then cExecute.Rollback()
+            MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        Finally
+            If cExecute IsNot Nothing Then cExecute.Close()
         End Try
 
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
