@@ -112,7 +112,7 @@ Partial Public Class FrmCalServiceBrilanix
             End If
             ' A hire date exactly on C1 keeps the computed service; only later dates up to C2
             ' zero it.
-            If (dr.Item("StartDate").date > C1.Value.Date And dr.Item("StartDate").date <= C2.Value.Date) Then
+            If Not dr.IsNull("StartDate") AndAlso (dr.Item("StartDate").date > C1.Value.Date And dr.Item("StartDate").date <= C2.Value.Date) Then
                 d = 0
                 tStrCk = "คนเข้าระหว่างวด"
             End If
