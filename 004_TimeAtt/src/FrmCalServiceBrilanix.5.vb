@@ -764,7 +764,7 @@ Partial Public Class FrmCalServiceBrilanix
                 KLate(1) = KLate(1) + Val(ds_Table.Tables("CHoliday").Rows(0).Item("C") & "")
                 'ครั้ง
                 If KLate(1) >= 3 Then
-                    Ck = CDbl(TXT4D.Text) * (KLate(1) \ 3)
+                    Ck = Val(TXT4D.Text & "") * (KLate(1) \ 3)
                     ST = ST - Ck
                     If KLate(1) > 0 Then
                         tStrCk += ",4=" & KLate(1) & "(" & Int(Ck) & ")"
@@ -896,7 +896,7 @@ Partial Public Class FrmCalServiceBrilanix
                 Catch ex As Exception
                 End Try
                 sqlStr = "SELECT DISTINCT TimeInOut.DateI, TimeInOut.ID_SInOut FROM   PNT_Person INNER JOIN  TimeInOut ON PNT_Person.PersonID = TimeInOut.PersonID " & _
-                    "   WHERE  TimeInOut.ID_SInOut = " & Val(TXTMachine.Text) & _
+                    "   WHERE  TimeInOut.StatusDel=0 and TimeInOut.ID_SInOut = " & Val(TXTMachine.Text) & _
                     "  and   TimeInOut.DateI  BETWEEN  '" & ConvertDate(C1.Value.Date) & "' AND '" & ConvertDate(C2.Value.Date) & "'  AND  PNT_Person.PersonID = " & dr("PersonID")
                 da_Table.GetDataset(ds_Table, sqlStr, "CHoliday", False)
                 Ck = Val(TXT8D.Text) * Val(ds_Table.Tables("CHoliday").Rows.Count & "")
