@@ -116,8 +116,14 @@ Partial Public Class FrmCalServiceBrilanix
                 d = 0
                 tStrCk = "คนเข้าระหว่างวด"
             End If
-            ' The raw month count is saved even when d was forced to zero.
-            Save_Data(dr.Item("personid"), d, "", "", "", "", iCountDate)
+            ' The raw month count is saved even when d was forced to zero. A failed save stops the
+            ' run with a warning.
+            Try
+                Save_Data(dr.Item("personid"), d, "", "", "", "", iCountDate)
+            Catch ex As Exception
+                MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
         Next
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)

@@ -151,6 +151,7 @@ Partial Public Class FrmCalServiceBrilanix
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
 
 
@@ -236,6 +237,7 @@ Partial Public Class FrmCalServiceBrilanix
         If dv.Count = 0 Then Exit Sub
         If MessageBox.Show(TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
+        Try
         For j As Integer = 0 To dv.Count - 1
             If dv(j)("ck1") = 1 Then
                 cExecute = New connExecute("")
@@ -254,7 +256,7 @@ Partial Public Class FrmCalServiceBrilanix
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 cmdsqlStr = " INSERT INTO TMP_Service(PersonID,Y_Service,M_Service,Money_Service,DayABS,LeaveD,Late,Beforce,Agework,Note_ ) " & _
-                " VALUES(" & dv(j)("PersonID") & ",'" & ccmYear.Value.Year & "','" & Replace(mccMonth.Value & "", "'", "''") & "'," & Format(dv(j)("M_Service"), CkDigi) & ",'" & "" & "','" & "" & "','" & "" & "','" & "" & "' ," & Format(0, CkDigi) & ",'" & Replace(tStrCk & "", "'", "''") & "'" & " )"
+                " VALUES(" & dv(j)("PersonID") & ",'" & ccmYear.Value.Year & "','" & Replace(mccMonth.Value & "", "'", "''") & "'," & Format(dv(j)("Money_Service"), CkDigi) & ",'" & "" & "','" & "" & "','" & "" & "','" & "" & "' ," & Format(0, CkDigi) & ",'" & Replace(tStrCk & "", "'", "''") & "'" & " )"
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -264,6 +266,12 @@ Partial Public Class FrmCalServiceBrilanix
                 dv(j)("ck1") = 1
             End If
         Next
+        Catch ex As Exception
+            If cExecute IsNot Nothing Then cExecute.Rollback()
+            cExecute = Nothing
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
         ds_Table.Tables("TAM_SETService").AcceptChanges()
         Windows.Forms.MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
