@@ -81,7 +81,7 @@ Public Class PToolBar
 		If g Is Nothing Then g = CreateGraphics()
 
 		' The separator is a vertical line through the item's horizontal center.
-		g.DrawLine(New Pen(Color.Gray), Convert.ToSingle(BandItem.Left + BandItem.Width / 2), Convert.ToSingle(BandItem.Top), Convert.ToSingle(BandItem.Left + BandItem.Width / 2), Convert.ToSingle(BandItem.Top + BandItem.Height))
+		g.DrawLine(Pens.Gray, Convert.ToSingle(BandItem.Left + BandItem.Width / 2), Convert.ToSingle(BandItem.Top), Convert.ToSingle(BandItem.Left + BandItem.Width / 2), Convert.ToSingle(BandItem.Top + BandItem.Height))
 	End Sub
 
 	Private Sub DrawBandSeparator(ByVal g As Graphics, ByVal Band As PToolBarBand)
@@ -89,11 +89,13 @@ Public Class PToolBar
 
 		Dim Separators As Integer = 10
 
-		For I As Integer = 1 To Separators
-			' The grip is ten 2 px wide dashes spaced 2 px apart, starting 2 px below the band
-			' top.
-			g.DrawLine(New Pen(Color.FromArgb(160, 160, 160)), Band.Left() + 1, Band.Top + 2 + (I - 1) * 2, Band.Left() + 3, Band.Top + 2 + (I - 1) * 2)
-		Next
+		Using P As New Pen(Color.FromArgb(160, 160, 160))
+			For I As Integer = 1 To Separators
+				' The grip is ten 2 px wide dashes spaced 2 px apart, starting 2 px below the band
+				' top.
+				g.DrawLine(P, Band.Left() + 1, Band.Top + 2 + (I - 1) * 2, Band.Left() + 3, Band.Top + 2 + (I - 1) * 2)
+			Next
+		End Using
 	End Sub
 
 	Private Sub DrawBackground(ByVal g As Graphics)
@@ -132,7 +134,9 @@ Public Class PToolBar
 				End If
 			End If
 		End If
-		g.FillRectangle(New SolidBrush(Band.BackColor), Band.ClientRectangle)
+		Using B As New SolidBrush(Band.BackColor)
+			g.FillRectangle(B, Band.ClientRectangle)
+		End Using
 		DrawBandSeparator(g, Band)
 	End Sub
 
@@ -165,15 +169,21 @@ Public Class PToolBar
 
 	Private Sub DrawButton(ByVal g As Graphics, ByVal Band As PToolBarBand, ByVal BandItem As PToolBarItem)
 		If BandItem Is Nothing Then Exit Sub
-		g.FillRectangle(New SolidBrush(BackColor), BandItem.ClientRectangle)
-		g.FillRectangle(New SolidBrush(Color.FromArgb(219, 216, 209)), BandItem.ClientRectangle)
+		Using B As New SolidBrush(BackColor)
+			g.FillRectangle(B, BandItem.ClientRectangle)
+		End Using
+		Using B As New SolidBrush(Color.FromArgb(219, 216, 209))
+			g.FillRectangle(B, BandItem.ClientRectangle)
+		End Using
 		If Enabled = True Then
 			If Not m_ActiveItem Is Nothing Then
 				If m_ActiveItem Is BandItem And m_ActiveItem.Enabled = True Then
 					' The hover fill is a blend of Highlight and Window inset by 1 px, with a 1 px
 					' border.
-					g.FillRectangle(New SolidBrush(RichTheme.CalculateColor(SystemColors.Highlight, SystemColors.Window, 70)), System.Drawing.Rectangle.Inflate(BandItem.ClientRectangle, -1, -1))
-					g.DrawRectangle(New Pen(Color.Blue), BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
+					Using B As New SolidBrush(RichTheme.CalculateColor(SystemColors.Highlight, SystemColors.Window, 70))
+						g.FillRectangle(B, System.Drawing.Rectangle.Inflate(BandItem.ClientRectangle, -1, -1))
+					End Using
+					g.DrawRectangle(Pens.Blue, BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
 				End If
 			End If
 		End If
@@ -200,8 +210,12 @@ Public Class PToolBar
 
 	Private Sub DrawButtonList(ByVal g As Graphics, ByVal Band As PToolBarBand, ByVal BandItem As PToolBarItem)
 		If BandItem Is Nothing Then Exit Sub
-		g.FillRectangle(New SolidBrush(BackColor), BandItem.ClientRectangle)
-		g.FillRectangle(New SolidBrush(Color.FromArgb(219, 216, 209)), BandItem.ClientRectangle)
+		Using B As New SolidBrush(BackColor)
+			g.FillRectangle(B, BandItem.ClientRectangle)
+		End Using
+		Using B As New SolidBrush(Color.FromArgb(219, 216, 209))
+			g.FillRectangle(B, BandItem.ClientRectangle)
+		End Using
 		ControlPaint.DrawButton(g, BandItem.ClientRectangle, ButtonState.Flat)
 
 		' The drop-down arrow fills everything right of the first 24 px.
@@ -213,11 +227,13 @@ Public Class PToolBar
 					Dim newcolor As Color = RichTheme.CalculateColor(SystemColors.Highlight, SystemColors.Window, 70)
 					' Alpha 170 leaves the button face and combo arrow partly visible under the
 					' highlight.
-					g.FillRectangle(New SolidBrush(Color.FromArgb(170, newcolor.R, newcolor.G, newcolor.B)), System.Drawing.Rectangle.Inflate(BandItem.ClientRectangle, -1, -1))
+					Using B As New SolidBrush(Color.FromArgb(170, newcolor.R, newcolor.G, newcolor.B))
+						g.FillRectangle(B, System.Drawing.Rectangle.Inflate(BandItem.ClientRectangle, -1, -1))
+					End Using
 					If DesignMode Then
-						g.DrawRectangle(New Pen(Color.Black), BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
+						g.DrawRectangle(Pens.Black, BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
 					Else
-						g.DrawRectangle(New Pen(Color.Blue), BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
+						g.DrawRectangle(Pens.Blue, BandItem.ClientRectangle.X, BandItem.ClientRectangle.Y, BandItem.ClientRectangle.Width - 1, BandItem.ClientRectangle.Height - 1)
 					End If
 				End If
 			End If
@@ -707,9 +723,11 @@ Public Class PToolBar
 		' The marker is redrawn only when the target changes. The old 2 x 24 strip, 2 px left of
 		' the previous item, is painted over with BackColor.
 		If BeforeObject Is m_BeforeItem Then Exit Sub
-		g.FillRectangle(New SolidBrush(Color.Black), BeforeObject.ClientRectangle.Left - 2, BeforeObject.ClientRectangle.Top, LineSize, TargetHeight)
+		g.FillRectangle(Brushes.Black, BeforeObject.ClientRectangle.Left - 2, BeforeObject.ClientRectangle.Top, LineSize, TargetHeight)
 		If Not m_BeforeItem Is Nothing Then
-			g.FillRectangle(New SolidBrush(BackColor), m_BeforeItem.ClientRectangle.Left - 2, m_BeforeItem.ClientRectangle.Top, LineSize, TargetHeight)
+			Using B As New SolidBrush(BackColor)
+				g.FillRectangle(B, m_BeforeItem.ClientRectangle.Left - 2, m_BeforeItem.ClientRectangle.Top, LineSize, TargetHeight)
+			End Using
 		End If
 		m_BeforeItem = BeforeObject
 	End Sub
