@@ -381,7 +381,9 @@ Public Class ToolBar
         If arrow > 0 Then
             Dim ax As Integer = r.Right - arrow
             Dim ay As Integer = r.Y + r.Height \ 2
-            g.FillPolygon(New SolidBrush(fc), New Point() {New Point(ax, ay - 2), New Point(ax + 6, ay - 2), New Point(ax + 3, ay + 2)})
+            Using br As New SolidBrush(fc)
+                g.FillPolygon(br, New Point() {New Point(ax, ay - 2), New Point(ax + 6, ay - 2), New Point(ax + 3, ay + 2)})
+            End Using
         End If
     End Sub
 
