@@ -217,6 +217,7 @@ Partial Public Class frmJob
                     .Commit()
                 Catch ex As DBConcurrencyException
                     .Rollback()
+                    Throw ex
                 Catch ex As Exception
                     .Rollback()
                     Throw ex
