@@ -111,5 +111,14 @@ Public Class DataLayerTests
         Assert.True(PasswordPolicy.IsStrongPassword("abc!23"))
         Assert.False(PasswordPolicy.IsStrongPassword("abc_23"))
         Assert.False(PasswordPolicy.IsStrongPassword(" ab!2 "))
+        ' A saved policy is the one the next check uses.
+        Dim policy As New PasswordPolicy With {.PasswordStrongChar = 8}
+        PasswordPolicy.Save(policy)
+        Try
+            Assert.False(PasswordPolicy.IsStrongPassword("abc!23"))
+        Finally
+            policy.PasswordStrongChar = 6
+            PasswordPolicy.Save(policy)
+        End Try
     End Sub
 End Class
