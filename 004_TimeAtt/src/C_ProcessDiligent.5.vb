@@ -95,12 +95,12 @@ Partial Public Class C_ProcessDiligent
                     End If
                 End If
            
-            ' For monthly pay, B2 divides the daily rate and is not a percent. 30000 / 30 / 4 =
-            ' 250, and then B1 is added. For other pay types, B2 is a percent of Salary.
+            ' For monthly pay, B2 is a percent of the daily rate: 30000 / 30 * 25% = 250, and
+            ' then B1 is added. For other pay types, B2 is a percent of Salary.
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
-                        B = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                        B = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                     Else
                         B = 0
                     End If
