@@ -80,10 +80,10 @@ Partial Public Class C_ProcessDiligent
                 End If
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
-                    ' Here B2 is a divisor, not a percent as in the non-monthly branch. For
-                    ' example, 30000 / 30 * (1 / 4) = 250.
+                    ' B2 is a percent of the daily rate, as in the non-monthly branch. For
+                    ' example, 30000 / 30 * 25% = 250.
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
-                        B_dilig = drEmp("Salary") / M_Declared.LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                        B_dilig = drEmp("Salary") / M_Declared.LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                     Else
                         B_dilig = 0
                     End If
