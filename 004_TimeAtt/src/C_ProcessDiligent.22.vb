@@ -82,10 +82,10 @@ Partial Public Class C_ProcessDiligent
                 End If
             Case "FP"
                 If drEmp("TypeProcessSalary") = "M" Then
-                    ' Example: a day rate of 15000 / 30 = 500 with Diligent_B2 of 2 gives 250, and
-                    ' the fixed Diligent_B1 is then added.
+                    ' Example: a day rate of 15000 / 30 = 500 with Diligent_B2 of 50 (percent)
+                    ' gives 250, and the fixed Diligent_B1 is then added.
                     If Val(drDiligent("Diligent_B2") & "") <> 0 Then
-                        B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (1 / Val(drDiligent("Diligent_B2") & ""))
+                        B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                     Else
                         B_DiligentJ = 0
                     End If
