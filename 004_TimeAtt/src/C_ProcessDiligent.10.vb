@@ -28,7 +28,7 @@ Partial Public Class C_ProcessDiligent
         Else
             Try
                 ' A start after TDate(1) up to TDate(2) saves a zero allowance, though TypeProcess
-                ' 29 still gets its subsidy. An unreadable StartDate exits without saving.
+                ' 29 still gets its subsidy. An unreadable StartDate is passed on to the caller.
                 If drEmp("StartDate").date > TDate(1).Date And drEmp("StartDate").date <= TDate(2).Date Then 'เริ่มงานในรอบที่สี่
                     C_Diligent.ID_Diligent = drEmp("ID_Diligent")
                     C_Diligent.Diligent_Month = _Month(2)
@@ -46,7 +46,7 @@ Partial Public Class C_ProcessDiligent
                     Exit Sub
                 End If
             Catch ex As Exception
-                Exit Sub
+                Throw
             End Try
         End If
 
