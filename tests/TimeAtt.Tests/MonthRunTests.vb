@@ -106,6 +106,40 @@ Public Class MonthRunTests
         Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(rule("ID_Diligent"), r(1)))
     End Sub
 
+    ''' <summary>Case 79's own rate: a monthly employee's fixed-plus-percent rule pays Diligent_B2 percent of a day's pay (30000 / 30 * 20%).</summary>
+    <Fact>
+    Public Sub Case_79_pays_a_monthly_employee_the_rules_percent_of_a_days_pay()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate) VALUES ('MM001', 'Name', 'MM001', 1, 1, 1, 'M', 30000, '2020-01-01')",
+            "INSERT INTO TAP_DataTime (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = 'MM001'",
+            DayRow("MM001", New Date(2025, 11, 3), "480", "0", "0", "0", "0"), DayRow("MM001", New Date(2025, 11, 4), "480", "0", "0", "0", "0"))
+        Dim f As frmDiligent = Ui.Open(Of frmDiligent)(db.Main, "CommandBarButtonItem72")
+        Try
+            Ui.ToolbarClick(f.tlbMenubar, 1)
+            f.TXT_DiligentName.Text = "MM fixed plus percent"
+            f.rdb3.Checked = True
+            f.txt_FFP1.Text = "0"
+            f.txt_FFP2.Text = "20"
+            Ui.ToolbarClick(f.tlbMenubar, 4)
+            SqlServerFixture.Run("UPDATE TAP_DataTime SET ID_Diligent = (SELECT ID_Diligent FROM TAM_SetDiligent WHERE Diligent_Name = 'MM fixed plus percent') WHERE PersonID = " & Ui.Id("MM001"))
+            LoginTime.TypeProcess = 79
+            Ui.WhileShown(Of frmCalDiligent)(Sub() Call New frmCalDiligent().ShowDialog(),
+                Sub(d)
+                    d.cboType.SelectedIndex = 0
+                    d.ccbStart.Value = New Date(2025, 11, 1)
+                    d.ccbEnd.Value = New Date(2025, 11, 15)
+                    d.numYear.Value = 2025 : d.numMonth.Value = 11 : d.numPeriod.Value = 1
+                    d.btnProcess.PerformClick()
+                End Sub)
+            Assert.Equal(200.0, CDbl(SqlServerFixture.Scalar("SELECT B_Diligent FROM TAP_Diligent WHERE Diligent_Year = 2025 AND Diligent_Month = 11 AND Diligent_Period = 1 AND PersonID = " & Ui.Id("MM001"))))
+        Finally
+            LoginTime.TypeProcess = keepType
+            f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_Diligent WHERE PersonID = " & Ui.Id("MM001"), "DELETE FROM TAP_DataTime WHERE PersonID = " & Ui.Id("MM001"), "DELETE FROM TAM_TimeDay WHERE PersonID = " & Ui.Id("MM001"),
+                "DELETE FROM PNT_Person WHERE PersonCode = 'MM001'", "DELETE FROM TAM_SetDiligent WHERE Diligent_Name = 'MM fixed plus percent'")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub The_payroll_transfer_writes_the_holiday_diligence_of_both_employees()
         People()
