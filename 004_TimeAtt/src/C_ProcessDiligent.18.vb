@@ -308,7 +308,7 @@ Partial Public Class C_ProcessDiligent
                     Else
 
                         Count_Absent = 0
-                        Count_Absent = (Val(ds_Table.Tables("ckLeave").Rows(0)("ABS") & "") \ WH)
+                        Count_Absent = Math.Floor(Val(ds_Table.Tables("ckLeave").Rows(0)("ABS") & "") / WH)
                         If (Val(ds_Table.Tables("ckLeave").Rows(0)("ABS") & "") Mod WH) >= (WH / 2) Then
                             Count_Absent = Count_Absent + 0.5
                         End If
