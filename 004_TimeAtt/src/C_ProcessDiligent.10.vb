@@ -726,7 +726,7 @@ Partial Public Class C_ProcessDiligent
                             Dim dbl As Double
                             tmpB = 0
                             dbl = 0
-                            tmpB = Val(drDiligent("CaseZalneTor"))
+                            tmpB = Val(drDiligent("CaseZalneTor") & "")
                             For a = 1 To ck_countLeave
                                 If drDiligent("ck_L" & a) = True And C_Diligent.ck_Leave(a) = True Then
                                     If C_Diligent.C_Leave(a) > 0 Then dbl = dbl + C_Diligent.C_Leave(a)
