@@ -298,15 +298,15 @@ Partial Public Class C_ProcessTimeDayNew
                         Process_in_Day.OTP4 = 0
                         Process_in_Day.OTP5 = 0
 
-                        ' The allowance is decided from Rows(0), not the current row, and runs on
-                        ' every pass of the loop. Single-day jobs use Cal_MoneySKI_inDay instead.
-                        If DateDiff(DateInterval.Day, ds_SKI.Tables("Time").Rows(0)("DateStart"), ds_SKI.Tables("Time").Rows(0)("DateEnd")) >= 1 Then
-                            If Process_in_Day.WorkDay.Date < ds_SKI.Tables("Time").Rows(0)("DateEnd") Then
+                        ' The allowance is decided from the current job row, dr, on every pass of
+                        ' the loop. Single-day jobs use Cal_MoneySKI_inDay instead.
+                        If DateDiff(DateInterval.Day, dr("DateStart"), dr("DateEnd")) >= 1 Then
+                            If Process_in_Day.WorkDay.Date < dr("DateEnd") Then
 
-                                Cal_MoneySKI(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0)("BranchID"))
+                                Cal_MoneySKI(drEmp("PositionID"), dr("BranchID"))
                             End If
                         Else
-                            Cal_MoneySKI_inDay(drEmp("PositionID"), ds_SKI.Tables("Time").Rows(0)("BranchID"))
+                            Cal_MoneySKI_inDay(drEmp("PositionID"), dr("BranchID"))
                         End If
 
                         If t_End >= Shift_in_Day1.TimeOut Then
