@@ -417,6 +417,27 @@ Public Class DayProcessRuleTests
         End Try
     End Sub
 
+    ' With no plan for the day, the shift is the last of the person's shifts (Shift_D1-D7, an empty slot
+    ' skipped) whose clock-in window the day's first punch reached.
+    <Fact>
+    Public Sub The_automatic_shift_is_the_last_listed_shift_the_first_punch_reached()
+        Dim p As C_ProcessTimeDayNew = Process(False)
+        Dim shifts As DataTable = CType(Field(p, "ds_Table"), DataSet).Tables.Add("TAM_Shift")
+        For Each c As String In {"Shift_Code", "SinceIn", "Timein", "TimeOut"} : shifts.Columns.Add(c) : Next
+        shifts.Rows.Add("A", "05:00", "06:00", "14:00") : shifts.Rows.Add("B", "13:00", "14:00", "22:00")
+        Dim emp As New DataTable
+        For d As Integer = 1 To 7 : emp.Columns.Add("Shift_D" & d) : Next
+        p.drEmp = emp.Rows.Add("A", "", "B", "", "", "", "")
+        Dim setup As New DataTable
+        setup.Columns.Add("Ck_IN_Manchine")
+        p.drCompanySetup = setup.Rows.Add("")
+        Dim punches As DataTable = CType(Field(p, "ds_ck"), DataSet).Tables.Add("TAP_TimeInOut")
+        punches.Columns.Add("DateI", GetType(Date)) : punches.Columns.Add("DateInOut", GetType(Date)) : punches.Columns.Add("MachineNo")
+        punches.Rows.Add(Day, At("13:50"), "")
+        p.TmpPersonID = 99902
+        Assert.Equal("B", p.CalShift_Auto(Day, "1"))
+    End Sub
+
     <Fact>
     Public Sub A_day_before_the_start_or_after_resignation_counts_as_deducted()
         Dim p As C_ProcessTimeDayNew = Process(False)
