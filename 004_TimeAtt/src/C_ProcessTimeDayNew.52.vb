@@ -174,7 +174,7 @@ Partial Public Class C_ProcessTimeDayNew
                             draT("TAM_GroupProduct1ID") = dv(0)("ID")
                         Else
                             If Val(PrintCkMatric & "") > 0 Then
-                                draT("TAM_GroupProduct1ID") = PrintCkMatric
+                                draT("TAM_GroupProduct1ID") = Val(PrintCkMatric & "")
                             Else
                                 ' String.Replace is case-sensitive even under Option Compare
                                 ' Text, so only an upper-case R is removed.
@@ -230,7 +230,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 draT("TAM_GroupProduct1ID") = dv(0)("ID")
                             Else
                                 If Val(PrintCkMatric & "") > 0 Then
-                                    draT("TAM_GroupProduct1ID") = PrintCkMatric
+                                    draT("TAM_GroupProduct1ID") = Val(PrintCkMatric & "")
                                 Else
                                     If Val(PrintCkMatric.Replace("R", "") & "") > 0 Then
                                         draT("TAM_GroupProduct1ID") = Val(PrintCkMatric.Replace("R", "") & "")
