@@ -140,7 +140,7 @@ Partial Public Class C_ProcessTimeDayNew
                             ' ID. Next, a number left after removing "R" is used, e.g. "R12" gives
                             ' 12. Otherwise the employee's cost center is used.
                             If Val(strMachine & "") > 0 Then
-                                drRow("TAM_GroupProduct1ID") = strMachine
+                                drRow("TAM_GroupProduct1ID") = Val(strMachine & "")
                             ElseIf Val(strMachine.Replace("R", "") & "") > 0 Then
                                 drRow("TAM_GroupProduct1ID") = Val(strMachine.Replace("R", "") & "")
                             Else
@@ -184,7 +184,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 drRow("TAM_GroupProduct1ID") = Deg_View(0)("ID")
                             Else
                                 If Val(strMachine & "") > 0 Then
-                                    drRow("TAM_GroupProduct1ID") = strMachine
+                                    drRow("TAM_GroupProduct1ID") = Val(strMachine & "")
                                 ElseIf Val(strMachine.Replace("R", "") & "") > 0 Then
                                     drRow("TAM_GroupProduct1ID") = Val(strMachine.Replace("R", "") & "")
                                 Else
