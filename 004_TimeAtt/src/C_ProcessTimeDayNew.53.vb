@@ -284,7 +284,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 drNew("TAM_GroupProduct1ID") = iCost
                             Else
                                 If Val(CN & "") > 0 Then
-                                    drNew("TAM_GroupProduct1ID") = CN
+                                    drNew("TAM_GroupProduct1ID") = Val(CN & "")
                                 Else
                                     If Val(CN.Replace("R", "") & "") > 0 Then
                                         drNew("TAM_GroupProduct1ID") = Val(CN.Replace("R", "") & "")
@@ -330,7 +330,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 drNew("TAM_GroupProduct1ID") = iCost
                             Else
                                 If Val(CN & "") > 0 Then
-                                    drNew("TAM_GroupProduct1ID") = CN
+                                    drNew("TAM_GroupProduct1ID") = Val(CN & "")
                                 Else
                                     If Val(CN.Replace("R", "") & "") > 0 Then
                                         drNew("TAM_GroupProduct1ID") = Val(CN.Replace("R", "") & "")
