@@ -152,7 +152,7 @@ Partial Public Class C_ProcessTimeDayNew
                             ' used as the group ID itself; for example, "3" becomes 3. Anything
                             ' else maps to 1.
                             If Val(Line_s & "") > 0 Then
-                                drNew("TAM_GroupProduct1ID") = Line_s
+                                drNew("TAM_GroupProduct1ID") = Val(Line_s & "")
                             Else
                                 drNew("TAM_GroupProduct1ID") = 1
                             End If
