@@ -111,7 +111,7 @@ Partial Public Class C_ProcessTimeDayNew
                         drw("TimeReal_Out") = DateInOutE_In
                         tbManchineNoforWorkCenter.Sort = "ManchineNoforWorkCenter"
                         If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & Trim(strMachineNo & "") & "|%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
-                        If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = strMachineNo Else drw("TAM_GroupProduct1ID") = CMID
+                        If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = Val(strMachineNo & "") Else drw("TAM_GroupProduct1ID") = CMID
                         drw("TAM_GroupProduct2ID") = ii
                         ii += 1
                         ds_Table.Tables("TAP_WorkPigeon").Rows.Add(drw)
@@ -136,7 +136,7 @@ Partial Public Class C_ProcessTimeDayNew
                         drw("TimeReal_Out") = DateInOutE_In
                         tbManchineNoforWorkCenter.Sort = "ManchineNoforWorkCenter"
                         If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & strMachineNo & "|%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
-                        If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = strMachineNo Else drw("TAM_GroupProduct1ID") = CMID
+                        If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = Val(strMachineNo & "") Else drw("TAM_GroupProduct1ID") = CMID
                         drw("TAM_GroupProduct2ID") = ii
                         ii += 1
 
