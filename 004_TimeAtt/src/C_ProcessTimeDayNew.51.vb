@@ -384,6 +384,9 @@ Partial Public Class C_ProcessTimeDayNew
                                     If time_In_F < Shift_in_Day1.TimeOut Then
                                         time_In_F = Shift_in_Day1.TimeOut
                                     End If
+                                    If time_In_F < Process_in_Day.RequiemOTE_In Then
+                                        time_In_F = Process_in_Day.RequiemOTE_In
+                                    End If
 
                                     Time_Out_OT = Time_Out_F
 
