@@ -486,9 +486,10 @@ Partial Public Class C_ProcessTimeDayNew
                         If Process_in_Day.RequiemOTE_In <> Nothing And Process_in_Day.RequiemOTE_Out <> Nothing Then
                             If m2 > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                 If m1 < Shift_in_Day1.TimeOut Then m1 = Shift_in_Day1.TimeOut
+                                If m1 < Process_in_Day.RequiemOTE_In Then m1 = Process_in_Day.RequiemOTE_In
                                 m2t = m2
-                                ' Only the end is clipped to the approved window here, and the
-                                ' start is never earlier than shift out.
+                                ' The start is never earlier than shift out or the approved
+                                ' start, and the end is clipped to the approved end.
                                 If m2t > Process_in_Day.RequiemOTE_Out Then m2 = Process_in_Day.RequiemOTE_Out
                                 If m1 < m2t Then
                                     If m1 < m2 Then Cal_OT_person.Cal_ROT_Plan(m1, m2, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
