@@ -346,6 +346,7 @@ Partial Public Class C_ProcessTimeDayNew
                         If Process_in_Day.RequiemOTE_In <> Nothing And Process_in_Day.RequiemOTE_Out <> Nothing Then
                             If _OTinTime2 > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                 If _OTinTime1 < Shift_in_Day1.TimeOut Then _OTinTime1 = Shift_in_Day1.TimeOut
+                                If _OTinTime1 < Process_in_Day.RequiemOTE_In Then _OTinTime1 = Process_in_Day.RequiemOTE_In
                                 _OTinTime2x = _OTinTime2
                                 If _OTinTime2x > Process_in_Day.RequiemOTE_Out Then _OTinTime2 = Process_in_Day.RequiemOTE_Out
                                 If _OTinTime1 < _OTinTime2 Then
