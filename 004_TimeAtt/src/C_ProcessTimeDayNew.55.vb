@@ -441,6 +441,7 @@ Partial Public Class C_ProcessTimeDayNew
                             If Process_in_Day.RequiemOTE_In <> Nothing And Process_in_Day.RequiemOTE_Out <> Nothing Then
                                 If dtmOut > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                     If dtmIn11 < Shift_in_Day1.TimeOut Then dtmIn11 = Shift_in_Day1.TimeOut
+                                    If dtmIn11 < Process_in_Day.RequiemOTE_In Then dtmIn11 = Process_in_Day.RequiemOTE_In
 
                                     dtmOut11 = dtmOut
 
