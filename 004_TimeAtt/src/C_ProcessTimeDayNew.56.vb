@@ -363,6 +363,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                             If T2O > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                 If T1 < Shift_in_Day1.TimeOut Then T1 = Shift_in_Day1.TimeOut
+                                If T1 < Process_in_Day.RequiemOTE_In Then T1 = Process_in_Day.RequiemOTE_In
 
                                 T2 = T2O
                                 If T2 > Process_in_Day.RequiemOTE_Out Then T2O = Process_in_Day.RequiemOTE_Out
