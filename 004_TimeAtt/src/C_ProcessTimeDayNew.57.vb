@@ -267,6 +267,7 @@ Partial Public Class C_ProcessTimeDayNew
                         If Process_in_Day.RequiemOTE_In <> Nothing And Process_in_Day.RequiemOTE_Out <> Nothing Then
                             If TimeReal_Out > Shift_in_Day1.TimeOut And Process_in_Day.RequiemOTE_Out > Shift_in_Day1.TimeOut Then
                                 If TimeReal_In < Shift_in_Day1.TimeOut Then TimeReal_In = Shift_in_Day1.TimeOut
+                                If TimeReal_In < Process_in_Day.RequiemOTE_In Then TimeReal_In = Process_in_Day.RequiemOTE_In
                                 TimeReal_Out_ = TimeReal_Out
                                 If TimeReal_Out_ > Process_in_Day.RequiemOTE_Out Then TimeReal_Out = Process_in_Day.RequiemOTE_Out
                                 If TimeReal_In < TimeReal_Out Then
