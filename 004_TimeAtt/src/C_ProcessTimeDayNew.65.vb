@@ -219,7 +219,7 @@ Partial Public Class C_ProcessTimeDayNew
         cExecute.sqlParameter_Value("@PersonID", "NM", TmpPersonID)
         cExecute.sqlParameter_Value("@Type_", "NV", type_)
         If CkMachint = 0 Then
-            cExecute.sqlParameter_Value("@D_", "F", CLng(val_) \ 60 + (val_ Mod 60) / 100)
+            cExecute.sqlParameter_Value("@D_", "F", CLng(Fix(val_)) \ 60 + (val_ Mod 60) / 100)
         Else
             cExecute.sqlParameter_Value("@D_", "F", val_ / 100)
         End If
