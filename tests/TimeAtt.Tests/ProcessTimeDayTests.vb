@@ -44,4 +44,29 @@ Public Class ProcessTimeDayTests
         Assert.Equal(120, p.Process_in_Day.OTB1)
         Assert.Equal(day.AddHours(20), p.Process_in_Day.RequiemOTE_Out)
     End Sub
+
+    Private Shared Function OnShift(ByVal day As Date, ByVal work As Process_Shift) As C_ProcessTimeDayNew
+        Dim p As New C_ProcessTimeDayNew(True)
+        Dim shift As New Shift_in_Day With {.TimeIn = day.AddHours(8), .TimebreakS = day.AddHours(12),
+            .TimebreakE = day.AddHours(13), .TimeOut = day.AddHours(17), .Total_BreakMinute = 60}
+        GetType(C_ProcessTimeDayNew).GetField("Shift_in_Day1", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(p, shift)
+        p.Process_in_Day = work
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub Holiday_overtime_regrouped_past_the_shift_keeps_the_day_total()
+        ' 300 + 300 minutes in bands 4 and 5 on a 480-minute shift: band 4 takes 480, band 5 the other 120.
+        Dim p As C_ProcessTimeDayNew = OnShift(#3/2/2026#, New Process_Shift With {.TypeOT = "H", .OTH4 = 300, .OTH5 = 300})
+        p.OT_Holiday_Ark()
+        Assert.Equal({0, 480, 120}, {p.Process_in_Day.OTH1, p.Process_in_Day.OTH4, p.Process_in_Day.OTH5})
+    End Sub
+
+    <Fact>
+    Public Sub Leaving_before_the_break_counts_the_minutes_worked()
+        Dim day As Date = #3/2/2026#
+        Dim p As C_ProcessTimeDayNew = OnShift(day, New Process_Shift With {.Time_in = day.AddHours(8), .Time_Out = day.AddHours(11)})
+        p.Cal_Chicken()
+        Assert.Equal(180, p.Process_in_Day.C_inc)
+    End Sub
 End Class
