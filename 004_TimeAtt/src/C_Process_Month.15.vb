@@ -106,7 +106,7 @@ Partial Public Class C_Process_Month
                     ' Rounds leave days to whole days, with a fraction of exactly .50 rounding
                     ' down. For example, 2.4 gives 2, 2.5 gives 2 and 2.6 gives 3. If this
                     ' rounding throws, the unrounded quotient is kept.
-                    xHF = (TakeFood(2) * 100) \ 100
+                    xHF = Fix(TakeFood(2) * 100) \ 100
                     Select Case (TakeFood(2) * 100) Mod 100
                         Case 0 To 50
                             TakeFood(2) = xHF
