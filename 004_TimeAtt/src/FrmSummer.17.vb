@@ -226,7 +226,7 @@ Partial Public Class FrmSummer
         Dim caseC, caseD As Double
 
         Try
-            caseC = CLng(caseB * 100) \ 100
+            caseC = CLng(Fix(caseB * 100)) \ 100
             caseD = caseB * 100 Mod 100
             If caseD >= 0 And caseD <= 24 Then
                 Return caseC
@@ -252,7 +252,7 @@ Partial Public Class FrmSummer
         Dim caseD As Double
 
         Try
-            caseA = CLng(caseB * 100) \ 100
+            caseA = CLng(Fix(caseB * 100)) \ 100
             caseD = caseB * 100 Mod 100
             If caseD >= 0 And caseD <= 49 Then
                 Return caseA
