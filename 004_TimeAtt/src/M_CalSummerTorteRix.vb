@@ -160,7 +160,7 @@ nextstep:
         Dim Tempdoublehour, Remainder_Number As Double
 
         Try
-            Tempdoublehour = CLng(caseB * 100) \ 100 'ตัดทศนิยม
+            Tempdoublehour = CLng(Fix(caseB * 100)) \ 100 'ตัดทศนิยม
             ' Double Mod keeps part-cents, so 7.495 leaves 49.5, which is above 49 and gives 7.5.
             Remainder_Number = caseB * 100 Mod 100
 
