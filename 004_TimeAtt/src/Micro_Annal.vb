@@ -43,7 +43,7 @@ Public Class Micro_Annal
         Dim tmpB As Double
         Cut_0_49_0_50 = 0
         Try
-            vS = (caseB * 100) \ 100
+            vS = Fix(caseB * 100) \ 100
             tmpA = (caseB * 100) Mod 100
 
             If tmpA >= 0 And tmpA <= 49 Then
