@@ -132,7 +132,7 @@ Module cal_SummerApex
         Try
             ' Integer division on the scaled value gives whole days, and Mod gives hundredths: 7.6
             ' becomes 7.5 and 7.3 becomes 7.
-            a = (caseB * 100) \ 100
+            a = Fix(caseB * 100) \ 100
             b = caseB * 100 Mod 100
             If b >= 0 And b <= 49 Then
                 Cut_0_49_0_50 = a
