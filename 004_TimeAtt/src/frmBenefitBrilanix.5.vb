@@ -341,7 +341,7 @@ Partial Public Class frmBenefitBrilanix
                 R2("Bonus") += 1
             End If
             If R2("Bonus") > 0 Then
-                R2("Bonus") = (R2("Bonus") * 100) \ 100
+                R2("Bonus") = Fix(R2("Bonus") * 100) \ 100
             Else
                 R2("Bonus") = 0
             End If
