@@ -182,7 +182,7 @@ Partial Public Class frmBenefitBrilanix
             End If
 
             If dr("Bonus") > 0 Then
-                dr("Bonus") = (dr("Bonus") * 100) \ 100
+                dr("Bonus") = Fix(dr("Bonus") * 100) \ 100
             Else
                 dr("Bonus") = 0
             End If
