@@ -247,7 +247,7 @@ Public Class frmExportNito
         Dim CaseZC As Double
         Try
 
-            CaseC = (CLng(caseB * 100)) \ 100
+            CaseC = (CLng(Fix(caseB * 100))) \ 100
             CaseZ = ((caseB * 100) Mod 100)
             If (CaseZ >= 0 And CaseZ <= 49) Then
                 CaseZC = CaseC
