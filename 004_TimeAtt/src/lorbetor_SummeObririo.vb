@@ -220,7 +220,7 @@ Public Class lorbetor_SummeObririo
             'Cach cu se tinh theo dang 0.49 = 1.0, 0.5 =1.0 o day minh se tinh theo dang
             'Ex: 0-24 = input, 25-74 = input + 0.5, 75-99 = Input+1.0
 
-            a = CLng(caseB * 100) \ 100
+            a = CLng(Fix(caseB * 100)) \ 100
             ' b holds the hundredths, e.g. 7.56 gives a = 7 and b = 56, so 7.5. A value of 7.80
             ' becomes 8.
             b = caseB * 100 Mod 100
