@@ -116,7 +116,7 @@ Public Class lorbetor_Summer
     Function Cut_0_49_0_50(ByVal caseB As Double) As Double
         Dim SMS As Long = 0
 		Try
-			SMS = (caseB * 100) \ 100
+			SMS = Fix(caseB * 100) \ 100
 			Dim SMSb As Double = caseB * 100 Mod 100
 			' The hundredths decide: 3.008 gives 3.5 and 3.6 gives 4. A whole number still gains
 			' 0.5.
