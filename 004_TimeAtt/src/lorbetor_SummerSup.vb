@@ -111,7 +111,7 @@ Public Class lorbetor_SummerSup
         Dim b1, b2 As Double
         Try
             ' b1 is the whole-day part and b2 the hundredths left over.
-            b1 = CLng(caseB * 100) \ 100
+            b1 = CLng(Fix(caseB * 100)) \ 100
             b2 = caseB * 100 Mod 100
             ' Example: 7.30 gives 7, while 7.75 gives 7.5.
             If b2 >= 0 And b2 <= 49 Then
