@@ -319,8 +319,8 @@ Partial Public Class frmCalService
 
 
             ' Val reads only the leading number: an empty or non-numeric TextBox5 stores 0, and
-            ' "1500abc" stores 1500. Every row of the selected year and month gets the same total.
-            cmdsqlStr = "Update  TAP_MainService   set  Total_Dec = " & Val(TextBox5.Text) & "    Where MY_Service='" & ccmYear.Value.Year & "' and MM_Service ='" & mccMonth.Value & "' "
+            ' "1500abc" stores 1500. The company's row of the selected year and month gets the total.
+            cmdsqlStr = "Update  TAP_MainService   set  Total_Dec = " & Val(TextBox5.Text) & "    Where MY_Service='" & ccmYear.Value.Year & "' and MM_Service ='" & mccMonth.Value & "' and ID_Company=" & LoginTime.ID_Company & " "
 
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
