@@ -166,16 +166,20 @@ Partial Public Class frmCalService
 
 
             Dim PP As Double = 0
+            Dim KS As Integer = 0
 
             If ckprorate = True Then
-                If x("StartDate").date > CalendarCombo2.Value.Date Then
-                    ' An employee who starts after the period end is stored with a zero share.
+                If Trim(x("StartDate") & "") <> "" AndAlso x("StartDate").date > CalendarCombo2.Value.Date Then
+                    ' An employee who starts after the period end is stored with a zero share, and
+                    ' the row is done.
                     Save_Data(x("PersonID"), 0, "", "", "", "")
+                    Continue For
                 Else
                     If Trim(x("StartDate") & "") <> "" Then
                         If x("StartDate").date > CalendarCombo1.Value.Date And x("StartDate").date <= CalendarCombo2.Value.Date Then
                             Dim K As Integer
                             K = (DateDiff(DateInterval.Day, CDate(x("StartDate").date), CalendarCombo2.Value.Date) + 1)
+                            KS = K
                             ' The joining proration pays only the days from the start date to the
                             ' period end, inclusive. For a 30-day period with a start on day 21, K
                             ' = 10 and 3000 / 30 * 10 = 1000, which leaves PP = 2000.
@@ -196,14 +200,17 @@ Partial Public Class frmCalService
                     da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                     If ds_Table.Tables("Resign").Rows.Count > 0 Then
                         Dim K As Integer
-                        ' K counts the days from the period start up to the resign date, not
-                        ' including that date. A resignation on day 11 gives K = 10. It is applied
-                        ' to the already prorated DMoney, so joining and leaving in the same
-                        ' period combine.
-                        K = (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CDate(ds_Table.Tables("Resign").Rows(0)("Resigndate"))))
-
-                        DMoney = (DMoney / (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date) + 1)) * K
-                        PP += MoneyAll - DMoney
+                        ' K counts the days from the period start (or the start date inside it) up
+                        ' to the resign date, not including that date. A resignation on day 11
+                        ' gives K = 10.
+                        If KS > 0 Then
+                            K = (DateDiff(DateInterval.Day, CDate(x("StartDate").date), CDate(ds_Table.Tables("Resign").Rows(0)("Resigndate"))))
+                            DMoney = DMoney / KS * K
+                        Else
+                            K = (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CDate(ds_Table.Tables("Resign").Rows(0)("Resigndate"))))
+                            DMoney = (DMoney / (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date) + 1)) * K
+                        End If
+                        PP = MoneyAll - DMoney
                         TS = TS & "ออกงานในรอบ " & Format(ds_Table.Tables("Resign").Rows(0)("Resigndate"), "dd/MM/yy") & " = " & K & " วัน"
                     End If
 
