@@ -207,11 +207,12 @@ Partial Public Class frmCalService
             End If
 
             AddNumber2 = 0
-            ' A start after the period saves a zero record through Save_Data. The row still goes
-            ' through the rest of the loop and Save_Data2.
+            DayIn = 0
+            ' A start after the period saves a zero record through Save_Data, and the row is done.
             If ckprorate = True Then
-                If rowService("StartDate").date > CalendarCombo2.Value.Date Then
+                If Trim(rowService("StartDate") & "") <> "" AndAlso rowService("StartDate").date > CalendarCombo2.Value.Date Then
                     Call Save_Data(rowService("PersonID"), 0, "", "", "", "")
+                    Continue For
                 Else
 
                     If Trim(rowService("StartDate") & "") <> "" Then
@@ -241,14 +242,18 @@ Partial Public Class frmCalService
 
                     da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                     If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                        ' DayOut counts from the period start to the resign date, not inclusive,
-                        ' so resigning on the first day gives 0. Example: a 31-day period with
-                        ' resignation on the 11th gives DayOut 10, so the share becomes
-                        ' AddNumber/31*10. This applies to the amount already cut for the start
-                        ' date, so both cuts compound. Only the first returned row is used.
-                        DayOut = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
-                        AddNumber = (AddNumber / (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date) + 1)) * DayOut
-                        AddNumber2 = AddNumber2 + (y - AddNumber)
+                        ' DayOut counts from the period start (or the start date inside it) to the
+                        ' resign date, not inclusive, so resigning on the first day gives 0.
+                        ' Example: a 31-day period with resignation on the 11th gives DayOut 10, so
+                        ' the share becomes AddNumber/31*10. Only the first returned row is used.
+                        If DayIn > 0 Then
+                            DayOut = DateDiff(DateInterval.Day, rowService("StartDate").date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                            AddNumber = AddNumber / DayIn * DayOut
+                        Else
+                            DayOut = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                            AddNumber = (AddNumber / (DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date) + 1)) * DayOut
+                        End If
+                        AddNumber2 = y - AddNumber
                         ckLate = ckLate & "ออกงานในรอบ " & Format(ds_Table.Tables("Resign").Rows(0)("Resigndate"), "dd/MM/yy") & " = " & DayOut & " วัน"
                     End If
                 End If
@@ -455,7 +460,7 @@ Partial Public Class frmCalService
                 Catch ex As Exception
 
                 End Try
-                If rowService("StartDate").date > CalendarCombo1.Value.Date And rowService("StartDate").date <= CalendarCombo2.Value.Date Then
+                If Trim(rowService("StartDate") & "") <> "" AndAlso (rowService("StartDate").date > CalendarCombo1.Value.Date And rowService("StartDate").date <= CalendarCombo2.Value.Date) Then
                     nDay = DateDiff(DateInterval.Day, rowService("StartDate").date, CalendarCombo2.Value.Date) + 1
                 End If
                 'ตัดเงิน Resign
