@@ -74,7 +74,7 @@ Partial Public Class frmCalService
             ' Joining counts only if the start date is after the first day and on or before the
             ' last day. The day count includes both ends, on a 30-day month. E.g. 15000 with 10
             ' days left gives 15000/30*10 = 5000.00.
-            If rec("StartDate").date > CalendarCombo1.Value.Date And rec("StartDate").date <= CalendarCombo2.Value.Date Then
+            If Trim(rec("StartDate") & "") <> "" AndAlso (rec("StartDate").date > CalendarCombo1.Value.Date And rec("StartDate").date <= CalendarCombo2.Value.Date) Then
                 CalDD = DateDiff(DateInterval.Day, rec("StartDate").date, CalendarCombo2.Value.Date) + 1
                 sumMoney_P = Format(sumMoney_P / 30 * CalDD, "##.00")
                 Tcak = "เข้าระหว่างงวด"
