@@ -137,7 +137,7 @@ Partial Public Class frmCalService
             ' Joiners are paid by calendar day over a 30-day month, counting both the start day
             ' and the period end. For example, a start on the 20th with the period ending on the
             ' 31st gives 12 days, so 3000 / 30 * 12 = 1200.00.
-            If dr("StartDate").date > CalendarCombo1.Value.Date And dr("StartDate").date <= CalendarCombo2.Value.Date Then
+            If Trim(dr("StartDate") & "") <> "" AndAlso (dr("StartDate").date > CalendarCombo1.Value.Date And dr("StartDate").date <= CalendarCombo2.Value.Date) Then
                 I = DateDiff(DateInterval.Day, dr("StartDate").date, CalendarCombo2.Value.Date) + 1
                 Total_Service = Format(Total_Service / 30 * I, "##.00")
                 Save = "เข้าระหว่างงวด"
