@@ -1,5 +1,5 @@
 ''' <summary>
-''' The month run, diligence, service pay, the payroll transfer and the allowance import, tried from the
+''' The month run, diligence, service pay, the payroll transfer, the allowance import and the AS400 employee file, tried from the
 ''' main menu on two employees of November 2025 (period 1, the 1st to the 15th).
 ''' </summary>
 <Collection("db")>
@@ -228,6 +228,24 @@ Public Class MonthRunTests
             "WHERE Y_Service = '2025' AND M_Service = '11' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
         Dim m As DataRow = SqlServerFixture.Table("SELECT PersonCount, MoneyAll, MoneyEmp, Total_Dec FROM TAP_MainService WHERE MY_Service = '2025' AND MM_Service = '11'").Rows(0)
         Assert.Equal({"2", "12000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
+    End Sub
+
+    ''' <summary>The AS400 employee file (FrmAs400's LM009P.txt): an 88-character line for each new employee, card flag 1 when no clock check is set.</summary>
+    <Fact>
+    Public Sub The_AS400_employee_file_has_a_whole_line_for_each_new_employee()
+        People()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-as400-" & Guid.NewGuid().ToString("N"))
+        Dim setting As String = IO.Path.Combine(Application.StartupPath, "AS400.txt")
+        IO.File.WriteAllText(setting, folder)
+        Try
+            Ui.WhileShown(Of FrmAs400)(Sub() Ui.Click(db.Main, "CommandBarButtonItem157"), Sub(f) f.Button2.PerformClick())
+            Dim lines As String() = IO.File.ReadAllLines(IO.Path.Combine(folder, "LM009P.txt"), System.Text.Encoding.Default)
+            Assert.Equal({"MR001 88 21", "MR002 88 21"}, lines.Where(Function(l) l.Length > 10 AndAlso l.Substring(5, 4) = "MR00").Select(Function(l) l.Substring(5, 5) & " " & l.Length & " " & l.Substring(46, 2)))
+        Finally
+            IO.File.Delete(setting)
+            If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("DELETE FROM TAP_tmpEmpSELMEDOR WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'MR%')")
+        End Try
     End Sub
 
     <Fact>
