@@ -364,7 +364,7 @@ Partial Public Class frmUpdateDataBase
         Catch ex As Exception
 
         End Try
-        sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & cell(0) & "  and Columns_Excel='" & cell(2) & "'"
+        sqlStr = "SELECT ADM_ExcelTAM.* FROM  ADM_ExcelTAM WHERE Code_L = " & cell(0) & "  and Columns_Excel='" & cell(2).Replace("|", ",") & "'"
         adoconnect.GetDataset(ds_DataLoad, sqlStr, "ADM_Menu", False)
         ' A row is inserted only when no ADM_ExcelTAM row has the same Code_L and Columns_Excel.
         If ds_DataLoad.Tables("ADM_Menu").Rows.Count <= 0 Then
