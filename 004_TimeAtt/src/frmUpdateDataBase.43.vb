@@ -212,7 +212,7 @@ Partial Public Class frmUpdateDataBase
         code_(J) = "2463,TA,รายงานโบนัส พิเศษ" : J += 1
         code_(J) = "2464,TA,รายงานตรวจสอบการใช้งาน Web " : J += 1
         code_(J) = "2465,TA,รายงานขอสับเปลี่ยนวันหยุด" : J += 1
-        code_(J) = "247,รายงานค่าอาหาร/เดือน" : J += 1
+        code_(J) = "247,TA,รายงานค่าอาหาร/เดือน" : J += 1
 
         ' The 300 group follows. Codes here are the strings between the first two commas, not the
         ' order of entry, so a new report can be inserted anywhere as long as J keeps advancing.
