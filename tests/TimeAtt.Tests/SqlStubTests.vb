@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs of the program that rest on how the database answers: the second database update, the names that
+''' Jobs of the program that rest on how the database answers: the database update and its second run, the names that
 ''' the lists join with +, and the group lists of employees who belong to no group.
 ''' </summary>
 <Collection("db")>
@@ -25,6 +25,12 @@ Public Class SqlStubTests
         Module_Telrovik.ckLase_UpdateinDataBase = 0
         Call New DB_UpdateDB().UP_DB()
         Assert.Equal(1L, CLng(SqlServerFixture.Scalar("SELECT count(*) FROM ADM_ExcelTAM WHERE Code_L = 101 AND Columns_Excel = 'TAP_DataTime.OT_per_Month'")))
+    End Sub
+
+    <Fact>
+    Public Sub The_database_update_registers_the_food_money_report()
+        ' report 247 (food money per month) of program TA, whose rights show its main-window item
+        Assert.Equal(1L, CLng(SqlServerFixture.Scalar("SELECT count(*) FROM ADM_Report WHERE Report_Prog = 'TA' AND Report_Code = '247'")))
     End Sub
 
     <Fact>
