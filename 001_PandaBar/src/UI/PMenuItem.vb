@@ -21,7 +21,6 @@ Public Class PMenuItem
     ''' reads iconSize, so this declaration must stay above it.
     ''' </summary>
     Shared iconSize As Integer = SystemInformation.SmallIconSize.Width + 5
-    Shared doColorUpdate As Boolean = False
     Shared colorUpdateCount As Integer = 0
     Private appliedColorUpdate As Integer = colorUpdateCount
 
@@ -173,7 +172,7 @@ Public Class PMenuItem
 
     Protected Overrides Sub OnDrawItem(ByVal e As System.Windows.Forms.DrawItemEventArgs)
         ' Applies a refresh requested through UpdateMenuColors before anything is painted.
-        If doColorUpdate AndAlso appliedColorUpdate <> colorUpdateCount Then
+        If appliedColorUpdate <> colorUpdateCount Then
             Me.DoUpdateMenuColors()
         End If
         MyBase.OnDrawItem(e)
@@ -233,10 +232,9 @@ Public Class PMenuItem
     End Function
 
     ''' <summary>
-    ''' Only sets a flag. The new theme is built during a later OnDrawItem.
+    ''' Only counts the request. The new theme is built during a later OnDrawItem.
     ''' </summary>
     Public Shared Sub UpdateMenuColors()
-        doColorUpdate = True
         colorUpdateCount += 1
     End Sub
 
