@@ -84,11 +84,7 @@ Partial Public Class C_ProcessDiligent
                 If drEmp("TypeProcessSalary") = "M" Then
                     ' Example: a day rate of 15000 / 30 = 500 with Diligent_B2 of 50 (percent)
                     ' gives 250, and the fixed Diligent_B1 is then added.
-                    If Val(drDiligent("Diligent_B2") & "") <> 0 Then
-                        B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
-                    Else
-                        B_DiligentJ = 0
-                    End If
+                    B_DiligentJ = drEmp("Salary") / LoginTime.D_PM * (Val(drDiligent("Diligent_B2") & "") / 100)
                 Else
                     If Val(drDiligent("Diligent_B2") & "") > 0 Then
                         B_DiligentJ = drEmp("Salary") * (Val(drDiligent("Diligent_B2") & "") / 100)
