@@ -188,8 +188,7 @@ Public Class frmConfigCaseCal
                 Try
                     cExecute = New connExecute("")
                     ' The delete runs in its own transaction and commits before any insert. If it
-                    ' fails it is rolled back and the inserts still run, so existing rows with the
-                    ' same FunctionCase can be skipped by the check in the loop below.
+                    ' fails it is rolled back, the user is told, and no insert runs.
                     cExecute.BeginTransaction()
                     cmdsqlStr = "DELETE FROM TAM_FoodShiftCase  WHERE CustomerCase = 51"
                     cExecute.sqlStr = cmdsqlStr
@@ -199,6 +198,9 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    cExecute.Close()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 ' Each default row is a fixed FoodShiftType label, CaseDetail text, nMinute
                 ' threshold, customer number and two-digit FunctionCase code. Some cases quote
@@ -379,6 +381,7 @@ Public Class frmConfigCaseCal
                 strSql(14) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('พนักงานรายเดือน ค่ากะ (วันหยุด)','จ่ายเงินครึ่งหนึ่ง ถ้าทำงานน้อยกว่า','480','14','38')"
                 ' One delete per code, each in its own transaction. A failure on one code is
                 ' rolled back and the loop moves on to the next.
+                Dim bSaved As Boolean = True
                 For i = 25 To 39
                     Try
                         cExecute = New connExecute("")
@@ -394,6 +397,7 @@ Public Class frmConfigCaseCal
                         cExecute.Commit()
                     Catch ex As Exception
                         cExecute.Rollback()
+                        bSaved = False
                     End Try
                 Next
                 ' These inserts have no existence check. Any code from the list whose delete above
@@ -410,14 +414,19 @@ Public Class frmConfigCaseCal
                         cExecute.Commit()
                     Catch ex As Exception
                         cExecute.Rollback()
+                        bSaved = False
                     End Try
                 Next
                 ' Case 14 shows its own completion message. The shared path below shows none.
-                MessageBox.Show("บันทึกเสร็จเรียบร้อย")
+                If bSaved Then
+                    MessageBox.Show("บันทึกเสร็จเรียบร้อย")
+                Else
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                End If
                 cExecute.Close()
                 Master_.FoodShiftCase(ds, Me.da)
-                ' Leaves before the shared loop, which would otherwise look up FunctionCase
-                ' "01".."0g" for this customer instead of codes 25–38.
+                ' Leaves before the shared loop and its closing steps, which this case has
+                ' already done.
                 Exit Sub
             Case 120
                 Try
@@ -452,7 +461,7 @@ Public Class frmConfigCaseCal
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ2 วันหยุด','จ่ายเมื่อมีเวลาเข้า-ออก มากกว่าเท่ากับ',60,115 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ2 วันปกติ','จ่ายเมื่อมีเวลาเข้า-ออก มากกว่าเท่ากับ',60,115 ,'02')"
                 strSql(3) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ3 วันหยุด','หักเงินเมื่อไม่มีเวลาเข้า-ออก หรือมีเข้า-ออกน้อยกว่า (วันหยุดไม่หัก)',60,115 ,'03')"
-                g = 4
+                g = 3
                 CustomerCase = 115
             Case 135
                 Try
@@ -754,11 +763,9 @@ Public Class frmConfigCaseCal
             Case Else
 
         End Select
-        ' Inserts each default row only if no row for this customer already has FunctionCase equal
-        ' to the position formatted as two digits. For example, i = 3 checks '03'. The lookup is
-        ' by position, so it matches the row being inserted only where that row's own code equals
-        ' Format(i, "00"). Cases whose codes skip numbers, such as 51 with codes 11–16, are
-        ' checked against '04'…'09' instead.
+        ' Inserts each default row only if no row for this customer already has the FunctionCase
+        ' code that the row itself carries, taken from the quoted value at the end of its
+        ' statement.
         For i = 1 To g
             Try
                 ' Clears the previous lookup so Rows.Count reflects only this query. On the first
@@ -770,9 +777,8 @@ Public Class frmConfigCaseCal
             End Try
 
             ' Both values are quoted in the SQL. CustomerCase is compared as text, and the code is
-            ' padded to two digits to match how FunctionCase is stored, for example 7 becomes
-            ' '07'.
-            sqlStr = "SELECT TAM_FoodShiftCase.FunctionCase FROM  TAM_FoodShiftCase WHERE  CustomerCase ='" & CustomerCase & "'  and FunctionCase='" & Format(i, "00") & "'"
+            ' the row's own two-digit FunctionCase, for example '07'.
+            sqlStr = "SELECT TAM_FoodShiftCase.FunctionCase FROM  TAM_FoodShiftCase WHERE  CustomerCase ='" & CustomerCase & "'  and FunctionCase='" & strSql(i).Substring(strSql(i).Length - 4, 2) & "'"
             da.GetDataset(dt, sqlStr, "ck", False)
             ' Zero rows means the code is free for this customer. An existing row is left
             ' unchanged, so its values are not reset.
@@ -790,6 +796,7 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
                 End Try
             End If
         Next
