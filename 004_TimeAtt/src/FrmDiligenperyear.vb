@@ -305,8 +305,7 @@ Public Class FrmDiligenperyear
             vDiliMoney(6) = 0
             cExecute = New connExecute("")
             Try
-                ' If this delete fails it is rolled back, but the insert below still runs for the
-                ' same person.
+                ' If this delete fails it is rolled back and this person is skipped.
                 cmdsqlStr = "Delete TAP_DataChie  Where  personid= " & i("personid") & "  and   Period_ =" & nPeriod & " and   Year_=" & Val(txtYear.Text & "") & " and Month_ =1 "
                 cExecute.BeginTransaction()
                 cExecute.sqlStr = cmdsqlStr
@@ -316,6 +315,8 @@ Public Class FrmDiligenperyear
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MsgBox(ex.Message, 48)
+                Continue For
             End Try
             ' Month offset for the half: 0 for months 1–6, 6 for months 7–12. For example, ck1 = 3
             ' in the second half queries month 9.
@@ -452,20 +453,23 @@ Public Class FrmDiligenperyear
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim langSwitched As Boolean = False
         Try
             Dim frm As New frmExportProcess()
             ' Passes a copy of the grid table, so the export form works on its own rows. Errors
-            ' from the export are swallowed.
+            ' from the export are shown in a message.
             frm.ds_.Tables.Add(ds_Table.Tables("TAP_ TAP_DataChie").Copy)
             frm.gdxExport = gexPerson
             frm.StrToHeadFile = "การคิดเบี้ยขยันประจำปี"
             Call ckTE()
+            langSwitched = True
             frm.Old_DaTA_ = "Export Excel"
             frm.New_DaTA_ = Me.Name
             frm.ShowDialog()
-            Call ckTh()
         Catch ex As Exception
-
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then Call ckTh()
         End Try
 
     End Sub
