@@ -34,13 +34,13 @@ Public Class FrmLimitOTTDK
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = sender
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -206,6 +206,7 @@ Public Class FrmLimitOTTDK
         If MessageBox.Show(TMsg.คุณต้องตั้งค่าใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
             Exit Sub
         Else
+            If ds_Table.Tables("Person") Is Nothing Then Exit Sub
             For Each Rs As DataRow In ds_Table.Tables("Person").Rows
                 ' This changes every loaded row, including to an empty string when txtB is blank.
                 ' Nothing reaches the database until Button1 is pressed.
