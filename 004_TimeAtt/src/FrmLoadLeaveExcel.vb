@@ -35,7 +35,13 @@ Public Class FrmLoadLeaveExcel
                 R = New StreamReader(F, System.Text.Encoding.Default)
                 ' FileMode.Create empties the error file on every run. The TmpFileTime folder must
                 ' already exist.
-                F2 = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, FileShare.Read)
+                Try
+                    F2 = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, FileShare.Read)
+                Catch
+                    R.Close()
+                    F.Close()
+                    Throw
+                End Try
                 Dim W As New System.IO.StreamWriter(F2, System.Text.Encoding.Default)
                 Dim sline, sarr() As String
 
