@@ -53,8 +53,8 @@ Public Class FrmLoadLeaveExcelMicro
     Sub ImportLeave(FileN As String)
         Dim OpenDirect As String
         Dim dsTemp As DataSet, TotFound As Double = 0
-        Dim myImportFile As System.IO.FileStream
-        Dim mySr As System.IO.StreamReader
+        Dim myImportFile As System.IO.FileStream = Nothing
+        Dim mySr As System.IO.StreamReader = Nothing
         Dim mySrError As System.IO.FileStream
         Dim mySw As System.IO.StreamWriter
 
@@ -81,6 +81,7 @@ Public Class FrmLoadLeaveExcelMicro
         mySrError = New System.IO.FileStream(ErrorFile, IO.FileMode.Create _
                                  , IO.FileAccess.Write, IO.FileShare.Read)
         mySw = New System.IO.StreamWriter(mySrError)
+        Try
         myImportFile = New System.IO.FileStream(FileN, IO.FileMode.Open _
                                  , IO.FileAccess.Read)
         mySr = New System.IO.StreamReader(myImportFile, System.Text.Encoding.Default)
@@ -248,11 +249,13 @@ SkipImport:
 
 
         Loop
+        Finally
         mySw.Close()
         mySrError.Close()
 
-        mySr.Close()
-        myImportFile.Close()
+        If mySr IsNot Nothing Then mySr.Close()
+        If myImportFile IsNot Nothing Then myImportFile.Close()
+        End Try
         XtraProgressBar1.BarValue = 100
         xgp1.Visible = False
         xgp2.Visible = False
@@ -276,8 +279,8 @@ SkipImport:
     End Sub
     ''' <summary>
     ''' Batch mode imports every file in PathImportLeave, copies it to BkupData with a timestamp
-    ''' prefix, and then deletes it. Each step has its own Try, so the next step and the next file
-    ''' still run after a failure. The process ends when the loop finishes.
+    ''' prefix, and then deletes it. Each step has its own Try; a failed import or copy keeps the
+    ''' file and moves on to the next one. The process ends when the loop finishes.
     ''' </summary>
     Sub ProcessAuto()
         LoadRegisty(False)
@@ -306,12 +309,12 @@ SkipImport:
                 Try
                     ImportLeave(archivo.FullName)
                 Catch ex As Exception
-
+                    Continue For
                 End Try
                 Try
                     System.IO.File.Copy(archivo.FullName, PathImportLeave & "\BkupData\" & Now.ToString("yyyy-MM-dd HHmmss") & "-" & archivo.Name)
                 Catch ex As Exception
-
+                    Continue For
                 End Try
 
                 Try
