@@ -48,6 +48,7 @@ Public Class FrmLoadShutExcelMicro
         ErrorFile = Application.StartupPath & "\tmpImportLeave\" & Format(Now, "ddMMyyyy-HHmmsstt") & ".txt"
         fs = New FileStream(ErrorFile, System.IO.FileMode.Create, System.IO.FileAccess.Write, FileShare.Read)
         sr = New StreamWriter(fs)
+        Try
         dta_Table = New DataTable
 
         Using workbook = New XLWorkbook(FileN)
@@ -115,7 +116,7 @@ Public Class FrmLoadShutExcelMicro
                     End If
 
                 Catch ex As Exception
-                    sr.WriteLine(sMsg + "+++++++++++  Error + +++  " + sqlStr)
+                    sr.WriteLine(sMsg + "+++++++++++  Error + +++  " + ex.Message + " +++  " + sqlStr)
                     GoTo ContinueFor
                 End Try
                 Try
@@ -176,8 +177,10 @@ ContinueFor:
 
         Next
 
+        Finally
         sr.Close()
         fs.Close()
+        End Try
         XtraProgressBar1.BarValue = 100
         xgp1.Visible = False
         xgp2.Visible = False
