@@ -20,6 +20,7 @@ Public Class FrmMoveSummerKE
             Dim tam_file As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
 
             Dim sr As New StreamReader(tam_file)
+            Try
             ' Create empties importError.txt each run. The TmpFileTime folder must already exist.
             Dim fs As System.IO.FileStream = New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", _
                 System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
@@ -54,6 +55,7 @@ Public Class FrmMoveSummerKE
                         ' A failed row, including one with fewer than four fields, is rolled back
                         ' and the loop goes on.
                         cExecute.Rollback()
+                        mystr.WriteLine(lineStr & " : " & ex.Message)
 
                     End Try
                 End If
@@ -61,10 +63,12 @@ Public Class FrmMoveSummerKE
             Loop
             mystr.Close()
             fs.Close()
-            sr.Close()
-            tam_file.Close()
+            Finally
+                sr.Close()
+                tam_file.Close()
+            End Try
+            MsgBox(" โอนข้อมูลเสร็จเรียบร้อย  ")
         End If
-        MsgBox(" โอนข้อมูลเสร็จเรียบร้อย  ")
 
     End Sub
 
