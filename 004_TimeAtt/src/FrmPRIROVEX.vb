@@ -52,9 +52,10 @@ Public Class FrmPRIROVEX
         FileSystem.Reset()
         sqlStr = "SELECT  * FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company & "  "
         da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
-        ' Reads the row at the current binding position, which is -1 and throws when the company
-        ' has no setup row.
-        ConVText_Show(ds_Navigation.Tables("Navigation").Rows(Me.BindingContext(ds_Navigation, "Navigation").Position))
+        ' Reads the row at the current binding position when the company has a setup row.
+        If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
+            ConVText_Show(ds_Navigation.Tables("Navigation").Rows(Me.BindingContext(ds_Navigation, "Navigation").Position))
+        End If
     End Sub
     Sub ConVText_Show(ByVal dr As DataRow)
 
@@ -86,6 +87,7 @@ Public Class FrmPRIROVEX
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            Return True
 
         Catch ex As Exception
             cExecute.Rollback()
@@ -107,6 +109,7 @@ Public Class FrmPRIROVEX
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            Return True
 
         Catch ex As Exception
             cExecute.Rollback()
@@ -115,15 +118,16 @@ Public Class FrmPRIROVEX
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
+        Dim saved As Boolean = False
         Select Case Case_Process
             Case 4, 6, 7
-                Data_SaveEdit(LoginTime.ID_Company)
+                If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then saved = Data_SaveEdit(ds_Navigation.Tables("Navigation").Rows(0)("ID_SetUpCompany").ToString())
             Case 5
-                Data_SaveEdit2(LoginTime.ID_Company)
+                If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then saved = Data_SaveEdit2(ds_Navigation.Tables("Navigation").Rows(0)("ID_SetUpCompany").ToString())
         End Select
 
         ' Save errors are caught and rolled back inside the save functions, so this message
-        ' appears either way.
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ)
+        ' appears only when the save succeeded.
+        If saved Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ)
     End Sub
 End Class
