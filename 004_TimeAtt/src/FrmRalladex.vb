@@ -79,7 +79,11 @@ Public Class FrmRalladex
                 End Try
 
 
-                ' A line without a comma has no second field and throws here, outside any Try.
+                ' A line without a comma has no second field and is copied to the error file.
+                If str.Length < 2 Then
+                    writer.WriteLine(sLine)
+                    GoTo seterror
+                End If
                 ' Example on an 8-hour day: 12.5 becomes 1250, then 12 days and 50 hundredths;
                 ' 50/100*480 = 240 minutes, which is 4 h 0 m.
                 dblConvServenandEighty(1) = (Val(str(1))) * 100
@@ -109,15 +113,14 @@ seterror:
             fw.Close()
             sr.Close()
             fs.Close()
-        End If
 
-        ' This also runs when the dialog is cancelled, so a non-empty error file from an earlier
-        ' run opens again.
-        Dim ff As New FileInfo(Application.StartupPath & "\TmpFileTime\" & "importError.txt")
-        If ff.Exists AndAlso ff.Length > 0 Then
-            System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\" & "importError.txt")
+            ' This runs only after an import, so the error file shown lists lines from this run.
+            Dim ff As New FileInfo(Application.StartupPath & "\TmpFileTime\" & "importError.txt")
+            If ff.Exists AndAlso ff.Length > 0 Then
+                System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\" & "importError.txt")
+            End If
+            MsgBox(TMsg.โอนข้อมูลเสร็จเรียบร้อย)
         End If
-        MsgBox(TMsg.โอนข้อมูลเสร็จเรียบร้อย)
     End Sub
 
     ''' <summary>
