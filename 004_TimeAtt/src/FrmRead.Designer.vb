@@ -159,7 +159,7 @@ Partial Class FrmRead
         Me.gex.LayoutData = "<GridEXLayoutData><RootTable><Columns Collection=""true""><Column0 ID=""Column1""><Caption>ชื่อผู้ใช้ระบบ</Caption>" & _
             "<DataMember>ID_User</DataMember><EditType>MultiColumnCombo</EditType><Key>Column1</Key><Position>0</Position>" & _
             "<Width>74</Width><DropDownIndex>0</DropDownIndex></Column0><Column1 ID=""Column2""><Caption>วันที่เพิ่มข้อมูล</Caption>" & _
-            "<DataMember>Date_</DataMember><FormatString>dd/mmm/yyyy</FormatString><Key>Column2</Key><Position>1</Position>" & _
+            "<DataMember>Date_</DataMember><FormatString>dd/MMM/yyyy</FormatString><Key>Column2</Key><Position>1</Position>" & _
             "<Width>70</Width></Column1><Column2 ID=""Column3""><Caption>หมายเหตุ</Caption><DataMember>Note_</DataMember>" & _
             "<Key>Column3</Key><Position>2</Position><Width>277</Width></Column2><Column3 ID=""Column6""><ColumnType>Image</ColumnType>" & _
             "<EditType>NoEdit</EditType><Image><TransparencyData>AAAAAAAAAAAAAAAAAAAAAAAAAAAA////////AAAAAAAAAAD/////////////AAAAAAD///////////////8AAAAA////////////////AAAA//////////////////8AAP//////////////////AAD//////////////////wAA//////////////////8AAP//////////////////AAD//////////////////wAAAP////////////////8AAAD///////////////8AAAAAAP////////////8AAAAAAAD/////////////AAAAAAAAAP//////////AAAAAA==</TransparencyData>" & _
