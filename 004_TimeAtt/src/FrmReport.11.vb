@@ -143,8 +143,9 @@ Partial Public Class FrmReport
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch e As Exception
-                ' A failed insert is rolled back and swallowed. The update below still runs.
+                ' A failed insert is rolled back and the error is passed on to the caller.
                 cExecute.Rollback()
+                Throw
             End Try
         End If
         C = ""
