@@ -27,8 +27,8 @@ Partial Public Class FrmReport
         da_Table.GetDataset(ds_Table, sqlStr, "CK", False)
 
         ' The key row is inserted only when it is missing, so the update below always has a row to
-        ' change. If the insert fails, it is rolled back and the error is swallowed; the update
-        ' then changes zero rows.
+        ' change. If the insert fails, it is rolled back and the error is passed to the caller
+        ' before the update runs.
         If ds_Table.Tables("Ck").Rows.Count <= 0 Then
             Try
                 cExecute = New connExecute("")
@@ -41,6 +41,7 @@ Partial Public Class FrmReport
                 Call cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
         End If
         ' The update is outside any Try, so its errors reach the caller without a rollback.
@@ -301,8 +302,8 @@ Partial Public Class FrmReport
                 Val1 = Val1 + Val(ds_Table.Tables("P").Rows(0)("L3M") & "")
 
             End If
-            ' Each person is inserted in a separate transaction. A failed insert is rolled back
-            ' and skipped, and the loop goes on, so that person is missing from the report.
+            ' Each person is inserted in a separate transaction. A failed insert is rolled back,
+            ' the connection is closed and the error is passed to the caller, which stops the report.
             Try
                 cExecute = New connExecute("")
                 Call cExecute.BeginTransaction()
@@ -326,8 +327,9 @@ Partial Public Class FrmReport
                 Call cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
-            ' The connection is closed after every person, including after a rollback.
+            ' The connection is closed after every person saved; Rollback above closes it itself.
             cExecute.Close()
         Next
 
