@@ -95,7 +95,7 @@ Partial Public Class FrmReport
                 LeaveC = LeaveC + Val(DvLeave(0)("LeaveH") & "") * 60
                 LeaveC = LeaveC + Val(DvLeave(0)("LeaveM") & "")
             End If
-            DvLeave.RowFilter = "Leave_Level='" & Rs_Data("LeaveLevel") & "'and " _
+            DvLeave.RowFilter = "  Leave_Level= " & Val(Rs_Data("LeaveLevel") & "") & " and " _
                                 & "ID_Leave=3"
             If DvLeave.Count > 0 Then
                 L_Leave = Val(DvLeave(0)("LeaveD") & "") * HperDS
