@@ -175,7 +175,7 @@ Partial Public Class FrmReport
             If Lstr = "" Then
                 Lstr = " TAP_OTNormal.StatusDel=0     "
             Else
-                Lstr &= " and  TAP_OTNormal.StatusDel=0     "
+                Lstr = " (" & Lstr & ") and  TAP_OTNormal.StatusDel=0     "
             End If
         End If
 
@@ -195,7 +195,7 @@ Partial Public Class FrmReport
             End If
         End If
 
-        sqlStr2 &= " and  (TAP_OTNormal.OT_Date  Between  '" & ConvertDate(ccb1.Value) & "' and '" & ConvertDate(ccb1.Value.AddDays(1)) & "' )"
+        sqlStr2 &= " and  (TAP_OTNormal.OT_Date >= '" & ConvertDate(ccb1.Value) & "' and TAP_OTNormal.OT_Date < '" & ConvertDate(ccb2.Value.AddDays(1)) & "' )"
 
         sqlStr2 &= "  Order by  OT_Date,TAM_JobOT.Job_Name,PNM_Cmb2.Cmb2NameT "
         Reader = da_Table.GetDataTable(sqlStr2, "table1", Nothing)
@@ -291,7 +291,7 @@ Partial Public Class FrmReport
             If Lstr = "" Then
                 Lstr = " TAP_OTNormal.StatusDel=0     "
             Else
-                Lstr &= " and  TAP_OTNormal.StatusDel=0     "
+                Lstr = " (" & Lstr & ") and  TAP_OTNormal.StatusDel=0     "
             End If
         End If
 
@@ -309,7 +309,7 @@ Partial Public Class FrmReport
             End If
         End If
 
-        sqlStr2 &= " and  (TAP_OTNormal.OT_Date  Between  '" & ConvertDate(ccb1.Value) & "' and '" & ConvertDate(ccb1.Value.AddDays(1)) & "' )"
+        sqlStr2 &= " and  (TAP_OTNormal.OT_Date >= '" & ConvertDate(ccb1.Value) & "' and TAP_OTNormal.OT_Date < '" & ConvertDate(ccb2.Value.AddDays(1)) & "' )"
 
         ' Rows are grouped by department and then ordered by first name.
         sqlStr2 &= "  Order by  PNM_Cmb2.Cmb2NameT , PNT_Person.FnameT  "
