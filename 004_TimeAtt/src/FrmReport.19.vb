@@ -21,16 +21,20 @@ Partial Public Class FrmReport
         End If
 
         cExecute = New connExecute("")
-        cExecute.BeginTransaction()
-        ' Only rows tagged with Com_name are removed, so rows stored under other Com values stay
-        ' in place.
-        cmdsqlStr = "Delete From Tmp_Report  Where Com = ? "
-        cExecute.sqlStr = cmdsqlStr
-        cExecute.cmdConnection()
-        cExecute.sqlParameter_Value("@P1", "NV", Com_name)
-        cExecute.Transaction()
-        cExecute.ExecuteNonQuery()
-        cExecute.Commit()
+        Try
+            cExecute.BeginTransaction()
+            ' Only rows tagged with Com_name are removed, so rows stored under other Com values stay
+            ' in place.
+            cmdsqlStr = "Delete From Tmp_Report  Where Com = ? "
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@P1", "NV", Com_name)
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
+            cExecute.Commit()
+        Finally
+            cExecute.Close()
+        End Try
 
         Dim tam As Integer() = New Integer(2) {}
         Dim incD As Integer() = New Integer(3) {}
@@ -244,6 +248,8 @@ Partial Public Class FrmReport
 
         ' When MccMonthI1 is empty and rpt_Name is "Lanvobex3", no rows are updated.
         If MccMonthI1.Text = "" And rpt_Name = "Lanvobex3" Then
+            xgp1.Visible = False
+            xgp2.Visible = False
         Else
 
             cExecute = New connExecute("")
@@ -264,6 +270,7 @@ Partial Public Class FrmReport
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MsgBox(ex.Message)
                 End Try
 
 
@@ -280,6 +287,7 @@ Partial Public Class FrmReport
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MsgBox(ex.Message)
                 End Try
 
 
@@ -316,6 +324,7 @@ Partial Public Class FrmReport
                             cExecute.Commit()
                         Catch ex As Exception
                             cExecute.Rollback()
+                            MsgBox(ex.Message)
                         End Try
                     Next
                 End If
