@@ -57,8 +57,8 @@ Partial Public Class FrmReport
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
             ' Only rows tagged with this Com_name are removed, so reports built on other computers
-            ' stay in the table. If the delete fails it is rolled back and the report is still
-            ' built and inserted.
+            ' stay in the table. If the delete fails it is rolled back and the error is passed
+            ' to the caller, so no report is built or inserted.
             cmdsqlStr = " Delete From TAP_tmppointReport Where  Com ='" & Com_name & "'"
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -67,6 +67,7 @@ Partial Public Class FrmReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
 
         Dt_ = New DataTable
@@ -364,6 +365,7 @@ Partial Public Class FrmReport
         XtraProgressBar1.TextBegin = "กำลังเตรียมข้อมูล"
         '_______________________________Save into Tab.TAP_tmppointReport-----------------
         Dim sqlConn As SqlConnection = New SqlConnection(sqlcon)
+        Try
         ' The bulk copy uses its own connection and runs outside the transaction that cleared the
         ' old rows.
         sqlConn.Open()
@@ -388,6 +390,9 @@ Partial Public Class FrmReport
         bulkCopy.ColumnMappings.Add("Tpoint", "Tpoint")
         bulkCopy.WriteToServer(Dt_)
         bulkCopy.Close()
+        Finally
+            sqlConn.Close()
+        End Try
 
         xgp1.Visible = False
         xgp2.Visible = False
