@@ -260,13 +260,15 @@ Partial Public Class FrmReport
 
         '**************************save to SQL'
         Dim con1 As New SqlClient.SqlConnection(sqlcon)
+        Dim CopySQL As SqlClient.SqlBulkCopy = Nothing
+        Try
         con1.Open()
         ' The staging table is emptied before the copy. If the copy then throws, the truncate is
         ' not undone.
         Dim com1 As New SqlClient.SqlCommand("truncate table  TmpCostACC ", con1)
         com1.ExecuteNonQuery()
 
-        Dim CopySQL As New SqlClient.SqlBulkCopy(con1)
+        CopySQL = New SqlClient.SqlBulkCopy(con1)
 
         ' Rows are sent to the server 1000 at a time.
         CopySQL.BatchSize = 1000
@@ -315,8 +317,10 @@ Partial Public Class FrmReport
 
 
         CopySQL.WriteToServer(xTable)
-        CopySQL.Close()
-        con1.Close()
+        Finally
+            If CopySQL IsNot Nothing Then CopySQL.Close()
+            con1.Close()
+        End Try
 
         ' Reached only when the copy finishes. An exception before this leaves both panels
         ' visible.
