@@ -154,7 +154,7 @@ Partial Public Class FrmReport
                 ' Transfer rows. Example: home group 3 and 8 WorkH for group 5 give type 1 (Group1
                 ' 3, +8), type 2 (Group1 3, -8) and type 3 (Group1 5, +8). Summed by Group1, group
                 ' 3 nets 0 and group 5 gets 8.
-                If row!Cmb4ID <> row2!TAM_GroupProduct1ID Then
+                If Not IsDBNull(row!Cmb4ID) AndAlso Not IsDBNull(row2!TAM_GroupProduct1ID) AndAlso row!Cmb4ID <> row2!TAM_GroupProduct1ID Then
                     rowTas = dtTas.NewRow
 
                     rowTas("PersonID") = row("PersonID")
