@@ -130,6 +130,7 @@ Partial Public Class FrmReport
                         ' slot empty but still uses it up.
                         iT = 3
                         For Each str_M As String In ar_Mem
+                            If iT > UBound(dTimeBooking) Then Exit For
                             Dim dtN As Date
                             Dim cinfo As New System.Globalization.DateTimeFormatInfo()
                             cinfo.FullDateTimePattern = "yyyy-MM-ddTHH:mm:ss"
@@ -233,11 +234,12 @@ Partial Public Class FrmReport
         Next
         ' All rows are built in memory first. The table is truncated only after the loop finishes
         ' and is then fully replaced.
-        Dim oledbConn As SqlConnection = New SqlConnection(sqlcon)
+        Using oledbConn As SqlConnection = New SqlConnection(sqlcon)
         oledbConn.Open()
-        Dim cmd As SqlCommand = New SqlCommand("truncate table  Tmp_TimeAudit", oledbConn)
+        Using cmd As SqlCommand = New SqlCommand("truncate table  Tmp_TimeAudit", oledbConn)
         cmd.ExecuteNonQuery()
-        Dim bulkCopy As SqlBulkCopy = New SqlBulkCopy(oledbConn)
+        End Using
+        Using bulkCopy As SqlBulkCopy = New SqlBulkCopy(oledbConn)
         bulkCopy.BatchSize = 1000
         bulkCopy.NotifyAfter = 10000
         bulkCopy.DestinationTableName = "Tmp_TimeAudit"
@@ -259,7 +261,9 @@ Partial Public Class FrmReport
 
         bulkCopy.WriteToServer(tb_Rep)
         bulkCopy.Close()
+        End Using
         oledbConn.Close()
+        End Using
 
 
         xgp1.Visible = False : xgp2.Visible = False
@@ -424,11 +428,12 @@ Partial Public Class FrmReport
 
 
         Next
-        Dim oledbConn As SqlConnection = New SqlConnection(sqlcon)
+        Using oledbConn As SqlConnection = New SqlConnection(sqlcon)
         oledbConn.Open()
-        Dim cmd As SqlCommand = New SqlCommand("truncate table  Tmp_TimeAudit", oledbConn)
+        Using cmd As SqlCommand = New SqlCommand("truncate table  Tmp_TimeAudit", oledbConn)
         cmd.ExecuteNonQuery()
-        Dim bulkCopy As SqlBulkCopy = New SqlBulkCopy(oledbConn)
+        End Using
+        Using bulkCopy As SqlBulkCopy = New SqlBulkCopy(oledbConn)
         bulkCopy.BatchSize = 1000
         bulkCopy.NotifyAfter = 10000
         bulkCopy.DestinationTableName = "Tmp_TimeAudit"
@@ -449,7 +454,9 @@ Partial Public Class FrmReport
 
         bulkCopy.WriteToServer(tb_Rep)
         bulkCopy.Close()
+        End Using
         oledbConn.Close()
+        End Using
 
 
         xgp1.Visible = False : xgp2.Visible = False
