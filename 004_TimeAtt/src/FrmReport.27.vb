@@ -137,12 +137,12 @@ Partial Public Class FrmReport
                 End Try
 
 
-                newRow9.Item("OT1H") = Trim(ZRow1("OTH1") & "")
-                newRow9.Item("OT2H") = Trim(ZRow1("OTH2") & "")
-                newRow9.Item("OT3H") = Trim(ZRow1("OTH3") & "")
-                newRow9.Item("OT4H") = Trim(ZRow1("OTH4") & "")
-                newRow9.Item("OT5H") = Trim(ZRow1("OTH5") & "")
-                newRow9.Item("OT6H") = Trim(ZRow1("OTH6") & "")
+                newRow9.Item("OT1H") = OtHourValue(ZRow1("OTH1"))
+                newRow9.Item("OT2H") = OtHourValue(ZRow1("OTH2"))
+                newRow9.Item("OT3H") = OtHourValue(ZRow1("OTH3"))
+                newRow9.Item("OT4H") = OtHourValue(ZRow1("OTH4"))
+                newRow9.Item("OT5H") = OtHourValue(ZRow1("OTH5"))
+                newRow9.Item("OT6H") = OtHourValue(ZRow1("OTH6"))
 
 
                 ' A row that cannot be added is skipped and the loop goes on to the next shift.
@@ -185,12 +185,12 @@ Partial Public Class FrmReport
                     End Try
 
 
-                    newRow9.Item("OT1H") = Trim(ZRow1("OTH1") & "")
-                    newRow9.Item("OT2H") = Trim(ZRow1("OTH2") & "")
-                    newRow9.Item("OT3H") = Trim(ZRow1("OTH3") & "")
-                    newRow9.Item("OT4H") = Trim(ZRow1("OTH4") & "")
-                    newRow9.Item("OT5H") = Trim(ZRow1("OTH5") & "")
-                    newRow9.Item("OT6H") = Trim(ZRow1("OTH6") & "")
+                    newRow9.Item("OT1H") = OtHourValue(ZRow1("OTH1"))
+                    newRow9.Item("OT2H") = OtHourValue(ZRow1("OTH2"))
+                    newRow9.Item("OT3H") = OtHourValue(ZRow1("OTH3"))
+                    newRow9.Item("OT4H") = OtHourValue(ZRow1("OTH4"))
+                    newRow9.Item("OT5H") = OtHourValue(ZRow1("OTH5"))
+                    newRow9.Item("OT6H") = OtHourValue(ZRow1("OTH6"))
                     Try
                         TmpCostACC.Rows.Add(newRow9)
                     Catch ex1 As Exception
@@ -227,12 +227,12 @@ Partial Public Class FrmReport
                     End Try
 
 
-                    newRow9.Item("OT1H") = Trim(ZRow1("OTH1") & "")
-                    newRow9.Item("OT2H") = Trim(ZRow1("OTH2") & "")
-                    newRow9.Item("OT3H") = Trim(ZRow1("OTH3") & "")
-                    newRow9.Item("OT4H") = Trim(ZRow1("OTH4") & "")
-                    newRow9.Item("OT5H") = Trim(ZRow1("OTH5") & "")
-                    newRow9.Item("OT6H") = Trim(ZRow1("OTH6") & "")
+                    newRow9.Item("OT1H") = OtHourValue(ZRow1("OTH1"))
+                    newRow9.Item("OT2H") = OtHourValue(ZRow1("OTH2"))
+                    newRow9.Item("OT3H") = OtHourValue(ZRow1("OTH3"))
+                    newRow9.Item("OT4H") = OtHourValue(ZRow1("OTH4"))
+                    newRow9.Item("OT5H") = OtHourValue(ZRow1("OTH5"))
+                    newRow9.Item("OT6H") = OtHourValue(ZRow1("OTH6"))
                     Try
                         TmpCostACC.Rows.Add(newRow9)
                     Catch ex1 As Exception
@@ -265,13 +265,13 @@ Partial Public Class FrmReport
         xgp2.Visible = False
 
 
-        Dim TmpConn9 As New SqlConnection(sqlcon)
+        Using TmpConn9 As New SqlConnection(sqlcon)
         TmpConn9.Open()
         ' The whole table is emptied first, so after the load it holds only this run's rows.
         Dim strDeleteTmp As New SqlCommand("truncate table  TmpCostACC ", TmpConn9)
         strDeleteTmp.ExecuteNonQuery()
 
-        Dim bulkTmpCostACC As New SqlBulkCopy(TmpConn9)
+        Using bulkTmpCostACC As New SqlBulkCopy(TmpConn9)
 
         ' Rows are sent to the server 1000 at a time.
         bulkTmpCostACC.BatchSize = 1000
@@ -298,9 +298,17 @@ Partial Public Class FrmReport
 
         bulkTmpCostACC.WriteToServer(TmpCostACC)
         bulkTmpCostACC.Close()
+        End Using
         TmpConn9.Close()
+        End Using
 
     End Sub
+
+    Private Function OtHourValue(ByVal v As Object) As Object
+        Dim s As String = Trim(v & "")
+        If s = "" Then Return DBNull.Value
+        Return s
+    End Function
 
 
 End Class
