@@ -237,15 +237,17 @@ Partial Public Class FrmReport
         Next
 
         Dim dbc As New SqlClient.SqlConnection(sqlcon)
+        Dim xdata As SqlClient.SqlCommand = Nothing
+        Dim cp As SqlClient.SqlBulkCopy = Nothing
 
-
+        Try
         dbc.Open()
         ' Truncating first means TmpCostACC holds only the rows from this run.
-        Dim xdata As New SqlClient.SqlCommand("truncate table  TmpCostACC ", dbc)
+        xdata = New SqlClient.SqlCommand("truncate table  TmpCostACC ", dbc)
         xdata.ExecuteNonQuery()
 
 
-        Dim cp As New SqlClient.SqlBulkCopy(dbc)
+        cp = New SqlClient.SqlBulkCopy(dbc)
         cp.BatchSize = 1000
         cp.NotifyAfter = 10000
         cp.DestinationTableName = "TmpCostACC"
@@ -269,8 +271,11 @@ Partial Public Class FrmReport
         cp.ColumnMappings.Add("Work_TimeTotal", "Work_TimeTotal")
 
         cp.WriteToServer(dtr)
-        cp.Close()
-        dbc.Close()
+        Finally
+            If cp IsNot Nothing Then cp.Close()
+            If xdata IsNot Nothing Then xdata.Dispose()
+            dbc.Close()
+        End Try
 
 
         xgp1.Visible = False
@@ -365,8 +370,9 @@ Partial Public Class FrmReport
 
             Catch ex As Exception
                 ' Each group is updated in its own transaction. A failure rolls back only that
-                ' group, and the loop moves on to the next one.
+                ' group, the error is shown, and the loop moves on to the next one.
                 cExecute.Rollback()
+                MsgBox(ex.Message)
             End Try
             cExecute.Close()
         Next
