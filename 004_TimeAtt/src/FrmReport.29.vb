@@ -133,9 +133,10 @@ Partial Public Class FrmReport
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-                ' A failed insert is rolled back and skipped without any message. The loop goes on
+                ' A failed insert is rolled back and its error is shown. The loop goes on
                 ' with the next employee.
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
             numAll(1) = numAll(1) + 1
@@ -167,7 +168,7 @@ Partial Public Class FrmReport
     ''' <summary>
     ''' Opens the latest Timeprocess document. It takes the first TMP_RptWorkplaze row with
     ''' RPT_StatusSend = 1, needs a send number in lblNum, converts the month name to two digits and
-    ''' passes both to workplacePDF. Any exception is swallowed.
+    ''' passes both to workplacePDF. Any exception is shown in a message.
     ''' </summary>
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Try
@@ -225,7 +226,7 @@ Partial Public Class FrmReport
                 workplacePDF(RPT_ID, RPT_Code, WP_path, dest, strMonthto_)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -357,8 +358,8 @@ Partial Public Class FrmReport
                         Try
                             ' The database delete runs before the file delete. If the FTP call
                             ' fails afterwards, the rows are already gone and only a warning is
-                            ' shown. If the database delete fails, it is rolled back silently and
-                            ' the FTP delete is still attempted.
+                            ' shown. If the database delete fails, it is rolled back, the error is
+                            ' shown and nothing else is done.
                             cExecute = New connExecute("")
                             cExecute.BeginTransaction()
                             cmdsqlStr = " delete from  TMP_PayrollWorkplaze where WP_NumSend = " & Val(lblNum.Text) & " and RPT_ID =" & RPT_ID & " and WP_Status = 'SND' and WP_Year ='" & ccmYear.Text.Replace("'", "''") & "' and WP_Month='" & strMonthto_ & "' and WP_Period ='" & Trim(ccmPeriod.Text.PadLeft(2, "0")).Replace("'", "''") & "' and  WP_Company  = " & LoginTime.ID_Company & ""
@@ -369,6 +370,8 @@ Partial Public Class FrmReport
                             cExecute.Commit()
                         Catch ex As Exception
                             cExecute.Rollback()
+                            MessageBox.Show(ex.Message, "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
                         End Try
                         '//---------------------------------FTP------------------------------------
                         Dim dest As String = "", requestFTP As FtpWebRequest, responseFTP As FtpWebResponse
@@ -402,10 +405,11 @@ Partial Public Class FrmReport
                         ' left, MAX returns NULL, and & "" with Val turns that into 0.
                         sqlstr = "select  max (WP_NumSend) as Num from TMP_PayrollWorkplaze where RPT_ID =" & RPT_ID & " and WP_Status = 'SND' and WP_Year ='" & ccmYear.Text.Replace("'", "''") & "' and WP_Month='" & strMonthto_ & "' and WP_Period ='" & Trim(ccmPeriod.Text.PadLeft(2, "0")).Replace("'", "''") & "' and  WP_Company  = " & LoginTime.ID_Company & ""
                         da_wp.GetDataset(ds_wp, sqlstr, "Num", False)
+                        num = Val(lblNum.Text)
                         lblNum.Text = Val(ds_wp.Tables("Num").Rows(0)("Num") & "")
                         ' The log key is year, two-digit month and two-digit period, then "_" and
-                        ' the send number. That number is the one lblNum holds after the deletion.
-                        UpdateLogfile("ลบไฟล์ TimeProcess", "", "ปีเดือนงวด_ครั้งที่ : " & ccbYear.Text & "" & strMonthto_ & "" & Trim(ccmPeriod.Text.PadLeft(2, "0")) & "_" & lblNum.Text & "", "")
+                        ' the send number. That number is the one that was deleted.
+                        UpdateLogfile("ลบไฟล์ TimeProcess", "", "ปีเดือนงวด_ครั้งที่ : " & ccbYear.Text & "" & strMonthto_ & "" & Trim(ccmPeriod.Text.PadLeft(2, "0")) & "_" & num & "", "")
                         '//-------------------------------end Write Log------------------------------------
                         MessageBox.Show("ลบข้อมูลสำเร็จ", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.None)
                     Else
@@ -417,7 +421,7 @@ Partial Public Class FrmReport
 
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
