@@ -215,7 +215,7 @@ Partial Public Class FrmReport
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
-
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
             Try
@@ -237,7 +237,7 @@ Partial Public Class FrmReport
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
-
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
             Try
@@ -259,7 +259,7 @@ Partial Public Class FrmReport
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
-
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
@@ -273,6 +273,7 @@ Partial Public Class FrmReport
             Me.Height += 50
             Me.Width += 110
         End If
+        g.Dispose()
 
     End Sub
 
