@@ -219,6 +219,8 @@ Partial Public Class FrmReport
             ' created.
             Cms_ = mRpt.ExportToStream(ExportFormatType.PortableDocFormat)
             bytes = Cms_.ToArray
+            mRpt.Close()
+            mRpt.Dispose()
 
             Dim D As String = ""
             newDocumentID = Guid.NewGuid
@@ -228,14 +230,14 @@ Partial Public Class FrmReport
             ' upper-case GUID. For example, period "1" becomes "01" and lblNum "2" adds "3", so
             ' the name ends in "013_" followed by the GUID. The GUID keeps names unique across
             ' repeated sends.
-            pathServer = "" & DirectorySub & "/" & ccbYear.Text & txtmonth & Trim(ccmPeriod.Text.PadLeft(2, "0")) & (CDbl(lblNum.Text) + 1) & "_" & D & ".pdf"
+            pathServer = "" & DirectorySub & "/" & ccmYear.Text & txtmonth & Trim(ccmPeriod.Text.PadLeft(2, "0")) & (CDbl(lblNum.Text) + 1) & "_" & D & ".pdf"
             ' This path has the same folder layout and file name as the upload, but under
             ' txtSpath. It is the path stored in RPT_PathAttach.
             pathServer1 = "" & txtSpath & "" & DirectoryCom & "/" & txtRPT_Code & "/" & ccmYear.Text & txtmonth & Trim(ccmPeriod.Text.PadLeft(2, "0")) & (CDbl(lblNum.Text) + 1) & "_" & D & ".pdf"
 
             Creq = FtpWebRequest.Create(pathServer)
             Creq.Proxy = Nothing
-            Creq.UseBinary = False
+            Creq.UseBinary = True
             Creq.UsePassive = False
             Creq.KeepAlive = False
             Creq.Method = WebRequestMethods.Ftp.UploadFile
@@ -299,7 +301,7 @@ Partial Public Class FrmReport
                     ' one more.
                     lblNum.Text = Val(ds_wp.Tables("Num").Rows(0).Item("Num") & "")
 
-                    UpdateLogfile("ส่งออก PDF Timeprocess", "", "ปีเดือนงวด_ครั้งที่ : " & ccmYear.Text & mccMonth.Value & ccmPeriod.Text & "_" & CDbl(lblNum.Text) + 1, "")
+                    UpdateLogfile("ส่งออก PDF Timeprocess", "", "ปีเดือนงวด_ครั้งที่ : " & ccmYear.Text & mccMonth.Value & ccmPeriod.Text & "_" & CDbl(lblNum.Text), "")
 
                     MessageBox.Show("ส่งออก PDF Timeprocess เรียบร้อย ", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.None)
                 Catch ex As Exception

@@ -53,6 +53,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub Refresh()
         End Sub
 
+        ''' <summary>Closes the report: the document holds no report file any more.</summary>
+        Public Sub Close()
+            _fileName = ""
+        End Sub
+
         ''' <summary>What the document holds, line by line, as the viewer and an export show it.</summary>
         Friend Function Describe() As List(Of String)
             Dim lines As New List(Of String)
