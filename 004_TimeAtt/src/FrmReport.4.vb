@@ -64,7 +64,7 @@ Partial Public Class FrmReport
         ds_T.Tables.Add(ds_.Tables("TmpSelect").Copy)
         ' The schema goes to its own file so loading can restore column types before the data.
         ds_T.WriteXmlSchema(Application.StartupPath + "\TmpSelectReport\" & FileName & "S.xml")
-        ds_T.WriteXml(Application.StartupPath + "\TmpSelectReport" & FileName & "T.xml")
+        ds_T.WriteXml(Application.StartupPath + "\TmpSelectReport\" & FileName & "T.xml")
 
     End Sub
     Public Sub LoadCaseRunReport(ByVal FileName As String)
@@ -84,7 +84,7 @@ Partial Public Class FrmReport
         Try
             ds_.ReadXmlSchema(Application.StartupPath + "\TmpSelectReport\" & FileName & "S.xml")
 
-            ds_.ReadXml(Application.StartupPath + "\TmpSelectReport" & FileName & "T.xml")
+            ds_.ReadXml(Application.StartupPath + "\TmpSelectReport\" & FileName & "T.xml")
         Catch ex As Exception
 
         End Try
@@ -98,15 +98,15 @@ Partial Public Class FrmReport
         Dim i As Integer
         Dim s As String = ""
         For i = 0 To CC.Length - 1
-            ' An empty segment, as from an empty C or a trailing "+", makes Substring(0, 1) throw.
-            If CC(i).Substring(0, 1) = "D" Then
+            ' An empty segment, as from an empty C or a trailing "+", matches neither prefix.
+            If CC(i).StartsWith("D", StringComparison.Ordinal) Then
                 If s = "" Then
                     s = " {TAP_ALLLEAVE.LeaveD" & Mid(CC(i), 2, CC(i).Length) & "} "
                 Else
                     s = s & " + {TAP_ALLLEAVE.LeaveD" & Mid(CC(i), 2, CC(i).Length) & "} "
                 End If
             End If
-            If CC(i).Substring(0, 1) = "I" Then
+            If CC(i).StartsWith("I", StringComparison.Ordinal) Then
                 If s = "" Then
                     s = " {TAP_ALLLEAVE.LeaveI" & Mid(CC(i), 2, CC(i).Length) & "} "
                 Else
