@@ -136,15 +136,16 @@ Partial Public Class FrmReport
 
 
     ''' <summary>
-    ''' Deletes every row in Tmp_ReportCostMis, not only those for Com_name, and commits that before
+    ''' Deletes the rows in Tmp_ReportCostMis for Com_name only, and commits that before
     ''' the new totals are read.
     ''' </summary>
     Public Sub Tmp_ReportCostMis()
         cExecute = New connExecute
         cExecute.BeginTransaction()
-        cmdsqlStr = "Delete From Tmp_ReportCostMis "
+        cmdsqlStr = "Delete From Tmp_ReportCostMis Where Computer_Name=?"
         cExecute.sqlStr = cmdsqlStr
         cExecute.cmdConnection()
+        cExecute.sqlParameter_Value("@p1", "NV", Com_name)
         cExecute.Transaction()
         cExecute.ExecuteNonQuery()
         cExecute.Commit()
