@@ -86,6 +86,7 @@ Partial Public Class FrmReport
         xgp2.Visible = True
 
         cExecute = New connExecute("")
+        Try
         ' All rows are updated in one transaction and committed only after the loop, so the
         ' balances are written together.
         cExecute.BeginTransaction()
@@ -108,7 +109,7 @@ Partial Public Class FrmReport
             Catch ex As Exception
             End Try
             If dr("TypeProcessSalary") = "M" Then
-                startDate = dateSet(1)
+                startDate = dateSet(2)
             Else
                 startDate = dateSet(1)
             End If
@@ -172,9 +173,16 @@ Partial Public Class FrmReport
             End If
         Next
         cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+            Throw
+        Finally
+            cExecute.Close()
+        End Try
 
         If LoginTime.TypeProcess = 138 Then
             cExecute = New connExecute("")
+            Try
             cExecute.BeginTransaction()
             cmdsqlStr = " update TAP_DataTime  set tmp_1= ? , tmp_2=? , tmp_3=?   Where personID=? "
             cExecute.sqlStr = cmdsqlStr
@@ -224,6 +232,12 @@ Partial Public Class FrmReport
                 End If
             Next
             cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                Throw
+            Finally
+                cExecute.Close()
+            End Try
         End If
         xgp1.Visible = False
         xgp2.Visible = False
