@@ -44,6 +44,8 @@ Partial Public Class FrmReport
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Try
             cExecute = New connExecute("")
@@ -77,6 +79,8 @@ Partial Public Class FrmReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         sqlStr = ""
@@ -202,6 +206,7 @@ Partial Public Class FrmReport
 
                         Catch ex As Exception
                             cExecute.Rollback()
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
 
