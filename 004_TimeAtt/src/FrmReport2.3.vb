@@ -50,8 +50,8 @@ Partial Public Class FrmReport2
         sqlStr = "SELECT  Tmp_Shift.personid from Tmp_Shift Where personid=" & id & " and OrderShift='" & Replace(OrderShift, "'", "''") & "'"
         da_Table.GetDataset(ds_Table, sqlStr, "CK", False)
         ' One Tmp_Shift row is kept per person and OrderShift. It is inserted only when missing,
-        ' and the update below then fills it. If the insert fails it is rolled back silently, and
-        ' the update then changes no rows.
+        ' and the update below then fills it. If the insert fails it is rolled back and the error
+        ' is passed on to the caller.
         If ds_Table.Tables("Ck").Rows.Count <= 0 Then
             Try
                 cExecute = New connExecute("")
@@ -64,6 +64,7 @@ Partial Public Class FrmReport2
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
         End If
 
@@ -321,7 +322,7 @@ Partial Public Class FrmReport2
                     Try
                         ' If the end time is null or cannot be formatted, an empty string is
                         ' written instead.
-                        c_Name = Format(krr("ShiftInDay_TimeOut"), "hh:mm")
+                        c_Name = Format(krr("ShiftInDay_TimeOut"), "HH:mm")
                     Catch ex As Exception
                     End Try
 
