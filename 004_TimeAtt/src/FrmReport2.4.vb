@@ -218,7 +218,6 @@ Partial Public Class FrmReport2
             ' Lets the form repaint the progress bar during the loop, and other events can run
             ' here as well.
             Application.DoEvents()
-            Jcount(1) += 1
 
             If (XtraProgressBar1.BarValue < XtraProgressBar1.BarMax) Then
                 If (Jcount(1) Mod 20) = 0 Then
