@@ -116,6 +116,7 @@ Partial Public Class FrmReport2
                         Dim ms As New MemoryStream
                         ' The picture is re-encoded as JPEG whatever format the file had.
                         bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        bmp.Dispose()
 
                         Dim byteImage As Byte() = ms.GetBuffer
                         ms.Close()
@@ -135,7 +136,6 @@ Partial Public Class FrmReport2
             xc_sum(1) = xc_sum(1) + 1
             System.Windows.Forms.Application.DoEvents()
 
-            xc_sum(1) = xc_sum(1) + 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                 If xc_sum(1) Mod 20 = 0 Then
                     ' The percent is updated only on every 20th count and only while below BarMax;
@@ -209,7 +209,6 @@ Partial Public Class FrmReport2
             'ทำ Bar
             xc_sum(1) = xc_sum(1) + 1
             System.Windows.Forms.Application.DoEvents()
-            xc_sum(1) = xc_sum(1) + 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                 If xc_sum(1) Mod 20 = 0 Then
                     XtraProgressBar1.BarValue = CInt(Int((xc_sum(1) / xc_sum(0) * 100)))
@@ -233,7 +232,7 @@ Partial Public Class FrmReport2
         ' is 0.
         sqlStr = "  SELECT  sum(AmountMoney) as L  FROM   PRT_AmountFix INNER JOIN  " & _
                      " PR_ConfigIncome ON  PRT_AmountFix.IncomeAuto =  PR_ConfigIncome.IncomeAuto " & _
-                     " Where  (( PRT_AmountFix.PeriodTotal <> 0) OR    ( PRT_AmountFix.PeriodTotal = NULL)) and  Personid=" & Personid & _
+                     " Where  (( PRT_AmountFix.PeriodTotal <> 0) OR    ( PRT_AmountFix.PeriodTotal IS NULL)) and  Personid=" & Personid & _
                      " and PR_ConfigIncome.IncomeFix = 1 AND  PR_ConfigIncome.IncomeOT = 1 "
 
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
