@@ -67,20 +67,22 @@ Partial Public Class FrmSavepath
 
                 Dim ws = workbook.Worksheet(1)
                 Dim hasHeader As Boolean = True
+                Dim firstCol As Integer = 0
                 ' The first row returned supplies the column names. DataTable throws on a repeated
                 ' header name and gives an empty one a default name such as Column1.
                 For Each row In ws.Rows()
                     If hasHeader Then
                         For Each cell In row.Cells()
+                            If firstCol = 0 Then firstCol = cell.Address.ColumnNumber
                             dtexcel.Columns.Add(cell.Value.ToString())
                         Next
                         hasHeader = False
                     Else
                         dtexcel.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell In row.Cells()
-                            ' Values go in by position and as text, so cell order must match
-                            ' header order. A cell beyond the header count throws.
+                        For Each cell In row.Cells(firstCol, firstCol + dtexcel.Columns.Count - 1)
+                            ' Values go in by sheet column and as text, an empty cell as "", so
+                            ' columns line up with the header. Cells past the header are not read.
                             dtexcel.Rows(dtexcel.Rows.Count - 1)(i) = cell.Value.ToString()
                             i = i + 1
                         Next
@@ -121,9 +123,8 @@ Partial Public Class FrmSavepath
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' TextBox12 holds the last code resolved through the picker, so later
                             ' rows with the same code skip the dialog and reuse key from that
-                            ' pick. Val compares numerically: "007" matches "7", and both a code
-                            ' with no leading digits and an empty TextBox12 give 0.
-                            If Val((dtExcelrow1(0))) <> Val(TextBox12.Text) Then
+                            ' pick. The codes are compared as text.
+                            If dtExcelrow1(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm4 As New FrmpersonMO
                                 frm4.StartPosition = FormStartPosition.CenterScreen
@@ -131,7 +132,7 @@ Partial Public Class FrmSavepath
                                 frm4.frm_Find = Me
                                 frm4.TextBox1.Text = (dtExcelrow1(0))
                                 frm4.ShowDialog()
-                                TextBox12.Text = Val((dtExcelrow1(0)))
+                                TextBox12.Text = dtExcelrow1(0).ToString()
                                 ' TextBox11 is read after the modal picker returns, and whatever
                                 ' is left there becomes the PersonID. Non-numeric text gives 0.
                                 key = Val(TextBox11.Text)
@@ -152,6 +153,11 @@ Partial Public Class FrmSavepath
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0)("set_id")
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & dtExcelrow1(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(dtExcelrow1(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
                 Try
@@ -174,7 +180,7 @@ Partial Public Class FrmSavepath
                         da.GetDataset(ds, sql, "Person", False)
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val((dtExcelrow1(1))) <> Val(TextBox13.Text) Then
+                                If dtExcelrow1(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm4 As New FrmpersonMO
                                     frm4.StartPosition = FormStartPosition.CenterScreen
@@ -185,7 +191,7 @@ Partial Public Class FrmSavepath
                                     ' TextBox13 remembers the last evaluator code picked, the same
                                     ' way TextBox12 does for the evaluated person. kckey is also
                                     ' read from TextBox11.
-                                    TextBox13.Text = Val((dtExcelrow1(1)))
+                                    TextBox13.Text = dtExcelrow1(1).ToString()
                                     kckey = Val(TextBox11.Text)
                                 Else
 
@@ -381,16 +387,18 @@ Partial Public Class FrmSavepath
 
                 Dim ws = workbook.Worksheet(1)
                 Dim hasHeader As Boolean = True
+                Dim firstCol As Integer = 0
                 For Each row In ws.Rows()
                     If hasHeader Then
                         For Each cell In row.Cells()
+                            If firstCol = 0 Then firstCol = cell.Address.ColumnNumber
                             dtexcel.Columns.Add(cell.Value.ToString())
                         Next
                         hasHeader = False
                     Else
                         dtexcel.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell In row.Cells()
+                        For Each cell In row.Cells(firstCol, firstCol + dtexcel.Columns.Count - 1)
                             dtexcel.Rows(dtexcel.Rows.Count - 1)(i) = cell.Value.ToString()
                             i = i + 1
                         Next
@@ -420,9 +428,9 @@ Partial Public Class FrmSavepath
                     da.GetDataset(ds, sql, "Person", False)
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            ' TextBox12 and Val work as in the checked branch, so a repeated code
+                            ' TextBox12 works as in the checked branch, so a repeated code
                             ' reuses the earlier pick.
-                            If Val((dtExcelrow2(0))) <> Val(TextBox12.Text) Then
+                            If dtExcelrow2(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm4 As New FrmpersonMO
                                 frm4.StartPosition = FormStartPosition.CenterScreen
@@ -430,7 +438,7 @@ Partial Public Class FrmSavepath
                                 frm4.frm_Find = Me
                                 frm4.TextBox1.Text = (dtExcelrow2(0))
                                 frm4.ShowDialog()
-                                TextBox12.Text = Val((dtExcelrow2(0)))
+                                TextBox12.Text = dtExcelrow2(0).ToString()
                                 key = Val(TextBox11.Text)
                             Else
 
@@ -451,6 +459,11 @@ Partial Public Class FrmSavepath
                         set_id = ds.Tables("setid").Rows(0)("set_id")
 
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & dtExcelrow2(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
 
@@ -473,7 +486,7 @@ Partial Public Class FrmSavepath
                         da.GetDataset(ds, sql, "Person", False)
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val((dtExcelrow2(1))) <> Val(TextBox13.Text) Then
+                                If dtExcelrow2(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm4 As New FrmpersonMO
                                     frm4.StartPosition = FormStartPosition.CenterScreen
@@ -481,7 +494,7 @@ Partial Public Class FrmSavepath
                                     frm4.frm_Find = Me
                                     frm4.TextBox1.Text = (dtExcelrow2(1))
                                     frm4.ShowDialog()
-                                    TextBox13.Text = Val((dtExcelrow2(1)))
+                                    TextBox13.Text = dtExcelrow2(1).ToString()
                                     kckey = Val(TextBox11.Text)
                                 Else
 
