@@ -63,6 +63,7 @@ Partial Public Class FrmSavepath
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
             Dim fsStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim flStream As New StreamReader(fsStream, System.Text.Encoding.Default)
+            flStream.Close()
             Dim dt As New DataTable
             ' Answering No stops before anything is written.
             If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่ !!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
@@ -152,7 +153,7 @@ Partial Public Class FrmSavepath
                         End If
                     Else
                         dr = ds.Tables("Person").Rows(0)
-
+                        TextBox12.Text = ""
                         personid = ds.Tables("Person").Rows(0).Item("PersonID")
                     End If
                     ' Column 2 holds the set code; only the first matching set_id is used.
@@ -166,6 +167,8 @@ Partial Public Class FrmSavepath
 
                         setid = ds.Tables("setid").Rows(0).Item("set_id")
 
+                    Else
+                        Continue For
                     End If
 
 
@@ -202,8 +205,10 @@ Partial Public Class FrmSavepath
 
                         Else
                             EvlID = ds.Tables("Person5").Rows(0).Item("PersonID")
-
+                            TextBox13.Text = ""
                         End If
+                    Else
+                        Continue For
                     End If
 
 
@@ -213,6 +218,8 @@ Partial Public Class FrmSavepath
                     ' throws. Column 3 is passed as a String, so an empty cell there raises a
                     ' conversion error.
                     GetEVP_Header_SetEvolutionseftMA(setid, personid, Txtno.Text, cmbYear.Value, ccmMonth.Value, EvlID, ro.Item(3))
+                Else
+                    Continue For
                 End If
 
                 Try
@@ -236,7 +243,7 @@ Partial Public Class FrmSavepath
 
                             dr("hev_Target") = 3
                         Else
-                            dr("hev_Target") = ro(7).Replace("""", " ") ' RFC170907 จะแปลงเครื่องหมาย '' แปลว่าขนาดเพิ่มเข้าไป
+                            dr("hev_Target") = If(TypeOf ro(7) Is String, CStr(ro(7)).Replace("""", " "), ro(7)) ' RFC170907 จะแปลงเครื่องหมาย '' แปลว่าขนาดเพิ่มเข้าไป
                         End If
 
                         dr("mev_sumpoint") = ro(8)
