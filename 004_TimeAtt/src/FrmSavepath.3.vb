@@ -42,6 +42,7 @@ Partial Public Class FrmSavepath
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
         Dim FS As FileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
         Dim SR As New StreamReader(FS, System.Text.Encoding.Default)
+        SR.Close()
         Dim stLines As String
         Dim dt As New DataTable
         ' Answering No leaves before the workbook is opened or anything is written.
@@ -107,7 +108,7 @@ Partial Public Class FrmSavepath
                     ' Val compares numerically, so "007" and "7" count as the same code. The
                     ' picker opens only when this code differs from the last one chosen; a
                     ' repeated duplicate code keeps the person already picked.
-                    If Val(row.Item(0)) <> Val(TextBox12.Text) Then
+                    If Val(row.Item(0)) <> Val(TextBox12.Text) OrElse Not IsNumeric(row.Item(0)) AndAlso (row.Item(0) & "") <> TextBox12.Text Then
                         MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
                         Dim frm As FrmpersonMO = New FrmpersonMO()
                         frm.StartPosition = FormStartPosition.CenterScreen
@@ -116,7 +117,7 @@ Partial Public Class FrmSavepath
                         frm.TextBox1.Text = row.Item(0)
                         frm.ShowDialog()
                         ' Remembers the code so later rows with it skip the picker.
-                        TextBox12.Text = Val(row.Item(0))
+                        TextBox12.Text = row.Item(0) & ""
                         person = Val(TextBox11.Text)
                     Else
 
@@ -124,6 +125,7 @@ Partial Public Class FrmSavepath
                 Else
                     dr = ds.Tables("Person").Rows(0)
                     person = ds.Tables("Person").Rows(0).Item("PersonID")
+                    TextBox12.Text = ""
                 End If
                 sql = "select set_id  from EVM_SetEvolution where set_Code='" & Replace(row.Item(2) & "", "'", "''") & "' "
                 Try
@@ -131,10 +133,11 @@ Partial Public Class FrmSavepath
                 Catch ex As Exception
                 End Try
                 da.GetDataset(ds, sql, "setid", False)
-                ' When no set matches, setid keeps its value from the previous row, because it is
-                ' declared outside the loop.
+                ' When no set matches, the row is skipped.
                 If ds.Tables("setid").Rows.Count <> 0 Then
                     setid = ds.Tables("setid").Rows(0).Item("set_id")
+                Else
+                    Continue For
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(row.Item(1) & "", "'", "''") & "' " & _
@@ -144,7 +147,7 @@ Partial Public Class FrmSavepath
                 Catch ex As Exception
                 End Try
                 da.GetDataset(ds, sql, "Person5", False)
-                ' When no evaluator matches, person5 keeps its value from the previous row.
+                ' When no evaluator matches, the row is skipped.
                 If ds.Tables("Person5").Rows.Count <> 0 Then
                     If ds.Tables("Person5").Rows.Count > 1 Then
                         If Val(row.Item(1)) <> Val(TextBox13.Text) Then
@@ -163,10 +166,14 @@ Partial Public Class FrmSavepath
                     Else
                         person5 = ds.Tables("Person5").Rows(0).Item("PersonID")
                     End If
+                Else
+                    Continue For
                 End If
                 ' Runs only when the employee code was found, after all three lookups for this
                 ' row.
                 GetEVP_Header_SetEvolutionseftper(setid, person, Txtno.Text, cmbYear.Value, ccmMonth.Value, person5, row.Item(3))
+            Else
+                Continue For
             End If
             Try
                 ds.Tables("Amount").Clear()
@@ -218,7 +225,7 @@ Partial Public Class FrmSavepath
                     dr("headname") = row.Item(4)
                     ' Only this insert path trims the point value; the other paths store the cell
                     ' as read.
-                    dr("hes_point") = Trim(row.Item(5))
+                    dr("hes_point") = If(IsDBNull(row.Item(5)), row.Item(5), Trim(row.Item(5)))
                     dr("hes_weigth") = row.Item(6)
                     If chkcom = "SG" Then
                         dr("hev_Target") = 3
