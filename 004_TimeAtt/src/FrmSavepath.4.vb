@@ -55,6 +55,7 @@ Partial Public Class FrmSavepath
         Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
         Dim str As New System.IO.StreamReader(fs, System.Text.Encoding.Default)
+        str.Close()
         Dim dtTmp As New DataTable
         If (MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่ !!!", "ยืนยัน", _
                              MessageBoxButtons.YesNo, _
@@ -81,6 +82,7 @@ Partial Public Class FrmSavepath
             SheetName = cn.GetSchema("Tables").Rows(0)("TABLE_NAME")
             cn.Close()
         Catch exError As Exception
+            cn.Close()
             MsgBox("Error open excel : " & exError.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
@@ -100,6 +102,7 @@ Partial Public Class FrmSavepath
         GridEX1.RetrieveStructure()
 
         Dim i As Integer
+        TextBox12.Text = ""
         For Each drExcel As DataRow In result.Tables(0).Rows
             ' Doubling single quotes keeps a code containing ' inside the SQL literal.
             sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & drExcel(0).ToString().Replace("'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -111,14 +114,13 @@ Partial Public Class FrmSavepath
             End Try
 
             da.GetDataset(ds, sql, "Person", False)
-            ' Rows whose employee code matches nobody get no header, but the Amount step below
-            ' still runs.
+            ' Rows whose employee code matches nobody get no header and are skipped.
             If ds.Tables("Person").Rows.Count <> 0 Then
                 If ds.Tables("Person").Rows.Count > 1 Then
                     ' TextBox12 holds the last code settled through the picker. A row with the
-                    ' same code skips the prompt and keeps PersonID as it stands. Val makes "007"
-                    ' and "7" count as the same code.
-                    If Val(drExcel(0)) <> Val(TextBox12.Text) Then
+                    ' same code skips the prompt and keeps PersonID as it stands. It is cleared
+                    ' before each import.
+                    If drExcel(0).ToString() <> TextBox12.Text Then
                         MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
 
                         Dim frmp As New FrmpersonMO
@@ -127,7 +129,7 @@ Partial Public Class FrmSavepath
                         frmp.frm_Find = Me
                         frmp.TextBox1.Text = drExcel(0)
                         frmp.ShowDialog()
-                        TextBox12.Text = Val(drExcel(0))
+                        TextBox12.Text = drExcel(0).ToString()
                         ' The choice is read back from TextBox11 after the modal picker closes.
                         ' Val gives 0 if it is empty.
                         PersonID = Val(TextBox11.Text)
@@ -151,8 +153,10 @@ Partial Public Class FrmSavepath
                 da.GetDataset(ds, sql, "setid", False)
 
                 If ds.Tables("setid").Rows.Count <> 0 Then
-                    ' Takes the first match only. With no match, set_id keeps its earlier value.
+                    ' Takes the first match only. Rows with no match are skipped.
                     set_id = ds.Tables("setid").Rows(0)("set_id")
+                Else
+                    Continue For
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & drExcel(1).ToString().Replace("'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -182,15 +186,19 @@ Partial Public Class FrmSavepath
 
                     End If
 
-                Else
+                ElseIf ds.Tables("Person5").Rows.Count <> 0 Then
 
                     PersonID_eva = ds.Tables("Person5").Rows(0)("PersonID")
 
+                Else
+                    Continue For
                 End If
 
                 ' Runs only for rows whose employee code matched. Column 3 is passed as the
                 ' evaluation code.
                 GetEVP_Header_SetEvolutionseftpo(set_id, PersonID, Txtno.Text, cmbYear.Value, ccmMonth.Value, PersonID_eva, drExcel(3))
+            Else
+                Continue For
             End If
 
             Try
