@@ -44,6 +44,7 @@ Partial Public Class FrmSavepath
             fs = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim file As StreamReader
             file = New StreamReader(fs, System.Text.Encoding.Default)
+            file.Close()
             odd_tab1 = New DataTable
 
             Dim drExcel As DataRow
@@ -208,6 +209,7 @@ Partial Public Class FrmSavepath
             fs = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim file As StreamReader
             file = New StreamReader(fs, System.Text.Encoding.Default)
+            file.Close()
             odd_tab1 = New DataTable
 
             Dim drExcel As DataRow
