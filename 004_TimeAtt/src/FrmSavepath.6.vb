@@ -242,6 +242,7 @@ Partial Public Class FrmSavepath
 
         Dim Reader As FileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
         Dim sr As StreamReader = New StreamReader(Reader, System.Text.Encoding.Default)
+        sr.Close()
 
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim Dtb As Object
@@ -334,7 +335,12 @@ Partial Public Class FrmSavepath
                     fpersonNT.Text = "เลือกผู้ถูกประเมิน"
                     fpersonNT.frm_Find = Me
                     fpersonNT.TextBox1.Text = drImport.Item(0)
+                    TextBox11.Text = ""
                     fpersonNT.ShowDialog()
+                    If TextBox11.Text = "" Then
+                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                        Exit Sub
+                    End If
 
                     TextBox12.Text = Val(drImport.Item(0))
 
@@ -345,6 +351,9 @@ Partial Public Class FrmSavepath
                     cout_ = (ds.Tables("Person").Rows(0)("PersonID"))
 
                 End If
+            Else
+                MsgBox("ไม่มีรหัสลูกน้องนี้ กรุณาตรวจสอบ!!!")
+                Exit Sub
             End If
             Dim year As Integer
             ' The year is matched by its display name: sheet text "2559" selects the EVM_Year row
@@ -357,6 +366,9 @@ Partial Public Class FrmSavepath
             da.GetDataset(ds, sql, "EVM_Year", False)
             If ds.Tables("EVM_Year").Rows.Count <> 0 Then
                 year = ds.Tables("EVM_Year").Rows(0)("yea_id")
+            Else
+                MsgBox("ไม่มีข้อมูลปีนี้ กรุณาตรวจสอบ!!!")
+                Exit Sub
             End If
 
             ' Personid is compared as a quoted string.
