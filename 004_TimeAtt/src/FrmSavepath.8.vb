@@ -69,7 +69,7 @@ Partial Public Class FrmSavepath
             End Try
 
             ' Clearing the filter replaces the xlsx filter set above, so any file can be picked. A
-            ' file that is not a workbook makes XLWorkbook throw, and nothing here catches it.
+            ' file that is not a workbook makes XLWorkbook throw, and the import then stops.
             OpenFileDialog1.Filter = ""
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then
@@ -81,28 +81,33 @@ Partial Public Class FrmSavepath
             End If
             Dim dt As New DataTable
 
-            Using XLWorkbook As New XLWorkbook(OpenFileDialog1.FileName)
-                Dim xlWorksheet As IXLWorksheet = XLWorkbook.Worksheet(1)
-                Dim HasHeaders As Boolean = True
-                ' The first row supplies the column names and every later row is data. Duplicate
-                ' header texts make Columns.Add throw. A data row with more cells than there are
-                ' headers fails on Item(i).
-                For Each row As IXLRow In xlWorksheet.Rows()
-                    If HasHeaders Then
-                        For Each cell As IXLCell In row.Cells
-                            dt.Columns.Add(cell.Value.ToString())
-                        Next
-                        HasHeaders = False
-                    Else
-                        dt.Rows.Add()
-                        Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1).Item(i) = cell.Value.ToString()
-                            i = i + 1
-                        Next
-                    End If
-                Next
-            End Using
+            Try
+                Using XLWorkbook As New XLWorkbook(OpenFileDialog1.FileName)
+                    Dim xlWorksheet As IXLWorksheet = XLWorkbook.Worksheet(1)
+                    Dim HasHeaders As Boolean = True
+                    ' The first row supplies the column names and every later row is data. Duplicate
+                    ' header texts make Columns.Add throw. Data cells past the last header column
+                    ' are not read.
+                    For Each row As IXLRow In xlWorksheet.Rows()
+                        If HasHeaders Then
+                            For Each cell As IXLCell In row.Cells
+                                dt.Columns.Add(cell.Value.ToString())
+                            Next
+                            HasHeaders = False
+                        Else
+                            dt.Rows.Add()
+                            Dim i As Integer = 0
+                            For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
+                                dt.Rows(dt.Rows.Count - 1).Item(i) = cell.Value.ToString()
+                                i = i + 1
+                            Next
+                        End If
+                    Next
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             Dim xList As New List(Of ListError)()
 
             result = New DataSet
@@ -118,8 +123,7 @@ Partial Public Class FrmSavepath
             For Each row1 In result.Tables(0).Rows
 
                 ' The evaluee must exist with ResignStatus = 1 and chkDeletePerson = 1. If no such
-                ' row is found, PersonID and Setid are not reset and keep the values from the
-                ' previous sheet row.
+                ' row is found, the sheet row is skipped.
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(row1(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
                 Try
                     ds.Tables("Person").Clear()
@@ -142,8 +146,8 @@ Partial Public Class FrmSavepath
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' TextBox12 holds the last code that was resolved through the picker.
                             ' Repeated rows with that code skip the prompt and keep the PersonID
-                            ' chosen earlier. Val makes "007" and "7" compare equal.
-                            If Val(row1(0)) <> Val(TextBox12.Text) Then
+                            ' chosen earlier. The codes are compared as text.
+                            If row1(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm As New FrmpersonMO
                                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -155,7 +159,7 @@ Partial Public Class FrmSavepath
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = row1(0)
                                 frm.ShowDialog()
-                                TextBox12.Text = Val(row1(0))
+                                TextBox12.Text = row1(0).ToString()
                                 PersonID = Val(TextBox11.Text)
                             Else
                             End If
@@ -181,6 +185,9 @@ Partial Public Class FrmSavepath
                     End If
 
 
+                Else
+                    MsgBox("พนักงานรหัส " & row1(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    GoTo ChkSave1
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(row1(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -439,25 +446,30 @@ ChkSave1:
             End If
             Dim dt As New DataTable
 
-            Using XLWorkbook As New XLWorkbook(OpenFileDialog1.FileName)
-                Dim xlWorksheet As IXLWorksheet = XLWorkbook.Worksheet(1)
-                Dim HasHeaders As Boolean = True
-                For Each row As IXLRow In xlWorksheet.Rows()
-                    If HasHeaders Then
-                        For Each cell As IXLCell In row.Cells
-                            dt.Columns.Add(cell.Value.ToString())
-                        Next
-                        HasHeaders = False
-                    Else
-                        dt.Rows.Add()
-                        Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1).Item(i) = cell.Value.ToString()
-                            i = i + 1
-                        Next
-                    End If
-                Next
-            End Using
+            Try
+                Using XLWorkbook As New XLWorkbook(OpenFileDialog1.FileName)
+                    Dim xlWorksheet As IXLWorksheet = XLWorkbook.Worksheet(1)
+                    Dim HasHeaders As Boolean = True
+                    For Each row As IXLRow In xlWorksheet.Rows()
+                        If HasHeaders Then
+                            For Each cell As IXLCell In row.Cells
+                                dt.Columns.Add(cell.Value.ToString())
+                            Next
+                            HasHeaders = False
+                        Else
+                            dt.Rows.Add()
+                            Dim i As Integer = 0
+                            For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
+                                dt.Rows(dt.Rows.Count - 1).Item(i) = cell.Value.ToString()
+                                i = i + 1
+                            Next
+                        End If
+                    Next
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             Dim xList As New List(Of ListError)()
 
             result = New DataSet
@@ -469,8 +481,8 @@ ChkSave1:
 
             For Each row1 In result.Tables(0).Rows
 
-                ' The evaluee must be active and not flagged as deleted. If not, PersonID and
-                ' Set_id carry over from the previous sheet row.
+                ' The evaluee must be active and not flagged as deleted. If not, the sheet row is
+                ' skipped.
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(row1(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
                 Try
                     ds.Tables("Person").Clear()
@@ -491,7 +503,7 @@ ChkSave1:
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' A matching code in TextBox12 suppresses the picker, and PersonID
                             ' keeps the ID chosen for that code earlier.
-                            If Val(row1(0)) <> Val(TextBox12.Text) Then
+                            If row1(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm As New FrmpersonMO
                                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -500,7 +512,7 @@ ChkSave1:
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = row1(0)
                                 frm.ShowDialog()
-                                TextBox12.Text = Val(row1(0))
+                                TextBox12.Text = row1(0).ToString()
                                 PersonID = Val(TextBox11.Text)
 
                             Else
@@ -527,6 +539,9 @@ ChkSave1:
                     End If
 
 
+                Else
+                    MsgBox("พนักงานรหัส " & row1(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    GoTo ChkSave2
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(row1(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
