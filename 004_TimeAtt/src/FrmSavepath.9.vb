@@ -72,9 +72,8 @@ Partial Public Class FrmSavepath
                     Else
                         dt1.Rows.Add()
                         Dim colid As Integer = 0
-                        For Each cell As IXLCell In row.Cells()
-                            dt1.Rows(dt1.Rows.Count - 1)(colid) = cell.Value.ToString()
-                            colid += 1
+                        For colid = 0 To dt1.Columns.Count - 1
+                            dt1.Rows(dt1.Rows.Count - 1)(colid) = row.Cell(colid + 1).Value.ToString()
                         Next
 
                     End If
@@ -139,8 +138,15 @@ Partial Public Class FrmSavepath
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & rowdr.Item(2) & " กรุณาตรวจสอบ!!!", MsgBoxStyle.OkOnly)
+                        Exit Sub
                     End If
-
+                Else
+                    MsgBox("พนักงานรหัส " & rowdr.Item(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!", MsgBoxStyle.OkOnly)
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
                 'for e
@@ -282,7 +288,7 @@ Partial Public Class FrmSavepath
                 Else
 
                     Sqlstr = " SELECT  * From EVP_MainEvolution   Where  yea_id = " & cmbYear.Value & "  and  mon_id =" & ccmMonth.Value _
-                    & " and mev_no = '" & Txtno.Text & "'   and    PersonID = " & staffid & " and set_id =" & set_id & " and mev_evl = " & staffid2 & " "
+                    & " and mev_no = '" & Txtno.Text.Replace("'", "''") & "'   and    PersonID = " & staffid & " and set_id =" & set_id & " and mev_evl = " & staffid2 & " "
 
                     Try
                         ds_table.Tables("ckP").Clear()
@@ -588,7 +594,7 @@ ck:
                 Else
 
                     Sqlstr = " SELECT  * From EVP_MainEvolution   Where  yea_id = " & cmbYear.Value & "  and  mon_id =" & ccmMonth.Value _
-                    & " and mev_no = '" & Txtno.Text & "'   and    PersonID = " & staffid & " and set_id =" & set_id2 & " and mev_evl = " & staffid2 & " "
+                    & " and mev_no = '" & Txtno.Text.Replace("'", "''") & "'   and    PersonID = " & staffid & " and set_id =" & set_id2 & " and mev_evl = " & staffid2 & " "
 
                     Try
                         ds_table.Tables("ckP").Clear()
