@@ -26,11 +26,11 @@ Partial Public Class FrmSavepath
         cExecute = New connExecute("")
         For Num = 100 To 1000
             Try
-                ' Only the first insert that succeeds is kept: Exit For stops the loop, and any
-                ' exception moves on to the next Num. So IDCompany gets the lowest value from 100
-                ' up that the insert accepts. If every value up to 1000 fails, nothing is saved
-                ' and no error is shown. Doubling single quotes keeps a path such as O'Brien from
-                ' breaking the SQL literal.
+                ' Only the first insert that succeeds is kept: Exit For stops the loop, and a
+                ' duplicate key moves on to the next Num; any other error is shown and stops the
+                ' loop. So IDCompany gets the lowest free value from 100 up. If every value up to
+                ' 1000 is taken, nothing is saved and no error is shown. Doubling single quotes
+                ' keeps a path such as O'Brien from breaking the SQL literal.
                 cmdsqlStr = "insert into DOC_ConfigPathServer(Eva_IDCompany,Eva_Paht,IDCompany)  Values( " & LoginTime.ID_Company & ",'" & TextBox1.Text.Replace("'", "''") & "'," & Num & ") "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
@@ -38,11 +38,22 @@ Partial Public Class FrmSavepath
                 cExecute.ExecuteNonQuery()
                 Exit For
             Catch ex As Exception
-
+                If Not IsDuplicateKey(ex) Then
+                    MessageBox.Show(ex.Message)
+                    Exit For
+                End If
             End Try
         Next
 
     End Sub
+    Private Function IsDuplicateKey(ByVal ex As Exception) As Boolean
+        Do While ex IsNot Nothing
+            Dim sqlEx As System.Data.SqlClient.SqlException = TryCast(ex, System.Data.SqlClient.SqlException)
+            If sqlEx IsNot Nothing AndAlso (sqlEx.Number = 2627 OrElse sqlEx.Number = 2601) Then Return True
+            ex = ex.InnerException
+        Loop
+        Return False
+    End Function
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
     End Sub
