@@ -23,7 +23,7 @@ Public Class FrmSelectNoteOT
             Button3.Text = "Delete"
             Button4.Text = "Close"
             Me.Text = "Note"
-            gexStatus.Tables(0).Columns(0).Caption = ""
+            If Not (LoginTime.TypeProcess = 174 And case_ = 1) Then gexStatus.Tables(0).Columns(0).Caption = "Note"
         End If
     End Sub
     Public Sub LHD_()
@@ -50,15 +50,15 @@ Public Class FrmSelectNoteOT
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Select Case MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
             Case DialogResult.Yes
-                ' Deleting is allowed only around this call; afterwards delete and add-new both
-                ' stay off.
+                ' Deleting is allowed only around this call; afterwards delete stays off and
+                ' add-new stays on.
                 gexStatus.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
                 gexStatus.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
                 gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
                 gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
                 gexStatus.Delete()
-                gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
-                gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+                gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
+                gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
                 gexStatus.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.False
                 gexStatus.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.False
                 da_Table.UpdateNoTry(ds_Table, "HDEmp")
@@ -83,7 +83,7 @@ Public Class FrmSelectNoteOT
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Column 0 of the current row is the note; the caller reads ST after the form closes.
-        ST = CStr(gexStatus.GetValue(0))
+        ST = Convert.ToString(gexStatus.GetValue(0))
         Me.Close()
     End Sub
 End Class
