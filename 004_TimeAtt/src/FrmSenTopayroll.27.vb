@@ -32,7 +32,7 @@ Partial Public Class FrmSenTopayroll
         End If
         ModulClass.sqlStr = M_Declared.LoginTime.sqlPersonName & ",Money_  as  BackPay  " & M_Declared.LoginTime.sqlForm _
                 & "  INNER JOIN  PRT_DataPay ON  PNT_Person.PersonID =  PRT_DataPay.PersonID  " _
-         & " INNER JOIN  Tmp_WorkLoss  ON (PNT_Person.PersonID =  Tmp_WorkLoss.PersonID and  Tmp_WorkLoss.Y ='" & ccmYear.Value.Year & "' and  Tmp_WorkLoss.M='" & mccMonth.Value & "' And Tmp_WorkLoss.P = '" & ccmPeriod1.Text & "'  and Tmp_WorkLoss.Money_ >0     )" _
+         & " INNER JOIN  Tmp_WorkLoss  ON (PNT_Person.PersonID =  Tmp_WorkLoss.PersonID and  Tmp_WorkLoss.Y ='" & ccmYear.Value.Year & "' and  Tmp_WorkLoss.M='" & mccMonth.Value & "' And Tmp_WorkLoss.P = '" & ccmPeriod1.Text.Replace("'", "''") & "'  and Tmp_WorkLoss.Money_ >0     )" _
            & M_Declared.LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
 
