@@ -506,7 +506,7 @@ Partial Public Class FrmSenTopayroll
                 _114()
                 Old_DaTA = "" & ccmYear1.Value.Year
                 New_DaTA = ""
-                UpdateLogfile("เงินจูงใจไม่ลาป่วย ประจำเดือน", Old_DaTA, New_DaTA, "")
+                UpdateLogfile("เงินจูงใจไม่ลาป่วย ประจำปี", Old_DaTA, New_DaTA, "")
             Case 115  'เงิน  คืนพักร้อน
                 New_DaTA = "เงินคืนพักร้อนประจำเดือน"
                 _115()
