@@ -9,6 +9,8 @@ Imports System.Web.Mail
 Partial Public Class FrmSendmailGARDEDEX
     Inherits System.Windows.Forms.Form
 
+    Private m_attachFile As String = ""
+
     Private Sub ValidateEmailAddress(ByVal txt As TextBox)
 
         '********************************************************************
@@ -156,7 +158,7 @@ Partial Public Class FrmSendmailGARDEDEX
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim rpt As New ReportClass
+        Dim rpt As ReportClass
 
         Try
             ' MkDir throws when the folder already exists. Swallowing that lets later runs reuse
@@ -179,11 +181,12 @@ Partial Public Class FrmSendmailGARDEDEX
         XtraProgressBar1.TextBegin = ""
 
         For Each dRow In ds_Table.Tables("Person").Rows
-            Dim fs As FileStream
+            Dim fs As FileStream = Nothing
             Dim m_fileData As Byte()
             Dim mStream As MemoryStream = Nothing
 
             rpt = New ReportClass
+            Try
             D(1) = D(1) + 1
 
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
@@ -218,7 +221,7 @@ Partial Public Class FrmSendmailGARDEDEX
                 rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape
             End If
             mStream = CType(rpt.ExportToStream(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat), MemoryStream)
-            ReDim m_fileData(mStream.Length)
+            ReDim m_fileData(mStream.Length - 1)
             mStream.Read(m_fileData, 0, m_fileData.Length)
             ' Files are named by employee code and opened with FileMode.Create, so each run
             ' overwrites the previous PDF for that employee.
@@ -226,6 +229,7 @@ Partial Public Class FrmSendmailGARDEDEX
             fs.Write(m_fileData, 0, m_fileData.Length)
             fs.Flush()
             fs.Close()
+            m_attachFile = Application.StartupPath & "\TmpSendMail" & "\" & dRow("personCode") & ".pdf"
             ' A failed send stops the loop. Employees earlier in the list have already been
             ' mailed, and later ones are skipped.
             If Send_mail(dRow("Email")) = False Then
@@ -234,7 +238,11 @@ Partial Public Class FrmSendmailGARDEDEX
                 xgp2.Visible = False
                 Exit Sub
             End If
-            rpt.Dispose()
+            Finally
+                If fs IsNot Nothing Then fs.Close()
+                rpt.Dispose()
+                m_attachFile = ""
+            End Try
         Next
         xgp1.Visible = False
         xgp2.Visible = False
@@ -377,10 +385,11 @@ Partial Public Class FrmSendmailGARDEDEX
         ' empty string.
         If rdb_All.Checked = True Then Where = ""
         If rdb_Cm1.Checked = True Then
-            ' With the group option chosen but no group picked, this returns before Person is
-            ' reloaded. The caller then loops over whatever rows Person already holds.
-            If Trim(mcc_SelectGroup.Value & "") = "" Then Exit Sub
-            If mcc_SelectGroup.Value > 0 Then
+            ' With the group option chosen but no group picked, Person is reloaded with no
+            ' rows, so nobody is mailed.
+            If Trim(mcc_SelectGroup.Value & "") = "" Then
+                Where = " and 1=0 "
+            ElseIf mcc_SelectGroup.Value > 0 Then
                 ' Val turns an empty or null combo value into 0. For example, start 5 and empty
                 ' end gives "between 5 and 0".
                 Where = " and (PNT_Person.Cmb" & mcc_SelectGroup.Value & "ID between " _
@@ -455,14 +464,20 @@ Partial Public Class FrmSendmailGARDEDEX
         'ตั้งค่า email ไว้ในเครื่อง server ด้วยว่า ให้พร้อมจะส่ง mail
         With msg
             'end เครื่องของผุ้ส่ง ใช้ server อะไร
-            If txtHost.Text.Trim = "" Then Throw New Exception("กรุณาใส่ Host")
+            If txtHost.Text.Trim = "" Then
+                MessageBox.Show("กรุณาใส่ Host")
+                Return False
+            End If
             ' SmtpServer is a shared setting on SmtpMail, so each call overwrites the host used by
             ' every later send in the process.
             SmtpMail.SmtpServer = txtHost.Text.Trim
 
-            ' A missing host or port throws instead of returning False, so the exception leaves
-            ' Send_mail and is not handled by the caller's False check.
-            If numPort.Text.Trim = "" Then Throw New Exception("กรุณาใส่ Port")
+            ' A missing host or port shows a message and returns False, which the caller's
+            ' False check handles.
+            If numPort.Text.Trim = "" Then
+                MessageBox.Show("กรุณาใส่ Port")
+                Return False
+            End If
             .Fields.Add("http://schemas.microsoft.com/cdo/configuration/smtpserverport", numPort.Value)
 
             'ต้องการ authen หรือไม่ ถ้าใส่ username แปลว่าต้อง authen
@@ -489,6 +504,7 @@ Partial Public Class FrmSendmailGARDEDEX
             .To = mail_to.Trim
             .Subject = txtSubject.Text.Trim + "" + autoname + ""
             .Body = sb.ToString
+            If m_attachFile <> "" Then .Attachments.Add(New MailAttachment(m_attachFile))
 
             'กำหนด Email Priority
             .Priority = cboPriority.SelectedIndex
