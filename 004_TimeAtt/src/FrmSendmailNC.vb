@@ -17,6 +17,7 @@ Imports Janus.Windows.GridEX.EditControls
 
 Partial Public Class FrmSendmailNC
     Inherits System.Windows.Forms.Form
+    Private _reportFile As String = ""
 
     ' Validates an e-mail address.
     ' Throws exceptions for errors.
@@ -134,7 +135,7 @@ Partial Public Class FrmSendmailNC
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim Rpt As New ReportClass
+        Dim Rpt As ReportClass
         Dim R As DataRow
         Try
             ' MkDir throws when the folder already exists; the empty Catch lets an existing folder
@@ -186,13 +187,14 @@ Partial Public Class FrmSendmailNC
             End If
             Dim mms As IO.MemoryStream
             mms = Rpt.ExportToStream(ExportFormatType.PortableDocFormat)
-            ' VB array bounds are upper indexes, so this buffer holds mms.Length + 1 bytes and all
+            ' VB array bounds are upper indexes, so this buffer holds mms.Length bytes and all
             ' of them are written to the file.
-            Dim ba(mms.Length) As Byte
+            Dim ba(mms.Length - 1) As Byte
             mms.Read(ba, 0, ba.Length)
             ' The file is named after the person code, and FileMode.Create truncates it, so each
             ' run replaces the previous PDF for that person.
-            Dim fs As FileStream = New System.IO.FileStream(Application.StartupPath & "\TmpSendMail" & "\" & R("personCode") & ".pdf", FileMode.Create, FileAccess.Write)
+            _reportFile = Application.StartupPath & "\TmpSendMail" & "\" & R("personCode") & ".pdf"
+            Dim fs As FileStream = New System.IO.FileStream(_reportFile, FileMode.Create, FileAccess.Write)
             fs.Write(ba, 0, ba.Length)
             fs.Flush()
             fs.Close()
@@ -200,6 +202,7 @@ Partial Public Class FrmSendmailNC
             ' mailed, and this person's PDF is already on disk.
             If Send_mail(R("Email")) = False Then
                 MessageBox.Show(TMsg.การส่งผิดพลาด, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Rpt.Dispose()
                 xgp1.Visible = False
                 xgp2.Visible = False
                 Return
@@ -335,10 +338,9 @@ Partial Public Class FrmSendmailNC
             strOption = ""
         End If
         If rdb_Cm1.Checked = True Then
-            ' With no group chosen this returns before the Person table is cleared or reloaded, so
-            ' it keeps its previous rows.
+            ' With no group chosen no person matches, so the Person table is reloaded empty.
             If Trim(mcc_SelectGroup.Value & "") = "" Then
-                Return
+                strOption = " and 1=0 "
             Else
                 If mcc_SelectGroup.Value > 0 Then
                     ' Val of an empty value gives 0. For example, group 2 with range 5 to 9 adds "
@@ -392,16 +394,15 @@ Partial Public Class FrmSendmailNC
         With _msg
             ' Configure the mail server.
             With Me
-                ' These checks throw instead of returning False, so the exception goes to the
-                ' caller rather than showing the failure message.
+                ' These checks return False, so the caller shows the failure message.
                 If Me.txtHost.Text.Trim = "" Then
-                    Throw New Exception("กรุณาใส่ Host")
+                    Return False
                 End If
                 ' SmtpServer is a shared setting, so it is set again before every message.
                 SmtpMail.SmtpServer = Me.txtHost.Text.Trim
 
                 If Me.numPort.Text.Trim = "" Then
-                    Throw New Exception("กรุณาใส่ Port")
+                    Return False
                 End If
                 _msg.Fields.Add("http://schemas.microsoft.com/cdo/configuration/smtpserverport", Me.numPort.Value)
                 If Me.txtUsername.Text.Trim <> "" Then
@@ -422,6 +423,7 @@ Partial Public Class FrmSendmailNC
             .To = mail_to.Trim
             .Subject = Me.txtSubject.Text.Trim & "" & autoname & ""
             .Body = sb.ToString
+            If _reportFile <> "" Then .Attachments.Add(New MailAttachment(_reportFile))
 
             ' Set the priority (based on the dropdown's index)
             .Priority = Me.cboPriority.SelectedIndex ' index of Normal=0, Low=1, High=2
