@@ -124,7 +124,7 @@ Partial Public Class FrmSendmailRB
         year()
         LoadLang()
         txtSubject.Text = "แจ้งเตือนท่านยังไม่ประเมินผลพนักงาน"
-        txtFrom.Text = txtUsername.Text
+        If txtFrom.Text.Trim = "" Then txtFrom.Text = txtUsername.Text
         With cboPriority
             .Items.AddRange(New Object() {"Normal", "Low", "High"})
             .SelectedIndex = 0
