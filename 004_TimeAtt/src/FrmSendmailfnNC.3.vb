@@ -6,6 +6,9 @@ Imports ShareFunction
 Partial Public Class FrmSendmailfnNC
     Inherits Form
 
+    ' Caption that column 5 of GridEX4 had before the first search.
+    Private colCaption5 As String
+
     ''' <summary>
     ''' This builds one of several "not yet done" queries from the month, year and round fields and
     ''' the CheckBox choices. It sets the reminder subject to match and shows the result in GridEX4
@@ -32,6 +35,7 @@ Partial Public Class FrmSendmailfnNC
             ' Single quotes are doubled so the round number stays one SQL string literal inside
             ' every mev_no = '...' test. For example, 1'A becomes 1''A.
             Dim mevNo As String = Txtno.Text.Replace("'", "''")
+            If colCaption5 Is Nothing Then colCaption5 = GridEX4.RootTable.Columns(5).Caption
             ' When CheckBox2 is ticked, it takes priority over every other choice. None of the
             ' checks under Else run, whatever else is ticked.
             If CheckBox2.Checked = True Then
@@ -39,8 +43,8 @@ Partial Public Class FrmSendmailfnNC
                 ' alias. These tests sit in WHERE on outer-joined aliases, so they also drop rows
                 ' where an alias found no matching person.
                 If CheckBox11.Checked = True Then
-                    ' Branches that do not set this caption leave column 5 with the caption it
-                    ' already had from an earlier search.
+                    ' Branches that do not set this caption give column 5 back the caption it
+                    ' had before the first search.
                     GridEX4.RootTable.Columns(5).Caption = "ส่งEmailแจ้งผู้ประเมินตัวเอง"
                     ' This lists people whose self-evaluation for the period is unfinished. A row
                     ' is kept when either the evaluated person (EVM_PersonEvaluation.PersonID) has
@@ -108,6 +112,7 @@ Partial Public Class FrmSendmailfnNC
                 End If
 
             Else
+                GridEX4.RootTable.Columns(5).Caption = colCaption5
                 If M_Declared.LoginTime.TypeProcess = 65 Then
                     ' This query runs only when TypeProcess is 65. Unlike the other branches, any
                     ' EVP_MainEvolution row for the month, year and round counts as done, and no
