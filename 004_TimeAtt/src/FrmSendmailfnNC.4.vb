@@ -289,6 +289,7 @@ Partial Public Class FrmSendmailfnNC
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frm As New FrmSetemailRB
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Private Sub getmev()
         sqlStr = "select distinct mev_code  from EVP_MainEvolution order by mev_code"
