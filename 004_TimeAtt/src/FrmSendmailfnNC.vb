@@ -392,7 +392,7 @@ Partial Public Class FrmSendmailfnNC
                 rpt.PrintOptions.PaperOrientation = CrystalDecisions.Shared.PaperOrientation.Landscape
             End If
             Dim stream As MemoryStream = CType(rpt.ExportToStream(ExportFormatType.PortableDocFormat), MemoryStream)
-            Dim b As Byte() = New Byte(stream.Length) {}
+            Dim b As Byte() = New Byte(stream.Length - 1) {}
             stream.Read(b, 0, b.Length)
             ' The file is named after personCode with FileMode.Create, so an existing PDF for the
             ' same code is overwritten rather than appended or renamed.
@@ -407,6 +407,7 @@ Partial Public Class FrmSendmailfnNC
                 MessageBox.Show(TMsg.การส่งผิดพลาด, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 xgp1.Visible = False
                 xgp2.Visible = False
+                rpt.Dispose()
                 Exit Sub
             End If
 
