@@ -32,8 +32,25 @@ Public Class FrmSetBeh
 
         Call LoadLang()
 
-        ' The table is filled before the ALTER below, so on the run that adds Code_ the DataSet
-        ' does not have that column yet.
+        If LoginTime.TypeProcess = 327 Then
+            Try
+                cExecute = New connExecute("")
+                cExecute.BeginTransaction()
+                ' On later loads Code_ already exists, so the ALTER fails and is rolled back.
+                ' Running it on every load is harmless.
+                cmdsqlStr = " ALTER TABLE PNM_BehaveType  Add  Code_   varchar(2)  Null "
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
+
+            Catch ex As Exception
+                cExecute.Rollback()
+            End Try
+        End If
+
+        ' The table is filled after the ALTER above, so the DataSet includes Code_ when it exists.
         sqlStr = "select * from PNM_BehaveType"
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_BehaveType", False)
 
@@ -42,21 +59,6 @@ Public Class FrmSetBeh
         Select Case LoginTime.TypeProcess
             Case 327
 
-                Try
-                    cExecute = New connExecute("")
-                    cExecute.BeginTransaction()
-                    ' On later loads Code_ already exists, so the ALTER fails and is rolled back.
-                    ' Running it on every load is harmless.
-                    cmdsqlStr = " ALTER TABLE PNM_BehaveType  Add  Code_   varchar(2)  Null "
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
-                    cExecute.ExecuteNonQuery()
-                    cExecute.Commit()
-
-                Catch ex As Exception
-                    cExecute.Rollback()
-                End Try
                 ' The first two columns are read-only for this process type.
                 gexPerson.Tables(0).Columns(0).EditType = Janus.Windows.GridEX.EditType.NoEdit
                 gexPerson.Tables(0).Columns(1).EditType = Janus.Windows.GridEX.EditType.NoEdit
