@@ -94,9 +94,10 @@ Partial Public Class FrmSetServeice
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            ' A failure here is rolled back and not reported, and the later updates still run, so
-            ' one group of settings can save while another does not.
+            ' A failure here is rolled back and passed to the caller, so the later updates do not
+            ' run.
             cExecute.Rollback()
+            Throw
         End Try
         ' This block has no Try, so a database error here leaves UpdateConfig and skips the
         ' remaining updates.
