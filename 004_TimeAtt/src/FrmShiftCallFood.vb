@@ -44,8 +44,8 @@ Public Class FrmShiftCallFood
         Try
             cExecute = New connExecute
             cExecute.BeginTransaction()
-            ' Clears the month's rows before recalculating. If this fails it is rolled back, and
-            ' the loop still runs and updates any rows that remain.
+            ' Clears the month's rows before recalculating. If this fails it is rolled back, the
+            ' error is shown and no rows are recalculated.
             cmdsqlStr = " delete  tmp_ZenvolorFood Where M_= " & CCmMonth.Value.Month
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -54,6 +54,10 @@ Public Class FrmShiftCallFood
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            xgp1.Visible = False
+            xgp2.Visible = False
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         count(0) = 0
@@ -219,6 +223,7 @@ Public Class FrmShiftCallFood
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
         End If
         cExecute = New connExecute
