@@ -161,7 +161,7 @@ Public Class FrmShowGraph
 
     ''' <summary>
     ''' This method builds and runs the summary query for the chosen measure and grouping, then
-    ''' redraws the chart and rebinds the export grid. Any mccShowData value outside 1 to 21 returns
+    ''' redraws the chart and rebinds the export grid. Any mccShowData value outside 1 to 24 returns
     ''' after the clear, so nothing is drawn.
     ''' </summary>
     Sub CalData_()
@@ -222,11 +222,11 @@ Public Class FrmShowGraph
                 StrName = "TAM_TimeDay.LeaveI17 +  TAM_TimeDay.LeaveD17   "
             Case 21
                 StrName = "TAM_TimeDay.LeaveI18 +  TAM_TimeDay.LeaveD18   "
-            Case 21
+            Case 22
                 StrName = "TAM_TimeDay.LeaveI19 +  TAM_TimeDay.LeaveD19   "
-            Case 21
+            Case 23
                 StrName = "TAM_TimeDay.LeaveI20 +  TAM_TimeDay.LeaveD20   "
-            Case 21
+            Case 24
                 StrName = "TAM_TimeDay.LeaveI21 +  TAM_TimeDay.LeaveD21   "
             Case Else
                 Exit Sub
@@ -246,7 +246,7 @@ Public Class FrmShowGraph
             ' The group ID picks both the table and the column. For example, group 3 gives
             ' PNM_Cmb3.Cmb3Code. The code value has its quotes doubled before it is embedded.
             sqlStr = "  and PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code  ='" & Replace(mccS_Cm1.Value & "", "'", "''") & "'  " & _
-            " and TAM_TimeDay.Late_TimeIn_Cut > 0   " & _
+            " and (" & StrName & ") > 0   " & _
             " and  TAM_TimeDay.WorkDay between '" & ConvertDate(ccb1.Value) & "' and '" & ConvertDate(ccb2.Value) & "' "
             sqlStr = "Select  1 as ck_,  FnameT +' '+ LnameT as Name , SUM(" & StrName & ")  as DataValue_  " & LoginTime.sqlForm & " INNER JOIN  TAM_TimeDay ON  PNT_Person.PersonID = TAM_TimeDay.PersonID " & LoginTime.L_Wh & " " & sqlStr
             sqlStr &= "  GROUP BY  FnameT, LnameT "
@@ -263,7 +263,7 @@ Public Class FrmShowGraph
         If CheckBox1.Checked = True Then
             If mcc_SelectGroup.Text <> "" And mccS_Cm1.Text <> "" Then
                 sqlStr = "  and PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code  ='" & Replace(mccS_Cm1.Value & "", "'", "''") & "'  " & _
-                " and TAM_TimeDay.Late_TimeIn_Cut > 0   " & _
+                " and (" & StrName & ") > 0   " & _
                 " and  TAM_TimeDay.WorkDay between '" & ConvertDate(PCS1.Value) & "' and '" & ConvertDate(PCE1.Value) & "' "
                 sqlStr = "Select   2 as ck_,   FnameT +' '+ LnameT as Name , SUM(" & StrName & ")  as DataValue_  " & LoginTime.sqlForm & " INNER JOIN  TAM_TimeDay ON  PNT_Person.PersonID = TAM_TimeDay.PersonID " & LoginTime.L_Wh & " " & sqlStr
                 sqlStr &= "  GROUP BY  FnameT, LnameT "
