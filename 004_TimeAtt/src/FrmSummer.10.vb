@@ -21,7 +21,7 @@ Partial Public Class FrmSummer
         [MyBase].GetDataset(Ds, ModulClass.sqlStr, "IncomeOT", False)
         If Ds.Tables("IncomeOT").Rows.Count > 0 Then
             ' SUM gives NULL when no income rows match; appending "" makes Val return 0.
-            CalIncomeOT = Val(Ds.Tables("IncomeOT").Rows(0).Item("SumIncomeOT") & "")
+            CalIncomeOT = Val(Convert.ToString(Ds.Tables("IncomeOT").Rows(0).Item("SumIncomeOT"), System.Globalization.CultureInfo.InvariantCulture) & "")
         Else
             CalIncomeOT = 0
         End If
@@ -34,7 +34,7 @@ Partial Public Class FrmSummer
         End Try
         [MyBase].GetDataset(Ds, ModulClass.sqlStr, "IncomeOT", False)
         If Ds.Tables("IncomeOT").Rows.Count > 0 Then
-            CalIncomeOT = CalIncomeOT + Ds.Tables("IncomeOT").Rows(0).Item("Salary")
+            CalIncomeOT = CalIncomeOT + Val(Convert.ToString(Ds.Tables("IncomeOT").Rows(0).Item("Salary"), System.Globalization.CultureInfo.InvariantCulture) & "")
         Else
             CalIncomeOT = 0
         End If
