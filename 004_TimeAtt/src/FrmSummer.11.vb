@@ -142,6 +142,9 @@ Partial Public Class FrmSummer
                 P_Age(0) = DateDiff(DateInterval.Year, CDate(dr("StartDate")), ccMStop.Value.Date)
                 P_Age(1) = 1
             Else
+                If (dr("PassDate") & "") = "" Then
+                    GoTo GoNext
+                End If
                 P_Age(0) = DateDiff(DateInterval.Year, CDate(dr("PassDate")), ccMStop.Value.Date)
                 P_Age(1) = 1
             End If
@@ -190,7 +193,7 @@ Partial Public Class FrmSummer
             ' adds minutes to P_Move instead, so P_Move must be reset before this and added to
             ' afterwards.
             If P_Age(2) = 0 Then
-                If Year(dr("StartDate")) <> Year(dr("PassDate")) Then
+                If (dr("PassDate") & "") <> "" AndAlso Year(dr("StartDate")) <> Year(dr("PassDate")) Then
                     If Month(CDate(dr("StartDate"))) >= 9 Then
                         P_Age(3) = Val(P_Age(3)) + Val(NewData(Val(Month(CDate(dr("StartDate")))), 1))
                     Else
