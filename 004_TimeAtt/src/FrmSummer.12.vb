@@ -159,6 +159,7 @@ Partial Public Class FrmSummer
             Tan(1) = "0"
             Tan(2) = "0"
             CdDoy = ""
+            Cule = ""
             '---คำนวณหาชั่วโมงของพนักงานแต่ละคน
             Try
                 ' HperUser "8:30" gives 8*60+30 = 510 minutes per day. A value with no colon makes
@@ -189,11 +190,14 @@ Partial Public Class FrmSummer
                 ' employee starting on or after the stop date gets none.
                 Tan1(3) = Tan1(3) / HPer
 
+                If (row.Item("StartDate") & "") = "" Then
+                    GoTo JumpEmp
+                End If
                 If row.Item("startdate") >= ccMStop.Value.Date Then
                     Tan1(3) = 0
                 End If
                 Tan1(2) = DateDiff(DateInterval.Year, row.Item("StartDate"), ccMStop.Value.Date)
-                CdDoy = sqlStr
+                CdDoy = ""
             Else
 
                 ' IDClass is set from the column that CkShiftClass points at before LoadDataClass
@@ -630,6 +634,7 @@ Partial Public Class FrmSummer
                 If LoginTime.TypeProcess = 25 Then 'เงินเดือน/30*สิทธิ์พัก + เบี้ยเลี้ยง
                     CkV(0) = 0
                     CkV(1) = L1
+                    If L1 > 0 Then
                     If row.Item("TypeProcessSalary") = "M" Then
                         Salary = Val((row.Item("Salary") & "")) / Val(txt_MD.Text)
                         Salary = (L1 \ HPer) * Salary
@@ -640,6 +645,7 @@ Partial Public Class FrmSummer
                         Salary = Val((row.Item("Salary") & ""))
                         Salary = (L1 \ HPer) * Salary
                         Salary = ((L1 \ HPer) * Val(txt_DFood.Text)) + Salary
+                    End If
                     End If
                 End If
 
