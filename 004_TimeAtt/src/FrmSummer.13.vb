@@ -39,7 +39,11 @@ Partial Public Class FrmSummer
         If rdb_All.Checked = True Then sE = ""
         If rdb_Cm1.Checked = True Then
             ' An empty group selection leaves without transferring anything.
-            If mcc_SelectGroup.Text = "" Then Exit Sub
+            If mcc_SelectGroup.Text = "" Then
+                sr.Close()
+                fs.Close()
+                Exit Sub
+            End If
             If mcc_SelectGroup.Value > 0 Then
                 ' Group 7 filters on LevelID. Every other group number selects the column
                 ' Cmb<n>ID.
@@ -87,11 +91,18 @@ Partial Public Class FrmSummer
             Else
                 Try
                     ' HperUser is "H:M" per working day, turned into minutes, so "8:30" gives
-                    ' Hp=510. If it is empty or unparsable, the company default for the salary
-                    ' type is used.
+                    ' Hp=510. If it is empty, zero or unparsable, the company default for the
+                    ' salary type is used.
                     If row.Item("HperUser") & "" <> "" Then
                         objHYear = Split(row.Item("HperUser"), ":")
                         Hp = Val(objHYear(0)) * 60 + Val(objHYear(1))
+                        If Hp = 0 Then
+                            If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
+                                Hp = LoginTime.HP_M
+                            Else
+                                Hp = LoginTime.HP_D
+                            End If
+                        End If
                     Else
                         If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             Hp = LoginTime.HP_M
@@ -293,6 +304,7 @@ Partial Public Class FrmSummer
                     cExecute.Commit()
 
                 Catch ex As Exception
+                    sr.WriteLine(row.Item("PersonCode") & "--TAP_TmpSummer Y_Summer= " & oldYear_ & " - Error " & ex.Message & " - ")
                     cExecute.Rollback()
                 End Try
 
