@@ -42,7 +42,11 @@ Partial Public Class FrmSummer
         End Try
         If rdb_All.Checked Then WCmb = ""
         If rdb_Cm1.Checked Then
-            If mcc_SelectGroup.Text = "" Then Exit Sub
+            If mcc_SelectGroup.Text = "" Then
+                myStringWriter.Close()
+                myfs.Close()
+                Exit Sub
+            End If
             If mcc_SelectGroup.Value > 0 Then
                 ' Group 7 filters on LevelID. Every other group value filters on the matching
                 ' Cmb{n}ID column.
