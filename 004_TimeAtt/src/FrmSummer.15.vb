@@ -69,14 +69,14 @@ Partial Public Class FrmSummer
             Year = 0 : Month = 0 : Day = 0
             ' OldSummer is read as "D-H:M". For example, "5-3:20" gives Year=5, Month=3, Day=20,
             ' which are written to New_Annal_D, New_Annal_H and New_Annal_M in that order.
-            qq = Split(row.Item("OldSummer"), "-")
-            Dim vv() As String = Split(qq(1), ":")
-            Year = Val(qq(0) & "")
-            Month = Val(vv(0) & "")
-            Day = Val(vv(1) & "")
-
-            cmdsqlStr = ""
             Try
+                qq = Split(row.Item("OldSummer"), "-")
+                Dim vv() As String = Split(qq(1), ":")
+                Year = Val(qq(0) & "")
+                Month = Val(vv(0) & "")
+                Day = Val(vv(1) & "")
+
+                cmdsqlStr = ""
                 ' Single quotes in the user, date and memo text are doubled so they stay inside
                 ' the SQL string literal.
                 cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & Replace(LoginTime.L_User & "-" & Format(Now, "dd/MMM/yy") & " - " & row.Item("Memo_"), "'", "''") & "'   , New_Annal_D =" & Year & " , New_Annal_H =" & Month & " , New_Annal_M =" & Day & "    Where PersonID=" & row.Item("PersonID")
@@ -229,6 +229,7 @@ Partial Public Class FrmSummer
                 cExecute.Commit()
 
             Catch ex As System.Exception
+                cExecute.Rollback()
             End Try
         Next
         cExecute = Nothing
@@ -280,6 +281,7 @@ Partial Public Class FrmSummer
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As System.Exception
+                cExecute.Rollback()
             End Try
         Next
         cExecute = Nothing
@@ -288,29 +290,33 @@ Partial Public Class FrmSummer
         ' TAP_TmpSummer rows are keyed by the year before the ccMStop date together with PersonID.
         Dim YearSummer As String = ccMStop.Value.AddYears(-1).Year
         For Each row In ds_Table.Tables("S").Rows
-            ck = Split(row.Item("OldSummer"), "-")
-            Dim vv() As String = Split(ck(1), ":")
             cExecute.BeginTransaction()
-            ' Table "Ck" does not exist before the first query, so the Clear error is ignored.
             Try
-                ds_Table.Tables("Ck").Clear()
+                ck = Split(row.Item("OldSummer"), "-")
+                Dim vv() As String = Split(ck(1), ":")
+                ' Table "Ck" does not exist before the first query, so the Clear error is ignored.
+                Try
+                    ds_Table.Tables("Ck").Clear()
+                Catch ex As System.Exception
+                End Try
+                sqlStr = "select * from TAP_TmpSummer Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
+                da_.GetDataset(ds_Table, sqlStr, "ck", False)
+                ' Update when a row already exists for that year and person, otherwise insert, so
+                ' running again does not add a second row.
+                If ds_Table.Tables("Ck").Rows.Count > 0 Then
+                    cmdsqlStr = "Update TAP_TmpSummer set New_Annal_D=" & Val(ck(0) & "") & ",New_Annal_H=" & Val(vv(0) & "") & ",New_Annal_M=" & Val(vv(1) & "") & "    Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
+                Else
+                    cmdsqlStr = " insert into  TAP_TmpSummer(personid,New_Annal_D,Y_Summer,New_Annal_H,New_Annal_M)  values(" & row.Item("Personid") & "," & Val(ck(0) & "") & ",'" & YearSummer & "'," & Val(vv(0) & "") & "," & Val(vv(1) & "") & " )   "
+                End If
+                ' An error in this row is rolled back and the loop goes on to the next row.
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As System.Exception
+                cExecute.Rollback()
             End Try
-            sqlStr = "select * from TAP_TmpSummer Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
-            da_.GetDataset(ds_Table, sqlStr, "ck", False)
-            ' Update when a row already exists for that year and person, otherwise insert, so
-            ' running again does not add a second row.
-            If ds_Table.Tables("Ck").Rows.Count > 0 Then
-                cmdsqlStr = "Update TAP_TmpSummer set New_Annal_D=" & Val(ck(0) & "") & ",New_Annal_H=" & Val(vv(0) & "") & ",New_Annal_M=" & Val(vv(1) & "") & "    Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
-            Else
-                cmdsqlStr = " insert into  TAP_TmpSummer(personid,New_Annal_D,Y_Summer,New_Annal_H,New_Annal_M)  values(" & row.Item("Personid") & "," & Val(ck(0) & "") & ",'" & YearSummer & "'," & Val(vv(0) & "") & "," & Val(vv(1) & "") & " )   "
-            End If
-            ' This pass has no Try, so an error here leaves the loop and the method.
-            cExecute.sqlStr = cmdsqlStr
-            cExecute.cmdConnection()
-            cExecute.Transaction()
-            cExecute.ExecuteNonQuery()
-            cExecute.Commit()
         Next
         MessageBox.Show("โอนเสร็จเรียบร้อย", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
