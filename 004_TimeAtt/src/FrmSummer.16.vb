@@ -99,12 +99,15 @@ Partial Public Class FrmSummer
             XtraProgressBar1.BarValue = 0
             Dim fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim r As New StreamReader(fs)
+            Try
             ' The log is recreated on every import. Read sharing lets Notepad open it, and the
             ' TmpFileTime folder must already exist.
             Dim fss As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim ww As New StreamWriter(fss)
+            Try
 
             cExecute = New connExecute("")
+            Try
             ' The whole import runs in one transaction, committed only after every row has been
             ' tried.
             cExecute.BeginTransaction()
@@ -185,11 +188,17 @@ Partial Public Class FrmSummer
             xgp1.Visible = False
             xgp2.Visible = False
             cExecute.Commit()
+            Finally
             cExecute.Close()
+            End Try
+            Finally
             ww.Close()
             fss.Close()
+            End Try
+            Finally
             r.Close()
             fs.Close()
+            End Try
 
             Dim fis As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             If fis.Length > 0 Then
@@ -228,6 +237,7 @@ Partial Public Class FrmSummer
             da_.GetDataset(ds_Table, sqlStr, "S", False)
 
             cExecute = New connExecute("")
+            Try
 
 
             Dim sYear As String = ccMStop.Value.Year
@@ -279,6 +289,9 @@ Partial Public Class FrmSummer
 
                 cExecute.Commit()
             Next
+            Finally
+            cExecute.Close()
+            End Try
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
