@@ -276,6 +276,7 @@ Partial Public Class FrmSummer
 
                 Catch ex As Exception
                     cExecute.Rollback()
+                    cc1.WriteLine(bbr("PersonCode") & "--TAP_TmpSummer Y_Summer= " & Y_Sum & " - Error " & ex.Message)
                 End Try
             End If
             ' Lets the form repaint the progress bar during the loop.
