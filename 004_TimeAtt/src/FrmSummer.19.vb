@@ -18,6 +18,7 @@ Partial Public Class FrmSummer
         Dim TotalM As Integer
         Dim fs As New FileStream(Application.StartupPath + "\TmpFileTime\" + "ErrorSummer.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As New StreamWriter(fs)
+        Try
         Dim mcmdsqlStr As String
 
 
@@ -119,7 +120,7 @@ Partial Public Class FrmSummer
             End Try
 
             If ckEr Then
-                sw.WriteLine(rowTable("PersonCode") & "--OldSummer= " & rowTable("OldSummer") & "--UserSumer= " & rowTable("UserSumer") & "--MoveSummer= " & rowTable("MoveSummer") & " - Error ข้อมูลมีปัญหา  โปรดตรวจสอบความถูกต้องอีกครั้ง - ")
+                sw.WriteLine(rowTable("PersonCode") & "--NewSummer= " & rowTable("NewSummer") & "--CutL1= " & rowTable("CutL1") & " - Error ข้อมูลมีปัญหา  โปรดตรวจสอบความถูกต้องอีกครั้ง - ")
             End If
 
             Application.DoEvents()
@@ -129,8 +130,10 @@ Partial Public Class FrmSummer
         xgp2.Visible = False
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-        sw.Close()
-        fs.Close()
+        Finally
+            sw.Close()
+            fs.Close()
+        End Try
         System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath + "\TmpFileTime\" + "ErrorSummer.txt")
         Load_DataOptionMonth()
     End Sub
@@ -163,7 +166,8 @@ Partial Public Class FrmSummer
             ckTh()
 
         Catch ex As Exception
-
+            ckTh()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
