@@ -62,13 +62,13 @@ Partial Public Class FrmSummer
 
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim object1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case object1.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
