@@ -378,7 +378,8 @@ Partial Public Class FrmSummer
 
                 cExecute = New connExecute("")
                 ' One transaction covers every person. Commit is reached only if no statement
-                ' throws; any exception jumps past Commit to the empty Catch.
+                ' throws; any exception jumps past Commit to the Catch, which rolls back and
+                ' reports it.
                 cExecute.BeginTransaction()
                 For Each RowPer In ds_Table.Tables("Person").Rows
                     Try
@@ -423,8 +424,10 @@ Partial Public Class FrmSummer
             End If
 
         Catch ex As Exception
+            If cExecute IsNot Nothing Then cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' Runs after both a committed save and a swallowed failure, so the progress panels never
+        ' Runs after both a committed save and a reported failure, so the progress panels never
         ' stay visible.
         xgp1.Visible = False
         xgp2.Visible = False
