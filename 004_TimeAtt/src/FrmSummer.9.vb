@@ -30,6 +30,8 @@ Partial Public Class FrmSummer
             da_Table.GetDataset(ds_Table, sqlStr, "N", False)
             If ds_Table.Tables("N").Rows.Count > 0 Then
                 DTStart(1) = ds_Table.Tables("N").Rows(0)("SumLeave1")
+            Else
+                DTStart(1) = Now
             End If
 
         Catch ex As Exception
@@ -119,7 +121,7 @@ Partial Public Class FrmSummer
                     ' If the start month is earlier than the chosen month, the month count wraps
                     ' past year end.
                     If r(1) < mccMonth.Value Then
-                        If dr("PassDate").year < ccMStop.Value.Year Then
+                        If Not IsDBNull(dr("PassDate")) AndAlso dr("PassDate").year < ccMStop.Value.Year Then
                             r(0) += 1
                         End If
                         r(1) = (r(1) + 12) - (mccMonth.Value - 1)
