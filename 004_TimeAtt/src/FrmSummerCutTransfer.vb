@@ -536,7 +536,7 @@ Public Class FrmSummerCutTransfer
                 ' Salary itself as the daily rate. With Salary 30000, EXP 0, D_PM 30 and k 480,
                 ' 1550 minutes gives 1550 * 1000 / 480 = 3229.17 before CkDigi formatting.
                 If LoginTime.TypeProcess = 256 Then
-                    If _row("TypeProcessSalary") = "M" Then
+                    If Trim(_row("TypeProcessSalary") & "") = "M" Then
                         'ถ้าประมวลผลรายเดือน
                         Q = ((Val(_row("Salary") & "") + AmountFix(_row("PersonID"), "EXP")) / LoginTime.D_PM)
                     Else
@@ -650,7 +650,7 @@ Public Class FrmSummerCutTransfer
             strCmbWh = ""
         End If
         If rdb_Cm1.Checked = True Then
-            If mcc_SelectGroup.Text = "" Then Exit Sub
+            If mcc_SelectGroup.Text = "" Then SW.Close() : fs.Close() : Exit Sub
 
             If mcc_SelectGroup.Value > 0 Then
                 If mcc_SelectGroup.Value = 7 Then
