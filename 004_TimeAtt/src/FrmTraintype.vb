@@ -10,15 +10,15 @@ Public Class FrmTraintype
     Dim ds1 As New DataSet
     Dim dscombo As New DataSet
     ''' <summary>
-    ''' Distinct values give one grid row per weight combination among rows flagged for three-month
+    ''' Distinct values give one grid row per scheme and weight combination among rows flagged for three-month
     ''' or six-month evaluation.
     ''' </summary>
-    Dim sql As String = "select distinct dep_point,dep_point6,dep_point3   from EVM_SetEvolution where Month6_ = 1 or Month3_ = 1 "
+    Dim sql As String = "select distinct Month3_,dep_point,dep_point6,dep_point3   from EVM_SetEvolution where Month6_ = 1 or Month3_ = 1 "
     Dim GetMasterData As New GetMasterData
 
     Private Sub GetData()
 
-        sql = "select distinct dep_point,dep_point6,dep_point3   from EVM_SetEvolution where Month6_ = 1 or Month3_ = 1 "
+        sql = "select distinct Month3_,dep_point,dep_point6,dep_point3   from EVM_SetEvolution where Month6_ = 1 or Month3_ = 1 "
         Try
             ' Reset drops the old table and its schema, so the grid rebinds to a freshly loaded
             ' table.
@@ -47,8 +47,8 @@ Public Class FrmTraintype
                 End If
 
                 cExecute = New connExecute("")
-                ' P_id 2 is the three-month scheme, so its six-month weight must be 0.
-                If dr13("P_id") = 2 Then
+                ' Month3_ 1 is the three-month scheme, so its six-month weight must be 0.
+                If Val(dr13("Month3_") & "") = 1 Then
                     If dr13("dep_point6") <> 0 Then
                         MsgBox("สำหรับการประเมิน 3 เดือน ช่วงประเมินทุกๆ6เดือนต้อง = 0 เท่านั้น!!!กรุณาตรวจสอบ")
                         Exit Sub
@@ -66,7 +66,9 @@ Public Class FrmTraintype
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         Next
 
