@@ -177,7 +177,11 @@ Partial Public Class FrmreportEva
             End If
         Else
             If MultiColumnCombo3.Text <> "" Then
-                strText = strText & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                If strText <> "" Then
+                    strText = strText & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                Else
+                    strText = strText & " where PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                End If
             End If
         End If
 
@@ -312,6 +316,7 @@ Partial Public Class FrmreportEva
             ' F&N queries keep only the companies in comchk and append WhereUser. With CheckBox4
             ' ticked they also keep only persons with ResignStatus = 1 and chkDeletePerson = 1.
             ' These conditions start with and and follow strText directly.
+            If strText = "" Then strText = " where 1 = 1 "
             If CheckBox4.Checked = True Then
 
                 strText = " FROM  EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
@@ -433,6 +438,7 @@ Partial Public Class FrmreportEva
             ' takes the second person from EVM_PersonEvaluation.per1, and its SUS4 join leaves out
             ' mev_evl.
             If CheckBox4.Checked = True Then
+                If strText = "" Then strText = " where 1 = 1 "
                 strText = "FROM   EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON  " & _
                 "      EVP_MainEvolution.mon_id = EVM_Month.mon_id " & _
                 "    LEFT OUTER JOIN EVM_Year EVM_Year ON  " & _
