@@ -408,6 +408,7 @@ Partial Public Class FrmreportEva
         Dim n_week As Double
         Dim val_bonus As Double
         Dim basicper As Double
+        Dim lastError As String = ""
         For Each dr As DataRow In ds1.Tables("Cploop1").Rows
             TotalSalary = 0
             XtraProgressBar1.Visible = True
@@ -456,8 +457,8 @@ Partial Public Class FrmreportEva
                 End If
             Next
 
-            ' A failed update is swallowed and grading moves on to the next row, so the finish
-            ' message appears even if some rows were not written.
+            ' A failed update is counted and grading moves on to the next row; the finish
+            ' message reports any rows that were not written.
             Try
                 strsalary = "Update  EVP_MainEvolution " & _
                              "set Grade_Name   = '" & Replace(Grade_Name, "'", "''") & "' , gde_id = " & gde_id_ & "  where mev_id = " & dr("mev_id") & " "
@@ -467,9 +468,15 @@ Partial Public Class FrmreportEva
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                CountRecord(2) = CountRecord(2) + 1
+                lastError = ex.Message
             End Try
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If CountRecord(2) > 0 Then
+            MsgBox(CountRecord(2) & " row(s) not updated: " & lastError, MsgBoxStyle.Critical)
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         ' Button11 is re-enabled here at the end of processing.
