@@ -15,6 +15,7 @@ Partial Public Class FrmreportEva
         Dim Baseuppoint As Double
         Dim st(2) As Long
         Dim sSql As String
+        Dim updateError As String = ""
 
         sSql = "SELECT  " & _
         " distinct mev_evl,PersonID ,mev_code, Finalpoint , Baseuppoint,set_id ,yea_id,mev_no,mon_id,mev_id" & _
@@ -83,6 +84,8 @@ Partial Public Class FrmreportEva
             Try
                 dac.GetDataset(ds1, sSql, "FCploop1", False)
             Catch ex As Exception
+                updateError = ex.Message
+                Continue For
             End Try
 
             If row("mev_code") = "A31" Then
@@ -158,14 +161,18 @@ Partial Public Class FrmreportEva
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                updateError = ex.Message
             End Try
 
         Next
         '-----------------------------------
         'คำนวนเกรดปิด
         '------------------------------------------------
-        MsgBox("คำนวนเรียบร้อย")
+        If updateError <> "" Then
+            MsgBox(updateError)
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
 
         XtraProgressBar1.Visible = False
@@ -191,6 +198,7 @@ Partial Public Class FrmreportEva
         Dim CurPoint As Double
         Dim Finalpoint As Double
         Dim st(2) As Long
+        Dim updateError As String = ""
 
         Dim sSql As String
 
@@ -289,6 +297,8 @@ Partial Public Class FrmreportEva
             Try
                 dachk.GetDataset(dschk, sSql, "DetailEvolution", False)
             Catch ex As Exception
+                updateError = ex.Message
+                Continue For
             End Try
             Try
                 ' SUM without GROUP BY returns one row even when there are no details. Its NULL
@@ -385,7 +395,7 @@ Partial Public Class FrmreportEva
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                updateError = ex.Message
             End Try
             Try
                 ' Writes per1 on its own so it is stored even when the larger update above fails.
@@ -403,7 +413,11 @@ Partial Public Class FrmreportEva
         '-----------------------------------
         'คำนวนเกรดปิด
         '------------------------------------------------
-        MsgBox("คำนวนเรียบร้อย")
+        If updateError <> "" Then
+            MsgBox(updateError)
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
 
         XtraProgressBar1.Visible = False
