@@ -54,6 +54,7 @@ Partial Public Class FrmreportEva
         Dim SetS1point As Double
         Dim tmp3, tmp5, tmpKPI6 As Double
         Dim KPI4point As Double
+        Dim updateError As String = ""
         For Each Rs1 In ds1.Tables("Cploop1").Rows
             ResultPointTempAppraisee = 0
             XtraProgressBar1.Visible = True
@@ -146,6 +147,7 @@ Partial Public Class FrmreportEva
                 ' If there are no detail rows, the sums are NULL and CDbl throws, so this part
                 ' becomes 0 instead of stopping the run.
                 tmp5 = (CDbl(dschk.Tables("DetailEvolution").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("DetailEvolution").Rows(0)("pontfull"))
+                If Double.IsNaN(tmp5) OrElse Double.IsInfinity(tmp5) Then tmp5 = 0
                 tmp5 = (Val(SetS2) * tmp5) / 100
             Catch ex As Exception
                 tmp5 = 0
@@ -170,6 +172,7 @@ Partial Public Class FrmreportEva
                 ' out of 5 and scored 4 and 3, give 11 of 15, or 73.33%. With set_s3 = 20 this
                 ' part adds 14.67.
                 tmpKPI6 = (CDbl(dschk.Tables("KPI").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("KPI").Rows(0)("pontfull"))
+                If Double.IsNaN(tmpKPI6) OrElse Double.IsInfinity(tmpKPI6) Then tmpKPI6 = 0
                 tmpKPI6 = (Val(SetS3) * tmpKPI6) / 100
             Catch ex As Exception
                 tmpKPI6 = 0
@@ -237,19 +240,24 @@ Partial Public Class FrmreportEva
                 KPI4point & "   ,     Grade_Name   = '" & Replace(geNameTemp, "'", "''") & "' , gde_id = " & geIDTemp & "  where mev_id = " & Rs1("mev_id") & " "
 
 
-                ' A failed update is caught and ignored. The loop moves on and the completion
-                ' message still appears.
+                ' A failed update is recorded and the loop moves on. The message at the end then
+                ' shows the error.
                 ModulClass.cExecute.sqlStr = ssql1
                 ModulClass.cExecute.cmdConnection()
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                updateError = ex.Message
             End Try
 
 
             '***********END*****************
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If updateError <> "" Then
+            MsgBox(updateError)
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
@@ -294,6 +302,7 @@ Partial Public Class FrmreportEva
         Dim Rs1 As System.Data.DataRow
         Dim ArrayGradRule As ArrayList
         Dim SetS1, SetS2, SetS3 As Double
+        Dim updateError As String = ""
         Dim SetS1point As Double
         Dim tmp3, tmp5, tmpKPI6 As Double
         For Each Rs1 In ds1.Tables("Cploop1").Rows
@@ -441,12 +450,17 @@ Partial Public Class FrmreportEva
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                updateError = ex.Message
             End Try
 
 
             '***********END*****************
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If updateError <> "" Then
+            MsgBox(updateError)
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
