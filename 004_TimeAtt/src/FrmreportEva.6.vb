@@ -140,7 +140,10 @@ Partial Public Class FrmreportEva
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
+                    GroupBox1.Visible = False
+                    XtraProgressBar1.Visible = False
+                    Exit Sub
                 End Try
             Next
 
@@ -236,7 +239,10 @@ Partial Public Class FrmreportEva
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
+                    GroupBox1.Visible = False
+                    XtraProgressBar1.Visible = False
+                    Exit Sub
                 End Try
 
             Next
@@ -340,7 +346,10 @@ Partial Public Class FrmreportEva
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
+                    GroupBox1.Visible = False
+                    XtraProgressBar1.Visible = False
+                    Exit Sub
                 End Try
 
             Next
