@@ -251,7 +251,7 @@ Partial Public Class FrmreportEva
             GridEX1.DataSource = ds1.Tables("perTMFRQ") : GridEX1.RetrieveStructure()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 
