@@ -173,6 +173,8 @@ Partial Public Class FrmreportEva
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         ' The weights are already saved when the period checks run. A missing month, year or
@@ -351,6 +353,10 @@ Partial Public Class FrmreportEva
                         cExecute.cmdConnection()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        MsgBox(ex.Message)
+                        GroupBox1.Visible = False
+                        XtraProgressBar1.Visible = False
+                        Exit Sub
                     End Try
                 Else
                     If Val(TextBox1.Text) = 0 Then
@@ -403,9 +409,17 @@ Partial Public Class FrmreportEva
                         cExecute.cmdConnection()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        MsgBox(ex.Message)
+                        GroupBox1.Visible = False
+                        XtraProgressBar1.Visible = False
+                        Exit Sub
                     End Try
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message)
+                GroupBox1.Visible = False
+                XtraProgressBar1.Visible = False
+                Exit Sub
             End Try
 
         Next
@@ -492,7 +506,11 @@ Partial Public Class FrmreportEva
             End If
         Else
             If MultiColumnCombo3.Text <> "" Then
-                strwhere = strwhere & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                If strwhere <> "" Then
+                    strwhere = strwhere & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                Else
+                    strwhere = strwhere & " where PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                End If
             End If
         End If
 
