@@ -85,11 +85,11 @@ Partial Public Class FrmreportEvaINK
         'ถ้าเลือกฟาร์ม
         If strmal = "SG" Then
             If MultiColumnCombo3.Text <> "" Then
-                sqlstr = sqlstr & " and PNT_Person_1.CompanyID = " & MultiColumnCombo3.Value & " "
+                sqlstr = sqlstr & IIf(sqlstr = "", " where ", " and ") & "PNT_Person_1.CompanyID = " & MultiColumnCombo3.Value & " "
             End If
         Else
             If MultiColumnCombo3.Text <> "" Then
-                sqlstr = sqlstr & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                sqlstr = sqlstr & IIf(sqlstr = "", " where ", " and ") & "PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
             End If
         End If
         Call getmaster.GettblLabel(ds, da)
@@ -258,8 +258,10 @@ Partial Public Class FrmreportEvaINK
         Try
             cry1.SQLQuery = sqlstr
             cry1.Action = 1
-            cry1.Reset()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            cry1.Reset()
         End Try
 
     End Sub
