@@ -322,10 +322,10 @@ Partial Public Class FrmreportEvaINK
 
         End Try
         ' Any row at all applies this common layout. Because it runs last, it hides
-        ' MultiColumnCombo3 and CheckBox2 even after the SG branch bound the picker.
+        ' CheckBox2, and MultiColumnCombo3 unless an SG row keeps the picker the SG branch bound.
         If ds.Tables("icom").Rows.Count > 0 Then
             Button1.Visible = True
-            MultiColumnCombo3.Visible = False
+            If ds.Tables("icom").Select("icom = 'SG'").Length = 0 Then MultiColumnCombo3.Visible = False
             CheckBox2.Visible = False
             Label13.Visible = True
             Label14.Visible = True
