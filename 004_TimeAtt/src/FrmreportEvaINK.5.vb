@@ -138,8 +138,6 @@ Partial Public Class FrmreportEvaINK
                             cry1.ReportFileName = Application.StartupPath & "\Reports\reporttime\Report_EvaluationDetail1stdACK_1.rpt"
                         End If
 
-                        cry1.ReportFileName = Application.StartupPath & "\Reports\reporttime\Report_EvaluationDetail1stdACK_1.rpt"
-
                     Else
                         cry1.ReportFileName = Application.StartupPath & "\Reports\reporttime\Report_EvaluationDetail1std.rpt"
 
@@ -223,9 +221,9 @@ Partial Public Class FrmreportEvaINK
                 ' For SG the third combo filters on the person's company, and for other clients on
                 ' Cmb1ID. Its Value is inserted without quotes, so it is treated as a number.
                 If strmal = "SG" Then
-                    If MultiColumnCombo3.Text <> "" Then Wh = Wh & " and PNT_Person_1.CompanyID = " & MultiColumnCombo3.Value & " "
+                    If MultiColumnCombo3.Text <> "" Then Wh = Wh & IIf(Wh = "", " where ", " and ") & "PNT_Person_1.CompanyID = " & MultiColumnCombo3.Value & " "
                 Else
-                    If MultiColumnCombo3.Text <> "" Then Wh = Wh & " and PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
+                    If MultiColumnCombo3.Text <> "" Then Wh = Wh & IIf(Wh = "", " where ", " and ") & "PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
 
                 End If
 
@@ -306,9 +304,8 @@ Partial Public Class FrmreportEvaINK
                 Else
 
 
-                    ' When Wh is not empty, the rows come only from Wh. The year, month and round
-                    ' number on screen do not limit them here, so a matching code appears for
-                    ' every period.
+                    ' When Wh is not empty, the rows come from Wh and are also limited to the
+                    ' year, month and round number on screen.
                     SelectStr = "FROM    EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON        EVP_MainEvolution.mon_id = EVM_Month.mon_id     " & _
                                "LEFT OUTER JOIN EVM_Year EVM_Year ON        EVP_MainEvolution.yea_id = EVM_Year.yea_id     " & _
                                "LEFT OUTER JOIN EVP_DetailEvolution EVP_DetailEvolution ON        EVP_MainEvolution.mev_id = EVP_DetailEvolution.mev_id     " & _
@@ -333,7 +330,7 @@ Partial Public Class FrmreportEvaINK
                                "LEFT OUTER JOIN PNM_Cmb1 PNM_Cmb1_1 ON        PNT_Person_1.Cmb1ID = PNM_Cmb1_1.Cmb1ID     " & _
                                "LEFT OUTER JOIN EVP_MainEvolutionBySeft EVP_MainEvolutionBySeft ON        PNT_Person.PersonID = EVP_MainEvolutionBySeft.PersonID     " & _
                                "LEFT OUTER JOIN EVM_EvolutionHeader EVM_EvolutionHeader ON        EVP_Header_SetEvolution.hev_id = EVM_EvolutionHeader.hev_id   " & _
-                               Wh & "   ORDER BY    EVM_SetEvolution.set_name ASC,    EVP_MainEvolution.mev_code ASC"
+                               Wh & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & " and EVP_MainEvolution.mev_no = " & Val(Txtno.Text) & "  and EVP_MainEvolution.mon_id = " & ccmMonth.Value & "   ORDER BY    EVM_SetEvolution.set_name ASC,    EVP_MainEvolution.mev_code ASC"
                 End If
 
                 ' The report window opens maximized.
