@@ -68,6 +68,10 @@ Partial Public Class FrmreportEvaINK
 
             Finalpointfor = 0
             If CheckBox2.Checked = True Then
+                sqlChk = "SELECT   distinct  finalpointp1" & _
+                    "   FROM         EVP_MainEvolution " & _
+                    " where  EVP_MainEvolution.yea_id = " & cmbYear.Value & " and  EVP_MainEvolution.mev_no = " & Val(Txtno.Text) & "  and EVP_MainEvolution.mon_id = " _
+                    & ccmMonth.Value & "    and EVP_MainEvolution.personid = " & dr!personid & "   "
             Else
                 sqlChk = "SELECT   distinct  finalpointp1" & _
                     "   FROM         EVP_MainEvolution " & _
@@ -128,12 +132,15 @@ Partial Public Class FrmreportEvaINK
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    esc = True
+                    Exit For
                 End Try
             End If
 
         Next
 
-        MsgBox("คำนวนเรียบร้อย")
+        If Not esc Then MsgBox("คำนวนเรียบร้อย")
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
@@ -301,11 +308,14 @@ Partial Public Class FrmreportEvaINK
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    esc = True
+                    Exit For
                 End Try
             End If
         Next
 
-        MsgBox("คำนวนเรียบร้อย")
+        If Not esc Then MsgBox("คำนวนเรียบร้อย")
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
