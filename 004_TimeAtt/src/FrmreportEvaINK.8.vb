@@ -26,6 +26,7 @@ Partial Public Class FrmreportEvaINK
         Dim text2 As Double
         Dim tempSum As Double
         Dim tempSum3(2) As Long
+        Dim failedRows As Integer = 0
         sql = "SELECT DISTINCT                           EVP_MainEvolution.mev_evl, " & _
            " EVP_MainEvolution.PersonID, " & _
            " EVP_MainEvolution.mev_code, " & _
@@ -83,7 +84,7 @@ Partial Public Class FrmreportEvaINK
             Finalpointyong = 0
             misazo3 = 0
             Dim grade As String = ""
-            ' Any failure in this block skips the row silently and moves on to the next one.
+            ' Any failure in this block skips the row, counts it and moves on to the next one.
             Try
                 Finalpointyong = dr("Finalpoint")
                 Try
@@ -179,17 +180,21 @@ Partial Public Class FrmreportEvaINK
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    failedRows = failedRows + 1
                 End Try
             Catch ex As Exception
-
+                failedRows = failedRows + 1
             End Try
 
 
         Next
 
-        ' Shown even when some rows failed and were skipped.
-        MsgBox("คำนวนเรียบร้อย")
+        ' Also reports how many rows failed and were skipped, if any.
+        If failedRows > 0 Then
+            MsgBox("คำนวนเรียบร้อย" & vbCrLf & failedRows & " row(s) failed and were not saved.")
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
@@ -232,7 +237,8 @@ Partial Public Class FrmreportEvaINK
         Try
             dac.GetDataset(ds1, sql, "KPIYONG", False)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         For Each dr As DataRow In ds1.Tables("KPIYONG").Rows
             misazo2 = misazo2 + (dr("mev_sumpoint") * dr("hes_weigth"))
