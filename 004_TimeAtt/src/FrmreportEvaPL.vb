@@ -186,6 +186,7 @@ Public Class FrmreportEvaPL
         Dim val2 As Double
         Dim Record(2) As Int64
 
+        Dim errMsg As String = ""
         Dim sqlStr As String = "SELECT   distinct mev_evl,PersonID ,mev_code, Finalpoint" & _
                 " ,set_id ,yea_id,mev_no,mon_id,mev_id " & _
                 "FROM         EVP_MainEvolution " & _
@@ -260,6 +261,7 @@ Public Class FrmreportEvaPL
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch exx As Exception
+                errMsg = exx.Message
 
 
             End Try
@@ -268,7 +270,7 @@ Public Class FrmreportEvaPL
         Next
        
 
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg <> "" Then MsgBox(errMsg) Else MsgBox("คำนวนเรียบร้อย")
 
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
@@ -286,6 +288,7 @@ Public Class FrmreportEvaPL
         Dim val2 As Double
         Dim Record(2) As Int64
 
+        Dim errMsg As String = ""
         Dim sqlStr As String = "SELECT   distinct mev_evl,PersonID ,mev_code, FinalpointP1" & _
                 " ,set_id ,yea_id,mev_no,mon_id,mev_id " & _
                 "FROM         EVP_MainEvolution " & _
@@ -361,12 +364,13 @@ Public Class FrmreportEvaPL
                 cExecute.ExecuteNonQuery()
 
             Catch exx As Exception
+                errMsg = exx.Message
 
 
             End Try
 
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg <> "" Then MsgBox(errMsg) Else MsgBox("คำนวนเรียบร้อย")
       
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
@@ -380,6 +384,7 @@ Public Class FrmreportEvaPL
         Dim val1 As Double
         Dim val2 As Double
         Dim Record(2) As Int64
+        Dim errMsg As String = ""
         Dim sqlStr As String = "SELECT   distinct mev_evl,PersonID ,mev_code, Finalpointp2" & _
                " ,set_id ,yea_id,mev_no,mon_id,mev_id " & _
                "FROM         EVP_MainEvolution " & _
@@ -452,11 +457,12 @@ Public Class FrmreportEvaPL
                 cExecute.ExecuteNonQuery()
 
             Catch exx As Exception
+                errMsg = exx.Message
 
             End Try
         Next
         
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg <> "" Then MsgBox(errMsg) Else MsgBox("คำนวนเรียบร้อย")
         
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
@@ -467,6 +473,7 @@ Public Class FrmreportEvaPL
         Dim val1 As Double
         Dim val2 As Double
         Dim Record(2) As Int64
+        Dim errMsg As String = ""
         Dim sqlStr As String = "SELECT   distinct mev_evl,PersonID ,mev_code, Finalpointp3" & _
               " ,set_id ,yea_id,mev_no,mon_id,mev_id " & _
               "FROM         EVP_MainEvolution " & _
@@ -539,9 +546,10 @@ Public Class FrmreportEvaPL
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch exx As Exception
+                errMsg = exx.Message
             End Try
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg <> "" Then MsgBox(errMsg) Else MsgBox("คำนวนเรียบร้อย")
 
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
