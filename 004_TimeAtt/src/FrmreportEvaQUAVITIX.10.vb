@@ -22,6 +22,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         Dim fPoint As Double
         Dim cPoint As Double
         Dim Sql As String
+        Dim failedRows As Integer = 0
 
         Sql = "SELECT   distinct mev_evl,PersonID ,mev_code, Finalpoint ,set_id ,yea_id,mev_no,mon_id" & _
 " FROM         EVP_MainEvolution  where  yea_id = " & cmbYear.Value & " and mev_no = " & Val(Txtno.Text) & _
@@ -123,9 +124,9 @@ Partial Public Class FrmreportEvaQUAVITIX
                     heightscore = dt("gde_endpoint")
 
                     ' The first matching band wins. The bounds are Integers but point can be
-                    ' fractional, so 84.5 matches neither 80–84 nor 85–89; fGrade then stays empty
-                    ' and GradeAck is saved as an empty string.
-                    If point >= lowscore And point <= (heightscore) Then
+                    ' fractional, so each band runs up to the next whole number; 84.5 falls in
+                    ' 80–84.
+                    If point >= lowscore And point < (heightscore + 1) Then
 
                         fGrade = dt("gde_name")
                         Exit For
@@ -141,14 +142,18 @@ dr("Personid") & "   and mev_evl = " & dr("mev_evl") & "  and Set_id = " & dr("S
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    failedRows += 1
                 End Try
 
             End If
         Next
 
 
-        MsgBox("คำนวนเรียบร้อย")
+        If failedRows > 0 Then
+            MsgBox("Calculation finished, but " & failedRows & " row(s) could not be updated.")
+        Else
+            MsgBox("คำนวนเรียบร้อย")
+        End If
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
         Button11.Enabled = True
@@ -253,6 +258,8 @@ dr("Personid") & "   and mev_evl = " & dr("mev_evl") & "  and Set_id = " & dr("S
         sqlStr = "SELECT TAP_LeaveHistory.* FROM TAP_LeaveHistory" & _
         " Where Year_='" & Replace(Y, "'", "''") & "' and  TAP_LeaveHistory.PersonID = " & Val(PersonID)
         da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "TAP_LeaveHistory", False)
+        drI(21) = 0
+        drD(21) = 0
 
         If ds_DataLoad.Tables("TAP_LeaveHistory").Rows.Count > 0 Then
             Dim dr As DataRow = ds_DataLoad.Tables("TAP_LeaveHistory").Rows(0)
@@ -273,7 +280,7 @@ dr("Personid") & "   and mev_evl = " & dr("mev_evl") & "  and Set_id = " & dr("S
     ''' <summary>
     ''' Adds onto drI/drD instead of replacing them, so Cal_Leave must set the carried-forward base
     ''' first. Calling again adds the same sums twice. Both arrays need an upper bound of at least
-    ''' 21, and Cal_Leave does not set index 21.
+    ''' 21, and Cal_Leave sets index 21 to 0.
     ''' </summary>
     Sub AllLeave(ByVal T As Date)
         Dim dr As DataRow
