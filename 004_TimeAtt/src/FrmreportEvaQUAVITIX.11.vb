@@ -126,7 +126,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         Cry1.WindowShowGroupTree = False
                         ' Collects the WHERE text that is spliced between the FROM text and ORDER
                         ' BY further down.
-                        Dim wEmpno As String = ""
+                        Dim wEmpno As String = " EVP_MainEvolution.mon_id = " & ccmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & "   and EVP_MainEvolution.mev_no = '" & Txtno.Text.Replace("'", "''") & "'    "
 
                         ' With both codes, the filter is an inclusive range compared as strings,
                         ' so "A10" sorts before "A9". With one code, only that code matches.
@@ -134,24 +134,24 @@ Partial Public Class FrmreportEvaQUAVITIX
                         ' becomes 'O''Neil'.
                         If MultiColumnCombo1.Text <> "" And MultiColumnCombo2.Text <> "" Then
 
-                            wEmpno = " EVP_MainEvolution.mev_code >= '" & MultiColumnCombo1.Text.Replace("'", "''") & "'  and  EVP_MainEvolution.mev_code <= '" & MultiColumnCombo2.Text.Replace("'", "''") & "'    "
+                            wEmpno = wEmpno & " and EVP_MainEvolution.mev_code >= '" & MultiColumnCombo1.Text.Replace("'", "''") & "'  and  EVP_MainEvolution.mev_code <= '" & MultiColumnCombo2.Text.Replace("'", "''") & "'    "
 
 
                         ElseIf MultiColumnCombo1.Text <> "" Then
 
 
-                            wEmpno = " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo1.Text.Replace("'", "''") & "'   "
+                            wEmpno = wEmpno & " and EVP_MainEvolution.mev_code  = '" & MultiColumnCombo1.Text.Replace("'", "''") & "'   "
 
                         ElseIf MultiColumnCombo2.Text <> "" Then
 
 
-                            wEmpno = " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo2.Text.Replace("'", "''") & "'   "
+                            wEmpno = wEmpno & " and EVP_MainEvolution.mev_code  = '" & MultiColumnCombo2.Text.Replace("'", "''") & "'   "
 
                         End If
 
-                        ' When a code filter exists, it gets the Where keyword and any set
-                        ' condition is joined with "and". Otherwise the set condition brings its
-                        ' own "where".
+                        ' The period filter, with any code filter, gets the Where keyword and any
+                        ' set condition is joined with "and". Otherwise the set condition brings
+                        ' its own "where".
                         If wEmpno <> "" Then
 
                             wEmpno = " Where  " & wEmpno
@@ -319,7 +319,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     ' example, month 3, year 12 and round 1 give mon_id = 3,
                                     ' yea_id = 12 and mev_no = '1'. The month and year Values go
                                     ' in unquoted as ids.
-                                    MainStr = " Where     EVP_MainEvolution.mon_id = " & ccmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & "   and EVP_MainEvolution.mev_no = '" & Txtno.Text.Replace("'", "''") & "'    "
+                                    MainStr = "     EVP_MainEvolution.mon_id = " & ccmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & "   and EVP_MainEvolution.mev_no = '" & Txtno.Text.Replace("'", "''") & "'    "
 
 
                                 Else
@@ -342,22 +342,22 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                         Cry1.WindowShowGroupTree = False
 
-                        ' A code filter replaces whatever MainStr held, including the period and
-                        ' round clause set above for the INK layout.
+                        ' A code filter is joined with "and" to any period and round clause set
+                        ' above for the INK layout.
                         If MultiColumnCombo1.Text <> "" And MultiColumnCombo2.Text <> "" Then
 
-                            MainStr = " EVP_MainEvolution.mev_code >= '" & MultiColumnCombo1.Text.Replace("'", "''") & "'  and  EVP_MainEvolution.mev_code <= '" & MultiColumnCombo2.Text.Replace("'", "''") & "'    "
+                            MainStr = MainStr & If(MainStr <> "", " and ", "") & " EVP_MainEvolution.mev_code >= '" & MultiColumnCombo1.Text.Replace("'", "''") & "'  and  EVP_MainEvolution.mev_code <= '" & MultiColumnCombo2.Text.Replace("'", "''") & "'    "
 
 
                         ElseIf MultiColumnCombo1.Text <> "" Then
 
 
-                            MainStr = " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo1.Text.Replace("'", "''") & "'   "
+                            MainStr = MainStr & If(MainStr <> "", " and ", "") & " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo1.Text.Replace("'", "''") & "'   "
 
                         ElseIf MultiColumnCombo2.Text <> "" Then
 
 
-                            MainStr = " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo2.Text.Replace("'", "''") & "'   "
+                            MainStr = MainStr & If(MainStr <> "", " and ", "") & " EVP_MainEvolution.mev_code  = '" & MultiColumnCombo2.Text.Replace("'", "''") & "'   "
 
                         End If
 
@@ -365,7 +365,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         ' conditions are appended to it with "and".
                         If MainStr <> "" Then
 
-                            MainStr = "" & MainStr
+                            MainStr = " Where " & MainStr
 
 
                             If RadioButton1.Checked = False And RadioButton2.Checked = False And RadioButton3.Checked = False Then
