@@ -10,9 +10,11 @@ Partial Public Class FrmreportEvaQUAVITIX
     ''' </summary>
     Public Sub ExportExcelpositionfunction()
         Dim objExcel As New Excel.Application
-        ' Excel interop calls can fail when the thread culture differs from Excel's language; this
-        ' setting stays on the thread after the method returns.
+        ' Excel interop calls can fail when the thread culture differs from Excel's language; the
+        ' previous culture is restored when the method ends.
+        Dim oldCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
+        Try
         Dim MyData1 As New Mydata(adoConn, "", "")
         Dim rs As New DataSet
         Dim IntColMax, ColName, CountRow As Integer
@@ -214,7 +216,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         ' Competency rows start at sheet row 3, under the title in row 1 and the headers in row 2.
         ColIndex = ColIndex + 1
         ExportCheck(0) = ds_table.Tables("row").Rows.Count
-        XtraProgressBar1.BarMax = ds_table.Tables("row").Rows.Count
+        XtraProgressBar1.BarMax = 100
 
         For Each drHeader As DataRow In ds_table.Tables("row").Rows
 
@@ -282,13 +284,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                 For Each drProgram As DataRow In ds_table.Tables("Col4_5row").Rows
 
 
-                    If drHeader.Item(("hev_code")) = "SAN_AC_GC-FUN-SPEC-004" Then
-                        MsgBox("F")
-                    End If
                     Try
                         ' hdloop holds this competency's rows for the employee expected at the
                         ' current column; an empty result means that employee has no score row.
-                        hdloop = ds_table.Tables("Col4_5row").Select("fl ='" & arrayPositionh(xx) & "'")
+                        hdloop = ds_table.Tables("Col4_5row").Select("fl ='" & Replace(arrayPositionh(xx), "'", "''") & "'")
                     Catch ex As Exception
 
                     End Try
@@ -301,15 +300,6 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                                 rowIndex = rowIndex + 1
                                 xx = xx + 1
-                                ' Length includes the Total slot, so this is true whenever the
-                                ' competency returned a different number of rows than there are
-                                ' employees.
-                                If Val(arrayPositionh.Length()) <> Val(ds_table.Tables("Col4_5row").Rows.Count()) + 1 Then
-                                    oRng.Cells(ColIndex, rowIndex + 1).value = "ไม่มีข้อมูล"
-
-                                    rowIndex = rowIndex + 1
-                                    xx = xx + 1
-                                End If
 
                             Catch ex As Exception
 
@@ -338,12 +328,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Next
 
                 Diff1 = 0
-                ' arrayPositionh.Length is employees plus one, so Diff1 = employees - rows - 1 and
-                ' the loop writes employees - rows markers; with 5 employees and 3 rows Diff1 is 1
-                ' and 2 markers are written, and with rows equal to employees Diff1 is -1 and
-                ' nothing is written.
-                If Val(arrayPositionh.Length()) <> Val(ds_table.Tables("Col4_5row").Rows.Count()) + 2 Then
-                    Diff1 = Val(arrayPositionh.Length()) - (Val(ds_table.Tables("Col4_5row").Rows.Count()) + 2)
+                ' arrayPositionh.Length is employees plus one, so Diff1 = employees - xx - 1 and
+                ' the loop writes a marker for each employee column not yet filled; when every
+                ' employee column is filled nothing is written.
+                If xx < arrayPositionh.Length() - 1 Then
+                    Diff1 = arrayPositionh.Length() - 2 - xx
 
                     For MaxcolEx As Integer = 0 To Diff1
                         oRng.Cells(ColIndex, rowIndex + 1).value = "ไม่มีข้อมูล"
@@ -412,6 +401,13 @@ Partial Public Class FrmreportEvaQUAVITIX
         XtraProgressBar1.Visible = False
         GroupBox1.Visible = False
 
+        Catch
+            objExcel.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcel)
+            Throw
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
+        End Try
     End Sub
 
 End Class
