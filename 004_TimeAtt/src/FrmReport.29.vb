@@ -409,7 +409,7 @@ Partial Public Class FrmReport
                         lblNum.Text = Val(ds_wp.Tables("Num").Rows(0)("Num") & "")
                         ' The log key is year, two-digit month and two-digit period, then "_" and
                         ' the send number. That number is the one that was deleted.
-                        UpdateLogfile("ลบไฟล์ TimeProcess", "", "ปีเดือนงวด_ครั้งที่ : " & ccbYear.Text & "" & strMonthto_ & "" & Trim(ccmPeriod.Text.PadLeft(2, "0")) & "_" & num & "", "")
+                        UpdateLogfile("ลบไฟล์ TimeProcess", "", "ปีเดือนงวด_ครั้งที่ : " & ccmYear.Text & "" & strMonthto_ & "" & Trim(ccmPeriod.Text.PadLeft(2, "0")) & "_" & num & "", "")
                         '//-------------------------------end Write Log------------------------------------
                         MessageBox.Show("ลบข้อมูลสำเร็จ", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.None)
                     Else
