@@ -146,12 +146,12 @@ Partial Public Class FrmReport
                     Rn("Work_TimeTotal") = "0"
                 End Try
 
-                Rn("OT1H") = Trim(R2("OTH1") & "")
-                Rn("OT2H") = Trim(R2("OTH2") & "")
-                Rn("OT3H") = Trim(R2("OTH3") & "")
-                Rn("OT4H") = Trim(R2("OTH4") & "")
-                Rn("OT5H") = Trim(R2("OTH5") & "")
-                Rn("OT6H") = Trim(R2("OTH6") & "")
+                Rn("OT1H") = OtHourValue(R2("OTH1"))
+                Rn("OT2H") = OtHourValue(R2("OTH2"))
+                Rn("OT3H") = OtHourValue(R2("OTH3"))
+                Rn("OT4H") = OtHourValue(R2("OTH4"))
+                Rn("OT5H") = OtHourValue(R2("OTH5"))
+                Rn("OT6H") = OtHourValue(R2("OTH6"))
 
                 Try
                     ' A row the table rejects is skipped, and the loop carries on with the next
@@ -180,12 +180,12 @@ Partial Public Class FrmReport
                         Rn("Work_TimeTotal") = "0"
                     End Try
 
-                    Rn("OT1H") = Trim(R2("OTH1") & "")
-                    Rn("OT2H") = Trim(R2("OTH2") & "")
-                    Rn("OT3H") = Trim(R2("OTH3") & "")
-                    Rn("OT4H") = Trim(R2("OTH4") & "")
-                    Rn("OT5H") = Trim(R2("OTH5") & "")
-                    Rn("OT6H") = Trim(R2("OTH6") & "")
+                    Rn("OT1H") = OtHourValue(R2("OTH1"))
+                    Rn("OT2H") = OtHourValue(R2("OTH2"))
+                    Rn("OT3H") = OtHourValue(R2("OTH3"))
+                    Rn("OT4H") = OtHourValue(R2("OTH4"))
+                    Rn("OT5H") = OtHourValue(R2("OTH5"))
+                    Rn("OT6H") = OtHourValue(R2("OTH6"))
 
                     Try
                         dtr.Rows.Add(Rn)
@@ -207,12 +207,12 @@ Partial Public Class FrmReport
                         Rn("Work_TimeTotal") = "0"
                     End Try
 
-                    Rn("OT1H") = Trim(R2("OTH1") & "")
-                    Rn("OT2H") = Trim(R2("OTH2") & "")
-                    Rn("OT3H") = Trim(R2("OTH3") & "")
-                    Rn("OT4H") = Trim(R2("OTH4") & "")
-                    Rn("OT5H") = Trim(R2("OTH5") & "")
-                    Rn("OT6H") = Trim(R2("OTH6") & "")
+                    Rn("OT1H") = OtHourValue(R2("OTH1"))
+                    Rn("OT2H") = OtHourValue(R2("OTH2"))
+                    Rn("OT3H") = OtHourValue(R2("OTH3"))
+                    Rn("OT4H") = OtHourValue(R2("OTH4"))
+                    Rn("OT5H") = OtHourValue(R2("OTH5"))
+                    Rn("OT6H") = OtHourValue(R2("OTH6"))
 
                     Try
                         dtr.Rows.Add(Rn)
