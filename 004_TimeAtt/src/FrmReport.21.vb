@@ -266,8 +266,7 @@ Partial Public Class FrmReport
 
         Dim bulkInsert As SqlBulkCopy
         Dim oraCmd As SqlCommand
-        Dim oraCon As SqlConnection
-        oraCon = New SqlConnection(sqlcon)
+        Using oraCon As New SqlConnection(sqlcon)
         oraCon.Open()
 
         ' Everything already in TmpCostACC is removed first, so the table holds only this run's
@@ -320,6 +319,7 @@ Partial Public Class FrmReport
         bulkInsert.WriteToServer(dt)
         bulkInsert.Close()
         oraCon.Close()
+        End Using
 
         ' Progress panels stay visible until the bulk load has finished.
         xgp1.Visible = False
