@@ -195,7 +195,7 @@ Partial Public Class FrmReport
         Next
 
 
-        Dim tmpTimeAudit_Connection As New SqlConnection(sqlcon)
+        Using tmpTimeAudit_Connection As New SqlConnection(sqlcon)
         tmpTimeAudit_Connection.Open()
         ' Empties Tmp_TimeAudit so the report table holds only this run's rows. Every run replaces
         ' the previous contents.
@@ -227,6 +227,7 @@ Partial Public Class FrmReport
         bulkCopy__TmpTimeAudit.WriteToServer(dtb_Template)
         bulkCopy__TmpTimeAudit.Close()
         tmpTimeAudit_Connection.Close()
+        End Using
         Me.xgp1.Visible() = False
         Me.xgp2.Visible() = False
     End Sub
@@ -395,7 +396,7 @@ Partial Public Class FrmReport
         Next
 
 
-        Dim tmpTimeAudit_Connection As New SqlConnection(sqlcon)
+        Using tmpTimeAudit_Connection As New SqlConnection(sqlcon)
         tmpTimeAudit_Connection.Open()
         Dim cmd_TmpTimeAudit As New SqlCommand("truncate table  Tmp_TimeAudit", tmpTimeAudit_Connection)
         cmd_TmpTimeAudit.ExecuteNonQuery()
@@ -422,6 +423,7 @@ Partial Public Class FrmReport
         bulkCopy__TmpTimeAudit.WriteToServer(dtb_Template)
         bulkCopy__TmpTimeAudit.Close()
         tmpTimeAudit_Connection.Close()
+        End Using
         Me.xgp1.Visible() = False
         Me.xgp2.Visible() = False
     End Sub
