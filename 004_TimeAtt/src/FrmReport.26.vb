@@ -152,7 +152,7 @@ Partial Public Class FrmReport
 
         Next
 
-        Dim objcon As New SqlConnection(sqlcon)
+        Using objcon As New SqlConnection(sqlcon)
         objcon.Open()
 
         Dim objTB As New SqlCommand("truncate table  Tmp_TimeAudit", objcon)
@@ -181,6 +181,7 @@ Partial Public Class FrmReport
         objBulk.Close()
 
         objcon.Close()
+        End Using
 
         xgp1.Visible = False
         xgp2.Visible = False
