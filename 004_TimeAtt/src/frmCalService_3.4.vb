@@ -27,8 +27,7 @@ Partial Public Class frmCalService_3
             cExecute.Rollback()
         End Try
         Dim bulkCopy As SqlBulkCopy
-        Dim connection As SqlConnection
-        connection = New SqlConnection(sqlcon)
+        Using connection As New SqlConnection(sqlcon)
         connection.Open()
         ' Mappings are by column name. Every mapped name, including D1..D31 and B1..B31, must
         ' exist in both the DataTable and the destination table, or WriteToServer fails.
@@ -120,6 +119,7 @@ Partial Public Class frmCalService_3
 
         bulkCopy.WriteToServer(ds_Table.Tables("ServicePerson"))
         bulkCopy.Close()
+        End Using
     End Sub
     Public Sub Cal_sumEmp()
         Dim r As DataRow
