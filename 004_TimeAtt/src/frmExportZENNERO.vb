@@ -342,7 +342,7 @@ Public Class frmExportZENNERO
 
         ' The work table is emptied and refilled on every run. The hospital summary below reads
         ' from it, so it must be written first.
-        Dim cn As New SqlConnection(sqlcon)
+        Using cn As New SqlConnection(sqlcon)
         cn.Open()
         Dim cmd As New SqlCommand("truncate Table [tmp_CalSick]", cn)
         cmd.ExecuteNonQuery()
@@ -365,6 +365,7 @@ Public Class frmExportZENNERO
         bulkcopy.WriteToServer(ds_Table.Tables("TotalPerson"))
         bulkcopy.Close()
         cn.Close()
+        End Using
 
 
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
