@@ -239,7 +239,7 @@ Public Class frmImportIClock
 
         ' This connection goes to the HR database, not to the clock server connection opened in
         ' Load.
-        Dim conM As New SqlConnection(ModulClass.sqlcon)
+        Using conM As New SqlConnection(ModulClass.sqlcon)
         conM.Open()
         ' The temp table is emptied first so that the insert below only sees rows from this run.
         Dim cmdSQL As New SqlCommand("truncate table TAP_TimeInOutTemp", conM)
@@ -269,6 +269,7 @@ Public Class frmImportIClock
                     " and TAP_TimeInOutTemp.DateInOut = TAP_TimeInOut.DateInOut )"
         cmdSQL.ExecuteNonQuery()
         conM.Close()
+        End Using
         MessageBox.Show("Import success", "Time", MessageBoxButtons.OK, MessageBoxIcon.Information)
         xgp1.Visible = False
     End Sub
