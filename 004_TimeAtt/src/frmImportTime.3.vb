@@ -141,7 +141,7 @@ Partial Public Class frmImportTime
             Next
             XtraProgressBar1.BarValue = 100
 
-            Dim connection As SqlConnection = New SqlConnection(sqlcon)
+            Using connection As New SqlConnection(sqlcon)
             connection.Open()
 
             ' The staging table is emptied on every import, so it only ever holds the current
@@ -172,6 +172,7 @@ Partial Public Class frmImportTime
             command.ExecuteNonQuery()
 
             connection.Close()
+            End Using
             watch.Stop()
             ckTh()
 
