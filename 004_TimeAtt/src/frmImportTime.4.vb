@@ -342,7 +342,7 @@ Partial Public Class frmImportTime
 
             Next
 
-            Dim con As New SqlConnection(sqlcon)
+            Using con As New SqlConnection(sqlcon)
             con.Open()
 
             'ลบข้อมูลตารางชั่วคราว
@@ -377,6 +377,7 @@ Partial Public Class frmImportTime
             mySqlCmd.ExecuteNonQuery()
 
             con.Close()
+            End Using
             sww.Stop()
             Call ckTh()
             MessageBox.Show(TMsg.เสร็จเรียบร้อย & vbCr & " Totoal Time = " & sww.Elapsed.TotalSeconds & "  Second", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -486,7 +487,7 @@ Partial Public Class frmImportTime
                 Next
                 XtraProgressBar1.BarValue = 100
 
-                Dim con As New SqlConnection(sqlcon)
+                Using con As New SqlConnection(sqlcon)
                 con.Open()
 
                 'ลบข้อมูลตารางชั่วคราว
@@ -525,6 +526,7 @@ Partial Public Class frmImportTime
                 mySqlCmd.ExecuteNonQuery()
 
                 con.Close()
+                End Using
                 sww.Stop()
                 Call ckTh()
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย & vbCr & " Totoal Time = " & sww.Elapsed.TotalSeconds & "  Second", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
