@@ -171,7 +171,7 @@ Public Class frmImportTimeinoutx
             writer.Close()
             fs.Close()
 
-            Dim cnSQL1 As New SqlConnection(sqlcon)
+            Using cnSQL1 As New SqlConnection(sqlcon)
             cnSQL1.Open()
             ' The staging table is emptied first so that only this file's rows are copied on.
             Dim cmd As New SqlClient.SqlCommand("truncate table TAP_TimeInOutTemp", cnSQL1)
@@ -204,6 +204,7 @@ Public Class frmImportTimeinoutx
 
             cmd.ExecuteNonQuery()
             cnSQL1.Close()
+            End Using
 
             MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
