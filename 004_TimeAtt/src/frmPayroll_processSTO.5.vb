@@ -42,7 +42,7 @@ Partial Public Class frmPayroll_processSTO
     ''' same period.
     ''' </summary>
     Sub Save_()
-        Dim sqlcon As New SqlConnection(ModulClass.sqlcon)
+        Using sqlcon As New SqlConnection(ModulClass.sqlcon)
         sqlcon.Open()
         Dim Bulk As New SqlBulkCopy(sqlcon)
         ' Rows are sent in batches of 1000, so 25,000 rows take 25 round trips. NotifyAfter makes
@@ -119,6 +119,7 @@ Partial Public Class frmPayroll_processSTO
         Bulk.WriteToServer(ds_Table.Tables("tmpPayroll"))
         Bulk.Close()
         sqlcon.Close()
+        End Using
 
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.คำเตือน, MessageBoxButtons.OK)
 
