@@ -99,7 +99,7 @@ Partial Public Class frmProcessAUTO
                 XtraProgressBar1.BarPerformStep(False)
             End If
         Next
-        Dim sqlconnect As New SqlConnection(ModulClass.sqlcon)
+        Using sqlconnect As New SqlConnection(ModulClass.sqlcon)
         sqlconnect.Open()
         ' The staging table is emptied first, so it holds only this pull's rows when the insert
         ' below runs.
@@ -123,6 +123,7 @@ Partial Public Class frmProcessAUTO
         & "WHERE not exists (select * from TAP_TimeInOut where TAP_TimeInOutTemp.ID_Card=TAP_TimeInOut.ID_Card and TAP_TimeInOutTemp.DateInOut = TAP_TimeInOut.DateInOut )"
         sqlcommand.ExecuteNonQuery()
         sqlconnect.Close()
+        End Using
         xgp1.Visible = False
         If ckRegistry.ck_type_Registry = 0 Then
             rk = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\Tiger\HR")
