@@ -324,7 +324,7 @@ Public Class FrmShiftReportHospital
         Dim bulkCopy As SqlBulkCopy
 
         If ckReport248 = 1 Then
-            Dim con As New SqlClient.SqlConnection(sqlcon)
+            Using con As New SqlClient.SqlConnection(sqlcon)
             con.Open()
             bulkCopy = New SqlBulkCopy(con)
             bulkCopy.BatchSize = 1000 ' แถว
@@ -341,6 +341,7 @@ Public Class FrmShiftReportHospital
             Next
             bulkCopy.WriteToServer(Dt)
             bulkCopy.Close()
+            End Using
         End If
 
         xgp1.Visible = True
