@@ -196,6 +196,7 @@ Partial Public Class FrmreportEva
             Try
                 ' This value is also saved separately as set_4pig in the update below.
                 KPI4point = (CDbl(dschk.Tables("KPI4").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("KPI4").Rows(0)("pontfull"))
+                If Double.IsNaN(KPI4point) OrElse Double.IsInfinity(KPI4point) Then KPI4point = 0
                 KPI4point = (Val(Sets4) * KPI4point) / 100
             Catch ex As Exception
                 KPI4point = 0
@@ -380,6 +381,7 @@ Partial Public Class FrmreportEva
             Try
                 ' NULL sums from missing detail rows make CDbl throw, so this part becomes 0.
                 tmp5 = (CDbl(dschk.Tables("DetailEvolution").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("DetailEvolution").Rows(0)("pontfull"))
+                If Double.IsNaN(tmp5) OrElse Double.IsInfinity(tmp5) Then tmp5 = 0
                 tmp5 = (Val(SetS2) * tmp5) / 100
             Catch ex As Exception
                 tmp5 = 0
@@ -401,6 +403,7 @@ Partial Public Class FrmreportEva
             End Try
             Try
                 tmpKPI6 = (CDbl(dschk.Tables("KPI").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("KPI").Rows(0)("pontfull"))
+                If Double.IsNaN(tmpKPI6) OrElse Double.IsInfinity(tmpKPI6) Then tmpKPI6 = 0
                 tmpKPI6 = (Val(SetS3) * tmpKPI6) / 100
             Catch ex As Exception
                 tmpKPI6 = 0
