@@ -305,6 +305,7 @@ Partial Public Class FrmreportEva
                 ' values make CDbl throw, and the part becomes 0. For example, 45 of 60 is 75%,
                 ' and a weight of 40 gives 30.
                 fn_point2 = (CDbl(dschk.Tables("DetailEvolution").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("DetailEvolution").Rows(0)("pontfull"))
+                If Double.IsNaN(fn_point2) OrElse Double.IsInfinity(fn_point2) Then fn_point2 = 0
                 ' Format rounds to two decimals, and the resulting string is converted back to
                 ' Double on assignment.
                 fn_point2 = Format((Val(s2part) * fn_point2 / 100), "#####.##")
@@ -329,6 +330,7 @@ Partial Public Class FrmreportEva
                 ' Part 3 reads the self-evaluation table and weights each score by hes_weigth, in
                 ' the same way as part 2.
                 fn_point3 = (CDbl(dschk.Tables("KPI").Rows(0)("Point")) * 100) / CDbl(dschk.Tables("KPI").Rows(0)("pontfull"))
+                If Double.IsNaN(fn_point3) OrElse Double.IsInfinity(fn_point3) Then fn_point3 = 0
                 fn_point3 = Format((Val(s3part) * fn_point3 / 100), "#####.##")
             Catch ex As Exception
                 fn_point3 = 0
