@@ -141,7 +141,8 @@ Partial Public Class FrmreportEva
             Try
                 dachk.GetDataset(dschk, ssql1, "DetailEvolution", False)
             Catch ex As Exception
-
+                updateError = ex.Message
+                Continue For
             End Try
             Try
                 ' If there are no detail rows, the sums are NULL and CDbl throws, so this part
@@ -376,7 +377,8 @@ Partial Public Class FrmreportEva
             Try
                 dachk.GetDataset(dschk, ssql1, "DetailEvolution", False)
             Catch ex As Exception
-
+                updateError = ex.Message
+                Continue For
             End Try
             Try
                 ' NULL sums from missing detail rows make CDbl throw, so this part becomes 0.
