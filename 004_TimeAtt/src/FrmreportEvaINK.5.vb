@@ -338,14 +338,14 @@ Partial Public Class FrmreportEvaINK
 
                 ' SQLQuery supplies the FROM, WHERE and ORDER BY part of the report query, and
                 ' Action = 1 runs the report. Reset then clears the query and formulas so they do
-                ' not carry into the next run. The empty Catch means a failed run shows no
-                ' message.
+                ' not carry into the next run, also after a failed run, whose error is shown.
                 Try
                     cry1.SQLQuery = SelectStr
                     cry1.Action = 1
-                    cry1.Reset()
                 Catch eX As Exception
-
+                    MsgBox(eX.Message)
+                Finally
+                    cry1.Reset()
                 End Try
             Case "akorat"
                 Try
