@@ -26,7 +26,7 @@ Partial Public Class FrmSenTopayroll
         sqlStr += " INNER JOIN  TAP_BenefitSelrozo " & _
                    " ON (PNT_Person.PersonID =  TAP_BenefitSelrozo.PersonID and TAP_BenefitSelrozo.Year_ ='" & ccmYear.Value.Year & "' and " & _
                    " TAP_BenefitSelrozo.Month_='" & mccMonth.Value & "' And " & _
-                   " TAP_BenefitSelrozo.Period_ = '" & ccmPeriod1.Text & "' " & _
+                   " TAP_BenefitSelrozo.Period_ = '" & ccmPeriod1.Text.Replace("'", "''") & "' " & _
                    " and TAP_BenefitSelrozo.Benefit >0     )" & LoginTime.L_Wh & " " & " " & Wh & _
                    "         Order by PNT_Person.PersonCode"
 
