@@ -119,7 +119,7 @@ Partial Public Class FrmreportEvaINK
                 For Each drgrade As DataRow In dschk.Tables("EVM_Grade").Rows
                     c2 = drgrade!gde_startpoint
                     c1 = drgrade!gde_endpoint
-                    If Finalpoint >= c2 And Finalpoint <= c1 Then
+                    If Finalpoint >= c2 And Finalpoint < c1 + 1 Then
                         txtmothgrade1 = drgrade!gde_name
                         Exit For
                     End If
@@ -295,7 +295,7 @@ Partial Public Class FrmreportEvaINK
                 For Each drgrade As DataRow In dschk.Tables("EVM_Grade").Rows
                     c2 = drgrade!gde_startpoint
                     c1 = drgrade!gde_endpoint
-                    If Finalpoint >= c2 And Finalpoint <= c1 Then
+                    If Finalpoint >= c2 And Finalpoint < c1 + 1 Then
                         txtmothgrade1 = drgrade!gde_name
                         Exit For
                     End If
