@@ -193,7 +193,7 @@ Partial Public Class FrmreportEvaINK
 
                     Dim sdate As Integer = CInt(dais("gde_startpoint"))
                     Dim edate As Integer = CInt(dais("gde_endpoint"))
-                    If Aarv >= sdate And Aarv <= edate Then
+                    If Aarv >= sdate And Aarv < edate + 1 Then
                         Grade_name = CStr(dais("gde_name"))
 
                         Exit For
