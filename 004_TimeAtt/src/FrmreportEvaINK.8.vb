@@ -147,14 +147,14 @@ Partial Public Class FrmreportEvaINK
                 temp2 = radpoint1 + Finalpointyong
 
 
-                ' Bands include both ends and the first match wins. The bounds are Integer, so a
-                ' total such as 79.5 misses bands ending at 79 and starting at 80. When no band
-                ' matches, the grade is saved empty.
+                ' The first matching band wins. The bounds are Integer, so each band runs up to
+                ' the next whole number; a total such as 79.5 falls in the band ending at 79. When
+                ' no band matches, the grade is saved empty.
                 For Each dr1 As DataRow In dschk.Tables("EVM_Grade").Rows
                     Dim bz, az As Integer
                     bz = dr1("gde_startpoint")
                     az = dr1("gde_endpoint")
-                    If temp2 >= bz And temp2 <= az Then
+                    If temp2 >= bz And temp2 < az + 1 Then
                         avergrade = dr1("gde_id")
                         grade = dr1("gde_name")
                         Exit For
