@@ -109,6 +109,9 @@ Partial Public Class FrmreportEvaINK
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    esc = True
+                    Exit For
                 End Try
             Else
                 Dim str_date As New ArrayList
@@ -236,6 +239,9 @@ Partial Public Class FrmreportEvaINK
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        MsgBox(ex.Message)
+                        esc = True
+                        Exit For
                     End Try
                 Catch ex As Exception
                 End Try
@@ -285,6 +291,9 @@ Partial Public Class FrmreportEvaINK
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    esc = True
+                    Exit For
                 End Try
             Else
                 Dim str_date As New ArrayList
