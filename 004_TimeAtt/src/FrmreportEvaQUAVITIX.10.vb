@@ -103,11 +103,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.sqlStr = Sql
                     cExecute.cmdConnection()
                     cExecute.Transaction()
-                    ' Errors are swallowed per row, so one failed update does not stop the
-                    ' remaining rows.
+                    ' A failed update is counted per row, so it does not stop the remaining rows.
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    failedRows += 1
                 End Try
             Else
 
