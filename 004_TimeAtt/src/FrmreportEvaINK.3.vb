@@ -249,7 +249,7 @@ Partial Public Class FrmreportEvaINK
         "       PNT_Person.PersonID = EVP_MainEvolutionBySeft.PersonID " & _
         "    LEFT OUTER JOIN EVM_EvolutionHeader EVM_EvolutionHeader ON " & _
         "       EVP_Header_SetEvolution.hev_id = EVM_EvolutionHeader.hev_id " & _
-        "  " & sqlstr & "   " & _
+        "  " & sqlstr & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & " and EVP_MainEvolution.mev_no = " & Val(Txtno.Text) & "  and EVP_MainEvolution.mon_id = " & ccmMonth.Value & "   " & _
         "ORDER BY    EVM_SetEvolution.set_name ASC,    EVP_MainEvolution.mev_code ASC"
         End If
 
