@@ -178,6 +178,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         sqlfil = sqlfil & IIf(sqlfil = "", " where", " and") & " PNT_Person_1.Cmb1ID = " & MultiColumnCombo3.Value & " "
                     End If
                 End If
+                sqlfil = sqlfil & IIf(sqlfil = "", " where", " and") & " EVP_MainEvolution.yea_id = " & cmbYear.Value & " and EVP_MainEvolution.mev_no = '" & Replace(Txtno.Text, "'", "''") & "' and EVP_MainEvolution.mon_id = " & ccmMonth.Value & " "
                 getmaster.GettblLabel(ds, da)
                 For Each ro As DataRow In ds.Tables("tblLabel").Rows
                     ' Label rows with id 1, 2 and 3 fill formula slots 1, 5 and 6 as MBO1, MBO2
