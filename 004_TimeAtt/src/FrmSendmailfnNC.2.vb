@@ -1,6 +1,8 @@
 Imports System.Web.Mail
 Partial Public Class FrmSendmailfnNC
     Inherits System.Windows.Forms.Form
+    ' The PDF that Button1 wrote for the person being mailed; Send_mail attaches it.
+    Private reportFile As String = ""
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents T2 As System.Windows.Forms.RadioButton
@@ -158,6 +160,7 @@ LoginTime.L_Wh & "   and PNT_PersonDetail.Email <>''   " & sqlw & "  Order by PN
             .To = mail_to.Trim
             .Subject = txtSubject.Text.Trim & " " & autoname & " "
             .Body = sBuilder.ToString()
+            If reportFile <> "" Then .Attachments.Add(New MailAttachment(reportFile))
             .Priority = CType(cboPriority.SelectedIndex, MailPriority)
         End With
 

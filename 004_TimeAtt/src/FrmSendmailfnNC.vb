@@ -396,7 +396,8 @@ Partial Public Class FrmSendmailfnNC
             stream.Read(b, 0, b.Length)
             ' The file is named after personCode with FileMode.Create, so an existing PDF for the
             ' same code is overwritten rather than appended or renamed.
-            Dim fs1 As FileStream = New FileStream(Application.StartupPath & "\TmpSendMail" & "\" & drI("personCode") & ".pdf", FileMode.Create, _
+            reportFile = Application.StartupPath & "\TmpSendMail" & "\" & drI("personCode") & ".pdf"
+            Dim fs1 As FileStream = New FileStream(reportFile, FileMode.Create, _
             FileAccess.Write)
             fs1.Write(b, 0, b.Length)
             fs1.Flush()
