@@ -84,9 +84,8 @@ Partial Public Class FrmSendmailfnNC
 
         If rdb_Cm1.Checked = True Then
             If Trim(Me.mcc_SelectGroup.Value & "") = "" Then
-                Exit Sub
-            End If
-            If mcc_SelectGroup.Value > 0 Then
+                sqlw = " and 1=0 "
+            ElseIf mcc_SelectGroup.Value > 0 Then
                 sqlw = " and (PNT_Person.Cmb" & mcc_SelectGroup.Value & "ID between " & Val(mccS_Cm1.Value & "") & " and " & Val(mccE_Cm1.Value & "") & ") "
             End If
         End If
