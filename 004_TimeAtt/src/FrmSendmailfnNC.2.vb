@@ -135,13 +135,13 @@ LoginTime.L_Wh & "   and PNT_PersonDetail.Email <>''   " & sqlw & "  Order by PN
 
         With eMsg
             If txtHost.Text.Trim = "" Then
-                Throw New Exception("กรุณาใส่ Host")
+                Return False
             End If
 
             SmtpMail.SmtpServer = txtHost.Text.Trim
 
             If numPort.Text.Trim = "" Then
-                Throw New Exception("กรุณาใส่ Port")
+                Return False
             End If
             .Fields.Add("http://schemas.microsoft.com/cdo/configuration/smtpserverport", numPort.Value)
 
