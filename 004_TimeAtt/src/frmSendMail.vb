@@ -483,8 +483,8 @@ Public Class frmSendMail
         End If
         If rdb_Cm1.Checked = True Then
             If Trim(mcc_SelectGroup.Value & "") = "" Then
-                ' With group mode chosen but no group picked, the Person table is not reloaded.
-                Exit Sub
+                ' With group mode chosen but no group picked, the Person table is reloaded empty.
+                strWhere_Cm1 = " and 1=0 "
             Else
                 If mcc_SelectGroup.Value > 0 Then
                     ' Filters on the Cmb column of the chosen group by ID. For example, group 2
