@@ -294,9 +294,9 @@ Public Class frmSendMail
             ' Cleared for each employee so the message shows only the error from this send.
             StrMailError = ""
             ' If txtFrom fails validation, Send_mail returns False without setting StrMailError,
-            ' so the message then carries no detail. An empty host or port throws out of Send_mail
-            ' instead. The loop stops at the first failure, and employees earlier in the list have
-            ' already been mailed.
+            ' so the message then carries no detail; an empty host or port is named in it. The loop
+            ' stops at the first failure, and employees earlier in the list have already been
+            ' mailed.
             If Send_mail(dra_PNT_Person.Item("Email"), Application.StartupPath & "\TmpSendMail" & "\" & dra_PNT_Person.Item("personCode") & ".pdf") = False Then
                 MessageBox.Show(TMsg.การส่งผิดพลาด & vbNewLine & StrMailError, TMsg.คำเตือน, _
                                     MessageBoxButtons.OK, MessageBoxIcon.Stop)
@@ -550,11 +550,13 @@ Public Class frmSendMail
 
         With msg
             If txtHost.Text.Trim = "" Then
-                Throw New Exception("กรุณาใส่ Host")
+                StrMailError = "กรุณาใส่ Host"
+                Return False
             End If
             mailClient.Host = txtHost.Text.Trim
             If numPort.Text.Trim = "" Then
-                Throw New Exception("กรุณาใส่ Port")
+                StrMailError = "กรุณาใส่ Port"
+                Return False
             End If
             ' The port is read from numPort.Value, which the designer limits to 0–10000;
             ' SmtpClient rejects 0 with an exception.
