@@ -329,7 +329,7 @@ Partial Public Class FrmReport
 
         End Try
 
-        sqlStr = "select  max (WP_NumSend) as Num from TMP_PayrollWorkplaze where RPT_ID =" & txtRPT_ID & " and WP_Status = 'SND' and WP_Year ='" & Replace(ccbYear.Text, "'", "''") & "' and WP_Month='" & Replace(txtmonth, "'", "''") & "' and WP_Period ='" & Replace(Trim(ccmPeriod.Text.PadLeft(2, "0")), "'", "''") & "' and  WP_Company  = " & LoginTime.ID_Company & ""
+        sqlStr = "select  max (WP_NumSend) as Num from TMP_PayrollWorkplaze where RPT_ID =" & txtRPT_ID & " and WP_Status = 'SND' and WP_Year ='" & Replace(ccmYear.Text, "'", "''") & "' and WP_Month='" & Replace(txtmonth, "'", "''") & "' and WP_Period ='" & Replace(Trim(ccmPeriod.Text.PadLeft(2, "0")), "'", "''") & "' and  WP_Company  = " & LoginTime.ID_Company & ""
         da_wp.GetDataset(ds_wp, sqlStr, "Num", False)
 
         lblNum.Text = Val(ds_wp.Tables("Num").Rows(0).Item("Num") & "")
