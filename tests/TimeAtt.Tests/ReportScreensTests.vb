@@ -3,8 +3,8 @@ Imports System.IO
 ''' <summary>
 ''' The report menu's screens beside FrmReport, on the fixture's database with two people of this
 ''' file, their punches, leave and processed days (put in as ReportTests puts in its own): the shared
-''' Excel export, FrmReport2, the early-leaving screen, the unknown-card report and the exports that
-''' read the company's leave settings.
+''' Excel export, FrmReport2, the early-leaving screen, the unknown-card report, the exports that
+''' read the company's leave settings and the mail-out of each employee's day report.
 ''' </summary>
 <Collection("db")>
 Public Class ReportScreensTests
@@ -162,5 +162,89 @@ Public Class ReportScreensTests
         Finally
             LoginTime.TypeProcess = keepType
         End Try
+    End Sub
+
+    ''' <summary>Takes the mails sent to server (the lines after DATA of each) until the test stops it.</summary>
+    Private Shared Sub Receive(ByVal server As Net.Sockets.TcpListener, ByVal mails As List(Of String))
+        Try
+            Do
+                Using c As Net.Sockets.TcpClient = server.AcceptTcpClient(), r As New StreamReader(c.GetStream()), w As New StreamWriter(c.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    w.WriteLine("220 test")
+                    Dim mail As Text.StringBuilder = Nothing
+                    Dim line As String = r.ReadLine()
+                    Do While line IsNot Nothing AndAlso Not line.StartsWith("QUIT", StringComparison.OrdinalIgnoreCase)
+                        If mail IsNot Nothing AndAlso line <> "." Then
+                            mail.Append(line).Append(vbLf)
+                        ElseIf mail IsNot Nothing Then
+                            SyncLock mails
+                                mails.Add(mail.ToString())
+                            End SyncLock
+                            mail = Nothing
+                            w.WriteLine("250 taken")
+                        ElseIf line.StartsWith("DATA", StringComparison.OrdinalIgnoreCase) Then
+                            mail = New Text.StringBuilder
+                            w.WriteLine("354 go on")
+                        Else
+                            w.WriteLine("250 ok")
+                        End If
+                        line = r.ReadLine()
+                    Loop
+                    w.WriteLine("221 bye")
+                End Using
+            Loop
+        Catch ex As Exception
+            ' the listener was stopped
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_mail_out_sends_each_employee_the_PDF_of_their_working_days()
+        ' A mail server of the test's own, on a port that the form's port box takes (up to 10000)
+        Dim server As Net.Sockets.TcpListener = Nothing
+        For port As Integer = 2525 To 10000
+            Try
+                server = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
+                server.Start()
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                server = Nothing
+            End Try
+        Next
+        Dim mails As New List(Of String)
+        Dim receiving As New Threading.Thread(Sub() Receive(server, mails)) With {.IsBackground = True}
+        receiving.Start()
+        SqlServerFixture.Run("update PNT_PersonDetail set Email = 'malee@example.com' where PersonID = " & Id("S001"))
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of FrmSendmailNC)(Sub()
+                                                Using f As New FrmSendmailNC
+                                                    f.ShowDialog()
+                                                End Using
+                                            End Sub,
+                                            Sub(f)
+                                                f.txtHost.Text = "127.0.0.1"
+                                                f.numPort.Value = CType(server.LocalEndpoint, Net.IPEndPoint).Port
+                                                f.txtUsername.Text = ""
+                                                f.txtFrom.Text = "hr@example.com"
+                                                f.rdb_All.Checked = True
+                                                f.ccb1.Value = #4/1/2025#
+                                                f.ccb2.Value = #4/1/2025#
+                                                f.Button1.PerformClick()
+                                            End Sub)
+        Finally
+            SqlServerFixture.Run("update PNT_PersonDetail set Email = null where PersonID = " & Id("S001"))
+            server.Stop()
+        End Try
+        Assert.Equal({TMsg.เสร็จเรียบร้อย}, Ui.Messages.ToArray())
+        Dim mail As String = Assert.Single(mails)
+        Assert.Contains("To: <malee@example.com>", mail)
+        ' The PDF written for S001 goes with the mail, whole: it ends where the PDF ends.
+        Dim at As Integer = mail.IndexOf("filename=""S001.pdf""")
+        Assert.True(at >= 0, "the mail has no S001.pdf attached")
+        Dim part As String = mail.Substring(at)
+        part = part.Substring(part.IndexOf(vbLf & vbLf) + 2)
+        Dim pdf As Byte() = Convert.FromBase64String(String.Concat(part.Split(vbLf).TakeWhile(Function(x) x <> "" AndAlso Not x.StartsWith("--"))))
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(pdf, 0, 4))
+        Assert.Equal("%%EOF" & vbLf, Text.Encoding.ASCII.GetString(pdf, pdf.Length - 6, 6))
     End Sub
 End Class
