@@ -294,4 +294,47 @@ Public Class MonthRunTests
             "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id INNER JOIN EVM_Year y ON m.yea_id = y.yea_id WHERE s.set_CODE = 'MRK' AND y.yea_nameT = '2568' AND m.mon_id = 11 AND m.mev_no = '1' ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
                 Function(r) r(0) & "<" & r(1) & " " & r(2) & " " & CDbl(r(3)) & " " & CDbl(r(4)) & " " & CDbl(r(5)) & " " & CDbl(r(6)) & " " & r(7))))
     End Sub
+
+    <Fact>
+    Public Sub A_competency_sheet_keeps_an_empty_cell_in_its_column_and_saves_no_row_for_an_unknown_code()
+        People()
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Competency staff', 'MRC')")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-comp-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "competency.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Competency")
+            ' MR001's name cell is left empty; X999 is no one's code
+            Dim rows As Object()() = {
+                New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
+                New Object() {"MR001", "MR002", "MRC", "C1", Nothing, 4, 50, 5, 200, "good", "t1", "m1"},
+                New Object() {"X999", "MR002", "MRC", "C2", "Teamwork", 3, 50, 5, 150, "fair", "t2", "m2"}}
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    If rows(r)(c) IsNot Nothing Then ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev)
+                    Ui.WhileShown(Of FrmSavepath)(Sub() ev.Button7.PerformClick(),
+                        Sub(d)
+                            d.ccmMonth.SelectedIndex = d.ccmMonth.FindStringExact("พฤศจิกายน")
+                            d.cmbYear.SelectedIndex = d.cmbYear.FindStringExact("2568")
+                            d.Txtno.Text = "1"
+                            Ui.ChooseFile(file, Sub() d.Button19.PerformClick())
+                        End Sub)
+                End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+        Assert.Contains("พนักงานรหัส X999ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!", Ui.Messages)
+        Assert.Equal("MR001<MR002 C1 () 4 50", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, Headname, hes_point, hes_weigth " &
+            "FROM EVP_MainEvolutionBySeftFarmper m INNER JOIN PNT_Person p ON m.PersonID = p.PersonID INNER JOIN PNT_Person e ON m.mev_evl = e.PersonID " &
+            "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id WHERE s.set_CODE = 'MRC' ORDER BY mev_code").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & "<" & r(1) & " " & r(2) & " (" & r(3) & ") " & CDbl(r(4)) & " " & CDbl(r(5)))))
+    End Sub
 End Class
