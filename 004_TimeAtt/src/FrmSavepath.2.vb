@@ -89,6 +89,7 @@ Partial Public Class FrmSavepath
                 _cnServ.Close()
 
             Catch ex As Exception
+                _cnServ.Close()
                 MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
                 Return
             End Try
@@ -132,9 +133,8 @@ Partial Public Class FrmSavepath
                         ' the last code resolved through the picker form, so later rows with the
                         ' same code reuse personid without asking again. Only one code is
                         ' remembered: if another duplicated code comes between, the user is asked
-                        ' again. Val compares numerically, so "0123" and "123" count as the same
-                        ' code.
-                        If Val(ro.Item(0)) <> Val(TextBox12.Text) Then
+                        ' again. The codes are compared as text.
+                        If ro.Item(0) & "" <> TextBox12.Text Then
                             MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                             Dim otherForm As New FrmpersonMO
                             otherForm.StartPosition = FormStartPosition.CenterScreen
@@ -143,7 +143,7 @@ Partial Public Class FrmSavepath
 
                             otherForm.TextBox1.Text = ro.Item(0)
                             otherForm.ShowDialog()
-                            TextBox12.Text = Val(ro.Item(0))
+                            TextBox12.Text = ro.Item(0) & ""
 
                             ' The picker form is expected to leave the chosen PersonID in
                             ' TextBox11; Val turns an empty box into 0.
@@ -186,7 +186,7 @@ Partial Public Class FrmSavepath
 
                             ' Same rule for the evaluator, remembered in TextBox13 apart from the
                             ' employee's code.
-                            If Val(ro.Item(1)) <> Val(TextBox13.Text) Then
+                            If ro.Item(1) & "" <> TextBox13.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim otherForm As New FrmpersonMO
                                 otherForm.StartPosition = FormStartPosition.CenterScreen
@@ -195,7 +195,7 @@ Partial Public Class FrmSavepath
 
                                 otherForm.TextBox1.Text = ro.Item(1)
                                 otherForm.ShowDialog()
-                                TextBox13.Text = Val(ro.Item(1))
+                                TextBox13.Text = ro.Item(1) & ""
 
                                 EvlID = Val(TextBox11.Text)
                             Else
@@ -274,7 +274,7 @@ Partial Public Class FrmSavepath
                         dr("mev_evl") = EvlID
                         dr("mev_code") = ro(3)
                         dr("headname") = ro(4)
-                        dr("hes_point") = Trim(ro(5))
+                        dr("hes_point") = If(IsDBNull(ro(5)), ro(5), Trim(ro(5)))
                         dr("hes_weigth") = ro(6)
 
 
