@@ -76,6 +76,7 @@ Partial Public Class FrmSavepath
             sheetname = dtExcelSchema.Rows(0)("TABLE_NAME")
             excelConn.Close()
         Catch ex As Exception
+            excelConn.Close()
             MsgBox("Error open excel : " + ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
@@ -150,7 +151,7 @@ Partial Public Class FrmSavepath
                 ' When no evaluator matches, the row is skipped.
                 If ds.Tables("Person5").Rows.Count <> 0 Then
                     If ds.Tables("Person5").Rows.Count > 1 Then
-                        If Val(row.Item(1)) <> Val(TextBox13.Text) Then
+                        If Val(row.Item(1)) <> Val(TextBox13.Text) OrElse Not IsNumeric(row.Item(1)) AndAlso (row.Item(1) & "") <> TextBox13.Text Then
                             MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
                             Dim frm As FrmpersonMO = New FrmpersonMO()
                             frm.StartPosition = FormStartPosition.CenterScreen
@@ -158,13 +159,14 @@ Partial Public Class FrmSavepath
                             frm.frm_Find = Me
                             frm.TextBox1.Text = row.Item(1)
                             frm.ShowDialog()
-                            TextBox13.Text = Val(row.Item(1))
+                            TextBox13.Text = row.Item(1) & ""
                             person5 = Val(TextBox11.Text)
                         Else
 
                         End If
                     Else
                         person5 = ds.Tables("Person5").Rows(0).Item("PersonID")
+                        TextBox13.Text = ""
                     End If
                 Else
                     Continue For
