@@ -103,6 +103,7 @@ Partial Public Class FrmSavepath
 
         Dim i As Integer
         TextBox12.Text = ""
+        TextBox13.Text = ""
         For Each drExcel As DataRow In result.Tables(0).Rows
             ' Doubling single quotes keeps a code containing ' inside the SQL literal.
             sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & drExcel(0).ToString().Replace("'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -119,7 +120,7 @@ Partial Public Class FrmSavepath
                 If ds.Tables("Person").Rows.Count > 1 Then
                     ' TextBox12 holds the last code settled through the picker. A row with the
                     ' same code skips the prompt and keeps PersonID as it stands. It is cleared
-                    ' before each import.
+                    ' before each import and by a row whose code has one match.
                     If drExcel(0).ToString() <> TextBox12.Text Then
                         MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
 
@@ -139,6 +140,7 @@ Partial Public Class FrmSavepath
                 Else
                     dr = ds.Tables("Person").Rows(0)
                     PersonID = ds.Tables("Person").Rows(0)("PersonID")
+                    TextBox12.Text = ""
 
                 End If
 
@@ -171,7 +173,7 @@ Partial Public Class FrmSavepath
                 If ds.Tables("Person5").Rows.Count > 1 Then
                     ' Same reuse rule as above, tracked separately in TextBox13 for evaluator
                     ' codes.
-                    If Val(drExcel(1)) <> Val(TextBox13.Text) Then
+                    If drExcel(1).ToString() <> TextBox13.Text Then
                         MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
 
                         Dim frmp As New FrmpersonMO
@@ -180,7 +182,7 @@ Partial Public Class FrmSavepath
                         frmp.frm_Find = Me
                         frmp.TextBox1.Text = drExcel(1)
                         frmp.ShowDialog()
-                        TextBox13.Text = Val(drExcel(1))
+                        TextBox13.Text = drExcel(1).ToString()
                         PersonID_eva = Val(TextBox11.Text)
                     Else
 
@@ -189,6 +191,7 @@ Partial Public Class FrmSavepath
                 ElseIf ds.Tables("Person5").Rows.Count <> 0 Then
 
                     PersonID_eva = ds.Tables("Person5").Rows(0)("PersonID")
+                    TextBox13.Text = ""
 
                 Else
                     Continue For
@@ -254,7 +257,7 @@ Partial Public Class FrmSavepath
                     dr("headname") = drExcel(4)
                     ' Only this insert path trims hes_point; the other three paths store it as
                     ' read.
-                    dr("hes_point") = Trim(drExcel(5))
+                    dr("hes_point") = If(IsDBNull(drExcel(5)), drExcel(5), Trim(drExcel(5)))
                     dr("hes_weigth") = drExcel(6)
                     If chkcom = "SG" Then
                         dr("hev_Target") = 3
