@@ -77,6 +77,7 @@ Partial Public Class FrmSavepath
 
                 con.Close()
             Catch ex As Exception
+                con.Close()
                 MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
                 Exit Sub
             End Try
@@ -238,6 +239,7 @@ Partial Public Class FrmSavepath
 
                 con.Close()
             Catch ex As Exception
+                con.Close()
                 MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
                 Exit Sub
             End Try
