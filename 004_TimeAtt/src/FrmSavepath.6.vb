@@ -276,6 +276,7 @@ Partial Public Class FrmSavepath
             SheetName = cn.GetSchema("Tables").Rows(0)("TABLE_NAME")
             cn.Close()
         Catch ex As Exception
+            cn.Close()
             MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
