@@ -169,6 +169,7 @@ Partial Public Class FrmSavepath
 
                             dr = ds.Tables("Person").Rows(0)
                             PersonID = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
                     sql = "select set_id  from EVM_SetEvolution where set_Code='" & Replace(row1(2).ToString(), "'", "''") & "' "
@@ -178,10 +179,12 @@ Partial Public Class FrmSavepath
                     End Try
                     da.GetDataset(ds, sql, "setid")
 
-                    ' If no set matches the code, Setid keeps its earlier value.
+                    ' If no set matches the code, the sheet row is skipped.
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         Setid = ds.Tables("setid").Rows(0)("set_id")
-
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & row1(2) & " กรุณาตรวจสอบ!!!")
+                        GoTo ChkSave1
                     End If
 
 
@@ -219,7 +222,7 @@ Partial Public Class FrmSavepath
                         If ds.Tables("Person").Rows.Count <> 0 Then
 
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(row1(1)) <> Val(TextBox13.Text) Then
+                                If row1(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm As New FrmpersonMO
                                     frm.StartPosition = FormStartPosition.CenterScreen
@@ -228,12 +231,13 @@ Partial Public Class FrmSavepath
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = row1(1)
                                     frm.ShowDialog()
-                                    TextBox13.Text = Val(row1(1))
+                                    TextBox13.Text = row1(1).ToString()
                                     PERsonevl = Val(TextBox11.Text)
                                 Else
                                 End If
                             Else
                                 PERsonevl = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             PERsonevl = ds.Tables("Person").Rows(0)("PersonID")
@@ -523,6 +527,7 @@ ChkSave1:
 
                             dr = ds.Tables("Person").Rows(0)
                             PersonID = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
                     sql = "select set_id  from EVM_SetEvolution where set_Code='" & Replace(row1(2).ToString(), "'", "''") & "' "
@@ -532,10 +537,12 @@ ChkSave1:
                     End Try
                     da.GetDataset(ds, sql, "setid")
 
-                    ' If no set matches, Set_id keeps its earlier value.
+                    ' If no set matches, the sheet row is skipped.
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         Set_id = ds.Tables("setid").Rows(0)("set_id")
-
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & row1(2) & " กรุณาตรวจสอบ!!!")
+                        GoTo ChkSave2
                     End If
 
 
@@ -570,7 +577,7 @@ ChkSave1:
                         If ds.Tables("Person").Rows.Count <> 0 Then
 
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(row1(1)) <> Val(TextBox13.Text) Then
+                                If row1(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm As New FrmpersonMO
                                     frm.StartPosition = FormStartPosition.CenterScreen
@@ -579,7 +586,7 @@ ChkSave1:
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = row1(1)
                                     frm.ShowDialog()
-                                    TextBox13.Text = Val(row1(1))
+                                    TextBox13.Text = row1(1).ToString()
                                     ' Yea_idc receives the evaluator's PersonID from the picker
                                     ' through TextBox11.
                                     Yea_idc = Val(TextBox11.Text)
@@ -587,6 +594,7 @@ ChkSave1:
                                 End If
                             Else
                                 Yea_idc = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             Yea_idc = ds.Tables("Person").Rows(0)("PersonID")
