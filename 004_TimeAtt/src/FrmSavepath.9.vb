@@ -109,7 +109,7 @@ Partial Public Class FrmSavepath
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
 
-                            If Val(rowdr.Item(0)) <> Val(TextBox12.Text) Then
+                            If rowdr.Item(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm As New FrmpersonMO
                                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -117,13 +117,14 @@ Partial Public Class FrmSavepath
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = rowdr.Item(0)
                                 frm.ShowDialog()
-                                TextBox12.Text = Val(rowdr.Item(0))
+                                TextBox12.Text = rowdr.Item(0).ToString()
                                 staffid = Val(TextBox11.Text)
                             End If
 
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             staffid = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
 
                     End If
@@ -178,7 +179,7 @@ Partial Public Class FrmSavepath
 
                             If ds.Tables("Person").Rows.Count > 1 Then
 
-                                If Val(rowdr.Item(1)) <> Val(TextBox13.Text) Then
+                                If rowdr.Item(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm As New FrmpersonMO
                                     frm.StartPosition = FormStartPosition.CenterScreen
@@ -186,12 +187,13 @@ Partial Public Class FrmSavepath
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = rowdr.Item(1)
                                     frm.ShowDialog()
-                                    TextBox13.Text = Val(rowdr.Item(1))
+                                    TextBox13.Text = rowdr.Item(1).ToString()
                                     staffid2 = Val(TextBox11.Text)
                                 End If
 
                             Else
                                 staffid2 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
 
                         Else
@@ -389,9 +391,8 @@ ck:
                     Else
                         dt.Rows.Add()
                         Dim colid As Integer = 0
-                        For Each cell As IXLCell In row.Cells()
-                            dt.Rows(dt.Rows.Count - 1)(colid) = cell.Value.ToString()
-                            colid += 1
+                        For colid = 0 To dt.Columns.Count - 1
+                            dt.Rows(dt.Rows.Count - 1)(colid) = row.Cell(colid + 1).Value.ToString()
                         Next
 
                     End If
@@ -427,7 +428,7 @@ ck:
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
 
-                            If Val(rowdr.Item(0)) <> Val(TextBox12.Text) Then
+                            If rowdr.Item(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim frm As New FrmpersonMO
                                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -435,13 +436,14 @@ ck:
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = rowdr.Item(0)
                                 frm.ShowDialog()
-                                TextBox12.Text = Val(rowdr.Item(0))
+                                TextBox12.Text = rowdr.Item(0).ToString()
                                 staffid = Val(TextBox11.Text)
                             End If
 
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             staffid = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
 
                     End If
@@ -454,8 +456,15 @@ ck:
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id2 = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & rowdr.Item(2) & " กรุณาตรวจสอบ!!!", MsgBoxStyle.OkOnly)
+                        Exit Sub
                     End If
-
+                Else
+                    MsgBox("พนักงานรหัส " & rowdr.Item(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!", MsgBoxStyle.OkOnly)
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" _
                     & rowdr.Item(1).ToString().Replace("'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -484,7 +493,7 @@ ck:
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
 
-                                If Val(rowdr.Item(1)) <> Val(TextBox13.Text) Then
+                                If rowdr.Item(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim frm As New FrmpersonMO
                                     frm.StartPosition = FormStartPosition.CenterScreen
@@ -492,12 +501,13 @@ ck:
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = rowdr.Item(1)
                                     frm.ShowDialog()
-                                    TextBox13.Text = Val(rowdr.Item(1))
+                                    TextBox13.Text = rowdr.Item(1).ToString()
                                     staffid2 = Val(TextBox11.Text)
                                 End If
 
                             Else
                                 staffid2 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             staffid2 = ds.Tables("Person").Rows(0).Item("PersonID")
