@@ -101,7 +101,7 @@ Partial Public Class FrmSavepath
             For Each dtExcelrow1 As DataRow In result.Tables(0).Rows
                 ' Replace doubles single quotes so a code containing one stays inside the string
                 ' literal. The status filters limit this first match, and when nothing matches,
-                ' key and set_id are not touched for this row.
+                ' the import stops at this row.
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(dtExcelrow1(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
                 Try
                     ' The Try absorbs the first pass, when Person does not exist yet and Tables
@@ -142,9 +142,10 @@ Partial Public Class FrmSavepath
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             key = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
-                    ' An unknown set code leaves set_id at its previous value.
+                    ' An unknown set code stops the import at this row.
                     sql = "select set_id  from EVM_SetEvolution where set_Code='" & Replace(dtExcelrow1(2).ToString(), "'", "''") & "' "
                     Try
                         ds.Tables("setid").Clear()
@@ -152,6 +153,9 @@ Partial Public Class FrmSavepath
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0)("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & dtExcelrow1(2) & " กรุณาตรวจสอบ!!!")
+                        Exit Sub
                     End If
                 Else
                     MsgBox("พนักงานรหัส " & dtExcelrow1(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
@@ -198,6 +202,7 @@ Partial Public Class FrmSavepath
                                 End If
                             Else
                                 kckey = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             kckey = ds.Tables("Person").Rows(0)("PersonID")
@@ -446,6 +451,7 @@ Partial Public Class FrmSavepath
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             key = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
@@ -457,7 +463,9 @@ Partial Public Class FrmSavepath
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0)("set_id")
-
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & dtExcelrow2(2) & " กรุณาตรวจสอบ!!!")
+                        Exit Sub
                     End If
                 Else
                     MsgBox("พนักงานรหัส " & dtExcelrow2(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
@@ -501,6 +509,7 @@ Partial Public Class FrmSavepath
                                 End If
                             Else
                                 kckey = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             kckey = ds.Tables("Person").Rows(0)("PersonID")
