@@ -112,6 +112,8 @@ Partial Public Class FrmSavepath
             Dim personid As Long
             Dim EvlID As Long
             Dim setid As Double
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each ro As DataRow In result.Tables(0).Rows
                 ' Column 0 holds the employee code; quotes are doubled so a code containing '
                 ' stays inside the SQL literal.
@@ -142,7 +144,12 @@ Partial Public Class FrmSavepath
                             otherForm.frm_Find = Me
 
                             otherForm.TextBox1.Text = ro.Item(0)
+                            TextBox11.Text = ""
                             otherForm.ShowDialog()
+                            If TextBox11.Text = "" Then
+                                MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                Exit Sub
+                            End If
                             TextBox12.Text = ro.Item(0) & ""
 
                             ' The picker form is expected to leave the chosen PersonID in
@@ -194,7 +201,12 @@ Partial Public Class FrmSavepath
                                 otherForm.frm_Find = Me
 
                                 otherForm.TextBox1.Text = ro.Item(1)
+                                TextBox11.Text = ""
                                 otherForm.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox13.Text = ro.Item(1) & ""
 
                                 EvlID = Val(TextBox11.Text)
