@@ -91,6 +91,8 @@ Partial Public Class FrmSavepath
         End Try
         GridEX1.DataSource = result.Tables(0)
         GridEX1.RetrieveStructure()
+        TextBox12.Text = ""
+        TextBox13.Text = ""
         For Each row As DataRow In result.Tables(0).Rows()
             ' Doubling quotes keeps a code like O'Neil inside the literal, and "& """ turns an
             ' empty cell into an empty string. Only people matching ResignStatus = 1 and
@@ -116,7 +118,12 @@ Partial Public Class FrmSavepath
                         frm.Text = "เลือกผู้ถูกประเมิน"
                         frm.frm_Find = Me
                         frm.TextBox1.Text = row.Item(0)
+                        TextBox11.Text = ""
                         frm.ShowDialog()
+                        If TextBox11.Text = "" Then
+                            MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                            Exit Sub
+                        End If
                         ' Remembers the code so later rows with it skip the picker.
                         TextBox12.Text = row.Item(0) & ""
                         person = Val(TextBox11.Text)
@@ -158,7 +165,12 @@ Partial Public Class FrmSavepath
                             frm.Text = "เลือกผู้ประเมิน"
                             frm.frm_Find = Me
                             frm.TextBox1.Text = row.Item(1)
+                            TextBox11.Text = ""
                             frm.ShowDialog()
+                            If TextBox11.Text = "" Then
+                                MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                Exit Sub
+                            End If
                             TextBox13.Text = row.Item(1) & ""
                             person5 = Val(TextBox11.Text)
                         Else
