@@ -129,7 +129,12 @@ Partial Public Class FrmSavepath
                         frmp.Text = "เลือกผู้ถูกประเมิน"
                         frmp.frm_Find = Me
                         frmp.TextBox1.Text = drExcel(0)
+                        TextBox11.Text = ""
                         frmp.ShowDialog()
+                        If TextBox11.Text = "" Then
+                            MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                            Exit Sub
+                        End If
                         TextBox12.Text = drExcel(0).ToString()
                         ' The choice is read back from TextBox11 after the modal picker closes.
                         ' Val gives 0 if it is empty.
@@ -181,7 +186,12 @@ Partial Public Class FrmSavepath
                         frmp.Text = "เลือกผู้ประเมิน"
                         frmp.frm_Find = Me
                         frmp.TextBox1.Text = drExcel(1)
+                        TextBox11.Text = ""
                         frmp.ShowDialog()
+                        If TextBox11.Text = "" Then
+                            MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                            Exit Sub
+                        End If
                         TextBox13.Text = drExcel(1).ToString()
                         PersonID_eva = Val(TextBox11.Text)
                     Else
