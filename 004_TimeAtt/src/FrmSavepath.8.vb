@@ -117,6 +117,8 @@ Partial Public Class FrmSavepath
             GridEX1.RetrieveStructure()
             Dim row1 As DataRow
 
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             ' Columns are read by position, not by header text. 0 is the evaluee code, 1 the
             ' evaluator code, 2 the set code, and 3 to 16 are copied to the record fields in the
             ' order written below.
@@ -158,7 +160,12 @@ Partial Public Class FrmSavepath
                                 ' to leave the chosen ID there.
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = row1(0)
+                                TextBox11.Text = ""
                                 frm.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = row1(0).ToString()
                                 PersonID = Val(TextBox11.Text)
                             Else
@@ -230,7 +237,12 @@ Partial Public Class FrmSavepath
 
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = row1(1)
+                                    TextBox11.Text = ""
                                     frm.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     TextBox13.Text = row1(1).ToString()
                                     PERsonevl = Val(TextBox11.Text)
                                 Else
@@ -483,6 +495,8 @@ ChkSave1:
             GridEX1.RetrieveStructure()
             Dim row1 As DataRow
 
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each row1 In result.Tables(0).Rows
 
                 ' The evaluee must be active and not flagged as deleted. If not, the sheet row is
@@ -515,7 +529,12 @@ ChkSave1:
 
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = row1(0)
+                                TextBox11.Text = ""
                                 frm.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = row1(0).ToString()
                                 PersonID = Val(TextBox11.Text)
 
@@ -585,7 +604,12 @@ ChkSave1:
 
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = row1(1)
+                                    TextBox11.Text = ""
                                     frm.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     TextBox13.Text = row1(1).ToString()
                                     ' Yea_idc receives the evaluator's PersonID from the picker
                                     ' through TextBox11.
