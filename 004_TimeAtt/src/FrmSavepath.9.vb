@@ -87,6 +87,8 @@ Partial Public Class FrmSavepath
             GridEX1.RetrieveStructure()
 
             Dim i As Integer
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each rowdr As DataRow In result.Tables(0).Rows
 
                 'for p
@@ -116,7 +118,12 @@ Partial Public Class FrmSavepath
                                 frm.Text = "เลือกผู้ถูกประเมิน"
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = rowdr.Item(0)
+                                TextBox11.Text = ""
                                 frm.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = rowdr.Item(0).ToString()
                                 staffid = Val(TextBox11.Text)
                             End If
@@ -186,7 +193,12 @@ Partial Public Class FrmSavepath
                                     frm.Text = "เลือกผู้ประเมิน"
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = rowdr.Item(1)
+                                    TextBox11.Text = ""
                                     frm.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     TextBox13.Text = rowdr.Item(1).ToString()
                                     staffid2 = Val(TextBox11.Text)
                                 End If
@@ -406,6 +418,8 @@ ck:
             GridEX1.RetrieveStructure()
 
             Dim i As Integer
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each rowdr As DataRow In result.Tables(0).Rows
                 'for p
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" _
@@ -435,7 +449,12 @@ ck:
                                 frm.Text = "เลือกผู้ถูกประเมิน"
                                 frm.frm_Find = Me
                                 frm.TextBox1.Text = rowdr.Item(0)
+                                TextBox11.Text = ""
                                 frm.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = rowdr.Item(0).ToString()
                                 staffid = Val(TextBox11.Text)
                             End If
@@ -500,7 +519,12 @@ ck:
                                     frm.Text = "เลือกผู้ประเมิน"
                                     frm.frm_Find = Me
                                     frm.TextBox1.Text = rowdr.Item(1)
+                                    TextBox11.Text = ""
                                     frm.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     TextBox13.Text = rowdr.Item(1).ToString()
                                     staffid2 = Val(TextBox11.Text)
                                 End If
