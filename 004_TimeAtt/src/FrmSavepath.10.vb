@@ -98,6 +98,8 @@ Partial Public Class FrmSavepath
             GridEX1.DataSource = result.Tables(0)
             GridEX1.RetrieveStructure()
             Dim i1 As Integer = 0
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each dtExcelrow1 As DataRow In result.Tables(0).Rows
                 ' Replace doubles single quotes so a code containing one stays inside the string
                 ' literal. The status filters limit this first match, and when nothing matches,
@@ -131,7 +133,12 @@ Partial Public Class FrmSavepath
                                 frm4.Text = "เลือกผู้ถูกประเมิน"
                                 frm4.frm_Find = Me
                                 frm4.TextBox1.Text = (dtExcelrow1(0))
+                                TextBox11.Text = ""
                                 frm4.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = dtExcelrow1(0).ToString()
                                 ' TextBox11 is read after the modal picker returns, and whatever
                                 ' is left there becomes the PersonID. Non-numeric text gives 0.
@@ -191,7 +198,12 @@ Partial Public Class FrmSavepath
                                     frm4.Text = "เลือกผู้ประเมิน"
                                     frm4.frm_Find = Me
                                     frm4.TextBox1.Text = (dtExcelrow1(1))
+                                    TextBox11.Text = ""
                                     frm4.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     ' TextBox13 remembers the last evaluator code picked, the same
                                     ' way TextBox12 does for the evaluated person. kckey is also
                                     ' read from TextBox11.
@@ -417,6 +429,8 @@ Partial Public Class FrmSavepath
             GridEX1.DataSource = result.Tables(0)
             GridEX1.RetrieveStructure()
             Dim i2 As Integer = 0
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             ' key, set_id and kckey carry over between rows here too.
             For Each dtExcelrow2 As DataRow In result.Tables(0).Rows
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(dtExcelrow2(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -442,7 +456,12 @@ Partial Public Class FrmSavepath
                                 frm4.Text = "เลือกผู้ถูกประเมิน"
                                 frm4.frm_Find = Me
                                 frm4.TextBox1.Text = (dtExcelrow2(0))
+                                TextBox11.Text = ""
                                 frm4.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
                                 TextBox12.Text = dtExcelrow2(0).ToString()
                                 key = Val(TextBox11.Text)
                             Else
@@ -501,7 +520,12 @@ Partial Public Class FrmSavepath
                                     frm4.Text = "เลือกผู้ประเมิน"
                                     frm4.frm_Find = Me
                                     frm4.TextBox1.Text = (dtExcelrow2(1))
+                                    TextBox11.Text = ""
                                     frm4.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
                                     TextBox13.Text = dtExcelrow2(1).ToString()
                                     kckey = Val(TextBox11.Text)
                                 Else
