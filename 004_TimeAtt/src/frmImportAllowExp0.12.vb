@@ -85,7 +85,7 @@ Partial Public Class frmImportAllowExp0
                     Else
                         dt.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
+                        For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
                             i += 1
                         Next
@@ -107,10 +107,12 @@ Partial Public Class frmImportAllowExp0
             Dim set_id As Double
 
 
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each rowData As DataRow In result.Tables(0).Rows
 
                 ' This lookup counts only rows with ResignStatus = 1 and chkDeletePerson = 1. An
-                ' employee code with no such row skips the employee and set lookups for this row.
+                ' employee code with no such row stops the import.
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(Convert.ToString(rowData(0)), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
                 Try
                     ds.Tables("Person").Clear()
@@ -132,20 +134,24 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            ' TextBox12 holds the last employee code resolved by hand. Val
-                            ' compares numerically, so "007" and "7" match. When the same code
-                            ' repeats on a later row, the picker is skipped and IDPerson keeps the
-                            ' earlier choice.
-                            If Val(rowData(0)) <> Val(TextBox12.Text) Then
+                            ' TextBox12 holds the last employee code resolved by hand. The codes
+                            ' are compared as text. When the same code repeats on a later row, the
+                            ' picker is skipped and IDPerson keeps the earlier choice.
+                            If rowData(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim fp As New FrmpersonMO
                                 fp.StartPosition = FormStartPosition.CenterScreen
                                 fp.Text = "เลือกผู้ถูกประเมิน"
                                 fp.frm_Find = Me
                                 fp.TextBox1.Text = rowData(0)
+                                TextBox11.Text = ""
                                 fp.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
 
-                                TextBox12.Text = Val(rowData(0))
+                                TextBox12.Text = rowData(0).ToString()
                                 ' IDPerson is read from TextBox11 once the modal picker closes.
                                 ' Val turns an empty or non-numeric text into 0.
                                 IDPerson = Val(TextBox11.Text)
@@ -153,6 +159,7 @@ Partial Public Class frmImportAllowExp0
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             IDPerson = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
@@ -165,11 +172,18 @@ Partial Public Class frmImportAllowExp0
                     End Try
                     da.GetDataset(ds, sql, "setid", False)
 
-                    ' If the set code is not found, set_id keeps its previous value, which is 0 on
-                    ' the first row.
+                    ' If the set code is not found, the import stops.
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & rowData(2) & " กรุณาตรวจสอบ!!!")
+                        Exit Sub
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & rowData(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
                 '===================ดึงผู้ประเมิน=================
@@ -206,20 +220,26 @@ Partial Public Class frmImportAllowExp0
                             If ds.Tables("Person").Rows.Count > 1 Then
                                 ' TextBox13 plays the same role for evaluator codes that TextBox12
                                 ' plays for employee codes.
-                                If Val(rowData(1)) <> Val(TextBox13.Text) Then
+                                If rowData(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim fp As New FrmpersonMO
                                     fp.StartPosition = FormStartPosition.CenterScreen
                                     fp.Text = "เลือกผู้ประเมิน"
                                     fp.frm_Find = Me
                                     fp.TextBox1.Text = rowData(1)
+                                    TextBox11.Text = ""
                                     fp.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
 
-                                    TextBox13.Text = Val(rowData(1))
+                                    TextBox13.Text = rowData(1).ToString()
                                     IDPerson2 = Val(TextBox11.Text)
                                 End If
                             Else
                                 IDPerson2 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             IDPerson2 = ds.Tables("Person").Rows(0).Item("PersonID")
@@ -452,7 +472,7 @@ Partial Public Class frmImportAllowExp0
                     Else
                         dt.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
+                        For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
                             i += 1
                         Next
@@ -473,6 +493,8 @@ Partial Public Class frmImportAllowExp0
             Dim set_id As Double
 
 
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each rowData As DataRow In result.Tables(0).Rows
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(Convert.ToString(rowData(0)), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -496,21 +518,27 @@ Partial Public Class frmImportAllowExp0
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' TextBox12 lets a repeated employee code reuse the earlier choice
                             ' without asking again.
-                            If Val(rowData(0)) <> Val(TextBox12.Text) Then
+                            If rowData(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim fp As New FrmpersonMO
                                 fp.StartPosition = FormStartPosition.CenterScreen
                                 fp.Text = "เลือกผู้ถูกประเมิน"
                                 fp.frm_Find = Me
                                 fp.TextBox1.Text = rowData(0)
+                                TextBox11.Text = ""
                                 fp.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
 
-                                TextBox12.Text = Val(rowData(0))
+                                TextBox12.Text = rowData(0).ToString()
                                 IDPerson = Val(TextBox11.Text)
                             End If
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             IDPerson = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
@@ -525,7 +553,15 @@ Partial Public Class frmImportAllowExp0
 
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         set_id = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & rowData(2) & " กรุณาตรวจสอบ!!!")
+                        Exit Sub
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & rowData(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
                 '===================ดึงผู้ประเมิน=================
@@ -558,20 +594,26 @@ Partial Public Class frmImportAllowExp0
                         da.GetDataset(ds, sql, "Person", False)
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(rowData(1)) <> Val(TextBox13.Text) Then
+                                If rowData(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                     Dim fp As New FrmpersonMO
                                     fp.StartPosition = FormStartPosition.CenterScreen
                                     fp.Text = "เลือกผู้ประเมิน"
                                     fp.frm_Find = Me
                                     fp.TextBox1.Text = rowData(1)
+                                    TextBox11.Text = ""
                                     fp.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
 
-                                    TextBox13.Text = Val(rowData(1))
+                                    TextBox13.Text = rowData(1).ToString()
                                     IDPerson2 = Val(TextBox11.Text)
                                 End If
                             Else
                                 IDPerson2 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             IDPerson2 = ds.Tables("Person").Rows(0).Item("PersonID")
