@@ -43,6 +43,7 @@ Partial Public Class frmImportAllowExp0
             fsMain = New FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, IO.FileAccess.Read)
             Dim srMain As StreamReader
             srMain = New StreamReader(fsMain, System.Text.Encoding.Default)
+            srMain.Close()
             ' Answering No returns before the workbook is opened, so nothing is loaded or saved.
             If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", _
                "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
@@ -71,7 +72,7 @@ Partial Public Class frmImportAllowExp0
                 sheet1Name = connection.GetSchema("Tables").Rows(0)("TABLE_NAME")
                 connection.Close()
             Catch ex As Exception
-
+                connection.Close()
                 MsgBox("Error open excel : " + ex.Message, MsgBoxStyle.Exclamation)
                 Return
             End Try
@@ -92,6 +93,8 @@ Partial Public Class frmImportAllowExp0
             ' The raw sheet is shown in the grid before any row is processed.
             Me.GridEX1.DataSource = result.Tables(0)
             GridEX1.RetrieveStructure()
+            Me.TextBox12.Text = ""
+            Me.TextBox13.Text = ""
             For Each _row As DataRow In result.Tables(0).Rows
                 'หาผู้ถูกประเมิน
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(_row(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -104,9 +107,7 @@ Partial Public Class frmImportAllowExp0
                 End Try
                 da.GetDataset(ds, sql, "Person", False)
 
-                ' When the evaluatee code is not found, evaluateeId and setEvolutionId are left
-                ' alone. The row is then saved with the previous sheet row's values, or with 0 on
-                ' the first row.
+                ' When the evaluatee code is not found, the import stops.
                 If ds.Tables("Person").Rows.Count <> 0 Then
                     dr = ds.Tables("Person").Rows(0)
 
@@ -123,10 +124,8 @@ Partial Public Class frmImportAllowExp0
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' TextBox12 holds the evaluatee code chosen at the last duplicate. A
                             ' later row with the same code skips the picker and keeps evaluateeId
-                            ' from that choice. Val compares numerically, so "0012" and "12" both
-                            ' give 12 and match. A code that does not start with a digit gives 0,
-                            ' the same as an empty box, so it never opens the picker.
-                            If Val(_row(0)) = Val(Me.TextBox12.Text) Then
+                            ' from that choice. The codes are compared as text.
+                            If _row(0).ToString() = Me.TextBox12.Text Then
                             Else
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                 Dim New_frm As New FrmpersonMO
@@ -134,8 +133,13 @@ Partial Public Class frmImportAllowExp0
                                 New_frm.Text = "เลือกผู้ถูกประเมิน"
                                 New_frm.frm_Find = Me
                                 New_frm.TextBox1.Text = _row(0)
+                                Me.TextBox11.Text = ""
                                 New_frm.ShowDialog()
-                                Me.TextBox12.Text = Val(_row(0))
+                                If Me.TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Return
+                                End If
+                                Me.TextBox12.Text = _row(0).ToString()
                                 ' The chosen PersonID is read from TextBox11 after the picker
                                 ' closes; Val of an empty box gives 0.
                                 evaluateeId = Val(Me.TextBox11.Text)
@@ -144,6 +148,7 @@ Partial Public Class frmImportAllowExp0
                             dr = ds.Tables("Person").Rows(0)
 
                             evaluateeId = ds.Tables("Person").Rows(0)("PersonID")
+                            Me.TextBox12.Text = ""
                         End If
                     End If
                     'จบการหาผู้ถูกประเมิน
@@ -154,10 +159,18 @@ Partial Public Class frmImportAllowExp0
 
                     End Try
                     da.GetDataset(ds, sql, "setid", False)
-                    ' If the set code is not found, setEvolutionId keeps the previous row's value.
+                    ' If the set code is not found, the import stops.
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         setEvolutionId = ds.Tables("setid").Rows(0)("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & _row(2) & " กรุณาตรวจสอบ!!!")
+                        Return
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & _row(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    Me.TextBox13.Text = ""
+                    Me.TextBox12.Text = ""
+                    Return
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(_row(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -190,7 +203,7 @@ Partial Public Class frmImportAllowExp0
                         da.GetDataset(ds, sql, "Person", False)
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(_row(1)) = Val(Me.TextBox13.Text) Then
+                                If _row(1).ToString() = Me.TextBox13.Text Then
 
                                 Else
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -199,12 +212,18 @@ Partial Public Class frmImportAllowExp0
                                     New_frm.Text = "เลือกผู้ประเมิน"
                                     New_frm.frm_Find = Me
                                     New_frm.TextBox1.Text = _row(1)
+                                    Me.TextBox11.Text = ""
                                     New_frm.ShowDialog()
-                                    Me.TextBox13.Text = Val(_row(1))
+                                    If Me.TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Return
+                                    End If
+                                    Me.TextBox13.Text = _row(1).ToString()
                                     evaluatorId = Val(Me.TextBox11.Text)
                                 End If
                             Else
                                 evaluatorId = ds.Tables("Person").Rows(0)("PersonID")
+                                Me.TextBox13.Text = ""
                             End If
                         Else
                             evaluatorId = ds.Tables("Person").Rows(0)("PersonID")
@@ -301,7 +320,7 @@ Partial Public Class frmImportAllowExp0
                         dr("headname") = _row(4)
                         ' Only the insert path trims column 5; the update path above writes the
                         ' cell as read.
-                        dr("hes_point") = Trim(_row(5))
+                        dr("hes_point") = If(IsDBNull(_row(5)), _row(5), Trim(_row(5)))
                         dr("hes_weigth") = _row(6)
                         dr("hev_Target") = _row(7)
                         dr("mev_sumpoint") = _row(8)
@@ -401,6 +420,7 @@ Partial Public Class frmImportAllowExp0
             fsMain = New FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, IO.FileAccess.Read)
             Dim srMain As StreamReader
             srMain = New StreamReader(fsMain, System.Text.Encoding.Default)
+            srMain.Close()
             If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", _
                "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
                DialogResult.No Then Return
@@ -422,7 +442,7 @@ Partial Public Class frmImportAllowExp0
                 sheet1Name = connection.GetSchema("Tables").Rows(0)("TABLE_NAME")
                 connection.Close()
             Catch ex As Exception
-
+                connection.Close()
                 MsgBox("Error open excel : " + ex.Message, MsgBoxStyle.Exclamation)
                 Return
             End Try
@@ -438,6 +458,8 @@ Partial Public Class frmImportAllowExp0
             End Try
             Me.GridEX1.DataSource = result.Tables(0)
             GridEX1.RetrieveStructure()
+            Me.TextBox12.Text = ""
+            Me.TextBox13.Text = ""
             For Each _row As DataRow In result.Tables(0).Rows
                 'หาผู้ถูกประเมิน
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(_row(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -462,7 +484,7 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            If Val(_row(0)) = Val(Me.TextBox12.Text) Then
+                            If _row(0).ToString() = Me.TextBox12.Text Then
 
                             Else
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -471,14 +493,20 @@ Partial Public Class frmImportAllowExp0
                                 New_frm.Text = "เลือกผู้ถูกประเมิน"
                                 New_frm.frm_Find = Me
                                 New_frm.TextBox1.Text = _row(0)
+                                Me.TextBox11.Text = ""
                                 New_frm.ShowDialog()
-                                Me.TextBox12.Text = Val(_row(0))
+                                If Me.TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Return
+                                End If
+                                Me.TextBox12.Text = _row(0).ToString()
                                 evaluateeId = Val(Me.TextBox11.Text)
                             End If
                         Else
                             dr = ds.Tables("Person").Rows(0)
 
                             evaluateeId = ds.Tables("Person").Rows(0)("PersonID")
+                            Me.TextBox12.Text = ""
                         End If
                     End If
                     'จบการหาผู้ถูกประเมิน
@@ -491,7 +519,15 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         setEvolutionId = ds.Tables("setid").Rows(0)("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & _row(2) & " กรุณาตรวจสอบ!!!")
+                        Return
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & _row(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    Me.TextBox13.Text = ""
+                    Me.TextBox12.Text = ""
+                    Return
                 End If
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(_row(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
                 Try
@@ -520,7 +556,7 @@ Partial Public Class frmImportAllowExp0
                         da.GetDataset(ds, sql, "Person", False)
                         If ds.Tables("Person").Rows.Count <> 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(_row(1)) = Val(Me.TextBox13.Text) Then
+                                If _row(1).ToString() = Me.TextBox13.Text Then
 
                                 Else
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -529,12 +565,18 @@ Partial Public Class frmImportAllowExp0
                                     New_frm.Text = "เลือกผู้ประเมิน"
                                     New_frm.frm_Find = Me
                                     New_frm.TextBox1.Text = _row(1)
+                                    Me.TextBox11.Text = ""
                                     New_frm.ShowDialog()
-                                    Me.TextBox13.Text = Val(_row(1))
+                                    If Me.TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Return
+                                    End If
+                                    Me.TextBox13.Text = _row(1).ToString()
                                     evaluatorId = Val(Me.TextBox11.Text)
                                 End If
                             Else
                                 evaluatorId = ds.Tables("Person").Rows(0)("PersonID")
+                                Me.TextBox13.Text = ""
                             End If
                         Else
                             evaluatorId = ds.Tables("Person").Rows(0)("PersonID")
@@ -609,7 +651,7 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_evl") = evaluatorId
                         dr("mev_code") = _row(3)
                         dr("headname") = _row(4)
-                        dr("hes_point") = Trim(_row(5))
+                        dr("hes_point") = If(IsDBNull(_row(5)), _row(5), Trim(_row(5)))
                         dr("hes_weigth") = _row(6)
                         dr("hev_Target") = _row(7)
                         dr("mev_sumpoint") = _row(8)
