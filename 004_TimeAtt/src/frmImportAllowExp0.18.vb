@@ -32,6 +32,7 @@ Partial Public Class frmImportAllowExp0
         Dim f As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
         Dim objStreamReader As New System.IO.StreamReader(f, System.Text.Encoding.Default)
+        objStreamReader.Close()
 
         ' Answering No here stops the import before the sheet is read.
         If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
@@ -65,6 +66,7 @@ Partial Public Class frmImportAllowExp0
             ' Close connection
             oledbconn.Close()
         Catch ex As Exception
+            oledbconn.Close()
             MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
@@ -95,9 +97,11 @@ Partial Public Class frmImportAllowExp0
         Cindex = 0
         Grd_id = 0
 
+        TextBox12.Text = ""
+        TextBox13.Text = ""
         For Each dr_row As DataRow In result.Tables(0).Rows
-            ' Column 0 is the assessed person's code, and the assignment steps below run only when
-            ' it matches an active, non-deleted person (ResignStatus = 1, chkDeletePerson = 1).
+            ' Column 0 is the assessed person's code; it must match an active, non-deleted person
+            ' (ResignStatus = 1, chkDeletePerson = 1), otherwise the import stops at this row.
             ' Doubling quotes keeps a code containing an apostrophe inside the SQL literal.
             sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & dr_row(0).ToString.Replace("'", "''") & "'" & " " & " and ResignStatus  = " & 1 & " and chkDeletePerson=" & 1
             Try
@@ -121,10 +125,9 @@ Partial Public Class frmImportAllowExp0
                 If ds.Tables("Person").Rows.Count <> 0 Then
                     If ds.Tables("Person").Rows.Count > 1 Then
                         ' TextBox12 remembers the last assessed-person code the user resolved.
-                        ' Comparing with Val treats "00123" and "123" as the same code (both give
-                        ' 123), so a repeat of that code in later rows reuses parsonid1 instead of
-                        ' asking again.
-                        If Val(dr_row(0)) <> Val(TextBox12.Text) Then
+                        ' The codes are compared as text, so a repeat of that code in later rows
+                        ' reuses parsonid1 instead of asking again.
+                        If dr_row(0).ToString() <> TextBox12.Text Then
                             MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                             Dim FrmpersonMO As New FrmpersonMO
                             FrmpersonMO.StartPosition = FormStartPosition.CenterScreen
@@ -133,13 +136,19 @@ Partial Public Class frmImportAllowExp0
                             FrmpersonMO.TextBox1.Text = dr_row(0)
                             ' The picker gets frm_Find = Me, and once the modal dialog closes the
                             ' chosen PersonID is read back from TextBox11.
+                            TextBox11.Text = ""
                             FrmpersonMO.ShowDialog()
-                            TextBox12.Text = Val(dr_row(0))
+                            If TextBox11.Text = "" Then
+                                MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                Exit Sub
+                            End If
+                            TextBox12.Text = dr_row(0).ToString()
                             parsonid1 = Val(TextBox11.Text)
                         End If
                     Else
                         dr = ds.Tables("Person").Rows(0)
                         parsonid1 = ds.Tables("Person").Rows(0).Item("PersonID")
+                        TextBox12.Text = ""
                     End If
                 End If
 
@@ -185,20 +194,26 @@ Partial Public Class frmImportAllowExp0
                             da.GetDataset(ds, sql, "Person", False)
                             If ds.Tables("Person").Rows.Count <> 0 Then
                                 If ds.Tables("Person").Rows.Count > 1 Then
-                                    If Val(dr_row(1)) <> Val(TextBox13.Text) Then
+                                    If dr_row(1).ToString() <> TextBox13.Text Then
                                         MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                                         Dim FrmpersonMO As New FrmpersonMO
                                         FrmpersonMO.StartPosition = FormStartPosition.CenterScreen
                                         FrmpersonMO.Text = "เลือกผู้ประเมิน"
                                         FrmpersonMO.frm_Find = Me
                                         FrmpersonMO.TextBox1.Text = dr_row(1)
+                                        TextBox11.Text = ""
                                         FrmpersonMO.ShowDialog()
-                                        TextBox13.Text = Val(dr_row(1))
+                                        If TextBox11.Text = "" Then
+                                            MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                            Exit Sub
+                                        End If
+                                        TextBox13.Text = dr_row(1).ToString()
                                         parsonid2 = Val(TextBox11.Text)
                                     End If
                                 Else
 
                                     parsonid2 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                    TextBox13.Text = ""
                                 End If
 
                             Else
@@ -264,6 +279,11 @@ Partial Public Class frmImportAllowExp0
                     MsgBox("ไม่มีข้อมูล กรุณาตรวจสอบรหัสแบบฟอร์มนี้ " & dr_row(2) & "")
                     Exit Sub
                 End If
+            Else
+                MsgBox("พนักงานรหัส " & dr_row(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                TextBox13.Text = ""
+                TextBox12.Text = ""
+                Exit Sub
             End If
 
             GetEVM_PersonEvaluation(id, parsonid1, Grd_id, parsonid2, parsonid2, parsonid2, parsonid2)
