@@ -41,6 +41,7 @@ Partial Public Class frmImportAllowExp0
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
         Dim objReader As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
         Dim sr As New StreamReader(objReader, System.Text.Encoding.Default)
+        sr.Close()
         Dim myTable As New DataTable()
 
         Dim setid As Double
@@ -70,7 +71,7 @@ Partial Public Class frmImportAllowExp0
                     myTable.Rows.Add()
 
                     Dim i As Integer = 0
-                    For Each Cell As ClosedXML.Excel.IXLCell In Row.Cells
+                    For Each Cell As ClosedXML.Excel.IXLCell In Row.Cells(1, myTable.Columns.Count)
                         myTable.Rows(myTable.Rows.Count - 1)(i) = Cell.Value.ToString()        ' Content
                         i += 1
                     Next
@@ -90,6 +91,7 @@ Partial Public Class frmImportAllowExp0
         Dim cuntconut As Integer = 0
 
 
+        TextBox12.Text = ""
         For Each dc As DataRow In result.Tables(0).Rows
             ' Column 0 holds the employee code and column 1 the set code. Quotes are doubled so a
             ' code containing ' stays inside the literal. ResignStatus and chkDeletePerson limit
@@ -121,7 +123,7 @@ Partial Public Class frmImportAllowExp0
                         ' TextBox12 keeps the last code that was resolved through the picker. When
                         ' a later row has the same code, PersonID keeps the value picked earlier
                         ' and the dialog is not shown again.
-                        If Val(dc(0)) <> Val(TextBox12.Text) Then
+                        If dc(0).ToString() <> TextBox12.Text Then
 
                             MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
                             Dim f As New FrmpersonMO
@@ -129,8 +131,13 @@ Partial Public Class frmImportAllowExp0
                             f.Text = "เลือกผู้ถูกประเมิน"
                             f.frm_Find = Me
                             f.TextBox1.Text = dc(0)
+                            TextBox11.Text = ""
                             f.ShowDialog()
-                            TextBox12.Text = Val(dc(0))
+                            If TextBox11.Text = "" Then
+                                MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                Exit Sub
+                            End If
+                            TextBox12.Text = dc(0).ToString()
                             ' TextBox11 is read after the picker closes. If it is empty, Val gives
                             ' 0.
                             PersonID = Val(TextBox11.Text)
@@ -141,6 +148,7 @@ Partial Public Class frmImportAllowExp0
                         dr = ds.Tables("Person").Rows(0)
 
                         PersonID = ds.Tables("Person").Rows(0).Item("PersonID")
+                        TextBox12.Text = ""
                     End If
                 End If
 
