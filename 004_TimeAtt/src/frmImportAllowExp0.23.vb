@@ -60,6 +60,7 @@ Partial Public Class frmImportAllowExp0
             Dim filePathname As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             ''บริรรทัดในเอกสาร excel
             Dim FileReader As New System.IO.StreamReader(filePathname, System.Text.Encoding.Default)
+            FileReader.Close()
 
             Dim dt As New DataTable
             Dim rowdata As String
@@ -87,6 +88,7 @@ Partial Public Class frmImportAllowExp0
                 dtTableName = conn.GetSchema("Tables").Rows(0)("TABLE_NAME")
                 conn.Close()
             Catch ex As Exception
+                conn.Close()
                 MsgBox("Error open excel : " + ex.Message, MsgBoxStyle.Exclamation)
                 Return
             End Try
@@ -108,6 +110,8 @@ Partial Public Class frmImportAllowExp0
             Dim persid As Long
             Dim persid5 As Long
             Dim seid As Double
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             ' Expected columns: 0 evaluatee code, 1 evaluator code, 2 set code, 3 mev_code, 4
             ' headname, 5 hes_point, 6 hes_weigth, 7 hev_Target, 8 mev_sumpoint, 9 Mev_remark, 10
             ' Tarmemo, 11 Ckmemo, and 12 to 16 for ex5, ve4, me3, be2, un1. Each row calls
@@ -140,10 +144,9 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     If Not ds.Tables("Person").Rows.Count = 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            ' Val drops leading zeros, so 0012 and 12 both give 12 and count as
-                            ' the same code. When the code matches the one kept in TextBox12, no
-                            ' prompt is shown and persid keeps its current value.
-                            If Val(excelRow(0)) = Val(TextBox12.Text) Then
+                            ' The codes are compared as text. When the code matches the one kept
+                            ' in TextBox12, no prompt is shown and persid keeps its current value.
+                            If excelRow(0).ToString() = TextBox12.Text Then
 
 
                             Else
@@ -155,20 +158,26 @@ Partial Public Class frmImportAllowExp0
                                 dlg.TextBox1.Text = excelRow(0)
                                 ' The dialog is modal, and the chosen PersonID is read from
                                 ' TextBox11 once it closes.
+                                TextBox11.Text = ""
                                 dlg.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Return
+                                End If
 
-                                ' The numeric form of the code is stored here (0012 is kept as
-                                ' 12), so later rows with the same code skip the prompt.
-                                TextBox12.Text = Val(excelRow(0))
+                                ' The code is stored here, so later rows with the same code skip
+                                ' the prompt.
+                                TextBox12.Text = excelRow(0).ToString()
                                 persid = Val(TextBox11.Text)
                             End If
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             persid = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
-                    ' If no set has this code, seid is not reassigned for this row.
+                    ' If no set has this code, the import stops.
                     sql = "select set_id  from EVM_SetEvolution where set_Code='" & Replace(excelRow(2).ToString(), "'", "''") & "' "
                     Try
                         ds.Tables("setid").Clear()
@@ -178,7 +187,15 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "setid", False)
                     If Not ds.Tables("setid").Rows.Count = 0 Then
                         seid = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & excelRow(2) & " กรุณาตรวจสอบ!!!")
+                        Return
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & excelRow(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Return
                 End If
 
                 ' The evaluator must pass the same status filters. A code that fails them is
@@ -215,7 +232,7 @@ Partial Public Class frmImportAllowExp0
                             ' remembered in TextBox13 and written to persid5.
                             If ds.Tables("Person").Rows.Count > 1 Then
 
-                                If Not Val(excelRow(1)) = Val(TextBox13.Text) Then
+                                If Not excelRow(1).ToString() = TextBox13.Text Then
 
 
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -224,9 +241,14 @@ Partial Public Class frmImportAllowExp0
                                     dlg.Text = "เลือกผู้ประเมิน"
                                     dlg.frm_Find = Me
                                     dlg.TextBox1.Text = excelRow(1)
+                                    TextBox11.Text = ""
                                     dlg.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Return
+                                    End If
 
-                                    TextBox13.Text = Val(excelRow(1))
+                                    TextBox13.Text = excelRow(1).ToString()
 
                                     persid5 = Val(TextBox11.Text)
 
@@ -234,6 +256,7 @@ Partial Public Class frmImportAllowExp0
                                 End If
                             Else
                                 persid5 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             persid5 = ds.Tables("Person").Rows(0).Item("PersonID")
@@ -336,7 +359,7 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_code") = excelRow(3)
                         dr("headname") = excelRow(4)
 
-                        dr("hes_point") = Trim(excelRow(5))
+                        dr("hes_point") = If(IsDBNull(excelRow(5)), excelRow(5), Trim(excelRow(5)))
                         dr("hes_weigth") = excelRow(6)
                         dr("hev_Target") = excelRow(7)
                         dr("mev_sumpoint") = excelRow(8)
@@ -458,6 +481,7 @@ Partial Public Class frmImportAllowExp0
             Dim filePathname As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             ''บริรรทัดในเอกสาร excel
             Dim FileReader As New System.IO.StreamReader(filePathname, System.Text.Encoding.Default)
+            FileReader.Close()
 
             Dim dt As New DataTable
             Dim rowdata As String
@@ -479,6 +503,7 @@ Partial Public Class frmImportAllowExp0
                 dtTableName = conn.GetSchema("Tables").Rows(0)("TABLE_NAME")
                 conn.Close()
             Catch ex As Exception
+                conn.Close()
                 MsgBox("Error open excel : " + ex.Message, MsgBoxStyle.Exclamation)
                 Return
             End Try
@@ -499,6 +524,8 @@ Partial Public Class frmImportAllowExp0
             Dim persid As Long
             Dim persid5 As Long
             Dim seid As Double
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each excelRow As DataRow In result.Tables(0).Rows
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(excelRow(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
@@ -522,7 +549,7 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     If Not ds.Tables("Person").Rows.Count = 0 Then
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            If Val(excelRow(0)) = Val(TextBox12.Text) Then
+                            If excelRow(0).ToString() = TextBox12.Text Then
 
 
                             Else
@@ -532,14 +559,20 @@ Partial Public Class frmImportAllowExp0
                                 dlg.Text = "เลือกผู้ถูกประเมิน"
                                 dlg.frm_Find = Me
                                 dlg.TextBox1.Text = excelRow(0)
+                                TextBox11.Text = ""
                                 dlg.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Return
+                                End If
 
-                                TextBox12.Text = Val(excelRow(0))
+                                TextBox12.Text = excelRow(0).ToString()
                                 persid = Val(TextBox11.Text)
                             End If
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             persid = ds.Tables("Person").Rows(0).Item("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
@@ -552,7 +585,15 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "setid", False)
                     If Not ds.Tables("setid").Rows.Count = 0 Then
                         seid = ds.Tables("setid").Rows(0).Item("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & excelRow(2) & " กรุณาตรวจสอบ!!!")
+                        Return
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & excelRow(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Return
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(excelRow(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -583,7 +624,7 @@ Partial Public Class frmImportAllowExp0
                         da.GetDataset(ds, sql, "Person", False)
                         If Not ds.Tables("Person").Rows.Count = 0 Then
                             If ds.Tables("Person").Rows.Count > 1 Then
-                                If Val(excelRow(1)) = Val(TextBox13.Text) Then
+                                If excelRow(1).ToString() = TextBox13.Text Then
 
                                 Else
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -592,14 +633,20 @@ Partial Public Class frmImportAllowExp0
                                     dlg.Text = "เลือกผู้ประเมิน"
                                     dlg.frm_Find = Me
                                     dlg.TextBox1.Text = excelRow(1)
+                                    TextBox11.Text = ""
                                     dlg.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Return
+                                    End If
 
-                                    TextBox13.Text = Val(excelRow(1))
+                                    TextBox13.Text = excelRow(1).ToString()
 
                                     persid5 = Val(TextBox11.Text)
                                 End If
                             Else
                                 persid5 = ds.Tables("Person").Rows(0).Item("PersonID")
+                                TextBox13.Text = ""
                             End If
                         Else
                             persid5 = ds.Tables("Person").Rows(0).Item("PersonID")
@@ -687,7 +734,7 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_code") = excelRow(3)
                         dr("headname") = excelRow(4)
 
-                        dr("hes_point") = Trim(excelRow(5))
+                        dr("hes_point") = If(IsDBNull(excelRow(5)), excelRow(5), Trim(excelRow(5)))
                         dr("hes_weigth") = excelRow(6)
                         dr("hev_Target") = excelRow(7)
                         dr("mev_sumpoint") = excelRow(8)
