@@ -77,11 +77,11 @@ Partial Public Class frmImportAllowExp0
                         Next
                         firstRow = False
                     Else
-                        ' Cell values are copied by position as text. A row with more cells than
-                        ' the header row has columns throws on the out-of-range index.
+                        ' Cell values are copied by position as text, an empty cell as "". Cells
+                        ' past the last header column are not read.
                         dt.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
+                        For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
                             i = i + 1
                         Next
@@ -102,6 +102,8 @@ Partial Public Class frmImportAllowExp0
             Dim By1 As Long
             Dim Dim1 As Long
             Dim mySetid As Double
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             ' Column 0 holds the assessed person's code and column 1 the assessor's code.
             For Each drExcel As DataRow In result.Tables(0).Rows
                 ' This first lookup only confirms the code belongs to an active staff member
@@ -128,10 +130,10 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     If ds.Tables("Person").Rows.Count <> 0 Then
                         ' Several people share this code. The picker opens only when the code
-                        ' differs from the one last resolved in TextBox12. Val compares
-                        ' numerically, so "0012" and "12" count as the same code.
+                        ' differs from the one last resolved in TextBox12. The codes are compared
+                        ' as text.
                         If ds.Tables("Person").Rows.Count > 1 Then
-                            If Val(drExcel(0)) <> Val(TextBox12.Text) Then
+                            If drExcel(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
 
                                 Dim fr As New FrmpersonMO
@@ -142,11 +144,16 @@ Partial Public Class frmImportAllowExp0
                                 ' ShowDialog blocks until the picker closes. The chosen PersonID
                                 ' is then read back from TextBox11, which the picker can reach
                                 ' through frm_Find.
+                                TextBox11.Text = ""
                                 fr.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
 
                                 ' Remembering the code means later rows with the same duplicate
                                 ' code skip the picker and keep the By1 already chosen.
-                                TextBox12.Text = Val(drExcel(0))
+                                TextBox12.Text = drExcel(0).ToString()
 
 
                                 By1 = Val(TextBox11.Text)
@@ -158,8 +165,14 @@ Partial Public Class frmImportAllowExp0
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             By1 = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & drExcel(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
                 ' The assessor goes through the same two-step check as the assessed person. The
@@ -196,7 +209,7 @@ Partial Public Class frmImportAllowExp0
                                 ' TextBox13 remembers the assessor code separately from TextBox12,
                                 ' so a duplicate assessor code is resolved once and then reused
                                 ' for the following rows.
-                                If Val(drExcel(1)) <> Val(TextBox13.Text) Then
+                                If drExcel(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
 
                                     Dim fr As New FrmpersonMO
@@ -204,9 +217,14 @@ Partial Public Class frmImportAllowExp0
                                     fr.Text = "เลือกผู้ประเมิน"
                                     fr.frm_Find = Me
                                     fr.TextBox1.Text = drExcel(1)
+                                    TextBox11.Text = ""
                                     fr.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
 
-                                    TextBox13.Text = Val(drExcel(1))
+                                    TextBox13.Text = drExcel(1).ToString()
 
 
                                     Dim1 = Val(TextBox11.Text)
@@ -217,6 +235,7 @@ Partial Public Class frmImportAllowExp0
 
                             Else
                                 Dim1 = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
 
                         Else
@@ -462,7 +481,7 @@ Partial Public Class frmImportAllowExp0
                     Else
                         dt.Rows.Add()
                         Dim i As Integer = 0
-                        For Each cell As IXLCell In row.Cells
+                        For Each cell As IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
                             i = i + 1
                         Next
@@ -482,6 +501,8 @@ Partial Public Class frmImportAllowExp0
             Dim By1 As Long
             Dim By3 As Long
             Dim mySetid As Double
+            TextBox12.Text = ""
+            TextBox13.Text = ""
             For Each drExcel As DataRow In result.Tables(0).Rows
                 ' The first row with an empty column 0 is treated as the end of the data. The
                 ' success message is shown, and any rows below it are never imported.
@@ -510,7 +531,7 @@ Partial Public Class frmImportAllowExp0
                         If ds.Tables("Person").Rows.Count > 1 Then
                             ' The assessed-person duplicate handling matches the checked pass.
                             ' TextBox12 again carries the last resolved code across rows.
-                            If Val(drExcel(0)) <> Val(TextBox12.Text) Then
+                            If drExcel(0).ToString() <> TextBox12.Text Then
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
 
                                 Dim fr As New FrmpersonMO
@@ -518,9 +539,14 @@ Partial Public Class frmImportAllowExp0
                                 fr.Text = "เลือกผู้ถูกประเมิน"
                                 fr.frm_Find = Me
                                 fr.TextBox1.Text = drExcel(0)
+                                TextBox11.Text = ""
                                 fr.ShowDialog()
+                                If TextBox11.Text = "" Then
+                                    MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                    Exit Sub
+                                End If
 
-                                TextBox12.Text = Val(drExcel(0))
+                                TextBox12.Text = drExcel(0).ToString()
 
 
                                 By1 = Val(TextBox11.Text)
@@ -532,6 +558,7 @@ Partial Public Class frmImportAllowExp0
                         Else
                             dr = ds.Tables("Person").Rows(0)
                             By1 = ds.Tables("Person").Rows(0)("PersonID")
+                            TextBox12.Text = ""
                         End If
                     End If
 
@@ -545,7 +572,15 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "setid", False)
                     If ds.Tables("setid").Rows.Count <> 0 Then
                         mySetid = ds.Tables("setid").Rows(0)("set_id")
+                    Else
+                        MsgBox("ไม่พบรหัสชุดประเมิน " & drExcel(2) & " กรุณาตรวจสอบ!!!")
+                        Exit Sub
                     End If
+                Else
+                    MsgBox("พนักงานรหัส " & drExcel(0) & "ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!")
+                    TextBox13.Text = ""
+                    TextBox12.Text = ""
+                    Exit Sub
                 End If
 
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & drExcel(1).ToString().Replace("'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -578,7 +613,7 @@ Partial Public Class frmImportAllowExp0
                             If ds.Tables("Person").Rows.Count > 1 Then
                                 ' The assessor duplicate handling matches the checked pass, with
                                 ' the result stored in By3.
-                                If Val(drExcel(1)) <> Val(TextBox13.Text) Then
+                                If drExcel(1).ToString() <> TextBox13.Text Then
                                     MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", vbQuestion, "แจ้งเตือน")
 
                                     Dim fr As New FrmpersonMO
@@ -586,9 +621,14 @@ Partial Public Class frmImportAllowExp0
                                     fr.Text = "เลือกผู้ประเมิน"
                                     fr.frm_Find = Me
                                     fr.TextBox1.Text = drExcel(1)
+                                    TextBox11.Text = ""
                                     fr.ShowDialog()
+                                    If TextBox11.Text = "" Then
+                                        MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                        Exit Sub
+                                    End If
 
-                                    TextBox13.Text = Val(drExcel(1))
+                                    TextBox13.Text = drExcel(1).ToString()
 
 
                                     By3 = Val(TextBox11.Text)
@@ -599,6 +639,7 @@ Partial Public Class frmImportAllowExp0
 
                             Else
                                 By3 = ds.Tables("Person").Rows(0)("PersonID")
+                                TextBox13.Text = ""
                             End If
 
                         Else
