@@ -118,6 +118,7 @@ Partial Public Class frmImportAllowExp0
         If OpenFileDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
         Dim file As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
         Dim sr As New StreamReader(file, System.Text.Encoding.Default)
+        sr.Close()
         Dim dt As New DataTable
 
         If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
@@ -148,6 +149,7 @@ Partial Public Class frmImportAllowExp0
             tblName = cn.GetSchema("Tables").Rows(0)("TABLE_NAME")
             cn.Close()
         Catch ex As Exception
+            cn.Close()
             MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
@@ -204,7 +206,12 @@ Partial Public Class frmImportAllowExp0
                             frmPerson.Text = "เลือกผู้ถูกประเมิน"
                             frmPerson.frm_Find = Me
                             frmPerson.TextBox1.Text = CStr(row(2))
+                            TextBox11.Text = ""
                             frmPerson.ShowDialog()
+                            If TextBox11.Text = "" Then
+                                MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
+                                Exit Sub
+                            End If
                             TextBox12.Text = Val(row(2))
                             ' The person ID is read from TextBox11 after the picker closes.
                             PersonID = Val(TextBox11.Text)
