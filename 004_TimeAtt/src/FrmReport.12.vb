@@ -263,7 +263,7 @@ Partial Public Class FrmReport
             End If
             ' ID_Leave=3 selects the annual-leave entitlement for this employee's leave level. If
             ' no row matches, Val1 stays 0.
-            dv.RowFilter = "Leave_Level='" & R("LeaveLevel") & "'and ID_Leave=3"
+            dv.RowFilter = "Leave_Level=" & Val(R("LeaveLevel") & "") & " and ID_Leave=3"
             If dv.Count > 0 Then
                 ' Converts the entitlement to minutes. For example, with HsHannam = 480, 12 days,
                 ' 4 hours and 30 minutes give 12*480 + 4*60 + 30 = 6030.
