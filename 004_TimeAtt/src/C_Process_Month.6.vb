@@ -560,7 +560,7 @@ Partial Public Class C_Process_Month
                 End Try
 
                 sqlStr = " SELECT  TAM_ConfigLeave.* FROM TAM_ConfigLeave " & _
-                     " where Leave_Level =" & drEmp("LeaveLevel") & _
+                     " where Leave_Level =" & Val(drEmp("LeaveLevel") & "") & _
                      " and ID_Company=" & LoginTime.ID_Company & _
                      " and ID_Leave =4"
 
