@@ -443,6 +443,7 @@ Public Class FrmShiftReportHospital
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
         End If
         ' This update is outside any Try, so a failure here ends the whole Button1_Click run.
