@@ -265,6 +265,7 @@ Partial Public Class FrmReport
         ' The truncate runs only after every row has been built, so an error while collecting
         ' leaves the previous TmpCostACC contents in place.
         Dim StrConnet As New SqlConnection(sqlcon)
+        Try
         StrConnet.Open()
         Dim sqlComm As New SqlClient.SqlCommand("truncate table  TmpCostACC ", StrConnet)
         sqlComm.ExecuteNonQuery()
@@ -312,7 +313,9 @@ Partial Public Class FrmReport
         sqlBulk.ColumnMappings.Add("ACC_TotalTime", "ACC_TotalTime")
         sqlBulk.WriteToServer(dtTas)
         sqlBulk.Close()
-        StrConnet.Close()
+        Finally
+            StrConnet.Close()
+        End Try
 
         xgp1.Visible = False
         xgp2.Visible = False
