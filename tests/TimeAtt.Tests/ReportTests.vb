@@ -174,6 +174,34 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Excel_export_of_the_makers_of_one_day_leaves_out_the_next_day()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim before As New HashSet(Of String)(Directory.GetFiles(Path.GetTempPath(), "*.xlsx"))
+        Dim said As String = ""
+        Try
+            LoginTime.TypeProcess = 381
+            ' 5 March alone: the only OT request is on the 6th.
+            Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, "MenuExportExcel_Cattalor_byMaker"),
+                                        Sub(f)
+                                            f.ccb1.Value = #3/5/2025#
+                                            f.ccb2.Value = #3/5/2025#
+                                            Try
+                                                said = Ui.Says(AddressOf f.Button1.PerformClick)
+                                            Catch ex As ComponentModel.Win32Exception
+                                            End Try
+                                        End Sub)
+        Finally
+            LoginTime.TypeProcess = keepType
+        End Try
+        Dim made As String() = Directory.GetFiles(Path.GetTempPath(), "*.xlsx").Where(Function(x) Not before.Contains(x)).ToArray()
+        For Each x As String In made
+            File.Delete(x)
+        Next
+        Assert.Empty(made)
+        Assert.Equal("ไม่พบข้อมูล", said)
+    End Sub
+
+    <Fact>
     Public Sub Word_merge_fills_a_template_from_the_CPerson_data_source()
         UseDataSource()
         Dim keepType As Integer = LoginTime.TypeProcess
