@@ -148,7 +148,7 @@ Partial Public Class FrmReport
 
                 ' Only a differing group adds the minus and plus rows. On a day the employee works
                 ' for the home group, only the typeAcc 1 row exists.
-                If dr("Cmb2ID") <> dr2("TAM_GroupProduct1ID") Then
+                If Not IsDBNull(dr("Cmb2ID")) AndAlso Not IsDBNull(dr2("TAM_GroupProduct1ID")) AndAlso dr("Cmb2ID") <> dr2("TAM_GroupProduct1ID") Then
                     ax = xTable.NewRow
                     ax("PersonID") = dr("PersonID")
                     ax("WorkD") = dr2("work_Date")
