@@ -156,7 +156,7 @@ Partial Public Class FrmReport
 
                 ' Transfer rows are added only when the day's product group differs from the
                 ' employee's own Cmb2ID.
-                If da!Cmb2ID <> rd2!TAM_GroupProduct1ID Then
+                If Not IsDBNull(da!Cmb2ID) AndAlso Not IsDBNull(rd2!TAM_GroupProduct1ID) AndAlso da!Cmb2ID <> rd2!TAM_GroupProduct1ID Then
                     dr = dt.NewRow
                     dr("PersonID") = da!PersonID
                     dr("WorkD") = rd2!work_Date
