@@ -232,6 +232,7 @@ Partial Public Class FrmReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
         cExecute.Close()
 
@@ -345,6 +346,7 @@ Partial Public Class FrmReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
         cExecute.Close()
 
