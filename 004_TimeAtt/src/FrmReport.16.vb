@@ -38,8 +38,8 @@ Partial Public Class FrmReport
 
         Try
             ' Tmp_GALRAVIOReport is emptied before inserting, so it holds only this run's employees. If
-            ' the delete fails, it is rolled back and the loop still inserts on top of the old
-            ' rows.
+            ' the delete fails, it is rolled back and the error is passed to the caller, so nothing
+            ' is inserted on top of the old rows.
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
             cmdsqlStr = " Delete From Tmp_GALRAVIOReport"
@@ -50,6 +50,7 @@ Partial Public Class FrmReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
         cExecute.Close()
 
