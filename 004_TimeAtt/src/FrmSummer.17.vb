@@ -25,6 +25,7 @@ Partial Public Class FrmSummer
         Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\ErrorSummer.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
         Dim sw As New System.IO.StreamWriter(fs)
         Dim strName As String
+        Try
 
 
 
@@ -215,6 +216,10 @@ Partial Public Class FrmSummer
 
         ' Reloads the data so the view shows the moved balances.
         Call Load_DataOption()
+        Finally
+            sw.Close()
+            fs.Close()
+        End Try
 
     End Sub
 
@@ -228,9 +233,9 @@ Partial Public Class FrmSummer
         Try
             caseC = CLng(Fix(caseB * 100)) \ 100
             caseD = caseB * 100 Mod 100
-            If caseD >= 0 And caseD <= 24 Then
+            If caseD >= 0 And caseD < 25 Then
                 Return caseC
-            ElseIf caseD >= 25 And caseD <= 74 Then
+            ElseIf caseD >= 25 And caseD < 75 Then
                 Return caseC + 0.5
             Else
                 Return caseC + 1
@@ -273,7 +278,7 @@ Partial Public Class FrmSummer
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         ' At least one of the four calculation options must be ticked before the calculation runs.
         If CheckBox1.Checked = False And CheckBox2.Checked = False And CheckBox3.Checked = False And CheckBox4.Checked = False Then
-            MessageBox.Show("กรุณาเลือกรายการที่คำนวน", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+            MessageBox.Show("กรุณาเลือกรายการที่คำนวน", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         CalAGE_MonthTC()
