@@ -252,6 +252,33 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Annual_leave_run_of_process_48_counts_people_who_have_no_pass_date_yet()
+        Dim passed As Integer = AddPerson("LO61")
+        Dim notYet As Integer = AddPerson("LO62")
+        SqlServerFixture.Run("UPDATE PNT_Person SET PassDate = '2020-04-01' WHERE PersonID = " & passed,
+                             "UPDATE TAP_DataTime SET New_Annal_D = 6, Move_Annal_D = 0, Move_Annal_H = 0, Move_Annal_M = 0 WHERE PersonID IN (" & passed & ", " & notYet & ")")
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = gtTypeProcess.GarvaTor
+        Try
+            Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
+            Try
+                ' A leave year from June: both started in January 2020, LO62 is still on probation.
+                summer.mccMonth.Value = 6
+                summer.ccMStop.Value = New Date(2026, 12, 31)
+                Ui.Messages.Clear()
+                summer.Button1.PerformClick()
+                Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
+            Finally
+                summer.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & passed & ", " & notYet & ")")))
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub OT_approvers_are_imported_from_Excel_and_the_saved_group_reopens_with_them()
         Dim boss As Integer = AddPerson("LO41")
         AddPerson("LO42")
