@@ -257,6 +257,9 @@ Partial Public Class FrmSummer
                     Tan1(0) = DateDiff(DateInterval.Year, row.Item("StartDate"), ccMStop.Value.Date)
                     Tan1(1) = Month(row.Item("StartDate"))
                 Else
+                    If (row.Item("PassDate") & "") = "" Then
+                        GoTo JumpEmp
+                    End If
                     Tan1(0) = DateDiff(DateInterval.Year, row.Item("PassDate"), ccMStop.Value.Date)
                     Tan1(1) = Month(row.Item("PassDate"))
                 End If
