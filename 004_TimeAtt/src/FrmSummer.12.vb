@@ -168,6 +168,7 @@ Partial Public Class FrmSummer
                 If row.Item("HperUser") & "" <> "" Then
                     Xarr = Split(row.Item("HperUser"), ":")
                     HPer = (Val(Xarr(0)) * 60) + Val(Xarr(1))
+                    If HPer = 0 Then HPer = If(Trim(row.Item("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
                 Else
                     If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                         HPer = LoginTime.HP_M
