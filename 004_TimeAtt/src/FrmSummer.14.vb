@@ -98,6 +98,7 @@ Partial Public Class FrmSummer
                     ' gives 510. A blank value, or one without a colon, falls back to the monthly
                     ' or daily default for the person's salary type.
                     HPDay = Val(Hs(0)) * 60 + Val(Hs(1))
+                    If HPDay = 0 Then HPDay = If(Trim(IR("TypeProcessSalary") & "") = "M", M_Declared.LoginTime.HP_M, M_Declared.LoginTime.HP_D)
                 Else
 
                     If Trim(IR("TypeProcessSalary") & "") = "M" Then
