@@ -65,6 +65,7 @@ Partial Public Class FrmSummer
                 If rowTable("HperUser") & "" <> "" Then
                     Dim s() As String = Split(rowTable("HperUser"), ":")
                     Old_HP = Val(s(0)) * 60 + Val(s(1))
+                    If Old_HP = 0 Then Old_HP = If(Trim(rowTable("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
                 Else
                     If Trim(rowTable("TypeProcessSalary") & "") = "M" Then
                         Old_HP = LoginTime.HP_M
