@@ -470,6 +470,7 @@ Public Class FrmSummerCutTransfer
                 If _row("HperUser") & "" <> "" Then
                     Dim Ck_Annal As String() = Split(_row("HperUser"), ":")
                     k = Val(Ck_Annal(0)) * 60 + Val(Ck_Annal(1))
+                    If k = 0 Then k = If(Trim(_row("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
                 ElseIf Trim(_row("TypeProcessSalary") & "") = "M" Then
                     k = LoginTime.HP_M
                 Else
