@@ -34,10 +34,11 @@ Partial Public Class FrmSummer
             If ds_Table.Tables("N").Rows.Count > 0 Then
 
                 ' The start of the leave-taken window comes from the company setup. If the read
-                ' fails, it is the current time. If no row is found, it stays at Date's default
-                ' value.
+                ' fails or no row is found, it is the current time.
                 dmstartcal(1) = ds_Table.Tables("N").Rows(0).Item("SumLeave1")
 
+            Else
+                dmstartcal(1) = Now()
             End If
 
         Catch ex As Exception
