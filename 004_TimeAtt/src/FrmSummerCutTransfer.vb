@@ -387,9 +387,11 @@ Public Class FrmSummerCutTransfer
             sqlStr = "SELECT  SumLeave1  FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company & "  "
             da_Table.GetDataset(ds_Table, sqlStr, "N", False)
             If ds_Table.Tables("N").Rows.Count > 0 Then
-                ' This is the start of the leave window. It falls back to Now only when the query
-                ' throws. With no setup row, Datein(1) keeps its default value.
+                ' This is the start of the leave window. It falls back to Now when the query
+                ' throws or finds no setup row.
                 Datein(1) = ds_Table.Tables("N").Rows(0)("SumLeave1")
+            Else
+                Datein(1) = Now
             End If
         Catch ex As Exception
             Datein(1) = Now
