@@ -624,7 +624,7 @@ Partial Public Class FrmSummer
                     CkV(0) = 0
                     CkV(1) = L1
                     If L1 > 0 Then
-                        If row.Item("TypeProcessSalary") = "M" Then
+                        If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             ' Only whole days are paid: L1\HPer times the daily rate. A monthly
                             ' salary of 15000 with txt_MD 30 gives 500, and L1 1000 pays 2 days,
                             ' 1000.
@@ -640,7 +640,7 @@ Partial Public Class FrmSummer
                     CkV(0) = 0
                     CkV(1) = L1
                     If L1 > 0 Then
-                    If row.Item("TypeProcessSalary") = "M" Then
+                    If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                         Salary = Val((row.Item("Salary") & "")) / Val(txt_MD.Text)
                         Salary = (L1 \ HPer) * Salary
                         ' A per-day allowance is added on top of the day pay, using the monthly or
@@ -670,7 +670,7 @@ Partial Public Class FrmSummer
 
             If LoginTime.TypeProcess = 18 Then
                 If CkV(1) > 0 Then
-                    If row.Item("TypeProcessSalary") = "M" Then
+                    If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                         ' This is a per-minute rate from CalIncomeOT. A monthly amount is first
                         ' divided by D_PM to give a daily one.
                         Salary = CkV(1) * (CalIncomeOT(row.Item("PersonID")) / LoginTime.D_PM / HPer)
@@ -719,7 +719,7 @@ Partial Public Class FrmSummer
 
                     Tan1(6) = Dcul \ HPer & "-" & (Dcul Mod HPer) \ 60 & ":" & Dcul Mod HPer Mod 60
                     If CkV(1) > 0 Then
-                        If row.Item("TypeProcessSalary") = "M" Then
+                        If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             Salary = Val((row.Item("Salary") & "")) / Val(txt_MD.Text)
                         Else
                             Salary = Val((row.Item("Salary") & ""))
@@ -762,7 +762,7 @@ Partial Public Class FrmSummer
                     '---เงินคืน
 
                     If CkV(1) > 0 Then
-                        If row.Item("TypeProcessSalary") = "M" Then
+                        If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             Salary = Val((row.Item("Salary") & "")) / Val(txt_MD.Text)
                         Else
                             Salary = Val((row.Item("Salary") & ""))
@@ -823,7 +823,7 @@ Partial Public Class FrmSummer
                         Cule = Val(CkV(1) & "") \ HPer
                         RemMin = CkV(1) Mod HPer
                         Cule = Cule & "-" & RemMin \ 60 & ":" & RemMin Mod 60
-                        If row.Item("TypeProcessSalary") = "M" Then
+                        If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             Salary = Val((row.Item("Salary") & "")) / Val(txt_MD.Text)
                         Else
                             Salary = Val((row.Item("Salary") & ""))
