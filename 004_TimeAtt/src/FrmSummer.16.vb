@@ -242,7 +242,7 @@ Partial Public Class FrmSummer
 
             Dim sYear As String = ccMStop.Value.Year
             For Each ri In ds_Table.Tables("S").Rows
-                If ri("TypeProcessSalary") = "M" Then
+                If Trim(ri("TypeProcessSalary") & "") = "M" Then
                     ' NewSummer is in days. Multiplying by HP_M gives minutes, and the Integer
                     ' assignment rounds any fraction. Integer division then gives whole days. For
                     ' example, with HP_M = 480 and NewSummer = 2.5: 1200 minutes, Total_Sal = 2,
