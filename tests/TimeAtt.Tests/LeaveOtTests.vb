@@ -279,6 +279,37 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Annual_leave_run_of_process_25_pays_nothing_for_leave_taken_beyond_the_balance()
+        Dim id As Integer = AddPerson("LO63")
+        ' One day of annual leave, 30000 a month, and two whole days (960 minutes) taken this year.
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL3', N'ระดับ 3')")
+        takeOut.Add("DELETE FROM PNM_Level WHERE LevelCode = 'LOL3'")
+        SqlServerFixture.Run("UPDATE PNT_Person SET Salary = 30000, LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID = " & id,
+                             "UPDATE TAP_DataTime SET New_Annal_D = 1 WHERE PersonID = " & id,
+                             "INSERT INTO TAM_TimeDay (PersonID, WorkDay, LeaveD1) VALUES (" & id & ", '" & Now.Year & "-01-05', 960)")
+        takeOut.Add("DELETE FROM TAM_TimeDay WHERE PersonID = " & id)
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 25
+        Try
+            Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
+            Try
+                summer.txt_MD.Text = "30"
+                summer.txt_MFood.Text = "50"
+                summer.ccMStop.Value = New Date(Now.Year, 12, 31)
+                Ui.Messages.Clear()
+                summer.Button1.PerformClick()
+                Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
+            Finally
+                summer.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Equal(0.0, CDbl(SqlServerFixture.Scalar("SELECT TotalSalaryPay FROM TAP_SUMMER WHERE PersonID = " & id)))
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub OT_approvers_are_imported_from_Excel_and_the_saved_group_reopens_with_them()
         Dim boss As Integer = AddPerson("LO41")
         AddPerson("LO42")
