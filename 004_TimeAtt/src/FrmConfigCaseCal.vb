@@ -231,6 +231,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันปกติ','ไม่จ่ายเงิน ถ้าขาดงาน,ลา  รวมกันมากกว่าหรือเท่ากับ',11,30,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันหยุด','ไม่จ่ายเงินถ้าทำงานน้อยกว่า',480,30,'02')"
@@ -258,6 +260,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันปกติ','ไม่จ่ายเงิน ถ้าขาดงาน,ลา  รวมกันมากกว่าหรือเท่ากับ',240,63,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันหยุด','ไม่จ่ายเงินถ้าทำงานน้อยกว่า',240,63,'02')"
@@ -275,6 +279,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันปกติ ค่ากะวันหยุด','กรณีที่ทำงานไม่ครบทั้งวันจะไม่ได้รับเงิน และอย่างน้อยต้องมากกว่า',300,65,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ ตัวที่ 1,2,3','กรณีที่ทำงานไม่ครบทั้งวันจะไม่ได้รับเงิน  และอย่างน้อยต้องมากกว่า',240,65,'02')"
@@ -292,6 +298,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่าอาหารวันหยุด','ไม่จ่ายเงินถ้าทำงานน้อยกว่า',240,71,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่าอาหารวันหยุด','ทำน้อยกว่า จ่ายครึ่งของเงินค่าอาหาร',479,71,'02')"
@@ -310,6 +318,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ1(ค่าความยาก)','ไม่จ่ายเงิน ถ้าขาดงาน,ลา,มาสาย,ออกก่อน รวมกันเกิน',240,28,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (กลางวัน)','ไม่จ่ายเงิน ถ้าขาดงาน,ลาทุกประเภท,มาสาย,ออกก่อน รวมกันเท่ากับหรือมากกว่า',1,28,'02')"
@@ -334,6 +344,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (วันปกติ)','จ่ายเงินเต็ม ทำงานเกิน','360','82','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (วันปกติ)','จ่ายเงินครึ่งหนึ่ง มากกว่าหรือเท่ากับ','240','82','02')"
@@ -356,6 +368,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่าอาหาร','ไม่จ่ายเงินถ้ามีการลางานมากกว่าหรือเท่ากับ',240,93,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'รายการได้เงินพิเศษ 1','ไม่จ่ายเงินถ้ามีการลางานมากกว่าหรือเท่ากับ',240,93,'02')"
@@ -440,6 +454,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่ากะ','จ่ายเมื่อมีการทำงานครบ',240,120,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'รายการได้เงินพิเศษ 4-10','จ่ายเมื่อมีการทำงานครบ',240,120,'02')"
@@ -457,6 +473,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ2 วันหยุด','จ่ายเมื่อมีเวลาเข้า-ออก มากกว่าเท่ากับ',60,115 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ2 วันปกติ','จ่ายเมื่อมีเวลาเข้า-ออก มากกว่าเท่ากับ',60,115 ,'02')"
@@ -475,6 +493,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ3 หักเงิน','เมื่อทำงานน้อยกว่า',360,135 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ3 หักเงิน','เมื่อมีการขาดงาน + ลา มากกว่า',120,135 ,'02')"
@@ -495,6 +515,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ(วันหยุด)','ต้องมีการทำโอที >= (นาที)',480,141 ,'01')"
                 g = 1
@@ -511,6 +533,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหาร(วันหยุด)','ต้องมีการทำโอที >= (นาที)',480,98 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหาร(วันปกติ)','ทำงานครบตามกะ(ไม่ขาด ไม่ลา) และสาย+ออกก่อนเกิน > (นาที) จะไม่ได้รับเงิน',30,98 ,'02')"
@@ -528,6 +552,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('Rank/Skill',' เวลาทำงานปกติ  วันทำงานปกติ   (ไม่ ขาด ลา มาสาย ออกก่อน) >= (นาที)',480,153 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('Rank/Skill',' เวลาทำงานปกติ  จะได้รับเงินเพิ่ม ต้องทำโอทีหลังเลิกงานมากกว่า >= (นาที)',150,153 ,'02')"
@@ -547,6 +573,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่ากะ/ค่าอาหาร วันปกติ','จ่ายเมื่อมีการทำงานครบ',420,7,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values( 'ค่ากะ/ค่าอาหาร วันหยุด','จ่ายเมื่อมีการทำโอทีครบ',420,7,'02')"
@@ -569,6 +597,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 ' The customer number comes from CustomerCase, so these two rows always carry the
                 ' same value the delete used.
@@ -586,6 +616,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าทักษะ (วันหยุด)','ต้องมีการทำโอที >= (นาที)',240,229 ,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าทักษะ (วันปกติ)','ทำงานครบตามกะ  >= (นาที)',240,229,'02')"
@@ -605,6 +637,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหารตามกะ วันปกติ','ขาด+สาย+ลา+ออกก่อน มากกว่า จะไม่ได้รับเงิน',120,233,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหารตามกะ วันหยุด','ต้องทำมากกว่าโอที มากกว่าหรือเท่ากับ',360,233,'02')"
@@ -626,6 +660,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ วันปกติ','ทำงานครบ',420,245,'01')"
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ วันหยุด','ต้องทำมากกว่าโอที มากกว่าหรือเท่ากับ',420,245,'02')"
@@ -643,6 +679,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ 1-3 (วันปกติ)','จ่ายเงินเต็ม ทำงานเกิน','480','246','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ 1-3 (วันปกติ)','จ่ายเงินครึ่งหนึ่ง มากกว่าหรือเท่ากับ','240','246','02')"
@@ -661,6 +699,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (วันปกติ)','จ่ายเงินเต็ม ทำงานมากกว่า','240','256','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (วันปกติ)','จ่ายเงินครึ่งหนึ่ง ทำงานน้อยกว่าเท่ากับ','240','256','02')"
@@ -684,6 +724,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เบี้ยจูงใจ (วันหยุด)','ต้องทำโอทีมากกว่า','420','263','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เบี้ยจูงใจ (วันปกติ)','ต้องทำงานมากว่า','420','263','02')"
@@ -704,6 +746,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ / อาหาร (วันปกติ)','จ่ายเงิน  ทำงานมากกว่า','240','271','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ / อาหาร  (วันหยุด)','จ่ายเงิน  โอทีมากกว่า','240','271','02')"
@@ -722,6 +766,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ (วันปกติ)','จ่ายเงิน  ทำงานมากกว่า','240','291','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ (วันหยุด)','จ่ายเงิน  โอทีมากกว่า','240','291','02')"
@@ -739,6 +785,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าเบี้ยเลี้ยง เงินพิเศษ 1(วันปกติ)','จ่ายเงิน ชั่วโมงการทำงานจริง ลบ ขาด ลา มาสาย ออกก่อน >=','360','296','01')"
                 strSql(2) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าเบี้ยเลี้ยง เงินพิเศษ 1 (วันหยุด)','จ่ายเงิน  โอที  >=','360','296','02')"
@@ -756,6 +804,8 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
+                    Exit Sub
                 End Try
                 strSql(1) = "Insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ ปกติ)','จ่ายเงิน ชั่วโมงการทำงานจริง ลบ ลา >=','240','266','01')"
                 g = 1
