@@ -70,7 +70,7 @@ Public Class FrmLoadLeaveExcel
                             GoTo skiprow
                         End If
                     Catch ex As Exception
-                        W.WriteLine(sline + "+++++++++++  Error + +++  " + sqlStr)
+                        W.WriteLine(sline + "+++++++++++  Error + +++  " + ex.Message + " +++  " + sqlStr)
                         GoTo skiprow
                     End Try
                     Try
