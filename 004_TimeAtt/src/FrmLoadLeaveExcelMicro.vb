@@ -134,7 +134,7 @@ Public Class FrmLoadLeaveExcelMicro
                         GoTo SkipImport
                     End If
                 Catch ex As Exception
-                    mySw.WriteLine(TotFound & " " & txtTmp & "+++++++++++  Error + +++  " & sqlStr)
+                    mySw.WriteLine(TotFound & " " & txtTmp & "+++++++++++  Error + +++  " & ex.Message & " +++  " & sqlStr)
                     GoTo SkipImport
                 End Try
 
