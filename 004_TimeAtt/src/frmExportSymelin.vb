@@ -774,7 +774,7 @@ Public Class frmExportSymelin
                     GoTo Next_file
                 End If
             Catch ex As Exception
-                sw.WriteLine(fileName & "+++++++++++  Error + +++  " & sqlStr)
+                sw.WriteLine(fileName & "+++++++++++  Error + +++  " & ex.Message & " +++  " & sqlStr)
                 GoTo Next_file
             End Try
 
