@@ -101,7 +101,7 @@ Public Class frmSetCompanyS
         Select Case Case_Process
             Case 2 'Edit
 
-                Call Data_SaveEdit(tmpID)
+                Call Data_SaveEdit(ds_Navigation.Tables("Navigation").Rows(0)("ID_SetUpCompany"))
                 ' Grid edits reach the database only through this button in edit mode; closing the
                 ' form any other way drops them.
                 da_.UpdateNoTry(ds_, "PNM_ResignType")
