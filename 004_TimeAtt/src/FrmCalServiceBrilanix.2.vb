@@ -41,15 +41,13 @@ Partial Public Class FrmCalServiceBrilanix
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As MultiColumnCombo = sender
-        ' This reloads before the matching option is checked. Setting Checked in code does not
-        ' raise Click, so rdb_Click does not run again afterwards.
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
