@@ -39,18 +39,18 @@ Public Class FrmDiligenperyear
 
     End Sub
     ''' <summary>
-    ''' Reloads the grid, then selects the option that matches the combo that was closed.
+    ''' Selects the option that matches the combo that was closed, then reloads the grid.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim cbmp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         cbmp = sender
-        Load_DataOption()
         Select Case cbmp.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
