@@ -52,7 +52,6 @@ Public Class frmAnnalRefund
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Call Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 ' Setting Checked in code raises no Click, so this does not trigger a second
@@ -61,6 +60,7 @@ Public Class frmAnnalRefund
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
 
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
