@@ -39,7 +39,6 @@ Public Class frmBackPayJALTELIX
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim combo As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case combo.Name
 
 
@@ -48,6 +47,7 @@ Public Class frmBackPayJALTELIX
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
 
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
