@@ -23,13 +23,13 @@ Partial Public Class frmBenefitBrilanix
 
         Dim But As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
 
-        Call Load_DataOption()
         Select Case But.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Load_DataOption()
