@@ -61,9 +61,6 @@ Public Class frmBenefitSelrozo
         Dim tmpStr As String
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
 
-        ' The reload runs before the matching radio button is checked. Setting Checked does not
-        ' raise Click, so this reload uses whichever option was checked before.
-        Load_DataOption()
         tmpStr = mcc.Name
         Select Case tmpStr
             Case "mccE_Cm1", "mccS_Cm1"
@@ -71,6 +68,7 @@ Public Class frmBenefitSelrozo
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
