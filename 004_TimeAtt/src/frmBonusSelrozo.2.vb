@@ -12,18 +12,18 @@ Partial Public Class frmBonusSelrozo
         AddHandler mccE_Emp.CloseUp, AddressOf mcc_CloseUp
     End Sub
     ''' <summary>
-    ''' This reloads the grid first and only then checks the radio button that matches the combo.
+    ''' This checks the radio button that matches the combo first and only then reloads the grid.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim MultiColumnCombo1 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         MultiColumnCombo1 = sender
-        Call Load_DataOption()
         Select Case MultiColumnCombo1.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
 
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
