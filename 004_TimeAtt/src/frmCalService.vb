@@ -171,9 +171,7 @@ Partial Public Class frmCalService
         Dim Cmb As EditControls.MultiColumnCombo = CType(sender, EditControls.MultiColumnCombo)
 
         ' The combo is identified by its Name, so renaming a control stops its radio button from
-        ' being set. Load_DataOption runs before the radio button changes, and setting Checked in
-        ' code does not raise Click, so no second reload follows.
-        Load_DataOption()
+        ' being set.
         Select Case Cmb.Name
 
             Case "mccE_Cm1", "mccS_Cm1"
@@ -181,6 +179,7 @@ Partial Public Class frmCalService
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
