@@ -31,7 +31,6 @@ Public Class frmCal_DiligenCen
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim _MCC As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         Select Case _MCC.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
@@ -39,6 +38,7 @@ Public Class frmCal_DiligenCen
                 rdb_IDEmp.Checked = True
 
         End Select
+        Load_DataOption()
 
     End Sub
 
