@@ -40,7 +40,6 @@ Public Class frmCal_galravan
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim rdb_Cm As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         rdb_Cm = sender
-        Load_DataOption()
         Select Case rdb_Cm.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
@@ -48,6 +47,7 @@ Public Class frmCal_galravan
                 rdb_IDEmp.Checked = True
             Case Else
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Load_DataOption()
