@@ -303,7 +303,6 @@ Public Class frmDBFWordTime
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
         Dim switch As Integer
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 switch = 1
@@ -321,6 +320,7 @@ Public Class frmDBFWordTime
                 rdb_IDEmp.Checked = True
 
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
