@@ -650,13 +650,13 @@ Public Class frmDBF_Fendetor
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim c As MultiColumnCombo
         c = CType(sender, MultiColumnCombo)
-        Load_DataOption()
         Select Case c.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
