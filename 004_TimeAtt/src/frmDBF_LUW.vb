@@ -127,7 +127,6 @@ Public Class frmDBF_LUW
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = sender
 
-        Call Load_DataOption()
 
         ' This switch matches the designer control names as strings, so renaming a control breaks
         ' it.
@@ -138,6 +137,7 @@ Public Class frmDBF_LUW
                 rdb_IDEmp.Checked = True
 
         End Select
+        Call Load_DataOption()
 
     End Sub
 
