@@ -365,13 +365,13 @@ Public Class frmDBF_Royal
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = sender
-        Call Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Call Load_DataOption()
