@@ -483,9 +483,6 @@ Public Class frmDBF_WordTime
 
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        ' This reloads before the radio button changes. Setting Checked in code does not raise
-        ' Click, so no second reload follows.
-        Load_DataOption()
 
         Select Case mcc.Name
 
@@ -495,6 +492,7 @@ Public Class frmDBF_WordTime
                 rdb_IDEmp.Checked = True
 
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Load_DataOption()
