@@ -28,19 +28,19 @@ Public Class frmDalbelio
 
     End Sub
     ''' <summary>
-    ''' Load_DataOption runs before the matching option is checked, so this reload uses whichever
-    ''' option was checked before.
+    ''' The matching option is checked before Load_DataOption runs, so this reload uses the range
+    ''' just chosen.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim _mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         _mcc = sender
-        Load_DataOption()
         Select Case _mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Load_DataOption()
