@@ -33,13 +33,13 @@ Public Class frmDiliGALRAVIO
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tmp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         tmp = sender
-        Call Load_DataOption()
         Select Case tmp.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
 
     Private Sub rdb_click(ByVal sender As Object, ByVal e As System.EventArgs)
