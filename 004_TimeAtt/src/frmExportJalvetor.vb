@@ -464,15 +464,13 @@ Sub_Before:
         ' Holds whichever combo raised the event. It hides the field of the same name.
         Dim mccS_Emp = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
 
-        ' This runs before the radio button below is set, so the filter uses the option that was
-        ' checked before this close-up.
-        Load_DataOption()
         Select Case mccS_Emp.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
 
     End Sub
 
