@@ -330,9 +330,6 @@ Public Class frmExport_ExcelTime
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As EventArgs)
         Dim multCCName As MultiColumnCombo = sender
-        ' The reload reads the radio buttons as they were before this selection; the option is
-        ' switched only afterwards.
-        Load_DataOption()
         Select Case multCCName.Name
 
             Case "mccE_Cm1", "mccS_Cm1"
@@ -340,6 +337,7 @@ Public Class frmExport_ExcelTime
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As EventArgs)
