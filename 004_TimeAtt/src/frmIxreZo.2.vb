@@ -17,18 +17,18 @@ Partial Public Class frmIxreZo
         AddHandler mccE_Emp.CloseUp, AddressOf mcc_CloseUp
     End Sub
     ''' <summary>
-    ''' Load_DataOption runs before the matching radio button is checked below, so this reload uses
-    ''' the option that was checked when the list closed.
+    ''' The matching radio button is checked before Load_DataOption runs, so this reload uses the
+    ''' range just chosen.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As EventArgs)
         Dim mcctmp As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         Select Case CType(mcctmp, Control).Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
 
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As EventArgs)
