@@ -115,7 +115,6 @@ Public Class frmLimitOTByperemp
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         ' Sets the filter mode to match the range combo the user just closed.
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
@@ -123,6 +122,7 @@ Public Class frmLimitOTByperemp
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Load_DataOption()
