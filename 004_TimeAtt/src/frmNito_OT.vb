@@ -32,13 +32,13 @@ Public Class frmNito_OT
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim _Name As String = DirectCast(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo).Name
-        Call Load_DataOption()
         Select Case _Name
             Case "mccE_Cm1", "mccS_Cm1"
                 Me.rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 Me.rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Call Load_DataOption()
