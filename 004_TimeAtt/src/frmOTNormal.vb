@@ -321,15 +321,13 @@ Partial Class frmOTNormal
 
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = sender
-        ' Load_DataOption runs before the radio button below is switched. Setting Checked in code
-        ' does not raise Click, so rdb_Click does not reload a second time.
-        Call Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Call Load_DataOption()
