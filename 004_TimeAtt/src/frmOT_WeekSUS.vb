@@ -34,11 +34,11 @@ Public Class frmOT_WeekSUS
 
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim c As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case c.Name
             Case "mccE_Cm1", "mccS_Cm1" : rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp" : rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
