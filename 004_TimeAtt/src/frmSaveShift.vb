@@ -52,15 +52,13 @@ Public Class frmSaveShift
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        ' The list is reloaded before the option changes, and setting Checked does not raise
-        ' Click, so this pass uses the option that was checked before.
-        Call Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Call Load_DataOption()
