@@ -303,7 +303,6 @@ Public Class frmSetGroupDiligent
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo, Ck As Integer
         mcc = sender
-        Call Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 Ck = 1
@@ -316,6 +315,7 @@ Public Class frmSetGroupDiligent
         ElseIf Ck = 2 Then
             rdb_IDEmp.Checked = True
         End If
+        Call Load_DataOption()
 
     End Sub
 
