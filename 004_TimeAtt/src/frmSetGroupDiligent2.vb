@@ -297,7 +297,6 @@ Public Class frmSetGroupDiligent2
         Dim M_Name As String
         Dim mccTemp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mccTemp = sender
-        Load_DataOption()
         M_Name = mccTemp.Name
         Select Case M_Name
             Case "mccE_Cm1", "mccS_Cm1"
@@ -305,6 +304,7 @@ Public Class frmSetGroupDiligent2
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Load_DataOption()
