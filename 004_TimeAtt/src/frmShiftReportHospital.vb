@@ -1159,7 +1159,6 @@ Public Class FrmShiftReportHospital
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Picking from a range combo also checks the matching radio button.
         Dim cb As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         Dim cbName As String = cb.Name
         Select Case cbName
             Case "mccE_Cm1", "mccS_Cm1"
@@ -1167,6 +1166,7 @@ Public Class FrmShiftReportHospital
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
 
     End Sub
 
