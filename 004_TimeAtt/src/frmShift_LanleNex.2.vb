@@ -25,9 +25,6 @@ Partial Public Class frmShift_LanleNex
         ' This handler serves all four range lists. It picks the radio button by control Name, so
         ' renaming a control silently stops it here.
         Dim mcc As MultiColumnCombo = sender
-        ' The reload runs before the matching radio button is checked, so it filters with the
-        ' option that was checked when the list closed.
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
@@ -36,6 +33,7 @@ Partial Public Class frmShift_LanleNex
                 rdb_IDEmp.Checked = True
 
         End Select
+        Load_DataOption()
 
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
