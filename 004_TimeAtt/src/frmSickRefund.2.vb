@@ -45,9 +45,6 @@ Partial Public Class frmSickRefund
         ' The cast relies on this handler being attached only to MultiColumnCombo controls in
         ' setOptinClick.
         Dim Mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        ' Data is reloaded before the radio button is switched below, so this load uses whichever
-        ' option was checked when the combo closed.
-        Load_DataOption()
         ' Controls are matched by their Name string, so renaming any of the four combos means
         ' changing these cases too.
         Select Case Mcc.Name
@@ -56,6 +53,7 @@ Partial Public Class frmSickRefund
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As EventArgs)
         Load_DataOption()
