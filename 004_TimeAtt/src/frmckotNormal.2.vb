@@ -301,8 +301,6 @@ Partial Public Class frmckOTNormal
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        ' Load_DataOption runs before the radio button below is set.
-        Load_DataOption()
         Dim str As String = mcc.Name
         ' The filter mode is chosen by matching the control Name, so renaming a range combo stops
         ' it from switching the radio button.
@@ -314,6 +312,7 @@ Partial Public Class frmckOTNormal
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
 
     End Sub
 
