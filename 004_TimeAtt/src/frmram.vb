@@ -34,7 +34,6 @@ Public Class frmram
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         Dim row_Name As String = mcc.Name
         Select Case row_Name
             Case "mccE_Cm1", "mccS_Cm1"
@@ -42,6 +41,7 @@ Public Class frmram
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
 
