@@ -22,17 +22,17 @@ Public Class frmsetCarNorrarix
     End Sub
 
     ''' <summary>
-    ''' Reloads the grid, then checks the option matching the combo that was just closed.
+    ''' Checks the option matching the combo that was just closed, then reloads the grid.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
