@@ -104,7 +104,6 @@ Public Class frmsetSpeciaNito
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim MC As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         MC = sender
-        Call Load_DataOption()
         Select Case MC.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
@@ -112,6 +111,7 @@ Public Class frmsetSpeciaNito
                 rdb_IDEmp.Checked = True
 
         End Select
+        Call Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Call Load_DataOption()
