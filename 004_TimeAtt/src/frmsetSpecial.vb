@@ -963,13 +963,13 @@ Public Class frmsetSpecial
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
