@@ -107,11 +107,11 @@ Public Class frmsetSpecialBranelin
 
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Myobj As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Load_DataOption()
         Select Case Myobj.Name
             Case "mccE_Cm1", "mccS_Cm1" : rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp" : rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
 
     Private Sub rdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
