@@ -337,4 +337,35 @@ Public Class MonthRunTests
             "INNER JOIN EVM_SetEvolution s ON m.set_id = s.set_id WHERE s.set_CODE = 'MRC' ORDER BY mev_code").Rows.Cast(Of DataRow).Select(
                 Function(r) r(0) & "<" & r(1) & " " & r(2) & " (" & r(3) & ") " & CDbl(r(4)) & " " & CDbl(r(5)))))
     End Sub
+
+    ''' <summary>The evaluation screen's weight settings (frmImportAllowExp Button17, FrmTraintype): a row edited in the grid is saved for its scheme.</summary>
+    <Fact>
+    Public Sub The_evaluation_weights_edited_in_the_grid_are_saved()
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE, Month3_, dep_point, dep_point3, dep_point6) VALUES ('3 months', 'MRW3', 1, 50, 50, 0)",
+                             "INSERT INTO EVM_SetEvolution (set_name, set_CODE, Month6_, dep_point, dep_point3, dep_point6) VALUES ('6 months', 'MRW6', 1, 40, 30, 30)")
+        ' The evaluation screen of this customer (process 125) opens frmImportAllowExp
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 125
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev) Ui.WhileShown(Of frmImportAllowExp)(Sub() ev.Button6.PerformClick(),
+                    Sub(d) Ui.WhileShown(Of FrmTraintype)(Sub() d.Button17.PerformClick(),
+                        Sub(f)
+                            ' the six-month row becomes 20 / 50 / 30: one value set, the other typed, then the row is left
+                            Dim g As DataGridView = Ui.AllControls(f).OfType(Of DataGridView)().First()
+                            Dim row As Integer = CType(f.GridEX1.DataSource, DataTable).Rows.Cast(Of DataRow).ToList().FindIndex(Function(r) CDbl(r("dep_point")) = 40)
+                            g.CurrentCell = g.Rows(row).Cells(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "dep_point3").Index)
+                            f.GridEX1.SetValue("dep_point", 20)
+                            g.BeginEdit(True) : g.EditingControl.Text = "50" : g.EndEdit()
+                            g.CurrentCell = Nothing
+                        End Sub)))
+            Assert.Empty(Ui.Messages)
+            Assert.Equal("MRW3 50 50 0|MRW6 20 50 30", String.Join("|", SqlServerFixture.Table("SELECT set_CODE, dep_point, dep_point3, dep_point6 FROM EVM_SetEvolution WHERE set_CODE LIKE 'MRW%' ORDER BY set_CODE").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & " " & CDbl(r(1)) & " " & CDbl(r(2)) & " " & CDbl(r(3)))))
+        Finally
+            LoginTime.TypeProcess = keep
+            SqlServerFixture.Run("DELETE FROM EVM_SetEvolution WHERE set_CODE LIKE 'MRW%'")
+        End Try
+    End Sub
 End Class
