@@ -33,8 +33,10 @@ Public Class frmSetCompanyS
         sqlStr = "SELECT  * FROM TAM_SETUPCompany Where ID_Company=" & tmpID & "  "
         da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
         ' This reads the row at the binding's current position, which is the first row of a
-        ' freshly filled table; a company ID with no row leaves nothing to read here.
-        ConVText_Show(ds_Navigation.Tables("Navigation").Rows(BindingContext(ds_Navigation, "Navigation").Position))
+        ' freshly filled table, when the company has a setup row.
+        If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
+            ConVText_Show(ds_Navigation.Tables("Navigation").Rows(BindingContext(ds_Navigation, "Navigation").Position))
+        End If
     End Sub
     Sub Load_ResignType()
         ' Clearing first keeps a reload from adding the rows a second time.
@@ -101,7 +103,7 @@ Public Class frmSetCompanyS
         Select Case Case_Process
             Case 2 'Edit
 
-                Call Data_SaveEdit(ds_Navigation.Tables("Navigation").Rows(0)("ID_SetUpCompany"))
+                If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then Call Data_SaveEdit(ds_Navigation.Tables("Navigation").Rows(0)("ID_SetUpCompany"))
                 ' Grid edits reach the database only through this button in edit mode; closing the
                 ' form any other way drops them.
                 da_.UpdateNoTry(ds_, "PNM_ResignType")
