@@ -39,7 +39,13 @@ Public Class FrmRalladex
 
             ' FileMode.Create empties the error file on every run, so it only ever lists lines
             ' from this import.
-            fw = New FileStream(Application.StartupPath & "\TmpFileTime\" & "importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Try
+                fw = New FileStream(Application.StartupPath & "\TmpFileTime\" & "importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Catch
+                sr.Close()
+                fs.Close()
+                Throw
+            End Try
             writer = New StreamWriter(fw)
 
             cExecute = New connExecute("")
