@@ -171,7 +171,7 @@ Public Class FrmShiftCallFood2
         ' The table is filled as "CK" and read as "Ck". DataTableCollection falls back to a
         ' case-insensitive match, so both names reach the same table.
         da_Table.GetDataset(ds_Table, sqlStr, "CK", False)
-        ' If the insert fails it is rolled back, and the update below still runs.
+        ' If the insert fails it is rolled back and the error is passed on to the caller.
         If ds_Table.Tables("Ck").Rows.Count <= 0 Then
             Try
                 cExecute = New connExecute("")
@@ -187,6 +187,7 @@ Public Class FrmShiftCallFood2
                 cExecute.Commit()
             Catch Ex As Exception
                 cExecute.Rollback()
+                Throw
             End Try
 
         End If
@@ -563,8 +564,8 @@ Public Class FrmShiftCallFood2
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
-            ' Clears the month's rows before recalculating. If this fails it is rolled back, and
-            ' the loop still runs and updates any rows that remain.
+            ' Clears the month's rows before recalculating. If this fails it is rolled back, the
+            ' error is shown and no rows are recalculated.
             cmdsqlStr = " delete  tmp_ZenvolorFood Where M_= " & CCmMonth.Value.Month
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -573,6 +574,10 @@ Public Class FrmShiftCallFood2
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            xgp1.Visible = False
+            xgp2.Visible = False
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         count(0) = 0
