@@ -289,13 +289,14 @@ Public Class frmLimitOTByperemp
 
     ''' <summary>
     ''' Sets every loaded row to the txtB value for each checked OT column. This changes only the
-    ''' DataSet, so it needs a save to reach the database. The "Person" table must already be
-    ''' loaded.
+    ''' DataSet, so it needs a save to reach the database. Before the "Person" table is loaded
+    ''' nothing is set.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If MessageBox.Show(TMsg.คุณต้องตั้งค่าใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
         Dim row As DataRow
 
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         For Each row In ds_Table.Tables("Person").Rows
             If ckto1.Checked = True Then
                 ' Val reads only the leading number: "2.5h" gives 2.5, and "abc" or an empty box
