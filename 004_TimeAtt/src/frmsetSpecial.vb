@@ -1247,6 +1247,7 @@ Public Class frmsetSpecial
         If MessageBox.Show(TMsg.คุณต้องตั้งค่าใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         For Each iRow In ds_Table.Tables("Person").Rows
             If MultiColumnCombo1.DropDownList.GetValue(3) = "S" Then
                 iRow.Item(MultiColumnCombo1.Value) = txtB.Text & ""
