@@ -407,6 +407,7 @@ Public Class frmsetSpecialBranelin
             Exit Sub
         End If
         Dim dr As DataRow
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         If LoginTime.TypeProcess = 122 Then
             For Each dr In ds_Table.Tables("Person").Rows
                 ' Val of the text box is stored, so "1" sets the flag and empty or non-numeric
