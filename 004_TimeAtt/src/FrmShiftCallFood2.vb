@@ -454,6 +454,7 @@ Public Class FrmShiftCallFood2
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Dim langSwitched As Boolean = False
         Try
             Dim objForm As New frmExportProcess
             ' The export dialog gets a copy of "Show", so changes it makes do not reach the grid's
@@ -461,12 +462,15 @@ Public Class FrmShiftCallFood2
             objForm.ds_.Tables.Add(ds_Table.Tables("Show").Copy)
             objForm.gdxExport = gexTime
             ckTE()
+            langSwitched = True
             objForm.Old_DaTA_ = "Export Excel"
             objForm.New_DaTA_ = Me.Name
             objForm.ShowDialog()
-            ckTh()
 
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then ckTh()
         End Try
 
     End Sub
