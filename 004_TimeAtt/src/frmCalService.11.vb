@@ -278,6 +278,7 @@ Partial Public Class frmCalService
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
 
+        Dim langSwitched As Boolean = False
         Try
             Dim frmE As New frmExportProcess
 
@@ -286,14 +287,16 @@ Partial Public Class frmCalService
 
             frmE.gdxExport = gexPerson
             Call ckTE()
+            langSwitched = True
             frmE.Old_DaTA_ = "Export Excel"
 
             frmE.New_DaTA_ = Me.Name
 
             frmE.ShowDialog()
-            Call ckTh()
         Catch ex As Exception
-
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then Call ckTh()
         End Try
 
     End Sub
