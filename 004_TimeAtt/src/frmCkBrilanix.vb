@@ -63,17 +63,21 @@ Public Class frmCkBrilanix
         If ds_Navigation.Tables("ckLeave").Rows.Count <= 0 Then
             Exit Sub
         End If
+        Dim langSwitched As Boolean = False
         Try
             Dim fm As New frmExportProcess
             ' The export dialog gets its own copy, so it cannot change the rows bound to the grid.
             fm.ds_.Tables.Add(ds_Navigation.Tables("ckLeave").Copy)
             fm.gdxExport = GridEX1
             M_Num.ckTE()
+            langSwitched = True
             fm.Old_DaTA_ = "Export Excel"
             fm.New_DaTA_ = Me.Name
             fm.ShowDialog()
-            M_Num.ckTh()
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then M_Num.ckTh()
         End Try
     End Sub
 
