@@ -581,18 +581,22 @@ Public Class frmCutOTTranfer
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' Any error, including a missing Data table before Calculate, is swallowed, and no export
-        ' form appears.
+        ' Any error, including a missing Data table before Calculate, is shown in a message, and no
+        ' export form appears.
+        Dim langSwitched As Boolean = False
         Try
             Dim fm As New frmExportProcess
             fm.ds_.Tables.Add(ds_Table.Tables("Data").Copy)
             fm.gdxExport = gexPerson
             ckTE()
+            langSwitched = True
             fm.Old_DaTA_ = "Export Excel"
             fm.New_DaTA_ = Me.Name
             fm.ShowDialog()
-            Call ckTh()
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then Call ckTh()
         End Try
     End Sub
 
