@@ -96,6 +96,7 @@ Partial Public Class frmDiligent
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        Dim langSwitched As Boolean = False
         Try
             Dim frmexport As New frmExportProcess
             Dim dts As New DataView(ds_Table.Tables("Person"))
@@ -109,12 +110,15 @@ Partial Public Class frmDiligent
             gexPerson.DataSource = frmexport.ds_
             frmexport.gdxExport = gexPerson
             ckTE()
+            langSwitched = True
             frmexport.Old_DaTA_ = "Export Excel"
             frmexport.New_DaTA_ = Me.Name
             frmexport.ShowDialog()
-            ckTh()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then ckTh()
         End Try
     End Sub
 
@@ -122,6 +126,7 @@ Partial Public Class frmDiligent
 
     End Sub
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        Dim langSwitched As Boolean = False
         Try
             Dim frmexport As New frmExportProcess
             ' A DataTable can belong to only one DataSet, so a copy is added. Adding the Person
@@ -130,12 +135,15 @@ Partial Public Class frmDiligent
             gexPerson.DataSource = frmexport.ds_
             frmexport.gdxExport = gexPerson
             ckTE()
+            langSwitched = True
             frmexport.Old_DaTA_ = "Export Excel"
             frmexport.New_DaTA_ = Me.Name
             frmexport.ShowDialog()
-            ckTh()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then ckTh()
         End Try
     End Sub
 
