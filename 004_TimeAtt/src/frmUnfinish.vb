@@ -351,6 +351,7 @@ Public Class frmUnfinish
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim langSwitched As Boolean = False
         Try
             Dim F As New frmExportProcess
             ' A copy is passed, so the export form works on its own table and does not use the
@@ -358,14 +359,16 @@ Public Class frmUnfinish
             F.ds_.Tables.Add(ds_Table.Tables("Data").Copy())
             F.gdxExport = gexPerson
             Call ckTE()
+            langSwitched = True
             F.Old_DaTA_ = "Export Excel"
             F.New_DaTA_ = Me.Name
             F.ShowDialog()
-            Call ckTh()
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then Call ckTh()
         End Try
     End Sub
 
