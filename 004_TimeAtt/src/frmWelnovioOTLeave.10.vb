@@ -214,19 +214,23 @@ Partial Public Class frmWelnovioOTLeave
 
             End Try
         End If
-        ' If the tab's table was missing, dt stays Nothing and the exception is caught here, so no
-        ' dialog opens. A present but empty table shows "No data." instead.
+        Dim langSwitched As Boolean = False
+        ' If the tab's table was missing, dt stays Nothing and the exception is caught and shown
+        ' here, so no dialog opens. A present but empty table shows "No data." instead.
         Try
             If dt.Rows.Count = 0 Then
                 MessageBox.Show("No data.", "ตรวจสอบการอนุมัติ / Check Approve", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             ckTE()
+            langSwitched = True
 
 
             frm.ShowDialog()
-            ckTh()
         Catch ex As Exception
+            MsgBox(ex.Message, 48)
+        Finally
+            If langSwitched Then ckTh()
         End Try
 
     End Sub
