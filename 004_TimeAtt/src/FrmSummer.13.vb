@@ -96,13 +96,7 @@ Partial Public Class FrmSummer
                     If row.Item("HperUser") & "" <> "" Then
                         objHYear = Split(row.Item("HperUser"), ":")
                         Hp = Val(objHYear(0)) * 60 + Val(objHYear(1))
-                        If Hp = 0 Then
-                            If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
-                                Hp = LoginTime.HP_M
-                            Else
-                                Hp = LoginTime.HP_D
-                            End If
-                        End If
+                        If Hp = 0 Then Hp = If(Trim(row.Item("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
                     Else
                         If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                             Hp = LoginTime.HP_M
