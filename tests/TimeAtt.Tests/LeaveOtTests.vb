@@ -251,20 +251,14 @@ Public Class LeaveOtTests
         Assert.Empty(errors)
     End Sub
 
-    <Fact>
-    Public Sub Annual_leave_run_of_process_48_counts_people_who_have_no_pass_date_yet()
-        Dim passed As Integer = AddPerson("LO61")
-        Dim notYet As Integer = AddPerson("LO62")
-        SqlServerFixture.Run("UPDATE PNT_Person SET PassDate = '2020-04-01' WHERE PersonID = " & passed,
-                             "UPDATE TAP_DataTime SET New_Annal_D = 6, Move_Annal_D = 0, Move_Annal_H = 0, Move_Annal_M = 0 WHERE PersonID IN (" & passed & ", " & notYet & ")")
+    ''' <summary>Runs the annual-leave screen (FrmSummer, from its menu item) for customer case typeProcess, with the values setUp gives, to its completion message.</summary>
+    Private Sub RunAnnualLeave(ByVal typeProcess As Integer, ByVal setUp As Action(Of FrmSummer))
         Dim keep As Integer = LoginTime.TypeProcess
-        LoginTime.TypeProcess = gtTypeProcess.GarvaTor
+        LoginTime.TypeProcess = typeProcess
         Try
             Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
             Try
-                ' A leave year from June: both started in January 2020, LO62 is still on probation.
-                summer.mccMonth.Value = 6
-                summer.ccMStop.Value = New Date(2026, 12, 31)
+                setUp(summer)
                 Ui.Messages.Clear()
                 summer.Button1.PerformClick()
                 Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
@@ -274,6 +268,20 @@ Public Class LeaveOtTests
         Finally
             LoginTime.TypeProcess = keep
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Annual_leave_run_of_process_48_counts_people_who_have_no_pass_date_yet()
+        Dim passed As Integer = AddPerson("LO61")
+        Dim notYet As Integer = AddPerson("LO62")
+        SqlServerFixture.Run("UPDATE PNT_Person SET PassDate = '2020-04-01' WHERE PersonID = " & passed,
+                             "UPDATE TAP_DataTime SET New_Annal_D = 6, Move_Annal_D = 0, Move_Annal_H = 0, Move_Annal_M = 0 WHERE PersonID IN (" & passed & ", " & notYet & ")")
+        RunAnnualLeave(gtTypeProcess.GarvaTor,
+            Sub(summer)
+                ' A leave year from June: both started in January 2020, LO62 is still on probation.
+                summer.mccMonth.Value = 6
+                summer.ccMStop.Value = New Date(2026, 12, 31)
+            End Sub)
         Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_SUMMER WHERE PersonID IN (" & passed & ", " & notYet & ")")))
         Assert.Empty(errors)
     End Sub
@@ -288,23 +296,12 @@ Public Class LeaveOtTests
                              "UPDATE TAP_DataTime SET New_Annal_D = 1 WHERE PersonID = " & id,
                              "INSERT INTO TAM_TimeDay (PersonID, WorkDay, LeaveD1) VALUES (" & id & ", '" & Now.Year & "-01-05', 960)")
         takeOut.Add("DELETE FROM TAM_TimeDay WHERE PersonID = " & id)
-        Dim keep As Integer = LoginTime.TypeProcess
-        LoginTime.TypeProcess = 25
-        Try
-            Dim summer As FrmSummer = Ui.Open(Of FrmSummer)(db.Main, "CommandBarButtonItem142")
-            Try
+        RunAnnualLeave(25,
+            Sub(summer)
                 summer.txt_MD.Text = "30"
                 summer.txt_MFood.Text = "50"
                 summer.ccMStop.Value = New Date(Now.Year, 12, 31)
-                Ui.Messages.Clear()
-                summer.Button1.PerformClick()
-                Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
-            Finally
-                summer.Dispose()
-            End Try
-        Finally
-            LoginTime.TypeProcess = keep
-        End Try
+            End Sub)
         Assert.Equal(0.0, CDbl(SqlServerFixture.Scalar("SELECT TotalSalaryPay FROM TAP_SUMMER WHERE PersonID = " & id)))
         Assert.Empty(errors)
     End Sub

@@ -248,28 +248,32 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>Writes the rows (Nothing: an empty cell) to the one sheet of name.xlsx, in a folder of its own: the file dialog's view has no other files to go through.</summary>
+    Private Shared Function NewSheet(name As String, rows As Object()()) As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-" & name & "-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, name & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add(name)
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    If rows(r)(c) IsNot Nothing Then ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Return file
+    End Function
+
     <Fact>
     Public Sub An_evaluation_file_is_imported_for_both_employees()
         People()
         ' The evaluation form that the file names (the years and months are the new database's)
         SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('KPI staff', 'MRK')")
-        ' In a folder of its own: the file dialog's view has no other files to go through
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-kpi-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        Dim file As String = IO.Path.Combine(folder, "kpi.xlsx")
-        Using wb As New ClosedXML.Excel.XLWorkbook()
-            Dim ws = wb.Worksheets.Add("KPI")
-            Dim rows As Object()() = {
-                New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
-                New Object() {"MR001", "MR002", "MRK", "K1", "Attendance", 4, 50, 5, 200, "good", "t1", "m1"},
-                New Object() {"MR002", "MR001", "MRK", "K1", "Attendance", 3, 50, 5, 150, "fair", "t2", "m2"}}
-            For r As Integer = 0 To rows.Length - 1
-                For c As Integer = 0 To rows(r).Length - 1
-                    ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
-                Next
-            Next
-            wb.SaveAs(file)
-        End Using
+        Dim file As String = NewSheet("kpi", {
+            New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
+            New Object() {"MR001", "MR002", "MRK", "K1", "Attendance", 4, 50, 5, 200, "good", "t1", "m1"},
+            New Object() {"MR002", "MR001", "MRK", "K1", "Attendance", 3, 50, 5, 150, "fair", "t2", "m2"}})
         Try
             Ui.Messages.Clear()
             Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
@@ -287,7 +291,7 @@ Public Class MonthRunTests
                         End Sub)
                 End Sub)
         Finally
-            IO.Directory.Delete(folder, True)
+            IO.Directory.Delete(IO.Path.GetDirectoryName(file), True)
         End Try
         Assert.Equal("MR001<MR002 K1 4 50 5 200 good|MR002<MR001 K1 3 50 5 150 fair", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, hes_point, hes_weigth, hev_Target, mev_sumpoint, Mev_remark " &
             "FROM EVP_MainEvolutionBySeft m INNER JOIN PNT_Person p ON m.PersonID = p.PersonID INNER JOIN PNT_Person e ON m.mev_evl = e.PersonID " &
@@ -299,23 +303,11 @@ Public Class MonthRunTests
     Public Sub A_competency_sheet_keeps_an_empty_cell_in_its_column_and_saves_no_row_for_an_unknown_code()
         People()
         SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Competency staff', 'MRC')")
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-comp-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        Dim file As String = IO.Path.Combine(folder, "competency.xlsx")
-        Using wb As New ClosedXML.Excel.XLWorkbook()
-            Dim ws = wb.Worksheets.Add("Competency")
-            ' MR001's name cell is left empty; X999 is no one's code
-            Dim rows As Object()() = {
-                New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
-                New Object() {"MR001", "MR002", "MRC", "C1", Nothing, 4, 50, 5, 200, "good", "t1", "m1"},
-                New Object() {"X999", "MR002", "MRC", "C2", "Teamwork", 3, 50, 5, 150, "fair", "t2", "m2"}}
-            For r As Integer = 0 To rows.Length - 1
-                For c As Integer = 0 To rows(r).Length - 1
-                    If rows(r)(c) IsNot Nothing Then ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(rows(r)(c))
-                Next
-            Next
-            wb.SaveAs(file)
-        End Using
+        ' MR001's name cell is left empty; X999 is no one's code
+        Dim file As String = NewSheet("competency", {
+            New Object() {"code", "evaluator", "form", "kpi", "name", "point", "weight", "target", "sum", "remark", "target memo", "memo"},
+            New Object() {"MR001", "MR002", "MRC", "C1", Nothing, 4, 50, 5, 200, "good", "t1", "m1"},
+            New Object() {"X999", "MR002", "MRC", "C2", "Teamwork", 3, 50, 5, 150, "fair", "t2", "m2"}})
         Try
             Ui.Messages.Clear()
             Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
@@ -329,7 +321,7 @@ Public Class MonthRunTests
                         End Sub)
                 End Sub)
         Finally
-            IO.Directory.Delete(folder, True)
+            IO.Directory.Delete(IO.Path.GetDirectoryName(file), True)
         End Try
         Assert.Contains("พนักงานรหัส X999ไม่มีในระบบ หรืออาจจะเป็นพนักงานลาออกกรุณาตรวจสอบ!!!", Ui.Messages)
         Assert.Equal("MR001<MR002 C1 () 4 50", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, e.PersonCode, mev_code, Headname, hes_point, hes_weigth " &
