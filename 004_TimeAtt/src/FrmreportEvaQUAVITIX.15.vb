@@ -40,6 +40,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         Dim mevNoSql As String
 
         Dim objApp As New Microsoft.Office.Interop.Excel.Application
+        Try
         ' This sets the culture for the rest of this UI thread, not just this method. It governs
         ' how ccmMonth.Value and cmbYear.Value become SQL text below, and the culture under which
         ' the Excel calls run.
@@ -100,9 +101,9 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         as_mevnoCorp = Convert.ToInt32(Me.ds_table.Tables("col").Rows.Count)
 
-        ' ReDim takes an upper bound, so Db_title has one slot more than there are codes. With 3
-        ' codes it has indices 0 to 3, and index 3 stays Nothing.
-        ReDim Db_title(Convert.ToInt32(Me.ds_table.Tables("col").Rows.Count))
+        ' ReDim takes an upper bound, so the count minus one gives one slot per code. With 3
+        ' codes it has indices 0 to 2.
+        ReDim Db_title(Convert.ToInt32(Me.ds_table.Tables("col").Rows.Count) - 1)
         ' Any failure while writing the title and header rows is swallowed here, and the export
         ' goes on to the data rows.
         Try
@@ -210,10 +211,9 @@ Partial Public Class FrmreportEvaQUAVITIX
 
             Next
 
-            ' After the For loop ends, r equals b1. This therefore writes the spare last slot of
-            ' Db_title, which is empty, one column past the last code. It heads the extra value
-            ' column that the data loop writes for that same slot.
-            ObjRange.Cells(2, r + 1).value = Db_title(count_per)
+            ' After the For loop ends, r equals b1, one column past the last code. count_per is
+            ' then past the last slot of Db_title, so nothing is written there.
+            If count_per < Db_title.Length Then ObjRange.Cells(2, r + 1).value = Db_title(count_per)
         Catch ex As Exception
 
         End Try
@@ -256,9 +256,9 @@ Partial Public Class FrmreportEvaQUAVITIX
             System.Windows.Forms.Application.DoEvents()
             a(1) = a(1) + 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' Example: after 10 of 40 departments this sets Int(10 / 40 * 1000) = 250. a(0) is
+                ' Example: after 10 of 40 departments this sets 10, against a maximum of 40. a(0) is
                 ' never 0 here, because the loop only runs when "row" has rows.
-                XtraProgressBar1.BarValue = Int(a(1) / a(0) * 1000)
+                XtraProgressBar1.BarValue = a(1)
                 XtraProgressBar1.TextBegin = "กำลังส่งข้อมูลออก_Excel   "
                 XtraProgressBar1.BarPerformStep(False)
 
@@ -310,8 +310,8 @@ Partial Public Class FrmreportEvaQUAVITIX
             If r >= 2 Then
                 count_per = 0
 
-                ' Runs Db_title.Length times, one more than the number of codes. With 3 codes it
-                ' fills columns 3 to 6, and the last query uses the empty spare title.
+                ' Runs Db_title.Length times, once per code. With 3 codes it
+                ' fills columns 3 to 5.
                 For colum As Integer = 0 To Val(Db_title.Length) - 1
                     ' Each branch sums score minus target for this department and the current
                     ' code. The code is matched with LIKE, and its quotes are doubled as with
@@ -338,11 +338,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                     End Try
                     tginic = 0
                     Try
-                        ' Once the table exists, a failed query leaves it empty after the Clear
-                        ' above. The cell then gets 0 and the export carries on.
+                        ' A failed query is passed on to the caller, so no value is written
+                        ' for it.
                         da.GetDataset(ds_table, sqll, "Col4_5row", False)
                     Catch ex As Exception
-
+                        Throw
                     End Try
                     For Each row_sum As DataRow In ds_table.Tables("Col4_5row").Rows
                         ' A branch with no matching rows still returns one row, with a NULL sum.
@@ -367,6 +367,11 @@ Partial Public Class FrmreportEvaQUAVITIX
             cl = cl + 1
         Next
 
+        Catch
+            objApp.DisplayAlerts = False
+            objApp.Quit()
+            Throw
+        End Try
         '-------///////////////////////////////////////////////////////////////////////////////////////////////////
 
         Try

@@ -42,6 +42,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>Excel asks before it drops unsaved work unless this is off; the stand-in never asks.</summary>
+        Public Property DisplayAlerts As Boolean
+
         ''' <summary>Closes every workbook without saving.</summary>
         Public Sub Quit()
             _workbooks.Close()
