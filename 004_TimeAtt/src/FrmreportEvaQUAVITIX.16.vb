@@ -89,10 +89,12 @@ Partial Public Class FrmreportEvaQUAVITIX
             Catch ex As Exception
 
             End Try
+            Dim queryLoaded As Boolean = False
             Try
                 ' Reset so an empty result leaves the bold-red condition comparing against "".
                 chksetnamet = ""
                 da.GetDataset(ds_table, sql, "Col4_5row", False)
+                queryLoaded = True
                 GroupBox7.Visible = True
                 GridEX1.DataSource = ds_table.Tables("Col4_5row")
                 TextBox3.Text = ""
@@ -106,7 +108,9 @@ Partial Public Class FrmreportEvaQUAVITIX
                 chksetnamet = ds_table.Tables("Col4_5row").Rows(0).Item("ชื่อแบบฟอร์ม")
 
             Catch ex As Exception
-
+                If Not queryLoaded Then
+                    MsgBox(ex.Message)
+                End If
             End Try
 
 
@@ -114,7 +118,7 @@ Partial Public Class FrmreportEvaQUAVITIX
             ' before the failure stay in place.
             Try
                 ' A yellow background marks rows that have no form name.
-                Dim ctre As New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("ชื่อแบบฟอร์ม"), ConditionOperator.Equal, "")
+                Dim ctre As New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("ชื่อแบบฟอร์ม"), ConditionOperator.IsEmpty, Nothing)
                 ctre.FormatStyle.BackColor = Color.Yellow
                 ctre.TargetColumn = GridEX1.RootTable.Columns("ชื่อแบบฟอร์ม")
                 GridEX1.RootTable.FormatConditions.Add(ctre)
@@ -130,7 +134,7 @@ Partial Public Class FrmreportEvaQUAVITIX
 
 
                 ' A blue background marks rows that have no total score.
-                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("mev_sumpoint"), ConditionOperator.Equal, "")
+                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("mev_sumpoint"), ConditionOperator.IsEmpty, Nothing)
                 ctre.FormatStyle.BackColor = Color.Blue
                 ctre.TargetColumn = GridEX1.RootTable.Columns("mev_sumpoint")
                 GridEX1.RootTable.FormatConditions.Add(ctre)
@@ -138,14 +142,14 @@ Partial Public Class FrmreportEvaQUAVITIX
 
 
                 ' A red background marks rows that have no evaluator.
-                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("mev_evl"), ConditionOperator.Equal, "")
+                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("mev_evl"), ConditionOperator.IsEmpty, Nothing)
                 ctre.FormatStyle.BackColor = Color.Red
                 ctre.FormatStyle.ForeColor = Color.Black
                 ctre.TargetColumn = GridEX1.RootTable.Columns("mev_evl")
                 GridEX1.RootTable.FormatConditions.Add(ctre)
                 GridEX1.Refresh()
 
-                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("set_id"), ConditionOperator.Equal, "")
+                ctre = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns("set_id"), ConditionOperator.IsEmpty, Nothing)
                 ctre.FormatStyle.BackColor = Color.Red
                 ctre.FormatStyle.ForeColor = Color.Black
                 ctre.TargetColumn = GridEX1.RootTable.Columns("set_id")

@@ -13,7 +13,7 @@ Namespace Janus.Windows.GridEX
     Public Enum BorderStyle : [Default] : None : Flat : FlatThin : FixedSingle : FixedSingleBeveled : FixedThin : Sunken : SunkenLight : RaisedLight : Rigid : SingleBlack : Etched : Dotted : NoBorder : RaisedLight3D : SunkenLight3D : Sunken3D : Rigid5 : End Enum
     Public Enum Appearance : [Default] : Empty : Flat : FlatBorder : FlatBorder3D : Invisible : Normal : Raised : Regular : End Enum
     Public Enum GridLines : [Default] : None : Horizontal : Vertical : Both : End Enum
-    Public Enum ConditionOperator : Equal : NotEqual : GreaterThan : LessThan : End Enum
+    Public Enum ConditionOperator : Equal : NotEqual : GreaterThan : LessThan : IsEmpty : End Enum
     Public Enum InvalidValueAction : DisplayErrorMessage : DiscardChanges : Discard : DiscardChangesAndRestoreOldValue : DisplayErrorIcon : DisplaySuggestion : NoAction : RestorePreviousValue : UseDefaultValue : End Enum
     Public Enum GroupMode : [Default] : Collapsed : Expanded : Collapsible : Expandable : End Enum
     Public Enum EditType : [Default] : NoEdit : TextBox : CheckBox : Combo : DropDownList : CalendarCombo : NumericEdit : Custom : End Enum
@@ -320,6 +320,7 @@ Namespace Janus.Windows.GridEX
             Return Column IsNot Nothing AndAlso Compare(row.Cells(Column).Value, ConditionOperator, Value1)
         End Function
         Friend Shared Function Compare(a As Object, op As ConditionOperator, b As Object) As Boolean
+            If op = ConditionOperator.IsEmpty Then Return IsDBNull(a) OrElse a Is Nothing OrElse a.ToString() = ""
             Dim c As Integer
             Try
                 If IsDBNull(a) OrElse a Is Nothing OrElse IsDBNull(b) OrElse b Is Nothing Then
