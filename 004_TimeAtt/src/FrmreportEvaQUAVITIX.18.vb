@@ -70,9 +70,9 @@ Partial Public Class FrmreportEvaQUAVITIX
                     Dim i = 0
 
                     For Each seet As IXLCell In row.Cells()
-                        ' Cells are placed by position under the header columns, so a data row
-                        ' must not use more cells than the header row.
-                        dt.Rows(dt.Rows.Count - 1)(i) = seet.Value.ToString()
+                        ' Cells are placed by their sheet column under the header columns, so a
+                        ' data row must not use a column beyond the header row.
+                        dt.Rows(dt.Rows.Count - 1)(seet.Address.ColumnNumber - 1) = seet.Value.ToString()
                         i += 1
                     Next
                 End If
@@ -91,8 +91,8 @@ Partial Public Class FrmreportEvaQUAVITIX
         ' "whole-fraction".
         For Each dr As DataRow In result.Tables(0).Rows
 
-            ' Stays 0 when no active, non-deleted person has the code, and the later statement
-            ' then runs with PersonID 0.
+            ' Stays 0 when no active, non-deleted person has the code, and the row is then
+            ' skipped.
             Dim PersonID As Long = 0
             Dim Str() As String = Nothing
             sql = "select " _
@@ -122,9 +122,13 @@ Partial Public Class FrmreportEvaQUAVITIX
                 ' A failed lookup ends the whole import, but rows already written stay saved.
                 Exit Sub
             End Try
+            If PersonID = 0 Then
+                MsgBox("ไม่มีรหัสพนักงาน " & dr(0).ToString())
+                Continue For
+            End If
             Try
-                ' "12-04" splits into "12" and "04". A score without a dash gives one part, and
-                ' reading Str(1) then fails outside any handler.
+                ' "12-04" splits into "12" and "04". A score without a dash gives one part and no
+                ' fraction.
                 Str = Split((dr(1)), "-")
 
             Catch ex As Exception
@@ -132,13 +136,16 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Exit Sub
             End Try
 
-            ' The whole part converts implicitly to Double, so it must be numeric.
-            summerall = Str(0)
+            ' The whole part must be numeric.
+            If Not Double.TryParse(Str(0), summerall) Then
+                MsgBox("ไม่มีข้อมูล หรือท่านไม่ได้ลบข้อมูลส่วนล่างในไฟล์ Excel")
+                Exit Sub
+            End If
 
 
             ' Only a fraction of "04" or "4" adds half a point. "12-04" stores 12.5, while "12-03"
             ' stores 12.
-            If Str(1) <> "00" Then
+            If Str.Length > 1 AndAlso Str(1) <> "00" Then
                 If Str(1) = "04" Then
                     dot = 0.5
                     summerall += dot
@@ -150,8 +157,8 @@ Partial Public Class FrmreportEvaQUAVITIX
 
             End If
 
-            ' Each row's failure is ignored, so the closing message appears even when some rows
-            ' were not written.
+            ' A row's failure ends the import, so the closing message appears only when no write
+            ' failed.
             Try
                 sql = "Update  EVP_MainEvolution set summerAll = " _
                 & summerall _
@@ -170,7 +177,8 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
 
         Next
@@ -258,6 +266,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                 MsgBox("ไม่มีรหัสพนักงาน")
                 Exit Sub
             End Try
+            If PersonID = 0 Then
+                MsgBox("ไม่มีรหัสพนักงาน " & dr(0).ToString())
+                Continue For
+            End If
             Try
                 Str = Split((dr(1)), "-")
 
@@ -313,6 +325,8 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        MsgBox(ex.Message)
+                        Exit Sub
                     End Try
                 Else
                     cmdsqlStr = "insert into EVP_TIME_INKSummerall (" _
@@ -329,14 +343,16 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
+                        Exit Sub
                     End Try
 
 
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
         Next
 
