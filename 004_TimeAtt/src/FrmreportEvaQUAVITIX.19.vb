@@ -176,7 +176,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 gdename = "-"
             End If
 
-            ' A failed update is ignored so the remaining rows are still processed.
+            ' A failed update is counted and skipped so the remaining rows are still processed.
             Try
                 ' Single quotes are doubled so the grade name stays inside the SQL string literal.
                 sql = "Update  EVP_MainEvolution set FinalPointINK = " & Val(r1!FinalPointINK) & " , GradenameNewINK = '" & Replace(gdename, "'", "''") & "'    where  Mev_id = " & r1!Mev_id & "   "
@@ -185,10 +185,15 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                reccount(2) = reccount(2) + 1
 
             End Try
         Next
-        MsgBox("คำนวนและบันทึกเรียบร้อย")
+        If reccount(2) > 0 Then
+            MsgBox("บันทึกไม่สำเร็จ " & reccount(2) & " รายการ จาก " & reccount(0) & " รายการ")
+        Else
+            MsgBox("คำนวนและบันทึกเรียบร้อย")
+        End If
     End Sub
 
     ''' <summary>
