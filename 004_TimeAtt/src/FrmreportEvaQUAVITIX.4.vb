@@ -12,6 +12,7 @@ Partial Public Class FrmreportEvaQUAVITIX
     ''' </summary>
     Public Sub ExportExcel()
         Dim exApp As New Excel.Application
+        Try
         ' This changes the culture of the calling thread and never restores it. From here on,
         ' month and year values joined into the SQL text are formatted with en-US rules, and so is
         ' anything else formatted on this thread afterwards.
@@ -285,7 +286,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         ' chkkey(0) holds the total number of people and chkkey(1) counts the ones done. Together
         ' they give the progress ratio.
         chkkey(0) = ds_table.Tables("row").Rows.Count
-        XtraProgressBar1.BarMax = ds_table.Tables("row").Rows.Count
+        XtraProgressBar1.BarMax = 1000
         For Each dr As DataRow In ds_table.Tables("row").Rows
             If dr("personid") = 300 Then
 
@@ -333,8 +334,8 @@ Partial Public Class FrmreportEvaQUAVITIX
             If l >= 4 Then 'สร้างคอลัมน์รายการ 
 
                 ' Returns one row per evaluation code for this person, with gap = mev_sumpoint -
-                ' hev_target. Example: sumpoint 8 and target 10 give gap -2. The ORDER BY columns
-                ' are the same on every row of one person, so they do not order the codes.
+                ' hev_target. Example: sumpoint 8 and target 10 give gap -2. The ORDER BY ends
+                ' with mev_code, so the codes come back in header order.
                 strSql = "SELECT DISTINCT PNT_Person.personid ,"
                 strSql = strSql & "PNT_Person.PersonCode, PNT_Person.FnameT, PNT_Person.LnameT,PNT_Person.Fnamet+'  '+ PNT_Person.LnameT AS fl"
                 strSql = strSql & " , PNM_Position.PositionNameT, PNM_Position.PositionCode, PNM_Cmb2.Cmb2Code, PNM_Cmb2.Cmb2NameT,"
@@ -368,7 +369,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 strSql = strSql & "                         PNM_Cmb2 ON PNT_Person.Cmb2ID = PNM_Cmb2.Cmb2ID "
                 strSql = strSql & "WHERE    EVP_MainEvolutionBySeftFarmpo.mon_id = " & ccmMonth.Value & " and EVP_MainEvolutionBySeftFarmpo.yea_id = " & cmbYear.Value
                 strSql = strSql & "   and EVP_MainEvolutionBySeftFarmpo.mev_no = '" & Txtno.Text.Replace("'", "''") & "'" & " and     (EVP_MainEvolutionBySeftFarmpo.mev_code LIKE 'MAN%') and   EVP_MainEvolutionBySeftFarmpo.personid = " & dr("personid")
-                strSql = strSql & "     )     order by PositionNameT ,Cmb2NameT"
+                strSql = strSql & "     )     order by PositionNameT ,Cmb2NameT, mev_code"
                 Try
                     ds_table.Tables("Col4_5row").Clear()
                 Catch ex As Exception
@@ -379,8 +380,8 @@ Partial Public Class FrmreportEvaQUAVITIX
                 k = 0
                 ' k walks tempStr in header order while l tracks the Excel column. A fetched row
                 ' is written only when its mev_code equals tempStr(k). If tempStr(k) is absent for
-                ' this person, "ไม่มี" is written and k moves to the next code. At most one
-                ' missing code is passed over per fetched row. A fetched row that matches neither
+                ' this person, "ไม่มี" is written and k moves to the next code. Every missing
+                ' code before the fetched row's code is passed over. A fetched row that matches neither
                 ' code writes nothing and leaves k and l unchanged.
                 For Each drcol As DataRow In ds_table.Tables("Col4_5row").Rows
                     Try
@@ -405,9 +406,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                         End If
                     Else
                         Try
-                            clRange.Cells(rowid, l + 1).Value = "ไม่มี"
-                            l = l + 1
-                            k = k + 1
+                            Do
+                                clRange.Cells(rowid, l + 1).Value = "ไม่มี"
+                                l = l + 1
+                                k = k + 1
+                            Loop While k < UBound(tempStr) AndAlso ds_table.Tables("Col4_5row").Select("mev_code ='" & tempStr(k) & "'").Length = 0
                             If drcol("mev_code") = tempStr(k) Then
                                 Try
                                     clRange.Cells(rowid, l + 1).Value = drcol("gap")
@@ -425,6 +428,15 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                     End If
                 Next
+                Try
+                    Do While k < UBound(tempStr)
+                        clRange.Cells(rowid, l + 1).Value = "ไม่มี"
+                        l = l + 1
+                        k = k + 1
+                    Loop
+                Catch ex As Exception
+
+                End Try
 
                 ' Each UNION branch returns one summed gap per table for this person. The loop
                 ' below adds them into the row total.
@@ -436,7 +448,7 @@ Partial Public Class FrmreportEvaQUAVITIX
               "WHERE     EVP_MainEvolutionBySeftFarmper.mon_id = " & ccmMonth.Value & " and EVP_MainEvolutionBySeftFarmper.yea_id = " & cmbYear.Value & _
               "   and EVP_MainEvolutionBySeftFarmper.mev_no = '" & Txtno.Text.Replace("'", "''") & "'" & "  and    EVP_MainEvolutionBySeftFarmper.personid = " & dr("personid") & _
               " and     (EVP_MainEvolutionBySeftFarmper.mev_code LIKE 'CORP%') " & _
-              "Union(SELECT DISTINCT Sum(EVP_MainEvolutionBySeftFarmMA.mev_sumpoint-EVP_MainEvolutionBySeftFarmMA.hev_target )     as s        " & _
+              "Union All(SELECT DISTINCT Sum(EVP_MainEvolutionBySeftFarmMA.mev_sumpoint-EVP_MainEvolutionBySeftFarmMA.hev_target )     as s        " & _
               "FROM            EVP_MainEvolutionBySeftFarmMA LEFT OUTER JOIN " & _
               "                         PNT_Person ON EVP_MainEvolutionBySeftFarmMA.PersonID = PNT_Person.PersonID LEFT OUTER JOIN" & _
               "                         PNM_Position ON PNT_Person.PositionID = PNM_Position.PositionID LEFT OUTER JOIN" & _
@@ -444,7 +456,7 @@ Partial Public Class FrmreportEvaQUAVITIX
               "WHERE    EVP_MainEvolutionBySeftFarmMA.mon_id = " & ccmMonth.Value & " and EVP_MainEvolutionBySeftFarmMA.yea_id = " & cmbYear.Value & _
               "   and EVP_MainEvolutionBySeftFarmMA.mev_no = '" & Txtno.Text.Replace("'", "''") & "'" & " and   EVP_MainEvolutionBySeftFarmMA.personid = " & dr("personid") & _
               "     and    (EVP_MainEvolutionBySeftFarmMA.mev_code LIKE 'PER%'))  " & _
-               "Union(SELECT DISTINCT Sum(EVP_MainEvolutionBySeftFarmpo.mev_sumpoint-EVP_MainEvolutionBySeftFarmpo.hev_target )     as s        " & _
+               "Union All(SELECT DISTINCT Sum(EVP_MainEvolutionBySeftFarmpo.mev_sumpoint-EVP_MainEvolutionBySeftFarmpo.hev_target )     as s        " & _
               "FROM            EVP_MainEvolutionBySeftFarmpo LEFT OUTER JOIN " & _
               "                         PNT_Person ON EVP_MainEvolutionBySeftFarmpo.PersonID = PNT_Person.PersonID LEFT OUTER JOIN" & _
               "                         PNM_Position ON PNT_Person.PositionID = PNM_Position.PositionID LEFT OUTER JOIN" & _
@@ -505,6 +517,11 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         XtraProgressBar1.Visible = False
         GroupBox1.Visible = False
+        Catch ex As Exception
+            exApp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(exApp)
+            Throw
+        End Try
 
     End Sub
 
