@@ -36,10 +36,11 @@ Partial Public Class FrmreportEvaQUAVITIX
 
     Private Sub processink()
         Dim sql, sql1 As String
+        Dim errMsg As String = ""
         Dim Aarv, Barv As Double
         Dim record(2) As Long
 
-        sql1 = "SELECT   distinct mev_evl,PersonID ,mev_code,Bonuspoint   " & _
+        sql1 = "SELECT   distinct mev_evl,PersonID ,mev_code,Bonuspoint, Set_id   " & _
                ", Roundink1  , Finalpoint   FROM         EVP_MainEvolution " & _
                 " where  yea_id = " & cmbYear.Value & " and mev_no = " & Val(Txtno.Text) & "  and mon_id = " & ccmMonth.Value & "    "
         Try
@@ -85,7 +86,6 @@ Partial Public Class FrmreportEvaQUAVITIX
                     "                    EVP_MainEvolutionBySeftFarmper ON EVM_SetEvolution.set_id = EVP_MainEvolutionBySeftFarmper.set_id where  " & _
         "EVP_MainEvolutionBySeftFarmper.yea_id = " & cmbYear.Value & " and  EVP_MainEvolutionBySeftFarmper.mev_no = " & Val(Txtno.Text) & "  and EVP_MainEvolutionBySeftFarmper.mon_id = " & ccmMonth.Value & _
         "  and EVP_MainEvolutionBySeftFarmper.mev_evlA is not null  and EVP_MainEvolutionBySeftFarmper.mev_evlB is not null  and " & _
-                                    "EVP_MainEvolutionBySeftFarmper.mev_evlA = " & rws1("mev_evlA") & "   and " & _
                                    "EVP_MainEvolutionBySeftFarmper.Personid = " & rws1("Personid") & "   and " & _
                                    "EVP_MainEvolutionBySeftFarmper.mev_evl = " & rws1("mev_evl") & "  and EVP_MainEvolutionBySeftFarmper.Set_id = " & rws1("Set_id") & _
          " group by mev_evl,PersonID ,EVP_MainEvolutionBySeftFarmper.mev_evlB,EVP_MainEvolutionBySeftFarmper.mev_evlA  " & _
@@ -126,10 +126,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.ExecuteNonQuery()
 
             Catch ex As Exception
+                errMsg = ex.Message
             End Try
 
         Next
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg = "" Then MsgBox("คำนวนเรียบร้อย") Else MsgBox(errMsg)
 
         GroupBox1.Visible = False
         XtraProgressBar1.Visible = False
