@@ -83,7 +83,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 If finalpoint = 0 Then
 
                 Else
-                    bonuspoint = ds1.Tables("chkCploopComsus").Rows(0)("Bonuspoint")
+                    bonuspoint = Val(ds1.Tables("chkCploopComsus").Rows(0)("Bonuspoint") & "")
                     ' The bonus is added only when the base score is non-zero, so a bonus alone
                     ' never makes a row scorable.
                     finalpoint = Val(finalpoint) + Val(bonuspoint)
@@ -514,11 +514,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                                 End Try
                                 DratioLateAbs = finalpoint1 + DratioLateAbs
                             Else
-                                ' Over the allowance, finalpoint1 is negative. When DratioLateAbs
-                                ' is above 0, both the check inside this branch and the one after
-                                ' the If subtract it. For example, SummerAll 5, 6 days used and 2
-                                ' points already deducted gives -1 and a total of 4. When
-                                ' DratioLateAbs is 0, nothing is added.
+                                ' Over the allowance, finalpoint1 is negative. Only the check
+                                ' inside this branch subtracts it, once. For example, SummerAll 5,
+                                ' 6 days used and 2 points already deducted gives -1 and a total
+                                ' of 3. When DratioLateAbs is 0, the overuse is still added.
                                 finalpoint1 = Val(dschksummer.Tables("EVP_MainEvolutionSummerAll").Rows(0)("SummerAll")) - Val(finalpoint1)
                                 If finalpoint1 = 0 Then
                                     Try
@@ -538,13 +537,13 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.ExecuteNonQuery()
                                 Catch ex As Exception
                                 End Try
-                                If (DratioLateAbs > 0) And (DratioLateAbs >= finalpoint1) Then
+                                If (DratioLateAbs >= finalpoint1) Then
                                     DratioLateAbs = DratioLateAbs - finalpoint1
                                 Else
                                 End If
                             End If
 
-                            If (DratioLateAbs > 0) And (DratioLateAbs >= finalpoint1) Then
+                            If (DratioLateAbs > 0) And (DratioLateAbs >= finalpoint1) And (finalpoint1 >= 0) Then
                                 DratioLateAbs = DratioLateAbs - finalpoint1
                             Else
                             End If
