@@ -109,6 +109,7 @@ Partial Public Class FrmreportEvaQUAVITIX
             ' A zero Finalpoint skips all attendance deductions. Only FinalPointINK and the
             ' grade text are written for that record.
             If checkPointEva = 0 Then
+                TimeDamage = 0
                 Try
                     ' Every update uses the same six-part key as the outer row, so it touches
                     ' only that person's record for this year, round, month, evaluator and
@@ -127,7 +128,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 TimeDamage = 0
 
                 'มาสายไม่เกิน 15 นาที
-                cploopfilter = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & date1 & "' and '" & date2 & "'  and PersonID=" & dr("Personid") & "    and  late_timein_cut < 15          And late_timein_cut <= 60  "
+                cploopfilter = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & date1 & "' and '" & date2 & "'  and PersonID=" & dr("Personid") & "    and  late_timein_cut <= 15          And late_timein_cut <= 60  "
                 Try
                     dslate.Tables("chkLeave1512").Clear()
                 Catch ex As Exception
@@ -136,7 +137,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Try
                     dalate.GetDataset(dslate, cploopfilter, "chkLeave1512", False)
                     If Val(dslate.Tables("chkLeave1512").Rows(0).Item("LateCount")) > 12 Then
-                        ' The first 12 lates under 15 minutes cost nothing and each one after
+                        ' The first 12 lates up to 15 minutes cost nothing and each one after
                         ' that costs 0.1. Example: 15 lates give (15 - 12) * 0.1 = 0.3.
                         ' Late1512 is only written when the count is over 12.
                         TimeDamage = (Val(dslate.Tables("chkLeave1512").Rows(0).Item("LateCount")) - 12) * 0.1
@@ -622,7 +623,11 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                 End Try
                 homin = ""
-                homin = dslate.Tables("tmpCal").Rows(0).Item("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) Mod 60, "00")
+                Try
+                    homin = dslate.Tables("tmpCal").Rows(0).Item("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) Mod 60, "00")
+                Catch ex As Exception
+                    homin = "0-00:00"
+                End Try
                 sumHour = Split(homin, "-")
                 AbsenCount = sumHour(0)
                 homin = sumHour(1)
