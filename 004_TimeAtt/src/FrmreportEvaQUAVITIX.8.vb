@@ -42,6 +42,8 @@ Partial Public Class FrmreportEvaQUAVITIX
             da.GetDataset(ds, sql, "Casecus", False)
             If ds.Tables("Casecus").Rows.Count = 0 Then
                 MsgBox("กรุณาตั้งค่าสูตรTime ที่ปุ่ม ตั้งค่าคำนวนคะแนน")
+                Button11.Enabled = True
+                Exit Sub
             Else
                 SumerD1 = ds.Tables("Casecus").Rows(0).Item("summerD")
                 sickI = ds.Tables("Casecus").Rows(0).Item("SickI")
@@ -56,6 +58,8 @@ Partial Public Class FrmreportEvaQUAVITIX
             End If
         Catch ex As Exception
             MsgBox("กรุณาตั้งค่าสูตรTime ที่ปุ่ม ตั้งค่าคำนวนคะแนน")
+            Button11.Enabled = True
+            Exit Sub
         End Try
 
         dtccb1value = ccb1.Value
@@ -96,6 +100,7 @@ Partial Public Class FrmreportEvaQUAVITIX
             AbsenTotal = 0
             totalPay = 0
             chktotaltime = 0
+            LateAll = 0
 
             Application.DoEvents()
 
@@ -106,9 +111,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 XtraProgressBar1.TextBegin = "คำนวนการประเมิน Contoso...   "
                 XtraProgressBar1.BarPerformStep(False)
             End If
-            If PID("mev_code") = "A005" Then
-                MsgBox("fdfsdfsf")
-            End If
+
 
             ttp = 0
 
@@ -151,7 +154,7 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                 LateAll = 0
 
-                sql9 = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & dtccb1value & "' and '" & dtccb2value & "'  and PersonID=" & PID("Personid") & "    and  late_timein_cut < 15          And late_timein_cut <= 60  "
+                sql9 = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & dtccb1value & "' and '" & dtccb2value & "'  and PersonID=" & PID("Personid") & "    and  late_timein_cut <= 15          And late_timein_cut <= 60  "
 
                 Try
                     dslate.Tables("chkLeave1512").Clear()
@@ -266,7 +269,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 End Try
 
                 Try
-                    dalate.GetDataset(dslate, sql9, "AllTAM_SETUPCompanycount", False)
+                    dalate.GetDataset(dslate, sql, "AllTAM_SETUPCompanycount", False)
                     If dalate.DS_GetColum(Me, dslate, "TypeProcessSalary", "AllTAM_SETUPCompanycount") & "" = "M" Then
                         HP = M_Declared.LoginTime.HP_M
                     Else
@@ -757,7 +760,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                 End Try
 
                 cut = ""
-                cut = dslate.Tables("tmpCal").Rows(0).Item("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) Mod 60, "00")
+                If dslate.Tables("tmpCal").Rows.Count > 0 Then
+                    cut = dslate.Tables("tmpCal").Rows(0).Item("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0).Item("DayAbs") Mod HP) Mod 60, "00")
+                Else
+                    cut = "0-00:00"
+                End If
 
                 strArrayHS = Split(cut, "-")
                 SumerI = strArrayHS(0)
