@@ -90,10 +90,12 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         Try
             ' Only the first settings row is read. If it is missing or unreadable, a message is
-            ' shown but processing goes on with every weight left at 0.
+            ' shown and the run stops before any evaluation row is changed.
             da.GetDataset(ds, StrQuery, "Casecus", False)
             If ds.Tables("Casecus").Rows.Count = 0 Then
                 MsgBox("กรุณาตั้งค่าสูตรTime ที่ปุ่ม ตั้งค่าคำนวนคะแนน")
+                Button11.Enabled = True
+                Exit Sub
 
             Else
 
@@ -120,6 +122,8 @@ Partial Public Class FrmreportEvaQUAVITIX
             End If
         Catch
             MsgBox("กรุณาตั้งค่าสูตรTime ที่ปุ่ม ตั้งค่าคำนวนคะแนน")
+            Button11.Enabled = True
+            Exit Sub
         End Try
 
 
@@ -171,6 +175,7 @@ Partial Public Class FrmreportEvaQUAVITIX
             tmpSickHisSum = 0
             FinalpointInkX = 0
             tmpSick2024 = 0
+            Fail = 0
             ' DoEvents lets the form repaint the progress bar during the loop. It also lets other
             ' queued UI events run before this loop finishes.
             Application.DoEvents()
@@ -229,8 +234,8 @@ Partial Public Class FrmreportEvaQUAVITIX
 
 
             ' A zero or missing Finalpoint skips the whole time calculation. It only writes
-            ' FinalPointINK 0 with a fixed grade text, and Fail is not reset on this path before
-            ' TimeDEINK is written.
+            ' FinalPointINK 0 with a fixed grade text, and TimeDEINK is written from the Fail
+            ' value reset at the start of the row.
             If FinalpointInkX = 0 Then
                 Try
 
@@ -511,10 +516,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Try
                     LeaveI2 = Val(ds_DataLoad.Tables("Leave").Rows(0)("LeaveI2"))
                 Catch ex As Exception
-                    ' If the leave query returned no row, this jumps to the end of the loop body.
-                    ' The TimeDEINK and Roundink1 updates below are then skipped for this
+                    ' If the leave query returned no row, this jumps past the leave and absence
+                    ' sections to the TimeDEINK and Roundink1 updates below for this
                     ' employee.
-                    GoTo chktmp2_1
+                    GoTo chktmp2_2
                 End Try
 
                 LeaveI2 = CLng(LeaveI2) \ HP
@@ -641,6 +646,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         Else
                             LeaveD2 = LeaveD2 + LeaveI2
                         End If
+                        Dim SickDaysD2 As Double = LeaveD2
                         '************สูตรกะเช็ค
 
 
@@ -693,7 +699,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                 End If
 
                             Else
-                                If LeaveI2 > 3 Then
+                                If LeaveI2 > 3 And LeaveI2 > Sick2023_Begin Then
 
 
                                     LeaveI2 = (LeaveI2 - Sick2023_Begin) * Val(SickI)
@@ -733,7 +739,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         '***************************************
 
 
-                        If Val(LeaveD2) >= Val(Sick2023_Begin) And Val(LeaveD2) <= Sick2023_BeginLev2 Then
+                        If Val(SickDaysD2) >= Val(Sick2023_Begin) And Val(SickDaysD2) <= Sick2023_BeginLev2 Then
 
                             Try
                                 StrQuery = "Update  EVP_MainEvolution set SackCountoverdamage = " & LeaveD2 & "    where yea_id = " & cmbYear.Value & " and  mev_no = " & Val(Txtno.Text) & "  and mon_id = " & ccmMonth.Value & "   and Personid = " & row("Personid") & "   and mev_evl = " & row("mev_evl") & "  and Set_id = " & row("Set_id") & " "
@@ -1109,10 +1115,13 @@ Partial Public Class FrmreportEvaQUAVITIX
                 End Try
 
 
-                ' This conversion is outside a Try, so a missing tmpCal row throws out of the
-                ' method.
+                ' A missing tmpCal row or a NULL DayAbs counts as no absence.
                 TextTmp1 = ""
-                TextTmp1 = dslate.Tables("tmpCal").Rows(0)("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0)("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0)("DayAbs") Mod HP) Mod 60, "00")
+                Try
+                    TextTmp1 = dslate.Tables("tmpCal").Rows(0)("DayAbs") \ HP & "-" & Format((dslate.Tables("tmpCal").Rows(0)("DayAbs") Mod HP) \ 60, "00") & ":" & Format((dslate.Tables("tmpCal").Rows(0)("DayAbs") Mod HP) Mod 60, "00")
+                Catch
+                    TextTmp1 = "0-00:00"
+                End Try
 
                 SumHourA = Split(TextTmp1, "-")
 
@@ -1164,6 +1173,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 '********************************************************
                 Fail = Point8 + Fail
             End If
+chktmp2_2:
             ' Fail builds up as positive penalty points. TimeDEINK stores the negated value, so a
             ' deduction shows as a negative number and a leave credit can make it positive.
             Fail = Fail * -1
