@@ -39,6 +39,7 @@ Public Class FrmupdateStatusAgility
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             fs = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             srd = New StreamReader(fs)
+            Try
 
             ' The log file is recreated empty on every run, and the TmpFileTime folder must
             ' already exist under the start-up folder or the FileStream constructor throws.
@@ -81,7 +82,8 @@ Public Class FrmupdateStatusAgility
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit()
                             Catch ex As Exception
-
+                                swTMP.WriteLine(fn & " : " & ex.Message)
+                                bCnt += 1
                             End Try
 
                             fn = Trim(arr(0) & "")
@@ -109,20 +111,25 @@ Public Class FrmupdateStatusAgility
                     cExecute.Commit()
 
                 Catch ec As Exception
-
+                    swTMP.WriteLine(fn & " : " & ec.Message)
+                    bCnt += 1
                 End Try
             End If
          
             swTMP.Close()
             fsTMP.Close()
 
+            Finally
             srd.Close()
             fs.Close()
+            End Try
 
-
+            If bCnt > 0 Then
+                MessageBox.Show(bCnt & " group(s) could not be updated. See TmpFileTime\importError.txt", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show("โอนข้อมูลเสร็จเรียบร้อย", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
-
-        MessageBox.Show("โอนข้อมูลเสร็จเรียบร้อย", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 End Class
