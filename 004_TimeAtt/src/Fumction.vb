@@ -323,14 +323,14 @@ Module Fumction
             CalSummerGarvator = CalSummerGarvator + CInt(Num * ((DateDiff(DateInterval.Day, TimeIn.Date, Now) + 1) / 365))
         Else
             '=========================== ใหม่
-            CalSummerGarvator = N * HP
+            Num = N * HP
             ' Without history, someone hired this year accrues from Ds and anyone else from 1
             ' January. Example: N 6, HP 8, today the 100th day of the year gives 48 * 100 / 365 =
             ' 13.15, stored as 13.
             If Ds.Year = Now.Year Then
-                CalSummerGarvator = CalSummerGarvator * ((DateDiff(DateInterval.Day, Ds, Now) + 1) / 365)
+                CalSummerGarvator = Num * ((DateDiff(DateInterval.Day, Ds, Now) + 1) / 365)
             Else
-                CalSummerGarvator = CalSummerGarvator * ((DateDiff(DateInterval.Day, New Date(Now.Year, 1, 1), Now) + 1) / 365)
+                CalSummerGarvator = Num * ((DateDiff(DateInterval.Day, New Date(Now.Year, 1, 1), Now) + 1) / 365)
             End If
 
         End If
@@ -471,7 +471,7 @@ Module Fumction
         ' anniversary. oldSummer(8) counts days up to it without that day, and oldSummer(9) counts
         ' from it to DateCut with both ends.
         If StartDateNew > DateCut Then
-            oldSummer(8) = DateDiff(DateInterval.Day, New Date(DateCut.Year, 1, 1), DateCut)
+            oldSummer(8) = DateDiff(DateInterval.Day, New Date(DateCut.Year, 1, 1), DateCut) + 1
             oldSummer(9) = 0
         Else
             oldSummer(8) = DateDiff(DateInterval.Day, New Date(DateCut.Year, 1, 1), StartDateNew)
