@@ -41,6 +41,7 @@ Public Class LogFile
             gexStatus.SetDataBinding(ds_Table, "LogFile")
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
 
         End Try
