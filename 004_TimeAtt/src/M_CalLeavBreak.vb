@@ -103,7 +103,7 @@ select @s as ShiftCode ",
     End Function
 
     Private Function TimeHM_ToInt(ByVal xHM As String) As Integer
-        If Val(xHM) = 0 Then Return 0
+        If Val(Replace(xHM, ":", "")) = 0 Then Return 0
         Dim xtemp As Object() = xHM.Split(":")
         Try
 
