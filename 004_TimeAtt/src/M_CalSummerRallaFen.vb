@@ -82,6 +82,7 @@ Module M_CalSummerRallaFen
                             Exit Function
                         End If
                     Catch ex As Exception
+                        allowSummer = ""
                     End Try
                 Else
                     Try
@@ -97,11 +98,9 @@ Module M_CalSummerRallaFen
                     If dsATTStatus.Tables("SummerClass").Rows.Count > 0 Then
                         For i As Integer = 1 To 12
                             a = Split(dsATTStatus.Tables("SummerClass").Rows(0)("Sum" & i), ",")
-                            ' Only the row whose lower bound equals countyear exactly is used, so
-                            ' a service year inside a range but above its start leaves allowSummer
-                            ' empty.
-                            If countyear >= Val(a(0)) And countyear < Val(a(1)) Then
-                                If countyear = Val(a(0)) Then
+                            ' The first row whose range holds countyear is used.
+                            If countyear >= Val(a(0)) Then
+                                If countyear < Val(a(1)) Then
                                     ' Items 0 and 1 are the year range, and the start month picks
                                     ' among the items after them.
                                     allowSummer = Val(a(1 + count_case_month))
