@@ -68,9 +68,10 @@ Module M_Declared
             LoginTime.Name_Special3 = Dr("Name_Special3") & ""
 
             ' HP_D and HP_M hold "hours:minutes" and are turned into minutes, e.g. "08:30" gives
-            ' 8*60+30 = 510. A value without a colon has no second part and throws here, outside
+            ' 8*60+30 = 510. An empty HP_D gives 0 and an HP_D without a colon counts as hours
+            ' only. An HP_M value without a colon has no second part and throws here, outside
             ' any Try.
-            TypePhone = Split(Dr("HP_D"), ":")
+            TypePhone = Split(Dr("HP_D") & ":", ":")
             LoginTime.HP_D = CInt(Val(TypePhone(0)) * 60 + Val(TypePhone(1)))
 
             TypePhone = Split(Dr("HP_M"), ":")
