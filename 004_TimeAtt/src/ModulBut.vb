@@ -327,6 +327,8 @@ Module ModulBut
                 fLogin.txtPass.Text = rkye.GetValue("PWD") & ""
             End If
 
+            rkye.Close()
+
             ' The key is deleted before logging in, so a relogin is tried only once even if
             ' Loginok fails.
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKey("Software\Tiger\ReLogin")
