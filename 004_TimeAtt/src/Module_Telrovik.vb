@@ -142,7 +142,7 @@ Public ds_TableMenu_ByUser As DataSet, da_TableMenu_ByUser As Mydata
         da_TableMenu_ByUser.GetDataset(ds_TableMenu_ByUser, ModulClass.sqlStr, "ckReport", False)
     End Sub
     Function Report_View(ByVal CodeMenu As String) As Boolean
-        ' A user with no report rows is allowed every code. Once any row exists, a code missing
+        ' A user with no report rows is denied every code. Once any row exists, a code missing
         ' from it is denied.
         If ds_TableMenu_ByUser.Tables("ckReport").Rows.Count > 0 Then
             Dim daowner As DataRow()
@@ -156,7 +156,7 @@ Public ds_TableMenu_ByUser As DataSet, da_TableMenu_ByUser As Mydata
                 End Try
             End If
         Else
-            Report_View = True
+            Report_View = False
         End If
     End Function
 
