@@ -99,7 +99,7 @@ Partial Public Class Msg
         พัก = "Lunch Time"
         เลิกงาน = "End working"
         ลาหักเงิน = "Leave without pay"
-        ลาไม่หักเงิน = "Leave without pay"
+        ลาไม่หักเงิน = "Leave with pay"
         กะต่อไป = "Next Shift"
         รายวัน = "Daily"
         รายเดือน = "Monthly"
