@@ -462,10 +462,9 @@ Public ไม่มีวันเริ่มงาน As String = "ไม่�
     Public แสดงวัน As String = "แสดงวัน"
     Public ตั้งค่ารายงาน As String = "ตั้งค่ารายงาน"
     ''' <summary>
-    ''' Has no initializer, so it is Nothing until C_TorE runs. Before the switch, &amp; treats it
-    ''' as an empty string, but calling a member on it throws NullReferenceException.
+    ''' Its Thai initializer is the default, like the other fields, until C_TorE runs.
     ''' </summary>
-    Public เลือกประเภทการลา As String
+    Public เลือกประเภทการลา As String = "เลือกประเภทการลา"
     Public ปีสะสม As String = "ปีสะสม"
     Public มีสถานะที่เพิ่มมาจากการลืมบัตร As String = "มีสถานะที่เพิ่มมาจากการลืมบัตร"
     Public สาย_สายพัก As String = "สาย/ออกก่อน(พัก)"
