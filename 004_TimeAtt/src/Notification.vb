@@ -93,8 +93,17 @@ Public Class Notification
         End Try
 
 
-        ArrTotal(3) = CkAlert.CkWEBOTSP(False, "", 0, 0)
-        ArrTotal(4) = CkAlert.WelnoVioTimeInOut(False, "", 0, False)
+        Try
+            ArrTotal(3) = CkAlert.CkWEBOTSP(False, "", 0, 0)
+        Catch ex As Exception
+
+        End Try
+        Try
+            ArrTotal(4) = CkAlert.WelnoVioTimeInOut(False, "", 0, False)
+        Catch ex As Exception
+
+        End Try
+        Try
         If M_Declared.LoginTime.TypeProcess = TypeUser.HR_ESB Then
             ArrTotal(5) = CkAlert.WelnoVioChangeHoliday(False)
             ArrTotal(6) = CkAlert.WelnoVioChangeShift(False)
@@ -126,6 +135,9 @@ Public Class Notification
             Case Else
 
         End Select
+        Catch ex As Exception
+
+        End Try
 
         ' The window closes itself only when every slot is zero or below. A negative count is
         ' treated the same as none pending.
