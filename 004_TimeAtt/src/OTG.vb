@@ -16,7 +16,7 @@ Partial Public Class OTG
         For Each dr In ds_Table.Tables("Person").Rows
             If dr("TypeProcessSalary") = "D" Then
                 DT(5) = DT(1).AddMonths(-1)
-                DT(5) = DT(1).AddDays(-1)
+                DT(5) = DT(5).AddDays(-1)
             Else
 
             End If
