@@ -62,7 +62,7 @@ Public Class TAM_Work
                 PerID = ds_Tmp.Tables("CkData").Rows(0).Item("PersonID")
             Else : Data_SaveTime = True : TEmpSt = "Employee Search not found." : Exit Function
             End If
-        Catch ex As Exception
+        Catch ex As Exception : Data_SaveTime = True : TEmpSt = ex.Message : Exit Function
         End Try
 
         ' Drops rows from the previous call so that "DS" holds only this person's month.
@@ -237,7 +237,11 @@ Public Class TAM_Work
 
             For i As Integer = 1 To 31
                 exe.sqlParameter_Value("@p" & i, "NV", dr("DS" & i) & "")
+            Next
+            For i As Integer = 1 To 31
                 exe.sqlParameter_Value("@p" & i + 31, "B", dr("ckh" & i) & "")
+            Next
+            For i As Integer = 1 To 31
                 exe.sqlParameter_Value("@p" & i + 62, "NV", dr("DB" & i) & "")
             Next
 
