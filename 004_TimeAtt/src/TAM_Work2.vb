@@ -77,6 +77,9 @@ Public Class TAM_Work2
                 Exit Function
             End If
         Catch ex As Exception
+            Data_SaveTime = True
+            TEmpSt = ex.Message
+            Exit Function
         End Try
 
         Dim bangding As New DataView(ds_CM3.Tables("CM3"))
