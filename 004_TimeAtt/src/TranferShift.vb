@@ -35,6 +35,7 @@ Public Class TranferShift
             If C = False Then
                 TextBox2.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
                 IDEmp = da_Table.DS_GetColum(Me, ds_Table, "PersonID", "Person") & ""
+                Load_shiftDay(DateS.Value)
             End If
             If C = True Then
                 TextBox3.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
@@ -84,6 +85,7 @@ Public Class TranferShift
                 TextBox2.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
                 txtEmp.Text = da_Table.DS_GetColum(Me, ds_Table, "PersonCode", "Person") & ""
                 IDEmp = da_Table.DS_GetColum(Me, ds_Table, "PersonID", "Person") & ""
+                Load_shiftDay(DateS.Value)
             End If
             If CS = True Then
                 TextBox3.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
@@ -141,6 +143,9 @@ Public Class TranferShift
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            cExecute.Close()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         cExecute.Close()
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -177,6 +182,7 @@ Public Class TranferShift
             ' The record is matched on receiver, date, giver and shift order, the same fields the
             ' save writes.
             If ds_Table.Tables("TAP_TranferShift").Rows.Count > 0 Then
+                Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 cmdsqlStr = " Delete TAP_TranferShift " _
@@ -190,6 +196,11 @@ Public Class TranferShift
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
+                cExecute.Close()
                 cExecute = Nothing
             End If
         End If
@@ -229,12 +240,20 @@ Public Class TranferShift
         ' April reads DS9 and DB9 where work_Month = 4.
         sqlStr = " SELECT DS" & Td.Day & ",DB" & Td.Day & "   FROM  TAM_Work Where  PersonID=" & IDEmp & " and  work_Month= " & Td.Month & "  and  Work_Year=" & Td.Year
         da_.GetDataset(ds_, sqlStr, "DS", False)
-        ' With no row for that month, s1, s2 and C1 keep their previous values.
+        ' With no row for that month, s1, s2 and C1 are cleared.
         If ds_.Tables("DS").Rows.Count > 0 Then
             s1.Text = da_.DS_GetColum(Me, ds_, "DS" & Td.Day, "DS") & ""
             s2.Text = da_.DS_GetColum(Me, ds_, "DB" & Td.Day, "DS") & ""
-            ' C1 starts on the first shift, matching RadioButton1, which is checked by default.
-            C1.Text = s1.Text
+            ' C1 follows the shift picked with the radio buttons.
+            If RadioButton2.Checked = True Then
+                C1.Text = s2.Text
+            Else
+                C1.Text = s1.Text
+            End If
+        Else
+            s1.Text = ""
+            s2.Text = ""
+            C1.Text = ""
         End If
     End Sub
     Public Sub Load_shiftDay2(ByVal Td As Date)
