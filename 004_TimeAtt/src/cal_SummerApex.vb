@@ -35,7 +35,7 @@ Module cal_SummerApex
             sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
             Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
         Catch ex As Exception
-
+            Throw
         End Try
       Dim myarr1 As String()
       Dim i As Double = 0
@@ -89,7 +89,7 @@ Module cal_SummerApex
         OT_SummerApex = 0
 
         If type_case = 0 Then
-            If (S_Pass.Date > Dcut.Date) Or (S_Pass.Date.Month = Dcut.Date.Month) Then Exit Function
+            If (S_Pass.Date > Dcut.Date) Or (S_Pass.Date.Month = Dcut.Date.Month And S_Pass.Date.Year = Dcut.Date.Year) Then Exit Function
         End If
 
         Year_Apex = DateDiff(DateInterval.Year, Tstart.Date, Dcut.Date)
