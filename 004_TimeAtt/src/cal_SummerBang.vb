@@ -33,6 +33,7 @@ Module cal_SummerBang
                 ShiftCls = Val(msData.Tables("ShiftClass").Rows(0)("summerClass") & "")
             End If
         Catch ex As Exception
+            Throw
 
         End Try
 
