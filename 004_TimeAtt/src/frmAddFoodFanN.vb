@@ -97,6 +97,7 @@ Public Class frmAddFoodFanN
             cExecute = Nothing
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 
