@@ -172,7 +172,8 @@ Public Class frmAddListFood
             End Try
 
             sqlStr = "select * from Tmp_Eltezo_setFood " & _
-            " Where WorkDay = '" & ConvertDate(date_.Date) & "' "
+            " Where WorkDay = '" & ConvertDate(date_.Date) & "' " & _
+            " and ID_Company = 1 "
 
             da_Table.GetDataset(ds_Table, sqlStr, "Tmp_Eltezo_setFood", False)
         End If
