@@ -146,6 +146,9 @@ Public Class frmAddStatusInOut
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim da_Check As New Mydata(adoConn, "", "")
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.Yes Then
+            If Me.BindingContext(ds_Table, "TAM_StatusInout").Position < 0 Then
+                Exit Sub
+            End If
             gexStatus.RootTable.AllowDelete = InheritableBoolean.True
             Try
                 ' Clearing "ck" ensures Rows(0) holds only this check's count. On the first delete
