@@ -188,6 +188,9 @@ Public Class frmAddTimePerson
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             gexTimeCard.UpdateData()
+            If Me.BindingContext(ds_Table, "TAP_TimeInOut").Position < 0 Then
+                Exit Sub
+            End If
             ' Soft delete: the row is only flagged and stamped, and it stays visible in red. The
             ' row is found by the binding position, so it must match the grid's current row.
             ds_Table.Tables("TAP_TimeInOut").Rows(Me.BindingContext(ds_Table, "TAP_TimeInOut").Position)("StatusDel") = True
@@ -243,6 +246,9 @@ Public Class frmAddTimePerson
         gexTimeCard.MoveFirst()
         ckA = True
         gexTimeCard.RootTable.Columns(2).EditType = Janus.Windows.GridEX.EditType.NoEdit
+        If LoginTime.Type_OpenMenu = 1 AndAlso LoginTime.Ck_MENU_VADE("124", "E") = False Then
+            gexTimeCard.Tables(0).Columns(3).EditType = Janus.Windows.GridEX.EditType.NoEdit
+        End If
         ckA = False
 
     End Sub
@@ -259,6 +265,12 @@ Public Class frmAddTimePerson
     Private Sub gexTimeCard_CancelingRowEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowActionCancelEventArgs) Handles gexTimeCard.CancelingRowEdit
         gexTimeCard.MoveFirst()
         gexTimeCard.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+        gexTimeCard.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+        gexTimeCard.RootTable.Columns(2).EditType = Janus.Windows.GridEX.EditType.NoEdit
+        If LoginTime.Type_OpenMenu = 1 AndAlso LoginTime.Ck_MENU_VADE("124", "E") = False Then
+            gexTimeCard.Tables(0).Columns(3).EditType = Janus.Windows.GridEX.EditType.NoEdit
+        End If
+        ckA = False
     End Sub
 
 
