@@ -85,15 +85,15 @@ Public Class frmAddTimePerson2
         End If
 
         Try
-            ds_Table.Tables("TAM_StatusInout").Clear()
+            ds_Table.Tables("TAM_StatusInoutM").Clear()
             Reset()
         Catch ex As Exception
         End Try
         ' The manual-punch combo lists every status except IDs 1 and 2.
         sqlStr = "select *  from TAM_StatusInout   Where TAM_StatusInout.ID_SInout not in (1,2)"
-        da_Table.GetDataset(ds_Table, sqlStr, "TAM_StatusInout", False)
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_StatusInoutM", False)
 
-        Me.mcc_StatusInout.SetDataBinding(ds_Table, "TAM_StatusInout")
+        Me.mcc_StatusInout.SetDataBinding(ds_Table, "TAM_StatusInoutM")
     End Sub
     Public Sub LoadData()
         Dim dtp(2) As Date
@@ -185,6 +185,7 @@ Public Class frmAddTimePerson2
             Return False
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return True
 
         End Try
@@ -211,17 +212,18 @@ Public Class frmAddTimePerson2
         End If
 
         dT = New Date(ccbDateTime.Value.Year, ccbDateTime.Value.Month, ccbDateTime.Value.Day, Val(ar(0)), Val(ar(1)), 0)
-        ' The first punch is saved before the second time is checked, so an invalid second time
-        ' leaves only the first stored.
-        Data_SaveTime(dT, IDcard)
-
+        ' The second time is checked before the first punch is saved, so an invalid second time
+        ' leaves nothing stored.
         If Trim(mkeTime2.Text) <> ":" And Trim(mkeTime2.Text) <> "" Then
             ar = Split(mkeTime2.Text, ":")
             If Val(ar(1)) > 59 Or Val(ar(0)) > 23 Then
                 MessageBox.Show(TMsg.ยังไม่ได้ใส่เวลา, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
+        End If
+        Data_SaveTime(dT, IDcard)
 
+        If Trim(mkeTime2.Text) <> ":" And Trim(mkeTime2.Text) <> "" Then
             dT = New Date(ccbDateTime.Value.Year, ccbDateTime.Value.Month, ccbDateTime.Value.Day, Val(ar(0)), Val(ar(1)), 0)
             Data_SaveTime(dT, IDcard)
         End If
@@ -237,7 +239,7 @@ Public Class frmAddTimePerson2
                 cExecute = New connExecute("")
 
 
-                ' Only flags the row as deleted. Val turns an empty ID into 0. Errors are ignored
+                ' Only flags the row as deleted. Val turns an empty ID into 0. Errors are shown
                 ' and the grid reloads either way.
                 cmdsqlStr = " Update TAP_TimeINOut_spa  set StatusDel=1 where ID_TimeInOut= " & Val(gexTimeCard.GetValue("ID_TimeInOut") & "")
 
@@ -248,7 +250,7 @@ Public Class frmAddTimePerson2
                 cExecute.ExecuteNonQuery()
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
             Call LoadData()
         End If
@@ -260,6 +262,7 @@ Public Class frmAddTimePerson2
             Dim A() As String = Nothing
             ' Pushes the pending cell edit into the DataTable before the row is read.
             gexTimeCard.UpdateData()
+            If Me.BindingContext(ds_Table, "TAP_TimeInOut").Position < 0 Then Exit Sub
 
             dT = ds_Table.Tables("TAP_TimeInOut").Rows(Me.BindingContext(ds_Table, "TAP_TimeInOut").Position).Item("DateInOut")
             ' Only the hour and minute of the edit are kept. The date is forced to the chosen day
