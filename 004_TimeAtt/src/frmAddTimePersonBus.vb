@@ -31,7 +31,7 @@ Public Class frmAddTimePersonBus
         sqlStr = "  SELECT  MachID,SN   "
         ' The configured Machine value is placed verbatim inside IN (...), so it must already be a
         ' comma-separated SQL list of SN values.
-        sqlStr &= " FROM TigerWebServerPlus.dbo.ZFM_Machine  WHERE (TigerWebServerPlus.dbo.ZFM_Machine.SN IN (" & MachineCAR & ")) "
+        sqlStr &= " FROM TigerWebServerPlus.dbo.ZFM_Machine  WHERE (TigerWebServerPlus.dbo.ZFM_Machine.SN IN (" & If(MachineCAR = "", "NULL", MachineCAR) & ")) "
         da_Table.GetDataset(ds_Table, sqlStr, "ZFM_Machine", False)
         CType(gexTimeCard.DropDowns(0), Janus.Windows.GridEX.GridEX).SetDataBinding(ds_Table, "ZFM_Machine")
         ' MachineCAR is rebuilt here from serial numbers into a comma-separated MachID list.
@@ -69,7 +69,7 @@ Public Class frmAddTimePersonBus
         ' The upper bound is the day after the end date, so entries during the end date itself are
         ' included. With an end date of day D, the query runs up to D+1 as passed through
         ' ConvertDate.
-        sqlStr = "  Select TigerWebServerPlus.dbo.ZFP_TimeInOut.* FROM   TigerWebServerPlus.dbo.ZFP_TimeInOut Where  TigerWebServerPlus.dbo.ZFP_TimeInOut.PersonCardID='" & Replace(IDcard, "'", "''") & "' and (TigerWebServerPlus.dbo.ZFP_TimeInOut.TimeInout  BETWEEN '" & ConvertDate(ccbDateTime.Value) & "' AND '" & ConvertDate(CalendarCombo1.Value.AddDays(1)) & "')   and  TigerWebServerPlus.dbo.ZFP_TimeInOut.MachID IN (" & MachineCAR & ")   order by TigerWebServerPlus.dbo.ZFP_TimeInOut.TimeInout "
+        sqlStr = "  Select TigerWebServerPlus.dbo.ZFP_TimeInOut.* FROM   TigerWebServerPlus.dbo.ZFP_TimeInOut Where  TigerWebServerPlus.dbo.ZFP_TimeInOut.PersonCardID='" & Replace(IDcard, "'", "''") & "' and (TigerWebServerPlus.dbo.ZFP_TimeInOut.TimeInout  BETWEEN '" & ConvertDate(ccbDateTime.Value) & "' AND '" & ConvertDate(CalendarCombo1.Value.AddDays(1)) & "')   and  TigerWebServerPlus.dbo.ZFP_TimeInOut.MachID IN (" & If(MachineCAR = "", "NULL", MachineCAR) & ")   order by TigerWebServerPlus.dbo.ZFP_TimeInOut.TimeInout "
         da_Table.GetDataset(ds_Table, sqlStr, "TAP_TimeInOut", False)
     End Sub
     Sub SetDataBindings()
