@@ -26,8 +26,8 @@ Partial Public Class frmAddevaPL
         Catch ex
         End Try
         Try
-            ' When no row matches, Rows(0) throws, and the empty catch leaves per1 at 0 and Label4
-            ' unchanged.
+            ' When no row matches, Rows(0) throws, and the catch leaves per1 at 0 and clears
+            ' Label4.
             da_Table.GetDataset(ds_Table, strSQL, "Person1", False)
 
             ' PL and NC share one caption; any mode not listed takes the Else caption.
@@ -55,6 +55,7 @@ Partial Public Class frmAddevaPL
 
 
         Catch ex
+            Label4.Text = ""
         End Try
 
     End Sub
@@ -97,6 +98,7 @@ Partial Public Class frmAddevaPL
 
 
         Catch ex
+            Label5.Text = ""
         End Try
 
 
@@ -140,6 +142,7 @@ Partial Public Class frmAddevaPL
 
 
         Catch ex
+            Label6.Text = ""
         End Try
 
 
