@@ -84,12 +84,15 @@ Partial Public Class frmAddevaPL
 
 
         Try
-            ' If the fill fails after the clear, the table has no rows and the loops below do
-            ' nothing, so text boxes keep the previous row's values, except TextBox1 in the
-            ' QUAVITIX and default modes, which is reset before its loop.
+            ' If the fill fails, the error is shown, the three text boxes are emptied and
+            ' loading stops for this selection.
             da_Table.GetDataset(ds_Table, scom, "Label3", False)
         Catch ex As Exception
-
+            TextBox1.Text = ""
+            TextBox2.Text = ""
+            TextBox3.Text = ""
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         If chkpl = "PL" Then
             ' The query can return more than one distinct row, and then each row overwrites the
@@ -412,8 +415,8 @@ Partial Public Class frmAddevaPL
 
     Private Sub CheckBox4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
 
-        ' In effect Evadata4 loads only when both boxes are checked, and every other combination
-        ' loads Evadata.
+        ' In effect Evadata4 loads only when both boxes are checked, only CheckBox3 loads
+        ' Evadatacheckresign, and every other combination loads Evadata.
         If CheckBox4.Checked = True Then
             If CheckBox3.Checked = False Then
                 Evadata()
@@ -423,7 +426,7 @@ Partial Public Class frmAddevaPL
         Else
             If CheckBox3.Checked = True Then
                 If CheckBox4.Checked = False Then
-                    Evadata()
+                    Evadatacheckresign()
                 Else
                     Evadatacheckresign()
                 End If
