@@ -9,6 +9,7 @@ Partial Public Class frmAddevaPL
         End If
         If MessageBox.Show("คุณต้องการที่จะเปลี่ยนผู้ประเมินและข้อมูลที่เคยประเมินจะเปลี่ยนให้คนใหม่ทันที ใช่หรือไม่", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
 
+            Dim saved As Boolean = True
             Try
                 ' Each of the three updates runs in its own Try without a shared transaction, so
                 ' if one fails a message is shown and the rest still run.
@@ -20,6 +21,7 @@ Partial Public Class frmAddevaPL
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้ EVM_GroupDetail")
+                saved = False
             End Try
 
             Try
@@ -33,6 +35,7 @@ Partial Public Class frmAddevaPL
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้ EVP_MainEvolution")
+                saved = False
             End Try
 
             Try
@@ -44,14 +47,15 @@ Partial Public Class frmAddevaPL
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้ EVP_MainEvolutionBySeft")
+                saved = False
             End Try
             ' Zeroed so both ids hold values again only after the next lookup in
             ' TextBox4_TextChanged.
             perphl = 0
             perold = 0
+            If saved Then MsgBox("เปลี่ยนผู้ประเมินเรียบร้อย")
         End If
 
-        MsgBox("เปลี่ยนผู้ประเมินเรียบร้อย")
     End Sub
 
     Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged
