@@ -73,17 +73,17 @@ Partial Public Class frmAddevaPLCPL
                             MsgBox("ไม่สามารถบันทึกได้")
                         End Try
                     ElseIf chkpl = "QUAVITIX" Then
-                        Try
-                            ' QUAVITIX writes slot 1 only, keyed by grd_id rather than Pev_id and
-                            ' with no PT check, so every row in the list updates every evaluation
-                            ' sharing its grd_id.
-                            cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where grd_id = " & dr("grd_id") & "  "
-                            cExecute.sqlStr = cmdsqlStr
-                            cExecute.cmdConnection()
-                            cExecute.ExecuteNonQuery()
-                        Catch ex As Exception
-                            MsgBox("ไม่สามารถบันทึกได้")
-                        End Try
+                        If dr("PT") = True Then
+                            Try
+                                ' QUAVITIX writes slot 1 only, for ticked rows keyed by Pev_id.
+                                cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where Pev_id = " & dr("Pev_id") & "  "
+                                cExecute.sqlStr = cmdsqlStr
+                                cExecute.cmdConnection()
+                                cExecute.ExecuteNonQuery()
+                            Catch ex As Exception
+                                MsgBox("ไม่สามารถบันทึกได้")
+                            End Try
+                        End If
                     Else
                         If dr("PT") = True Then
                             Try
@@ -227,8 +227,8 @@ Partial Public Class frmAddevaPLCPL
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
 
-        ' Reset first: when the code has no match, Rows(0) throws, the empty Catch swallows it,
-        ' and per2 stays 0 while Label5 keeps its previous text.
+        ' Reset first: when the code has no match, Rows(0) throws, the Catch swallows it,
+        ' and per2 stays 0 while Label5 is cleared.
         per2 = 0
         ' Doubling single quotes keeps a typed quote inside the SQL string literal.
         Dim sqlStr As String = "SELECT DISTINCT    personid,    PersonCode +' '+ fnamet+' '+ lnamet as aname from PNT_Person where PersonCode =  '" & TextBox2.Text.Replace("'", "''") & "'"
@@ -255,12 +255,13 @@ Partial Public Class frmAddevaPLCPL
                 per2 = ds_Table.Tables("Person2").Rows(0)("personid")
             End If
         Catch ex As Exception
+            Label5.Text = ""
         End Try
     End Sub
 
     Private Sub TextBox3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
-        ' Same rules as TextBox2: reset to 0, and a failed or empty lookup leaves 0 and the old
-        ' Label6 text.
+        ' Same rules as TextBox2: reset to 0, and a failed or empty lookup leaves 0 and clears
+        ' Label6.
         per3 = 0
         Dim sqlStr As String = "SELECT DISTINCT   personid,    PersonCode +' '+ fnamet+' '+ lnamet as aname from PNT_Person where PersonCode =  '" & TextBox3.Text.Replace("'", "''") & "'"
         Try
@@ -283,6 +284,7 @@ Partial Public Class frmAddevaPLCPL
                 per3 = ds_Table.Tables("Person3").Rows(0)("personid")
             End If
         Catch ex As Exception
+            Label6.Text = ""
         End Try
     End Sub
 
