@@ -34,6 +34,9 @@ Partial Public Class frmAddevaPLCPL
 
         End Try
 
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        TextBox3.Text = ""
         If chkpl = "PL" Then
             For Each dr As DataRow In ds_Table.Tables("Label3").Rows
                 Try
