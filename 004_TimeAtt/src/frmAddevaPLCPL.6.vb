@@ -3,18 +3,20 @@ Partial Public Class frmAddevaPLCPL
     Inherits System.Windows.Forms.Form
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If TextBox4.Text = "" Then
+        If TextBox4.Text = "" OrElse perphl = 0 Then
             MsgBox("กรุณาระบุผู้ประเมินคนใหม่!!!")
         Else
             If MessageBox.Show("คุณต้องการที่จะเปลี่ยนผู้ประเมินและข้อมูลที่เคยประเมินจะเปลี่ยนให้คนใหม่ทันที ใช่หรือไม่", ModulClass.TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                 ' Each update has its own Try, so a failure is reported and the remaining updates
                 ' still run.
+                Dim saved As Boolean = True
                 Try
                     cmdsqlStr = "  update  EVM_GroupDetail set personid =  " & perphl & "    where PersonID = " & perold & ""
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.ExecuteNonQuery()
                 Catch exp As Exception
+                    saved = False
                     MsgBox("ไม่สามารถบันทึกได้ EVM_GroupDetail")
                 End Try
 
@@ -26,6 +28,7 @@ Partial Public Class frmAddevaPLCPL
                     cExecute.cmdConnection()
                     cExecute.ExecuteNonQuery()
                 Catch exp As Exception
+                    saved = False
                     MsgBox("ไม่สามารถบันทึกได้ EVP_MainEvolution")
                 End Try
 
@@ -35,13 +38,14 @@ Partial Public Class frmAddevaPLCPL
                     cExecute.cmdConnection()
                     cExecute.ExecuteNonQuery()
                 Catch exp As Exception
+                    saved = False
                     MsgBox("ไม่สามารถบันทึกได้ EVP_MainEvolutionBySeft")
                 End Try
                 ' Cleared so the next transfer needs a fresh lookup through TextBox4.
                 perphl = 0
                 perold = 0
+                If saved Then MsgBox("เปลี่ยนผู้ประเมินเรียบร้อย")
             End If
-            MsgBox("เปลี่ยนผู้ประเมินเรียบร้อย")
         End If
 
     End Sub
@@ -70,6 +74,7 @@ Partial Public Class frmAddevaPLCPL
                 perphl = ds_Table.Tables("Person2").Rows(0)("personid")
             End If
         Catch ex As Exception
+            Exit Sub
         End Try
         ' The old evaluator's code is read from column 11 of the current GridEX4 row.
         strcmd = "SELECT DISTINCT    personid,    PersonCode +' '+ fnamet+' '+ lnamet as aname from PNT_Person where PersonCode = '" & Replace(Convert.ToString(GridEX4.GetValue(11)), "'", "''") & "'"
@@ -97,33 +102,33 @@ Partial Public Class frmAddevaPLCPL
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
+                MsgBox("บันทึกเรียบร้อย")
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้")
             End Try
 
-            MsgBox("บันทึกเรียบร้อย")
         ElseIf Ch2.Checked = False Then
             Try
                 cmdsqlStr = " update EVP_MainEvolution set sendtoper2 = 0 , sendtoper3 = 0  " & cplsql & " "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
+                MsgBox("บันทึกเรียบร้อย")
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้")
             End Try
 
-            MsgBox("บันทึกเรียบร้อย")
         ElseIf Ch3.Checked = False Then
             Try
                 cmdsqlStr = " update EVP_MainEvolution set sendtoper3 = 0  " & cplsql & " "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
+                MsgBox("บันทึกเรียบร้อย")
             Catch ex As Exception
                 MsgBox("ไม่สามารถบันทึกได้")
             End Try
 
-            MsgBox("บันทึกเรียบร้อย")
         Else
 
         End If
