@@ -44,7 +44,7 @@ Partial Public Class frmAddevaPL_Fn
                 per3 = ds_Table.Tables("Person3").Rows(0).Item("personid")
             End If
         Catch ex As Exception
-
+            Label6.Text = ""
         End Try
     End Sub
     ''' <summary>
@@ -109,18 +109,20 @@ Partial Public Class frmAddevaPL_Fn
                             End Try
                         End If
                     ElseIf chkpl = "QUAVITIX" Then
-                        Try
-                            ' The QUAVITIX branch ignores PT. It writes only per1, keyed by grd_id,
-                            ' for every row in Person.
-                            cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where grd_id = " & item("grd_id") & "  "
-                            With cExecute
-                                .sqlStr = cmdsqlStr
-                                .cmdConnection()
-                                .ExecuteNonQuery()
-                            End With
-                        Catch ex As Exception
-                            MsgBox("ไม่สามารถบันทึกได้")
-                        End Try
+                        If item("PT") = True Then
+                            Try
+                                ' The QUAVITIX branch writes only per1, keyed by Pev_id, for each
+                                ' row ticked in PT.
+                                cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where Pev_id = " & item("Pev_id") & "  "
+                                With cExecute
+                                    .sqlStr = cmdsqlStr
+                                    .cmdConnection()
+                                    .ExecuteNonQuery()
+                                End With
+                            Catch ex As Exception
+                                MsgBox("ไม่สามารถบันทึกได้")
+                            End Try
+                        End If
                     ElseIf item("PT") = True Then
                         Try
                             cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " ,per2 = " & per2 & ",per3 = " & per3 & " where Pev_id = " & item("Pev_id") & "  "
@@ -314,7 +316,7 @@ Partial Public Class frmAddevaPL_Fn
 
     Private Sub GridEX4_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridEX4.SelectionChanged
         Try
-            If GridEX4.GetValue("Column15") = True Then
+            If Object.Equals(GridEX4.GetValue("Column15"), True) Then
                 GridEX4.RootTable.Columns("Column16").Selectable = False
                 GridEX4.SetValue("Column16", "")
             Else
