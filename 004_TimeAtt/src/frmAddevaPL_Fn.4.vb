@@ -129,8 +129,8 @@ Partial Public Class frmAddevaPL_Fn
                 ' evaluation are passed over without notice.
                 If dr("HRProve") = True Then
 
-                    Dim mailMessage As Net.Mail.MailMessage
-                    Dim mailClient As Net.Mail.SmtpClient
+                    Dim mailMessage As Net.Mail.MailMessage = Nothing
+                    Dim mailClient As Net.Mail.SmtpClient = Nothing
                     ' create simple mail ...
                     Dim str As New StringBuilder
                     str.Append("The following email was sent to you from the Send Mail sample application:")
@@ -215,8 +215,16 @@ Partial Public Class frmAddevaPL_Fn
                         mailClient.Send(mailMessage)
 
                     Catch ex As Exception
-                        MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & ds_Table.Tables("per1").Rows(0)("autoid").Trim & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Dim perName As String = ""
+                        Try
+                            perName = Trim(ds_Table.Tables("per1").Rows(0)("autoid") & "")
+                        Catch ex1 As Exception
+                        End Try
+                        MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & perName & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+                    Finally
+                        If mailMessage IsNot Nothing Then mailMessage.Dispose()
+                        If mailClient IsNot Nothing Then mailClient.Dispose()
                     End Try
 
                 End If
@@ -258,9 +266,8 @@ Partial Public Class frmAddevaPL_Fn
                         mailClient1.EnableSsl = True
                     End If
                     If txtFrom.Text.Trim <> "" Then
-                        ' The return mail logs in with the From address as user name, while the
-                        ' confirm mail uses txtUsername.
-                        mailClient1.Credentials = New Net.NetworkCredential(txtFrom.Text.Trim, txtPassword.Text.Trim)
+                        ' The return mail logs in with txtUsername, as the confirm mail does.
+                        mailClient1.Credentials = New Net.NetworkCredential(txtUsername.Text.Trim, txtPassword.Text.Trim)
                     End If
 
                     If numPort.Text.Trim = "" Then
@@ -336,9 +343,9 @@ Partial Public Class frmAddevaPL_Fn
 
                 ' Rows with neither a decision nor a reason are left untouched.
                 If Trim(dr4("hrreason") & "") <> "" Or Not IsDBNull(dr4("HRProve")) Then
-                    ' A row with a decision and no reason is a confirm. A row with a reason goes
+                    ' A row with an approval and no reason is a confirm. A row with a reason goes
                     ' to the return branch even when HRProve is also set.
-                    If Not IsDBNull(dr4("HRProve")) And Trim(dr4("hrreason") & "") = "" Then
+                    If Not IsDBNull(dr4("HRProve")) AndAlso dr4("HRProve") = True AndAlso Trim(dr4("hrreason") & "") = "" Then
                         Strsql = "SELECT  * FROM EVP_MainEvolution  WHERE mev_code = '" & Replace(dr4("mev_code") & "", "'", "''") & "'  " & _
                                 "and HRProve  = 1  "
 
@@ -385,11 +392,11 @@ Partial Public Class frmAddevaPL_Fn
                                 End Try
                             End If
                         Catch ex As Exception
-
+                            MsgBox("ไม่สามารถบันทึกได้", , Nothing)
                         End Try
 
                     Else
-                        If dr4("hrreason") <> "" Then
+                        If Trim(dr4("hrreason") & "") <> "" Then
                             Strsql = "SELECT  * FROM EVP_MainEvolution  WHERE mev_code = '" & Replace(dr4("mev_code") & "", "'", "''") & "'  " & _
                                     "and HRreason = '" & Replace(dr4("HRreason") & "", "'", "''") & "'  "
 
