@@ -110,6 +110,7 @@ Partial Public Class frmAddevaPL_Fn
             ' The saved culture name is always restored after the dialog closes, even when it was
             ' never changed.
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(cultureName)
+            frm.Dispose()
         Else
             Dim frm As New frmExportProcess
             frm.ds_.Tables.Add(ds_Table.Tables("Person").Copy)
@@ -121,6 +122,7 @@ Partial Public Class frmAddevaPL_Fn
             End If
             frm.ShowDialog()
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(cultureName)
+            frm.Dispose()
         End If
 
 
