@@ -158,7 +158,7 @@ Partial Public Class frmAddevaPL_FnCP
                      "                           FROM          EVP_MainEvolution " & _
                      "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and EVP_MainEvolution.per1HRProve = 1) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
             "                        FROM          EVP_MainEvolution  " & _
-            "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.per1HRProve = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null  )   " & _
+            "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.per1HRProve = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink1 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink3 is not null  )   " & _
             " )ORDER BY autoid"
                         Else
                             ' A record qualifies only when fn_point1 to fn_point3 are all filled.
@@ -177,7 +177,7 @@ Partial Public Class frmAddevaPL_FnCP
                          "WHERE    (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  PNT_Person_1.PersonCode is not null and  EVM_SetEvolution.set_name is not null and   (EVM_PersonEvaluation.PersonID  IN " & _
                     "                         (SELECT     PersonID " & _
                      "                           FROM          EVP_MainEvolution " & _
-                     "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & "))) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
+                     "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ")) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
             "                        FROM          EVP_MainEvolution  " & _
             "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.sendtoper4 IS not NULl and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.fn_point1 is not null and EVP_MainEvolution.fn_point2 is not null and EVP_MainEvolution.fn_point3 is not null  )   " & _
             " )ORDER BY autoid"
@@ -203,7 +203,7 @@ Partial Public Class frmAddevaPL_FnCP
                      "and  EVP_MainEvolution.UserAcepttoAll = 1 )" & _
                      " and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
         "                        FROM          EVP_MainEvolution  " & _
-        "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.UserAcepttoAll = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null  )   " & _
+        "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.UserAcepttoAll = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink1 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink3 is not null  )   " & _
         " )ORDER BY autoid"
                         Else
                             ' sendtoper4 = 1 is checked in the outer WHERE as well as in both IN
