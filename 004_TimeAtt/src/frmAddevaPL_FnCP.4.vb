@@ -179,7 +179,7 @@ Partial Public Class frmAddevaPL_FnCP
                 End If
                 strCommand = "SELECT DISTINCT   cast(0 as bit) as pt ,  EVM_PersonEvaluation.pev_id,    PNM_Cmb2.Cmb2NameT          ,     EVM_PersonEvaluation.grd_id, PNT_PersonDetail.Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode AS PersonCodeEMP, " & _
                                     "                      PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name, " & _
-                                    "                      PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNT_Person.PersonID,   AS pt FROM         EVM_PersonEvaluation LEFT OUTER JOIN " & _
+                                    "                      PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNT_Person.PersonID FROM         EVM_PersonEvaluation LEFT OUTER JOIN " & _
                                     "                      EVM_GroupDetail ON EVM_PersonEvaluation.grd_id = EVM_GroupDetail.grd_id LEFT OUTER JOIN " & _
                                     "                      PNT_PersonDetail RIGHT OUTER JOIN " & _
                                     "                      PNM_Cmb3 RIGHT OUTER JOIN " & _
@@ -227,7 +227,7 @@ Partial Public Class frmAddevaPL_FnCP
                 End If
                 strCommand = "SELECT DISTINCT   cast(0 as bit) as pt ,  EVM_PersonEvaluation.pev_id,    PNM_Cmb2.Cmb2NameT          ,     EVM_PersonEvaluation.grd_id, PNT_PersonDetail.Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode AS PersonCodeEMP, " & _
                                     "                      PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name, " & _
-                                    "                      PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNT_Person.PersonID,   AS pt FROM         EVM_PersonEvaluation LEFT OUTER JOIN " & _
+                                    "                      PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNT_Person.PersonID FROM         EVM_PersonEvaluation LEFT OUTER JOIN " & _
                                     "                      EVM_GroupDetail ON EVM_PersonEvaluation.grd_id = EVM_GroupDetail.grd_id LEFT OUTER JOIN " & _
                                     "                      PNT_PersonDetail RIGHT OUTER JOIN " & _
                                     "                      PNM_Cmb3 RIGHT OUTER JOIN " & _
@@ -249,11 +249,12 @@ Partial Public Class frmAddevaPL_FnCP
             ds_Table.Tables("Person").Clear()  ' Clear table before filling
         Catch ex As Exception
         End Try
-        ' Errors from the query are swallowed, leaving the grid bound to the cleared table.
+        ' Errors from the query are shown in a message, leaving the grid bound to the cleared table.
         Try
             da_Table.GetDataset(ds_Table, strCommand, "Person", False)
             GridEX4.DataSource = ds_Table.Tables("Person")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
