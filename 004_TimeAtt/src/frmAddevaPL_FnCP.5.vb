@@ -6,8 +6,8 @@ Partial Public Class frmAddevaPL_FnCP
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         Dim sqlQuery As String
 
-        ' Reset first: when the code matches no person, Rows(0) throws, the empty Catch swallows
-        ' it, and per2 stays 0 while Label5 keeps its previous text.
+        ' Reset first: when the code matches no person, Rows(0) throws, the Catch handles
+        ' it, and per2 stays 0 while Label5 is cleared.
         per2 = 0
         ' Quotes are doubled so a code containing an apostrophe stays inside the SQL literal.
         sqlQuery = "SELECT DISTINCT    personid," & _
@@ -38,6 +38,7 @@ Partial Public Class frmAddevaPL_FnCP
             End If
 
         Catch ex As Exception
+            Label5.Text = ""
         End Try
     End Sub
 
@@ -70,6 +71,7 @@ Partial Public Class frmAddevaPL_FnCP
             End If
 
         Catch ex As Exception
+            Label6.Text = ""
         End Try
     End Sub
 
