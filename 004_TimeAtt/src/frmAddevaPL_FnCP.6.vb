@@ -137,7 +137,7 @@ End Sub
         iCount(2) = 0 ' no. record
         XtraProgressBar1.BarValue = 0
 
-        iCount(0) = 1
+        iCount(0) = ds_Table.Tables("Person").Select("mev_code = '" & dr1 & "'").Length
 
 
         xgp1.Visible = True
@@ -170,8 +170,7 @@ End Sub
                     sb.Append(Trim(txtBody.Text))
                     sb.Append(ControlChars.CrLf)
                     Try
-                        Dim objEmail As New System.Net.Mail.MailMessage()
-                        Dim objSmtp As New SmtpClient()
+                        Using objEmail As New System.Net.Mail.MailMessage(), objSmtp As New SmtpClient()
                         objEmail.BodyEncoding = System.Text.Encoding.GetEncoding(874)
                         Try
                             ds_Table.Tables("per1").Clear()
@@ -208,8 +207,9 @@ End Sub
                         objEmail.IsBodyHtml = True
 
                         objSmtp.Send(objEmail)
+                        End Using
                     Catch exp As Exception
-                        MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & ds_Table.Tables("per1").Rows(0)("autoid").Trim & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & If(ds_Table.Tables("per1").Rows.Count > 0, ds_Table.Tables("per1").Rows(0)("autoid").Trim, d("autoid")) & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
 
                 End If
@@ -223,8 +223,7 @@ End Sub
                 bs.Append("         จึงเรียนมาเพื่อดำเนินการ        " & "<br/>")
                 bs.Append("           ฝ่ายทรัพยากรมนุษย์         ")
                 Try
-                    Dim objEmail As New MailMessage
-                    Dim objSmtp As New SmtpClient()
+                    Using objEmail As New MailMessage, objSmtp As New SmtpClient()
                     objEmail.BodyEncoding = System.Text.Encoding.GetEncoding(874)
                     objEmail.To.Add(d("Email").Trim) ' ทำการ Add Email ของลูกค้าที่ข้อมูลถูกเลือกไว้
                     objEmail.From = New MailAddress(txtFrom.Text.Trim)
@@ -236,7 +235,7 @@ End Sub
                         objSmtp.EnableSsl = True
                     End If
 
-                    If Not txtFrom.Text.Trim = "" Then objSmtp.Credentials = New System.Net.NetworkCredential(txtFrom.Text.Trim, txtPassword.Text.Trim)
+                    If Not txtFrom.Text.Trim = "" Then objSmtp.Credentials = New System.Net.NetworkCredential(txtUsername.Text.Trim, txtPassword.Text.Trim)
 
                     If numPort.Text.Trim = "" Then
                         objSmtp.Port = 25
@@ -247,6 +246,7 @@ End Sub
                     objEmail.IsBodyHtml = True
 
                     objSmtp.Send(objEmail)
+                    End Using
                 Catch exp As Exception
                     MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & d("autoid") & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
