@@ -168,11 +168,13 @@ Partial Public Class frmAddevaPL_FnCP
             DayAbs = vTable_DayAbs.Rows(0).Item("DayAbs")
 
             If vTable_DayAbs.Rows(0).Item("TypeProcessSalary") = "D" Then
+                If timelong = 0 Then Exit Sub
                 DayAbs1 = (DayAbs \ timelong) & "-" & Format((DayAbs Mod timelong) \ 60, "00") _
                 & ":" & Format((DayAbs Mod timelong) Mod 60, "00")
                 DayAbs2 = DayAbs \ timelong
                 DayAbs = (DayAbs \ timelong)
             Else
+                If timestart = 0 Then Exit Sub
                 DayAbs1 = (DayAbs \ timestart) & "-" & Format((DayAbs Mod timestart) \ 60, "00") _
                 & ":" & Format((DayAbs Mod timestart) Mod 60, "00")
                 DayAbs2 = DayAbs \ timestart
@@ -208,8 +210,8 @@ Partial Public Class frmAddevaPL_FnCP
             dt_time_CP = GetTimeLeave(M_Num.ConvertDate(ccb1.Value), M_Num.ConvertDate(ccb2.Value), Person)
 
 
-            ' When no leave row is found, nothing in this branch writes to EVP_TIMEPIGEON_CP. The
-            ' row then keeps only its PersonID.
+            ' When no leave row is found, this branch only sets the score, and the update below
+            ' writes it to EVP_TIMEPIGEON_CP.
             If dt_time_CP.Rows.Count = 0 Then
 
                 If TimePigeonPoint = 15 Or TimePigeonPoint = 15 Then
@@ -357,10 +359,10 @@ Partial Public Class frmAddevaPL_FnCP
                     End If
                     '===============nhgi tt
                     nghirtr5phut3 = (Val(LeaveI5) + Val(LeaveI9)) \ timelong
-                    ' The hour and minute remainders of the two slots are summed separately, so
-                    ' together they can exceed one day.
-                    nghirtr5phut4 = Val(Format((LeaveI5 Mod timelong) \ 60, "0")) + Val(Format((LeaveI9 Mod timelong) \ 60, "0"))
-                    nghirtr85phut7 = Val(Format(LeaveI5 Mod timelong Mod 60, "0")) + Val(Format(LeaveI9 Mod timelong Mod 60, "0"))
+                    ' The hour and minute remainders are taken from the two slots together, so
+                    ' they stay below one day.
+                    nghirtr5phut4 = Val(Format(((LeaveI5 + LeaveI9) Mod timelong) \ 60, "0"))
+                    nghirtr85phut7 = Val(Format((LeaveI5 + LeaveI9) Mod timelong Mod 60, "0"))
                     If nghirtr5phut3 >= 3 Then
                         N_H_Roi1 = 3 - nghirtr5phut3
                         N_H_Roi1 = Math.Abs(N_H_Roi1)
@@ -439,7 +441,7 @@ Partial Public Class frmAddevaPL_FnCP
                 Else
                     ' DayAbs was reduced to days above, so this branch reads the raw minutes
                     ' again.
-                    DayAbs = vTable_DayAbs.Rows(0).Item("DayAbs")
+                    If vTable_DayAbs.Rows.Count > 0 Then DayAbs = vTable_DayAbs.Rows(0).Item("DayAbs")
                     Sum_LeaveI = DayAbs + LeaveI2 + LeaveI5 + LeaveI9 + LeaveI17 + LeaveI18 + LeaveI19 + LeaveI20
 
                     ' The minutes become whole hours and score 16 * (120 - hours) / 120. For
@@ -458,7 +460,7 @@ Partial Public Class frmAddevaPL_FnCP
                 ' and a result of 35, the gap is 5 and the result becomes 25. For any other type
                 ' the result is capped at 15.
                 If TimePigeonPointResult > 15 Then
-                    If vTable_DayAbs.Rows(0).Item("TypeProcessSalary") = "D" Then
+                    If (vTable_DayAbs.Rows.Count > 0 AndAlso vTable_DayAbs.Rows(0).Item("TypeProcessSalary") = "D") OrElse (vTable_DayAbs.Rows.Count = 0 AndAlso TimePigeonPoint = 30) Then
                         If (TimePigeonPointResult) > 30 Then
                             Dim disTimePigeonPoint2 As Double
                             disTimePigeonPoint2 = Math.Abs((Val(TimePigeonPoint) - Val(TimePigeonPointResult)))
@@ -470,27 +472,28 @@ Partial Public Class frmAddevaPL_FnCP
 
                 End If
 
-                Try
-                    ' Numbers go through Val and the date is concatenated as text, so its format
-                    ' follows the current culture. A failed update is ignored.
-                    cmdsqlStr = "update  EVP_TIMEPIGEON_CP  set  CP_Behave = " & Val(CP_Behave) _
-                    & "      , CP_Other = " & Val(CP_Other) _
-                    & "  , CP_Late = " & Val(CP_Late) _
-                    & "  , CP_Absent = " & Val(CP_Absent) _
-                    & "   , CP_Sick = " & Val(CP_Sick) _
-                    & "  , TimePigeonPointFull = " & Val(TimePigeonPoint) _
-                   & " , TimePigeonPoint = " & Val(TimePigeonPointResult) _
-                   & " , Savae_Date = '" & Now().Date & "'" _
-                  & "  where   PersonID = " & Person & "  "
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.ExecuteNonQuery()
-                Catch ex As Exception
-                End Try
             End If
+            Try
+                ' Numbers go through Val and the date goes through M_Num.ConvertDate. A
+                ' failed update is reported.
+                cmdsqlStr = "update  EVP_TIMEPIGEON_CP  set  CP_Behave = " & Val(CP_Behave) _
+                & "      , CP_Other = " & Val(CP_Other) _
+                & "  , CP_Late = " & Val(CP_Late) _
+                & "  , CP_Absent = " & Val(CP_Absent) _
+                & "   , CP_Sick = " & Val(CP_Sick) _
+                & "  , TimePigeonPointFull = " & Val(TimePigeonPoint) _
+               & " , TimePigeonPoint = " & Val(TimePigeonPointResult) _
+               & " , Savae_Date = '" & M_Num.ConvertDate(Now().Date) & "'" _
+              & "  where   PersonID = " & Person & "  "
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
