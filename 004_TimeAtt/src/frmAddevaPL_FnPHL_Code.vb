@@ -26,7 +26,7 @@ Partial Public Class frmAddevaPL_FnPHL
 
     Private Sub TextBox3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
         ' Reset first so that a code matching no person leaves per3 at 0 instead of the previous
-        ' id. In that case Rows(0) throws and is caught, so Label6 keeps its old text while per3
+        ' id. In that case Rows(0) throws and is caught, and Label6 is cleared while per3
         ' is 0.
         per3 = 0
         Dim sqlstr = "SELECT DISTINCT   personid,    PersonCode +' '+ fnamet+' '+ lnamet as aname from PNT_Person where PersonCode =  '" & TextBox3.Text.Replace("'", "''") & "'"
@@ -56,7 +56,7 @@ Partial Public Class frmAddevaPL_FnPHL
                 per3 = ds_Table.Tables("Person3").Rows(0).Item("personid")
             End If
         Catch ex As Exception
-
+            Label6.Text = ""
         End Try
     End Sub
     ''' <summary>
@@ -334,8 +334,7 @@ Partial Public Class frmAddevaPL_FnPHL
 
             End If
         Catch ex As Exception
-            ' On any failure Column16 is blanked and left selectable.
-            GridEX4.SetValue("Column16", "")
+            ' On any failure Column16 keeps its value and is left selectable.
             GridEX4.RootTable.Columns("Column16").Selectable = True
         End Try
     End Sub
