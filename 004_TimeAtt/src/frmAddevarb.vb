@@ -123,13 +123,13 @@ Public Class frmAddevarb
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Call Evadata()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Call Evadata()
     End Sub
 
     ''' <summary>
@@ -243,7 +243,7 @@ Public Class frmAddevarb
         End Try
         Try
             da.GetDataset(DSall, sql, "Casecus", False)
-            ' Runs after the PL check and sets chkpl again from its own result.
+            ' Runs after the PL check; sets chkpl to "NC" when found, and otherwise keeps a "PL" result.
             If DSall.Tables("Casecus").Rows.Count = 1 Then
                 chkpl = "NC"
                 Select Case DSall.Tables("Casecus").Rows(0)("Icom")
@@ -253,7 +253,7 @@ Public Class frmAddevarb
                         Label5.Text = "ผู้ประเมินลำดับที่2"
                         Label6.Text = "ผู้ประเมินลำดับที่3"
                 End Select
-            Else
+            ElseIf chkpl <> "PL" Then
                 chkpl = Nothing
             End If
 
