@@ -14,9 +14,11 @@ Public Class frmAdmin
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            ' Any exception in the steps above goes to Rollback; the ok message shows in both
-            ' cases.
+            ' Any exception in the steps above goes to Rollback and is shown; the ok message
+            ' shows only on success.
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         MessageBox.Show("ok")
     End Sub
@@ -122,6 +124,8 @@ Public Class frmAdmin
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         MessageBox.Show("ok")
     End Sub
@@ -422,6 +426,7 @@ select * from #TABLE_SPACE order by USED_MB desc
         Dim frmX As New frmExportProcess
         ' The export gets a copy of the T table, so Fill must have run first or ds_.Tables("T") is
         ' Nothing.
+        If ds_.Tables("T") Is Nothing Then Exit Sub
         frmX.ds_.Tables.Add(ds_.Tables("T").Copy)
         frmX.gdxExport = gexData
         ckTE()
