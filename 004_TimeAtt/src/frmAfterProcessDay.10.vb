@@ -443,7 +443,7 @@ Partial Public Class frmAfterProcessDay
 
         Try
             Dim rstFile As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\" & "GX" & Me.Name & ".txt", IO.FileMode.Open, IO.FileAccess.Read)
-            Dim srdFile As New System.IO.StreamReader(rstFile)
+            Using srdFile As New System.IO.StreamReader(rstFile)
             Dim parts As String()
             While srdFile.Peek > -1
                 parts = Split(srdFile.ReadLine, ",")
@@ -453,6 +453,7 @@ Partial Public Class frmAfterProcessDay
                 End If
             End While
             srdFile.Close()
+            End Using
 
             rstFile.Close()
         Catch ex As Exception
