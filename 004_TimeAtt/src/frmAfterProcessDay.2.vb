@@ -217,6 +217,7 @@ Partial Public Class frmAfterProcessDay
             gexTime.Tables(0).Columns("OTP3").Visible = False
             gexTime.Tables(0).Columns("OTP4").Visible = False
             gexTime.Tables(0).Columns("OTP5").Visible = False
+            gexTime.Tables(0).Columns("OTP6").Visible = False
         End If
     End Sub
 
