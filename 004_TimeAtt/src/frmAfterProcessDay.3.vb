@@ -233,7 +233,7 @@ Partial Public Class frmAfterProcessDay
             'Note_SPS
             Try
                 ' The assignment only probes for the column. The variable is not used again.
-                Dim tmp_1 As Object = gexTime.Tables(0).Columns("Note_SPS")
+                Dim tmp_1 As Object = gexTime.Tables(0).Columns("Note_SPS").Key
             Catch ex As Exception
                 gexTime.Tables(0).Columns.Add("Note_SPS")
                 gexTime.Tables(0).Columns("Note_SPS").Caption = "Memo/บันทึกช่วยจำ"
@@ -383,7 +383,12 @@ Partial Public Class frmAfterProcessDay
 
         If M_Declared.LoginTime.TypeProcess = 59 Then
             If M_Declared.LoginTime.S_ckMoney = True Then
-                gexTime.Tables(0).Columns.Add("Pay_Shutdown")
+                Try
+                    If gexTime.Tables(0).Columns("Pay_Shutdown").Key <> "Pay_Shutdown" Then
+                    End If
+                Catch ex As Exception
+                    gexTime.Tables(0).Columns.Add("Pay_Shutdown")
+                End Try
                 gexTime.Tables(0).Columns("Pay_Shutdown").Caption = "หักได้รับค่าจ้างไม่เต็มวัน"
                 gexTime.Tables(0).Columns("Pay_Shutdown").DataMember = "Pay_Shutdown"
             End If
