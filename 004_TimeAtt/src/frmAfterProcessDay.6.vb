@@ -188,7 +188,7 @@ Partial Public Class frmAfterProcessDay
             da_DataLoad.GetDataset(ds_Table, sqlStr, "CKT", False)
             ' The four total labels appear only when all three RatOT6 rates are above zero.
             ' Otherwise they are hidden.
-            If Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP1") & "") > 0 And Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP2") & "") > 0 And Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP3") & "") > 0 Then
+            If ds_Table.Tables("CkT").Rows.Count > 0 AndAlso Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP1") & "") > 0 AndAlso Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP2") & "") > 0 AndAlso Val(ds_Table.Tables("CkT").Rows(0)("RatOT6_SP3") & "") > 0 Then
                 Try
                     Me.T1.Visible = True
                     Me.T2.Visible = True
@@ -318,7 +318,7 @@ Partial Public Class frmAfterProcessDay
             GRow.GroupCaption = e.Row.GroupCaption & " (" & e.Row.GetRecordCount(e.Row.Table) & " " & TMsg.คน & ")"
         ElseIf e.Row.RowType = Janus.Windows.GridEX.RowType.Record Then
             ' A SexID of 1 selects image 2, any other number image 4.
-            If e.Row.Cells("SexID").Value = 1 Then
+            If Val(e.Row.Cells("SexID").Value & "") = 1 Then
                 e.Row.Cells("Icon").ImageIndex = 2
             Else
                 e.Row.Cells("Icon").ImageIndex = 4
