@@ -221,6 +221,7 @@ Partial Public Class frmAfterProcessDay
 
                     Catch ex2 As Exception
                         cExecute.Rollback()
+                        MsgBox(Format(DataE(i)("WorkDay"), "dd/MM/yy") & " : " & ex2.Message, MsgBoxStyle.Critical)
                     End Try
 
                 End Try
