@@ -49,7 +49,7 @@ Partial Public Class frmAfterProcessDay
 
                     End If
                 Case "ShiftCode"
-                    Dim wkDay As Date
+                    Dim wkDay As Date = gexTime.GetValue("WorkDay")
                     cExecute = New connExecute("")
                     ' And binds tighter than Or here, so this reads as "code not blank, or (code
                     ' blank and second shift)". A cleared shift code is saved only on a
@@ -276,15 +276,15 @@ Partial Public Class frmAfterProcessDay
 
 
                     wkDay = gexTime.GetValue("WorkDay")
-                    ' The update runs only for TypeOT H or N. It writes CKHn together with DSn,
-                    ' using the row's current shift code. For other types the month row may still
+                    ' The update runs only for TypeOT H or N. It writes CKHn together with DSn or
+                    ' DBn, using the row's current shift code. For other types the month row may still
                     ' be created, with the flag False.
                     If gexTime.GetValue("TypeOT") = "H" Or gexTime.GetValue("TypeOT") = "N" Then
                         If gexTime.GetValue("Ck_TypeOT") = True Then
-                            cmdsqlStr = " CKH" & wkDay.Day & " = 1 , DS" & wkDay.Day & " = ? "
+                            cmdsqlStr = " CKH" & wkDay.Day & " = 1 , " & IIf(gexTime.GetValue("No_ofShift") = "1", "DS", "DB") & wkDay.Day & " = ? "
                         Else
 
-                            cmdsqlStr = " CKH" & wkDay.Day & " = 0  , DS" & wkDay.Day & " = ? "
+                            cmdsqlStr = " CKH" & wkDay.Day & " = 0  , " & IIf(gexTime.GetValue("No_ofShift") = "1", "DS", "DB") & wkDay.Day & " = ? "
                         End If
 
 
