@@ -62,6 +62,7 @@ Public Class frmAgilitySP2
             ' Pending grid edits are committed first so the same Update saves them along with the
             ' flag.
             gexTimeCard.UpdateData()
+            If Me.BindingContext(ds_Table, "TAP_IncomeSpecial_YMT").Position < 0 Then Exit Sub
             ' The row is flagged rather than removed, so it stays in the list shown red.
             ds_Table.Tables("TAP_IncomeSpecial_YMT").Rows(Me.BindingContext(ds_Table, "TAP_IncomeSpecial_YMT").Position).Item("StatusDel") = True
             da_Table.Update(ds_Table, "TAP_IncomeSpecial_YMT")
