@@ -637,10 +637,16 @@ Public Class frmApexExcel
         FE.Old_DaTA_ = "Export Excel"
         FE.New_DaTA_ = Me.Name
         FE.ShowDialog()
+        FE.Dispose()
         M_Num.ckTh()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
-        Load_DataOption()
+        Button3.Enabled = False
+        Try
+            Load_DataOption()
+        Finally
+            Button3.Enabled = True
+        End Try
     End Sub
 End Class
