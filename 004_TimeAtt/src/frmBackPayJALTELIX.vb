@@ -346,6 +346,7 @@ True, _
             nCount(0) = ds_Table.Tables("TAM_SETService").Rows.Count
         Catch ex As Exception
             Load_DataOption()
+            If ds_Table.Tables("TAM_SETService") Is Nothing Then Exit Sub
             nCount(0) = ds_Table.Tables("TAM_SETService").Rows.Count
 
         End Try
@@ -531,7 +532,7 @@ True, _
                 cmdsqlStr = " INSERT INTO TMP_Service(PersonID,Y_Service,M_Service,Money_Service,DayABS,LeaveD,Late,Beforce,Agework,Note_ ) " & " VALUES(" & dw(i)!PersonID & ",'" & ccmYear.Value.Year & "','" & mccMonth.Value & "',?,'" & "" & "','" & "" & "','" & "" & "','" & "" & "' ," & Format(0, CkDigi) & ",'" & tStrCk & "'" & " )"
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
-                cExecute.sqlParameter_Value("@p1", "F", Format(dw(i)!M_Service, CkDigi))
+                cExecute.sqlParameter_Value("@p1", "F", Format(dw(i)!Money_Service, CkDigi))
                 cExecute.Transaction()
 
                 cExecute.ExecuteNonQuery()
@@ -571,7 +572,7 @@ True, _
     ''' or inserted. Any other combination is skipped.
     ''' </summary>
     Private Sub btnSaveBackPay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveBackPay.Click
-        gexPerson.Update()
+        gexPerson.UpdateData()
 
         Dim dr As New DataView
 
@@ -601,6 +602,8 @@ True, _
                             cExecute.Commit()
                         Catch ex As Exception
                             cExecute.Rollback()
+                            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
                         End Try
                         cExecute = Nothing
                     End If
@@ -641,6 +644,8 @@ True, _
                                 cExecute.Commit()
                             Catch ex As Exception
                                 cExecute.Rollback()
+                                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Exit Sub
                             End Try
                             cExecute = Nothing
                         Else
@@ -681,6 +686,8 @@ True, _
                                 dr(i)("ck") = 1
                             Catch ex As Exception
                                 cExecute.Rollback()
+                                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Exit Sub
                             End Try
                             cExecute = Nothing
                         End If
