@@ -242,6 +242,8 @@ Partial Public Class frmBenefitBrilanix
             Case 3
 
             Case 4
+                ' The merged all-company view cannot be stored under a single company's ID.
+                If CheckBox1.Checked = True Then Exit Select
                 ' The schema is written with the data so that ReadXml on a later load can rebuild
                 ' the columns and their types.
                 Dim stream As New System.IO.MemoryStream()
