@@ -122,7 +122,7 @@ Partial Public Class frmBenefitBrilanix
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim f As New FrmSenTopayroll
+        Using f As New FrmSenTopayroll
         If mccMonth.Text = "" Then
             Exit Sub
         End If
@@ -138,6 +138,7 @@ Partial Public Class frmBenefitBrilanix
         f.P_ = ccmPeriod.Text
         f.Case_ = 18
         f.ShowDialog()
+        End Using
 
 
     End Sub
