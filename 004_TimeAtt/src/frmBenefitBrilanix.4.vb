@@ -33,8 +33,9 @@ Partial Public Class frmBenefitBrilanix
         ' Fills ds_Table under the name "COM_Company", which the loop below reads.
         da_Table.GetDataset(ds_Table, sqlStr, "COM_Company", False)
 
-        ' Any exception from here on, such as a duplicate column key, silently stops the setup at
-        ' that point. This method expects a grid and a DsTmp that have not been set up yet.
+        ' Any exception from here on, such as a duplicate column key, stops the setup at that
+        ' point and is shown in a message box. This method expects a grid and a DsTmp that have
+        ' not been set up yet.
         Try
 
             ' Grid columns find their data by DataMember, so each one must match a column name in
@@ -253,11 +254,11 @@ Partial Public Class frmBenefitBrilanix
             TmpData.Columns.Add(New DataColumn("Date_2", GetType(Date)))
 
             ' DsTmp must already exist. Adding a second table named "Data" throws, and the Catch
-            ' below would swallow it.
+            ' below reports it.
             DsTmp.Tables.Add(TmpData)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
