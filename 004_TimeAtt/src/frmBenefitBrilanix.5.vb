@@ -287,7 +287,7 @@ Partial Public Class frmBenefitBrilanix
             maxP = 0
             If Val(R2("Age") & "") < 1 Then
                 For Each R_C As DataRow In ds_Table.Tables("CountPRT_Payment").Rows
-                    maxP += Val(R2(R_C("Company_Code") & "_M") & "")
+                    maxP += Val(R_C("C") & "")
                 Next
                 If maxP > 12 Then
                     maxP = 12
