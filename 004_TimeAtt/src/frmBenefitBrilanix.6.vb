@@ -266,6 +266,7 @@ Partial Public Class frmBenefitBrilanix
             cExecute = Nothing
 
         End If
+        Return True
 
     End Function
 
