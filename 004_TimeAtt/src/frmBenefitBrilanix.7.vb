@@ -7,6 +7,8 @@ Imports Microsoft.Office.Interop
 Partial Public Class frmBenefitBrilanix
     Inherits System.Windows.Forms.Form
 
+    Private frmCkBrilanixTitle As String
+
     Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim f As New frmShowExcelandSave()
         f.ck = 2
@@ -34,8 +36,8 @@ Partial Public Class frmBenefitBrilanix
         ' only after the old one has been closed and disposed.
         If (frmCkBrilanix_ Is Nothing OrElse frmCkBrilanix_.IsDisposed) Then
             frmCkBrilanix_ = New TimeAtt.frmCkBrilanix()
-
         End If
+        If frmCkBrilanixTitle Is Nothing Then frmCkBrilanixTitle = frmCkBrilanix_.Text
         If (frmCkpayment_ Is Nothing OrElse frmCkpayment_.IsDisposed) Then
             frmCkpayment_ = New TimeAtt.frmCheckPaymentcompany()
         End If
@@ -43,39 +45,39 @@ Partial Public Class frmBenefitBrilanix
         Select Case key
             Case "Late"
 
-                frmCkBrilanix_.Text &= " สาย "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " สาย "
                 frmCkBrilanix_.Wh = " and (C_Late=1  or Late_TimeIn_Break >=6   or Beforce_TimeOut_Break >0 or Beforce_TimeOut >0 or   Late_TimeIn_Break >=6  ) "
             Case "ABS"
 
-                frmCkBrilanix_.Text &= " ขาดงาน "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ขาดงาน "
                 frmCkBrilanix_.Wh = " and (C_DayAbs_D > 0  or  LeaveI4 > 0 or LeaveD4 > 0 or LeaveI5 > 0 or LeaveD5 > 0 ) "
             Case "Stop"
 
-                frmCkBrilanix_.Text &= " พักงาน "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " พักงาน "
                 frmCkBrilanix_.Wh = " and (LeaveI12 > 0 or LeaveD12 > 0 ) "
             Case "W/O"
 
-                frmCkBrilanix_.Text &= " ลากิจ "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ลากิจ "
                 frmCkBrilanix_.Wh = " and (LeaveI6 > 0 or LeaveD6 > 0 ) "
             Case "Mill"
 
-                frmCkBrilanix_.Text &= " ลาคลอด "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ลาคลอด "
                 frmCkBrilanix_.Wh = " and (LeaveI7 > 0 or LeaveD7 > 0 ) "
             Case "OFF"
 
-                frmCkBrilanix_.Text &= " ลา หยุด ปกติ  + เปลี่ยน วัน oFF "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ลา หยุด ปกติ  + เปลี่ยน วัน oFF "
                 frmCkBrilanix_.Wh = " and (LeaveI9 > 0 or LeaveD9 > 0 or LeaveI11 > 0 or LeaveD11 > 0 ) "
             Case "Vac"
 
-                frmCkBrilanix_.Text &= " พักร้อน "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " พักร้อน "
                 frmCkBrilanix_.Wh = " and (LeaveI1 > 0 or LeaveD1 > 0 ) "
             Case "Sick"
 
-                frmCkBrilanix_.Text &= " ลาป่วย "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ลาป่วย "
                 frmCkBrilanix_.Wh = " and (LeaveI2 > 0 or LeaveD2 > 0 or LeaveI3 > 0 or LeaveD3 > 0 ) "
             Case "Extra"
 
-                frmCkBrilanix_.Text &= " ลาป่วย Extra "
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & " ลาป่วย Extra "
                 frmCkBrilanix_.Wh = " and (LeaveI8 > 0 or LeaveD8 > 0 or LeaveI14 > 0 or LeaveD14 > 0 ) "
             Case "Personcode"
                 frmCkpayment_.personCode = gexPerson.GetValue("Personcode")
