@@ -275,7 +275,9 @@ Public Class frmBenifitJALTELIX
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
+                cExecute = Nothing
+                Exit Sub
             End Try
             cExecute = Nothing
             MsgBox("ลบข้อมูลเสร็จเรียบร้อย", MsgBoxStyle.Information, "Success")
