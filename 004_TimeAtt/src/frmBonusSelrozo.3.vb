@@ -47,10 +47,14 @@ Partial Public Class frmBonusSelrozo
         Catch ex As Exception
 
         End Try
-        ' Only Rows(0) of this table is read later. If the company has no row, the first
-        ' bonus-earning person throws.
+        ' Only Rows(0) of this table is read later. If the company has no row, the run stops
+        ' before anything is changed.
         sqlStr = "Select * From TAM_ConfigBonusSelrozo  Where Companyid = " & LoginTime.ID_Company & "  "
         ds_Table = da_Table.GetDataset(ds_Table, sqlStr, "TAM_ConfigBonusSelrozo", False)
+        If ds_Table.Tables("TAM_ConfigBonusSelrozo").Rows.Count = 0 Then
+            MessageBox.Show("ไม่พบการตั้งค่าโบนัส", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
 
 
         Sln(0) = 0
@@ -62,8 +66,7 @@ Partial Public Class frmBonusSelrozo
         cExecute = New connExecute("")
         Try
             ' The period's old rows are deleted in their own committed transaction, before any
-            ' insert. If the delete fails it is rolled back and ignored, and the inserts still run
-            ' on top of the existing rows.
+            ' insert. If the delete fails it is rolled back and the run stops before any insert.
             cmdsqlStr = "Delete TAP_BonusSelrozo  Where  Period_ =" & Val(ccmPeriod.Text & "") & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & " And Companyid = " & LoginTime.ID_Company & " "
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
@@ -73,12 +76,15 @@ Partial Public Class frmBonusSelrozo
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         STR_L = ""
 
 
         For Each dr_Parson In ds_Table.Tables("Person").Rows
             DB_Salary = 0
+            DB_PayDay = 0
 
             DB_Salary = _ChkChangeSalary(dr_Parson("Personid"), Val(dr_Parson("Salary") & ""))
             SL = ""
