@@ -268,7 +268,7 @@ Public Class frmCKLeave_
                         drrNew!CM6 = drr("Cmb6NameT")
                         drrNew!Position = drr("PositionNameT")
                         drrNew!typeLeave = drr2("Leave_NameT")
-                        If drr2("Leave_DateTotal") > 0 Then
+                        If Val(drr2("Leave_DateTotal") & "") > 0 Then
                             drrNew!Leave_DateTotal = drr2("Leave_DateTotal") & ""
                         Else
                             ' A leave whose total is not positive is shown as 0.5.
@@ -637,6 +637,7 @@ Public Class frmCKLeave_
     End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds.Tables("tmp_CkLeave") Is Nothing Then Exit Sub
         Dim fex As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export dialog gets a copy.
         fex.ds_.Tables.Add(ds.Tables("tmp_CkLeave").Copy())
