@@ -49,7 +49,7 @@ Public Class frmCKincomgarvoria
             sr.Close()
             fs.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
