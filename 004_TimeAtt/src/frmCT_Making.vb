@@ -217,6 +217,7 @@ Public Class frmCT_Making
         Dim frm As New frmCT_Product(m_GroupID, m_PersonID, Xtype1)
         frm.TopMost = True
         frm.ShowDialog()
+        frm.Dispose()
         ' Reloads so products added in the dialog appear in the dropdown.
         Me.LoadCombo()
     End Sub
