@@ -605,6 +605,8 @@ Public Class frmCalAlmezo
 
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(drPerson("PersonCode") & " : " & ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             cExecute = Nothing
 
@@ -812,6 +814,7 @@ Public Class frmCalAlmezo
         For RowNo As Integer = 0 To ChangedRows.Count - 1
             If ChangedRows(RowNo)("ck") = 1 Then
                 cExecute = New connExecute("")
+                Try
                 cExecute.BeginTransaction()
                 ' Marking OldGrad = 'N' keeps this hand-entered amount from being recalculated by
                 ' Cal_.
@@ -826,6 +829,11 @@ Public Class frmCalAlmezo
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End Try
                 cExecute = Nothing
             End If
 
