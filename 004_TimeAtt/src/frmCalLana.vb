@@ -167,7 +167,7 @@ Public Class frmCalLana
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
             ' Clears the stored rows for this year, month and period first, so a rerun replaces
-            ' them. If the delete fails it is rolled back, and the inserts below still run.
+            ' them. If the delete fails it is rolled back, the error is shown and nothing is inserted.
             cmdsqlStr = " Delete from tmpDiligenInterubble Where  tmpDiligenInterubble.Y_=" & ccmYear.Value.Year & " and tmpDiligenInterubble.P_=" & Val(ccmPeriod.Text) & " and tmpDiligenInterubble.M_=" & mccMonth.Value & "  "
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -176,6 +176,10 @@ Public Class frmCalLana
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            xgp1.Visible = False
+            xgp2.Visible = False
+            Exit Sub
         End Try
 
         Try
@@ -188,8 +192,13 @@ Public Class frmCalLana
         Dim DateE As Date = ccb2.Value.Date
 
 
+        Dim Failed As String = ""
+        Button1.Enabled = False
+        mccMonth.Enabled = False
+        ccmPeriod.Enabled = False
+        ccmYear.Enabled = False
         ' Each person is inserted in a separate transaction. A failed insert is rolled back and
-        ' skipped without notice, and the loop goes on to the next person.
+        ' recorded, and the loop goes on to the next person.
         For Each dr As DataRow In ds_Table.Tables("PNT_Person").Rows
             Dim Note As String = ""
             PgBar(1) = PgBar(1) + 1
@@ -282,12 +291,21 @@ Public Class frmCalLana
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Failed &= dr("NName") & " : " & ex.Message & vbCrLf
             End Try
             ' Lets the progress panel repaint during the loop. Other events on this form can also
             ' run before processing ends.
             System.Windows.Forms.Application.DoEvents()
         Next
-        MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Button1.Enabled = True
+        mccMonth.Enabled = True
+        ccmPeriod.Enabled = True
+        ccmYear.Enabled = True
+        If Failed <> "" Then
+            MessageBox.Show(Failed, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Else
+            MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
         xgp1.Visible = False
         xgp2.Visible = False
         ' Reloads the grid from the rows just written.
