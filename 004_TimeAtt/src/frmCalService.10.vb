@@ -16,6 +16,7 @@ Partial Public Class frmCalService
 
         CalABS = 0
         Dim Str As String
+        Dim Total As Double = 0
         Try
             ' Table T is cleared so GetDataset below refills it instead of adding to rows left
             ' from the previous employee. On the first call T may not exist yet, so any error here
@@ -40,23 +41,23 @@ Partial Public Class frmCalService
         da_Table.GetDataset(ds_Table, sqlStr, "T", False)
         If ds_Table.Tables("T").Rows.Count > 0 Then
 
-            ' CalABS is an Integer, so each addition is rounded on its own with banker's rounding.
-            ' For example, Abs 2 and LD 1.5 give 3.5, which rounds to 4. Adding CL 0.5 then gives
-            ' 4.5, which rounds to 4.
+            ' The components are added as Double, and only the total is rounded to the Integer
+            ' result with banker's rounding. For example, Abs 2, LD 1.5 and CL 0.5 give 4.
             If ckabs = True Then
                 ' Appending "" turns a DBNull SUM into an empty string, so Val returns 0 instead
                 ' of failing.
-                CalABS = Val(ds_Table.Tables("T").Rows(0)("Abs") & "")
+                Total = Val(ds_Table.Tables("T").Rows(0)("Abs") & "")
             End If
             If ckleave = True Then
-                CalABS = CalABS + Val(ds_Table.Tables("T").Rows(0)("LD") & "")
+                Total = Total + Val(ds_Table.Tables("T").Rows(0)("LD") & "")
             End If
             If ckLate = True Then
-                CalABS = CalABS + Val(ds_Table.Tables("T").Rows(0)("CL") & "")
+                Total = Total + Val(ds_Table.Tables("T").Rows(0)("CL") & "")
             End If
             If ckBeforce = True Then
-                CalABS = CalABS + Val(ds_Table.Tables("T").Rows(0)("CB") & "")
+                Total = Total + Val(ds_Table.Tables("T").Rows(0)("CB") & "")
             End If
+            CalABS = Total
             L(1) = Val(ds_Table.Tables("T").Rows(0)("Abs") & "")
             L(2) = Val(ds_Table.Tables("T").Rows(0)("LD") & "")
             L(3) = Val(ds_Table.Tables("T").Rows(0)("CL") & "")
@@ -83,9 +84,9 @@ Partial Public Class frmCalService
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            ' On any error the insert is rolled back and the error is not shown, so the caller
-            ' cannot tell that no row was written.
+            ' On any error the insert is rolled back and the error is passed on to the caller.
             cExecute.Rollback()
+            Throw
         End Try
 
 
@@ -124,6 +125,7 @@ Partial Public Class frmCalService
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
 
     End Sub
@@ -185,6 +187,7 @@ Partial Public Class frmCalService
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
 
     End Sub
@@ -415,9 +418,10 @@ Partial Public Class frmCalService
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim frm As New FrmSetServeice
+        Using frm As New FrmSetServeice
 
-        frm.ShowDialog()
+            frm.ShowDialog()
+        End Using
 
     End Sub
 
