@@ -90,10 +90,14 @@ Partial Public Class frmCalService
             da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
             If ds_Table.Tables("Resign").Rows.Count > 0 Then
                 ' The resign day is not counted. E.g. period from the 1st with a resign date of
-                ' the 11th gives 10 days. If the joining branch also applied, this prorates the
-                ' already reduced amount.
-                CalDD = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
-                sumMoney_P = Format(sumMoney_P / 30 * CalDD, "##.00")
+                ' the 11th gives 10 days. If the joining branch also applied, days are counted
+                ' from the start date and the full monthly amount is prorated.
+                If Tcak <> "" Then
+                    CalDD = DateDiff(DateInterval.Day, rec("StartDate").date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                Else
+                    CalDD = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                End If
+                sumMoney_P = Format(Val(rec("Money_Service") & " ") / 30 * CalDD, "##.00")
                 Tcak = "ออกระหว่างงวด"
             End If
 
