@@ -220,6 +220,8 @@ Partial Public Class frmCalService
             ' deduction.
             Abs_ = 0
             L_ = 0
+            L(3) = 0
+            L(4) = 0
             If ds_Table.Tables("T").Rows.Count > 0 Then
                 L(1) = Val(ds_Table.Tables("T").Rows(0)("Abs") & "")
                 L(2) = Val(ds_Table.Tables("T").Rows(0)("LD") & "")
