@@ -127,8 +127,8 @@ Partial Public Class frmCalService
                 If dt.Rows.Count > 0 Then
                     ' Leaving mid-period counts days from the period start up to the day before
                     ' the resign date. A period starting on the 1st with a resign date on the 20th
-                    ' gives 19. This count replaces any joining adjustment made above.
-                    DayLate = CDate(dt.Rows(0).Item("Resigndate")).Subtract(CalendarCombo1.Value.Date).Days
+                    ' gives 19. Any joining adjustment made above is kept as the first counted day.
+                    DayLate = DayLate - (CalendarCombo2.Value.Date.Subtract(CDate(dt.Rows(0).Item("Resigndate"))).Days + 1)
                     note2 = note2 & ("ออกระหว่างงวด")
                 End If
             Catch ex As Exception
@@ -215,7 +215,7 @@ Partial Public Class frmCalService
                 End If
 
 
-                If ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("ckabs1") = True Then
+                If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count > 0 AndAlso ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("ckabs1") = True Then
                     DayL = Val((ds_Table.Tables("T").Rows(0).Item("Abs") & ""))
                     If row_data.Item("TypeProcessSalary") = "M" Then
                         If DayL > 0 Then
@@ -269,10 +269,10 @@ Partial Public Class frmCalService
         Dim Percent As Double
 
         Percent = Val(TextBox1.Text)
-        If Percent > 0 Then
+        If Percent > 0 AndAlso H > 0 Then
             ' Turns the pool in TextBox1 into an amount per weighted hour. A pool of 10000 over
-            ' 2000 weighted hours gives 5. A blank or non-positive pool sets the rate to zero, so
-            ' every share becomes zero.
+            ' 2000 weighted hours gives 5. A blank or non-positive pool, or no weighted hours,
+            ' sets the rate to zero, so every share becomes zero.
             H = Percent / H
 
         Else
@@ -284,8 +284,8 @@ Partial Public Class frmCalService
         cExecute = New connExecute("")
         cmdsqlStr = "INSERT INTO TMP_Service(PersonID,Y_Service,M_Service,Money_Service,DayABS,LeaveD,Late,Beforce,DedecPerCen,DedecPer1,DedecPer2,Note2,ckpaymoneyFull) " & _
         " VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?)"
-        ' One transaction covers every insert. Any failure rolls back all rows, yet Save_M and the
-        ' completion message still run.
+        ' One transaction covers every insert. Any failure rolls back all rows, shows the error
+        ' and skips Save_M and the completion message.
         cExecute.BeginTransaction()
         cExecute.sqlStr = cmdsqlStr
 
@@ -324,6 +324,8 @@ Partial Public Class frmCalService
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Save_M(ds_Table.Tables("TAM_SETService").Rows.Count, 0)
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
