@@ -170,8 +170,9 @@ Partial Public Class frmCalService
 
             ws = 0
             If ckprorate = True Then
-                If rowP("StartDate").date > CalendarCombo2.Value.Date Then
+                If Trim("" & rowP("StartDate")) <> "" AndAlso rowP("StartDate").date > CalendarCombo2.Value.Date Then
                     Save_Data(rowP("PersonID"), 0, "", "", "", "")
+                    Continue For
                 Else
                     If Trim("" & rowP("StartDate")) <> "" Then
                         If rowP("StartDate").date > CalendarCombo1.Value.Date And rowP("StartDate").date <= CalendarCombo2.Value.Date Then
@@ -201,10 +202,13 @@ Partial Public Class frmCalService
                              "    and Resigndate <= '" & M_Num.ConvertDate(CalendarCombo2.Value.Date) & "'   )  "
                     da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                     If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                        ' Counts from period start up to the resign date, not inclusive: a
+                        ' Counts from period start, or from the start date if the employee was
+                        ' hired in this period, up to the resign date, not inclusive: a
                         ' resignation on the 11th gives 10. The division uses the current days,
                         ' which is already startDays if the employee was hired in this period.
-                        Dim resignDays As Integer = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                        Dim resignFrom As Date = CalendarCombo1.Value.Date
+                        If Trim("" & rowP("StartDate")) <> "" AndAlso rowP("StartDate").date > resignFrom Then resignFrom = rowP("StartDate").date
+                        Dim resignDays As Integer = DateDiff(DateInterval.Day, resignFrom, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
                         bath1 = bath1 / days * resignDays
                         ws += dm1 - bath1
                         Notes = Notes & "ออกงานในรอบ " & Format(ds_Table.Tables("Resign").Rows(0)("Resigndate"), "dd/MM/yy") & " = " & resignDays & " วัน"
@@ -477,7 +481,7 @@ Partial Public Class frmCalService
         Next
 
         Dim D As Double
-        ' Errors in this block are caught silently, so the completion message appears either way.
+        ' An error in this block is shown instead of the completion message.
         Try
             D = 0
             Try
@@ -540,13 +544,15 @@ Partial Public Class frmCalService
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    Throw
                 End Try
 
 
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         MessageBox.Show(TMsg.เสร็จเรียบร้อย)
