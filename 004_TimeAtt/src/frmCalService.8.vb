@@ -21,14 +21,14 @@ Partial Public Class frmCalService
         End Try
         sqlStr = "Select * from TAP_Config_servicLeave Where id_Company=" & LoginTime.ID_Company
         da_Table.GetDataset(ds_Table, sqlStr, "TAP_Config_servicLeave", False)
-        A = ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig") & ""
-        ' The trailing ",,," makes Split return at least four items, so indexes 0 to 2 exist even
-        ' when the column is empty. Empty parts give Val 0, and a 0-to-0 band never matches.
-        B = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig1") & ",,,", ",")
-        c = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig2") & ",,,", ",")
-        d = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig3") & ",,,", ",")
-        e = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig4") & ",,,", ",")
         If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count > 0 Then
+            A = ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig") & ""
+            ' The trailing ",,," makes Split return at least four items, so indexes 0 to 2 exist even
+            ' when the column is empty. Empty parts give Val 0, and a 0-to-0 band never matches.
+            B = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig1") & ",,,", ",")
+            c = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig2") & ",,,", ",")
+            d = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig3") & ",,,", ",")
+            e = Split(ds_Table.Tables("TAP_Config_servicLeave").Rows(0).Item("BHConfig4") & ",,,", ",")
             For I = 1 To 20
                 ' Columns L1 to L20 go into LCk_castle(1) to LCk_castle(20), so the array needs an
                 ' upper bound of at least 20.
@@ -93,6 +93,8 @@ Partial Public Class frmCalService
             J("Tmp1") = CalWork_Castle(J("PersonID"), J("TypeProcessSalary"))
             J("Tmp2") = CalABS_Castle(J("PersonID"), J("TypeProcessSalary"))
             J("Tmp3") = CalLA_Castle(J("PersonID"), J("TypeProcessSalary"))
+            J("Tmp5") = 0
+            J("Tmp6") = 0
             If A <> "" Then
                 Tlate = 0
                 Try
@@ -127,8 +129,8 @@ Partial Public Class frmCalService
 
         M = Val(TextBox1.Text)
         ' This is the rate per day. Example: pool 30000 over 300 total days gives 100 per day. If
-        ' no days are worked, Double division gives Infinity or NaN instead of an error.
-        Ck1 = 0.0 : Ck1 = M / Wk    ' หาเงินต่อวัน
+        ' no days are worked, the rate stays 0.
+        Ck1 = 0.0 : If Wk <> 0 Then Ck1 = M / Wk    ' หาเงินต่อวัน
         Wk = 0.0 : M = 0.0
 
         For Each J In ds_Table.Tables("TAM_SETService").Rows
@@ -186,8 +188,8 @@ Partial Public Class frmCalService
     End Sub
 
     ''' <summary>
-    ''' Each row is written in its own transaction. A failure rolls back only that row, shows no
-    ''' message, and the loop carries on.
+    ''' Each row is written in its own transaction. A failure rolls back only that row and is
+    ''' raised again to the caller.
     ''' </summary>
     Sub Save_DataCastle(ByVal PersonID As Double, ByVal M As Double, ByVal ABS As String, ByVal L As String, ByVal TLate As String, ByVal TBeforce As String, ByVal M1 As String, ByVal M2 As String, ByVal DedecPerCen As String, ByVal DedecPer3 As String, ByVal Agework As String)
 
@@ -205,6 +207,7 @@ Partial Public Class frmCalService
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
     End Sub
 
