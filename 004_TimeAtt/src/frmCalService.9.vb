@@ -82,7 +82,7 @@ Partial Public Class frmCalService
 
             ' Anyone starting on or after the period end is saved with a zero share and no times,
             ' and the rest of the loop is skipped.
-            If Rs("StartDate").date >= CalendarCombo2.Value.Date Then
+            If Trim(Rs("StartDate") & "") <> "" AndAlso Rs("StartDate").date >= CalendarCombo2.Value.Date Then
                 Save_Data(Rs("PersonID"), 0, "", "", "", "")
                 GoTo L_1
             ElseIf Trim(Rs("StartDate") & "") <> "" AndAlso (ckprorate And (Rs("StartDate").date > CalendarCombo1.Value.Date And Rs("StartDate").date <= CalendarCombo2.Value.Date)) Then
@@ -111,10 +111,12 @@ Partial Public Class frmCalService
                 If ds_Table.Tables("Resign").Rows.Count > 0 Then
                     ' Only the first resignation row in the period is used. The count excludes the
                     ' resignation date itself: a period from the 1st with a resignation on the
-                    ' 16th gives 15 days. This runs after start-date proration, so both reductions
-                    ' multiply.
-                    s2 = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CDate(ds_Table.Tables("Resign").Rows(0)("Resigndate")))
-                    BaseOverTime = BaseOverTime / Val(TextBox3.Text) * s2
+                    ' 16th gives 15 days. When start-date proration applies, the count runs from the
+                    ' start date instead and replaces that proration.
+                    Dim dFrom As Date = CalendarCombo1.Value.Date
+                    If Trim(Rs("StartDate") & "") <> "" AndAlso (ckprorate And Rs("StartDate").date > dFrom) Then dFrom = Rs("StartDate").date
+                    s2 = DateDiff(DateInterval.Day, dFrom, CDate(ds_Table.Tables("Resign").Rows(0)("Resigndate")))
+                    BaseOverTime = BaseOverTime2 / Val(TextBox3.Text) * s2
                 End If
 
             End If
