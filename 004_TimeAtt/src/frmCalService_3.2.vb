@@ -67,6 +67,9 @@ Partial Public Class frmCalService_3
 
                         End If
                         grd_Detail.Tables(0).Columns("D" & idx).Caption = Format(dtDate, "dd/MMM/yyyy")
+                        ' Days 29 to 31 are shown again when the month has them. The other days
+                        ' keep the visibility the user chose for them.
+                        If idx > 28 Then grd_Detail.Tables(0).Columns("D" & idx).Visible = True
                     Catch ex As Exception
 
                         grd_Detail.Tables(0).Columns.Add("D" & idx)
@@ -85,6 +88,7 @@ Partial Public Class frmCalService_3
                         ' "B", "(" and ")" are not date specifiers and print as themselves, so day
                         ' 5 gets the caption "B(05)".
                         grd_Detail.Tables(0).Columns("B" & idx).Caption = Format(dtDate, "B(dd)")
+                        If idx > 28 Then grd_Detail.Tables(0).Columns("B" & idx).Visible = True
                     Catch ex As Exception
 
                         grd_Detail.Tables(0).Columns.Add("B" & idx)
@@ -108,6 +112,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grd_Detail.Tables(0).Columns("D" & idx).Caption = Format(dtDate, "dd/MMM/yyyy")
+                        grd_Detail.Tables(0).Columns("D" & idx).Visible = False
                     Catch ex1 As Exception
 
                         grd_Detail.Tables(0).Columns.Add("D" & idx)
@@ -124,6 +129,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grd_Detail.Tables(0).Columns("B" & idx).Caption = Format(dtDate, "B(dd)")
+                        grd_Detail.Tables(0).Columns("B" & idx).Visible = False
                     Catch ex1 As Exception
 
                         grd_Detail.Tables(0).Columns.Add("B" & idx)
@@ -221,6 +227,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grdBranch.Tables(0).Columns("D" & idx).Caption = Format(dtDate, "dd/MMM/yyyy")
+                        grdBranch.Tables(0).Columns("D" & idx).Visible = True
                     Catch ex As Exception
 
                         grdBranch.Tables(0).Columns.Add("D" & idx)
@@ -240,6 +247,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grdBranch.Tables(0).Columns("B" & idx).Caption = Format(dtDate, "B(dd)")
+                        grdBranch.Tables(0).Columns("B" & idx).Visible = True
                     Catch ex As Exception
 
                         grdBranch.Tables(0).Columns.Add("B" & idx)
@@ -259,6 +267,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grdBranch.Tables(0).Columns("D" & idx).Caption = Format(dtDate, "dd/MMM/yyyy")
+                        grdBranch.Tables(0).Columns("D" & idx).Visible = False
                     Catch ex1 As Exception
 
                         grdBranch.Tables(0).Columns.Add("D" & idx)
@@ -276,6 +285,7 @@ Partial Public Class frmCalService_3
 
                         End If
                         grdBranch.Tables(0).Columns("B" & idx).Caption = Format(dtDate, "B(dd)")
+                        grdBranch.Tables(0).Columns("B" & idx).Visible = False
                     Catch ex1 As Exception
 
                         grdBranch.Tables(0).Columns.Add("B" & idx)
@@ -327,6 +337,7 @@ Partial Public Class frmCalService_3
         ' Loads the query result into ds_Table under the name TAP_ConfigServiceBrilanix, which the
         ' loop below reads back by that name.
         da_Table.GetDataset(ds_Table, sqlStr, "TAP_ConfigServiceBrilanix", False)
+        ds_Table.Tables("ServiceBranch").Clear()
 
         For Each row As DataRow In ds_Table.Tables("TAP_ConfigServiceBrilanix").Rows
             ' Each config row becomes two ServiceBranch rows for the same branch: group 1 (small
@@ -356,8 +367,8 @@ Partial Public Class frmCalService_3
             rowTb("CompanyId") = 0
             ds_Table.Tables("ServiceBranch").Rows.Add(rowTb)
 
-            ' ServiceBranch is never cleared in this method, so each call appends another pair of
-            ' rows per branch on top of any already there.
+            ' ServiceBranch is cleared before this loop, so each call builds one pair of rows per
+            ' branch for the selected year and month.
             rowTb = ds_Table.Tables("ServiceBranch").NewRow
             rowTb("CMBID") = row("Cmb4ID")
             rowTb("CMBName") = row("Cmb4NameT")
