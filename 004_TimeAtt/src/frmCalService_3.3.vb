@@ -361,6 +361,7 @@ Partial Public Class frmCalService_3
         Else
             ' Stops a second calculation from starting while DoEvents runs inside Cal and Cal_sum.
             BtnShow.Enabled = False
+            Try
             CrateTable()
             grd_Detail.DataSource = Nothing
             grdBranch.DataSource = Nothing
@@ -389,7 +390,11 @@ Partial Public Class frmCalService_3
             ' Saving happens after all three calculations, so the stored rows include the B
             ' shares.
             Call SaveToDB()
-            BtnShow.Enabled = True
+            Finally
+                xgp1.Visible = False
+                xgp2.Visible = False
+                BtnShow.Enabled = True
+            End Try
             Load_person_Show()
 
             ' The log records only the year and month that were calculated.
