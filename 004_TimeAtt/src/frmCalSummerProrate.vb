@@ -75,10 +75,10 @@ Public Class frmCalSummerProrate
             Dim tsum As Double = ro("New_") * Mulity_
             ' Mulity_ is treated as minutes per day, since the remainder is split by 60. Example:
             ' New_ 2.5 with Mulity_ 480 gives tsum 1200, so 2 days, 240 left, 4 hours, 0 minutes.
-            ' The \ operator rounds a Double to a whole number before dividing.
-            ro("New_D") = tsum \ Mulity_
+            ' Whole days and hours are truncated, so any fraction stays in the minutes.
+            ro("New_D") = Math.Truncate(tsum / Mulity_)
             tsum = tsum Mod Mulity_
-            ro("New_H") = tsum \ 60
+            ro("New_H") = Math.Truncate(tsum / 60)
             ro("New_M") = tsum Mod 60
 
         Next
@@ -103,6 +103,7 @@ Public Class frmCalSummerProrate
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Dim dr As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export form gets a copy.
         dr.ds_.Tables.Add(ds_.Tables("tmp").Copy)
@@ -137,6 +138,7 @@ Public Class frmCalSummerProrate
     End Sub
     Public Sub MovData()
         Dim dw(2) As Long
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
         UpdateLogfile("โอนพักร้อน เพิ่มประจำเดือน", Old_DaTA, New_DaTA, "")
