@@ -123,6 +123,7 @@ Public Class frmCalSummerProrateObririo
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim f As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export gets a copy.
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         f.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         f.gdxExport = Me.GridEX1
         f.ShowDialog()
@@ -173,6 +174,7 @@ Public Class frmCalSummerProrateObririo
     Sub MovData()
         Dim Dr As DataRow
         Dim Counter() As Long = {0, 0, 0}
+        If ds_.Tables("tmp") Is Nothing OrElse ds_.Tables("tmp").Rows.Count = 0 Then Exit Sub
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
         UpdateLogfile("โอนพักร้อน เพิ่มประจำเดือน", Old_DaTA, New_DaTA, "")
