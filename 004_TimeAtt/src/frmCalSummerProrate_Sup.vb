@@ -125,6 +125,9 @@ Public Class frmCalSummerProrate_Sup
     Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         Dim FrmEx As New frmExportProcess
         ' The export gets a copy, so it cannot alter the bound grid data.
+        If ds_.Tables("tmp") Is Nothing Then
+            Exit Sub
+        End If
         FrmEx.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         FrmEx.gdxExport = GridEX1
         FrmEx.ShowDialog()
@@ -155,6 +158,7 @@ Public Class frmCalSummerProrate_Sup
         CkTran()
     End Sub
     Sub MovData()
+        Dim errMsg As String = ""
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
         ' The log entry is written before any row is transferred.
@@ -176,6 +180,7 @@ Public Class frmCalSummerProrate_Sup
 
                 Catch ex As Exception
                     cExecute.Rollback()
+                    errMsg &= dr("PersonCode").ToString & " : " & ex.Message & vbCrLf
                 End Try
             End If
             Application.DoEvents()
@@ -194,8 +199,13 @@ Public Class frmCalSummerProrate_Sup
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            errMsg &= ex.Message & vbCrLf
         End Try
-        MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If errMsg <> "" Then
+            MessageBox.Show(errMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
 
