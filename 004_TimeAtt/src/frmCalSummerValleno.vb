@@ -563,7 +563,7 @@ Public Class frmCalSummerValleno
                         Ending_date = StDateLast.AddDays(-1)
                     Case 2
                         str1 = StDateLast
-                        Ending_date = StDateLast.AddDays(14)
+                        Ending_date = StDateLast.AddDays(13)
 
                     Case 3
                         str1 = New DateTime(StDateLast.Year, 1, 15)
@@ -1101,7 +1101,7 @@ Public Class frmCalSummerValleno
                         Case 1
                             dfiStr = dfiStr.AddDays(-1)
                         Case 2
-                            dfiStr = dfiStr.AddDays(14)
+                            dfiStr = dfiStr.AddDays(13)
 
                         Case 3
                             dfiStr = New DateTime(dfiStr.Year, 2, 14)
@@ -1273,6 +1273,7 @@ Public Class frmCalSummerValleno
         If Result > 0 Then
 
             Try
+                Dim dr As DataRow = da.GetDataTable("Select * FROM PNT_Person Where PersonID = @id", "Emp", {New System.Data.SqlClient.SqlParameter("@id", CDec(tmpID))}).Rows(0)
                 Select Case Result
                     Case 1
                         ID_class = dr("Cmb1ID")
@@ -1353,6 +1354,7 @@ Public Class frmCalSummerValleno
             Dim AllDayDiscontinued As Double = 0
             Dim Tmp_Value() As String
 
+            Try
             If ds.Tables("SummerClass").Rows.Count > 0 Then
 
                 Dim jjj As Integer = 1
@@ -1374,6 +1376,8 @@ Public Class frmCalSummerValleno
                 Loop Until jjj = 13
 
             End If
+            Catch ex As Exception
+            End Try
         End If
         CalSummer_Next = Val(Value_Sum & "")
 
