@@ -144,6 +144,7 @@ Public Class frmCalSummerYer
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Dim FC As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so a copy is handed to the export form.
         FC.ds_.Tables.Add(ds_.Tables("tmp").Copy)
@@ -196,6 +197,9 @@ Public Class frmCalSummerYer
 
     Sub MovData()
         Dim Tmp_SP(2) As Long
+        Dim Err_ As String = ""
+
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
 
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
@@ -203,6 +207,7 @@ Public Class frmCalSummerYer
         UpdateLogfile("โอนพักร้อน เพิ่มประจำเดือน", Old_DaTA, New_DaTA, "")
 
         For Each dr As DataRow In ds_.Tables("tmp").Rows
+            If IsDBNull(dr("New_")) Then Continue For
             Try
 
                 ' Each person gets its own transaction. A failed update is rolled back and the
@@ -221,9 +226,15 @@ Public Class frmCalSummerYer
 
             Catch ex As Exception
                 cExecute.Rollback()
+                Err_ = ex.Message
             End Try
             Application.DoEvents()
         Next
+
+        If Err_ <> "" Then
+            MessageBox.Show(Err_, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         Try
             cExecute = New connExecute("")
@@ -241,6 +252,8 @@ Public Class frmCalSummerYer
 
         Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
         End Try
 
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
