@@ -194,6 +194,7 @@ Public Class frmCalSummerYerStar
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim xExport As New frmExportProcess
 
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         ' A copy is passed because a DataTable can belong to only one DataSet.
         xExport.ds_.Tables.Add(ds_.Tables("tmp").Copy())
         xExport.gdxExport = GridEX1
@@ -249,6 +250,7 @@ Public Class frmCalSummerYerStar
     ''' </summary>
     Sub MovData()
         Dim ValueLen(2) As Long '0 -> Total , 1-> Loop , 2 -> Old 
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         ' The log entry is stamped with the current year and month, but the detail and marker rows
         ' use the month chosen in ccbDate.
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
@@ -301,6 +303,8 @@ Public Class frmCalSummerYerStar
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
