@@ -421,7 +421,12 @@ Public Class frmCal_DiligenCen
 
         ' Cal reads the rates straight from the text boxes. They are saved to tmp_ComfigGalravan only
         ' afterwards, and that save also runs when Cal exits early.
-        Cal()
+        Me.Enabled = False
+        Try
+            Cal()
+        Finally
+            Me.Enabled = True
+        End Try
 
         Try
             cExecute = New connExecute("")
@@ -531,10 +536,11 @@ Public Class frmCal_DiligenCen
         cExecute = New connExecute("")
 
         Try
-            ' Removes every stored result for this company, year, month and period before the rows
-            ' are rebuilt, so a rerun does not add duplicates. The employee-scope filter is not
-            ' part of this delete.
+            ' Removes the stored results for this company, year, month and period before the rows
+            ' are rebuilt, so a rerun does not add duplicates. The employee-scope filter limits
+            ' this delete to the people in scope.
             cmdsqlStr = "Delete  tmp_WorkDiligentYear  Where ID_Company=" & LoginTime.ID_Company & " and    P=" & Val(ccmPeriod.Text & "") & " and   Y=" & ccmYear.Value.Year & " and M =" & mccMonth.Value & "  "
+            If (wh_Else & "") <> "" Then cmdsqlStr = cmdsqlStr & " and PersonID in (Select PNT_Person.PersonID From PNT_Person Where 1=1 " & wh_Else & ") "
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
