@@ -131,6 +131,7 @@ Public Class frmCal_FoodBrilanix
                 Catch ex As Exception
                     cExecute.Rollback()
                     MsgBox("error:" & ex.Message)
+                    Exit Sub
                 End Try
                 MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Case 5
@@ -153,7 +154,16 @@ Public Class frmCal_FoodBrilanix
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Call Cal_1()
+        xgp1.Visible = False
+        xgp2.Visible = False
     End Sub
+
+    Private Function SnListHas(ByVal snList As String, ByVal name As String) As Boolean
+        For Each s As String In snList.Split(","c)
+            If s.Trim() = name.Trim() Then Return True
+        Next
+        Return False
+    End Function
     ''' <summary>
     ''' Turns raw canteen scans between the two dates into Tmp_CalFood: one row per person, canteen,
     ''' period and day. It then builds Tmp_CalFood_Total with counts, prices, guarantee top-ups and
@@ -331,10 +341,10 @@ Public Class frmCal_FoodBrilanix
             ' both for the window test and for the stored Time_.
             Dim timein As String = TimeInout.ToString("HH:mm")
             If nameMachine = "" Then Continue For
-            ' Contains tests the whole comma-separated SN text as one string. A machine name that
-            ' is part of a longer listed name also matches. A name in both lists is always counted
-            ' at code 1, because this test comes first.
-            If snTam8.Contains(nameMachine) Then
+            ' Each comma-separated SN entry of code 1 is compared whole, ignoring surrounding
+            ' spaces. A name in both lists is always counted at code 1, because this test comes
+            ' first.
+            If SnListHas(snTam8, nameMachine) Then
                 Times = 1
                 ' Times are compared as "HH:mm" strings. This orders correctly only because both
                 ' sides are zero-padded 24-hour times, so the config windows must use the same
@@ -647,6 +657,7 @@ Public Class frmCal_FoodBrilanix
             ' 3 in both periods. A row that already exists with the same ID and name is rejected
             ' by the key and dropped. Real counts are never overwritten; only missing lines are
             ' filled with zeros.
+            dv.RowFilter = ""
             Dim dtDateList As DataTable = dv.ToTable(True, "date_")
             Dim co As Integer
             For Each Dr1 As DataRow In dtDateList.Rows
