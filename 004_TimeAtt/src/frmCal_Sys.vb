@@ -161,6 +161,7 @@ Public Class frmCal_Sys
         Dim CmtCal As String = CMBjob4.SelectedItem
         Dim tmpNum(), Num2 As Integer
         Dim tmpJobTo(), tmpBahtUnit() As Double
+        If Not IsNumeric(txtNum.Text) Then Exit Sub
 
         If txtNum.Text <> "" And ccmYear.Text <> "" And mccMonth.Text <> "" And ccmPeriod.Text <> "" And _
           mcc_job.Text <> "" And mcc_job1.Text <> "" And txt_Unit_Job.Text <> "" And txt_Unit_Job.Text <> "" And CMBjob4.Text <> "" Then
@@ -227,7 +228,7 @@ Public Class frmCal_Sys
                             ReDim tmpJobTo(jj), tmpBahtUnit(jj)
                             Dim CalSum As Double
                             Dim sto, st1, i, j As Integer
-                            Dim Sumsq As Integer
+                            Dim Sumsq As Double
                             sto = 1 : st1 = 0 : i = 1 : j = 1
                             For Each dr As DataRow In ds_Table.Tables("LoadTAM_SetingCal").Rows
 
@@ -302,15 +303,20 @@ Public Class frmCal_Sys
             If ds_Table.Tables("chkData").Rows.Count = 1 Then
                 If ds_Table.Tables("LoadData").Rows.Count > 0 Then
                     cExecute = New connExecute("")
-                    cExecute.BeginTransaction()
-                    cmdsqlStr = "Delete From TAP_Cal_Sys  Where SysId =" & gexTime.GetValue("SysId")
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
-                    cExecute.ExecuteNonQuery()
-                    cExecute.Commit()
-                    cExecute = Nothing
-                    MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Try
+                        cExecute.BeginTransaction()
+                        cmdsqlStr = "Delete From TAP_Cal_Sys  Where SysId =" & gexTime.GetValue("SysId")
+                        cExecute.sqlStr = cmdsqlStr
+                        cExecute.cmdConnection()
+                        cExecute.Transaction()
+                        cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
+                        cExecute = Nothing
+                        MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Catch ex As Exception
+                        cExecute.Rollback()
+                        MessageBox.Show(ex.Message)
+                    End Try
                 End If
                 mcc_job.Text = "" : LoadData()
                 mcc_job1.Text = "" : txt_Unit_Job.Text = "" : CMBjob4.Text = ""
