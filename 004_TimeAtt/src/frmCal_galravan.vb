@@ -270,9 +270,9 @@ Public Class frmCal_galravan
                 End If
                 '*********************** Save
             Case 4
-                ' Only edit mode saves anything. The completion message appears in every mode.
+                ' Only edit mode saves anything. The completion message appears unless that save fails.
                 If CkAED = "E" Then
-                    Data_SaveEdit()
+                    If Data_SaveEdit() = False Then Exit Sub
                     ckEdit = False
                 End If
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -405,7 +405,12 @@ Public Class frmCal_galravan
         xgp2.Visible = True
         Me.Refresh()
 
-        Cal()
+        Me.Enabled = False
+        Try
+            Cal()
+        Finally
+            Me.Enabled = True
+        End Try
 
         ' The grid is reloaded so it shows the rows Cal just wrote.
         Load_DataOption()
@@ -592,8 +597,8 @@ Public Class frmCal_galravan
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
             cExecute = Nothing
-            ' This lets the progress bar repaint between people. Other form events can also run at
-            ' this point.
+            ' This lets the progress bar repaint between people. The form is disabled while Cal
+            ' runs, so no click or edit reaches it at this point.
             Application.DoEvents()
         Next dr
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -699,6 +704,7 @@ Public Class frmCal_galravan
         Dim ef As New frmExportProcess
         ' A copy is added because a DataTable can belong to only one DataSet. Tmp_WorkLoss must
         ' already be loaded by Load_DataOption.
+        If ds_Table.Tables("Tmp_WorkLoss") Is Nothing Then Exit Sub
         ef.ds_.Tables.Add(ds_Table.Tables("Tmp_WorkLoss").Copy)
         ef.gdxExport = gexPerson
         ckTE()
