@@ -290,14 +290,16 @@ Public Class frmCamera
             ' Each input line has the form PersonCode,days. Every line gets its own transaction,
             ' which is committed at NextRow even when the line is skipped. This way no transaction
             ' stays open.
+            Try
             Do While ingrealine.Peek > -1
                 'SQL เพื่อกัน Tranjection ค้าง
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 Dim value As String
                 value = ingrealine.ReadLine
-                ' A line without a comma leaves no days field. Val turns non-numeric days into 0.
+                ' A line without a comma leaves no days field and is skipped. Val turns non-numeric days into 0.
                 strDataLine = Split(value, ",")
+                If UBound(strDataLine) < 1 Then GoTo NextRow
 
                 Try
                     dsTest.Tables("ID").Clear()
@@ -368,10 +370,15 @@ Public Class frmCamera
 NextRow:
                 cExecute.Commit()
             Loop
+            Catch
+                cExecute.Rollback()
+                Throw
+            Finally
             indexLine.Close()
             indexFile.Close()
             ingrealine.Close()
             ingreaFile.Close()
+            End Try
             MsgBox(TMsg.เสร็จเรียบร้อย)
         End If
         ' Runs even when the dialog is cancelled, so the grid is refreshed either way.
@@ -380,6 +387,7 @@ NextRow:
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim dr_Row As DataRow
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         ' Only the in-memory Person table changes here. Nothing reaches the database until Button2
         ' saves it. Rows with a blank grade keep whatever Money they already had.
         For Each dr_Row In ds_Table.Tables("Person").Rows
