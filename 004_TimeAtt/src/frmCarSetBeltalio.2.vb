@@ -18,6 +18,8 @@ Imports TimeAtt.ClsMain.ULPunishment
 Partial Public Class frmcarsetBeltalio
     Inherits System.Windows.Forms.Form
 
+    Private saveTotalFailed As Boolean
+
 
     Public Sub LoadLang()
 
@@ -115,9 +117,10 @@ Partial Public Class frmcarsetBeltalio
         ' bus grid above excludes Bus_NO 'H'.
         If ds.Tables("H").Rows.Count > 0 Then
             Dim h2 As Object
+            Dim hEnd As Boolean = False
             ' Both columns for each index are dropped first and then rebuilt, so captions from a
-            ' previously shown date are replaced. The loop stops at the first index whose T value
-            ' is empty or null, and the columns for that index have already been dropped by then.
+            ' previously shown date are replaced. Rebuilding stops at the first index whose T value
+            ' is empty or null, and columns from that index on are only dropped.
             For h = 1 To 50
 
                 Try
@@ -137,8 +140,8 @@ Partial Public Class frmcarsetBeltalio
 
 
                 ' Appending "" turns a DBNull into an empty string, so a null caption ends the
-                ' loop the same way an empty one does.
-                If (ds.Tables("H").Rows(0).Item("T" & h) & "" <> "") Then
+                ' rebuilding the same way an empty one does.
+                If Not hEnd AndAlso (ds.Tables("H").Rows(0).Item("T" & h) & "" <> "") Then
                     ' Item throws when the column is missing, and the Catch is what adds it.
                     ' Because the column was just removed, this add path is the one taken.
                     Try
@@ -163,7 +166,7 @@ Partial Public Class frmcarsetBeltalio
                     End Try
 
                 Else
-                    Exit For
+                    hEnd = True
                 End If
 
             Next
@@ -279,9 +282,13 @@ Partial Public Class frmcarsetBeltalio
                 Catch ex As Exception
                     cExecute.Rollback()
                     MsgBox("error:" & ex.Message)
+                    CkButton_save()
+                    Exit Sub
                 End Try
                 saveTotal()
-                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If Not saveTotalFailed Then
+                    MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
                 CkButton_save()
             Case 5
             Case 6
@@ -299,6 +306,7 @@ Partial Public Class frmcarsetBeltalio
     End Sub
     Sub saveTotal()
         Dim R As DataRow
+        saveTotalFailed = False
         ' UpdateData pushes any cell still being edited into the DataSet, so the loop reads the
         ' value the user typed.
         grdBus.UpdateData()
@@ -318,13 +326,17 @@ Partial Public Class frmcarsetBeltalio
                                          "   Where IDcompany = " & R("IDCompany") & _
                                          " and    Date_='" & ConvertDate(R("Date_")) & _
                                          "'  and  Bus_NO ='" & Replace(R("Bus_NO") & "", "'", "''") & "' "
+                cExecute.BeginTransaction()
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
+                cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
 
             Catch ex As Exception
                 cExecute.Rollback()
-
+                saveTotalFailed = True
+                MsgBox("error:" & ex.Message)
             End Try
 
         Next
