@@ -161,14 +161,19 @@ Public Class frmChangeTimeInout
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Only the typed code is checked here; the row is saved under IDEmp, which holds whatever
-        ' the last lookup set.
+        ' The typed code is looked up again here, so the row is saved under the person it names.
         If txtEmp.Text = "" Then
             MessageBox.Show("กรุณาใส่รหัสพนักงาน", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
 
             If Me.ccbDate.Text = "" Then
                 MessageBox.Show("กรุณาวันที่", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+
+            Load_Emp(txtEmp.Text)
+            If IDEmp = 0 Then
+                MessageBox.Show("กรุณาใส่รหัสพนักงาน", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
 
@@ -247,7 +252,8 @@ Public Class frmChangeTimeInout
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-
+            cExecute.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
         LoadTAP_ObmevikTime()
     End Sub
