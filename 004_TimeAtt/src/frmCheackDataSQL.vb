@@ -21,7 +21,7 @@ Public Class frmCheackDataSQL
         If adoConn = 1 Then
             sqlStr = "select name from sysobjects where xtype='u' order by name"
         Else
-            sqlStr = "select table_name from systable "
+            sqlStr = "select table_name as name from systable "
         End If
         da_Table.GetDataset(ds_Table, sqlStr, "Table", False)
 
@@ -99,6 +99,7 @@ Public Class frmCheackDataSQL
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If ds_.Tables("T") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
         ' A copy is needed because a DataTable can belong to only one DataSet, and adding the
         ' original would throw.
