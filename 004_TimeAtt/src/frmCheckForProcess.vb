@@ -117,7 +117,7 @@ Public Class frmCheckForProcess
                         tmpAbs &= "," & Format(dr_("WorkDay"), "dd-MMM-yy")
                     Next
                 Catch ex As Exception
-
+                    tmp &= " ไม่สามารถตรวจสอบ การขาดงานได้ " & sqlStr
                 End Try
                 If tmpAbs <> "" Then
                     tmp &= " // ตรวจสอบ การขาดงาน  " & tmpAbs
@@ -308,6 +308,7 @@ SS1:
                             tmpx &= Format(dr_("WorkDay"), "dd-MMM-yy")
                         Next
                     Catch ex As Exception
+                        tmp &= " ไม่สามารถตรวจสอบ การซ้ำของข้อมูลได้ " & sqlStr
                     End Try
 
                     If drEmp("TypeProcessSalary") & "" = "M" Then
@@ -341,6 +342,7 @@ SS1:
                             End If
                         Next
                     Catch ex As Exception
+                        tmp &= " ไม่สามารถตรวจสอบ การซ้ำของข้อมูลได้ " & sqlStr
                     End Try
                     If tmpx <> "" Then
                         tmp &= " มีการซ้ำของข้อมูล ให้ทำการตรวจสอบข้อมูล ของพนักงานดั้งกล่าวก่อนประมวผลวันทำงาน ในวันที่ ( " & tmpx & ")"
