@@ -54,7 +54,7 @@ Public Class frmCheckLoadFileF
     Private Sub gexStatus_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexStatus.SelectionChanged
         Try
             ' Any error here is ignored and the box keeps its previous text.
-            TextBox1.Text = gexStatus.GetValue("Memo_")
+            TextBox1.Text = Convert.ToString(gexStatus.GetValue("Memo_"))
         Catch ex As Exception
         End Try
     End Sub
