@@ -92,6 +92,7 @@ Public Class frmCheckNoTimeInTimeout
         myfrm.Old_DaTA_ = "Export Excel"
         myfrm.New_DaTA_ = Me.Name
         myfrm.ShowDialog()
+        myfrm.Dispose()
         ckTh()
     End Sub
 
