@@ -29,6 +29,7 @@ Public Class frmCheckPi
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim fp As frmExportProcess
 
+        If ds_Table.Tables("TAP_WorkPigeon") Is Nothing Then Exit Sub
         fp = New frmExportProcess
         ' Copy is needed because a DataTable can belong to only one DataSet, and this one stays
         ' bound to gexTime.
@@ -39,5 +40,6 @@ Public Class frmCheckPi
         fp.New_DaTA_ = Me.Name
 
         fp.ShowDialog()
+        fp.Dispose()
     End Sub
 End Class
