@@ -118,11 +118,11 @@ Public Class frmCkBrilanix
             sqlStr = "SELECT     PersonID    FROM" & _
                               " PNT_Person WHERE     (PersonCode = '" & Replace(personCode, "'", "''") & "') AND (ResignStatus = 1) "
             da_Navigation.GetDataset(ds_Navigation, sqlStr, "CkEmp", False)
-            cExecute = New connExecute("")
-            cExecute.BeginTransaction()
             ' Exactly one resigned record is required. More than one, or none, only shows a
             ' message.
             If ds_Navigation.Tables("CkEmp").Rows.Count = 1 Then
+                cExecute = New connExecute("")
+                cExecute.BeginTransaction()
                 Dim Personid As Double = CDbl(ds_Navigation.Tables("CkEmp").Rows(0)("PersonID"))
                 For Each lrTimeDay As DataRow In ds_Navigation.Tables("Ckday").Rows
                     cmdsqlStr = "Delete TAM_TimeDay Where  TAM_TimeDay.WorkDay ='" & M_Num.ConvertDate(CDate(lrTimeDay("WorkDay"))) & "' and Personid=" & Personid
