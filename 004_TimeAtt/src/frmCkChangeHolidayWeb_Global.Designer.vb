@@ -79,6 +79,7 @@ Partial Class frmCkChangeHolidayWeb_Global
         Me.gexTime.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.gexTime.ContextMenu = Me.ContextMenu2
         Me.gexTime.Cursor = System.Windows.Forms.Cursors.Default
         GridEXLayout1.LayoutString = resources.GetString("GridEXLayout1.LayoutString")
         Me.gexTime.DesignTimeLayout = GridEXLayout1
