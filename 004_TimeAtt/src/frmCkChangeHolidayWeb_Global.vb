@@ -248,6 +248,7 @@ Public Class frmCkChangeHolidayWeb_Global
         Catch ex As Exception
             cExecute.Rollback()
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้ & vbNewLine & ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         Me.Close()
