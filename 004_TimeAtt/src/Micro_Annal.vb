@@ -18,6 +18,7 @@ Public Class Micro_Annal
             sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
             da.GetDataset(ds, sqlStr, "SummerClass")
         Catch ex As Exception
+            Throw
         End Try
         Dim tmpA As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
@@ -46,7 +47,7 @@ Public Class Micro_Annal
             vS = Fix(caseB * 100) \ 100
             tmpA = (caseB * 100) Mod 100
 
-            If tmpA >= 0 And tmpA <= 49 Then
+            If tmpA >= 0 And tmpA < 50 Then
                 tmpB = vS
             Else
                 tmpB = vS + 0.5
