@@ -161,10 +161,10 @@ nextstep:
 
         Try
             Tempdoublehour = CLng(Fix(caseB * 100)) \ 100 'ตัดทศนิยม
-            ' Double Mod keeps part-cents, so 7.495 leaves 49.5, which is above 49 and gives 7.5.
+            ' Double Mod keeps part-cents, so 7.495 leaves 49.5, which is below 50 and gives 7.
             Remainder_Number = caseB * 100 Mod 100
 
-            If Remainder_Number >= 0 And Remainder_Number <= 49 Then
+            If Remainder_Number >= 0 And Remainder_Number < 50 Then
                 Sryhour = Tempdoublehour
             Else
                 Sryhour = Tempdoublehour + 0.5
