@@ -114,7 +114,7 @@ Public Class lorbetor_SummerSup
             b1 = CLng(Fix(caseB * 100)) \ 100
             b2 = caseB * 100 Mod 100
             ' Example: 7.30 gives 7, while 7.75 gives 7.5.
-            If b2 >= 0 And b2 <= 49 Then
+            If b2 >= 0 And b2 < 50 Then
                 Cut_0_49_0_50 = b1
             Else
                 Cut_0_49_0_50 = b1 + 0.5
