@@ -120,7 +120,7 @@ Public Class lorbetor_Summer
 			Dim SMSb As Double = caseB * 100 Mod 100
 			' The hundredths decide: 3.008 gives 3.5 and 3.6 gives 4. A whole number still gains
 			' 0.5.
-			If SMSb >= 0 And SMSb <= 49 Then
+			If SMSb >= 0 And SMSb < 50 Then
 				Cut_0_49_0_50 = SMS + 0.5
 			Else
 				Cut_0_49_0_50 = SMS + 1
