@@ -134,7 +134,7 @@ Module cal_SummerApex
             ' becomes 7.5 and 7.3 becomes 7.
             a = Fix(caseB * 100) \ 100
             b = caseB * 100 Mod 100
-            If b >= 0 And b <= 49 Then
+            If b >= 0 And b < 50 Then
                 Cut_0_49_0_50 = a
             Else
                 Cut_0_49_0_50 = a + 0.5
