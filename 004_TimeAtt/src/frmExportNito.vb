@@ -249,7 +249,7 @@ Public Class frmExportNito
 
             CaseC = (CLng(Fix(caseB * 100))) \ 100
             CaseZ = ((caseB * 100) Mod 100)
-            If (CaseZ >= 0 And CaseZ <= 49) Then
+            If (CaseZ >= 0 And CaseZ < 50) Then
                 CaseZC = CaseC
             Else
                 CaseZC = CaseC + 0.5
