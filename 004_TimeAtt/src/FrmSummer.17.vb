@@ -259,9 +259,9 @@ Partial Public Class FrmSummer
         Try
             caseA = CLng(Fix(caseB * 100)) \ 100
             caseD = caseB * 100 Mod 100
-            If caseD >= 0 And caseD <= 49 Then
+            If caseD >= 0 And caseD < 50 Then
                 Return caseA
-            ElseIf caseD >= 50 And caseD <= 59 Then
+            ElseIf caseD >= 50 And caseD < 60 Then
                 Return caseA + 0.5
             Else
                 Return caseA + 1
