@@ -219,7 +219,11 @@ Public Class TAM_Work2
 
                 For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx, "NV", dr("DS" & idx) & "")
+                Next
+                For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx + 31, "B", dr("ckh" & idx) & "")
+                Next
+                For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx + 62, "NV", dr("DB" & idx) & "")
                 Next
 
@@ -353,7 +357,11 @@ Public Class TAM_Work2
 
                 For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx, "NV", dr("DS" & idx) & "")
+                Next
+                For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx + 31, "B", dr("ckh" & idx) & "")
+                Next
+                For idx = 1 To 31
                     exe.sqlParameter_Value("@p" & idx + 62, "NV", dr("DB" & idx) & "")
                 Next
 
