@@ -94,6 +94,7 @@ Module M_CalSummerRallaFen
                         obj.GetDataset(dsATTStatus, sqlStr, "SummerClass", False)
 
                     Catch ex As Exception
+                        Throw
                     End Try
                     If dsATTStatus.Tables("SummerClass").Rows.Count > 0 Then
                         For i As Integer = 1 To 12
