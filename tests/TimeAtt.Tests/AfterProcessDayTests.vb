@@ -99,4 +99,43 @@ Public Class AfterProcessDayTests
             Next
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_shift_handed_over_from_the_days_grid_is_the_shift_of_the_giver_looked_up_by_code()
+        For i As Integer = 1 To 6
+            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
+        Next
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+        Dim a As Decimal = PutEmployee("AP03", "สมชาย")
+        Dim giver As Decimal = PutEmployee("AP04", "สมศรี")
+        PutEmployee("AP05", "สมหญิง")
+        ' the giver's plan for March 2024: A1 / A2 on the 4th
+        SqlServerFixture.Run("INSERT INTO TAM_Work (Work_Year, work_Month, PersonID, DS4, DB4) VALUES (2024, 3, " & giver & ", 'A1', 'A2')")
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 46
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            f = Days(db.Main, a, #3/4/2024#, #3/4/2024#)
+            Ui.WhileShown(Of TranferShift)(Sub() f.MenuItem32.PerformClick(),
+                Sub(t)
+                    t.DateS.Value = #3/4/2024#
+                    t.CalendarCombo1.Value = #3/4/2024#
+                    t.txtEmp.Text = "AP04"
+                    Ui.Raise(t.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    t.TextBox1.Text = "AP05"
+                    Ui.Raise(t.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    t.Button1.PerformClick()
+                End Sub)
+            Assert.Equal("A1 1", String.Join(",", SqlServerFixture.Table("SELECT Shift, OrderShift FROM TAP_TranferShift WHERE PersonID = " & giver).Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1))))
+        Finally
+            LoginTime.TypeProcess = keep
+            If f IsNot Nothing Then f.Close()
+            Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('AP03', 'AP04', 'AP05'))"
+            SqlServerFixture.Run("DELETE FROM TAP_TranferShift WHERE PersonID" & mine, "DELETE FROM TAM_Work WHERE PersonID" & mine,
+                                 "DELETE FROM PNT_Person WHERE PersonCode IN ('AP03', 'AP04', 'AP05')", "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
+            For i As Integer = 1 To 6
+                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
+            Next
+        End Try
+    End Sub
 End Class
