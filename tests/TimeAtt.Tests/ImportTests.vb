@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The small file imports, each opened from the screen the main menu opens for its customer: the
-''' annual-leave refunds (frmAnnalRefund, Mic) and the card scans (frmImportTime, the FingerScult reader).
+''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader) and the
+''' shift schedule (frmImportWingSpan, process 137).
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
@@ -63,5 +64,40 @@ Public Class ImportTests
         Assert.Equal("2 / 2", ImportFrom(Of frmImportTime, frmImportTimeJalvodor)(-101, "CommandBarButtonItem19", "Button3",
             "card,date,time,machine" & vbCrLf & "C010,2026-12-01,07.55,M1" & vbCrLf & "C010,2026-12-01,07:55,M1"))
         Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card = 'C010' and DateInOut = '2026-12-01 07:55'")))
+    End Sub
+
+    <Fact>
+    Public Sub A_schedule_import_over_a_planned_month_writes_each_days_shift_in_its_own_column()
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameE, CompanyID, ResignStatus, chkDeletePerson) values ('WS011', 'Wing', " & LoginTime.ID_Company & ", 1, 1)",
+            "insert into TAM_Work (Work_Year, work_Month, PersonID, DS1) values (2024, 3, " & Ui.Id("WS011") & ", 'OLD')",
+            "insert into TAM_Shifttemplate (Shifttemplate_Name, Id_Company) values ('WSTEST', " & LoginTime.ID_Company & ")",
+            "insert into TAM_ShifttemplateDetail (ID_Shifttemplate, Work_Year, work_Month, DS1, DS2, DS3) select max(ID_Shifttemplate), 2024, 3, 'D1', 'D2', 'D3' from TAM_Shifttemplate")
+        ' The import lists its lines beside the program and shows them with notepad.
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-sched-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "schedassign.txt")
+        IO.File.WriteAllText(file, "WSTEST         20240301WS011WIN   20240301        ")
+        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
+        IO.Directory.CreateDirectory(errors)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 137
+        Try
+            Ui.WhileShown(Of frmImportWingSpan)(Sub() Ui.Click(db.Main, "CommandBarButtonItem458"),
+                                                Sub(f) Ui.ChooseFile(file, Sub() f.Button6.PerformClick()))
+            Dim row As DataRow = SqlServerFixture.Table("select DS1, DS2, DS3, CKH1, DB1 from TAM_Work where PersonID = " & Ui.Id("WS011")).Rows(0)
+            Assert.Equal("D1 D2 D3 False ", String.Join(" ", row.ItemArray.Select(Function(x) x & "")))
+        Finally
+            LoginTime.TypeProcess = keep
+            Environment.SetEnvironmentVariable("PATH", path)
+            If madeErrors Then IO.Directory.Delete(errors, True)
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAM_ShifttemplateDetail where ID_Shifttemplate in (select ID_Shifttemplate from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST')",
+                "delete from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST'", "delete from TAM_Work where PersonID = " & Ui.Id("WS011"), "delete from PNT_Person where PersonCode = 'WS011'")
+        End Try
     End Sub
 End Class
