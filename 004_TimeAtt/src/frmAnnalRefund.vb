@@ -147,9 +147,9 @@ Public Class frmAnnalRefund
                         Wh = " and (PNM_Level.LevelCode between '" & SqlText(mccS_Cm1.DropDownList.GetValue("cmCode")) & "' and '" & SqlText(mccE_Cm1.DropDownList.GetValue("cmCode")) & "') "
                     Case Else
                         If mccS_Cm1.Text = mccE_Cm1.Text Then
-                            Wh = " and (PNT_Person.PNM_Cmb" & CStr(mcc_SelectGroup.Value) & ".Cmb" & CStr(mcc_SelectGroup.Value) & "Code    =  '" & SqlText(mccS_Cm1.DropDownList.GetValue("cmCode")) & "" & "'   ) "
+                            Wh = " and (PNM_Cmb" & CStr(mcc_SelectGroup.Value) & ".Cmb" & CStr(mcc_SelectGroup.Value) & "Code    =  '" & SqlText(mccS_Cm1.DropDownList.GetValue("cmCode")) & "" & "'   ) "
                         Else
-                            Wh = " and (PNT_Person.PNM_Cmb" & CStr(mcc_SelectGroup.Value) & ".Cmb" & CStr(mcc_SelectGroup.Value) & "Code    between '" & SqlText(mccS_Cm1.DropDownList.GetValue("cmCode")) & "" & "' and '" & SqlText(mccE_Cm1.DropDownList.GetValue("cmCode")) & "" & "') "
+                            Wh = " and (PNM_Cmb" & CStr(mcc_SelectGroup.Value) & ".Cmb" & CStr(mcc_SelectGroup.Value) & "Code    between '" & SqlText(mccS_Cm1.DropDownList.GetValue("cmCode")) & "" & "' and '" & SqlText(mccE_Cm1.DropDownList.GetValue("cmCode")) & "" & "') "
                         End If
                 End Select
             End If
@@ -561,12 +561,12 @@ er:     Whsql_ = sqlSt
                 If Val(dr("New_Annal_D") & "") > 0 Then
                     Newday = Val(dr("New_Annal_D") & "")
                 Else
-                    Newday = mc.CalSummer_(dr("PersonID"), dr("StartDate"), dr("PassDate"), (ccb1.Value.AddMonths(2).AddDays(-1)).Date)
+                    Newday = mc.CalSummer_(dr("PersonID"), dr("StartDate"), If(IsDBNull(dr("PassDate")), Nothing, dr("PassDate")), (ccb1.Value.AddMonths(2).AddDays(-1)).Date)
                 End If
 
                 ' Employees whose PassDate falls on or after the same cut-off get no entitlement
                 ' for this run.
-                If dr("PassDate") >= (ccb1.Value.AddMonths(2).AddDays(-1)).Date Then
+                If Not IsDBNull(dr("PassDate")) AndAlso dr("PassDate") >= (ccb1.Value.AddMonths(2).AddDays(-1)).Date Then
                     Newday = 0
                 End If
                 ' This is the monthly accrual, Newday / 12, rounded to two decimals. Example: 10
@@ -595,7 +595,7 @@ er:     Whsql_ = sqlSt
                 ' balance is replaced by the accrual for the months since StartDate. DateDiff
                 ' counts month boundaries crossed. Example: Newday 12, start 15 Jan, pass 10 Apr
                 ' gives C = 3 and FL6 = "3.00".
-                If dr("PassDate") <= (ccb1.Value.AddMonths(2).AddDays(-1)).Date And dr("PassDate") >= (ccb1.Value.AddMonths(1)).Date Then
+                If Not IsDBNull(dr("PassDate")) AndAlso (dr("PassDate") <= (ccb1.Value.AddMonths(2).AddDays(-1)).Date And dr("PassDate") >= (ccb1.Value.AddMonths(1)).Date) Then
                     Dim C As Integer
                     C = DateDiff(DateInterval.Month, dr("StartDate").Date, dr("PassDate").Date)
                     FL6 = Format(Val(Newday & "") / 12 * C, "#0.00")
@@ -858,7 +858,7 @@ er:     Whsql_ = sqlSt
                     cExecute = New connExecute("")
 
                     ' The TAP_DataTime update and the status update commit in separate
-                    ' transactions.
+                    ' transactions. A failed balance update leaves the row unsent.
                     Try
                         cmdsqlStr = " Update TAP_DataTime set " & _
                                "   UserObmevik='" & SqlText(LoginTime.L_User) & "-" & Format(Now, "dd/MMM/yy") & "' " & _
@@ -875,6 +875,7 @@ er:     Whsql_ = sqlSt
                         cExecute.Commit()
                     Catch ex As Exception
                         cExecute.Rollback()
+                        Continue For
                     End Try
 
                     Try
@@ -914,7 +915,7 @@ er:     Whsql_ = sqlSt
             CCMN3.DroppedDown = True
             Exit Sub
         End If
-        If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่ & "      " & CCMN1.Value.Year & " / " & CCMN2.Text.Trim & " / " & CCMN2.Text.Trim, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+        If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่ & "      " & CCMN1.Value.Year & " / " & CCMN2.Text.Trim & " / " & CCMN3.Text.Trim, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
         xgp1.Visible = True
@@ -966,6 +967,9 @@ er:     Whsql_ = sqlSt
     ''' This sets ccb1..ccb2 to the first and last day of the chosen month in CCMN1's year.
     ''' </summary>
     Private Sub CCMN2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles CCMN2.CloseUp
+        If CCMN2.Text.Trim = "" Then
+            Exit Sub
+        End If
         Dim d As Date
         d = CCMN1.Value
         Dim d2 As Date = New Date(d.Year, CInt(CCMN2.Value), 1)
