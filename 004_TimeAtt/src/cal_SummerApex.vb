@@ -109,7 +109,7 @@ Module cal_SummerApex
             sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
             Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
         Catch ex As Exception
-
+            Throw
         End Try
         Dim myarr1 As String()
         Dim i As Double = 0
@@ -174,7 +174,7 @@ Module cal_SummerApex
             sqlStr = "Select * FROM TAM_ConfigSummer " & " Where " & " ID_Company = " & LoginTime.ID_Company
             Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
         Catch ex As Exception
-
+            Throw
         End Try
         Dim myarr1 As String()
         Dim i As Double = 0
