@@ -107,7 +107,7 @@ Module cal_SummerBang
                 sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
                 db.GetDataset(msData, sqlStr, "SummerClass", False)
             Catch ex As Exception
-
+                Throw
             End Try
 
 
