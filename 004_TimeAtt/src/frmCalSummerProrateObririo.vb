@@ -103,9 +103,9 @@ Public Class frmCalSummerProrateObririo
             ' 2.5 with HP 480 gives 1200, which splits into 2 days, 4 hours and 0 minutes.
             Dim mm As Double = Dr("New_") * HP
 
-            Dr("New_D") = mm \ HP
+            Dr("New_D") = Math.Truncate(mm / HP)
             mm = mm Mod HP
-            Dr("New_H") = mm \ 60
+            Dr("New_H") = Math.Truncate(mm / 60)
             Dr("New_M") = mm Mod 60
             Application.DoEvents()
         Next
