@@ -83,9 +83,9 @@ Public Class frmCalSummerProrate_Sup
             ' 2, H = 4 and M = 0.
             Dim tm As Double = dr("New_") * HP
 
-            dr("New_D") = tm \ HP
+            dr("New_D") = Math.Truncate(tm / HP)
             tm = tm Mod HP
-            dr("New_H") = tm \ 60
+            dr("New_H") = Math.Truncate(tm / 60)
             dr("New_M") = tm Mod 60
         Next
 
