@@ -123,9 +123,9 @@ Public Class frmCalSummerYerStar
             ' example, New_ = 6.5 with 480 gives 3120, which is 6 days, 4 hours and 0 minutes.
             Dim totalTime As Double = row("New_") * New_H
 
-            row("New_D") = totalTime \ New_H 'วัน 
+            row("New_D") = Math.Truncate(totalTime / New_H) 'วัน 
             totalTime = totalTime Mod New_H
-            row("New_H") = totalTime \ 60 'ชั่วโมง 
+            row("New_H") = Math.Truncate(totalTime / 60) 'ชั่วโมง 
             row("New_M") = totalTime Mod 60 ' นาที 
 
             Application.DoEvents()
