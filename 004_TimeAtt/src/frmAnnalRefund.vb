@@ -849,10 +849,10 @@ er:     Whsql_ = sqlSt
                     ' fL6 times HP_M or HP_D is split into whole D units, then the remainder into
                     ' hours and minutes by 60. Example: fL6 2.5 with a value of 480 gives 1200, so
                     ' D = 2, H = 4, M1 = 0.
-                    D = (CLng(salary_d) \ Salary_D_H_M)
+                    D = (Fix(salary_d) \ Salary_D_H_M)
                     salary_d = salary_d Mod Salary_D_H_M
 
-                    H = (CLng(salary_d) \ 60)
+                    H = (Fix(salary_d) \ 60)
                     M1 = (salary_d Mod 60)
 
                     cExecute = New connExecute("")
