@@ -159,6 +159,7 @@ Public Class frmCalSummerProrate_Sup
     End Sub
     Sub MovData()
         Dim errMsg As String = ""
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
         ' The log entry is written before any row is transferred.
