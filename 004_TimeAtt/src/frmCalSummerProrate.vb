@@ -138,13 +138,14 @@ Public Class frmCalSummerProrate
     End Sub
     Public Sub MovData()
         Dim dw(2) As Long
+        Dim errMsg As String = ""
         If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
         UpdateLogfile("โอนพักร้อน เพิ่มประจำเดือน", Old_DaTA, New_DaTA, "")
 
-        ' Each person is updated in a separate transaction. A failing row is rolled back and the
-        ' loop moves on, so rows already done stay committed.
+        ' Each person is updated in a separate transaction. A failing row is rolled back, noted for
+        ' the closing message, and the loop moves on, so rows already done stay committed.
         For Each ro As DataRow In ds_.Tables("tmp").Rows
             Try
                 cExecute = New connExecute("")
@@ -160,6 +161,7 @@ Public Class frmCalSummerProrate
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                errMsg &= ro("PersonCode").ToString & " : " & ex.Message & vbCrLf
             End Try
             ' Lets the form repaint while the transfer loop runs.
             Application.DoEvents()
@@ -179,8 +181,13 @@ Public Class frmCalSummerProrate
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            errMsg &= ex.Message & vbCrLf
         End Try
-        MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If errMsg <> "" Then
+            MessageBox.Show(errMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
 End Class
