@@ -169,11 +169,13 @@ Public Class frmCalSummerProrateObririo
 
     ''' <summary>
     ''' Posts the rows from the last calculation. Each update and each log insert runs in its own
-    ''' transaction. A failure rolls back only that statement, and the loop carries on.
+    ''' transaction. A failure rolls back only that statement, and the loop carries on; failed
+    ''' updates are listed at the end instead of the success message.
     ''' </summary>
     Sub MovData()
         Dim Dr As DataRow
         Dim Counter() As Long = {0, 0, 0}
+        Dim errMsg As String = ""
         If ds_.Tables("tmp") Is Nothing OrElse ds_.Tables("tmp").Rows.Count = 0 Then Exit Sub
         Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
         New_DaTA = ""
@@ -190,6 +192,7 @@ Public Class frmCalSummerProrateObririo
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                errMsg &= Dr("PersonCode").ToString & " : " & ex.Message & vbCrLf
             End Try
             ' This detail text reads Age/Month(New_) [D-H-M].
             New_DaTA = "" & Dr("Age_") & "/" & Dr("MONTH_") & "(" & Dr("New_") & ") [" & Dr("New_D") & "-" & Dr("New_H") & "-" & Dr("New_M") & "]"
@@ -220,7 +223,12 @@ Public Class frmCalSummerProrateObririo
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            errMsg &= ex.Message & vbCrLf
         End Try
+        If errMsg <> "" Then
+            MessageBox.Show(errMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
