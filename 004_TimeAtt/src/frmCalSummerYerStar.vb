@@ -246,10 +246,12 @@ Public Class frmCalSummerYerStar
 
     ''' <summary>
     ''' This posts the rows from the last Calculate run. Each person's update and log row commits on
-    ''' its own, so a failed statement rolls back only that statement and the loop goes on.
+    ''' its own, so a failed statement rolls back only that statement and the loop goes on; failed
+    ''' updates are listed at the end instead of the success message.
     ''' </summary>
     Sub MovData()
         Dim ValueLen(2) As Long '0 -> Total , 1-> Loop , 2 -> Old 
+        Dim errMsg As String = ""
         If ds_.Tables("tmp") Is Nothing Then Exit Sub
         ' The log entry is stamped with the current year and month, but the detail and marker rows
         ' use the month chosen in ccbDate.
@@ -269,6 +271,7 @@ Public Class frmCalSummerYerStar
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                errMsg &= dtRow("PersonCode").ToString & " : " & ex.Message & vbCrLf
             End Try
             ' สิทธิ์พักร้อน 
             New_DaTA = "" & dtRow("Age_") & "/" & dtRow("MONTH_") & "(" & dtRow("New_") & ") [" & dtRow("New_D") & "-" & dtRow("New_H") & "-" & dtRow("New_M") & "]"
@@ -303,9 +306,12 @@ Public Class frmCalSummerYerStar
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            errMsg &= ex.Message & vbCrLf
         End Try
+        If errMsg <> "" Then
+            MessageBox.Show(errMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
     ''' <summary>
