@@ -325,7 +325,12 @@ Public Class frmCalAlmezo
         xgp1.Visible = True
         xgp2.Visible = True
         Me.Refresh()
-        Cal_()
+        Me.Enabled = False
+        Try
+            Cal_()
+        Finally
+            Me.Enabled = True
+        End Try
 
         xgp1.Visible = False
         xgp2.Visible = False
