@@ -1387,11 +1387,16 @@ Public Class frmCalSummerValleno
         ' R3 runs the usage report. R1 and R2 both run the instalment calculation, which reads R1
         ' and R2 itself.
         If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then Exit Sub
-        If R3.Checked = True Then
-            Call Process_2()
-        Else
-            Call Process_()
-        End If
+        Me.Enabled = False
+        Try
+            If R3.Checked = True Then
+                Call Process_2()
+            Else
+                Call Process_()
+            End If
+        Finally
+            Me.Enabled = True
+        End Try
 
     End Sub
 
