@@ -814,6 +814,7 @@ er:     Whsql_ = sqlSt
             M = mccMonth.Value
             P = Val(ccmPeriod.Text & "")
 
+            Me.Enabled = False
             For Each dr As DataRow In ds_Table.Tables("TAP_RefundAnnal").Rows
 
                 ' Rows already sent are left alone, which keeps a second transfer from writing the
@@ -895,6 +896,7 @@ er:     Whsql_ = sqlSt
                 End If
 
             Next
+            Me.Enabled = True
             Call Load_DataOption()
         End If
 
@@ -922,7 +924,12 @@ er:     Whsql_ = sqlSt
         xgp2.Visible = True
         ' Refresh paints the progress panels before the long loop starts.
         Me.Refresh()
-        Call Call_Refund()
+        Me.Enabled = False
+        Try
+            Call Call_Refund()
+        Finally
+            Me.Enabled = True
+        End Try
 
         xgp1.Visible = False
         xgp2.Visible = False
