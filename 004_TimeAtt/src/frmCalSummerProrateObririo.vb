@@ -67,6 +67,7 @@ Public Class frmCalSummerProrateObririo
         End If
         ' The loop body never runs on zero rows, so the percentage below never divides by zero.
         Counter(0) = ds_.Tables("tmp").Rows.Count
+        Me.Enabled = False
         For Each Dr In ds_.Tables("tmp").Rows
             Application.DoEvents()
             Counter(1) = Counter(1) + 1
@@ -109,6 +110,7 @@ Public Class frmCalSummerProrateObririo
             Dr("New_M") = mm Mod 60
             Application.DoEvents()
         Next
+        Me.Enabled = True
         GridEX1.SetDataBinding(ds_, "tmp")
         xgp1.Visible = False
         xgp2.Visible = False
