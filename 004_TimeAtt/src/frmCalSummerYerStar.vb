@@ -80,6 +80,7 @@ Public Class frmCalSummerYerStar
 
         LenValue(0) = ds_.Tables("tmp").Rows.Count
         Dim row As DataRow
+        Me.Enabled = False
         For Each row In ds_.Tables("tmp").Rows
             Application.DoEvents()
             LenValue(1) += 1
@@ -130,6 +131,7 @@ Public Class frmCalSummerYerStar
 
             Application.DoEvents()
         Next
+        Me.Enabled = True
 
         GridEX1.SetDataBinding(ds_, "tmp")
         xgp1.Visible = False
