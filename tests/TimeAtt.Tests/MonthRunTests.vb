@@ -140,6 +140,36 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>CenBkk's diligence run for one employee code leaves the other employee's result of the period.</summary>
+    <Fact>
+    Public Sub A_diligence_run_for_one_employee_keeps_the_others_result()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        For Each code As String In {"DC001", "DC002"}
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, StartDate) VALUES ('" & code & "', 'Name', '" & code & "', 1, 1, 1, 'D', '2020-01-01')",
+                "INSERT INTO TAP_DataTime (PersonID, Period_Spical) SELECT PersonID, 'RN' FROM PNT_Person WHERE PersonCode = '" & code & "'",
+                "INSERT INTO PRT_DataPay (PersonID, Period1) SELECT PersonID, 1 FROM PNT_Person WHERE PersonCode = '" & code & "'")
+        Next
+        LoginTime.TypeProcess = ModulBut.Company.CenBkk
+        Dim f As frmCal_DiligenCen = Ui.Open(Of frmCal_DiligenCen)(db.Main, "CommandBarButtonItem434")
+        Try
+            f.ccmYear.Value = New Date(2025, 11, 1)
+            f.mccMonth.Value = 11
+            f.ccmPeriod.Text = "1"
+            f.Button1.PerformClick()
+            f.rdb_IDEmp.Checked = True
+            f.mccS_Emp.Text = "DC001"
+            f.mccE_Emp.Text = "DC001"
+            f.Button1.PerformClick()
+            Assert.Equal({"DC001", "DC002"}, SqlServerFixture.Table("SELECT PNT_Person.PersonCode FROM tmp_WorkDiligentYear INNER JOIN PNT_Person ON tmp_WorkDiligentYear.PersonID = PNT_Person.PersonID " &
+                "WHERE Y = 2025 AND M = 11 AND P = 1 AND PNT_Person.PersonCode LIKE 'DC%' ORDER BY PNT_Person.PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ""))
+        Finally
+            LoginTime.TypeProcess = keepType
+            f.Close()
+            SqlServerFixture.Run("DELETE FROM tmp_WorkDiligentYear WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'DC%')", "DELETE FROM PRT_DataPay WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'DC%')",
+                "DELETE FROM TAP_DataTime WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'DC%')", "DELETE FROM PNT_Person WHERE PersonCode LIKE 'DC%'")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub The_payroll_transfer_writes_the_holiday_diligence_of_both_employees()
         People()
