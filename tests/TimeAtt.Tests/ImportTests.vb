@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' The small file imports, each opened from the screen the main menu opens for its customer: the
 ''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader) and the
-''' shift schedule (frmImportWingSpan, process 137).
+''' shift schedule (frmImportWingSpan, process 137); and the refund run of that refund screen.
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
@@ -56,6 +56,28 @@ Public Class ImportTests
             "code,year,month,period,amount" & vbCrLf & "E010,2026,12,1,1500.5" & vbCrLf & "E010,2026,11,1,700" & vbCrLf & "X999,2026,12,1,1"))
         Dim rows As DataTable = SqlServerFixture.Table("select Month_, Status, Money_Refund, fL1 from TAP_RefundAnnal where PersonID = (select PersonID from PNT_Person where PersonCode = 'E010') order by Month_, Status")
         Assert.Equal("11 0 700 ,12 0 1500.5 kept,12 1 50 ", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & r(3))))
+    End Sub
+
+    <Fact>
+    Public Sub The_refund_run_takes_an_employee_without_a_pass_date()
+        Dim keep As Integer = LoginTime.TypeProcess
+        SqlServerFixture.Run("insert into PNM_Level (LevelCode) values ('E010')",
+            "update PNT_Person set StartDate = '2020-01-01', TypeProcessSalary = 'M', LevelID = (select max(LevelID) from PNM_Level where LevelCode = 'E010') where PersonCode = 'E010'",
+            "insert into TAP_DataTime (PersonID) select PersonID from PNT_Person where PersonCode = 'E010'")
+        LoginTime.TypeProcess = ModulBut.Company.Mic
+        Try
+            Using screen As frmAnnalRefund = Ui.Open(Of frmAnnalRefund)(db.Main, "CommandBarButtonItem465")
+                screen.Button1.PerformClick()
+                screen.CCMN1.Value = New Date(2026, 12, 1)
+                screen.CCMN2.Value = 12
+                screen.CCMN3.Text = "1"
+                screen.Button7.PerformClick()
+            End Using
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_RefundAnnal where Year_ = 2026 and Month_ = 12 and Period_ = 1 and Status = 0 and PersonID = " & Ui.Id("E010"))))
+        Finally
+            LoginTime.TypeProcess = keep
+            SqlServerFixture.Run("delete from TAP_DataTime where PersonID = " & Ui.Id("E010"), "delete from PNM_Level where LevelCode = 'E010'")
+        End Try
     End Sub
 
     <Fact>
