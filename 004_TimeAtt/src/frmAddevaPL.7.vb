@@ -3,7 +3,7 @@ Partial Public Class frmAddevaPL
     Inherits System.Windows.Forms.Form
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If TextBox4.Text = "" Then
+        If TextBox4.Text = "" OrElse perphl = 0 Then
             MsgBox("กรุณาระบุผู้ประเมินคนใหม่!!!")
             Exit Sub
         End If
