@@ -14,8 +14,8 @@ Partial Public Class frmAddevaPL
         CheckBox5.Checked = False
         perphl = 0
         perold = 0
-        ' Evadata4 runs only when both CheckBox3 and CheckBox4 are checked. Every other
-        ' combination ends in Evadata.
+        ' Evadata4 runs only when both CheckBox3 and CheckBox4 are checked, and CheckBox3 alone
+        ' runs Evadatacheckresign. Every other combination ends in Evadata.
         If CheckBox4.Checked = True Then
             If CheckBox3.Checked = True Then
                 Evadata4()
@@ -25,7 +25,7 @@ Partial Public Class frmAddevaPL
         Else
             If CheckBox3.Checked = True Then
                 If CheckBox4.Checked = False Then
-                    Evadata()
+                    Evadatacheckresign()
                 Else
                     Evadatacheckresign()
                 End If
