@@ -94,6 +94,9 @@ Partial Public Class frmAddevaPL
             MessageBox.Show(ex.Message)
             Exit Sub
         End Try
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        TextBox3.Text = ""
         If chkpl = "PL" Then
             ' The query can return more than one distinct row, and then each row overwrites the
             ' text boxes, so the last row wins.
@@ -106,8 +109,8 @@ Partial Public Class frmAddevaPL
                     If m("PersonCode1") <> "" Then
                         TextBox1.Text = m("PersonCode1")
                     Else
-                        ' In this mode a label is rewritten only when its slot is empty, so a
-                        ' filled slot keeps whatever label text was there before.
+                        ' This loop writes a label only when its slot is empty; a filled slot's
+                        ' label comes from the text box's own lookup.
                         Label4.Text = "ผู้ประเมินลำดับ 1 คือ "
                         TextBox1.Text = ""
                     End If
@@ -185,7 +188,7 @@ Partial Public Class frmAddevaPL
 
         ElseIf chkpl = "QUAVITIX" Then
             ' Slot 1 is blanked before the loop, so a grade with no evaluation rows shows an empty
-            ' manager while slots 2 and 3 keep earlier values.
+            ' manager.
             Label4.Text = "MANAGER คือ "
             TextBox1.Text = ""
             For Each m As DataRow In ds_Table.Tables("Label3").Rows
