@@ -364,7 +364,7 @@ Public Class frmAddevarb
         Dim sql As String
         per1 = 0
         ' per1 is reset above, so an unknown code leaves it at 0. Rows(0) then throws and the
-        ' Catch skips the label update.
+        ' Catch clears the label.
         sql = "SELECT DISTINCT    personid,    PersonCode +' '+ fnamet+' '+ lnamet as aname from PNT_Person where PersonCode =  '" & Replace(TextBox1.Text, "'", "''") & "'"
         Try
             ds_Table.Tables("Person1").Clear()
@@ -384,6 +384,7 @@ Public Class frmAddevarb
                 per1 = ds_Table.Tables("Person1").Rows(0)("personid")
             End If
         Catch ex As Exception
+            Label4.Text = ""
         End Try
 
     End Sub
@@ -409,6 +410,7 @@ Public Class frmAddevarb
                 per2 = ds_Table.Tables("Person2").Rows(0)("personid")
             End If
         Catch ex As Exception
+            Label5.Text = ""
         End Try
     End Sub
 
@@ -434,6 +436,7 @@ Public Class frmAddevarb
             End If
 
         Catch ex As Exception
+            Label6.Text = ""
         End Try
     End Sub
     Private Sub update_p1_3()
