@@ -513,6 +513,9 @@ Public Class frmAddevarb
 
         Catch ex As Exception
         End Try
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        TextBox3.Text = ""
         If chkpl = "PL" Then
             ' With several rows, each assignment overwrites the last, so the final row's codes end
             ' up shown.
