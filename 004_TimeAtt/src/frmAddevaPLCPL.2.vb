@@ -133,12 +133,6 @@ Partial Public Class frmAddevaPLCPL
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As EventArgs)
         Dim mccTag As MultiColumnCombo = CType(sender, MultiColumnCombo)
 
-        If Me.CheckBox4.Checked Then
-            Evadata4()
-        Else
-            Evadata()
-        End If
-
         ' This compares the control's Name text, so renaming a picker in the designer silently
         ' skips this step.
         Select Case mccTag.Name
@@ -149,6 +143,11 @@ Partial Public Class frmAddevaPLCPL
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        If Me.CheckBox4.Checked Then
+            Evadata4()
+        Else
+            Evadata()
+        End If
 
     End Sub
 
