@@ -148,13 +148,8 @@ Partial Public Class frmAddevaPL_Fn
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = sender
-        ' The data is refreshed before the option button is switched. Setting Checked from code
+        ' The data is refreshed after the option button is switched. Setting Checked from code
         ' does not raise Click, so rdb_Click does not reload a second time.
-        If chkpl = "AKE" Then
-            EvadataAKE()
-        Else
-            Evadata()
-        End If
 
         ' The match is on control names, so renaming any of these combos silently stops the option
         ' button from following the pick.
@@ -164,6 +159,11 @@ Partial Public Class frmAddevaPL_Fn
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        If chkpl = "AKE" Then
+            EvadataAKE()
+        Else
+            Evadata()
+        End If
     End Sub
     ''' <summary>
     ''' Reads the site from TN_Icom (one non-empty icom row names it), fills the year and month of the
