@@ -140,13 +140,8 @@ Partial Public Class frmAddevaPL_FnCP
         ' Only the four combos hooked in setOptinClick call this, so sender is always a
         ' MultiColumnCombo.
         Dim mccName As MultiColumnCombo = sender
-        If chkpl = "AKE" Then
-            EvadataAKE()
-        Else
-            Evadata()
-        End If
         ' Setting Checked below raises CheckedChanged, not Click, so rdb_Click does not run a
-        ' second refresh. The data has already been reloaded above, before the option changes.
+        ' second refresh. The data is reloaded after the option changes.
         Dim ctlName As String = mccName.Name
 
         Select Case ctlName
@@ -156,6 +151,11 @@ Partial Public Class frmAddevaPL_FnCP
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        If chkpl = "AKE" Then
+            EvadataAKE()
+        Else
+            Evadata()
+        End If
 
     End Sub
 
