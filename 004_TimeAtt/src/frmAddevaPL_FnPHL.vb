@@ -131,13 +131,8 @@ Partial Public Class frmAddevaPL_FnPHL
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim MC As MultiColumnCombo = CType(sender, MultiColumnCombo)
-        ' The data reloads before the matching option is marked. Setting Checked raises
+        ' The data reloads after the matching option is marked. Setting Checked raises
         ' CheckedChanged, not Click, so it does not reload a second time.
-        If chkpl = "AKE" Then
-            Call EvadataAKE()
-        Else
-            Call Evadata()
-        End If
         ' This matches on the control's Name, so renaming a picker stops its option from being
         ' marked.
         Select Case CType(MC, Control).Name
@@ -146,5 +141,10 @@ Partial Public Class frmAddevaPL_FnPHL
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        If chkpl = "AKE" Then
+            Call EvadataAKE()
+        Else
+            Call Evadata()
+        End If
     End Sub
 End Class
