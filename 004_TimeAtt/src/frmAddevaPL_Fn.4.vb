@@ -309,8 +309,8 @@ Partial Public Class frmAddevaPL_Fn
             Try
                 For Each dr As DataRow In ds_Table.Tables("Person").Rows
 
-                    ' Any non-null HRProve counts, including 0, as long as no reason is entered.
-                    If Not IsDBNull(dr("HRProve")) And Trim(dr("hrreason") & "") = "" Then
+                    ' Only a ticked HRProve counts, as long as no reason is entered.
+                    If Not IsDBNull(dr("HRProve")) AndAlso dr("HRProve") = True AndAlso Trim(dr("hrreason") & "") = "" Then
                         Try
                             ' Doubling single quotes keeps mev_code inside the SQL literal.
                             cmdsqlStr = " update EVP_MainEvolution set sendtoper4 = 1 ,HRProve = 1 " & _
