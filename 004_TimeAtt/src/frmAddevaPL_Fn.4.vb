@@ -438,7 +438,7 @@ Partial Public Class frmAddevaPL_Fn
                                     End Try
                                 End If
                             Catch ex As Exception
-
+                                MsgBox("ไม่สามารถบันทึกได้", , Nothing)
                             End Try
                         End If
                     End If
