@@ -230,8 +230,8 @@ Partial Public Class frmAddevaPL_Fn
                 End If
 
             Else
-                Dim mailMessage1 As Net.Mail.MailMessage
-                Dim mailClient1 As Net.Mail.SmtpClient
+                Dim mailMessage1 As Net.Mail.MailMessage = Nothing
+                Dim mailClient1 As Net.Mail.SmtpClient = Nothing
 
                 Dim str1 As New StringBuilder
                 str1.Append("เรียน  คุณ  " & dr("autoid") & "")
@@ -284,6 +284,9 @@ Partial Public Class frmAddevaPL_Fn
 
                     MessageBox.Show("สถานะการส่ง : ไม่สามารถส่ง Email ได้ กรุณาตรวจสอบ พนักงาน : " & dr("autoid") & " " & "", "แจ้งเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+                Finally
+                    If mailMessage1 IsNot Nothing Then mailMessage1.Dispose()
+                    If mailClient1 IsNot Nothing Then mailClient1.Dispose()
                 End Try
 
             End If
