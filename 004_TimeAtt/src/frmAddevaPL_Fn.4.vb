@@ -100,7 +100,7 @@ Partial Public Class frmAddevaPL_Fn
         i(2) = 0
 
         Me.XtraProgressBar1.BarValue = 0
-        i(0) = 1
+        i(0) = ds_Table.Tables("Person").Select("mev_code = '" & dr1 & "'").Length
 
         Me.xgp1.Visible = True
         Me.xgp2.Visible = True
@@ -114,8 +114,7 @@ Partial Public Class frmAddevaPL_Fn
             i(1) = i(1) + 1
 
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' i(0) stays 1, so the first row gives Int(1 / 1 * 100) = 100. Later rows update
-                ' the bar only while BarValue is still below BarMax.
+                ' i(0) holds the number of rows, so the bar reaches 100 on the last row.
                 XtraProgressBar1.BarValue = Int((i(1) / i(0)) * 100)
                 XtraProgressBar1.TextBegin = dr("autoid") & "... "
                 XtraProgressBar1.BarPerformStep(False)
