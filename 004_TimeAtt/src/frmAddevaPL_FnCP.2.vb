@@ -270,6 +270,7 @@ Partial Public Class frmAddevaPL_FnCP
         End If
         frm.ShowDialog()
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(cultureName)
+        frm.Dispose()
     End Sub
 
     ''' <summary>Ticks (or clears) the approval column of every row: 19 in the AKE list, 15 otherwise.</summary>
