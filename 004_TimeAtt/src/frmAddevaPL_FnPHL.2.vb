@@ -123,6 +123,7 @@ Partial Public Class frmAddevaPL_FnPHL
             End If
             oExport.ShowDialog()
             Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(myCurrent)
+            oExport.Dispose()
         Else
             Dim oExport As New frmExportProcess
             oExport.ds_.Tables.Add(ds_Table.Tables("Person").Copy())
@@ -133,6 +134,7 @@ Partial Public Class frmAddevaPL_FnPHL
             End If
             oExport.ShowDialog()
             Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(myCurrent)
+            oExport.Dispose()
         End If
 
     End Sub
