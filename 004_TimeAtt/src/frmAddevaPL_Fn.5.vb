@@ -174,7 +174,7 @@ Partial Public Class frmAddevaPL_Fn
         Try
             ' When Column15 is true, Column16 is cleared and locked. If reading the row fails,
             ' Column16 is cleared and left editable.
-            If GridEX1.GetValue("Column15") = True Then
+            If Object.Equals(GridEX1.GetValue("Column15"), True) Then
                 GridEX1.RootTable.Columns("Column16").Selectable = False
                 GridEX1.SetValue("Column16", "")
             Else
