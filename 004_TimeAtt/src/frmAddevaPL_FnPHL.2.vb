@@ -208,8 +208,7 @@ Partial Public Class frmAddevaPL_FnPHL
                 GridEX1.RootTable.Columns("Column16").Selectable = True
             End If
         Catch ex As Exception
-            ' If the read fails, Column16 is cleared and left selectable.
-            GridEX1.SetValue("Column16", "")
+            ' If the read fails, Column16 keeps its value and is left selectable.
             GridEX1.RootTable.Columns("Column16").Selectable = True
         End Try
 
