@@ -355,7 +355,7 @@ Partial Public Class frmAddevaPL_FnPHL
                      "                           FROM          EVP_MainEvolution " & _
                      "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and EVP_MainEvolution.per1HRProve = 1) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
             "                        FROM          EVP_MainEvolution  " & _
-            "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.per1HRProve = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null  )   " & _
+            "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.per1HRProve = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink1 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink3 is not null  )   " & _
             " )ORDER BY autoid"
                         Else
                             ' A record qualifies only when fn_point1 to fn_point3 are all filled.
@@ -400,7 +400,7 @@ Partial Public Class frmAddevaPL_FnPHL
                      "and  EVP_MainEvolution.UserAcepttoAll = 1 )" & _
                      " and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
         "                        FROM          EVP_MainEvolution  " & _
-        "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.UserAcepttoAll = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink2 is not null  )   " & _
+        "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.UserAcepttoAll = 1 and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.SETink1 is not null and EVP_MainEvolution.SETink2 is not null and EVP_MainEvolution.SETink3 is not null  )   " & _
         " )ORDER BY autoid"
                         Else
                             ' sendtoper4 = 1 is checked in the outer WHERE as well as in both IN
