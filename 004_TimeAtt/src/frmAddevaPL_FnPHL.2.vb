@@ -374,7 +374,7 @@ Partial Public Class frmAddevaPL_FnPHL
                          "WHERE    (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  PNT_Person_1.PersonCode is not null and  EVM_SetEvolution.set_name is not null and   (EVM_PersonEvaluation.PersonID  IN " & _
                     "                         (SELECT     PersonID " & _
                      "                           FROM          EVP_MainEvolution " & _
-                     "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & "))) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
+                     "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ")) and EVM_GroupDetail.PersonID  in ( SELECT     mev_evl  " & _
             "                        FROM          EVP_MainEvolution  " & _
             "                          WHERE      (mon_id = " & monId & ") AND (mev_no = '" & evaNo & "') AND (yea_id = " & yeaId & ") and  EVP_MainEvolution.sendtoper4 IS not NULl and PNT_Person_1.PersonCode is not null   and EVP_MainEvolution.fn_point1 is not null and EVP_MainEvolution.fn_point2 is not null and EVP_MainEvolution.fn_point3 is not null  )   " & _
             " )ORDER BY autoid"
