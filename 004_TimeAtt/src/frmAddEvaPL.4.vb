@@ -68,16 +68,17 @@ Partial Public Class frmAddevaPL
                             MsgBox("ไม่สามารถบันทึกได้")
                         End Try
                     ElseIf chkpl = "QUAVITIX" Then
-                        Try
-                            ' For QUAVITIX, every row is written regardless of PT, and only per1 is
-                            ' set, matched by grd_id rather than Pev_id.
-                            cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where grd_id = " & dr("grd_id") & "  "
-                            cExecute.sqlStr = cmdsqlStr
-                            cExecute.cmdConnection()
-                            cExecute.ExecuteNonQuery()
-                        Catch ex As Exception
-                            MsgBox("ไม่สามารถบันทึกได้")
-                        End Try
+                        If dr("PT") = True Then
+                            Try
+                                ' For QUAVITIX, only per1 is set, for ticked rows matched by Pev_id.
+                                cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where Pev_id = " & dr("Pev_id") & "  "
+                                cExecute.sqlStr = cmdsqlStr
+                                cExecute.cmdConnection()
+                                cExecute.ExecuteNonQuery()
+                            Catch ex As Exception
+                                MsgBox("ไม่สามารถบันทึกได้")
+                            End Try
+                        End If
                     Else
                         If dr("PT") = True Then
                             Try
