@@ -143,18 +143,18 @@ Partial Public Class frmAddevaPL_FnCP
                             MsgBox("ไม่สามารถบันทึกได้")
                         End Try
                     ElseIf chkpl = "QUAVITIX" Then
-                        Try
-                            ' QUAVITIX writes only per1 and keys on grd_id, so every record sharing
-                            ' that grd_id changes whether or not PT is ticked, and the same update
-                            ' repeats for each row of that group.
-                            cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where grd_id = " & dr("grd_id") & "  "
-                            cExecute.sqlStr = cmdsqlStr
-                            cExecute.cmdConnection()
-                            cExecute.ExecuteNonQuery()
+                        If dr("PT") = True Then
+                            Try
+                                ' QUAVITIX writes only per1, for ticked rows keyed by Pev_id.
+                                cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where Pev_id = " & dr("Pev_id") & "  "
+                                cExecute.sqlStr = cmdsqlStr
+                                cExecute.cmdConnection()
+                                cExecute.ExecuteNonQuery()
 
-                        Catch ex As Exception
-                            MsgBox("ไม่สามารถบันทึกได้")
-                        End Try
+                            Catch ex As Exception
+                                MsgBox("ไม่สามารถบันทึกได้")
+                            End Try
+                        End If
                     Else
                         If dr("PT") = True Then
                             Try
