@@ -130,16 +130,18 @@ Partial Public Class frmAddevaPL_FnPHL
                             MsgBox("ไม่สามารถบันทึกได้")
                         End Try
                     ElseIf chkpl = "QUAVITIX" Then
-                        Try
-                            cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where grd_id = " & r("grd_id") & "  "
-                            With cExecute
-                                .sqlStr = cmdsqlStr
-                                .cmdConnection()
-                                .ExecuteNonQuery()
-                            End With
-                        Catch ex As Exception
-                            MsgBox("ไม่สามารถบันทึกได้")
-                        End Try
+                        If r("PT") = True Then
+                            Try
+                                cmdsqlStr = " update EVM_PersonEvaluation set per1 = " & per1 & " where Pev_id = " & r("Pev_id") & "  "
+                                With cExecute
+                                    .sqlStr = cmdsqlStr
+                                    .cmdConnection()
+                                    .ExecuteNonQuery()
+                                End With
+                            Catch ex As Exception
+                                MsgBox("ไม่สามารถบันทึกได้")
+                            End Try
+                        End If
                     Else
                         If r("PT") = True Then
                             Try
