@@ -43,6 +43,7 @@ Public Class frmAddDatabel
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim copyFailed As Boolean = False
         For Each r As DataRow In ds_Table.Tables("DOC_DocumentNametr").Rows()
             If Trim(r("Name_") & "") <> "" Then
                 Try
@@ -51,11 +52,14 @@ Public Class frmAddDatabel
                     ' DocName makes the copy fail into the message.
                     System.IO.File.Copy(CStr(r("File_")), PathFile_ & "\" & r("DocCode") & "_" & r("DocName") & "_" & r("Name_"))
                 Catch ex As Exception
+                    copyFailed = True
                     MsgBox("กรุณาตรวจสอบการตั้งค่าPathการจัดเก็บเอกสารหรือชื่อหลักสูตรที่มีสัญลักษณ์ที่ไม่สามารถบันทึกได้!!!")
                 End Try
             End If
         Next
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If Not copyFailed Then
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
     End Sub
 End Class
