@@ -178,6 +178,7 @@ Public Class frmckTimeCar
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
 
             gexTimeCard.UpdateData()
+            If Me.BindingContext(ds_Table, "TAP_TimeInOut").Position < 0 Then Exit Sub
             ' Deleting only sets StatusDel; the row stays in the table and the format conditions
             ' show it in red.
             ds_Table.Tables("TAP_TimeInOut").Rows(Me.BindingContext(ds_Table, "TAP_TimeInOut").Position())("StatusDel") = True
