@@ -253,6 +253,9 @@ Public Class frmckTimeCar
         gexTimeCard.MoveFirst()
 
         gexTimeCard.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+        gexTimeCard.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+        gexTimeCard.RootTable.Columns(2).EditType = EditType.Default
+        ckA = False
     End Sub
 
     Private Sub gexTimeCard_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gexTimeCard.KeyUp
