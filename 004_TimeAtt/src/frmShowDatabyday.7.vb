@@ -208,7 +208,7 @@ Partial Public Class frmShowDatabyday
             ' "TimeIN,True,HH:mm". Any error, such as a missing file or an unknown column key,
             ' stops loading without a message.
             Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\" & "GX" & Me.Name & ".txt", IO.FileMode.Open, IO.FileAccess.Read)
-            Dim sr As New System.IO.StreamReader(fs)
+            Using sr As New System.IO.StreamReader(fs)
             While sr.Peek > -1
                 Dim vTmp() As String
                 vTmp = Split(sr.ReadLine, ",")
@@ -222,6 +222,7 @@ Partial Public Class frmShowDatabyday
 
             End While
             sr.Close()
+            End Using
             fs.Close()
 
         Catch ex As Exception
