@@ -138,4 +138,34 @@ Public Class AfterProcessDayTests
             Next
         End Try
     End Sub
+
+    ''' <summary>A second-shift day in the days grid: its day-off tick is written to the month plan's second shift, and the first shift's code stays.</summary>
+    <Fact>
+    Public Sub The_day_off_tick_of_a_second_shift_day_keeps_the_first_shifts_code()
+        For i As Integer = 1 To 6
+            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
+        Next
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+        Dim id As Decimal = PutEmployee("AP03", "สมศรี", "2024-03-04|08:00|17:00|0|0")
+        SqlServerFixture.Run("INSERT INTO TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TypeOT, OTH1, C_DayInc_D) VALUES (" & id & ", '2024-03-04', '2', 'N2', 'H', 0, 0)",
+                             "INSERT INTO TAM_Work (Work_Year, work_Month, PersonID, DS4, DB4, CKH4) VALUES (2024, 3, " & id & ", 'D1', 'N2', 1)")
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            f = Days(db.Main, id, #3/4/2024#, #3/4/2024#)
+            ' the second-shift row's day-off tick taken off
+            Dim grid As DataGridView = f.gexTime.Controls.OfType(Of DataGridView).First()
+            f.gexTime.Row = 1
+            f.gexTime.SetValue("Ck_TypeOT", False)
+            Ui.Raise(grid, "OnCellEndEdit", New DataGridViewCellEventArgs(grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "Ck_TypeOT").Index, 1))
+            Dim plan As DataRow = SqlServerFixture.Table("SELECT DS4, DB4, CKH4 FROM TAM_Work WHERE PersonID = " & id).Rows(0)
+            Assert.Equal("D1 N2 False", plan(0) & " " & plan(1) & " " & plan(2))
+        Finally
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID = " & id, "DELETE FROM TAM_Work WHERE PersonID = " & id,
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'AP03'", "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
+            For i As Integer = 1 To 6
+                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
+            Next
+        End Try
+    End Sub
 End Class
