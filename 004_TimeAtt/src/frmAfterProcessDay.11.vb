@@ -43,6 +43,7 @@ Partial Public Class frmAfterProcessDay
     Dim ckcomboEmp As Boolean
     Private frML As frmMaternity_leave
     Private frmCkBrilanix_ As frmCkBrilanix
+    Private frmCkBrilanixTitle As String
 
 
     Private Sub MenuItem29_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
@@ -211,7 +212,8 @@ Partial Public Class frmAfterProcessDay
                 ' shown.
                 Dim s() As String = lblName.Text.Split(" "c)
                 frmCkBrilanix_.personCode = s(0)
-                frmCkBrilanix_.Text &= "   " & lblName.Text
+                If frmCkBrilanixTitle Is Nothing Then frmCkBrilanixTitle = frmCkBrilanix_.Text
+                frmCkBrilanix_.Text = frmCkBrilanixTitle & "   " & lblName.Text
                 frmCkBrilanix_.LoadP()
                 frmCkBrilanix_.TopMost = True
                 frmCkBrilanix_.Show()
