@@ -442,6 +442,7 @@ Public Class frmBenifitJALTELIX
             iCount(0) = ds_Table.Tables("TAM_SETService").Rows.Count
         Catch ex As Exception
             Load_DataOption()
+            If ds_Table.Tables("TAM_SETService") Is Nothing Then Exit Sub
             iCount(0) = ds_Table.Tables("TAM_SETService").Rows.Count
 
         End Try
