@@ -704,6 +704,7 @@ True, _
 
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        If ds_Table.Tables("TAM_SETService") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
         ' A copy is passed so the export cannot change the table the grid is bound to.
         frm.ds_.Tables.Add(ds_Table.Tables("TAM_SETService").Copy)
