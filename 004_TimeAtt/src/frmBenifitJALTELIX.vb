@@ -666,6 +666,7 @@ Public Class frmBenifitJALTELIX
     End Sub
 
     Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If ds_Table.Tables("TAM_SETService") Is Nothing Then Exit Sub
         Dim tfrmExportProcess As New frmExportProcess
         tfrmExportProcess.ds_.Tables.Add(ds_Table.Tables("TAM_SETService").Copy)
         tfrmExportProcess.gdxExport = gexPerson
