@@ -249,7 +249,7 @@ Partial Public Class FrmReport
     ''' </summary>
     Public Function LeaveStr() As String
         ' Commits any pending grid edit so the latest tick is in the dataset before filtering.
-        gexTableL.Update()
+        gexTableL.UpdateData()
         Dim dv As New DataView(ds_.Tables("TAM_ReportCase"))
         dv.RowFilter = "ck=1"
         Dim i As Integer
