@@ -16,7 +16,7 @@ Partial Public Class frmBenefitBrilanix
         Dim Maxx As Double = 0
 
         ' Commits a cell still being edited before rows are read.
-        gexPerson.Update()
+        gexPerson.UpdateData()
         ' Marks rows unchanged, so only the results written below stay pending.
         DsTmp.Tables("Data").AcceptChanges()
 
