@@ -11,7 +11,7 @@ Partial Public Class frmShowDatabyday
     Ds_DataLoad_Copy = New DataView(ds_DataLoad.Tables("DataLoad"))
     ' Pushes any cell still being edited into its row first, so the row counts as modified when
     ' the filter below is applied.
-    gexTime.Update()
+    gexTime.UpdateData()
     ' Only rows whose current values differ from their loaded state are walked; unedited rows are
     ' skipped.
     Ds_DataLoad_Copy.RowStateFilter = DataViewRowState.ModifiedCurrent
