@@ -96,7 +96,7 @@ Public Class frmShowGridAfDay
         Dim r As DataRow
 
         ' Commits any pending cell edit into ds_Table before its rows are read.
-        gex.Update()
+        gex.UpdateData()
 
 
 
