@@ -148,7 +148,7 @@ Public Class frm_ApproveOTSPWeb
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Commits any cell still being edited into ds_Table, so a just-ticked checkbox counts as
         ' Modified in the view below.
-        gexTime.Update()
+        gexTime.UpdateData()
         Try
             Dim dr As DataRow
             Dim dv As New DataView
