@@ -8,7 +8,7 @@ Partial Public Class frmcarsetEX
 MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
 			Exit Sub
 		End If
-		GridEX1.Update()
+		GridEX1.UpdateData()
 		G1.Visible = False
 		G2.Visible = False
 		Dim B_ID As Double = 0, B_New As Double = 0
