@@ -361,8 +361,8 @@ Public Class frmIncomGarvoria
         LoadTableMaster.TAM_JobOT(ds_Table, da_Table)
     End Sub
     ''' <summary>
-    ''' Path_incom is the first line of the config file. A missing or unreadable file leaves it "",
-    ''' and then Directory.Exists is false, so Button6 opens no picker.
+    ''' Path_incom is the first line of the config file. A missing or unreadable file is shown as a
+    ''' warning and leaves it "", and then Directory.Exists is false, so Button6 opens no picker.
     ''' </summary>
     Sub LoadConfigPath()
         Try
@@ -372,7 +372,7 @@ Public Class frmIncomGarvoria
             sr.Close()
             fs.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
