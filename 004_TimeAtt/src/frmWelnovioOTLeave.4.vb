@@ -428,8 +428,8 @@ Partial Public Class frmWelnovioOTLeave
 
     ''' <summary>
     ''' Reads the first line of ConfigGarvoRiaincom.txt into Path_incom. If the file is missing or
-    ''' cannot be read, Path_incom is left unchanged. If the file is empty, ReadLine returns
-    ''' Nothing.
+    ''' cannot be read, the error is shown and Path_incom is left unchanged. If the file is empty,
+    ''' ReadLine returns Nothing.
     ''' </summary>
     Sub LoadConfigPath()
         Try
@@ -442,6 +442,7 @@ Partial Public Class frmWelnovioOTLeave
             sr.Close()
             fs.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
