@@ -495,8 +495,7 @@ Public Class frmBenefitSelrozo
         'delete all
         cExecute = New connExecute("")
         ' This removes earlier results for the same year, month, period and company, so a rerun
-        ' replaces them. If the delete fails it is rolled back, and the inserts below still run on
-        ' top of the old rows.
+        ' replaces them. If the delete fails it is rolled back and the run stops before any insert.
         Try
             cmdsqlStr = "Delete TAP_BenefitSelrozo " & _
                         " Where  Period_ =" & Val(ccmPeriod.Text & "") & _
@@ -511,6 +510,8 @@ Public Class frmBenefitSelrozo
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         'create TAP_Benefit
