@@ -466,6 +466,7 @@ True, _
             frm.Case_ = 7
             frm.Wh = ""
             frm.ShowDialog()
+            frm.Dispose()
         End If
 
     End Sub
