@@ -322,6 +322,7 @@ Public Class frmBenifitJALTELIX
         FrmSenTopayroll.Case_ = 8
         FrmSenTopayroll.Wh = ""
         FrmSenTopayroll.ShowDialog()
+        FrmSenTopayroll.Dispose()
 
     End Sub
 
