@@ -1,5 +1,5 @@
 ''' <summary>
-''' The month run, diligence, service pay, the payroll transfer, the allowance import and the AS400 employee file, tried from the
+''' The month run, diligence, service pay, the bonus run, the payroll transfer, the allowance import and the AS400 employee file, tried from the
 ''' main menu on two employees of November 2025 (period 1, the 1st to the 15th).
 ''' </summary>
 <Collection("db")>
@@ -258,6 +258,39 @@ Public Class MonthRunTests
             "WHERE Y_Service = '2025' AND M_Service = '11' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
         Dim m As DataRow = SqlServerFixture.Table("SELECT PersonCount, MoneyAll, MoneyEmp, Total_Dec FROM TAP_MainService WHERE MY_Service = '2025' AND MM_Service = '11'").Rows(0)
         Assert.Equal({"2", "12000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
+    End Sub
+
+    ''' <summary>The bonus run (frmBonusSelrozo) of company 2: BS002, whose position is no longer in the position list, gets no bonus base after BS001's 10000.</summary>
+    <Fact>
+    Public Sub The_bonus_run_gives_no_base_to_an_employee_whose_position_is_gone()
+        Dim keep As Integer = LoginTime.ID_Company
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionNameT, PositionCode) VALUES ('Bonus staff', 'BSP')",
+            "INSERT INTO TAM_ConfigBonusSelrozo (Companyid, WorkLife, PayRateStd, PayRateTemporary) VALUES (2, 0, 1, 0)")
+        For Each p As String() In {New String() {"BS001", "(SELECT PositionID FROM PNM_Position WHERE PositionCode = 'BSP')"}, New String() {"BS002", "999999"}}
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate, PassDate, PositionID) " &
+                "VALUES ('" & p(0) & "', 'Name', '" & p(0) & "', 2, 1, 1, 'M', 10000, '2020-01-01', '2020-04-01', " & p(1) & ")",
+                "INSERT INTO TAP_DataTime (PersonID) SELECT PersonID FROM PNT_Person WHERE PersonCode = '" & p(0) & "'")
+        Next
+        Try
+            LoginTime.ID_Company = 2
+            Dim f As frmBonusSelrozo = Ui.Open(Of frmBonusSelrozo)(db.Main, "CommandBarButtonItem243")
+            Try
+                f.ccmYear.Value = New Date(2025, 11, 1)
+                f.mccMonth.Value = 11
+                f.ccmPeriod.Text = "1"
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages.Last())
+            Finally
+                f.Close()
+            End Try
+            Assert.Equal("BS001 10000|BS002 0", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, BonusBase FROM TAP_BonusSelrozo INNER JOIN PNT_Person ON TAP_BonusSelrozo.PersonID = PNT_Person.PersonID " &
+                "WHERE Year_ = 2025 AND Month_ = 11 AND Period_ = 1 AND TAP_BonusSelrozo.Companyid = 2 ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
+        Finally
+            LoginTime.ID_Company = keep
+            SqlServerFixture.Run("DELETE FROM TAP_BonusSelrozo WHERE Companyid = 2", "DELETE FROM TAP_DataTime WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'BS%')",
+                "DELETE FROM PNT_Person WHERE PersonCode LIKE 'BS%'", "DELETE FROM TAM_ConfigBonusSelrozo WHERE Companyid = 2", "DELETE FROM PNM_Position WHERE PositionCode = 'BSP'")
+        End Try
     End Sub
 
     ''' <summary>The AS400 employee file (FrmAs400's LM009P.txt): an 88-character line for each new employee, card flag 1 when no clock check is set.</summary>
