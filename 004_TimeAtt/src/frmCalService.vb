@@ -240,8 +240,8 @@ Partial Public Class frmCalService
 
 
             ' This month's results are deleted before recalculating, so a rerun replaces them
-            ' instead of adding to them. If the delete fails it is rolled back, and the
-            ' calculation still runs.
+            ' instead of adding to them. If the delete fails it is rolled back, the error is
+            ' shown, and the calculation does not run.
             cmdsqlStr = "Delete TAP_MainService  Where MY_Service='" & ccmYear.Value.Year & "' and MM_Service ='" & mccMonth.Value & "' "
 
             cExecute.BeginTransaction()
@@ -253,6 +253,8 @@ Partial Public Class frmCalService
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         xgp1.Visible = True
         xgp2.Visible = True
@@ -330,6 +332,7 @@ Partial Public Class frmCalService
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Sub Load_DataSelect()
