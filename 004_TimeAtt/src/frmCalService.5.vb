@@ -81,14 +81,14 @@ Partial Public Class frmCalService
 
             ' In pool mode, the TextBox1 amount is split equally over every selected employee and
             ' rounded to two decimals. Otherwise TextBox1 is the amount per person.
-            DMoney = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
+            If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then DMoney = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
         Else
             DMoney = Val(TextBox1.Text)
         End If
 
         stM(2) = DMoney & ""
 
-
+        If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count = 0 Then Exit Sub
         Save_M(ds_Table.Tables("TAM_SETService").Rows.Count, DMoney)
         Dim CK(2) As Long
         CK(0) = 0
@@ -364,6 +364,7 @@ Partial Public Class frmCalService
                 ' of 3000 gives a Wh1 of 300.
                 Wh1 = DMoney * (Val(Wh & "") / 100)
             End If
+            Wh = 0
             If Behave <> "" Then
                 ' Wh is reused here for warning percentages. That is why the lateness percentage
                 ' was already turned into Wh1 above; moving that step below this line would lose
