@@ -116,7 +116,11 @@ Partial Public Class frmCalService
 
                 Next
 
-                AddNumber = Format((Val(TextBox1.Text) / D_W), "##.00")
+                If D_W > 0 Then
+                    AddNumber = Format((Val(TextBox1.Text) / D_W), "##.00")
+                Else
+                    AddNumber = 0
+                End If
             Else
                 AddNumber = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
             End If
@@ -124,6 +128,9 @@ Partial Public Class frmCalService
         Else
 
             AddNumber = Val(TextBox1.Text)
+        End If
+        If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count = 0 Then
+            Exit Sub
         End If
         Value_Service(2) = AddNumber & ""
         ' Save_M gets the person count and base share, and Del_Data runs before any person is
