@@ -225,6 +225,7 @@ Partial Public Class frmCalService
         ' Each row is committed in its own transaction, so rows before a failing one stay saved.
         For I = 0 To dv.Count - 1
             cExecute = New connExecute("")
+            Try
             cExecute.BeginTransaction()
 
             cmdsqlStr = _
@@ -244,6 +245,11 @@ Partial Public Class frmCalService
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
             cExecute = Nothing
         Next
