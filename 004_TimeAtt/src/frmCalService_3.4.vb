@@ -394,7 +394,7 @@ Partial Public Class frmCalService_3
     End Sub
     Public Sub LoadGx()
         Try
-            Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\GX" & Me.Name & ".txt", IO.FileMode.Open, IO.FileAccess.Read)
+            Using fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\GX" & Me.Name & ".txt", IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(fs)
             ' Each line is "column,visible,format". A '#' format uses '|' in place of its commas,
             ' because the comma is the field separator. A missing file or a short line stops the
@@ -417,13 +417,14 @@ Partial Public Class frmCalService_3
             Loop
             sr.Close()
             fs.Close()
+            End Using
         Catch ex As Exception
 
         End Try
     End Sub
     Public Sub LoadGxEmp()
         Try
-            Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\GX" & Me.Name & "_grdEmp.txt", IO.FileMode.Open, IO.FileAccess.Read)
+            Using fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\GX" & Me.Name & "_grdEmp.txt", IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(fs)
             Do While sr.Peek > -1
                 Dim tt() As String
@@ -443,6 +444,7 @@ Partial Public Class frmCalService_3
             Loop
             sr.Close()
             fs.Close()
+            End Using
         Catch ex As Exception
 
         End Try
