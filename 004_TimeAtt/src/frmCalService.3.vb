@@ -134,6 +134,7 @@ Partial Public Class frmCalService
                 End If
             End If
 
+            Dim Full_ As Double = Total_Service
             ' Joiners are paid by calendar day over a 30-day month, counting both the start day
             ' and the period end. For example, a start on the 20th with the period ending on the
             ' 31st gives 12 days, so 3000 / 30 * 12 = 1200.00.
@@ -154,12 +155,17 @@ Partial Public Class frmCalService
                 & " and  (Resigndate   between '" & ConvertDate(CalendarCombo1.Value.Date) & "' and '" & ConvertDate(CalendarCombo2.Value.Date) & "') "
             da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "Resign", False)
             If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                ' Leavers count days from the period start up to, but not including, the resign
-                ' date. A resign date on the 16th of a period starting on the 1st gives 15 days.
-                ' This applies after any joiner pro-rating, so the two compound.
-                I = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CType(ds_Table.Tables("Resign").Rows(0)("Resigndate"), Date))
+                ' Leavers count days from the period start, or from the start date of a joiner,
+                ' up to, but not including, the resign date. A resign date on the 16th of a period
+                ' starting on the 1st gives 15 days. The share before joiner pro-rating is
+                ' prorated on these days, so the two do not compound.
+                If Save <> "" Then
+                    I = DateDiff(DateInterval.Day, dr("StartDate").date, CType(ds_Table.Tables("Resign").Rows(0)("Resigndate"), Date))
+                Else
+                    I = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CType(ds_Table.Tables("Resign").Rows(0)("Resigndate"), Date))
+                End If
 
-                Total_Service = Format(Total_Service / 30 * I, "##.00")
+                Total_Service = Format(Full_ / 30 * I, "##.00")
                 Save = "ออกระหว่างงวด"
             End If
 
