@@ -98,7 +98,7 @@ Partial Public Class frmCalService
             ' With RadioButton1 checked, the amount in TextBox1 is split evenly over the selected
             ' employees. For example, 30000 across 12 rows gives 2500.00 each. Otherwise TextBox1
             ' is already the per-person share.
-            Total_Service = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
+            If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then Total_Service = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
         Else
             Total_Service = Val(TextBox1.Text)
         End If
