@@ -122,7 +122,7 @@ Partial Public Class frmCalService
                     AddNumber = 0
                 End If
             Else
-                AddNumber = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
+                If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then AddNumber = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
             End If
 
         Else
