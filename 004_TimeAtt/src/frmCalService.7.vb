@@ -115,7 +115,7 @@ Partial Public Class frmCalService
         ' over 12 rows gives 2500.00. Otherwise TextBox1 is already the per-head amount.
         If RadioButton1.Checked = True Then
             SumM = 0
-            dm1 = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
+            If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then dm1 = Format(Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
         Else
             dm1 = Val(TextBox1.Text)
         End If
