@@ -39,7 +39,7 @@ Partial Public Class frmCalService
             ' With RadioButton1 checked the amount in TextBox1 is split equally across the
             ' selected rows. For example, 12000 over 4 employees gives 3000 each. Otherwise every
             ' employee gets the full amount.
-            BaseOverTime = Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count
+            If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then BaseOverTime = Val(TextBox1.Text) / ds_Table.Tables("TAM_SETService").Rows.Count
         Else
             BaseOverTime = Val(TextBox1.Text)
         End If
