@@ -122,6 +122,7 @@ Partial Public Class frmCalService
 
 
         data(2) = dm1 & ""
+        If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count = 0 Then Exit Sub
         Save_M(ds_Table.Tables("TAM_SETService").Rows.Count, dm1)
         Count(0) = 0 : Count(1) = 0 : Count(2) = 0
         XtraProgressBar1.BarValue = 0
