@@ -162,7 +162,7 @@ Partial Public Class frmCalService
         cExecute = New connExecute("")
         Try
             ' This removes TMP_Service rows of every month for all persons of the company. A
-            ' failure is rolled back and not reported.
+            ' failure is rolled back and passed on to the caller, so no results are added on top.
             cmdsqlStr = "DELETE  TMP_Service   FROM  PNT_Person INNER JOIN  TMP_Service ON PNT_Person.PersonID = TMP_Service.PersonID  WHERE    PNT_Person.CompanyID = " & LoginTime.ID_Company
 
             cExecute.BeginTransaction()
@@ -173,6 +173,7 @@ Partial Public Class frmCalService
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
 
     End Sub
