@@ -13,8 +13,8 @@ Partial Public Class frmCalService_3
             cExecute.BeginTransaction()
             ' Each month is replaced: its rows are deleted, committed in their own transaction,
             ' and only then bulk copied. The bulk copy is not part of that transaction. If the
-            ' delete fails, it is rolled back and the copy below still runs. Only CompanyId 0 rows
-            ' of the chosen year and month are removed.
+            ' delete fails, it is rolled back, the error is shown and nothing is copied. Only
+            ' CompanyId 0 rows of the chosen year and month are removed.
             cmdsqlStr = " delete  from  TAP_Service_Branch" _
            & " Where CompanyId  =0 and  Y_  =" & ccmYear.Value.Year & _
            "  and M_=" & mccMonth.Value
@@ -25,6 +25,8 @@ Partial Public Class frmCalService_3
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Dim bulkCopy As SqlBulkCopy
         Using connection As New SqlConnection(sqlcon)
@@ -64,6 +66,8 @@ Partial Public Class frmCalService_3
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         bulkCopy = New SqlBulkCopy(connection)
         bulkCopy.BatchSize = 1000
@@ -103,6 +107,8 @@ Partial Public Class frmCalService_3
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         bulkCopy = New SqlBulkCopy(connection)
         bulkCopy.BatchSize = 1000
