@@ -95,7 +95,7 @@ Public Class C_ServeceHotel
         da_Table.GetDataset(ds_Table, Sql_PersonID, "TAM_SETService", False)
         If Type_Money Then
             CountL = 0
-            DedecMoneySalary = Format(Val(Money_Service) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
+            If ds_Table.Tables("TAM_SETService").Rows.Count > 0 Then DedecMoneySalary = Format(Val(Money_Service) / ds_Table.Tables("TAM_SETService").Rows.Count, "##.00")
         Else
 
             DedecMoneySalary = Val(Money_Service)
