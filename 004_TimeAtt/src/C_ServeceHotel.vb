@@ -128,6 +128,7 @@ Public Class C_ServeceHotel
         Catch ex As Exception
 
         End Try
+        If ds_Table.Tables("TAP_Config_servicLeave").Rows.Count = 0 Then Exit Sub
         Even_Log("Save_M - เก็บการหาร เท่ากัน", 0)
         Save_M(ds_Table.Tables("TAM_SETService").Rows.Count, DedecMoneySalary)
 
