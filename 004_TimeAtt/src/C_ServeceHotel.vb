@@ -405,7 +405,11 @@ Public Class C_ServeceHotel
                                    & "   )  "
                 da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                 If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                    CountDayWork = DateDiff(DateInterval.Day, CalendarCombo1.Date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
+                    If Trim(RowServiceTemp.Item("StartDate") & "") <> "" AndAlso (RowServiceTemp.Item("StartDate").date > CalendarCombo1.Date And RowServiceTemp.Item("StartDate").date <= CalendarCombo2.Date) Then
+                        CountDayWork = DateDiff(DateInterval.Day, RowServiceTemp.Item("StartDate").date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
+                    Else
+                        CountDayWork = DateDiff(DateInterval.Day, CalendarCombo1.Date, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"))
+                    End If
                 End If
                 If RowServiceTemp.Item("TypeProcessSalary") & "" = "M" Then
                     MSalary = DedecMoneySalary
