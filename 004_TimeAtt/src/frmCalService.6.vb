@@ -455,9 +455,9 @@ Partial Public Class frmCalService
                 MaAbs = Val(rowService("Salary") & "")
             End If
             ' nDay becomes the period length, or Fix_Day when it is positive. It is replaced by
-            ' the days from the start date, or by the days up to resignation, when those fall
-            ' inside the period. Monthly persons use the whole share as the rate base; others use
-            ' the share per day.
+            ' the days from the start date, or by the days up to resignation (from the start date
+            ' when that is inside the period), when those fall inside the period. Monthly persons
+            ' use the whole share as the rate base; others use the share per day.
             If DecServiceProrate = True Then 'คำนวณเงินเดือนตาม sp
                 nDay = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date) + 1
                 Try
@@ -483,7 +483,11 @@ Partial Public Class frmCalService
 
                 da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
                 If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                    nDay = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                    If Trim(rowService("StartDate") & "") <> "" AndAlso (rowService("StartDate").date > CalendarCombo1.Value.Date And rowService("StartDate").date <= CalendarCombo2.Value.Date) Then
+                        nDay = DateDiff(DateInterval.Day, rowService("StartDate").date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                    Else
+                        nDay = DateDiff(DateInterval.Day, CalendarCombo1.Value.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"))
+                    End If
 
                 End If
 
