@@ -223,13 +223,14 @@ Public Class MonthRunTests
     <Fact>
     Public Sub The_service_pay_run_splits_the_money_less_each_ones_late_and_leave_minutes()
         People()
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary) VALUES ('MS001', 'Name', 'MS001', 1, 1, 1, 'D')")
         Dim f As frmCalService = Ui.Open(Of frmCalService)(db.Main, "CommandBarButtonItem150")
         Try
-            ' Button2 (FrmSetServeice): MR001 and MR002 are paid service, less their late and leave minutes
+            ' Button2 (FrmSetServeice): MR001 and MR002 are paid service, less their late and leave minutes; MS001, with no start date, in full
             Ui.WhileShown(Of FrmSetServeice)(Sub() f.Button2.PerformClick(),
                 Sub(d)
                     Dim cm As CurrencyManager = CType(d.BindingContext(d.gexPerson.DataSource, d.gexPerson.DataMember), CurrencyManager)
-                    For Each code As String In {"MR001", "MR002"}
+                    For Each code As String In {"MR001", "MR002", "MS001"}
                         cm.Position = cm.List.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("PersonCode") & "" = code)
                         d.btt1.PerformClick()
                     Next
@@ -241,12 +242,12 @@ Public Class MonthRunTests
             f.mccMonth.Value = 11
             f.CalendarCombo1.Value = New Date(2025, 11, 1)
             f.CalendarCombo2.Value = New Date(2025, 11, 15)
-            f.TextBox1.Text = "12000"
+            f.TextBox1.Text = "18000"
             f.TextBox3.Text = "30"
             f.TextBox5.Text = "218.75"
             f.rdb_IDEmp.Checked = True
             f.mccS_Emp.Text = "MR001"
-            f.mccE_Emp.Text = "MR002"
+            f.mccE_Emp.Text = "MS001"
             Ui.Messages.Clear()
             f.Button1.PerformClick()
             Assert.Equal(TMsg.เสร็จเรียบร้อย, Ui.Messages.Last())
@@ -254,10 +255,10 @@ Public Class MonthRunTests
             f.Close()
         End Try
         ' 6000 each; a minute is 6000 / 30 days / 480 minutes: MR001 15 late + 480 leave, MR002 30 late
-        Assert.Equal("MR001 5793.75|MR002 5987.5", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, Money_Service FROM TMP_Service INNER JOIN PNT_Person ON TMP_Service.PersonID = PNT_Person.PersonID " &
+        Assert.Equal("MR001 5793.75|MR002 5987.5|MS001 6000", String.Join("|", SqlServerFixture.Table("SELECT PersonCode, Money_Service FROM TMP_Service INNER JOIN PNT_Person ON TMP_Service.PersonID = PNT_Person.PersonID " &
             "WHERE Y_Service = '2025' AND M_Service = '11' ORDER BY PersonCode").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
         Dim m As DataRow = SqlServerFixture.Table("SELECT PersonCount, MoneyAll, MoneyEmp, Total_Dec FROM TAP_MainService WHERE MY_Service = '2025' AND MM_Service = '11'").Rows(0)
-        Assert.Equal({"2", "12000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
+        Assert.Equal({"3", "18000", "6000", "218.75"}, {m(0) & "", CDbl(m(1)) & "", CDbl(m(2)) & "", CDbl(m(3)) & ""})
     End Sub
 
     ''' <summary>The bonus run (frmBonusSelrozo) of company 2: BS002, whose position is no longer in the position list, gets no bonus base after BS001's 10000.</summary>
