@@ -238,7 +238,8 @@ Public Class frmcarset
 
                     cExecute.Rollback()
                     MsgBox("error:" + ex.Message)
-
+                    CkButton_save()
+                    Exit Sub
                 End Try
 
                 MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
