@@ -115,6 +115,7 @@ Public Class frmcarset
         sqlStr = "select * from tmp_ShuttleServiceTotal  Where   Bus_NO = 'H' and   Date_ = '" & ConvertDate(ccbDate.Value.Date) & "'  and IDCompany =" & LoginTime.ID_Company
         da_Navigation.GetDataset(ds, sqlStr, "H", False)
         If ds.Tables("H").Rows.Count > 0 Then
+            Dim hEnd As Boolean = False
             For i As Integer = 1 To 7
                 Dim ck As Object
                 Try
@@ -123,9 +124,9 @@ Public Class frmcarset
                 Catch ex As Exception
 
                 End Try
-                ' Slot columns are taken from the 'H' row in order and stop at the first empty
-                ' label. Only T1..T7 are turned into grid columns here.
-                If ds.Tables("H").Rows(0)("T" & i) & "" <> "" Then
+                ' Slot columns are taken from the 'H' row in order; from the first empty label on
+                ' they are only removed. Only T1..T7 are turned into grid columns here.
+                If Not hEnd AndAlso ds.Tables("H").Rows(0)("T" & i) & "" <> "" Then
                     Try
                         ' The column is added only inside the Catch, that is, only when looking it
                         ' up throws after the Remove above.
@@ -138,7 +139,7 @@ Public Class frmcarset
                     End Try
 
                 Else
-                    Exit For
+                    hEnd = True
                 End If
 
             Next
