@@ -241,8 +241,10 @@ Partial Public Class frmcarsetEX
                 Catch ex As Exception
                     cExecute.Rollback()
                     MsgBox("error:" & ex.Message)
+                    Call CkButton_save()
+                    Exit Sub
                 End Try
-                ' saveTotal and the success message run whether or not the insert above committed.
+                ' saveTotal and the success message run only when the insert above committed.
                 Call saveTotal()
 
                 MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
