@@ -245,9 +245,9 @@ Partial Public Class frmcarsetEX
                     Exit Sub
                 End Try
                 ' saveTotal and the success message run only when the insert above committed.
-                Call saveTotal()
-
-                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If saveTotal() Then
+                    MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
                 Call CkButton_save()
 
             Case 5
@@ -263,9 +263,10 @@ Partial Public Class frmcarsetEX
 
         End Select
     End Sub
-    Public Sub saveTotal()
+    Public Function saveTotal() As Boolean
         ' Pending grid edits must reach the DataTable before its rows are read.
         grdBus.UpdateData()
+        saveTotal = True
         For Each r As DataRow In ds.Tables("tmp_ShuttleServiceTotal").Rows
             Try
                 cExecute = New connExecute("")
@@ -278,9 +279,11 @@ Partial Public Class frmcarsetEX
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
                 cExecute.Rollback()
+                saveTotal = False
+                MsgBox("error:" & ex.Message)
             End Try
         Next
-    End Sub
+    End Function
 
     Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
