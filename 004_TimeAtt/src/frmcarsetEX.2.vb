@@ -100,6 +100,7 @@ Partial Public Class frmcarsetEX
         ' and left out of tmp_ShuttleServiceTotal.
         If ds.Tables("H").Rows.Count > 0 Then
             Dim L As Int32
+            Dim hEnd As Boolean = False
             ' Each T/BusCount pair is removed and then built again, so its caption comes from the
             ' header row of the date now shown. There are at most 50 pairs.
             For L = 1 To 50
@@ -118,9 +119,9 @@ Partial Public Class frmcarsetEX
 
                 End Try
 
-                ' The first empty T value ends the loop. A DBNull joined with "" also reads as
-                ' empty.
-                If ds.Tables("H").Rows(0).Item("T" & L) & "" <> "" Then
+                ' From the first empty T value on, pairs are only removed. A DBNull joined with
+                ' "" also reads as empty.
+                If Not hEnd AndAlso ds.Tables("H").Rows(0).Item("T" & L) & "" <> "" Then
                     Try
                         Dim NameC As Object
                         NameC = grdBus.Tables(0).Columns("T" & L)
@@ -147,7 +148,7 @@ Partial Public Class frmcarsetEX
 
                     End Try
                 Else
-                    Exit For
+                    hEnd = True
                 End If
 
             Next
