@@ -441,9 +441,10 @@ Partial Public Class frmShift_LanleNex
                 End If
 
             Case 4
-                ' Saving happens only in edit mode. The completion message is shown either way.
+                ' Saving happens only in edit mode. The completion message is shown unless that
+                ' save fails.
                 If CkAED = "E" Then
-                    Data_SaveEdit()
+                    If Data_SaveEdit() = False Then Exit Sub
                     UpdateConfig()
                     ckEdit = False
                 End If
