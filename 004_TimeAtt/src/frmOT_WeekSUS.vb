@@ -363,7 +363,12 @@ Public Class frmOT_WeekSUS
         ' the UI thread. The DoEvents call after each person keeps the window responding.
         xgp1.Visible = True : xgp2.Visible = True
         Me.Refresh()
-        Cal_Week()
+        Me.Enabled = False
+        Try
+            Cal_Week()
+        Finally
+            Me.Enabled = True
+        End Try
         Load_DataOption()
         xgp1.Visible = False : xgp2.Visible = False
     End Sub
