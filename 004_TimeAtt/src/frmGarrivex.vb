@@ -527,7 +527,12 @@ Public Class frmGarrivex
             Exit Sub
         End If
         xgp1.Visible = True : xgp2.Visible = True
-        _CalZalneTor()
+        Me.Enabled = False
+        Try
+            _CalZalneTor()
+        Finally
+            Me.Enabled = True
+        End Try
         ' Reloads the grid so it shows the rows just written.
         Load_DataOption()
         Me.Refresh()
