@@ -309,13 +309,23 @@ Public Class frmDalbelio
         Me.Refresh()
         ' Only the Sunday path reloads the grid afterwards.
         If LoginTime.TypeProcess = 14 Then
-            Call Cal_Skill()
+            Me.Enabled = False
+            Try
+                Call Cal_Skill()
+            Finally
+                Me.Enabled = True
+            End Try
             xgp1.Visible = False
             xgp2.Visible = False
         Else
 
 
-            Call Cal()
+            Me.Enabled = False
+            Try
+                Call Cal()
+            Finally
+                Me.Enabled = True
+            End Try
             Load_DataOption()
             xgp1.Visible = False
             xgp2.Visible = False
