@@ -377,7 +377,12 @@ Public Class frmCal_DiligentYear
 
         ' Cal reads the amounts straight from the text boxes. They are saved only after the run,
         ' so the stored amounts match the ones just used.
-        Call Cal()
+        Me.Enabled = False
+        Try
+            Call Cal()
+        Finally
+            Me.Enabled = True
+        End Try
 
         Try
             cExecute = New connExecute("")
