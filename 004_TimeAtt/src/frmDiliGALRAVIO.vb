@@ -361,7 +361,12 @@ Public Class frmDiliGALRAVIO
         xgp2.Visible = True
         ' Paints the progress panels before the long loop blocks the form.
         Me.Refresh()
-        Call CallChi()
+        Me.Enabled = False
+        Try
+            Call CallChi()
+        Finally
+            Me.Enabled = True
+        End Try
         xgp1.Visible = False
         xgp2.Visible = False
 
@@ -444,8 +449,8 @@ Public Class frmDiliGALRAVIO
                 XtraProgressBar1.BarPerformStep(False)
 
             End If
-            ' Lets the progress panel repaint. It also handles pending clicks, so other handlers
-            ' can run while the loop is still going.
+            ' Lets the progress panel repaint. The form is disabled while CallChi runs, so no
+            ' click reaches another handler here.
             Application.DoEvents()
 
             ' Si is Integer, so a fractional Money_Service is rounded to a whole number before any
