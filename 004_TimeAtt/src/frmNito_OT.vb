@@ -365,7 +365,12 @@ Public Class frmNito_OT
         xgp2.Visible = True
         ' This paints the wait panels before the long calculation blocks the UI thread.
         Me.Refresh()
-        Call Cal()
+        Me.Enabled = False
+        Try
+            Call Cal()
+        Finally
+            Me.Enabled = True
+        End Try
         ' This reloads the grid so that it shows the rows just inserted.
         Call Load_DataOption()
         xgp1.Visible = False
