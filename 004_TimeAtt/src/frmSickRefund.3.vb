@@ -96,8 +96,8 @@ Partial Public Class frmSickRefund
                 XtraProgressBar1.TextBegin = _row2("NName") & "... "
                 XtraProgressBar1.BarPerformStep()
             End If
-            ' Keeps the form painting during the loop. Clicks are also handled while processing
-            ' runs.
+            ' Keeps the form painting during the loop. The form is disabled meanwhile, so no
+            ' clicks are handled while processing runs.
             Application.DoEvents()
 
             Money_SL_Total = 0
@@ -390,7 +390,12 @@ Partial Public Class frmSickRefund
             ' Repaints so the progress panels show before the long-running call takes over the
             ' thread.
             Me.Refresh()
-            Call_Refund()
+            Me.Enabled = False
+            Try
+                Call_Refund()
+            Finally
+                Me.Enabled = True
+            End Try
 
             xgp1.Visible = False : xgp2.Visible = False
             GroupBox2.Visible = False
