@@ -352,7 +352,12 @@ Public Class frmBenefitSelrozo
         ' thread.
         Me.Refresh()
 
-        Call _CalBenefitSelrozo()
+        Me.Enabled = False
+        Try
+            Call _CalBenefitSelrozo()
+        Finally
+            Me.Enabled = True
+        End Try
         xgp1.Visible = False
         xgp2.Visible = False
         ' The grid is reloaded so it shows the rows that were just inserted.
