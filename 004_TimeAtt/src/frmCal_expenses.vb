@@ -329,7 +329,12 @@ Public Class frmCal_expenses
         xgp2.Visible = True
         ' Paints the overlay before the long loop blocks the UI thread.
         Refresh()
-        Call Cal()
+        Me.Enabled = False
+        Try
+            Call Cal()
+        Finally
+            Me.Enabled = True
+        End Try
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
