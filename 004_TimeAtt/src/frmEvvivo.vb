@@ -261,7 +261,12 @@ Public Class frmEvvivo
         xgp2.Visible = True
         ' Refresh paints the progress panels before the loop blocks the thread.
         Refresh()
-        Call Call_Evvivo()
+        Me.Enabled = False
+        Try
+            Call Call_Evvivo()
+        Finally
+            Me.Enabled = True
+        End Try
         xgp1.Visible = False
         xgp2.Visible = False
     End Sub
@@ -339,8 +344,8 @@ Public Class frmEvvivo
                 Me.XtraProgressBar1.TextBegin = R("NName") & "... "
                 Me.XtraProgressBar1.BarPerformStep(False)
             End If
-            ' DoEvents keeps the form painting during the loop, but it also lets other clicks run
-            ' while the transaction is open.
+            ' DoEvents keeps the form painting during the loop. The form is disabled meanwhile,
+            ' so no other click runs while the transaction is open.
             Application.DoEvents()
             Salery_ = Val(R("Money_Service") & "")
             ' Money_Service is held as an Integer, so any fraction is rounded away. Persons at 0
