@@ -390,7 +390,12 @@ Public Class frmHoliday_Month
             Exit Sub
         End If
         ' Results are written first, then Load_DataOption lists what was just stored.
-        Cal_Week()
+        Me.Enabled = False
+        Try
+            Cal_Week()
+        Finally
+            Me.Enabled = True
+        End Try
         Load_DataOption()
         xgp1.Visible = False
         xgp2.Visible = False
