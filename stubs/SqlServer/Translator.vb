@@ -258,6 +258,8 @@ Public Module Translator
                 i = Closing(toks, i + 1) + 1 : Continue While
             End If
             If u = "COLLATE" Then i += 2 : Continue While
+            ' a + +b: the second + is unary and leaves b as it is
+            If t.Kind = "o"c AndAlso t.Text = "+" AndAlso out.Count > 0 AndAlso out(out.Count - 1).Text = "+" Then i += 1 : Continue While
             If u = "CURRENT_TIMESTAMP" Then out.Add(New Tok("r"c, "ts_now()")) : i += 1 : Continue While
             If u = "TOP" AndAlso out.Count > 0 AndAlso {"SELECT", "DISTINCT", "ALL"}.Contains(out(out.Count - 1).Text.ToUpperInvariant()) Then
                 Dim limit As String
