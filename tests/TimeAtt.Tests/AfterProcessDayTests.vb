@@ -168,4 +168,32 @@ Public Class AfterProcessDayTests
             Next
         End Try
     End Sub
+
+    ''' <summary>Type 166's time correction (the days grid's MenuItem40): a code typed over the picked employee's, without Enter, is the one the row is saved under.</summary>
+    <Fact>
+    Public Sub A_time_correction_is_saved_under_the_code_typed_in_its_box()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            LoginTime.TypeProcess = 166
+            Dim a As Decimal = PutEmployee("CT01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
+            Dim b As Decimal = PutEmployee("CT02", "สมหญิง")
+            f = Days(db.Main, a, #3/4/2024#, #3/4/2024#)
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of frmChangeTimeInout)(Sub() f.MenuItem40.PerformClick(),
+                Sub(c)
+                    c.txtEmp.Text = "CT02"
+                    c.ccbTimeIn.Text = "08:00" : c.ccbTimeOut.Text = "17:00"
+                    c.Button1.PerformClick()
+                End Sub)
+            Assert.Equal(ModulClass.TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+            Assert.Equal(b, CDec(SqlServerFixture.Scalar("SELECT PersonID FROM TAP_ObmevikTime WHERE Date_ObmevikTime = '2024-03-04'")))
+        Finally
+            LoginTime.TypeProcess = keepType
+            If f IsNot Nothing Then f.Close()
+            Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('CT01', 'CT02'))"
+            SqlServerFixture.Run("DELETE FROM TAP_ObmevikTime WHERE PersonID" & mine, "DELETE FROM TAM_TimeDay WHERE PersonID" & mine,
+                                 "DELETE FROM PNT_Person WHERE PersonCode IN ('CT01', 'CT02')")
+        End Try
+    End Sub
 End Class
