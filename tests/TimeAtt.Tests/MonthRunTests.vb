@@ -424,4 +424,40 @@ Public Class MonthRunTests
             SqlServerFixture.Run("DELETE FROM EVM_SetEvolution WHERE set_CODE LIKE 'MRW%'")
         End Try
     End Sub
+
+    ''' <summary>Type 195's piece pay (frmCal_Sys): a quantity over two bands pays each band's rate, fractions kept (10 * 1.5 + 5 * 2.25).</summary>
+    <Fact>
+    Public Sub Piece_pay_over_two_bands_keeps_the_fractional_baht()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim job As String = "(SELECT MAX(Id_Job) FROM TAM_NameJob_Sys WHERE Name_Job = 'CS sewing')"
+        SqlServerFixture.Run("INSERT INTO PNM_Cmb1 (Cmb1Code, Cmb1NameT, Cmb1NameE) VALUES ('CS', N'สายผลิต', 'Line')", "INSERT INTO PNM_Cmb5 (Cmb5Code, Cmb5NameT, Cmb5NameE) VALUES ('CS', N'เย็บ', 'Sewing')",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, Cmb1ID, Cmb5ID) SELECT 'CS001', 'Name', 'CS001', 1, 1, 1, " &
+            "(SELECT MAX(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'CS'), (SELECT MAX(Cmb5ID) FROM PNM_Cmb5 WHERE Cmb5Code = 'CS')",
+            "INSERT INTO TAM_NameJob_Sys (cmb5ID, Name_Job, Unit_Job) SELECT MAX(Cmb5ID), 'CS sewing', 'pcs' FROM PNM_Cmb5 WHERE Cmb5Code = 'CS'",
+            "INSERT INTO TAM_SetingCal_Sys (Id_Job, JobStart, JobTo, BahtUnit) SELECT " & job & ", 1, 10, 1.5", "INSERT INTO TAM_SetingCal_Sys (Id_Job, JobStart, JobTo, BahtUnit) SELECT " & job & ", 11, 20, 2.25")
+        Dim f As frmCal_Sys = Nothing
+        Try
+            LoginTime.TypeProcess = 195
+            f = Ui.Open(Of frmCal_Sys)(db.Main, "DRAVOFENJob")
+            f.ccmYear.Value = New Date(2025, 11, 1) : f.mccMonth.Value = 11 : f.ccmPeriod.Text = "1"
+            f.mcc_job.Value = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'CS'")
+            Ui.Raise(f.mcc_job, "OnDropDownClosed", EventArgs.Empty)
+            f.mcc_job1.Value = SqlServerFixture.Scalar("SELECT MAX(Cmb5ID) FROM PNM_Cmb5 WHERE Cmb5Code = 'CS'")
+            Ui.Raise(f.mcc_job1, "OnDropDownClosed", EventArgs.Empty)
+            f.mcc_Name.Value = SqlServerFixture.Scalar("SELECT " & job)
+            Ui.Raise(f.mcc_Name, "OnDropDownClosed", EventArgs.Empty)
+            f.CMBjob4.SelectedItem = "แยกตามช่วง"
+            f.txtNum.Text = "15"
+            Ui.Raise(f.txtNum, "OnKeyUp", New KeyEventArgs(Keys.D5))
+            Ui.Messages.Clear()
+            f.Button1.PerformClick()
+            Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+            Assert.Equal(26.25, CDbl(SqlServerFixture.Scalar("SELECT SumTotal FROM TAP_Cal_Sys WHERE Id_Job = " & job)))
+        Finally
+            LoginTime.TypeProcess = keepType
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_Cal_Sys WHERE Id_Job = " & job, "DELETE FROM TAM_SetingCal_Sys WHERE Id_Job = " & job, "DELETE FROM TAM_NameJob_Sys WHERE Name_Job = 'CS sewing'",
+                "DELETE FROM PNT_Person WHERE PersonCode = 'CS001'", "DELETE FROM PNM_Cmb1 WHERE Cmb1Code = 'CS'", "DELETE FROM PNM_Cmb5 WHERE Cmb5Code = 'CS'")
+        End Try
+    End Sub
 End Class
