@@ -288,8 +288,9 @@ Public Class frmJobDRAVOFEN
         End If
     End Sub
     Sub SaveData()
-        ' Only the typed code is checked here. IDEmp comes from the last lookup of that code.
-        If txtEmp.Text = "" Then
+        ' The typed code is looked up again here, so the record is saved under the person it names.
+        If txtEmp.Text <> "" Then Load_Emp(txtEmp.Text)
+        If txtEmp.Text = "" Or IDEmp = 0 Then
             MessageBox.Show("กรุณาใส่รหัสพนักงาน", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Try
