@@ -486,10 +486,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Else
 
                 End If
+                sqlfil = sqlfil & " and EVP_MainEvolution.mev_no = '" & Replace(Txtno.Text, "'", "''") & "' "
                 If LoginTime.TypeProcess = 143 Then      'ฟาร์ม
                     ' This uses the same nested { oj } form as the akorat branch, so the rule that
                     ' each join but the last closes one leading parenthesis applies here too. The
-                    ' filter now carries the year and month conditions.
+                    ' filter now carries the year, month and round conditions.
                     sql = "" & _
 "FROM" & _
 "    { oj (((((((((((((((((((((((EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
