@@ -9,6 +9,7 @@ Partial Public Class FrmreportEvaINK
 
     Private Sub processink()
         Dim dr As DataRow
+        Dim errMsg As String = ""
         Dim sumpoint As Double
         Dim nMax As Double
         Dim nCount(2) As Long
@@ -82,11 +83,11 @@ Partial Public Class FrmreportEvaINK
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                errMsg = ex.Message
             End Try
         Next
 
-        MsgBox("คำนวนเรียบร้อย")
+        If errMsg = "" Then MsgBox("คำนวนเรียบร้อย") Else MsgBox(errMsg)
         Me.GroupBox1.Visible = False
         Me.XtraProgressBar1.Visible = False
         Button11.Enabled = True
