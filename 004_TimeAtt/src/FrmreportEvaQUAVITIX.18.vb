@@ -224,7 +224,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     Dim i = 0
 
                     For Each seet As IXLCell In row.Cells()
-                        dt.Rows(dt.Rows.Count - 1)(i) = seet.Value.ToString()
+                        dt.Rows(dt.Rows.Count - 1)(seet.Address.ColumnNumber - 1) = seet.Value.ToString()
                         i += 1
                     Next
                 End If
