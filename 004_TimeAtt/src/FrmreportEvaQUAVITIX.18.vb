@@ -278,10 +278,13 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Exit Sub
             End Try
 
-            summerall = Str(0)
+            If Not Double.TryParse(Str(0), summerall) Then
+                MsgBox("ไม่มีข้อมูล หรือท่านไม่ได้ลบข้อมูลส่วนล่างในไฟล์ Excel")
+                Exit Sub
+            End If
 
 
-            If Str(1) <> "00" Then
+            If Str.Length > 1 AndAlso Str(1) <> "00" Then
                 If Str(1) = "04" Then
                     dot = 0.5
                     summerall += dot
