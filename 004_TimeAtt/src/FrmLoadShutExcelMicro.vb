@@ -64,7 +64,7 @@ Public Class FrmLoadShutExcelMicro
                     dta_Table.Rows.Add()
                     i = 0
                     For Each cell As IXLCell In dtRows.Cells
-                        dta_Table.Rows(dta_Table.Rows.Count - 1)(i) = cell.Value.ToString
+                        dta_Table.Rows(dta_Table.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         i = i + 1
                     Next
                 End If
