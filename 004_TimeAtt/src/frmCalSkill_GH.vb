@@ -226,7 +226,7 @@ Public Class frmCalSkill_GH
                         dt.Rows.Add()
                         Dim i = 0
                         For Each cell In row.Cells()
-                            dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
+                            dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                             i += 1
                         Next
                     End If
