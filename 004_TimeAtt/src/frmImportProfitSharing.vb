@@ -33,7 +33,7 @@ Public Class frmImportProfitSharing
                         dt.Rows.Add()
                         Dim i As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1)(i) = cell.Value.ToString()
+                            dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                             i += 1
                         Next
                     End If
