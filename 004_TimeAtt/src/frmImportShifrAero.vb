@@ -27,9 +27,9 @@ Public Class frmImportShifrAero
                         tbRead.Rows.Add()
                         Dim i As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In xlRow.Cells
-                            ' Cells are placed by position, so each value goes to the header
-                            ' column at the same index.
-                            tbRead.Rows(tbRead.Rows.Count - 1)(i) = cell.Value.ToString()
+                            ' Cells are placed by their sheet column, so each value goes to the
+                            ' header column above it, an empty cell left empty.
+                            tbRead.Rows(tbRead.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                             i = i + 1
                         Next
                     End If
