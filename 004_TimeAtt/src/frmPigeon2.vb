@@ -34,7 +34,7 @@ Public Class frmPigeon2
                         dt.Rows.Add()
                         Dim i As Integer = 0
                         For Each cell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1).Item(i) = cell.Value.ToString()
+                            dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                             i = i + 1
                         Next
                     End If
