@@ -69,9 +69,9 @@ Public Class frmImportExcelOT
                             dt.Rows.Add()
                             Dim inc = 0
                             For Each cell In row.Cells
-                                ' Cells are placed by position. A data row with more cells than
-                                ' the header has columns throws.
-                                dt.Rows(dt.Rows.Count - 1).Item(inc) = cell.Value.ToString
+                                ' Cells are placed by their sheet column. A data row with a cell
+                                ' past the last header column throws.
+                                dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                                 inc = inc + 1
                             Next
                         End If
