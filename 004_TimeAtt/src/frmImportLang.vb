@@ -36,7 +36,7 @@ Public Class frmImportLang
                         ExcelTable.Rows.Add()
                         Dim x As Integer = 0
                         For Each cell In row.Cells
-                            ExcelTable.Rows(ExcelTable.Rows.Count - 1)(x) = cell.Value.ToString
+                            ExcelTable.Rows(ExcelTable.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             x += 1
                         Next
                     End If
