@@ -39,7 +39,7 @@ Public Class frmImportProject
                         tb.Rows.Add()
                         Dim idx As Integer = 0
                         For Each xlCell As IXLCell In row.Cells()
-                            tb.Rows(tb.Rows.Count - 1).Item(idx) = xlCell.Value.ToString
+                            tb.Rows(tb.Rows.Count - 1).Item(xlCell.Address.ColumnNumber - 1) = xlCell.Value.ToString
                             idx += 1
                         Next
                     End If
