@@ -38,7 +38,7 @@ Public Class frmImportSELVILIN
 						dt1.Rows.Add()
 						Dim cellIndex = 0
 						For Each cell In row.Cells()
-							dt1.Rows(dt1.Rows.Count - 1)(cellIndex) = cell.Value.ToString()
+							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
 							cellIndex += 1
 						Next
 					End If
@@ -231,7 +231,7 @@ Public Class frmImportSELVILIN
 						dt1.Rows.Add()
 						Dim cellIndex = 0
 						For Each cell In row.Cells()
-							dt1.Rows(dt1.Rows.Count - 1)(cellIndex) = cell.Value.ToString()
+							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
 							cellIndex += 1
 						Next
 					End If
