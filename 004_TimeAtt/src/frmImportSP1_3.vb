@@ -41,9 +41,9 @@ Public Class frmImportSP1_3
                         dt.Rows.Add()
                         Dim cnt As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
-                            ' Cells are placed by position, so a data row must not have more cells
-                            ' than the header row.
-                            dt.Rows(dt.Rows.Count - 1).Item(cnt) = cell.Value.ToString
+                            ' Cells are placed by their sheet column, so a data row must not use a
+                            ' column past the header row.
+                            dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             cnt = cnt + 1
                         Next
                     End If
@@ -229,7 +229,7 @@ ErrLine:
                         dt.Rows.Add()
                         Dim cnt As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1).Item(cnt) = cell.Value.ToString
+                            dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             cnt = cnt + 1
                         Next
                     End If
