@@ -53,7 +53,7 @@ Public Class frmImportServiceFu
                         Dim c As Integer = 0
                         For Each cel As IXLCell In row.Cells
                             ' Cell values are placed by position under the header columns.
-                            dt.Rows(dt.Rows.Count - 1)(c) = cel.Value.ToString
+                            dt.Rows(dt.Rows.Count - 1)(cel.Address.ColumnNumber - 1) = cel.Value.ToString
 
                             c = c + 1
                         Next
