@@ -43,7 +43,7 @@ Public Class frmImportTimeinoutx
                         dt.Rows.Add()
                         a = 0
                         For Each cell As IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1)(a) = cell.Value.ToString
+                            dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             a += 1
                         Next
                     End If
