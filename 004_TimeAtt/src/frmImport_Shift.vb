@@ -32,7 +32,7 @@ Public Class frmImport_Shift
                         _dt.Rows.Add()
                         Dim columnIndex As Integer = 0
                         For Each cell As IXLCell In row.Cells
-                            _dt.Rows(_dt.Rows.Count - 1).Item(columnIndex) = cell.Value.ToString
+                            _dt.Rows(_dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             columnIndex += 1
                         Next
                     End If
