@@ -2,8 +2,9 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The small file imports, each opened from the screen the main menu opens for its customer: the
-''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader) and the
-''' shift schedule (frmImportWingSpan, process 137); and the refund run of that refund screen.
+''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader), the
+''' shift schedule (frmImportWingSpan, process 137) and the special shifts (frmImportShifrAero); and the refund run
+''' of that refund screen.
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
@@ -47,6 +48,21 @@ Public Class ImportTests
         End Try
         Return shown
     End Function
+
+    <Fact>
+    Public Sub A_special_shift_row_with_an_empty_cell_keeps_each_shift_in_its_column()
+        SqlServerFixture.Run("insert into TAP_DataTime (PersonID) select PersonID from PNT_Person where PersonCode = 'E010'")
+        ' E010 has no first shift: its cell is left empty
+        Dim file As String = MonthRunTests.NewSheet("shifts", {New Object() {"code", "shift 1", "shift 2", "shift 3"}, New Object() {"E010", Nothing, "B02", "A1"}})
+        Try
+            Ui.WhileShown(Of frmImportShifrAero)(Sub() Ui.Click(db.Main, "ToolStripMenuItem40"), Sub(f) Ui.ChooseFile(file, AddressOf f.Button2.PerformClick))
+            Dim shifts As DataRow = SqlServerFixture.Table("select Shift_SP1, Shift_SP2, Shift_SP3 from TAP_DataTime where PersonID = " & Ui.Id("E010")).Rows(0)
+            Assert.Equal("|B02|A1", String.Join("|", shifts.ItemArray))
+        Finally
+            IO.Directory.Delete(IO.Path.GetDirectoryName(file), True)
+            SqlServerFixture.Run("delete from TAP_DataTime where PersonID = " & Ui.Id("E010"))
+        End Try
+    End Sub
 
     <Fact>
     Public Sub An_annual_refund_amount_goes_on_the_unpaid_row_of_its_period_or_adds_one()

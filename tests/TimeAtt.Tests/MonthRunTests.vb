@@ -313,7 +313,7 @@ Public Class MonthRunTests
     End Sub
 
     ''' <summary>Writes the rows (Nothing: an empty cell) to the one sheet of name.xlsx, in a folder of its own: the file dialog's view has no other files to go through.</summary>
-    Private Shared Function NewSheet(name As String, rows As Object()()) As String
+    Friend Shared Function NewSheet(name As String, rows As Object()()) As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-" & name & "-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         Dim file As String = IO.Path.Combine(folder, name & ".xlsx")
