@@ -3123,6 +3123,8 @@ CREATE TABLE [dbo].[TAP_ObmevikShift] (
 )
 GO
 
+-- BackPay and BackPayRemark: the back pay frmBackPayJALTELIX saves and lists (frmOT_old and frmImportOTold
+-- write BackPay 0); no UP_DB step adds them.
 CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 	[OT_OldPeriod] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[personID] [numeric](18, 0) NULL,
@@ -3136,6 +3138,8 @@ CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 	[OT5] [nvarchar](6) NULL,
 	[OT6] [nvarchar](6) NULL,
 	[Note_] [nvarchar](250) NULL,
+	[BackPay] [float] NULL,
+	[BackPayRemark] [nvarchar](250) NULL,
 	CONSTRAINT [PK_TAP_OT_Old_Period] PRIMARY KEY CLUSTERED ([OT_OldPeriod])
 )
 GO
