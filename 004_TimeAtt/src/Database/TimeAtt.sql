@@ -3124,7 +3124,9 @@ CREATE TABLE [dbo].[TAP_ObmevikShift] (
 GO
 
 -- BackPay and BackPayRemark: the back pay frmBackPayJALTELIX saves and lists (frmOT_old and frmImportOTold
--- write BackPay 0); no UP_DB step adds them.
+-- write BackPay 0); WorkDayHM to compensatedHM: the work, late, early, leave and compensation times or days
+-- frmOT_old saves with every carried-over period ("hh:mm" or days as typed; the month run reads them for
+-- TypeProcess 65). No UP_DB step adds them.
 CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 	[OT_OldPeriod] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[personID] [numeric](18, 0) NULL,
@@ -3140,6 +3142,13 @@ CREATE TABLE [dbo].[TAP_OT_Old_Period] (
 	[Note_] [nvarchar](250) NULL,
 	[BackPay] [float] NULL,
 	[BackPayRemark] [nvarchar](250) NULL,
+	[WorkDayHM] [nvarchar](6) NULL,
+	[LateP] [nvarchar](6) NULL,
+	[BeforceP] [nvarchar](6) NULL,
+	[LeaveD] [nvarchar](50) NULL,
+	[LeaveHM] [nvarchar](6) NULL,
+	[compensatedD] [nvarchar](50) NULL,
+	[compensatedHM] [nvarchar](6) NULL,
 	CONSTRAINT [PK_TAP_OT_Old_Period] PRIMARY KEY CLUSTERED ([OT_OldPeriod])
 )
 GO
