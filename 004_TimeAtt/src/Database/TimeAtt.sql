@@ -3324,15 +3324,17 @@ WHERE TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM PNT_Person WHERE Pe
 	AND TAP_TimeInOut.ID_Card NOT IN (SELECT PersonCardID FROM TAP_SpareCard WHERE PersonCardID IS NOT NULL)
 GO
 
+-- DateInOut and DateI as every writer stores them (frmAddTimePerson2, frmAfterProcessDay, frmImportTime):
+-- encrypted text, cast as varbinary(4000); frmImportTime's import decrypts DateInOut to compare.
 CREATE TABLE [dbo].[TAP_TimeINOut_spa] (
 	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL,
+	[DateInOut] [varbinary](4000) NULL,
 	[ID_SInOut] [int] NULL,
 	[MachineNo] [varchar](10) NULL,
 	[AddMemo] [varchar](200) NULL,
 	[StatusDel] [bit] NULL,
 	[UserChange] [varchar](100) NULL,
-	[DateI] [datetime] NULL,
+	[DateI] [varbinary](4000) NULL,
 	[ID_TimeInOut] [numeric](18, 0) NULL
 )
 GO
