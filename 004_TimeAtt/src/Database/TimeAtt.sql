@@ -3339,9 +3339,14 @@ CREATE TABLE [dbo].[TAP_TimeINOut_spa] (
 )
 GO
 
+-- frmImportTime's staging of the punches it then encrypts into TAP_TimeINOut_spa: the text it bulk-copies
+-- ("dd/MM/yyyy HH:mm:00", as the other writers encrypt it), compared with the decrypted DateInOut.
 CREATE TABLE [dbo].[TAP_TimeINOutTmp_spa] (
 	[ID_Card] [varchar](20) NULL,
-	[DateInOut] [datetime] NULL
+	[DateInOut] [nvarchar](100) NULL,
+	[MachineNo] [varchar](10) NULL,
+	[AddMemo] [varchar](200) NULL,
+	[DateI] [nvarchar](100) NULL
 )
 GO
 
