@@ -3842,8 +3842,10 @@ CREATE TABLE [dbo].[TN_Type_Course] (
 )
 GO
 
+-- The canteen scans frmCal_FoodBrilanix counts and frmViewTime lists (TimeInout the scan's date and time).
 CREATE TABLE [dbo].[V_Food] (
 	[PersonCardID] [nvarchar](100) NULL,
+	[TimeInout] [datetime] NULL,
 	[machname] [nvarchar](250) NULL,
 	[SN] [nvarchar](200) NULL
 )
