@@ -766,7 +766,7 @@ Public Class Engine
                 rs.Rows.Add(vals)
             End While
         End If
-        Dim textNames As HashSet(Of String) = Nothing
+        Dim textNames As HashSet(Of String) = Nothing, bitNames As HashSet(Of String) = Nothing
         For i = 0 To rs.Columns.Count - 1
             If Not declared(i) OrElse Not Fits(rs, i) Then
                 rs.Columns(i).Infer(rs.Rows, i)
@@ -775,6 +775,11 @@ Public Class Engine
                 If selectToks IsNot Nothing AndAlso rs.Rows.All(Function(row) Values.IsNull(row(k))) Then
                     If textNames Is Nothing Then textNames = TextItems(selectToks, Me)
                     If textNames.Contains(rs.Columns(k).Name) Then rs.Columns(k).Kind = ColKind.NVarChar : rs.Columns(k).Size = 8000
+                End If
+                ' CAST(.. AS bit) and CONVERT(bit, ..) come back as bit, as SQL Server types them
+                If selectToks IsNot Nothing AndAlso rs.Columns(k).Kind = ColKind.Int Then
+                    If bitNames Is Nothing Then bitNames = TextItems(selectToks, Me, True)
+                    If bitNames.Contains(rs.Columns(k).Name) Then rs.Columns(k).Kind = ColKind.Bit
                 End If
             End If
         Next

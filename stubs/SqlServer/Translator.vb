@@ -302,8 +302,8 @@ Public Module Translator
     End Function
 
     ''' <summary>The names of the items of a SELECT's column list that are text by their form: strings joined by +, a string,
-    ''' a text function.</summary>
-    Public Function TextItems(toks As List(Of Tok), eng As Engine) As HashSet(Of String)
+    ''' a text function; with bits, those that are CAST(.. AS bit) or CONVERT(bit, ..) instead.</summary>
+    Public Function TextItems(toks As List(Of Tok), eng As Engine, Optional bits As Boolean = False) As HashSet(Of String)
         Dim names As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
         Dim k = 1
         While k < toks.Count AndAlso {"DISTINCT", "ALL", "TOP", "PERCENT"}.Contains(toks(k).U)
@@ -323,6 +323,11 @@ Public Module Translator
                 name = item(n - 1).Text : item = item.GetRange(0, n - 2)
             ElseIf n > 1 AndAlso (item(n - 1).IsName OrElse item(n - 1).Kind = "s"c) AndAlso item(n - 2).Text <> "." AndAlso (item(n - 2).Kind <> "o"c OrElse item(n - 2).Text = ")") Then
                 name = item(n - 1).Text : item = item.GetRange(0, n - 1)
+            End If
+            If bits Then
+                n = item.Count
+                If n > 3 AndAlso item(1).Text = "(" AndAlso Closing(item, 1) = n - 1 AndAlso ((item(0).U = "CAST" AndAlso item(n - 3).U = "AS" AndAlso item(n - 2).U = "BIT") OrElse (item(0).U = "CONVERT" AndAlso item(2).U = "BIT" AndAlso item(3).Text = ",")) Then names.Add(name)
+                Continue For
             End If
             Dim out = TranslateTokens(item, eng)
             If (out.Count = 1 AndAlso out(0).IsText) OrElse out.Exists(Function(x) x.Text = "||") Then names.Add(name)
