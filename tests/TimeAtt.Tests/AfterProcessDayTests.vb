@@ -196,4 +196,28 @@ Public Class AfterProcessDayTests
                                  "DELETE FROM PNT_Person WHERE PersonCode IN ('CT01', 'CT02')")
         End Try
     End Sub
+
+    ''' <summary>Type 6's punch added by hand (the days grid's MenuItem13, frmAddTimePerson2): saved, encrypted, with the employee's card.</summary>
+    <Fact>
+    Public Sub A_punch_added_by_hand_for_type_6_is_saved_with_the_card()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            LoginTime.TypeProcess = 6
+            f = Days(db.Main, PutEmployee("HP01", "สมชาย", "2024-03-04|08:15|17:00|15|0"), #3/4/2024#, #3/4/2024#)
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of frmAddTimePerson2)(Sub() f.MenuItem13.PerformClick(),
+                Sub(p)
+                    p.mkeTime.Text = "07:05"
+                    p.Button3.PerformClick()
+                End Sub)
+            Assert.Empty(Ui.Messages)
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_TimeINOut_spa WHERE ID_Card = 'HP01'")))
+        Finally
+            LoginTime.TypeProcess = keepType
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_TimeINOut_spa WHERE ID_Card = 'HP01'", "DELETE FROM TAM_TimeDay WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode = 'HP01')",
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'HP01'")
+        End Try
+    End Sub
 End Class
