@@ -47,6 +47,7 @@ Partial Public Class frmImportAllowExp0
         Dim Tagevl, coun As Double
         coun = 0
         Dim dr As DataRow
+        cExecute = New connExecute("")
         For Each dr In ds.Tables("Cploop1").Rows
 
             Tagevl = 0
@@ -84,6 +85,7 @@ Partial Public Class frmImportAllowExp0
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                 End Try
             End If
