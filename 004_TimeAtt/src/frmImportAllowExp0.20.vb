@@ -12,6 +12,7 @@ Partial Public Class frmImportAllowExp0
     ''' column.
     ''' </summary>
     Private Sub Button45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button45.Click
+        cExecute = New connExecute("")
         If CheckBox3.Checked = True Then
             ' A record with no evaluator group has no joined EVM_GroupDetail row, so its set_id is
             ' null; the OR on set_rb_bel_id lets such records still match the chosen form.
@@ -98,7 +99,7 @@ Partial Public Class frmImportAllowExp0
                                 Try
                                     sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Person5").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                     With cExecute
-                                        .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                        .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                     End With
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0).Item("grd_id") & "")
@@ -139,7 +140,7 @@ Partial Public Class frmImportAllowExp0
                             Try
                                 sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                 With cExecute
-                                    .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                    .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                 End With
                             Catch ex As Exception
                             End Try
@@ -215,7 +216,7 @@ Partial Public Class frmImportAllowExp0
                                     Try
                                         sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                         With cExecute
-                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -252,7 +253,7 @@ Partial Public Class frmImportAllowExp0
                                     Try
                                         sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                         With cExecute
-                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -349,7 +350,7 @@ Partial Public Class frmImportAllowExp0
                                 Try
                                     sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Person5").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                     With cExecute
-                                        .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                        .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                     End With
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0).Item("grd_id") & "")
@@ -383,7 +384,7 @@ Partial Public Class frmImportAllowExp0
                             Try
                                 sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                 With cExecute
-                                    .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                    .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                 End With
                             Catch ex As Exception
                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_GroupDetail โดยแบบฟอร์ม " & r.Item("set_rb_bel_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน 0")
@@ -452,7 +453,7 @@ Partial Public Class frmImportAllowExp0
                                     Try
                                         sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                         With cExecute
-                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -484,7 +485,7 @@ Partial Public Class frmImportAllowExp0
                                     Try
                                         sql = "update  EVM_PersonEvaluation set grd_id  = " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " Where PEV_id = " & r.Item("Pev_id") & ""
                                         With cExecute
-                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery()
+                                            .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
