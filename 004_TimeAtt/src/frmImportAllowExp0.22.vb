@@ -11,6 +11,7 @@ Partial Public Class frmImportAllowExp0
 
     Private Sub Button44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button44.Click
 
+        cExecute = New connExecute("")
         If CheckBox3.Checked = True Then
 
 
@@ -129,6 +130,7 @@ Partial Public Class frmImportAllowExp0
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
 
                                 Catch ex As Exception
                                 End Try
@@ -141,6 +143,7 @@ Partial Public Class frmImportAllowExp0
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
 
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0)("grd_id") & "")
@@ -206,6 +209,7 @@ Partial Public Class frmImportAllowExp0
                                                 cExecute.cmdConnection()
                                                 cExecute.Transaction()
                                                 cExecute.ExecuteNonQuery()
+                                                cExecute.Commit()
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -247,6 +251,7 @@ Partial Public Class frmImportAllowExp0
                                                 cExecute.cmdConnection()
                                                 cExecute.Transaction()
                                                 cExecute.ExecuteNonQuery()
+                                                cExecute.Commit()
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -379,6 +384,7 @@ Partial Public Class frmImportAllowExp0
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
 
                                 Catch ex As Exception
                                     MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_GroupDetail โดยแบบฟอร์ม " & rowC("set_rb_bel_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน 0")
@@ -393,6 +399,7 @@ Partial Public Class frmImportAllowExp0
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
 
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0)("grd_id") & "")
@@ -458,6 +465,7 @@ Partial Public Class frmImportAllowExp0
                                                 cExecute.cmdConnection()
                                                 cExecute.Transaction()
                                                 cExecute.ExecuteNonQuery()
+                                                cExecute.Commit()
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
@@ -493,6 +501,7 @@ Partial Public Class frmImportAllowExp0
                                                 cExecute.cmdConnection()
                                                 cExecute.Transaction()
                                                 cExecute.ExecuteNonQuery()
+                                                cExecute.Commit()
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
