@@ -236,6 +236,7 @@ Partial Public Class frmImportAllowExp0
             cExecute.cmdConnection()
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
+            cExecute.Commit()
             MsgBox("บันทึกเรียบร้อย")
             ' After one rename the button stays disabled until the codes are reloaded with
             ' Button5.
