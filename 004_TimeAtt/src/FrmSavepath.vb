@@ -36,6 +36,7 @@ Partial Public Class FrmSavepath
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
                 Exit For
             Catch ex As Exception
                 If Not IsDuplicateKey(ex) Then
