@@ -467,6 +467,7 @@ Partial Public Class FrmreportEva
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
                 CountRecord(2) = CountRecord(2) + 1
                 lastError = ex.Message
