@@ -160,6 +160,7 @@ Partial Public Class FrmreportEva
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
                 updateError = ex.Message
             End Try
@@ -396,6 +397,7 @@ Partial Public Class FrmreportEva
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
                 updateError = ex.Message
             End Try
@@ -407,6 +409,7 @@ Partial Public Class FrmreportEva
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
 
             End Try
