@@ -248,6 +248,7 @@ Partial Public Class FrmreportEva
                 ModulClass.cExecute.cmdConnection()
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
+                ModulClass.cExecute.Commit()
             Catch ex As Exception
                 updateError = ex.Message
             End Try
@@ -454,6 +455,7 @@ Partial Public Class FrmreportEva
                 ModulClass.cExecute.cmdConnection()
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
+                ModulClass.cExecute.Commit()
             Catch ex As Exception
                 updateError = ex.Message
             End Try
