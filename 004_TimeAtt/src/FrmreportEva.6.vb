@@ -139,6 +139,7 @@ Partial Public Class FrmreportEva
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     GroupBox1.Visible = False
@@ -238,6 +239,7 @@ Partial Public Class FrmreportEva
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     GroupBox1.Visible = False
@@ -345,6 +347,7 @@ Partial Public Class FrmreportEva
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     GroupBox1.Visible = False
