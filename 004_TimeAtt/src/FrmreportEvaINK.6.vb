@@ -82,6 +82,7 @@ Partial Public Class FrmreportEvaINK
                 ModulClass.cExecute.cmdConnection()
                 ModulClass.cExecute.Transaction()
                 ModulClass.cExecute.ExecuteNonQuery()
+                ModulClass.cExecute.Commit()
             Catch ex As Exception
                 errMsg = ex.Message
             End Try
@@ -181,6 +182,7 @@ Partial Public Class FrmreportEvaINK
                     ModulClass.cExecute.cmdConnection()
                     ModulClass.cExecute.Transaction()
                     ModulClass.cExecute.ExecuteNonQuery()
+                    ModulClass.cExecute.Commit()
 
                 Catch ex As Exception
 
@@ -207,6 +209,7 @@ Partial Public Class FrmreportEvaINK
                     ModulClass.cExecute.cmdConnection()
                     ModulClass.cExecute.Transaction()
                     ModulClass.cExecute.ExecuteNonQuery()
+                    ModulClass.cExecute.Commit()
 
                 Catch ex As Exception
 
