@@ -108,6 +108,7 @@ Partial Public Class FrmreportEvaINK
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     esc = True
@@ -134,6 +135,7 @@ Partial Public Class FrmreportEvaINK
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     esc = True
@@ -238,6 +240,7 @@ Partial Public Class FrmreportEvaINK
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch ex As Exception
                         MsgBox(ex.Message)
                         esc = True
@@ -290,6 +293,7 @@ Partial Public Class FrmreportEvaINK
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     esc = True
@@ -316,6 +320,7 @@ Partial Public Class FrmreportEvaINK
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     esc = True
