@@ -179,6 +179,7 @@ Partial Public Class FrmreportEvaINK
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     failedRows = failedRows + 1
                 End Try
