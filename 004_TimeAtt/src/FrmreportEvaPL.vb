@@ -260,6 +260,7 @@ Public Class FrmreportEvaPL
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch exx As Exception
                 errMsg = exx.Message
 
@@ -362,6 +363,7 @@ Public Class FrmreportEvaPL
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
 
             Catch exx As Exception
                 errMsg = exx.Message
@@ -455,6 +457,7 @@ Public Class FrmreportEvaPL
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
 
             Catch exx As Exception
                 errMsg = exx.Message
@@ -545,6 +548,7 @@ Public Class FrmreportEvaPL
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch exx As Exception
                 errMsg = exx.Message
             End Try
