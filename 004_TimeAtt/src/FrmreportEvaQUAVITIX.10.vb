@@ -105,6 +105,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.Transaction()
                     ' A failed update is counted per row, so it does not stop the remaining rows.
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     failedRows += 1
                 End Try
@@ -140,6 +141,7 @@ dr("Personid") & "   and mev_evl = " & dr("mev_evl") & "  and Set_id = " & dr("S
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                     failedRows += 1
                 End Try
