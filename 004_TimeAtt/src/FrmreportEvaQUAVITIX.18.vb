@@ -176,6 +176,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
@@ -327,6 +328,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch ex As Exception
                         MsgBox(ex.Message)
                         Exit Sub
