@@ -103,6 +103,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                 End Try
 
@@ -130,6 +131,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                     End If
@@ -159,6 +161,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch ex As Exception
                     End Try
                 End If
@@ -172,6 +175,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                 End Try
 
@@ -272,6 +276,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
 
@@ -286,6 +291,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
 
@@ -318,6 +324,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         ' LeaveI2 days cost 0.5 point each.
@@ -328,6 +335,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         DratioLateAbs = LeaveI1 + DratioLateAbs
@@ -366,6 +374,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         LeaveI3 = LeaveI3 * 1.5
@@ -376,6 +385,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
 
@@ -406,6 +416,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         ' LeaveI3 days cost 0.5 point each.
@@ -416,6 +427,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         DratioLateAbs = OtherLeave + DratioLateAbs
@@ -458,6 +470,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
                         End Try
                         DratioLateAbs = SummerLeave + DratioLateAbs
@@ -510,6 +523,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
                                 Catch ex As Exception
                                 End Try
                                 DratioLateAbs = finalpoint1 + DratioLateAbs
@@ -526,6 +540,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch ex As Exception
                                     End Try
                                 End If
@@ -535,6 +550,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
                                 Catch ex As Exception
                                 End Try
                                 If (DratioLateAbs >= finalpoint1) Then
@@ -576,6 +592,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                 End Try
                 ' Each absent day costs 3 points, so 2 days give 6.
@@ -586,6 +603,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
                 End Try
                 DratioLateAbs = absenN + DratioLateAbs
@@ -598,6 +616,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
             End Try
 
@@ -629,6 +648,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
             End Try
 
