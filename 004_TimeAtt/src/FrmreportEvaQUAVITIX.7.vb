@@ -120,6 +120,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
 
                 End Try
@@ -147,6 +148,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -177,6 +179,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -209,6 +212,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch ex As Exception
 
                     End Try
@@ -222,6 +226,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
 
                 End Try
@@ -326,6 +331,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -339,6 +345,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -369,6 +376,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -380,6 +388,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -416,6 +425,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -428,6 +438,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -456,6 +467,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -468,6 +480,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -506,6 +519,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch ex As Exception
 
                         End Try
@@ -566,6 +580,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
                                 Catch ex As Exception
 
                                 End Try
@@ -593,6 +608,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch ex As Exception
 
                                     End Try
@@ -648,6 +664,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
 
                 End Try
@@ -659,6 +676,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
 
                 End Try
@@ -674,6 +692,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch ex As Exception
 
             End Try
@@ -696,6 +715,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch ex As Exception
 
                 End Try
