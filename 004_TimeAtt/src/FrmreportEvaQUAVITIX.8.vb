@@ -145,6 +145,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
 
                 Catch ex As Exception
 
@@ -173,6 +174,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -207,6 +209,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -243,6 +246,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
 
                     Catch ex As Exception
 
@@ -255,6 +259,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
 
                 Catch ex As Exception
 
@@ -370,6 +375,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -384,6 +390,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -425,6 +432,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -437,6 +445,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -492,6 +501,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -506,6 +516,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -547,6 +558,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -560,6 +572,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -616,6 +629,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
 
                         Catch ex As Exception
 
@@ -691,6 +705,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
 
                                 Catch ex As Exception
 
@@ -719,6 +734,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
 
                                     Catch ex As Exception
 
@@ -796,6 +812,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
 
                 Catch ex As Exception
 
@@ -810,6 +827,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
 
                 Catch ex As Exception
 
@@ -828,6 +846,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
 
             Catch ex As Exception
 
@@ -851,6 +870,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
 
                 Catch ex As Exception
 
