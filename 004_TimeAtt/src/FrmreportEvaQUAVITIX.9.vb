@@ -248,6 +248,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch
 
                 End Try
@@ -287,6 +288,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -327,6 +329,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -341,6 +344,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -353,6 +357,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -395,6 +400,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch
 
                     End Try
@@ -406,6 +412,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch
 
                     End Try
@@ -418,6 +425,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch
 
                     End Try
@@ -429,6 +437,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch
 
                     End Try
@@ -561,6 +570,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch
 
                 End Try
@@ -575,6 +585,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                         cExecute.cmdConnection()
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
                     Catch
 
                     End Try
@@ -635,6 +646,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -660,6 +672,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                 cExecute.cmdConnection()
                                 cExecute.Transaction()
                                 cExecute.ExecuteNonQuery()
+                                cExecute.Commit()
                             Catch
 
                             End Try
@@ -680,6 +693,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch
 
                                     End Try
@@ -692,6 +706,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch
 
                                     End Try
@@ -712,6 +727,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch
 
                                     End Try
@@ -724,6 +740,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch
 
                                     End Try
@@ -748,6 +765,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                 cExecute.cmdConnection()
                                 cExecute.Transaction()
                                 cExecute.ExecuteNonQuery()
+                                cExecute.Commit()
                             Catch
 
                             End Try
@@ -761,6 +779,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                 cExecute.cmdConnection()
                                 cExecute.Transaction()
                                 cExecute.ExecuteNonQuery()
+                                cExecute.Commit()
                             Catch
 
                             End Try
@@ -820,6 +839,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -836,6 +856,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -881,6 +902,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -894,6 +916,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -957,6 +980,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                             cExecute.cmdConnection()
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
                         Catch
 
                         End Try
@@ -1042,6 +1066,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                     cExecute.cmdConnection()
                                     cExecute.Transaction()
                                     cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
                                 Catch
 
                                 End Try
@@ -1077,6 +1102,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                                         cExecute.cmdConnection()
                                         cExecute.Transaction()
                                         cExecute.ExecuteNonQuery()
+                                        cExecute.Commit()
                                     Catch
 
                                     End Try
@@ -1152,6 +1178,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch
 
                 End Try
@@ -1167,6 +1194,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch
 
                 End Try
@@ -1186,6 +1214,7 @@ chktmp2_2:
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
             Catch
 
             End Try
@@ -1218,6 +1247,7 @@ chktmp2_2:
                     cExecute.cmdConnection()
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 Catch
 
                 End Try
