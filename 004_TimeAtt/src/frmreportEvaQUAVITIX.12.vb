@@ -121,6 +121,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.cmdConnection()
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                cExecute.Commit()
 
             Catch ex As Exception
 
