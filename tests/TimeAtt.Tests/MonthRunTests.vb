@@ -394,6 +394,39 @@ Public Class MonthRunTests
                 Function(r) r(0) & "<" & r(1) & " " & r(2) & " (" & r(3) & ") " & CDbl(r(4)) & " " & CDbl(r(5)))))
     End Sub
 
+    ''' <summary>The evaluation screen's grade run (GroupBox14 double-clicked, "form" ticked, Button48): each final point's grade is kept.</summary>
+    <Fact>
+    Public Sub The_grade_run_keeps_each_final_point_s_grade()
+        People()
+        Dim setId As String = "(SELECT MAX(set_id) FROM EVM_SetEvolution WHERE set_CODE = 'MRG')"
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Grades', 'MRG')",
+            "INSERT INTO EVM_Grade (gde_id, gde_name, set_id, gde_startpoint, gde_endpoint) SELECT 91, 'A', " & setId & ", 80, 100",
+            "INSERT INTO EVM_Grade (gde_id, gde_name, set_id, gde_startpoint, gde_endpoint) SELECT 92, 'B', " & setId & ", 0, 79")
+        For Each p As String() In {New String() {"MR001", "85"}, New String() {"MR002", "60"}}
+            SqlServerFixture.Run("INSERT INTO EVP_MainEvolution (mev_evl, Personid, mev_code, Finalpoint, Set_id, yea_id, mev_no, mon_id) SELECT " & Ui.Id("MR002") & ", " & Ui.Id(p(0)) & ", 'G', " & p(1) & ", " & setId & ", yea_id, '1', 11 FROM EVM_Year WHERE yea_nameT = '2568'")
+        Next
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev) Ui.WhileShown(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                    Sub(d)
+                        d.Button27.PerformClick()
+                        Ui.Raise(d.GroupBox14, "OnDoubleClick", EventArgs.Empty)
+                        d.CheckBox3.Checked = True
+                        d.ccmMonth.SelectedIndex = d.ccmMonth.FindStringExact("พฤศจิกายน")
+                        d.cmbYear.SelectedIndex = d.cmbYear.FindStringExact("2568")
+                        d.Txtno.Text = "1"
+                        d.MultiColumnCombo4.Value = SqlServerFixture.Scalar("SELECT " & setId)
+                        d.Button48.PerformClick()
+                    End Sub))
+            Assert.Equal({"คำนวนเกรดสำเร็จ"}, Ui.Messages)
+            Assert.Equal("MR001 A 91|MR002 B 92", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, Grade_Name, gde_id FROM EVP_MainEvolution m INNER JOIN PNT_Person p ON m.Personid = p.PersonID WHERE m.Set_id = " & setId & " ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & " " & r(1) & " " & r(2))))
+        Finally
+            SqlServerFixture.Run("DELETE FROM EVP_MainEvolution WHERE Set_id = " & setId, "DELETE FROM EVM_Grade WHERE set_id = " & setId, "DELETE FROM EVM_SetEvolution WHERE set_CODE = 'MRG'")
+        End Try
+    End Sub
+
     ''' <summary>The evaluation screen's weight settings (frmImportAllowExp Button17, FrmTraintype): a row edited in the grid is saved for its scheme.</summary>
     <Fact>
     Public Sub The_evaluation_weights_edited_in_the_grid_are_saved()
