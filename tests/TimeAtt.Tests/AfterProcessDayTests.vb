@@ -10,6 +10,21 @@ Public Class AfterProcessDayTests
         Me.db = db
     End Sub
 
+    ''' <summary>Department AP at each of the six levels, and position AP, for PutEmployee; DropDepartment takes them out.</summary>
+    Private Shared Sub PutDepartment()
+        For i As Integer = 1 To 6
+            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
+        Next
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+    End Sub
+
+    Private Shared Sub DropDepartment()
+        SqlServerFixture.Run("DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
+        For i As Integer = 1 To 6
+            SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
+        Next
+    End Sub
+
     ''' <summary>An employee in department AP (each level) and the days the day process saved for him (TAM_TimeDay, the columns its save writes).</summary>
     Private Shared Function PutEmployee(ByVal code As String, ByVal name As String, ByVal ParamArray days() As String) As Decimal
         Dim levels As String = String.Join(", ", Enumerable.Range(1, 6).Select(Function(i) String.Format("(SELECT MAX(Cmb{0}ID) FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP')", i)))
@@ -40,10 +55,7 @@ Public Class AfterProcessDayTests
 
     <Fact>
     Public Sub The_menu_item_shows_the_chosen_employees_processed_days_and_its_grid_leads_on()
-        For i As Integer = 1 To 6
-            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
-        Next
-        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+        PutDepartment()
         PutEmployee("AP01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
         Dim b As Decimal = PutEmployee("AP02", "สมหญิง", "2024-03-04|07:55|19:00|0|90", "2024-03-05|08:20|17:10|20|0", "2024-03-09|08:00|17:00|0|0")
 
@@ -92,20 +104,14 @@ Public Class AfterProcessDayTests
         Finally
             If f IsNot Nothing Then f.Close()
             Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02'))"
-            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID" & mine, "DELETE FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02')",
-                                 "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
-            For i As Integer = 1 To 6
-                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
-            Next
+            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID" & mine, "DELETE FROM PNT_Person WHERE PersonCode IN ('AP01', 'AP02')")
+            DropDepartment()
         End Try
     End Sub
 
     <Fact>
     Public Sub A_shift_handed_over_from_the_days_grid_is_the_shift_of_the_giver_looked_up_by_code()
-        For i As Integer = 1 To 6
-            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
-        Next
-        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+        PutDepartment()
         Dim a As Decimal = PutEmployee("AP03", "สมชาย")
         Dim giver As Decimal = PutEmployee("AP04", "สมศรี")
         PutEmployee("AP05", "สมหญิง")
@@ -132,20 +138,15 @@ Public Class AfterProcessDayTests
             If f IsNot Nothing Then f.Close()
             Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode IN ('AP03', 'AP04', 'AP05'))"
             SqlServerFixture.Run("DELETE FROM TAP_TranferShift WHERE PersonID" & mine, "DELETE FROM TAM_Work WHERE PersonID" & mine,
-                                 "DELETE FROM PNT_Person WHERE PersonCode IN ('AP03', 'AP04', 'AP05')", "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
-            For i As Integer = 1 To 6
-                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
-            Next
+                                 "DELETE FROM PNT_Person WHERE PersonCode IN ('AP03', 'AP04', 'AP05')")
+            DropDepartment()
         End Try
     End Sub
 
     ''' <summary>A second-shift day in the days grid: its day-off tick is written to the month plan's second shift, and the first shift's code stays.</summary>
     <Fact>
     Public Sub The_day_off_tick_of_a_second_shift_day_keeps_the_first_shifts_code()
-        For i As Integer = 1 To 6
-            SqlServerFixture.Run(String.Format("INSERT INTO PNM_Cmb{0} (Cmb{0}Code, Cmb{0}NameT, Cmb{0}NameE) VALUES ('AP', N'ฝ่ายตรวจ', 'Checks')", i))
-        Next
-        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionCode, PositionNameT, PositionNameE) VALUES ('AP', N'พนักงาน', 'Staff')")
+        PutDepartment()
         Dim id As Decimal = PutEmployee("AP03", "สมศรี", "2024-03-04|08:00|17:00|0|0")
         SqlServerFixture.Run("INSERT INTO TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TypeOT, OTH1, C_DayInc_D) VALUES (" & id & ", '2024-03-04', '2', 'N2', 'H', 0, 0)",
                              "INSERT INTO TAM_Work (Work_Year, work_Month, PersonID, DS4, DB4, CKH4) VALUES (2024, 3, " & id & ", 'D1', 'N2', 1)")
@@ -162,10 +163,8 @@ Public Class AfterProcessDayTests
         Finally
             If f IsNot Nothing Then f.Close()
             SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID = " & id, "DELETE FROM TAM_Work WHERE PersonID = " & id,
-                                 "DELETE FROM PNT_Person WHERE PersonCode = 'AP03'", "DELETE FROM PNM_Position WHERE PositionCode = 'AP'")
-            For i As Integer = 1 To 6
-                SqlServerFixture.Run(String.Format("DELETE FROM PNM_Cmb{0} WHERE Cmb{0}Code = 'AP'", i))
-            Next
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'AP03'")
+            DropDepartment()
         End Try
     End Sub
 
