@@ -815,88 +815,91 @@ er:     Whsql_ = sqlSt
             P = Val(ccmPeriod.Text & "")
 
             Me.Enabled = False
-            For Each dr As DataRow In ds_Table.Tables("TAP_RefundAnnal").Rows
+            Try
+                For Each dr As DataRow In ds_Table.Tables("TAP_RefundAnnal").Rows
 
-                ' Rows already sent are left alone, which keeps a second transfer from writing the
-                ' same balance again.
-                If dr("Status") = False Then
-                    Dim salary_d As Double = 0
+                    ' Rows already sent are left alone, which keeps a second transfer from writing the
+                    ' same balance again.
+                    If dr("Status") = False Then
+                        Dim salary_d As Double = 0
 
-                    ValueArray(1) += 1
+                        ValueArray(1) += 1
 
-                    If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                        XtraProgressBar1.BarValue = Int(ValueArray(1) / ValueArray(0) * 100)
-                        XtraProgressBar1.TextBegin = dr("NName") & "... "
-                        XtraProgressBar1.BarPerformStep(False)
+                        If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                            XtraProgressBar1.BarValue = Int(ValueArray(1) / ValueArray(0) * 100)
+                            XtraProgressBar1.TextBegin = dr("NName") & "... "
+                            XtraProgressBar1.BarPerformStep(False)
+                        End If
+                        System.Windows.Forms.Application.DoEvents()
+
+                        Dim H, D, M1 As Integer
+                        Dim Salary_D_H_M As Integer
+
+
+                        If dr("TypeProcessSalary") & "" = "M" Then
+                            Salary_D_H_M = LoginTime.HP_M
+                            salary_d = Val(dr("fL6") & "") * Salary_D_H_M
+                        Else
+                            Salary_D_H_M = LoginTime.HP_D
+                            salary_d = Val(dr("fL6") & "") * Salary_D_H_M
+                        End If
+
+                        D = 0
+                        H = 0
+                        M1 = 0
+
+                        ' fL6 times HP_M or HP_D is split into whole D units, then the remainder into
+                        ' hours and minutes by 60. Example: fL6 2.5 with a value of 480 gives 1200, so
+                        ' D = 2, H = 4, M1 = 0.
+                        D = (Fix(salary_d) \ Salary_D_H_M)
+                        salary_d = salary_d Mod Salary_D_H_M
+
+                        H = (Fix(salary_d) \ 60)
+                        M1 = (salary_d Mod 60)
+
+                        cExecute = New connExecute("")
+
+                        ' The TAP_DataTime update and the status update commit in separate
+                        ' transactions. A failed balance update leaves the row unsent.
+                        Try
+                            cmdsqlStr = " Update TAP_DataTime set " & _
+                                   "   UserObmevik='" & SqlText(LoginTime.L_User) & "-" & Format(Now, "dd/MMM/yy") & "' " & _
+                                   ",  Year_Annal='" & Y & "'  " & _
+                                   ", Move_Annal_D =" & D & _
+                                   " , Move_Annal_H =" & H & _
+                                   " , Move_Annal_M =" & M1 & _
+                                   "    Where PersonID=" & dr("PersonID")
+                            cExecute.BeginTransaction()
+                            cExecute.sqlStr = cmdsqlStr
+                            cExecute.cmdConnection()
+                            cExecute.Transaction()
+                            cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
+                        Catch ex As Exception
+                            cExecute.Rollback()
+                            Continue For
+                        End Try
+
+                        Try
+                            cmdsqlStr = " Update   TAP_RefundAnnal set  Status = 1   Where  " & _
+                                     "Period_ =" & P & " and   Year_=" & Y & " and Month_ =" & M & "     and PersonID =" & dr("PersonID")
+                            cExecute.BeginTransaction()
+                            cExecute.sqlStr = cmdsqlStr
+                            cExecute.cmdConnection()
+                            cExecute.Transaction()
+                            cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
+                        Catch ex As Exception
+                            cExecute.Rollback()
+                        End Try
+
+
                     End If
-                    System.Windows.Forms.Application.DoEvents()
 
-                    Dim H, D, M1 As Integer
-                    Dim Salary_D_H_M As Integer
-
-
-                    If dr("TypeProcessSalary") & "" = "M" Then
-                        Salary_D_H_M = LoginTime.HP_M
-                        salary_d = Val(dr("fL6") & "") * Salary_D_H_M
-                    Else
-                        Salary_D_H_M = LoginTime.HP_D
-                        salary_d = Val(dr("fL6") & "") * Salary_D_H_M
-                    End If
-
-                    D = 0
-                    H = 0
-                    M1 = 0
-
-                    ' fL6 times HP_M or HP_D is split into whole D units, then the remainder into
-                    ' hours and minutes by 60. Example: fL6 2.5 with a value of 480 gives 1200, so
-                    ' D = 2, H = 4, M1 = 0.
-                    D = (Fix(salary_d) \ Salary_D_H_M)
-                    salary_d = salary_d Mod Salary_D_H_M
-
-                    H = (Fix(salary_d) \ 60)
-                    M1 = (salary_d Mod 60)
-
-                    cExecute = New connExecute("")
-
-                    ' The TAP_DataTime update and the status update commit in separate
-                    ' transactions. A failed balance update leaves the row unsent.
-                    Try
-                        cmdsqlStr = " Update TAP_DataTime set " & _
-                               "   UserObmevik='" & SqlText(LoginTime.L_User) & "-" & Format(Now, "dd/MMM/yy") & "' " & _
-                               ",  Year_Annal='" & Y & "'  " & _
-                               ", Move_Annal_D =" & D & _
-                               " , Move_Annal_H =" & H & _
-                               " , Move_Annal_M =" & M1 & _
-                               "    Where PersonID=" & dr("PersonID")
-                        cExecute.BeginTransaction()
-                        cExecute.sqlStr = cmdsqlStr
-                        cExecute.cmdConnection()
-                        cExecute.Transaction()
-                        cExecute.ExecuteNonQuery()
-                        cExecute.Commit()
-                    Catch ex As Exception
-                        cExecute.Rollback()
-                        Continue For
-                    End Try
-
-                    Try
-                        cmdsqlStr = " Update   TAP_RefundAnnal set  Status = 1   Where  " & _
-                                 "Period_ =" & P & " and   Year_=" & Y & " and Month_ =" & M & "     and PersonID =" & dr("PersonID")
-                        cExecute.BeginTransaction()
-                        cExecute.sqlStr = cmdsqlStr
-                        cExecute.cmdConnection()
-                        cExecute.Transaction()
-                        cExecute.ExecuteNonQuery()
-                        cExecute.Commit()
-                    Catch ex As Exception
-                        cExecute.Rollback()
-                    End Try
-
-
-                End If
-
-            Next
-            Me.Enabled = True
+                Next
+            Finally
+                Me.Enabled = True
+            End Try
             Call Load_DataOption()
         End If
 
