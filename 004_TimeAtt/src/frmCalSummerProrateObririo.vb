@@ -68,49 +68,52 @@ Public Class frmCalSummerProrateObririo
         ' The loop body never runs on zero rows, so the percentage below never divides by zero.
         Counter(0) = ds_.Tables("tmp").Rows.Count
         Me.Enabled = False
-        For Each Dr In ds_.Tables("tmp").Rows
-            Application.DoEvents()
-            Counter(1) = Counter(1) + 1
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                XtraProgressBar1.BarValue = Int((Counter(1) / Counter(0)) * 100)
-                XtraProgressBar1.TextBegin = TMsg.กำลังส่งข้อมูลออก_Excel & "   "
-                XtraProgressBar1.BarPerformStep(False)
-            End If
-            Date1 = Dr("StartDate")
-            ' A start on or after the 15th counts from the next month. For example, 20 Mar becomes
-            ' 1 Apr, while 10 Mar stays 1 Mar.
-            If Date1.Day >= 15 Then
-                Date1 = New Date(Date1.Year, Date1.Month, 1)
-                Date1 = Date1.AddMonths(1)
-            Else
-                Date1 = New Date(Date1.Year, Date1.Month, 1)
-                Date1 = Date1.AddMonths(0)
-            End If
+        Try
+            For Each Dr In ds_.Tables("tmp").Rows
+                Application.DoEvents()
+                Counter(1) = Counter(1) + 1
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    XtraProgressBar1.BarValue = Int((Counter(1) / Counter(0)) * 100)
+                    XtraProgressBar1.TextBegin = TMsg.กำลังส่งข้อมูลออก_Excel & "   "
+                    XtraProgressBar1.BarPerformStep(False)
+                End If
+                Date1 = Dr("StartDate")
+                ' A start on or after the 15th counts from the next month. For example, 20 Mar becomes
+                ' 1 Apr, while 10 Mar stays 1 Mar.
+                If Date1.Day >= 15 Then
+                    Date1 = New Date(Date1.Year, Date1.Month, 1)
+                    Date1 = Date1.AddMonths(1)
+                Else
+                    Date1 = New Date(Date1.Year, Date1.Month, 1)
+                    Date1 = Date1.AddMonths(0)
+                End If
 
-            DD = Dr("PassDate")
-            If Dr("TypeProcessSalary") = "M" Then
-                HP = LoginTime.HP_M
-            Else
-                HP = LoginTime.HP_D
-            End If
+                DD = Dr("PassDate")
+                If Dr("TypeProcessSalary") = "M" Then
+                    HP = LoginTime.HP_M
+                Else
+                    HP = LoginTime.HP_D
+                End If
 
-            ' This counts calendar-month boundaries. For example, 1 Apr 2020 to 31 May 2023 is 37
-            ' months, which gives Age_ 3 and MONTH_ 1.
-            Dim sum As Double = DateDiff(DateInterval.Month, Date1, Date4)
-            Dr("Age_") = sum \ 12
-            Dr("MONTH_") = sum Mod 12
-            Dr("New_") = myfunc.CalSummer_LORBETOR(Dr("PersonID"), Date1, DD, Date4, Dr)
-            ' The remainder is split by 60, so HP is read as minutes per day. For example, New_
-            ' 2.5 with HP 480 gives 1200, which splits into 2 days, 4 hours and 0 minutes.
-            Dim mm As Double = Dr("New_") * HP
+                ' This counts calendar-month boundaries. For example, 1 Apr 2020 to 31 May 2023 is 37
+                ' months, which gives Age_ 3 and MONTH_ 1.
+                Dim sum As Double = DateDiff(DateInterval.Month, Date1, Date4)
+                Dr("Age_") = sum \ 12
+                Dr("MONTH_") = sum Mod 12
+                Dr("New_") = myfunc.CalSummer_LORBETOR(Dr("PersonID"), Date1, DD, Date4, Dr)
+                ' The remainder is split by 60, so HP is read as minutes per day. For example, New_
+                ' 2.5 with HP 480 gives 1200, which splits into 2 days, 4 hours and 0 minutes.
+                Dim mm As Double = Dr("New_") * HP
 
-            Dr("New_D") = Math.Truncate(mm / HP)
-            mm = mm Mod HP
-            Dr("New_H") = Math.Truncate(mm / 60)
-            Dr("New_M") = mm Mod 60
-            Application.DoEvents()
-        Next
-        Me.Enabled = True
+                Dr("New_D") = Math.Truncate(mm / HP)
+                mm = mm Mod HP
+                Dr("New_H") = Math.Truncate(mm / 60)
+                Dr("New_M") = mm Mod 60
+                Application.DoEvents()
+            Next
+        Finally
+            Me.Enabled = True
+        End Try
         GridEX1.SetDataBinding(ds_, "tmp")
         xgp1.Visible = False
         xgp2.Visible = False
