@@ -81,57 +81,60 @@ Public Class frmCalSummerYerStar
         LenValue(0) = ds_.Tables("tmp").Rows.Count
         Dim row As DataRow
         Me.Enabled = False
-        For Each row In ds_.Tables("tmp").Rows
-            Application.DoEvents()
-            LenValue(1) += 1
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' The loop runs only when rows exist, so LenValue(0) is never zero here.
-                XtraProgressBar1.BarValue = Int((LenValue(1) / LenValue(0)) * 100)
-                XtraProgressBar1.TextBegin = TMsg.กำลังส่งข้อมูลออก_Excel & "   "
-                XtraProgressBar1.BarPerformStep(False)
-            End If
-            Start_ = row("StartDate")
-            Pass_ = row("PassDate")
-            Dim New_H As Integer
-            ' Any TypeProcessSalary other than "M" uses the daily value.
-            If row("TypeProcessSalary") = "M" Then
-                New_H = LoginTime.HP_M
-            Else
-                New_H = LoginTime.HP_D
-            End If
-
-            ' DateDiff counts month boundaries crossed, and the +1 also counts the starting month.
-            ' For example, a start in March and an end in July three years later gives 40 + 1 = 41
-            ' months, so Age_ is 3 and MONTH_ is 5.
-            Dim temp As Double = DateDiff(DateInterval.Month, Start_, endLastDay) + 1
-
-            row("Age_") = temp \ 12
-            row("MONTH_") = temp Mod 12
-            row("New_") = xValue.CalSummer_LORBETOR(row("PersonID"), Start_, Pass_, endLastDay, row)
-            'เพิ่มีป 2555 กับ 4 เดือน 
-            If row("Age_") > 1 And row("MONTH_") <> 0 Then
-
-                ' Extra days are added only when Age_ is 2 or more and the service is not a whole
-                ' number of years. Y_ is compared as text, and only the first matching row's Count
-                ' is used.
-                dvS.RowFilter = "Y_='" & Val(row("Age_") & "") & "'"
-                If dvS.Count > 0 Then
-                    row("New_") += Val(dvS(0)("Count") & "")
+        Try
+            For Each row In ds_.Tables("tmp").Rows
+                Application.DoEvents()
+                LenValue(1) += 1
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    ' The loop runs only when rows exist, so LenValue(0) is never zero here.
+                    XtraProgressBar1.BarValue = Int((LenValue(1) / LenValue(0)) * 100)
+                    XtraProgressBar1.TextBegin = TMsg.กำลังส่งข้อมูลออก_Excel & "   "
+                    XtraProgressBar1.BarPerformStep(False)
+                End If
+                Start_ = row("StartDate")
+                Pass_ = row("PassDate")
+                Dim New_H As Integer
+                ' Any TypeProcessSalary other than "M" uses the daily value.
+                If row("TypeProcessSalary") = "M" Then
+                    New_H = LoginTime.HP_M
+                Else
+                    New_H = LoginTime.HP_D
                 End If
 
-            End If
-            ' The remainder is split by 60, so HP_M and HP_D are taken as minutes per day. For
-            ' example, New_ = 6.5 with 480 gives 3120, which is 6 days, 4 hours and 0 minutes.
-            Dim totalTime As Double = row("New_") * New_H
+                ' DateDiff counts month boundaries crossed, and the +1 also counts the starting month.
+                ' For example, a start in March and an end in July three years later gives 40 + 1 = 41
+                ' months, so Age_ is 3 and MONTH_ is 5.
+                Dim temp As Double = DateDiff(DateInterval.Month, Start_, endLastDay) + 1
 
-            row("New_D") = Math.Truncate(totalTime / New_H) 'วัน 
-            totalTime = totalTime Mod New_H
-            row("New_H") = Math.Truncate(totalTime / 60) 'ชั่วโมง 
-            row("New_M") = totalTime Mod 60 ' นาที 
+                row("Age_") = temp \ 12
+                row("MONTH_") = temp Mod 12
+                row("New_") = xValue.CalSummer_LORBETOR(row("PersonID"), Start_, Pass_, endLastDay, row)
+                'เพิ่มีป 2555 กับ 4 เดือน 
+                If row("Age_") > 1 And row("MONTH_") <> 0 Then
 
-            Application.DoEvents()
-        Next
-        Me.Enabled = True
+                    ' Extra days are added only when Age_ is 2 or more and the service is not a whole
+                    ' number of years. Y_ is compared as text, and only the first matching row's Count
+                    ' is used.
+                    dvS.RowFilter = "Y_='" & Val(row("Age_") & "") & "'"
+                    If dvS.Count > 0 Then
+                        row("New_") += Val(dvS(0)("Count") & "")
+                    End If
+
+                End If
+                ' The remainder is split by 60, so HP_M and HP_D are taken as minutes per day. For
+                ' example, New_ = 6.5 with 480 gives 3120, which is 6 days, 4 hours and 0 minutes.
+                Dim totalTime As Double = row("New_") * New_H
+
+                row("New_D") = Math.Truncate(totalTime / New_H) 'วัน 
+                totalTime = totalTime Mod New_H
+                row("New_H") = Math.Truncate(totalTime / 60) 'ชั่วโมง 
+                row("New_M") = totalTime Mod 60 ' นาที 
+
+                Application.DoEvents()
+            Next
+        Finally
+            Me.Enabled = True
+        End Try
 
         GridEX1.SetDataBinding(ds_, "tmp")
         xgp1.Visible = False
