@@ -83,20 +83,17 @@ Partial Public Class frmAddevaPL
         End Try
 
 
+        TextBox1.Text = ""
+        TextBox2.Text = ""
+        TextBox3.Text = ""
         Try
             ' If the fill fails, the error is shown, the three text boxes are emptied and
             ' loading stops for this selection.
             da_Table.GetDataset(ds_Table, scom, "Label3", False)
         Catch ex As Exception
-            TextBox1.Text = ""
-            TextBox2.Text = ""
-            TextBox3.Text = ""
             MessageBox.Show(ex.Message)
             Exit Sub
         End Try
-        TextBox1.Text = ""
-        TextBox2.Text = ""
-        TextBox3.Text = ""
         If chkpl = "PL" Then
             ' The query can return more than one distinct row, and then each row overwrites the
             ' text boxes, so the last row wins.
