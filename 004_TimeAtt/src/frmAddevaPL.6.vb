@@ -24,11 +24,7 @@ Partial Public Class frmAddevaPL
             End If
         Else
             If CheckBox3.Checked = True Then
-                If CheckBox4.Checked = False Then
-                    Evadatacheckresign()
-                Else
-                    Evadatacheckresign()
-                End If
+                Evadatacheckresign()
 
             Else
                 Evadata()
