@@ -165,7 +165,8 @@ Partial Public Class frmAfterProcessDay
             ' The OTH columns hold minutes and are divided by 60 for hours, so 90 minutes plots as
             ' 1.5. A column that is zero or empty is not assigned, so it stays DBNull rather than
             ' 0.
-            If Val(ro("OTH1") & "") + Val(ro("OTH2") & "") + Val(ro("OTH3") & "") + Val(ro("OTH4") & "") + Val(ro("OTH5") & "") + Val(ro("OTH6") & "") > 0 Then row("OT รวม") = Format((Val(ro("OTH1") & "") + Val(ro("OTH2") & "") + Val(ro("OTH3") & "") + Val(ro("OTH4") & "") + Val(ro("OTH5") & "") + Val(ro("OTH6") & "")) / 60, CkDigi)
+            Dim otSum As Double = Val(ro("OTH1") & "") + Val(ro("OTH2") & "") + Val(ro("OTH3") & "") + Val(ro("OTH4") & "") + Val(ro("OTH5") & "") + Val(ro("OTH6") & "")
+            If otSum > 0 Then row("OT รวม") = Format(otSum / 60, CkDigi)
             ' Appending "" turns DBNull into an empty string, which Val reads as 0, so a null cell
             ' skips the assignment instead of failing.
             If Val(ro("OTH1") & "") > 0 Then row(LoginTime.OT1) = Format(ro("OTH1") / 60, CkDigi)
