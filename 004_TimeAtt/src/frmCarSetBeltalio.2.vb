@@ -18,8 +18,6 @@ Imports TimeAtt.ClsMain.ULPunishment
 Partial Public Class frmcarsetBeltalio
     Inherits System.Windows.Forms.Form
 
-    Private saveTotalFailed As Boolean
-
 
     Public Sub LoadLang()
 
@@ -285,8 +283,7 @@ Partial Public Class frmcarsetBeltalio
                     CkButton_save()
                     Exit Sub
                 End Try
-                saveTotal()
-                If Not saveTotalFailed Then
+                If saveTotal() Then
                     MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 CkButton_save()
@@ -304,9 +301,9 @@ Partial Public Class frmcarsetBeltalio
         End Select
 
     End Sub
-    Sub saveTotal()
+    Function saveTotal() As Boolean
         Dim R As DataRow
-        saveTotalFailed = False
+        saveTotal = True
         ' UpdateData pushes any cell still being edited into the DataSet, so the loop reads the
         ' value the user typed.
         grdBus.UpdateData()
@@ -335,12 +332,12 @@ Partial Public Class frmcarsetBeltalio
 
             Catch ex As Exception
                 cExecute.Rollback()
-                saveTotalFailed = True
+                saveTotal = False
                 MsgBox("error:" & ex.Message)
             End Try
 
         Next
-    End Sub
+    End Function
     Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Closing the form restores the main window title.
         FMain.Text = TMsg.ระบบเวลา
