@@ -67,12 +67,10 @@ Public Class frmImportExcelOT
                             FisrtRow = False
                         Else
                             dt.Rows.Add()
-                            Dim inc = 0
                             For Each cell In row.Cells
                                 ' Cells are placed by their sheet column. A data row with a cell
                                 ' past the last header column throws.
                                 dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                                inc = inc + 1
                             Next
                         End If
 
