@@ -34,10 +34,8 @@ Public Class frmImportLang
                         firstRow = False
                     Else
                         ExcelTable.Rows.Add()
-                        Dim x As Integer = 0
                         For Each cell In row.Cells
                             ExcelTable.Rows(ExcelTable.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            x += 1
                         Next
                     End If
                 Next
