@@ -39,10 +39,8 @@ Public Class frmImportOTold
                         flag = False
                     Else
                         table.Rows.Add()
-                        Dim colIndex As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells()
                             table.Rows(table.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            colIndex += 1
                         Next
 
                     End If
