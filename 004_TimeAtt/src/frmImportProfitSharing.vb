@@ -31,10 +31,8 @@ Public Class frmImportProfitSharing
                         firstRow = False
                     Else
                         dt.Rows.Add()
-                        Dim i As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
                             dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
-                            i += 1
                         Next
                     End If
 
