@@ -37,10 +37,8 @@ Public Class frmImportProject
                         first = False
                     Else
                         tb.Rows.Add()
-                        Dim idx As Integer = 0
                         For Each xlCell As IXLCell In row.Cells()
                             tb.Rows(tb.Rows.Count - 1).Item(xlCell.Address.ColumnNumber - 1) = xlCell.Value.ToString
-                            idx += 1
                         Next
                     End If
                 Next
