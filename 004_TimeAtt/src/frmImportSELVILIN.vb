@@ -36,10 +36,8 @@ Public Class frmImportSELVILIN
 						firstRow = False
 					Else
 						dt1.Rows.Add()
-						Dim cellIndex = 0
 						For Each cell In row.Cells()
 							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
-							cellIndex += 1
 						Next
 					End If
 				Next
@@ -229,10 +227,8 @@ Public Class frmImportSELVILIN
 						firstRow = False
 					Else
 						dt1.Rows.Add()
-						Dim cellIndex = 0
 						For Each cell In row.Cells()
 							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
-							cellIndex += 1
 						Next
 					End If
 				Next
