@@ -39,12 +39,10 @@ Public Class frmImportSP1_3
                         i = False
                     Else           '-------- Add Rows Of DataTable -----------
                         dt.Rows.Add()
-                        Dim cnt As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
                             ' Cells are placed by their sheet column, so a data row must not use a
                             ' column past the header row.
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            cnt = cnt + 1
                         Next
                     End If
                 Next
@@ -227,10 +225,8 @@ ErrLine:
                         i = False
                     Else           '-------- Add Rows Of DataTable -----------
                         dt.Rows.Add()
-                        Dim cnt As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In row.Cells
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            cnt = cnt + 1
                         Next
                     End If
                 Next
