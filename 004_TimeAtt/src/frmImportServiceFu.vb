@@ -50,12 +50,10 @@ Public Class frmImportServiceFu
                         xFirst = False
                     Else
                         dt.Rows.Add()
-                        Dim c As Integer = 0
                         For Each cel As IXLCell In row.Cells
                             ' Cell values are placed by position under the header columns.
                             dt.Rows(dt.Rows.Count - 1)(cel.Address.ColumnNumber - 1) = cel.Value.ToString
 
-                            c = c + 1
                         Next
 
                     End If
