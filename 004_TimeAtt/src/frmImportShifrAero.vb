@@ -25,12 +25,10 @@ Public Class frmImportShifrAero
                         IsFirstRow = False
                     Else
                         tbRead.Rows.Add()
-                        Dim i As Integer = 0
                         For Each cell As ClosedXML.Excel.IXLCell In xlRow.Cells
                             ' Cells are placed by their sheet column, so each value goes to the
                             ' header column above it, an empty cell left empty.
                             tbRead.Rows(tbRead.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
-                            i = i + 1
                         Next
                     End If
                 Next
