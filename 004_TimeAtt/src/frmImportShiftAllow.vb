@@ -35,10 +35,8 @@ Public Class frmImportShiftAllow
                             first = False
                         Else
                             dt1.Rows.Add()
-                            Dim i As Integer = 0
                             For Each c As ClosedXML.Excel.IXLCell In dr.Cells
                                 dt1.Rows(dt1.Rows.Count - 1)(c.Address.ColumnNumber - 1) = c.Value.ToString
-                                i += 1
                             Next
                         End If
                     Next
