@@ -41,10 +41,8 @@ Public Class frmImportTimeinoutx
                     Else
 
                         dt.Rows.Add()
-                        a = 0
                         For Each cell As IXLCell In row.Cells
                             dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            a += 1
                         Next
                     End If
                 Next
