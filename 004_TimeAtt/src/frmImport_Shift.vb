@@ -30,10 +30,8 @@ Public Class frmImport_Shift
                         firstRow = False
                     Else
                         _dt.Rows.Add()
-                        Dim columnIndex As Integer = 0
                         For Each cell As IXLCell In row.Cells
                             _dt.Rows(_dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
-                            columnIndex += 1
                         Next
                     End If
                     Application.DoEvents()
