@@ -32,10 +32,8 @@ Public Class frmPigeon2
                         firstRowIsColName = False
                     Else
                         dt.Rows.Add()
-                        Dim i As Integer = 0
                         For Each cell In row.Cells
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
-                            i = i + 1
                         Next
                     End If
                 Next
