@@ -351,12 +351,10 @@ Public Class frmSetWorkCenter
                     m_r = False
                 Else
                     tb.Rows.Add()
-                    Dim iRaw As Integer = 0
                     For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells
                         ' Cells are stored by their sheet column under the header's. A row with a
                         ' cell past the last header throws.
                         tb.Rows(tb.Rows.Count - 1)(da_Cell2.Address.ColumnNumber - 1) = da_Cell2.Value.ToString
-                        iRaw += 1
                     Next
                 End If
 
