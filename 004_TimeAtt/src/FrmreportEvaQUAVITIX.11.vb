@@ -150,49 +150,25 @@ Partial Public Class FrmreportEvaQUAVITIX
                         End If
 
                         ' The period filter, with any code filter, gets the Where keyword and any
-                        ' set condition is joined with "and". Otherwise the set condition brings
-                        ' its own "where".
-                        If wEmpno <> "" Then
-
-                            wEmpno = " Where  " & wEmpno
+                        ' set condition is joined with "and".
+                        wEmpno = " Where  " & wEmpno
 
 
-                            ' With no option and TypeProcess 143, rows flagged in any of the three
-                            ' sets are left out. Option N keeps only rows where set_N is 1.
-                            If RadioButton1.Checked = False And RadioButton2.Checked = False And RadioButton3.Checked = False Then
-                                If M_Declared.LoginTime.TypeProcess = 143 Then
-                                    wEmpno = wEmpno & " and EVM_SetEvolution.set_one <> 1 and EVM_SetEvolution.set_two <> 1 and EVM_SetEvolution.set_three <> 1"
-                                Else
+                        ' With no option and TypeProcess 143, rows flagged in any of the three
+                        ' sets are left out. Option N keeps only rows where set_N is 1.
+                        If RadioButton1.Checked = False And RadioButton2.Checked = False And RadioButton3.Checked = False Then
+                            If M_Declared.LoginTime.TypeProcess = 143 Then
+                                wEmpno = wEmpno & " and EVM_SetEvolution.set_one <> 1 and EVM_SetEvolution.set_two <> 1 and EVM_SetEvolution.set_three <> 1"
+                            Else
 
-                                End If
-
-                            ElseIf RadioButton1.Checked = True Then
-                                wEmpno = wEmpno & " and EVM_SetEvolution.set_one = 1 "
-                            ElseIf RadioButton2.Checked = True Then
-                                wEmpno = wEmpno & " and EVM_SetEvolution.set_two = 1 "
-                            ElseIf RadioButton3.Checked = True Then
-                                wEmpno = wEmpno & " and EVM_SetEvolution.set_three = 1 "
                             End If
 
-
-                        Else
-
-                            ' If no option is chosen and TypeProcess is not 143, wEmpno stays
-                            ' empty and the query has no WHERE.
-                            If RadioButton1.Checked = False And RadioButton2.Checked = False And RadioButton3.Checked = False Then
-                                If M_Declared.LoginTime.TypeProcess = 143 Then
-                                    wEmpno = wEmpno & " where EVM_SetEvolution.set_one <> 1 and EVM_SetEvolution.set_two <> 1 and EVM_SetEvolution.set_three <> 1 "
-                                Else
-
-                                End If
-                            ElseIf RadioButton1.Checked = True Then
-                                wEmpno = wEmpno & " where EVM_SetEvolution.set_one = 1 "
-                            ElseIf RadioButton2.Checked = True Then
-                                wEmpno = wEmpno & " where EVM_SetEvolution.set_two = 1 "
-                            ElseIf RadioButton3.Checked = True Then
-                                wEmpno = wEmpno & " where EVM_SetEvolution.set_three = 1 "
-                            End If
-
+                        ElseIf RadioButton1.Checked = True Then
+                            wEmpno = wEmpno & " and EVM_SetEvolution.set_one = 1 "
+                        ElseIf RadioButton2.Checked = True Then
+                            wEmpno = wEmpno & " and EVM_SetEvolution.set_two = 1 "
+                        ElseIf RadioButton3.Checked = True Then
+                            wEmpno = wEmpno & " and EVM_SetEvolution.set_three = 1 "
                         End If
 
 
