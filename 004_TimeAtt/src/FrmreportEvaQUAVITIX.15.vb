@@ -337,13 +337,9 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                     End Try
                     tginic = 0
-                    Try
-                        ' A failed query is passed on to the caller, so no value is written
-                        ' for it.
-                        da.GetDataset(ds_table, sqll, "Col4_5row", False)
-                    Catch ex As Exception
-                        Throw
-                    End Try
+                    ' A failed query is passed on to the caller, so no value is written
+                    ' for it.
+                    da.GetDataset(ds_table, sqll, "Col4_5row", False)
                     For Each row_sum As DataRow In ds_table.Tables("Col4_5row").Rows
                         ' A branch with no matching rows still returns one row, with a NULL sum.
                         ' Adding DBNull to a Double throws, and this catch skips it, so such a
