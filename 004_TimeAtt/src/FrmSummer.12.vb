@@ -199,7 +199,6 @@ Partial Public Class FrmSummer
                     Tan1(3) = 0
                 End If
                 Tan1(2) = DateDiff(DateInterval.Year, row.Item("StartDate"), ccMStop.Value.Date)
-                CdDoy = ""
             Else
 
                 ' IDClass is set from the column that CkShiftClass points at before LoadDataClass
