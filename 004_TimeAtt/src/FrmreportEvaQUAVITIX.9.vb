@@ -1252,7 +1252,6 @@ chktmp2_2:
 
                 End Try
             End If
-chktmp2_1:
         Next
 
 
