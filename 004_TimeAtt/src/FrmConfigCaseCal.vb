@@ -198,7 +198,6 @@ Public Class frmConfigCaseCal
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
-                    cExecute.Close()
                     MessageBox.Show(Msg.ไม่สามารถบันทึกได้)
                     Exit Sub
                 End Try
