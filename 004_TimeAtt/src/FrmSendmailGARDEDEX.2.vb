@@ -225,11 +225,11 @@ Partial Public Class FrmSendmailGARDEDEX
             mStream.Read(m_fileData, 0, m_fileData.Length)
             ' Files are named by employee code and opened with FileMode.Create, so each run
             ' overwrites the previous PDF for that employee.
-            fs = New FileStream(Application.StartupPath & "\TmpSendMail" & "\" & dRow("personCode") & ".pdf", FileMode.Create, FileAccess.Write)
+            m_attachFile = Application.StartupPath & "\TmpSendMail" & "\" & dRow("personCode") & ".pdf"
+            fs = New FileStream(m_attachFile, FileMode.Create, FileAccess.Write)
             fs.Write(m_fileData, 0, m_fileData.Length)
             fs.Flush()
             fs.Close()
-            m_attachFile = Application.StartupPath & "\TmpSendMail" & "\" & dRow("personCode") & ".pdf"
             ' A failed send stops the loop. Employees earlier in the list have already been
             ' mailed, and later ones are skipped.
             If Send_mail(dRow("Email")) = False Then
