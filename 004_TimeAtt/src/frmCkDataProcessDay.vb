@@ -124,11 +124,7 @@ Public Class frmCkDataProcessDay
 
     Private Sub frmCkDataProcessDay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If LoginTime.TypeProcess = 94 Then
-            AddConditionalFormatting()
-        End If
         AddConditionalFormatting()
-        LoadLang()
         LoadData()
         ' This must run after LoadData has created DataLoad. Run it only once per table, because
         ' Columns.Add throws on a name that already exists.
@@ -136,6 +132,7 @@ Public Class frmCkDataProcessDay
         ' Binding happens after the computed S_ columns exist, so the grid can show them and the
         ' formatting conditions can apply to them.
         gexTime1.SetDataBinding(ds_DataLoad, "DataLoad")
+        LoadLang()
         ' Captions are set after binding so the bound layout does not overwrite them.
         gexTime1.RootTable.Columns("S_OTH1").Caption = TMsg.โอที & " " & LoginTime.OT1
         gexTime1.RootTable.Columns("S_OTH2").Caption = TMsg.โอที & " " & LoginTime.OT2
@@ -174,6 +171,7 @@ Public Class frmCkDataProcessDay
         EX.New_DaTA_ = Name
         EX.ShowDialog()
         ckTh()
+        EX.Dispose()
 
     End Sub
 End Class
