@@ -256,8 +256,8 @@ Public Class frmCkLeaveAll_NewMic
         Tbar(0) = ds_Table.Tables("Load_ConfigLeave").Rows.Count
         xgp1.Visible = True : xgp2.Visible = True
         Try
-            ' GetDT adds a "Leave" table to ds_. On a second run that name is already taken and
-            ' the add throws, which is why the call is wrapped in Try.
+            ' GetDT adds a "Leave" table to ds_Table. When that name is already taken the add
+            ' throws, which is why the call is wrapped in Try.
             GetDT()
         Catch ex As Exception
         End Try
@@ -268,6 +268,8 @@ Public Class frmCkLeaveAll_NewMic
         Catch
         End Try
         cExecute = New connExecute("")
+        Me.Enabled = False
+        Try
         For Each dtRow As DataRow In ds_Table.Tables("Load_ConfigLeave").Rows
             dr = ds_Table.Tables("Leave").NewRow
             ' The default minutes per day depends on pay basis. "D" uses HP_D and any other value
@@ -369,11 +371,14 @@ Public Class frmCkLeaveAll_NewMic
                     XtraProgressBar1.BarValue = Int((Tbar(1) / Tbar(0)) * 100)
                 End If
             End If
-            ' DoEvents lets the form repaint during the loop. It also lets other clicks on the
-            ' form run before processing finishes.
+            ' DoEvents lets the form repaint during the loop. The form is disabled meanwhile, so
+            ' other clicks on the form do not run before processing finishes.
             System.Windows.Forms.Application.DoEvents()
         Next
-        cExecute.Close()
+        Finally
+            cExecute.Close()
+            Me.Enabled = True
+        End Try
         xgp1.Visible = False : xgp2.Visible = False
     End Sub
     Sub GetDT()
@@ -404,7 +409,7 @@ Public Class frmCkLeaveAll_NewMic
         dtCol.Columns.Add(New DataColumn("WorkLife", GetType(System.String)))
         dtCol.Columns.Add(New DataColumn("HP", GetType(System.String)))
 
-        ds_.Tables.Add(dtCol)
+        ds_Table.Tables.Add(dtCol)
 
     End Sub
     Sub SetEmp()
@@ -430,15 +435,15 @@ Public Class frmCkLeaveAll_NewMic
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
 
-        ' The reload runs before the matching option is checked. It therefore filters by whichever
-        ' option was checked when the list closed.
-        Load_Afterprocess()
+        ' The reload runs after the matching option is checked. It therefore filters by the
+        ' option that belongs to the list that closed.
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 If rdb_Cm1.Checked = False Then rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 If rdb_IDEmp.Checked = False Then rdb_IDEmp.Checked = True
         End Select
+        Load_Afterprocess()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Load_Afterprocess()
