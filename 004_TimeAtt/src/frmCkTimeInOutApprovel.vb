@@ -85,13 +85,13 @@ Public Class frmCkTimeInOutApprovel
             dataview.RowStateFilter = DataViewRowState.ModifiedCurrent
             If dataview.Count > 0 Then
                 Dim i As Integer
+                cExecute = New connExecute("")
+                cExecute.BeginTransaction()
+                cExecute.sqlStr = ""
+                cExecute.cmdConnection()
+                cExecute.Transaction()
                 For i = 0 To dataview.Count - 1
 
-                    cExecute = New connExecute("")
-                    cExecute.BeginTransaction()
-                    cExecute.sqlStr = ""
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
 
                     Dim MyCulture As New CultureInfo("en-US")
 
@@ -130,14 +130,14 @@ Public Class frmCkTimeInOutApprovel
 
                     End If
 
-                    cExecute.Commit()
-
                 Next
+                cExecute.Commit()
                 MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             cExecute.Rollback()
+            Exit Sub
         End Try
 
         If ckxMain = 0 Then
