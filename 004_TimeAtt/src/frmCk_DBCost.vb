@@ -54,8 +54,11 @@ Public Class frmCk_DBCost
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            cExecute.Rollback()
-
+            Try
+                cExecute.Rollback()
+            Catch
+            End Try
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
         Try
             cExecute = New connExecute("")
@@ -100,7 +103,7 @@ Public Class frmCk_DBCost
 
             sqlStr = "SELECT   PersonID, WorkDay, No_ofShift   FROM   TAM_TimeDay_tmp " & _
                           "  Where WorkDay='" & ConvertDate(tsp("WorkDay")) & "'" & _
-                          "  and   No_ofShift='" & Replace(tsp("No_ofShift").ToString(), "'", "''") & " ' and    PersonID= " & id
+                          "  and   No_ofShift='" & Replace(tsp("No_ofShift").ToString(), "'", "''") & "' and    PersonID= " & id
             da_conFig.GetDataset(ds_conFig, sqlStr, "TAM_TimeDay_tmp", False)
             ' A row is inserted only when the staging lookup for the same person, day and shift
             ' finds nothing.
