@@ -63,6 +63,8 @@ Public Class frmClosePeriod
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK)
+            Exit Sub
         End Try
         MessageBox.Show("บันทึกเสร็จเรียบร้อย")
         Me.GetData()
@@ -106,6 +108,7 @@ Public Class frmClosePeriod
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK)
             End Try
             Me.GetData()
         End If
