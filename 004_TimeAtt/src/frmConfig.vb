@@ -20,8 +20,8 @@ Public Class frmConfig
         Button4.Text = "Users Concurrence Monitoring"
     End Sub
     Private Sub frmConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim reg As RegistryKey = Nothing
         Try
-            Dim reg As RegistryKey
             ' ck_type_Registry 0 means LocalMachine, anything else means CurrentUser. On 64-bit,
             ' the Wow6432Node path is named explicitly. Load and save must pick the same key.
             If ckRegistry.ck_type_Registry = 0 Then
@@ -134,6 +134,8 @@ Public Class frmConfig
             rd2.Visible = False
             rd1.Checked = True
         Catch ex As Exception
+        Finally
+            If reg IsNot Nothing Then reg.Close()
         End Try
         LoadLang()
     End Sub
@@ -208,8 +210,9 @@ Public Class frmConfig
         Me.Close()
     End Sub
     Public Sub SetODBC(ByVal TSVName As String, ByVal TPW As String, ByVal TUID As String, ByVal DataBaseN As String)
+        Dim reg As RegistryKey = Nothing
         Try
-            Dim reg As RegistryKey, ListPar() As String, Pathfile As String
+            Dim ListPar() As String, Pathfile As String
             ' The DSN is machine-wide only when ck_type_Registry is 0 and CkCurrentUser is
             ' unchecked. The block at 580 must follow the same rule so both keys land in the same
             ' hive.
@@ -230,12 +233,12 @@ Public Class frmConfig
                     ' 2 = SQL SERVER NATIVE CLIENT 11.0
                     Select Case Cmb_TypeODBC.SelectedIndex - 1
                         Case 0
-                            ' String.Replace is case-sensitive, so the path changes to SysWOW64
-                            ' only when the system folder appears as lowercase "system32".
-                            Pathfile = Pathfile.Replace("system32", "SysWOW64")
+                            ' On 64-bit Windows the path changes to SysWOW64; String.Replace is case-sensitive,
+                            ' so only when the system folder appears as lowercase "system32".
+                            If Is64Bit() = True Then Pathfile = Pathfile.Replace("system32", "SysWOW64")
                             reg.SetValue("Driver", Pathfile & "\sqlncli10.dll")
                         Case 1
-                            Pathfile = Pathfile.Replace("system32", "SysWOW64")
+                            If Is64Bit() = True Then Pathfile = Pathfile.Replace("system32", "SysWOW64")
                             reg.SetValue("Driver", Pathfile & "\sqlncli11.dll")
                         Case Else
                             reg.SetValue("Driver", Pathfile & "\sqlsrv32.dll")
@@ -265,6 +268,7 @@ Public Class frmConfig
                     reg.SetValue("CommLinks", "SharedMemory,TCPIP{" & XtxtIP.Text.Trim & "}")
                 End If
             End If
+            reg.Close()
             If ckRegistry.ck_type_Registry = 0 Then
                 If CkCurrentUser.Checked = True Then
                     reg = Registry.CurrentUser.CreateSubKey("Software\ODBC\ODBC.INI\ODBC Data Sources")
@@ -280,6 +284,8 @@ Public Class frmConfig
 
         Catch ex As Exception
             MessageBox.Show("Can not write ODBC" & vbNewLine & ex.Message, "Error Login", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If reg IsNot Nothing Then reg.Close()
         End Try
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -328,5 +334,6 @@ Public Class frmConfig
         Dim FC As New frmCkComputerConnecDataBase
         FC.CkCount(txtDataBaseName.Text & "")
         FC.ShowDialog()
+        FC.Dispose()
     End Sub
 End Class
