@@ -98,6 +98,10 @@ Public Class frmConfigBonusBrilanix
             cExecute.Commit()
             cExecute.Close()
         Catch ex As Exception
+            Try
+                cExecute.Close()
+            Catch
+            End Try
 
         End Try
 
