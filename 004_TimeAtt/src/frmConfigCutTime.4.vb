@@ -30,9 +30,9 @@ Partial Public Class frmConfigCutTime
             ' only thing that identifies the setting.
             ModulLogFile.UpdateLogfile("Save Cut Time setup", ModulClass.Old_DaTA, ModulClass.New_DaTA, "")
         End If
-        If ModulLogFile.TmpEditData(1) <> ckb_ckFirstLate.Checked Then '--รวมสายส่งระบบเงินเดือน
-            ModulClass.Old_DaTA = "รวมสายส่งระบบเงินเดือน=" & ModulLogFile.TmpEditData(1)
-            ModulClass.New_DaTA = "รวมสายส่งระบบเงินเดือน=" & ckb_ckFirstLate.Checked
+        If ModulLogFile.TmpEditData(1) <> ckb_ckFirstLate.Checked Then '--นับสายที่นาทีแรกเข้างาน
+            ModulClass.Old_DaTA = "นับสายที่นาทีแรกเข้างาน=" & ModulLogFile.TmpEditData(1)
+            ModulClass.New_DaTA = "นับสายที่นาทีแรกเข้างาน=" & ckb_ckFirstLate.Checked
             ModulLogFile.UpdateLogfile("Save Cut Time setup", ModulClass.Old_DaTA, ModulClass.New_DaTA, "")
         End If
 
