@@ -36,6 +36,8 @@ Public Class frmConfigEditTimeweb
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
 
         End Try
 
