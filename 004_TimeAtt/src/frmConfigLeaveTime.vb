@@ -614,7 +614,11 @@ Public Class frmConfigLeaveTime
                     cExecute.Commit()
                 Catch ex As Exception
                     ' The list is reloaded whether the delete succeeded or was rolled back.
-                    cExecute.Rollback()
+                    Try
+                        cExecute.Rollback()
+                    Catch
+                    End Try
+                    MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 loadLeaveBlock()
             End If
