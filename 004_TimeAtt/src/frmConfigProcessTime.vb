@@ -51,6 +51,8 @@ Public Class frmConfigProcessTime
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         MessageBox.Show("บันทึกเสร็จเรียบร้อย")
         GetData()
