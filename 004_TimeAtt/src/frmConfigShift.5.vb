@@ -200,7 +200,7 @@ Partial Public Class frmConfigShift
         SH_2.Text = ""
         CountShift.Text = ""
 
-        LateCutShift.TabIndex = "0"
+        LateCutShift.Text = "0"
         CanNotRequestOT.Checked = False
 
         cksplitShift.Checked = False
