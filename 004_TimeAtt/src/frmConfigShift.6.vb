@@ -1166,8 +1166,8 @@ Partial Public Class frmConfigShift
         End If
         ' For 256, ckCalOTAutoShiftB repeats the ckCalOTAutoShift column. ckCalOTAutoShiftA reads
         ' the CK_ViCountShift column, the same one that feeds CK_ViCountShift for 240. The last
-        ' Try reads three fields and has an empty Catch, so any box it did not reach keeps its
-        ' earlier text.
+        ' Try blanks its three boxes and then reads three fields; its Catch is empty, so any box
+        ' it did not reach stays empty.
         If LoginTime.TypeProcess = 256 Then '8/7/2019
             Try
                 ckCalOTAutoShiftB.Checked = dr("ckCalOTAutoShift")
@@ -1185,6 +1185,9 @@ Partial Public Class frmConfigShift
             End Try
             Try
                 Dim OTS1() As String
+                CK_LimilOTLowA.Text = ""
+                LimitOTA.Text = ""
+                LimitOTB.Text = ""
                 OTS1 = Split(dr("CompatrOTBreakToMoney"), ",")
                 CK_LimilOTLowA.Text = OTS1(0)
                 LimitOTA.Text = OTS1(1)
@@ -1244,11 +1247,13 @@ Partial Public Class frmConfigShift
                     TFN9.Text = ""
                     TFN10.Text = ""
                 End Try
-            ' The Catch is empty. With a one-field value, Bcar1 is updated and Bcar2 keeps its
-            ' earlier text.
+            ' The Catch is empty. With a one-field value, Bcar1 is updated and Bcar2 is left
+            ' empty.
             Case 138
                 Try
                     Dim OTS1() As String
+                    Bcar1.Text = ""
+                    Bcar2.Text = ""
                     OTS1 = Split(dr("CompatrOTBreakToMoney"), ",")
                     Bcar1.Text = OTS1(0)
                     Bcar2.Text = OTS1(1)
