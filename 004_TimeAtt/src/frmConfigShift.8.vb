@@ -179,22 +179,22 @@ Partial Public Class frmConfigShift
 
         If ModulLogFile.TmpEditData(4) <> txtMAB1.Text Then
 
-            Old_DaTA = "ค่าอาหาร(D)=" & ModulLogFile.TmpEditData(4)
-            New_DaTA = "ค่าอาหาร(D)=" & txtMAB1.Text
+            Old_DaTA = "ค่าอาหารโอ(D)=" & ModulLogFile.TmpEditData(4)
+            New_DaTA = "ค่าอาหารโอ(D)=" & txtMAB1.Text
             UpdateLogfile("Shift setup", Old_DaTA, New_DaTA, txt_Shift_Code.Text & "")
         End If
 
         If ModulLogFile.TmpEditData(5) <> TXTMAB2.Text Then
 
-            Old_DaTA = "ค่าอาหาร(M)=" & ModulLogFile.TmpEditData(5)
-            New_DaTA = "ค่าอาหาร(M)=" & TXTMAB2.Text
+            Old_DaTA = "ค่าอาหารโอ(M)=" & ModulLogFile.TmpEditData(5)
+            New_DaTA = "ค่าอาหารโอ(M)=" & TXTMAB2.Text
             UpdateLogfile("Shift setup", Old_DaTA, New_DaTA, txt_Shift_Code.Text & "")
         End If
 
         If ModulLogFile.TmpEditData(6) <> SH_1.Text Then
 
-            Old_DaTA = "ค่ากะ(D)=" & ModulLogFile.TmpEditData(6)
-            New_DaTA = "ค่ากะ(D)=" & SH_1.Text
+            Old_DaTA = "ค่ากะโอ(D)=" & ModulLogFile.TmpEditData(6)
+            New_DaTA = "ค่ากะโอ(D)=" & SH_1.Text
             UpdateLogfile("Shift setup", Old_DaTA, New_DaTA, txt_Shift_Code.Text & "")
         End If
 
