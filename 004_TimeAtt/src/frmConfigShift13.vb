@@ -307,7 +307,7 @@ Partial Public Class frmConfigShift
         cExecute.sqlParameter_Value("@p70", "NV", Val(BreakOT.Text & ""))
         ' @p71 and @p72 are added after @p70 because their markers come last in the statement.
         ' They line up only with the fragment chosen for the same setting above.
-        If M_Declared.LoginTime.Type_CaseProgram = 1 Then
+        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> 176 AndAlso M_Declared.LoginTime.TypeProcess <> 256 Then
 
             ' If the day/night box is blank, 1 is saved.
             If mccDayorNight.Text.Trim = "" Then
