@@ -16,8 +16,8 @@ Public Class frmConvertDatatype
         Dim da As SqlDataAdapter
         Dim dt As DataTable
 
-        ' Row count read from sysindexes (indid < 2 means heap or clustered index). It is used
-        ' below as the upper bound for batching by id_timeday.
+        ' Row count read from sysindexes (indid < 2 means heap or clustered index). It is shown
+        ' in the remark text below.
         sqlstr = "select i.rows from sysindexes i where I.indid < 2 and i.id=OBJECT_ID('tam_timeday')"
         da = New SqlDataAdapter(sqlstr, Con)
         dt = New DataTable
@@ -58,6 +58,8 @@ Public Class frmConvertDatatype
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        ' Log must exist before the first updateStatus call, because updateStatus appends to it.
+        Log = New System.Text.StringBuilder
         Try
             If Not System.IO.Directory.Exists("LogFile") Then System.IO.Directory.CreateDirectory("LogFile")
         Catch ex As Exception
@@ -65,9 +67,6 @@ Public Class frmConvertDatatype
             MsgBox("ไม่สามารถสร้าง Directory ได้" & ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
-
-        ' Log must exist before the first updateStatus call, because updateStatus appends to it.
-        Log = New System.Text.StringBuilder
 
         ListBox1.Items.Clear()
         ProgressBar1.Value = 0
@@ -121,7 +120,11 @@ Public Class frmConvertDatatype
             file = System.IO.Path.Combine(Application.StartupPath, file)
             My.Computer.FileSystem.WriteAllText(file, Log.ToString, False)
             updateStatus("ดู LogFile ได้ที่ " & file)
-            MsgBox("แปลง Type สำเร็จ ดู LogFile ได้ที่ " & file, MsgBoxStyle.Information)
+            If e.Cancelled OrElse e.Error IsNot Nothing Then
+                MsgBox("ดู LogFile ได้ที่ " & file, MsgBoxStyle.Exclamation)
+            Else
+                MsgBox("แปลง Type สำเร็จ ดู LogFile ได้ที่ " & file, MsgBoxStyle.Information)
+            End If
         Catch ex As Exception
             updateStatus("ไม่สามารถสร้าง LogFile ได้ " & ex.Message)
             MsgBox("ไม่สามารถสร้าง LogFile ได้ " & ex.Message, MsgBoxStyle.Critical)
@@ -171,10 +174,14 @@ Public Class frmConvertDatatype
 
         updateStatus("กำลังโอนข้อมูล กรุณารอสักหลายครู่..........." & cmdDrop)
 
-        ' Batches cover id_timeday from i2 to i2+1000 inclusive. For example, Count = 2500 gives
+        If Con.State = ConnectionState.Closed Then Con.Open()
+        cmd.CommandText = "select isnull(max(id_timeday),0) from tam_timeday"
+        Dim maxId As Integer = CInt(cmd.ExecuteScalar())
+
+        ' Batches cover id_timeday from i2 to i2+1000 inclusive. For example, a highest id of 2500 gives
         ' batches 1–1001, 1001–2001 and 2001–3001. Neighbouring batches share one id, which just
         ' copies the same value twice.
-        For i2 As Integer = 1 To Count Step 1000
+        For i2 As Integer = 1 To maxId Step 1000
             ' Cancel is checked only between batches. A cancelled or failed run returns before the
             ' drop and rename, so the original columns stay and the _tmp columns are left in the
             ' table.
@@ -192,9 +199,9 @@ Public Class frmConvertDatatype
                     Return
                 End Try
 
-                ' Example: Count = 2500 and i2 = 1001 gives 40. The cap of 100 covers the last
-                ' batch passing Count.
-                Dim pct As Integer = CInt((i2 * 100) / Count)
+                ' Example: maxId = 2500 and i2 = 1001 gives 40. The cap of 100 covers the last
+                ' batch passing maxId.
+                Dim pct As Integer = CInt((i2 * 100) / maxId)
                 worker.ReportProgress(If(pct > 100, 100, pct))
             End If
         Next i2
@@ -217,6 +224,7 @@ Public Class frmConvertDatatype
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             updateStatus("ไม่สามารถ Rename column ได้ : " & cmd.CommandText & vbNewLine & vbTab & ex.Message)
+            Throw
         End Try
 
         worker.ReportProgress(100)
