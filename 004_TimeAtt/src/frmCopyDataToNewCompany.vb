@@ -67,6 +67,7 @@ Public Class frmCopyDataToNewCompany
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Button1.Enabled = False
         getCompanyNum()
 
         xgp1.Visible = True
@@ -135,6 +136,7 @@ Public Class frmCopyDataToNewCompany
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        Button1.Enabled = True
         MessageBox.Show("โอนข้อมูลเสร็จเรียบร้อย ", TMsg.ข้อความ, MessageBoxButtons.OK)
     End Sub
     Public Sub PayrollConfig()
@@ -245,8 +247,8 @@ Public Class frmCopyDataToNewCompany
 
         End Try
         ' The keys are text here: the year as yyyy, and month and period as two digits, so period
-        ' "3" and month 7 give '03' and '07'. The source must have a row for this period, since
-        ' Rows(0) is read without a count check.
+        ' "3" and month 7 give '03' and '07'. When the source has no row for this period, nothing
+        ' is written.
         sqlStr = " select * from PR_ConfigSetPeriod where  [ID_Company]=" & mccCompany & _
                        " and  SetPeriodYear= '" & Format(ccmYear.Value, "yyyy") & "' and SetPeriodMonth = '" & _
                        Format(mccMonth.Value, "00") & "'  and   SetPeriodPeriod  = '" & Format(Val(ccmPeriod.Text & ""), "00") & "'"
@@ -261,7 +263,8 @@ Public Class frmCopyDataToNewCompany
                             Format(mccMonth.Value, "00") & "'  and   SetPeriodPeriod  = '" & Format(Val(ccmPeriod.Text & ""), "00") & "'"
 
         da_Update.GetDataset(ds_Update, sqlStr, "ckPR_ConfigSetPeriod")
-        If ds_Update.Tables("ckPR_ConfigSetPeriod").Rows.Count = 0 Then
+        If ds_LoadData.Tables("PR_ConfigSetPeriod").Rows.Count = 0 Then
+        ElseIf ds_Update.Tables("ckPR_ConfigSetPeriod").Rows.Count = 0 Then
             ds_Update.Tables("ckPR_ConfigSetPeriod").ImportRow(ds_LoadData.Tables("PR_ConfigSetPeriod").Rows(0))
             ds_Update.Tables("ckPR_ConfigSetPeriod").Rows(0).SetAdded()
             Dim dr_Update As DataRow = ds_Update.Tables("ckPR_ConfigSetPeriod").Rows(0)
@@ -510,9 +513,9 @@ Public Class frmCopyDataToNewCompany
                     da_Update.UpdateNoTry(ds_Update, "PRT_AmountFix")
                 Else
                     For Each R_ As DataColumn In ds_Update.Tables("PRT_AmountFix").Columns
-                        ' PersonID and P_ID are kept; all other columns, including IncomeAuto,
+                        ' PersonID, P_ID and the target IncomeAuto are kept; all other columns
                         ' come from the source row.
-                        If Not R_.ColumnName.ToLower = "personid" AndAlso Not R_.ColumnName.ToLower = "p_id" Then
+                        If Not R_.ColumnName.ToLower = "personid" AndAlso Not R_.ColumnName.ToLower = "p_id" AndAlso Not R_.ColumnName.ToLower = "incomeauto" Then
 
                             ds_Update.Tables("PRT_AmountFix").Rows(0)(R_.ColumnName) = dr(R_.ColumnName)
                         End If
@@ -551,7 +554,10 @@ Public Class frmCopyDataToNewCompany
                 Catch ex As Exception
 
                 End Try
-                sqlStr = " Select PRT_Amount.*  FROM PRT_Amount  " & "  Where personID = " & PersonNewID & " and  IncomeAuto = '" & Replace(TSS(0)("IncomeAuto") & "", "'", "''") & "' "
+                sqlStr = " Select PRT_Amount.*  FROM PRT_Amount  " & "  Where personID = " & PersonNewID & " and  IncomeAuto = '" & Replace(TSS(0)("IncomeAuto") & "", "'", "''") & "' " & _
+                          " and AmountPeriod='" & Format(Val(ccmPeriod.Text & ""), "00") & "' " & _
+                          " and AmountMonth='" & Format(Val(mccMonth.Value & ""), "00") & "'" & _
+                          " and AmountYear='" & Format(Val(ccmYear.Value.Year & ""), "0000") & "' "
                 da_Update.GetDataset(ds_Update, sqlStr, "PRT_Amount")
                 If ds_Update.Tables("PRT_Amount").Rows.Count = 0 Then
                     ds_Update.Tables("PRT_Amount").ImportRow(dr)
@@ -562,7 +568,7 @@ Public Class frmCopyDataToNewCompany
                     da_Update.UpdateNoTry(ds_Update, "PRT_Amount")
                 Else
                     For Each R_ As DataColumn In ds_Update.Tables("PRT_Amount").Columns
-                        If Not R_.ColumnName.ToLower = "personid" AndAlso Not R_.ColumnName.ToLower = "p_id" Then
+                        If Not R_.ColumnName.ToLower = "personid" AndAlso Not R_.ColumnName.ToLower = "p_id" AndAlso Not R_.ColumnName.ToLower = "incomeauto" Then
 
                             ds_Update.Tables("PRT_Amount").Rows(0)(R_.ColumnName) = dr(R_.ColumnName)
                         End If
@@ -779,9 +785,8 @@ Public Class frmCopyDataToNewCompany
                     If Not ds_Update.Tables("xMon").Rows(0)("ShiftCode") & "" = "" Then
                         ' When the old person's Sunday shift starts with N and Monday's starts
                         ' with D, the Sunday cell takes Monday's shift code with CKH 0.
-                        ' Dr("ShiftCode") must not be empty here, since Substring(0, 1) is read on
-                        ' it without a check.
-                        If Dr("ShiftCode").ToString.Substring(0, 1) = "N" And ds_Update.Tables("xMon").Rows(0)("ShiftCode").ToString.Substring(0, 1) = "D" Then
+                        ' An empty Sunday shift code does not match.
+                        If Dr("ShiftCode").ToString.StartsWith("N", StringComparison.Ordinal) And ds_Update.Tables("xMon").Rows(0)("ShiftCode").ToString.Substring(0, 1) = "D" Then
                             cmdsqlStr = " CKH" & mDate.Day & " = 0  , DS" & mDate.Day & " = '" & Replace(ds_Update.Tables("xMon").Rows(0)("ShiftCode") & "", "'", "''") & "' "
                         End If
 
@@ -813,9 +818,10 @@ Public Class frmCopyDataToNewCompany
         For Each Dr As DataRow In ds_.Tables("TAM_TimeDay").Rows
             Dim DS As Date = Dr("WorkDay")
             ' Only HD days that fall on Saturday (Holiday = 6) are handled. Each one writes two
-            ' holiday rows for the new person: one for the Saturday itself and one for the next
-            ' day, with different notes and Type_Holiday values.
+            ' holiday rows for the new person, each unless already present: one for the Saturday
+            ' itself and one for the next day, with different notes and Type_Holiday values.
             If DS.DayOfWeek = Holiday Then
+                If Not HolidayExists(PersonNewID, DS.Date) Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
@@ -830,7 +836,9 @@ Public Class frmCopyDataToNewCompany
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                End If
 
+                If Not HolidayExists(PersonNewID, DS.AddDays(1).Date) Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
@@ -845,6 +853,7 @@ Public Class frmCopyDataToNewCompany
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                End If
 
 
                 cExecute = New connExecute("")
@@ -873,12 +882,23 @@ Public Class frmCopyDataToNewCompany
 
     End Sub
 
+    Private Function HolidayExists(ByVal PersonNewID As Double, ByVal DH As Date) As Boolean
+        sqlStr = " select * from  TAP_HolidayYear_Emp Where PersonID = @p1 and DateH_ = @p2 "
+        Return da_LoadData.GetDataTable(sqlStr, "xH", New SqlParameter() {New SqlParameter("@p1", PersonNewID), New SqlParameter("@p2", DH.Date)}).Rows.Count > 0
+    End Function
+
     ''' <summary>
-    ''' Inserts one OT row for the new person on DS. Type, times, total and approval come from the
+    ''' Inserts one OT row for the new person on DS unless an active one with the same type and
+    ''' start time already exists. Type, times, total and approval come from the
     ''' source row. StatusDel 0, TypeOTBreak 1, OT_Money 0, an empty User_Approve, ID_JobOT 0 and
     ''' Type_OT 0 are fixed.
     ''' </summary>
     Public Sub InsertOT(ByVal dr As DataRow, ByVal DS As Date, ByVal PersonNewID As Double)
+        sqlStr = " select * from  TAP_OTNormal Where PersonID = @p1 and StatusDel=0 and OT_Date = @p2 and TypeOT = @p3 and OT_TimeS = @p4 "
+        If da_LoadData.GetDataTable(sqlStr, "xOT", New SqlParameter() {New SqlParameter("@p1", PersonNewID), New SqlParameter("@p2", DS.Date), _
+                New SqlParameter("@p3", dr("TypeOT")), New SqlParameter("@p4", dr("OT_TimeS"))}).Rows.Count > 0 Then
+            Exit Sub
+        End If
 
 
         cExecute = New connExecute("")
