@@ -221,10 +221,10 @@ Public Class frmCopyShiftToNewCompany
 
         i = 0
 
-        ' Only the first checked company is compared with the source here. If that first company
-        ' is the source, no target is processed at all. Otherwise every checked company is
-        ' processed, and each settings block below repeats the TmpID check for its own company.
-        If (dv_CompanyTo.Count > 0) And (TmpID <> dv_CompanyTo(i).Item("ID_Company")) Then
+        ' Every checked company is processed. Its shift codes already exist when it is the source,
+        ' so they are only logged, and each settings block below repeats the TmpID check for its
+        ' own company.
+        If dv_CompanyTo.Count > 0 Then
             For j As Integer = 0 To dv_CompanyTo.Count - 1
                 ListBox1.Items.Add("------------ โอนข้อมูล = " & dv_CompanyTo(j).Item("Company_NameT") & "-------------")
                 For ii As Integer = 0 To dv_shift.Count - 1
@@ -249,7 +249,10 @@ Public Class frmCopyShiftToNewCompany
 
                         ' The new row takes the source shift's values. ID_Company is then switched
                         ' to the target so the insert belongs to the target, not the source.
-                        ds_conFig.Tables("CkShift").LoadDataRow(dv_shift(ii).Row.ItemArray, False)
+                        Dim srcVals As Object() = dv_shift(ii).Row.ItemArray
+                        Dim shiftVals(srcVals.Length - 2) As Object
+                        Array.Copy(srcVals, 1, shiftVals, 0, shiftVals.Length)
+                        ds_conFig.Tables("CkShift").LoadDataRow(shiftVals, False)
                         ds_conFig.Tables("CkShift").Rows(ds_conFig.Tables("CkShift").Rows.Count - 1)("ID_Company") = dv_CompanyTo(j).Item("ID_Company")
                         da_.UpdateNoTry(ds_conFig, "CkShift")
                     End If
