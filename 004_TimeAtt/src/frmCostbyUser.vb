@@ -79,11 +79,11 @@ Public Class frmCostbyUser
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Process_ As Boolean
         Dim dS As Date
-        If mcc_CMID.Text.Trim = "" Then Exit Sub
+        If mcc_CMID.Text.Trim = "" Or IDEmp = 0 Then Exit Sub
 
         ' Start 1st and end 31st gives 30, which passes, so up to 31 dates are written. An end
-        ' before the start is not rejected, and the loop below still writes the start date once.
-        If DateDiff(DateInterval.Day, ccbDate.Value, ccbEDate.Value) > 30 Then
+        ' before the start is rejected as well.
+        If DateDiff(DateInterval.Day, ccbDate.Value, ccbEDate.Value) > 30 Or ccbEDate.Value.Date < ccbDate.Value.Date Then
             MessageBox.Show("มีการเลือกช่วงวันที่ มากกว่า 30 วันทำงาน  กรุณาตรวจสอบข้อมูลอีกครั้ง", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -103,6 +103,7 @@ Public Class frmCostbyUser
         ' An unfilled mask counts as 00:00; with both blank, start equals end and no day is added.
         If sTime1 = "" Or sTime1 = ":" Or sTime1 = "  :  " Then sTime1 = "00:00"
         If sTime2 = "" Or sTime2 = ":" Or sTime2 = "  :  " Then sTime2 = "00:00"
+        If Not TimeOk(sTime1) Or Not TimeOk(sTime2) Then Exit Sub
 
         Do
             Dim tPart() As String = sTime1.Split(":")
@@ -157,6 +158,11 @@ NA1:
         TS.Focus()
         TAP_TranferCost()
     End Sub
+
+    Private Function TimeOk(ByVal s As String) As Boolean
+        Dim p() As String = s.Split(":")
+        Return Val(p(0) & "") >= 0 AndAlso Val(p(0) & "") < 24 AndAlso Val(p(1) & "") >= 0 AndAlso Val(p(1) & "") < 60
+    End Function
 
     Private tmpPersonCode() As String
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
