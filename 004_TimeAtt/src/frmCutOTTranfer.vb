@@ -382,9 +382,9 @@ Public Class frmCutOTTranfer
                 dtNewRow("T2") = ""
             End If
             If TimeOT > 0 Then
-                ' T0 is the value Button2 writes into OTSum_Year. It repeats T1 only while the
+                ' T0 is the value Button2 writes into OTSum_Year. It repeats T2 only while the
                 ' remainder is positive.
-                dtNewRow("T0") = dtNewRow("T1")
+                dtNewRow("T0") = dtNewRow("T2")
             Else
                 dtNewRow("T0") = ""
             End If
@@ -446,7 +446,7 @@ Public Class frmCutOTTranfer
                 End If
 
                 If TimeOT > 0 Then
-                    dtNewRow("L4") = dtNewRow("L2")
+                    dtNewRow("L4") = dtNewRow("L3")
                 Else
                     dtNewRow("L4") = ""
                 End If
@@ -476,6 +476,7 @@ Public Class frmCutOTTranfer
         gexPerson.SetDataBinding(ds_Table, "Data")
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("Data") Is Nothing Then Exit Sub
         If MessageBox.Show("คุณต้องการที่จะตัดยอการลาสะสมคงเหลือใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = Windows.Forms.DialogResult.No Then Exit Sub
 
         Dim MaxWorkday(2) As Long
@@ -491,8 +492,8 @@ Public Class frmCutOTTranfer
         ' Rows come from the Data table built by the last Calculate run; that table exists only
         ' after Calculate has run once.
         For Each row1 As DataRow In ds_Table.Tables("Data").Rows
-            ' Only rows with a non-empty T0 are written. T0 copies T1, the time used in the range,
-            ' and is blank when that is zero or when it meets or passes the balance, so those
+            ' Only rows with a non-empty T0 are written. T0 copies T2, the balance left after the
+            ' range, and is blank when the time used meets or passes the balance, so those
             ' employees keep their OTSum_Year as it was.
             If row1.Item("T0") & "" <> "" Then
                 cExecute = New connExecute("")
@@ -529,8 +530,8 @@ Public Class frmCutOTTranfer
             End If
             ' create tmp_TransferL4
             If LoginTime.TypeProcess = 257 Then
-                ' L4 holds a copy of L2, the leave used in the range, only while the remaining
-                ' leave balance is positive. Year_Leave4 is overwritten with it.
+                ' L4 holds a copy of L3, the remaining leave balance, only while that balance
+                ' is positive. Year_Leave4 is overwritten with it.
                 If row1.Item("L4") & "" <> "" Then
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
