@@ -91,6 +91,7 @@ Public Class frmDBBackupRestore
             cExecute.Close()
             MessageBox.Show("กระชับฐานข้อมูลเรียบร้อยแล้ว ", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            If cExecute IsNot Nothing Then cExecute.Close()
             MessageBox.Show("ไม่สามารถ กระชับฐานข้อมูลได้ เนื่องจาก " & ex.Message, "คำเตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
