@@ -117,6 +117,7 @@ Public Class frmDBF_Royal
         ' FileShare.Read lets other programs open the file for reading while it is being written.
         file1 = New System.IO.FileStream("c:\Lanvavia\TmpRoyal.CSV", System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
         W1 = New System.IO.StreamWriter(file1)
+        Try
         ' The header names 30 columns. Every row from ck_Late must carry exactly 30
         ' comma-separated values to line up with it.
         St = "L1,L2,L3,L4,L5,L6,L7,L8,L9,L10,L11,L12,L13,L14,L15,L16,L17,L18,L19,L20,L21,L22,L23,L24,L25,L26,L27,L28,L29,L30"
@@ -125,8 +126,10 @@ Public Class frmDBF_Royal
         For Each dr In ds_Table.Tables("tmp").Rows
             W1.WriteLine(ck_Late(dr, LoginTime.HP_D, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date))
         Next
-        W1.Close()
-        file1.Close()
+        Finally
+            W1.Close()
+            file1.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Builds one CSV line per employee: 5 identity fields, 12 time fields, 3 counts and 10
@@ -164,6 +167,7 @@ Public Class frmDBF_Royal
                 str_wh = str_wh & "," & drin.Item("BehaveNoteID")
             End If
         Next
+        If str_wh = "" Then str_wh = "NULL"
         Dim str_select As String
         Dim str_from As String
 
@@ -344,7 +348,11 @@ Public Class frmDBF_Royal
 
         ' File.Copy does not overwrite, so the delete above must run first or the copy throws when
         ' the file already exists.
-        System.IO.File.Copy(Application.StartupPath & "\Reports\ReportTime\ByCustomer\Royal\TmpRoyal.doc", "c:\Lanvavia\TmpRoyal.doc")
+        Try
+            System.IO.File.Copy(Application.StartupPath & "\Reports\ReportTime\ByCustomer\Royal\TmpRoyal.doc", "c:\Lanvavia\TmpRoyal.doc")
+        Catch ex As Exception
+
+        End Try
 
         ' The .doc opens through the application associated with that file type.
         System.Diagnostics.Process.Start("C:\Lanvavia\TmpRoyal.doc")
@@ -407,10 +415,18 @@ Public Class frmDBF_Royal
         Catch ex As Exception
 
         End Try
-        ' str_a begins with "and", so L_Wh must supply the WHERE clause. Reloading brings back the
-        ' whole filtered list, including employees already moved to the right grid.
+        ' str_a begins with "and", so L_Wh must supply the WHERE clause. Employees already moved to
+        ' the right grid are removed from the reloaded list.
         sqlStr = " SELECT  PNT_Person_1.FnameE + ' '+  PNT_Person_1.LnameE as ComNameE,  PNT_Person_1.FnameT  + ' '+  PNT_Person_1.LnameT as ComName, PNM_Initial.InitialT,  PNM_Initial.InitialE, PNM_Position.PositionNameT, PNM_Position.PositionNameE, PNM_Cmb1.Cmb1NameT, PNM_Cmb2.Cmb2NameT,PNM_Cmb3.Cmb3NameT,  PNM_Cmb4.Cmb4NameT,  PNM_Cmb5.Cmb5NameT,  PNM_Cmb6.Cmb6NameT , PNM_Cmb1.Cmb1NameE, PNM_Cmb2.Cmb2NameE,PNM_Cmb3.Cmb3NameE,  PNM_Cmb4.Cmb4NameE,  PNM_Cmb5.Cmb5NameE,  PNM_Cmb6.Cmb6NameE, PNT_Person.PersonCode, PNT_Person.PersonCardID , PNT_Person.FnameT,  PNT_Person.LnameT,  PNT_Person.FnameE ,  PNT_Person.LnameE     ,  PNT_Person.PassDate ,  PNT_Person.StartDate ,  PNT_Person.PersonID FROM  PNT_Person INNER JOIN  PNM_Position ON PNT_Person.PositionID =  PNM_Position.PositionID INNER JOIN PNM_Cmb1 ON PNT_Person.Cmb1ID =  PNM_Cmb1.Cmb1ID INNER JOIN PNM_Cmb2 ON  PNT_Person.Cmb2ID = PNM_Cmb2.Cmb2ID INNER JOIN PNM_Cmb3 ON  PNT_Person.Cmb3ID =  PNM_Cmb3.Cmb3ID INNER JOIN  PNM_Cmb4 ON PNT_Person.Cmb4ID = PNM_Cmb4.Cmb4ID INNER JOIN PNM_Cmb5 ON  PNT_Person.Cmb5ID =  PNM_Cmb5.Cmb5ID INNER JOIN PNM_Cmb6 ON  PNT_Person.cmb6ID =  PNM_Cmb6.cmb6ID INNER JOIN PNM_Initial ON  PNT_Person.InitialID =  PNM_Initial.InitialID   LEFT OUTER JOIN PNM_Amphur PNM_Amphur_1 ON PNT_Person.CardAmphur = PNM_Amphur_1.AmphurID LEFT OUTER JOIN   PNM_Province PNM_Province_1 ON PNT_Person.CardProvince = PNM_Province_1.ProvID  LEFT OUTER JOIN  PNM_District PNM_District_1 ON PNT_Person.CardDistric = PNM_District_1.DistrictID LEFT OUTER JOIN   PNM_Amphur PNM_Amphur_2 ON PNT_Person.CurrentAmphur = PNM_Amphur_2.AmphurID LEFT OUTER JOIN   PNM_District PNM_District_2 ON PNT_Person.CurrentDistric = PNM_District_2.DistrictID LEFT OUTER JOIN     PNM_Province PNM_Province_2 ON PNT_Person.CurrentProvince = PNM_Province_2.ProvID  LEFT OUTER JOIN   PNT_Person AS PNT_Person_1 ON  PNT_Person.commanderID = PNT_Person_1.PersonID " & LoginTime.L_Wh & str_a & " order by PNT_Person.PersonCode"
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        If ds_Table.Tables.Contains("tmp") Then
+            For Each drt As DataRow In ds_Table.Tables("tmp").Rows
+                For Each drp As DataRow In ds_Table.Tables("Person").Select("PersonID = " & drt("PersonID"))
+                    drp.Delete()
+                Next
+            Next
+            ds_Table.Tables("Person").AcceptChanges()
+        End If
     End Sub
 
     Sub Load_DataSelect()
