@@ -29,6 +29,8 @@ Public Class frmDelDay
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         cExecute.Close()
         MessageBox.Show(TMsg.ลบ & TMsg.เสร็จเรียบร้อย & " หลังการประมวล  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
