@@ -349,6 +349,10 @@ Public Class frmDelProcessDay
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                xgp1.Visible = False
+                xgp2.Visible = False
+                Exit Sub
             End Try
 
             cls.ckShowMsg = 1
