@@ -33,6 +33,9 @@ Public Class frmDelenewSP
         ' Commit any grid edit still in progress so the loop below sees the latest values.
         gexTime.UpdateData()
         ' Each row gets its own transaction, so if one fails, the rows before it stay committed.
+        If ds_Table.Tables("TAP_OT_Old_Period") Is Nothing Then
+            Exit Sub
+        End If
         For Each r As DataRow In ds_Table.Tables("TAP_OT_Old_Period").Rows
             ' ck comes from LoadOT: 0 means the employee has no TAP_DeleNewSP row for this year,
             ' month and period yet, so insert; 1 means one exists, so update.
@@ -130,6 +133,10 @@ Public Class frmDelenewSP
     End Sub
 
     Private Sub ccmPeriod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccmPeriod.SelectedIndexChanged
+        LoadOT()
+    End Sub
+
+    Private Sub CmdoldY_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdoldY.ValueChanged
         LoadOT()
     End Sub
 End Class
