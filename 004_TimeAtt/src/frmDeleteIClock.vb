@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Public Class frmDeleteIClock
     Dim DTCheckInOut As New DataTable
     Dim iclockAutonumber, fload As String
+    Dim dListFrom, dListTo As Date
     Dim odbc As System.Data.Common.DbConnection
 
     Dim daCheckInOut As System.Data.Common.DbDataAdapter
@@ -30,6 +31,8 @@ Public Class frmDeleteIClock
         DataGrid1.Refresh()
         ' Fill appends rows, so a new table keeps earlier listings from piling up.
         DTCheckInOut = New DataTable
+        dListFrom = C1.Value
+        dListTo = C2.Value
         If ckCodeFingerSacanner.ToLower = "iclock(mysql)" Then
             ' The end date is moved one day forward so the range covers the last chosen day. For
             ' example, picking the same day in C1 and C2 spans that day up to the next.
@@ -54,14 +57,13 @@ Public Class frmDeleteIClock
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If MessageBox.Show("คุณต้องการที่จะ ลบ ข้อมูลเวลาเข้า-ออก ใช่หรือไม่ ?", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then Exit Sub
         If ckCodeFingerSacanner.ToLower = "iclock(mysql)" Then
-            ' The range is read from C1 and C2 again here, not taken from the listing. There is no
-            ' join to userinfo, so records without a matching user are deleted even though the
-            ' listing did not show them.
-            cmd = New Odbc.OdbcCommand("delete FROM adms_db.checkinout where checktime between '" & ConvertDate(C1.Value) & "' and '" & ConvertDate(C2.Value.AddDays(1)) & "'", odbc)
+            ' The range is taken from the last listing, and the same joins are used, so only the
+            ' records that the listing showed are deleted.
+            cmd = New Odbc.OdbcCommand("delete c FROM adms_db.checkinout c inner join adms_db.userinfo u on c.userid=u.userid where c.checktime between '" & ConvertDate(dListFrom) & "' and '" & ConvertDate(dListTo.AddDays(1)) & "'", odbc)
         ElseIf ckCodeFingerSacanner.ToLower = "iclock(tiger)" Then
-            cmd = New SqlClient.SqlCommand("delete FROM  [ZFP_TimeInOut] where [ZFP_TimeInOut].timeinout between '" & ConvertDate(C1.Value) & "' and '" & ConvertDate(C2.Value.AddDays(1)) & "'", odbc)
+            cmd = New SqlClient.SqlCommand("delete [ZFP_TimeInOut] FROM  [ZFP_TimeInOut] inner join zfp_person on [ZFP_TimeInOut].PersonCardID=zfp_person.PersonCardID inner join  ZFM_Machine on [ZFP_TimeInOut].MachID=ZFM_Machine.MachID where [ZFP_TimeInOut].timeinout between '" & ConvertDate(dListFrom) & "' and '" & ConvertDate(dListTo.AddDays(1)) & "'", odbc)
         Else
-            cmd = New SqlCommand("delete FROM checkinout where checktime between '" & ConvertDate(C1.Value) & "' and '" & ConvertDate(C2.Value.AddDays(1)) & "'", odbc)
+            cmd = New SqlCommand("delete c FROM checkinout c inner join userinfo u on c.userid=u.userid where c.checktime between '" & ConvertDate(dListFrom) & "' and '" & ConvertDate(dListTo.AddDays(1)) & "'", odbc)
         End If
         Try
             ' Fill opens the connection itself, but ExecuteNonQuery needs it opened here.
