@@ -28,7 +28,7 @@ Partial Public Class frmDiliEvtelor
         cExecute = New connExecute("")
         Try
             ' The period's old rows are deleted and committed in their own transaction before the
-            ' loop. If the delete fails, it is rolled back and the inserts still run.
+            ' loop. If the delete fails, it is rolled back and the run stops before any insert.
             cmdsqlStr = "Delete  TAP_DiligentEvtelor   Where  P_ =" & Val(ccmPeriod.Text & "") & " and   Y_=" & ccmYear.Value.Year & " and M_ =" & mccMonth.Value & "  "
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
@@ -38,6 +38,8 @@ Partial Public Class frmDiliEvtelor
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         Grad_Month = ""
         For Each dr As DataRow In ds_Table.Tables("Person").Rows
