@@ -437,6 +437,7 @@ Public Class frmDiliGALRAVIO
         cExecute.Transaction()
 
 
+        Try
         For Each dr In ds_Table.Tables("Person").Rows
 
             count_sum(1) += 1
@@ -533,10 +534,10 @@ Public Class frmDiliGALRAVIO
             Try
                 If (dr.Item("StartDate") > ccb1.Value) And (dr.Item("StartDate") <= ccb2.Value) Then
                     ' A start date after the first day of the range counts every day from the
-                    ' range start through the start date itself. Example: range from the 1st,
-                    ' started on the 4th, gives 3 + 1 = 4 days. A null StartDate throws in the
+                    ' range start up to the day before the start date. Example: range from the 1st,
+                    ' started on the 4th, gives 3 days. A null StartDate throws in the
                     ' comparison and leaves Late at 0.
-                    Late = DateDiff(DateInterval.Day, ccb1.Value, dr.Item("StartDate")) + 1
+                    Late = DateDiff(DateInterval.Day, ccb1.Value.Date, dr.Item("StartDate"))
                 End If
             Catch ex As Exception
 
@@ -623,6 +624,10 @@ Public Class frmDiliGALRAVIO
 
         Next
         cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+            Throw
+        End Try
         ' Reloads the grid so it shows the rows just inserted for this period.
         Call Load_DataOption()
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
