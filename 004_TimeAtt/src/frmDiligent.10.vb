@@ -74,12 +74,17 @@ Partial Public Class frmDiligent
         ' Each insert commits on its own, so rows added before a failing insert stay in place.
         For Each R As DataRow In ds_Table.Tables("Postion").Rows
             cExecute = New connExecute("")
-            cExecute.BeginTransaction()
-            cExecute.sqlStr = " insert into TAP_DiligenByPosition([PositionID] ,[CompanyID],[DiligenID]) values(" & R("PositionID") & "," & LoginTime.ID_Company & ",0) "
-            cExecute.cmdConnection()
-            cExecute.Transaction()
-            cExecute.ExecuteNonQuery()
-            cExecute.Commit()
+            Try
+                cExecute.BeginTransaction()
+                cExecute.sqlStr = " insert into TAP_DiligenByPosition([PositionID] ,[CompanyID],[DiligenID]) values(" & R("PositionID") & "," & LoginTime.ID_Company & ",0) "
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                Throw
+            End Try
             cExecute = Nothing
         Next
 
@@ -193,8 +198,10 @@ Partial Public Class frmDiligent
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
+        Finally
+            cExecute.Close()
         End Try
-        cExecute.Close()
 
     End Sub
 
@@ -269,6 +276,8 @@ Partial Public Class frmDiligent
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         cExecute.Close()
         MsgBox(TMsg.บันทึกเสร็จเรียบร้อย)
@@ -315,6 +324,8 @@ Partial Public Class frmDiligent
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         cExecute.Close()
         MsgBox(TMsg.บันทึกเสร็จเรียบร้อย)
