@@ -144,17 +144,6 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p47", "B", CkTotalEarlyBreak.Checked)
         cExecute.sqlParameter_Value("@p48", "B", ckTotallate.Checked)
         cExecute.sqlParameter_Value("@p49", "B", ckTotalLateBreak.Checked)
-        If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then
-            cExecute.sqlParameter_Value("@p51", "F", Val(txtNoin_B.Text))
-            cExecute.sqlParameter_Value("@p52", "F", Val(txtNoinBreak_B.Text))
-            cExecute.sqlParameter_Value("@p53", "F", Val(txtNoOut_B.Text))
-            cExecute.sqlParameter_Value("@p54", "F", Val(txtNooutBreak_B.Text))
-            cExecute.sqlParameter_Value("@p56", "F", Val(txtLate_B.Text))
-            cExecute.sqlParameter_Value("@p57", "F", Val(txtLateBreak_B.Text))
-            cExecute.sqlParameter_Value("@p58", "F", Val(txtEarly_B.Text))
-            cExecute.sqlParameter_Value("@p59", "F", Val(txtEarlyBreak_B.Text))
-            cExecute.sqlParameter_Value("@p102", "F", Val(CountAddTimeinout.Text & ""))
-        End If
         cExecute.sqlParameter_Value("@p51", "I", Val(txtNoin_B.Text))
         cExecute.sqlParameter_Value("@p52", "I", Val(txtNoinBreak_B.Text))
         cExecute.sqlParameter_Value("@p53", "I", Val(txtNoOut_B.Text))
@@ -215,6 +204,17 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p100", "I", Val(D12.Text & ""))
         cExecute.sqlParameter_Value("@p101", "I", Val(SELMEDOR2.Text & ""))
         cExecute.sqlParameter_Value("@p102", "I", Val(CountAddTimeinout.Text & ""))
+        If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then
+            cExecute.sqlParameter_Value("@p51", "F", Val(txtNoin_B.Text))
+            cExecute.sqlParameter_Value("@p52", "F", Val(txtNoinBreak_B.Text))
+            cExecute.sqlParameter_Value("@p53", "F", Val(txtNoOut_B.Text))
+            cExecute.sqlParameter_Value("@p54", "F", Val(txtNooutBreak_B.Text))
+            cExecute.sqlParameter_Value("@p56", "F", Val(txtLate_B.Text))
+            cExecute.sqlParameter_Value("@p57", "F", Val(txtLateBreak_B.Text))
+            cExecute.sqlParameter_Value("@p58", "F", Val(txtEarly_B.Text))
+            cExecute.sqlParameter_Value("@p59", "F", Val(txtEarlyBreak_B.Text))
+            cExecute.sqlParameter_Value("@p102", "F", Val(CountAddTimeinout.Text & ""))
+        End If
         ' This is saved as typed, not through Val, and & "" turns Nothing into "".
         cExecute.sqlParameter_Value("@p103", "NV", (ManchineNopay.Text & ""))
         cExecute.sqlParameter_Value("@p104", "NM", Val(MaskAge.Text & ""))
