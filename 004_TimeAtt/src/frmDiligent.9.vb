@@ -18,11 +18,11 @@ Partial Public Class frmDiligent
                  "TAP_DataTime.ID_Diligent  " & _
                  "FROM  TAP_DataTime INNER JOIN " & _
                  " PNT_Person ON TAP_DataTime.PersonID = PNT_Person.PersonID " & _
-                 " WHERE  ( PNT_Person.ResignStatus=1 and TAP_DataTime.ID_Diligent IS NULL OR " & _
+                 " WHERE  ( PNT_Person.ResignStatus=1 and (TAP_DataTime.ID_Diligent IS NULL OR " & _
                  "TAP_DataTime.ID_Diligent NOT IN  " & _
                  "  (SELECT     ID_Diligent  " & _
                  "FROM    TAM_SetDiligent   " & _
-                 " WHERE   (ID_Company = " & LoginTime.ID_Company & "))) AND " & _
+                 " WHERE   (ID_Company = " & LoginTime.ID_Company & ")))) AND " & _
                  "(PNT_Person.CompanyID =  " & LoginTime.ID_Company & " ) "
 
         da_Table.GetDataset(ds_Table, sqlStr, "CkDiligen", False)
