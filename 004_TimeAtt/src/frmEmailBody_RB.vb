@@ -4,12 +4,15 @@ Option Explicit On
 
 Imports System.IO
 Imports System.Text
+Imports System.Collections.Generic
 
 Public Class frmEmailBody_RB
     ''' <summary>
     ''' The same instance serves both loading and saving.
     ''' </summary>
     Dim exe As New connExecute("")
+
+    Private previewFiles As New List(Of String)
 
     Sub New()
         InitializeComponent()
@@ -18,6 +21,24 @@ Public Class frmEmailBody_RB
     Private Sub frmEmailBody_RB_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         LoadEmailText()
     End Sub
+
+    Private Sub frmEmailBody_RB_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        For Each f In previewFiles
+            Try
+                File.Delete(f)
+            Catch ex As Exception
+            End Try
+        Next
+        previewFiles.Clear()
+    End Sub
+
+    Private Function NewPreviewPath() As String
+        Dim t = System.IO.Path.GetTempFileName
+        previewFiles.Add(t)
+        t = System.IO.Path.ChangeExtension(t, ".html")
+        previewFiles.Add(t)
+        Return t
+    End Function
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' The statement has no WHERE clause, so every row in the table is overwritten with these
@@ -53,11 +74,12 @@ Public Class frmEmailBody_RB
     Sub LoadEmailText()
         Dim dt As DataTable
         Try
-            ' Any load failure is swallowed and dt stays Nothing, so the form opens with empty
-            ' boxes and no message.
+            ' Any load failure is reported and saving is disabled, so empty boxes cannot
+            ' overwrite the stored templates.
             dt = exe.GetDataTable("select * from TAM_Email_BrireRo", Nothing, CommandBehavior.Default)
         Catch ex As Exception
-
+            MessageBox.Show("Can not load : " & ex.Message)
+            Button1.Enabled = False
         End Try
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             ' Appending an empty string turns DBNull into an empty string. A null or empty column
@@ -78,10 +100,9 @@ Public Class frmEmailBody_RB
     End Sub
 
     Private Sub btnOut2_Click(sender As System.Object, e As System.EventArgs) Handles btnOut2.Click
-        ' GetTempFileName creates an empty file. ChangeExtension only changes the path string, so
-        ' the preview is written to a separate .html file beside that one.
-        Dim t = System.IO.Path.GetTempFileName
-        t = System.IO.Path.ChangeExtension(t, ".html")
+        ' NewPreviewPath reserves an empty temp file and returns a separate .html path beside it;
+        ' both are deleted when the form closes.
+        Dim t = NewPreviewPath()
         Try
             Dim s As String = txtOut.Text
             ' Only {พนักงาน} is replaced, with a one-row sample table whose count is 5. {จาก} and
@@ -126,8 +147,7 @@ Public Class frmEmailBody_RB
     ''' Same as the clock-out preview, applied to the clock-in body.
     ''' </summary>
     Private Sub btnIN2_Click(sender As System.Object, e As System.EventArgs) Handles btnIN2.Click
-        Dim t = System.IO.Path.GetTempFileName
-        t = System.IO.Path.ChangeExtension(t, ".html")
+        Dim t = NewPreviewPath()
 
         Try
             Dim s As String = txtIn.Text
@@ -162,8 +182,7 @@ Public Class frmEmailBody_RB
     End Sub
 
     Private Sub btnLate2_Click(sender As System.Object, e As System.EventArgs) Handles btnLate2.Click
-        Dim t = System.IO.Path.GetTempFileName
-        t = System.IO.Path.ChangeExtension(t, ".html")
+        Dim t = NewPreviewPath()
         Try
             Dim s As String = txtLate.Text
             ' The late preview uses a different count column header from the clock-in and
@@ -202,8 +221,7 @@ Public Class frmEmailBody_RB
     ''' The absence preview fills the sample table with an absence-day column header.
     ''' </summary>
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
-        Dim t = System.IO.Path.GetTempFileName
-        t = System.IO.Path.ChangeExtension(t, ".html")
+        Dim t = NewPreviewPath()
         Try
             Dim s As String = txtAbsence.Text
             ' The sample count of 5 here stands for days absent.
