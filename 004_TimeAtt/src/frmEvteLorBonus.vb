@@ -7,14 +7,15 @@ Public Class frmEvteLorBonus 'frmEvteLorBonus ตั้งค่าเงื่�
     End Sub
 
     Sub LoadNavigation()
-        ' Reloads after seeding so the grid binds to the rows just inserted; the loop exits only
-        ' once the query returns at least one row for this company.
+        ' Reloads after seeding so the grid binds to the rows just inserted; the loop exits once
+        ' the query returns at least one row for this company, or after one seeding attempt.
+        Dim seeded As Boolean = False
         Do
             ds_Navigation.Clear()
             Reset()
             sqlStr = "SELECT  *  FROM  TAM_ConFigEvteLorBonus  Where ID_Company=" & LoginTime.ID_Company & "  order by Lcode  "
             da_Navigation.GetDataset(ds_Navigation, sqlStr, "Navigation", False)
-            If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
+            If ds_Navigation.Tables("Navigation").Rows.Count > 0 OrElse seeded Then
                 grd_Detail.SetDataBinding(ds_Navigation, "Navigation")
                 Exit Do
 
@@ -89,6 +90,7 @@ Public Class frmEvteLorBonus 'frmEvteLorBonus ตั้งค่าเงื่�
                     cExecute.Rollback()
                 End Try
                 cExecute.Close()
+                seeded = True
 
             End If
         Loop
