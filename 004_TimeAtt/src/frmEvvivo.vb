@@ -581,7 +581,8 @@ Next_:
             exportForm.ShowDialog()
             gexPerson.SetDataBinding(ds_Table, "Tmp_Evvivo")
         Catch ex As Exception
-
+            If ds_Table.Tables("Tmp_Evvivo") IsNot Nothing Then gexPerson.SetDataBinding(ds_Table, "Tmp_Evvivo")
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
