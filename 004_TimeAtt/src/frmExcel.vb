@@ -327,7 +327,7 @@ Public Class frmExcel
 
     Private Sub GridEX3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridEX3.DoubleClick
         Dim Nrow As DataRow
-        If ds_table.Tables("ShowDistinct").Rows.Count > 0 Then
+        If ds_table.Tables.Contains("ShowDistinct") AndAlso ds_table.Tables("ShowDistinct").Rows.Count > 0 Then
             Dim i As Integer
             i = Me.BindingContext(ds_table, "ShowDistinct").Position
             Dim ar As String() = New String(2) {}
@@ -370,10 +370,14 @@ Public Class frmExcel
 
     Public Sub LoadCaseRunReport(ByVal FileName As String)
         Try
-            Me.ds_table.ReadXmlSchema(Application.StartupPath + "\TmpSelectReport\" & FileName & "S.xml")
+            If Me.ds_table.Tables.Contains("Select") Then
+                Me.ds_table.Tables("Select").Clear()
+            Else
+                Me.ds_table.ReadXmlSchema(Application.StartupPath + "\TmpSelectReport\" & FileName & "S.xml")
+            End If
             Me.ds_table.ReadXml(Application.StartupPath + "\TmpSelectReport\" & FileName & "T.xml")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
         Try
