@@ -253,7 +253,12 @@ Public Class frmExportAgility
         If MessageBox.Show("คุณต้องการที่จะทำการตรวจสอบข้อมูลการทำงานติดต่อกันใช่หรือไม่", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        Process_()
+        Button1.Enabled = False
+        Try
+            Process_()
+        Finally
+            Button1.Enabled = True
+        End Try
 
     End Sub
 
