@@ -11,7 +11,12 @@ Public Class frmExportCaldevel
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        LoadData()
+        Button1.Enabled = False
+        Try
+            LoadData()
+        Finally
+            Button1.Enabled = True
+        End Try
     End Sub
     Public Sub LoadData()
 
@@ -26,6 +31,7 @@ Public Class frmExportCaldevel
         ' the file while it is still open.
         Dim Position As New IO.FileStream("c:\interface_pjc.csv", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
         Dim Pos As New IO.StreamWriter(Position)
+        Try
         Try
             ' Clears rows left by an earlier export. On the first run the "Ex" table does not
             ' exist yet, so the exception is swallowed.
@@ -90,9 +96,11 @@ Public Class frmExportCaldevel
             End If
             Application.DoEvents()
         Next
-        ' The writer is closed before Notepad starts, so buffered lines are on disk.
-        Pos.Close()
-        Position.Close()
+        Finally
+            ' The writer is closed before Notepad starts, so buffered lines are on disk.
+            Pos.Close()
+            Position.Close()
+        End Try
         xgp1.Visible = False
         xgp2.Visible = False
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK)
