@@ -32,10 +32,10 @@ Public Class frmExportDataToexcel
 
             da_Table.GetDataset(ds_Table, sqlStr, "Shift", False)
             ' Appending "" before Val turns a NULL sum, which happens when no day matches, into 0.
-            ' If the query or Rows(0) fails, the Catch leaves the function at its default of 0.
+            ' If the query or Rows(0) fails, the Catch passes the error on to the caller.
             CalShift = Val(ds_Table.Tables("Shift").Rows(0).Item("Wages") & "")
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
