@@ -364,8 +364,8 @@ Public Class frmExportDiligent
             Else
                 ds_Table.Tables("Export").Rows.Add(dr1)
             End If
-            ' Lets the form repaint the progress panel during the long loop.
-            Application.DoEvents()
+            ' Repaints the form so the progress panel updates during the long loop.
+            Me.Refresh()
         Next
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         xgp1.Visible = False
@@ -377,6 +377,7 @@ Public Class frmExportDiligent
     
     
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("Export") Is Nothing Then Exit Sub
         Dim f As New frmExportProcess
         ' The dialog gets a copy, so it cannot change this form's Export table. This needs
         ' Process_ to have run first, so that the Export table exists.
