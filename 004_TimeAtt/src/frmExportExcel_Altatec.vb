@@ -455,7 +455,7 @@ Public Class frmExportExcel_Altatec
                 dv = New DataView(ds_Table.Tables("tmpExport"))
                 ' The footer row of tmpExport has null group names, so it never matches this
                 ' filter and is not counted twice.
-                dv.RowFilter = "Cmb4NameT='" & dr("Cmb4NameT") & "' and Cmb2NameT='" & dr("Cmb2NameT") & "'  and Cmb3NameT='" & dr("Cmb3NameT") & "'  "
+                dv.RowFilter = "Cmb4NameT='" & Replace(dr("Cmb4NameT") & "", "'", "''") & "' and Cmb2NameT='" & Replace(dr("Cmb2NameT") & "", "'", "''") & "'  and Cmb3NameT='" & Replace(dr("Cmb3NameT") & "", "'", "''") & "'  "
                 If dv.Count > 0 Then
                     drNew = ds_Table.Tables("TotalExport").NewRow
                     drNew("Employee") = dv.Count
@@ -600,6 +600,7 @@ Public Class frmExportExcel_Altatec
         Dim a As New frmExportProcess
         ' A table can belong to only one DataSet, so the export gets a copy. Later Show runs do
         ' not change that copy.
+        If ds_Table.Tables("TotalExport") Is Nothing Then Exit Sub
         a.ds_.Tables.Add(ds_Table.Tables("TotalExport").Copy)
         a.gdxExport = GridEX1
         a.Old_DaTA_ = "Export Excel"
@@ -775,6 +776,7 @@ Public Class frmExportExcel_Altatec
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim a As New frmExportProcess
         ' This is the same copy rule, for the detail sheet.
+        If ds_Table.Tables("tmpExport") Is Nothing Then Exit Sub
         a.ds_.Tables.Add(ds_Table.Tables("tmpExport").Copy)
         a.gdxExport = grd_Detail
         a.Old_DaTA_ = "Export Excel"
