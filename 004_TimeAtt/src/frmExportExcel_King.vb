@@ -320,6 +320,7 @@ Public Class frmExportExcel_King
         frmE.Old_DaTA_ = "Export Excel"
         frmE.New_DaTA_ = Me.Name
         frmE.ShowDialog()
+        frmE.Dispose()
 
     End Sub
 
