@@ -538,21 +538,30 @@ Public Class frmExportExcel_MET
     ''' exports. The grid is passed along with it.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("tmpExport") Is Nothing Then
+            Exit Sub
+        End If
         Dim fx_Export As New frmExportProcess
         fx_Export.ds_.Tables.Add(ds_Table.Tables("tmpExport").Copy)
         fx_Export.gdxExport = grd_Detail
         fx_Export.Old_DaTA_ = "Export Excel"
         fx_Export.New_DaTA_ = Me.Name
         fx_Export.ShowDialog()
+        fx_Export.Dispose()
     End Sub
 
     ''' <summary>
     ''' The grid is unbound while Cal clears and refills tmpExport, then bound to it again.
     ''' </summary>
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
-        grd_Detail.DataSource = Nothing
-        Cal()
-        grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        BtnShow.Enabled = False
+        Try
+            grd_Detail.DataSource = Nothing
+            Cal()
+            grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        Finally
+            BtnShow.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
