@@ -47,9 +47,9 @@ Public Class frmExportExcel_SolleVik
                 Dim w_id As String = ""
                 For i = 0 To id.Length - 1
                     If w_id = "" Then
-                        w_id = "'" & SqlText(id(i)) & "'"
+                        w_id = "'" & SqlText(Trim(id(i))) & "'"
                     Else
-                        w_id = w_id & ",'" & SqlText(id(i)) & "'"
+                        w_id = w_id & ",'" & SqlText(Trim(id(i))) & "'"
                     End If
                 Next
                 w_ = " and (PNT_Person.PersonCode in (" & w_id & "))"
@@ -201,7 +201,7 @@ Public Class frmExportExcel_SolleVik
 
                 Dim sMnt As Integer : sMnt = dr.Item("Diligent_Period")
                 Dim nMnt As Integer : nMnt = dr.Item("Diligent_Month")
-                If dr.Item("B_Diligent") > 0 Then
+                If Val(dr.Item("B_Diligent") & "") > 0 Then
                     ' The cell is named by the key as text and only filled for a positive bonus.
                     ' Periods with no positive bonus stay empty and are not counted in TotalCount.
                     dr1.Item(dr.Item("Y") & "") = dr.Item("B_Diligent")
@@ -243,6 +243,7 @@ Public Class frmExportExcel_SolleVik
         Dim frm As New frmExportProcess
 
         ' A DataTable can belong to only one DataSet, so a copy is added to the export form.
+        If ds_Table.Tables("Diligent") Is Nothing Then Exit Sub
         frm.ds_.Tables.Add(ds_Table.Tables("Diligent").Copy)
         frm.gdxExport = grd_Detail
         frm.Old_DaTA_ = "Export Excel"
