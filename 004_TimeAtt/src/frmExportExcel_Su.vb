@@ -300,9 +300,14 @@ Public Class frmExportExcel_Su
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
         ' Unbinds the grid while tmpExport is cleared and refilled, then binds it again
         ' afterwards.
-        Me.grd_Detail.DataSource = Nothing
-        Cal()
-        Me.grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        BtnShow.Enabled = False
+        Try
+            Me.grd_Detail.DataSource = Nothing
+            Cal()
+            Me.grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        Finally
+            BtnShow.Enabled = True
+        End Try
     End Sub
     ''' <summary>
     ''' Loads CM1 to CM6 under the names mcc_SelectGroup_CloseUp builds from the group number.
