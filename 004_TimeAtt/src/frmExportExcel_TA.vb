@@ -49,15 +49,15 @@ Public Class frmExportExcel_TA
 
             If txtEmp.Text <> "" Then
                 Dim Temp As String = ""
-                ' Codes are split on commas without trimming, so "1234, 456" yields '1234' and '
-                ' 456'. Embedded quotes are doubled before going into the IN list.
+                ' Codes are split on commas and trimmed, so "1234, 456" yields '1234' and
+                ' '456'. Embedded quotes are doubled before going into the IN list.
                 Dim P_Emp() As String = txtEmp.Text.Split(",")
                 Dim I As Integer
                 For I = 0 To P_Emp.Length - 1
                     If Temp = "" Then
-                        Temp = "'" & P_Emp(I).Replace("'", "''") & "'"
+                        Temp = "'" & P_Emp(I).Trim().Replace("'", "''") & "'"
                     Else
-                        Temp &= ",'" & P_Emp(I).Replace("'", "''") & "'"
+                        Temp &= ",'" & P_Emp(I).Trim().Replace("'", "''") & "'"
                     End If
                 Next
                 Where = " and (PNT_Person.PersonCode in (" & Temp & "))"
@@ -103,9 +103,9 @@ Public Class frmExportExcel_TA
     ''' the grid.
     ''' </summary>
     Sub CrateTable()
-        ' A fresh DataSet replaces the old one on every run. Tables loaded by Load_DataSelect are
-        ' not carried into it.
-        ds_Table = New DataSet
+        ' The previous tmpExport is removed on every run. Tables loaded by Load_DataSelect are
+        ' kept.
+        If ds_Table.Tables.Contains("tmpExport") Then ds_Table.Tables.Remove("tmpExport")
         Try
 
             Dim tbl As DataTable = New DataTable()
@@ -124,25 +124,27 @@ Public Class frmExportExcel_TA
         tbl.Columns.Add(New DataColumn("LevelT", GetType(System.String)))
 
         Dim Date_Start As Date = ccb1.Value.Date
+        For Each col As Janus.Windows.GridEX.GridEXColumn In grd_Detail.Tables(0).Columns
+            If col.Key.StartsWith("D") AndAlso IsNumeric(col.Key.Substring(1)) Then col.Visible = False
+        Next
         Do While Date_Start <= ccb2.Value.Date
-            ' Day columns are keyed only by day of month ("D1".."D31"). A range that reaches the
-            ' same day number twice, such as 30/01 to 05/03, tries to add a duplicate column; the
-            ' outer Catch then swallows the error and tmpExport is never added.
-            tbl.Columns.Add(New DataColumn("D" & Date_Start.Day, GetType(System.String)))
+            ' Day columns are keyed by position in the range ("D1" is the start date), so each
+            ' date in the range gets its own column.
+            tbl.Columns.Add(New DataColumn(DayKey(Date_Start), GetType(System.String)))
             Try
                 ' The grid lookup throws when the column is missing, so the Catch is where new day
-                ' columns are added. Grid columns from earlier runs are kept and reused by day
-                ' number.
-                If grd_Detail.Tables(0).Columns("D" & Date_Start.Day).Key = "D" & Date_Start.Day Then
-
-                    'Do Nothing
+                ' columns are added. Grid columns from earlier runs are reused by position with
+                ' their captions refreshed.
+                If grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Key = DayKey(Date_Start) Then
+                    grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Caption = Format(Date_Start, "dd/MM/yy")
+                    grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Visible = True
                 End If
             Catch ex As Exception
-                grd_Detail.Tables(0).Columns.Add("D" & Date_Start.Day)
-                grd_Detail.Tables(0).Columns("D" & Date_Start.Day).Caption = Format(Date_Start, "dd/MM/yy")
-                grd_Detail.Tables(0).Columns("D" & Date_Start.Day).DataMember = "D" & Date_Start.Day
-                grd_Detail.Tables(0).Columns("D" & Date_Start.Day).Width = 80
-                grd_Detail.Tables(0).Columns("D" & Date_Start.Day).TextAlignment = Janus.Windows.GridEX.TextAlignment.Far
+                grd_Detail.Tables(0).Columns.Add(DayKey(Date_Start))
+                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Caption = Format(Date_Start, "dd/MM/yy")
+                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).DataMember = DayKey(Date_Start)
+                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Width = 80
+                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).TextAlignment = Janus.Windows.GridEX.TextAlignment.Far
             End Try
             Date_Start = Date_Start.AddDays(1)
         Loop
@@ -190,7 +192,7 @@ Public Class frmExportExcel_TA
                 If LCheck(1) Mod 10 <> 0 Then XtraProgressBar1.BarValue = Int(LCheck(1) / LCheck(0) * 100)
             End If
             ' DoEvents lets the progress panel repaint. It also lets other button clicks run while
-            ' the loop is still going.
+            ' the loop is still going; Show stays disabled until Cal returns.
             Application.DoEvents()
 
             Dim drEx As DataRow = ds_Table.Tables("tmpExport").NewRow
@@ -221,8 +223,8 @@ Public Class frmExportExcel_TA
             If ds_Table.Tables("Leave_Process").Rows.Count > 0 Then
                 For Each drShift As DataRow In ds_Table.Tables("Leave_Process").Rows
 
-                    ' The day number of WorkDay picks the target column, matching the keys built
-                    ' in CrateTable.
+                    ' The offset of WorkDay from the start date picks the target column, matching
+                    ' the keys built in CrateTable.
                     Dim Date_Start As Date = drShift("WorkDay")
                     If (drShift("ShiftCode") & "") <> "" Then
 
@@ -244,7 +246,7 @@ Public Class frmExportExcel_TA
                         ' With no recorded times, the cell shows the shift code instead of scanner
                         ' names.
                         If s_TimeIn = Nothing And s_TimeOut = Nothing Then
-                            drEx("D" & Date_Start.Day) = drShift("ShiftCode") & ""
+                            drEx(DayKey(Date_Start)) = drShift("ShiftCode") & ""
                         Else
 
                             ' When only one of the times exists, a four-hour window is assumed
@@ -302,13 +304,13 @@ Public Class frmExportExcel_TA
                                 Next
 
                                 If sMachineName = "" Then
-                                    drEx("D" & Date_Start.Day) = drShift("ShiftCode") & ""
+                                    drEx(DayKey(Date_Start)) = drShift("ShiftCode") & ""
                                 Else
-                                    drEx("D" & Date_Start.Day) = sMachineName
+                                    drEx(DayKey(Date_Start)) = sMachineName
                                 End If
 
                             Else
-                                drEx("D" & Date_Start.Day) = sMachineName
+                                drEx(DayKey(Date_Start)) = sMachineName
                             End If
 
                         End If
@@ -345,7 +347,12 @@ Public Class frmExportExcel_TA
         grd_Detail.Tables(0).Columns("Cmb6NameT").Caption = LoginTime.L_Cmb6
 
     End Sub
+    Private Function DayKey(ByVal d As Date) As String
+        ' Day columns are numbered from the start date: D1 is ccb1, D2 the next day, and so on.
+        Return "D" & ((d.Date - ccb1.Value.Date).Days + 1)
+    End Function
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("tmpExport") Is Nothing Then Exit Sub
         Dim frmExp As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so a copy is handed to the export form.
         frmExp.ds_.Tables.Add(ds_Table.Tables("tmpExport").Copy())
@@ -354,12 +361,18 @@ Public Class frmExportExcel_TA
         frmExp.New_DaTA_ = Me.Name
 
         frmExp.ShowDialog()
+        frmExp.Dispose()
 
     End Sub
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
-        ' The grid is unbound first because Cal replaces ds_Table and its tables.
+        ' The grid is unbound first because Cal replaces the tmpExport table.
         grd_Detail.DataSource = Nothing
-        Cal()
+        BtnShow.Enabled = False
+        Try
+            Cal()
+        Finally
+            BtnShow.Enabled = True
+        End Try
         grd_Detail.SetDataBinding(ds_Table, "tmpExport")
     End Sub
     Sub Load_DataSelect()
