@@ -338,7 +338,7 @@ Public Class frmExportFentavik
 
             Dim frm_ As New frmExportProcess
             frm_.ds_.Tables.Add(ds_Table.Tables("OTR").Copy)
-            frm_.gdxExport = gexTime
+            frm_.gdxExport = GridEX1
             frm_.ShowDialog()
 
         Catch ex As Exception
