@@ -36,11 +36,10 @@ Public Class frmExportJalvetor
         End If
 
         If rdb_Cm1.Checked Then
-            ' Leaves early before Person is cleared, so the grid keeps the previous list.
+            ' With no group chosen, Person is reloaded empty.
             If mcc_SelectGroup.Text = "" Then
-                Exit Sub
-            End If
-            If mcc_SelectGroup.Value > 0 Then
+                TextSelect = " and 1=0 "
+            ElseIf mcc_SelectGroup.Value > 0 Then
                 ' ID 7 is the row appended in Load_DataSelect. It filters on LevelID. Any other ID
                 ' N filters on the column PNT_Person.CmbNID.
                 If mcc_SelectGroup.Value = 7 Then
@@ -370,6 +369,14 @@ Sub_Before:
         sw.Close()
         fs.Close()
     End Sub
+    Private Function CsvField(ByVal value As Object) As String
+        Dim s As String = value & ""
+        If s.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & s.Replace("""", """""") & """"
+        End If
+        Return s
+    End Function
+
     Sub ExportCSV()
 
         Dim FilePath As String = TextBox2.Text & ""
@@ -398,10 +405,10 @@ Sub_Before:
             stringToWrite = stringToWrite & Dr.Item("Doc_NO") & ","
             stringToWrite = stringToWrite & Dr.Item("Year_Leave") & ","
             stringToWrite = stringToWrite & Dr.Item("ID_emp") & ","
-            stringToWrite = stringToWrite & Dr.Item("ClassLeave") & ","
+            stringToWrite = stringToWrite & CsvField(Dr.Item("ClassLeave")) & ","
             stringToWrite = stringToWrite & Dr.Item("SaveDate") & ","
             stringToWrite = stringToWrite & Dr.Item("ckDoc") & ","
-            stringToWrite = stringToWrite & Dr.Item("Note") & ","
+            stringToWrite = stringToWrite & CsvField(Dr.Item("Note")) & ","
             stringToWrite = stringToWrite & Dr.Item("TypeLeave") & ","
             stringToWrite = stringToWrite & Dr.Item("SinceDay") & ","
             stringToWrite = stringToWrite & Dr.Item("ToDay") & ","
@@ -506,8 +513,9 @@ Sub_Before:
             mccS_Cm1.DataBindings.Clear()
             mccE_Cm1.DataBindings.Clear()
             ' Group ID N binds the range combos to table "CMN". For example, 3 gives "CM3".
-            mccS_Cm1.SetDataBinding(ds_Table, "CM" & mcc_SelectGroup.Value)
-            mccE_Cm1.SetDataBinding(ds_Table, "CM" & mcc_SelectGroup.Value)
+            ' ID 7 binds them to PNM_Level.
+            mccS_Cm1.SetDataBinding(ds_Table, IIf(mcc_SelectGroup.Value = 7, "PNM_Level", "CM" & mcc_SelectGroup.Value))
+            mccE_Cm1.SetDataBinding(ds_Table, IIf(mcc_SelectGroup.Value = 7, "PNM_Level", "CM" & mcc_SelectGroup.Value))
 
         End If
 
