@@ -437,7 +437,7 @@ Public Class frmExportMicro
                         dayInFix += Val(.Item(0).Item("OTH6") & "")
                         ' Daily total is C_DayInc_D plus OTH1 to OTH6, divided by 60 for hours.
                         ' For example, 480 + 90 = 570, and 570 / 60 is shown as "9.50".
-                        dr2(colName) = Format((dayInFix / 60), "#.00") & ""
+                        dr2(colName) = Format((dayInFix / 60), "0.00") & ""
                     Else
                         dr2(colName) = "0.00"
                     End If
@@ -472,7 +472,7 @@ Public Class frmExportMicro
             fExp.ShowDialog()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
