@@ -229,7 +229,12 @@ Public Class frmExportRenrovik
         If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
             Exit Sub
         End If
-        Process_()
+        Button4.Enabled = False
+        Try
+            Process_()
+        Finally
+            Button4.Enabled = True
+        End Try
     End Sub
 
     Sub Process_()
