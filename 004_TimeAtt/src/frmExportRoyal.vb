@@ -33,6 +33,7 @@ Public Class frmExportRoyal
     Dim V1 As Double = 0
     Dim V2 As Double = 0
     Dim V3 As Double = 0
+    Dim Processing As Boolean = False
 
     Sub LoadLang()
 
@@ -242,16 +243,26 @@ Public Class frmExportRoyal
 
     End Sub
 
+    Private Sub frmBeforeProcess_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If Processing Then e.Cancel = True
+    End Sub
+
     Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Puts the main window title back when this form closes.
         FMain.Text = TMsg.ระบบเวลา
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If Processing Then Exit Sub
         If MessageBox.Show(TMsg.คุณต้องการที่จะประมวลผลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        Call Process_()
+        Processing = True
+        Try
+            Call Process_()
+        Finally
+            Processing = False
+        End Try
     End Sub
     Sub Process_()
         Dim L_ As New connExecute("")
@@ -524,9 +535,9 @@ Public Class frmExportRoyal
             ' The rate for leave type 1 comes from TAM_ConfigRoyal L6, not from TAM_ConfigLeave.
             If i = 1 Then
                 iLeave(i) = Plabel3
-            Else
-                ' Leave types 2 to 20 each need a TAM_ConfigLeave row at level 1. If one is
-                ' missing, Rows(0) throws and the whole run ends here.
+            ElseIf ds_Table.Tables("tmp").Rows.Count > 0 Then
+                ' Leave types 2 to 20 take their rate from a TAM_ConfigLeave row at level 1. If
+                ' one is missing, the rate stays 0.
                 iLeave(i) = Val(ds_Table.Tables("tmp").Rows(0)("Royal_Per") & "")
             End If
 
@@ -754,6 +765,7 @@ Public Class frmExportRoyal
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
+        If ds_Table.Tables("Export") Is Nothing Then Exit Sub
         Dim ExportFrm As New frmExportProcess
         ' A copy is passed, so the export dialog cannot change the rows held in this form. It
         ' needs Process_ to have run first, because before that Tables("Export") does not exist.
@@ -761,6 +773,7 @@ Public Class frmExportRoyal
 
         ExportFrm.gdxExport = gexTime
         ExportFrm.ShowDialog()
+        ExportFrm.Dispose()
 
         Call M_Num.ckTh()
 
@@ -770,5 +783,6 @@ Public Class frmExportRoyal
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim frm As New frmpointRoyal
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
