@@ -100,7 +100,10 @@ Public Class frmExportSain
         If rdb_Cm1.Checked = True Then
             ' With no group chosen, the method returns after the clear above. The report then runs
             ' over zero people.
-            If (mcc_SelectGroup.Text) = "" Then Exit Sub
+            If (mcc_SelectGroup.Text) = "" Then
+                If ds_Table.Tables("Load_ConfigLeave") Is Nothing Then ds_Table.Tables.Add("Load_ConfigLeave")
+                Exit Sub
+            End If
             If mcc_SelectGroup.Value > 0 Then
                 ' The column name comes from the selected group, so value 3 filters on
                 ' PNT_Person.Cmb3ID. An empty bound gives Val 0.
@@ -483,7 +486,7 @@ Public Class frmExportSain
             da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Leave_Process", False)
 
             If ds_DataLoad.Tables("Leave_Process").Rows.Count > 0 Then
-                SumLUsed = Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L1"))
+                SumLUsed = Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L1") & "")
                 dr("L5") = Format((SumLUsed) / HP, CkDigi)
             End If
             ' Remaining is the total entitlement in minutes minus the LeaveI1 minutes taken since
@@ -604,7 +607,7 @@ Public Class frmExportSain
             sqlStr = "SELECT sum(LeaveI1) as L1   FROM TAM_TimeDay Where WorkDay>='" & ConvertDate(SumLeave1.Value.Date) & "' and WorkDay<='" & ConvertDate(ccbLeave_DateE.Value.Date) & "' and  PersonID =" & dt("Personid")
             da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Leave_Process", False)
             If ds_DataLoad.Tables("Leave_Process").Rows.Count > 0 Then
-                dr("L1") = Format(Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L1")) / HP, CkDigi)
+                dr("L1") = Format(Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L1") & "") / HP, CkDigi)
             End If
 
             Try
