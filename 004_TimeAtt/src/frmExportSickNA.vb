@@ -259,8 +259,8 @@ Public Class frmExportSickNA
         XtraProgressBar1.BarValue = 0
         xgp1.Visible = True
         xgp2.Visible = True
-        ' From here ds_Table is a new DataSet that holds only the tables Process_ builds.
-        ds_Table = New DataSet
+        ' The previous "Export" table is dropped so it is rebuilt with the new month columns.
+        If ds_Table.Tables.Contains("Export") Then ds_Table.Tables.Remove("Export")
         Dim d As Date
         Try
             ds_Table.Tables("Export").Clear()
