@@ -315,7 +315,7 @@ Public Class frmExportSymelin
         rResource("A6") = """2010"
         ' The wage type code also goes into A14.
         rResource("A7") = """" & A7
-        rResource("A8") = """" & A9
+        rResource("A8") = """" & A8
         rResource("A9") = """" & A9
         rResource("A10") = """"
         rResource("A11") = """"
@@ -405,7 +405,7 @@ Public Class frmExportSymelin
 
         ' The second copy goes under the startup folder into TmpFile. LoadConfig creates the two
         ' subfolders used.
-        File.WriteAllText(Application.StartupPath & "\" & TmpFile & "\" & Now.ToString("yyyyMMddHHsstt") & ".txt", SW.ToString, Encoding.UTF8)
+        File.WriteAllText(Application.StartupPath & "\" & TmpFile & "\" & Now.ToString("yyyyMMddHHmmsstt") & ".txt", SW.ToString, Encoding.UTF8)
     End Sub
 
 
@@ -540,7 +540,7 @@ Public Class frmExportSymelin
         tte = New Date(tts.Year, cmbMonthI1.SelectedIndex + 1, 1, 0, 0, 0)
         ' The window is the three months before the selected month, ending on its last day.
         tte = tte.AddDays(-1)
-        tts = tte.AddMonths(-3).AddDays(1)
+        tts = tte.AddDays(1).AddMonths(-3)
         gexPerson.DataSource = Nothing
         ExportData_Diligent(tts, tte, ccI1.Value.Year, cmbMonthI1.SelectedIndex + 1, CInt(cbI1.Text))
         gexPerson.DataSource = ds_Table
@@ -734,6 +734,7 @@ Public Class frmExportSymelin
         ' Encoding.Default is the system ANSI code page.
         fs = New FileStream(ErrorFile, FileMode.Create, FileAccess.Write, FileShare.Read)
         sw = New StreamWriter(fs, Encoding.Default)
+        Try
 
         mTime(0) = 0 : mTime(1) = 0 : mTime(2) = 0
 
@@ -893,8 +894,10 @@ Next_file:
             Application.DoEvents()
 
         Next
+        Finally
         sw.Close()
         fs.Close()
+        End Try
         XtraProgressBar1.BarValue = 100
         xgp1.Visible = False : xgp2.Visible = False
 
