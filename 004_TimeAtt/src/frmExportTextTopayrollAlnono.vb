@@ -141,6 +141,8 @@ Public Class frmExportTextTopayrollAlnono
             Loop
 
         Catch er As Exception
+            fs.Close()
+            MsgBox(er.Message)
 
         End Try
 
