@@ -41,6 +41,7 @@ Public Class frmExportTxtTopayrollVB6
         Dim Mystreamwriter As StreamWriter
         ' The file uses the machine's ANSI code page, not UTF-8.
         Mystreamwriter = New StreamWriter(IOFileObject, System.Text.Encoding.Default)
+        Try
         sqlStr = " SELECT  TAP_TimeSheet.*, PNM_Initial.InitialT, PNT_Person.PersonCode, PNT_Person.FnameT, PNT_Person.LnameT, COM_Company.Company_Code, PNT_Person.TypeProcessSalary FROM   PNT_Person INNER JOIN   PNM_Initial ON PNT_Person.InitialID = PNM_Initial.InitialID INNER JOIN    COM_Company ON PNT_Person.CompanyID = COM_Company.ID_Company   INNER Join TAP_TimeSheet ON  PNT_Person.PersonID =  TAP_TimeSheet.PersonID  Where       TAP_TimeSheet.TSYear='" & ccmYear.Value.Year & "'  and   TAP_TimeSheet.TSMonth='" & mccMonth.Value & "'  and  TAP_TimeSheet.TSPeriod='" & Val(ccmPeriod.Text) & "' and   COM_Company.ID_Company= " & LoginTime.ID_Company
         da_Table.GetDataset(ds_Table, sqlStr, "PNT_Person", False)
         For Each myr1 In ds_Table.Tables("PNT_Person").Rows
@@ -101,10 +102,12 @@ Public Class frmExportTxtTopayrollVB6
 
             Mystreamwriter.WriteLine(L2)
         Next
+        Finally
         ' The writer is closed first so that buffered lines reach the file before Notepad opens
         ' it.
         Mystreamwriter.Close()
         IOFileObject.Close()
+        End Try
         System.Diagnostics.Process.Start("notepad.exe", Fname)
     End Sub
     Sub EX2()
