@@ -97,7 +97,7 @@ Partial Public Class frmFood
         If ds_Table.Tables("ck").Rows.Count > 0 Then
             gexTime.Tables(0).Columns("F2").Caption = ds_Table.Tables("ck").Rows(0).Item("Name_") & ""
         Else
-            gexTime.Tables(0).Columns("F2").Caption = "อาหาร "
+            gexTime.Tables(0).Columns("F2").Caption = "อาหาร 2"
         End If
         Try
             ds_Table.Tables("ck").Clear()
@@ -128,6 +128,7 @@ Partial Public Class frmFood
                 frm.date_ = ccbDate.Value.Date
                 frm.Text = "การจัดอาหาร ประจำวันที่  " & Format(frm.date_, "dd/MMM/yyyy")
                 frm.ShowDialog()
+                frm.Dispose()
             Case 2
             Case 3
                 ' The default button is No, so pressing Enter does not delete.
@@ -278,6 +279,7 @@ Partial Public Class frmFood
                 ShiftCaldeVel = ShiftCaldeVel & ",'" & Trim(dr1.Item("Shift_Code") & "'")
             End If
         Next
+        If ShiftCaldeVel = "" Then ShiftCaldeVel = "NULL"
         Try
             ds_Table.Tables("RD_I").Clear()
         Catch ex As Exception
@@ -520,7 +522,7 @@ Partial Public Class frmFood
              ConvertDate(ccbDate.Value.Date) & "'  and  No_=1  and  Type_Food ='A' and  ID_Company =1"
         da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
         If ds_Table.Tables("ck").Rows.Count > 0 Then
-            cry1.Formulas(3) = "FText1 = '" & ds_Table.Tables("ck").Rows(0).Item("Name_") & "" & "'"
+            cry1.Formulas(3) = "FText1 = '" & Replace(ds_Table.Tables("ck").Rows(0).Item("Name_") & "", "'", "''") & "'"
         Else
             cry1.Formulas(3) = "FText1 = 'อาหาร 1'"
         End If
@@ -565,10 +567,10 @@ Partial Public Class frmFood
     End Sub
 
     ''' <summary>
-    ''' Closing the calendar drop-down is the only place in this form that reloads the list for
-    ''' a new date.
+    ''' Closing the calendar drop-down or changing the date value reloads the list for
+    ''' the new date.
     ''' </summary>
-    Private Sub ccbDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbDate.CloseUp
+    Private Sub ccbDate_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbDate.CloseUp, ccbDate.ValueChanged
         LoadNavigation()
     End Sub
 End Class
