@@ -362,7 +362,7 @@ Partial Class frmGalveVex
         Me.msk_Time1E.Mask = "##:##"
         Me.msk_Time1E.Name = "msk_Time1E"
         Me.msk_Time1E.Size = New System.Drawing.Size(40, 20)
-        Me.msk_Time1E.TabIndex = 16
+        Me.msk_Time1E.TabIndex = 3
         Me.msk_Time1E.Text = "  :  "
         Me.msk_Time1E.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
