@@ -172,6 +172,8 @@ Public Class frmGalveVex
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         ' Reloads the boxes from the stored row before the form closes.
         Call Load_Data()
