@@ -414,6 +414,8 @@ Public Class frmGarrivex
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         cExecute = New connExecute("")
@@ -650,8 +652,8 @@ Public Class frmGarrivex
         For Each Rowp In ds_Table.Tables("TAM_SETService").Rows
             Try
                 cExecute = New connExecute("")
-                ' Each person is committed on their own; a failed row is rolled back and skipped
-                ' without a message. AcceptChanges still runs for all rows.
+                ' Each person is committed on their own; a failed row is rolled back and skipped,
+                ' and after the loop a message is shown and AcceptChanges does not run.
                 cExecute.BeginTransaction()
                 cmdsqlStr = "  Update TAP_BenifitJALTELIX Set   "
                 cmdsqlStr = cmdsqlStr & " TotalBenifitCount=? ,Benifit_1=?   ,Remark=?  "
@@ -668,8 +670,13 @@ Public Class frmGarrivex
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                ck = True
             End Try
         Next
+        If ck Then
+            MsgBox("บันทึกไม่สำเร็จบางรายการ", MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
         ds_Table.Tables("TAM_SETService").AcceptChanges()
 
         MsgBox("บันทึกเสร็จเรียบร้อย", vbInformation, "คำเตือน")
