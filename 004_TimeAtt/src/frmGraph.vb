@@ -88,7 +88,9 @@ Public Class frmGraph
             ' Unchecking every sibling and then re-checking the clicked node leaves exactly
             ' one X column, even when the user unchecks the current one.
             e.Node.Checked = True
-            Chart1.Series(0).XValueMember = e.Node.Tag
+            For Each s As DataVisualization.Charting.Series In Chart1.Series
+                s.XValueMember = e.Node.Tag
+            Next
             xMember = e.Node.Tag
         Else
             Dim yy As String = ""
@@ -191,7 +193,7 @@ Public Class frmGraph
     Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim SaveFileDialog1 As New SaveFileDialog()
 
-        SaveFileDialog1.Filter = "Bitmap (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|EMF (*.emf)|*.emf|PNG (*.png)|*.png|SVG (*.svg)|*.svg|GIF (*.gif)|*.gif|TIFF (*.tif)|*.tif"
+        SaveFileDialog1.Filter = "Bitmap (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|EMF (*.emf)|*.emf|PNG (*.png)|*.png|GIF (*.gif)|*.gif|TIFF (*.tif)|*.tif"
         ' FilterIndex is 1-based, so 2 preselects JPEG.
         SaveFileDialog1.FilterIndex = 2
         SaveFileDialog1.RestoreDirectory = True
