@@ -284,12 +284,12 @@ Public Class frmGroupProduct
     Private Sub G1_UpdatingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles G1.UpdatingRecord, G2.UpdatingRecord
         ' Blank text in the first or second column cancels the row update. That cancelled update
         ' is what keeps FormClosing from closing the form.
-        If (G1.GetValue(0) & "").Trim = "" Then
+        If (DirectCast(sender, Janus.Windows.GridEX.GridEX).GetValue(0) & "").Trim = "" Then
             e.Cancel = True
             MessageBox.Show("รหัส ห้ามว่าง", "Cyber Time", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If (G1.GetValue(1) & "").Trim = "" Then
+        If (DirectCast(sender, Janus.Windows.GridEX.GridEX).GetValue(1) & "").Trim = "" Then
             e.Cancel = True
             MessageBox.Show("ชื่อ ห้ามว่าง", "Cyber Time", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
