@@ -132,6 +132,8 @@ Public Class frmGroupSickListNA
                 End With
             Catch ex
                 cExecute.Rollback()
+                MsgBox("Error : " & ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
             End Try
             LoadG1()
             CkloadData()
