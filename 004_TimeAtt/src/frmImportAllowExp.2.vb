@@ -332,10 +332,10 @@ Partial Public Class frmImportAllowExp
                     End If
                 End If
 
-                ' Once i1 reaches the number of codes, the following columns get the four summary
+                ' Once i1 passes the number of codes, that column and the following ones get the four summary
                 ' headers in order: document code, total score earned, total full score, form
                 ' code. namest counts through them, and later steps add no header.
-                If ds_table.Tables("col").Rows.Count < i1 + 1 Then
+                If ds_table.Tables("col").Rows.Count < i1 Then
                     If namest = 0 Then
                         myrange.Cells(2, i + 1).value = "รหัสเอกสารการประเมิน"
                     End If
@@ -690,7 +690,7 @@ Partial Public Class frmImportAllowExp
                                     ' group by returns one row per dev_pointsum value, and the
                                     ' loop below adds up the ss of those rows into the
                                     ' score-earned cell.
-                                    sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
+                                    sql = "SELECT    sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
     "       EVP_MainEvolution.mon_id = EVM_Month.mon_id" & _
     "     LEFT OUTER JOIN EVM_Year EVM_Year ON " & _
     "       EVP_MainEvolution.yea_id = EVM_Year.yea_id" & _
@@ -851,7 +851,7 @@ Partial Public Class frmImportAllowExp
                 ' 16 to 19 (Excel Q to T). With no criteria (dc = 0), st(dc - 1) throws, and the
                 ' Catch only resets checkin.
                 Try
-                    If st(i1) = st(dc - 1) Then
+                    If (i >= 10 OrElse (i >= 2 AndAlso CheckBox3.Checked = False)) AndAlso st(i1) = st(dc - 1) Then
                         j = i + 2
                         arr(0) = j
                         arr(1) = arr(0) + 1
@@ -913,9 +913,15 @@ Partial Public Class frmImportAllowExp
             End Try
             XtraProgressBar1.Visible = False
         Catch ex As Exception
-            ' Reports the message of the exception that stopped the export. Cells written up to
-            ' that point stay in the hidden workbook.
+            ' Reports the message of the exception that stopped the export. The hidden Excel
+            ' instance is then closed without saving.
             MsgBox(Err.Description)
+            Try
+                Oexcel.DisplayAlerts = False
+                Oexcel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(Oexcel)
+            Catch ex2 As Exception
+            End Try
         End Try
         ' Runs after both success and failure, because it sits outside the Try.
         GroupBox4.Visible = False
