@@ -311,11 +311,14 @@ Partial Public Class frmImportAllowExp
                                 End Try
                                 da.GetDataset(ds, sql, "setid", False)
 
-                                If ds.Tables("Person").Rows.Count <> 0 Then
+                                If ds.Tables("setid").Rows.Count <> 0 Then
                                     aa = ds.Tables("setid").Rows(0)("set_id")
+                                Else
+                                    Continue Do
                                 End If
 
                                 'ผู้ประเมิน
+                                pidS = 0
                                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(fields(1), "'", "''") & "' and CompanyID='" & LoginTime.ID_Company & "'"
                                 Try
                                     ds.Tables("Person5").Clear()
@@ -330,6 +333,8 @@ Partial Public Class frmImportAllowExp
                                 ' Receives the set id, person, round, year and month from the
                                 ' screen, the evaluator and fields(3) for this line.
                                 GetEVP_Header_SetEvolutionseftSUS4(aa, pid, Txtno.Text, cmbYear.Value, ccmMonth.Value, pidS, fields(3))
+                            Else
+                                Continue Do
                             End If
 
 
@@ -406,7 +411,9 @@ Partial Public Class frmImportAllowExp
                 Catch ex As Exception
                     ' Shows the first three fields of the line being processed when the error
                     ' happened.
-                    System.Windows.Forms.MessageBox.Show("ไม่สามารถบันทึกได้   " & fields(0) & "   " & fields(1) & "   " & fields(2) & "", "ผลการทำงาน")
+                    sr.Close()
+                    myFile.Close()
+                    System.Windows.Forms.MessageBox.Show("ไม่สามารถบันทึกได้   " & String.Join("   ", fields, 0, Math.Min(3, fields.Length)) & "", "ผลการทำงาน")
                 End Try
 
             End If
