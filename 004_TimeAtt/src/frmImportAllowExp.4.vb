@@ -91,7 +91,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -188,6 +189,7 @@ Partial Public Class frmImportAllowExp
                 "                      EVM_SetEvolution ON EVP_Header_SetEvolution.set_id = EVM_SetEvolution.set_id LEFT OUTER JOIN" & _
                 "                      EVM_EvolutionHeader ON EVP_Header_SetEvolution.hev_id = EVM_EvolutionHeader.hev_id" & _
                 " where EVP_Header_SetEvolution.chk_close = '" & closeText & "'  " & _
+                " and EVM_EvolutionHeader.hev_id is not null " & _
                  "  order by  EVM_EvolutionHeader.hev_id"
         Try
             ' The DataSet indexer returns Nothing for a table that has not been loaded yet, so
@@ -400,8 +402,8 @@ Partial Public Class frmImportAllowExp
             End Try
 
         Next
-        ' SQL errors inside the Try blocks do not stop execution, so this message is reached
-        ' whenever no unguarded lookup raised.
+        ' Apart from the header copy, SQL errors inside the Try blocks do not stop execution, so
+        ' this message is reached whenever the header copy succeeded and no unguarded lookup raised.
         MsgBox("บันทึกเรียบร้อย")
 
 
