@@ -270,7 +270,7 @@ Partial Public Class frmImportAllowExp
                                 ' Grouping by dev_pointsum returns one subtotal per distinct
                                 ' score, and the loop below adds them. For example, scores 3, 3
                                 ' and 5 come back as 6 and 5, and 11 is written.
-                                sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON        EVP_MainEvolution.mon_id = EVM_Month.mon_id     LEFT OUTER JOIN " & _
+                                sql = "SELECT    sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON        EVP_MainEvolution.mon_id = EVM_Month.mon_id     LEFT OUTER JOIN " & _
                        "EVM_Year EVM_Year ON        EVP_MainEvolution.yea_id = EVM_Year.yea_id     LEFT OUTER JOIN EVP_DetailEvolution EVP_DetailEvolution ON        EVP_MainEvolution.mev_id = EVP_DetailEvolution.mev_id     LEFT OUTER JOIN " & _
                        "PNT_Person PNT_Person ON        EVP_MainEvolution.PersonID = PNT_Person.PersonID     LEFT OUTER JOIN EVM_SetEvolution EVM_SetEvolution ON        EVP_MainEvolution.set_id = EVM_SetEvolution.set_id     LEFT OUTER JOIN " & _
                        "EVP_Leave EVP_Leave ON        EVP_MainEvolution.mev_id = EVP_Leave.mev_id     LEFT OUTER JOIN PNT_Person PNT_Person_1 ON        EVP_MainEvolution.mev_evl = PNT_Person_1.PersonID     LEFT OUTER JOIN " & _
@@ -413,7 +413,7 @@ Partial Public Class frmImportAllowExp
                     ' column after that criterion's note. Once index_row runs past ary_code, or
                     ' when there are no codes, this comparison throws. The Catch still resets nn
                     ' for the next pass.
-                    If ary_code(index_row) = ary_code(countcol - 1) Then
+                    If m >= 2 AndAlso ary_code(index_row) = ary_code(countcol - 1) Then
                         stepindex = m + 2
                         ary_pr_row(0) = stepindex
                         ary_pr_row(1) = ary_pr_row(0) + 1
@@ -467,6 +467,12 @@ Err_Exit:
         Catch
 
             MsgBox(Err.Description) ' ในกรณีที่เกิดข้อผิดพลาดขึ้น
+            Try
+                xlApp.DisplayAlerts = False
+                xlApp.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+            Catch ex As Exception
+            End Try
         End Try
         ' Runs after both success and error because it sits outside the Try.
         GroupBox4.Visible = False
