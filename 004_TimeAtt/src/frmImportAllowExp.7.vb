@@ -51,6 +51,7 @@ Partial Public Class frmImportAllowExp
                 End If
                 c5 = c5 + 1
             Next
+            If allG = "" Then allG = "NULL"
             '=============================
 
             Dim wBook As Microsoft.Office.Interop.Excel.Workbook
@@ -320,7 +321,7 @@ Partial Public Class frmImportAllowExp
                                 ' Grouped by point value, so each returned ss is the sum for one
                                 ' distinct value. The loop below adds those group sums into the
                                 ' earned total.
-                                sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss " & _
+                                sql = "SELECT      sum(EVP_DetailEvolution.dev_pointsum) as ss " & _
                 "    FROM      EVP_MainEvolution EVP_MainEvolution " & _
                 "    LEFT OUTER JOIN EVM_Month EVM_Month ON        EVP_MainEvolution.mon_id = EVM_Month.mon_id " & _
                 "        LEFT OUTER JOIN EVM_Year EVM_Year ON        EVP_MainEvolution.yea_id = EVM_Year.yea_id " & _
@@ -480,7 +481,7 @@ Partial Public Class frmImportAllowExp
                     ' n and inrowl(0..6) to the seven trailing columns that follow, starting two
                     ' past the current column. Once indexH runs past the end of colNumkey, or jcol
                     ' is 0, the index throws; the Catch still resets istart for the next pass.
-                    If colNumkey(indexH) = colNumkey(jcol - 1) Then
+                    If row >= 2 AndAlso colNumkey(indexH) = colNumkey(jcol - 1) Then
                         n = row + 2
                         inrowl(0) = n
                         inrowl(1) = inrowl(0) + 1
