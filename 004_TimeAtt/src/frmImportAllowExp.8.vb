@@ -338,7 +338,7 @@ Partial Public Class frmImportAllowExp
 
                                 ' This returns one subtotal per distinct point value, and the loop
                                 ' below adds them into the row total.
-                                sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
+                                sql = "SELECT    sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " & _
 "       EVP_MainEvolution.mon_id = EVM_Month.mon_id     LEFT OUTER JOIN EVM_Year EVM_Year ON " & _
 "       EVP_MainEvolution.yea_id = EVM_Year.yea_id     LEFT OUTER JOIN EVP_DetailEvolution EVP_DetailEvolution ON " & _
 "       EVP_MainEvolution.mev_id = EVP_DetailEvolution.mev_id     LEFT OUTER JOIN PNT_Person PNT_Person ON " & _
@@ -369,12 +369,12 @@ Partial Public Class frmImportAllowExp
                                     da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     Dim sums As Double = 0
                                     For Each drwSumpoint As DataRow In ds_table.Tables("rowSumpoint").Rows
-                                        sums = drwSumpoint("ss") + sums
+                                        If Not IsDBNull(drwSumpoint("ss")) Then sums = drwSumpoint("ss") + sums
                                     Next
 
                                     xlRg.Cells(num2, mid + 1).value = sums
                                 Catch ex As Exception
-
+                                    Throw
                                 End Try
                             End If
                             If grouppoint(2) = mid Then
@@ -538,6 +538,12 @@ Partial Public Class frmImportAllowExp
             ' Any failure above, including a missing return set or a bad pad width, ends the
             ' export here with the error text.
             MsgBox(Err.Description)
+            Try
+                objExcel.DisplayAlerts = False
+                objExcel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcel)
+            Catch
+            End Try
         End Try
         GroupBox4.Visible = False
     End Sub
