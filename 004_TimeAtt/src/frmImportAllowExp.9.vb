@@ -112,11 +112,11 @@ Partial Public Class frmImportAllowExp
         If culturename = "th-TH" Then
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
         End If
-        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(culturename)
         GroupBox4.Visible = True
         ' ExportExcelBoss runs only after the Export table has been filled for the chosen month,
         ' year and round.
         ExportExcelBoss()
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(culturename)
     End Sub
 
 
@@ -172,14 +172,15 @@ Partial Public Class frmImportAllowExp
             End If
 
             ' Existing group rows for the set are removed before they are re-inserted from the
-            ' person list. A failing delete is ignored, so the inserts still run on top of
-            ' whatever rows remain.
+            ' person list. A failing delete stops the update before any insert runs.
             Try
                 cmdsqlStr = " delete    FROM EVM_GroupDetail where set_id = " & Str_set_id & ""
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
 
             ' Only rows with ChkDeletePerson = 1 and ResignStatus = 1 are put in the group. If
