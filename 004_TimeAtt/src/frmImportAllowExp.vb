@@ -422,7 +422,7 @@ Partial Public Class frmImportAllowExp
                                 ' Filters by employee code, form code and evaluator, so an
                                 ' employee with two evaluators gets separate sums. mev_evl is
                                 ' inserted unquoted, so it must be numeric.
-                                sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss " & _
+                                sql = "SELECT    sum(EVP_DetailEvolution.dev_pointsum) as ss " & _
       "    FROM      EVP_MainEvolution EVP_MainEvolution" & _
        " LEFT OUTER JOIN EVM_Month EVM_Month ON" & _
        "        EVP_MainEvolution.mon_id = EVM_Month.mon_id" & _
@@ -552,9 +552,9 @@ Partial Public Class frmImportAllowExp
 
                 Try
                     ' When the current topic code equals the last one, j and the four trailing
-                    ' columns are fixed two columns ahead. With colH = 0, str1(-1) throws, and the
-                    ' Catch still resets the row pointer.
-                    If str1(Posno) = str1(colH - 1) Then
+                    ' columns are fixed two columns ahead. With colH = 0 on a topic pass, str1(-1)
+                    ' throws, and the Catch still resets the row pointer.
+                    If idxCol >= 2 AndAlso str1(Posno) = str1(colH - 1) Then
                         j = idxCol + 2
                         check(0) = j
                         check(1) = check(0) + 1
@@ -603,6 +603,10 @@ Partial Public Class frmImportAllowExp
 
         Catch ex As Exception
             MsgBox(Err.Description)
+            Try
+                obj_app.Quit()
+            Catch
+            End Try
         End Try
         ' Runs whether or not the export succeeded.
         GroupBox4.Visible = False
