@@ -107,6 +107,7 @@ Partial Public Class frmImportAllowExp0
 
         Dim fs As New IO.FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
         Dim sr As New IO.StreamReader(fs, System.Text.Encoding.Default)
+        sr.Close()
 
         Dim dt As New DataTable
         ' Confirmation is asked after the file is chosen. Answering No leaves the workbook unread
@@ -172,6 +173,7 @@ Partial Public Class frmImportAllowExp0
             End Try
             da.GetDataset(ds, sql, "Person", False)
             If ds.Tables("Person").Rows.Count = 0 Then
+                Continue For
 
             Else
                 x = ds.Tables("Person").Rows(0)("PersonID")
