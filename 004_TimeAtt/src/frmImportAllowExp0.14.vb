@@ -243,7 +243,7 @@ Partial Public Class frmImportAllowExp0
                             If ds_table.Tables("pointperavr").Rows.Count > 1 Then
 
                                 For Each dr1 As DataRow In ds_table.Tables("pointperavr").Rows
-                                    totol = dr1.Item("Finalpoint") + totol
+                                    totol = If(IsDBNull(dr1.Item("Finalpoint")), 0.0, dr1.Item("Finalpoint")) + totol
                                 Next
                                 totol = totol / CDec(ds_table.Tables("pointperavr").Rows.Count)
                                 xlRng.Cells(intExcelRowStart, j + 1).value = totol
@@ -290,7 +290,8 @@ Partial Public Class frmImportAllowExp0
                             Try
                                 da.GetDataset(ds_table, sql, "pointperavr", False)
                             Catch ex As Exception
-
+                                sql = sql.Replace("   and (EVM_SetEvolution.everMonth <> 1  or EVM_SetEvolution.everMonth is null )", "")
+                                da.GetDataset(ds_table, sql, "pointperavr", False)
                             End Try
                             Dim totol As Double = 0.0
                             If ds_table.Tables("pointperavr").Rows.Count > 1 Then
@@ -340,7 +341,7 @@ Partial Public Class frmImportAllowExp0
                         If j = 5 Then
 
                             sql = "SELECT   distinct    PNT_Person.PersonID , EVM_SetEvolution.set_CODE,  PNT_Person.Fnamet+'  '+ PNT_Person.LnameT AS fl  " &
-                             " ,PNT_Person.Personcode, EVP_MainEvolution.mev_evl,EVP_MainEvolution.mev_totalpoint, EVP_MainEvolution.mev_sumpoint , EVP_MainEvolution.Grade_name," &
+                             " ,PNT_Person.Personcode, EVP_MainEvolution.mev_evl,EVP_MainEvolution.mev_totalpoint, EVP_MainEvolution.mev_sumpoint , EVP_MainEvolution.Grade_name, EVP_MainEvolution.mev_id," &
                                 " EVM_SetEvolution.set_CODE,  PNT_Person_1.Fnamet+'  '+ PNT_Person_1.LnameT AS MEVEVl " &
                                 "FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON " &
                                 "        EVP_MainEvolution.mon_id = EVM_Month.mon_id     LEFT OUTER JOIN EVM_Year EVM_Year ON " &
@@ -370,6 +371,9 @@ Partial Public Class frmImportAllowExp0
                                 da.GetDataset(ds_table, sql, "Evatotal", False)
                                 xlRng.Cells(intExcelRowStart, j + 1).value = ds_table.Tables("Evatotal").Rows.Count
                             Catch ex As Exception
+                                sql = sql.Replace("   and (EVM_SetEvolution.everMonth <> 1  or EVM_SetEvolution.everMonth is null )", "")
+                                da.GetDataset(ds_table, sql, "Evatotal", False)
+                                xlRng.Cells(intExcelRowStart, j + 1).value = ds_table.Tables("Evatotal").Rows.Count
                             End Try
                         End If
                         If j = 6 Then
@@ -711,8 +715,23 @@ Partial Public Class frmImportAllowExp0
 
         Catch ex1 As Exception
             MsgBox(Err.Description)
+            Try
+                If Not xlApp.Visible Then
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                End If
+            Catch ex As Exception
+
+            End Try
         End Try
         GroupBox4.Visible = False
+        Try
+            If xlRng IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRng)
+            If xlSheet IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+            If xlBook IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+        Catch ex As Exception
+        End Try
 
 
     End Sub
