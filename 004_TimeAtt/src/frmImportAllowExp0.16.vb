@@ -155,6 +155,8 @@ Partial Public Class frmImportAllowExp0
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox("Error : " & ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
         End Try
 
         ' The count shown is the number of rows found by the select above, not a count returned by
@@ -205,7 +207,6 @@ Partial Public Class frmImportAllowExp0
             If langName = "th-TH" Then
                 System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
             End If
-            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(langName)
 
             GridEX1.DataSource = ds_table.Tables("Export")
             Dim frm As New frmExportProcess
@@ -217,6 +218,7 @@ Partial Public Class frmImportAllowExp0
             ' is shown.
             frm.gdxExport.RetrieveStructure()
             frm.ShowDialog()
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(langName)
 
         ElseIf TextBox6.Text = "QUAVITIX" Then
             ' CREATE TABLE fails once the table exists, and that error is ignored, so every run
@@ -331,7 +333,7 @@ Partial Public Class frmImportAllowExp0
                     da.GetDataset(ds, sql, "Person", False)
                     midPerson = ds.Tables("Person").Rows(0).Item("personid")
                 Catch ex As Exception
-
+                    Continue For
                 End Try
 
 
