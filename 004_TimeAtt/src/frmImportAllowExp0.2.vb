@@ -20,8 +20,9 @@ Partial Public Class frmImportAllowExp0
         Dim xlsheet As Microsoft.Office.Interop.Excel.Worksheet
 
         ' Switches this thread to en-US before any Excel call, so interop and number-to-text
-        ' conversions don't depend on the user's regional settings. The culture is not restored
-        ' when the method ends.
+        ' conversions don't depend on the user's regional settings. The previous culture is
+        ' restored when the method ends.
+        Dim oldCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("en-US")
 
         Dim Data As New Mydata(ModulClass.adoConn, "", "")
@@ -297,9 +298,9 @@ Partial Public Class frmImportAllowExp0
                 MaxcolValue(1) = MaxcolValue(1) + 1
 
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                    ' The percentage is passes done over Maxcol, truncated. For example, 9 passes
-                    ' of 18 give 50.
-                    XtraProgressBar1.BarValue = Int(MaxcolValue(1) / MaxcolValue(0) * 100)
+                    ' The percentage is the current sheet column over Maxcol, truncated. For
+                    ' example, column 13 of 26 gives 50.
+                    XtraProgressBar1.BarValue = Int(Rowindex / MaxcolValue(0) * 100)
 
                     XtraProgressBar1.TextBegin = "กำลังส่งข้อมูลออก_Excel" & "   "
 
@@ -513,6 +514,7 @@ Partial Public Class frmImportAllowExp0
         End Try
         ' Runs whether or not the export succeeded.
         GroupBox4.Visible = False
+        Thread.CurrentThread.CurrentCulture = oldCulture
     End Sub
  
 End Class
