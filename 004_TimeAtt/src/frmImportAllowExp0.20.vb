@@ -33,7 +33,8 @@ Partial Public Class frmImportAllowExp0
             Try
                 da.GetDataset(ds, sql, "LoopCompany", False)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             Try
                 For Each r As DataRow In ds.Tables("LoopCompany").Rows
@@ -103,6 +104,7 @@ Partial Public Class frmImportAllowExp0
                                     End With
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0).Item("grd_id") & "")
+                                    Continue For
                                 End Try
                                 ' The status is appended to the supervisor's name already in
                                 ' EVLnew, so the grid shows both, for example the name followed by
@@ -143,6 +145,7 @@ Partial Public Class frmImportAllowExp0
                                     .sqlStr = sql : .cmdConnection() : .Transaction() : .ExecuteNonQuery() : .Commit()
                                 End With
                             Catch ex As Exception
+                                Continue For
                             End Try
                             r.Item("EVLnew") = "" & r.Item("EVLnew") & "อัพเดตเรียบร้อย   "
 
@@ -220,6 +223,7 @@ Partial Public Class frmImportAllowExp0
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                        Continue For
                                     End Try
                                         ' This assignment replaces the supervisor's name in the
                                         ' status, unlike the appends at 86 and 118.
@@ -282,7 +286,10 @@ Partial Public Class frmImportAllowExp0
                 GridEX2.DataSource = ds.Tables("LoopCompany")
                 GridEX2.RetrieveStructure()
             Catch ex As Exception
-                MsgBox("")
+                MsgBox(ex.Message)
+                GroupBox15.Visible = True
+                GridEX2.DataSource = ds.Tables("LoopCompany")
+                GridEX2.RetrieveStructure()
             End Try
         Else
             ' Same processing as the filtered branch above but over every record of the company; a
