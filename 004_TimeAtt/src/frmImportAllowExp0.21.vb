@@ -29,7 +29,7 @@ Partial Public Class frmImportAllowExp0
         End Try
         da_tmp.GetDataset(ds_tmp, sqlStr, "GetDrPerson", False)
         Dim Tam As DataTable = ds_tmp.Tables("GetDrPerson")
-        Dim dr_tmp As DataRow = Tam.Rows(0)
+        Dim dr_tmp As DataRow = If(Tam.Rows.Count > 0, Tam.Rows(0), Nothing)
         If ds_tmp.Tables("GetDrPerson").Rows.Count > 0 Then
             Try
                 ' Concatenating with "" turns a NULL setting into an empty string.
@@ -43,7 +43,7 @@ Partial Public Class frmImportAllowExp0
 
         ' Level 7 matches TAM_ApproveCmb.cmbid directly against the person's own id, so approver
         ' groups are assigned per person.
-        If xiCmb = 7 Then
+        If Val(xiCmb) = 7 Then
             sqlChk = sqlChk & " left outer join TAM_ApproveCmb on PNT_Person.personid = TAM_ApproveCmb.cmbid left outer join TAM_ApproveGroup on TAM_ApproveCmb.groupid = TAM_ApproveGroup.groupid "
         Else
             ' Any other level N picks the table and column by name. For example, "3" gives
@@ -76,7 +76,7 @@ Partial Public Class frmImportAllowExp0
         End Try
         da_tmp.GetDataset(ds_tmp, sqlStr, "GetDrPerson", False)
         Dim Tam As DataTable = ds_tmp.Tables("GetDrPerson")
-        Dim dr_tmp As DataRow = Tam.Rows(0)
+        Dim dr_tmp As DataRow = If(Tam.Rows.Count > 0, Tam.Rows(0), Nothing)
         If ds_tmp.Tables("GetDrPerson").Rows.Count > 0 Then
             Try
                 xiCmb = "" & ds_tmp.Tables("GetDrPerson").Rows(0)("ApproveOtGroup") & ""
@@ -87,7 +87,7 @@ Partial Public Class frmImportAllowExp0
         '---'TAM_ApproveLeaveGroup--'
         sqlChk = "Select TAM_ApproveLeaveGroup.*, TAM_ApproveLeaveGroup.personid1 as id,pnt_persondetail2.email as email2,pnt_persondetail3.email as email3,pnt_persondetail4.email as email4,pnt_persondetail5.email as email5,pnt_persondetail6.email as email6 FROM PNT_Person "
         ' Level 7 keys TAM_ApproveLeaveCmb on the person's own id, as in the overtime query.
-        If xiCmb = 7 Then
+        If Val(xiCmb) = 7 Then
             sqlChk = sqlChk & " left outer join TAM_ApproveLeaveCmb on PNT_Person.personid = TAM_ApproveLeaveCmb.cmbid left outer join TAM_ApproveLeaveGroup on TAM_ApproveLeaveCmb.groupid = TAM_ApproveLeaveGroup.groupid "
         Else
             sqlChk = sqlChk & String.Format(" left outer join PNM_Cmb{0} ON PNT_Person.Cmb{0}ID = PNM_Cmb{0}.Cmb{0}ID left outer join TAM_ApproveLeaveCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveLeaveCmb.cmbid ", xiCmb)
