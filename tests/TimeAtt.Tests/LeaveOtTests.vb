@@ -414,4 +414,29 @@ Public Class LeaveOtTests
         Assert.Equal("เวรค้าง|08:00|True", SqlServerFixture.Table("SELECT Note_, Time_, NoLate FROM TAP_Unfinish_Work WHERE PersonID = " & id).Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1) & "|" & r(2)).Single())
         Assert.Empty(errors)
     End Sub
+
+    <Fact>
+    Public Sub Mic_leave_totals_are_saved_for_a_period_typed_in()
+        Dim id As Integer = AddPerson("LO71")
+        takeOut.Add("DELETE FROM TAP_MicroTotalLeave WHERE PersonID = " & id)
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = ModulBut.Company.Mic
+        Try
+            Dim f As frmCkLeaveAll_NewMic = Ui.Open(Of frmCkLeaveAll_NewMic)(db.Main, "CommandBarButtonItem434")
+            Try
+                f.mccMonth.Value = 12
+                ' Typed, not picked from the list: the grid's table was never loaded.
+                f.ccmPeriod.Text = "01"
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Contains(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, Ui.Messages)
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_MicroTotalLeave WHERE TSMonth = '12' AND TSPeriod = '01' AND PersonID = " & id)))
+        Assert.Empty(errors)
+    End Sub
 End Class
