@@ -174,6 +174,30 @@ Public Class SettingsScreensTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A_shift_added_after_another_does_not_take_its_late_cut()
+        Dim s As frmConfigShift = Ui.FromTools(Of frmConfigShift)(db.Main, "Button3")
+        Dim cut As String = ""
+        Try
+            Ui.ToolbarClick(s.tlbMenubar, 1)
+            ' Saving keeps the screen on a new shift for the next one.
+            For Each code As String In {"LC1", "LC2"}
+                s.txt_Shift_Code.Text = code
+                s.txt_Shift_Name.Text = code
+                s.rdb_1.Checked = True
+                s.msk_TimeIn.Text = "08:00" : s.msk_TimeOut.Text = "17:00"
+                If code = "LC1" Then s.LateCutShift.Text = "5"
+                Assert.Equal("เสร็จเรียบร้อย", Ui.Says(Sub() Ui.ToolbarClick(s.tlbMenubar, 4)))
+            Next
+            Ui.ToolbarClick(s.tlbMenubar, 5)
+        Finally
+            s.Close()
+            cut = String.Join(" ", SqlServerFixture.Table("select LateCutShift from TAM_Shift where Shift_Code in ('LC1', 'LC2') order by Shift_Code").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ""))
+            SqlServerFixture.Run("delete from TAM_Shift where Shift_Code in ('LC1', 'LC2')")
+        End Try
+        Assert.Equal("5 0", cut)
+    End Sub
+
     ' An employee of the company, working; sex "NULL" leaves it unknown.
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
