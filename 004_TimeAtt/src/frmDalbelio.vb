@@ -183,7 +183,7 @@ Public Class frmDalbelio
                 ckEdit = False
                 StatusBarPanel2.Text = TMsg.สถานะแก้ไข
             Case M_Num.mDBType.Deleate
-                If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
+                If ds_Navigation.Tables.Contains("Navigation") AndAlso ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
                     Dim ck As Boolean = True
                     If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         Exit Sub
@@ -686,6 +686,9 @@ Here:       Application.DoEvents()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If Not ds_Table.Tables.Contains("TAP_ TAP_DataChie") Then
+            Exit Sub
+        End If
         Dim frm As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export form gets a copy.
         frm.ds_.Tables.Add(ds_Table.Tables("TAP_ TAP_DataChie").Copy)
