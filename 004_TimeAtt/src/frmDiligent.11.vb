@@ -116,6 +116,7 @@ Partial Public Class frmDiligent
             frmexport.ShowDialog()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
+            If langSwitched Then gexPerson.SetDataBinding(ds_Table, "Person")
             MsgBox(ex.Message, 48)
         Finally
             If langSwitched Then ckTh()
@@ -141,6 +142,7 @@ Partial Public Class frmDiligent
             frmexport.ShowDialog()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
+            If langSwitched Then gexPerson.SetDataBinding(ds_Table, "Person")
             MsgBox(ex.Message, 48)
         Finally
             If langSwitched Then ckTh()
