@@ -443,10 +443,12 @@ Public Class frmHoliday_Month
         cExecute = New connExecute
         Try
 
-            ' This removes every stored result for the year, month and period, not only the
-            ' employees in the scope options, so a rerun replaces the whole period. The Person
-            ' query above ignores the scope options and filters only by the salary-type boxes.
+            ' This removes every stored result of the ticked salary type for the year, month and
+            ' period, not only the employees in the scope options, so a rerun replaces the whole
+            ' period for that type. The Person query above ignores the scope options and filters
+            ' only by the salary-type boxes.
             cmdsqlStr = "Delete TAP_DataChie  Where  Period_ =" & Val(ccmPeriod.Text & "") & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & "  "
+            If W <> "" Then cmdsqlStr = cmdsqlStr & " and PersonID IN (SELECT PNT_Person.PersonID FROM PNT_Person WHERE 1=1 " & W & ") "
 
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
@@ -761,7 +763,7 @@ Public Class frmHoliday_Month
             cExecute.sqlParameter_Value("@p8", "F", Val_(8))
             ' Money_ is the rate times Val_(4) while Val_(4) is still in the unit of Val_(10), so
             ' this line must stay above the division below. For example, 62.5 * 16 = 1000.
-            cExecute.sqlParameter_Value("@p13", "F", Format((Val_(3) * Val_(4)), CkDigi))
+            Val_(13) = Val_(3) * Val_(4)
 
             ' From here Val_(4) is in days, for example 16 / 8 = 2. Anything moved below this line
             ' sees days, not units.
@@ -774,6 +776,7 @@ Public Class frmHoliday_Month
             cExecute.sqlParameter_Value("@p10", "F", Val_(6))
             cExecute.sqlParameter_Value("@p11", "I", Val_(1))
             cExecute.sqlParameter_Value("@p12", "I", Val_(2))
+            cExecute.sqlParameter_Value("@p13", "F", Format(Val_(13), CkDigi))
             cExecute.sqlParameter_Value("@p14", "NV", W)
             cExecute.sqlParameter_Value("@p15", "F", Val_(11) - Val_(12))
             cExecute.Transaction()
