@@ -418,11 +418,11 @@ Public Class frmEvvivo
                 DayWork = Val(ds_Table.Tables("CountDay").Rows(0)("C1") & "")
             End If
             Try
-                ' Days before hiring are deducted, and the start day itself is counted. Example:
-                ' ccb1 on the 1st and StartDate on the 10th give 10. A StartDate that cannot be
-                ' compared is ignored by the catch.
+                ' Days before hiring are deducted, not the start day itself. Example: ccb1 on the
+                ' 1st and StartDate on the 10th give 9. A StartDate that cannot be compared is
+                ' ignored by the catch.
                 If R("StartDate") > ccb1.Value And R("StartDate") <= ccb2.Value Then
-                    Cnt_DayWork = DateDiff(DateInterval.Day, ccb1.Value, R("StartDate")) + 1
+                    Cnt_DayWork = DateDiff(DateInterval.Day, ccb1.Value.Date, R("StartDate"))
                 End If
             Catch ex As Exception
             End Try
