@@ -458,6 +458,8 @@ Public Class frmHoliday_Month
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
         End Try
         '-----------------ลบค่าที่เคยประมวลผล----------------
         Dim Inn As Boolean
