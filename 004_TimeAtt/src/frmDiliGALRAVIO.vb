@@ -415,9 +415,11 @@ Public Class frmDiliGALRAVIO
             cExecute.Commit()
         Catch ex As Exception
 
-            ' A failed delete is rolled back and the error is swallowed; the inserts below still
-            ' run.
+            ' A failed delete is rolled back, its error shown, and the run stops before any
+            ' insert.
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
 
         End Try
 
