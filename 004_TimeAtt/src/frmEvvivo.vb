@@ -316,7 +316,7 @@ Public Class frmEvvivo
         Try
             ' Rerunning replaces rows instead of adding to them. All rows for this period, year
             ' and month are removed in their own committed transaction before any insert starts.
-            ' If the delete fails it is rolled back and the run continues.
+            ' If the delete fails it is rolled back, its error shown, and the run stops.
             ModulClass.cmdsqlStr = "Delete Tmp_Evvivo  Where  Period_ =" & Val(ccmPeriod.Text & "") & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value
             ModulClass.cExecute.BeginTransaction()
             ModulClass.cExecute.sqlStr = ModulClass.cmdsqlStr
@@ -326,6 +326,8 @@ Public Class frmEvvivo
             ModulClass.cExecute.Commit()
         Catch ex As Exception
             ModulClass.cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         ModulClass.cExecute = New connExecute("")  '//creact Class
         ' All inserts share one transaction, committed only after the loop. The command and its
