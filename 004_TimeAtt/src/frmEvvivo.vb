@@ -338,6 +338,7 @@ Public Class frmEvvivo
         ModulClass.cExecute.sqlStr = ModulClass.cmdsqlStr
         ModulClass.cExecute.cmdConnection()
         ModulClass.cExecute.Transaction()
+        Try
         For Each R In ds_Table.Tables("Person").Rows
             ICNave(1) += 1
             If Me.XtraProgressBar1.BarValue < Me.XtraProgressBar1.BarMax Then
@@ -495,6 +496,10 @@ Public Class frmEvvivo
 Next_:
         Next
         ModulClass.cExecute.Commit()
+        Catch ex As Exception
+            ModulClass.cExecute.Rollback()
+            Throw
+        End Try
         Call Load_DataOption()
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
