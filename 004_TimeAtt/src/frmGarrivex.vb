@@ -779,6 +779,7 @@ Public Class frmGarrivex
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
+        If Not ds_Table.Tables.Contains("TAM_SETService") Then Exit Sub
         Dim frm As New frmExportProcess
         ' The export works on a copy, so changes made there do not reach the grid's table.
         frm.ds_.Tables.Add(ds_Table.Tables("TAM_SETService").Copy)
