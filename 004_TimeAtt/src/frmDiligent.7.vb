@@ -144,6 +144,11 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p47", "B", CkTotalEarlyBreak.Checked)
         cExecute.sqlParameter_Value("@p48", "B", ckTotallate.Checked)
         cExecute.sqlParameter_Value("@p49", "B", ckTotalLateBreak.Checked)
+        ' Under TypeWithdraw, Absent_B and L1_B-L20_B are sent with type code "F" instead of "I".
+        ' The other amounts around here keep "I".
+        Dim TypeValue As String = "I"
+        If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then TypeValue = "F"
+        cExecute.sqlParameter_Value("@p50", TypeValue, Val(txtabsent_B.Text))
         cExecute.sqlParameter_Value("@p51", "I", Val(txtNoin_B.Text))
         cExecute.sqlParameter_Value("@p52", "I", Val(txtNoinBreak_B.Text))
         cExecute.sqlParameter_Value("@p53", "I", Val(txtNoOut_B.Text))
@@ -157,12 +162,6 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p61", "I", Val(txttotalLatebreak.Text))
         cExecute.sqlParameter_Value("@p62", "I", Val(txtTotalEarly.Text))
         cExecute.sqlParameter_Value("@p63", "I", Val(txttotalearyBreak.Text))
-        ' Under TypeWithdraw, Absent_B and L1_B-L20_B are sent with type code "F" instead of "I".
-        ' The other amounts around here keep "I".
-        Dim TypeValue As String = "I"
-        If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then TypeValue = "F"
-        ' @p50 is Absent_B, the first column of the _B group, though it is set after @p63.
-        cExecute.sqlParameter_Value("@p50", TypeValue, Val(txtabsent_B.Text))
         cExecute.sqlParameter_Value("@p64", TypeValue, Val(txtB1.Text & "")) 'Số tiền đi trễ giảm năo đó (L1 đến L20)
         cExecute.sqlParameter_Value("@p65", TypeValue, Val(txtB2.Text & ""))
         cExecute.sqlParameter_Value("@p66", TypeValue, Val(txtB3.Text & ""))
