@@ -146,6 +146,14 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p48", "B", ckTotallate.Checked)
         cExecute.sqlParameter_Value("@p49", "B", ckTotalLateBreak.Checked)
 
+        ' Only the absent amount and the twenty leave amounts switch type code. They use "F" for
+        ' site 222 and "I" everywhere else.
+        Dim s_DiligentType = "I"
+        If LoginTime.TypeProcess = 222 Then
+            s_DiligentType = "F"
+        End If
+        cExecute.sqlParameter_Value("@p50", s_DiligentType, Val(txtabsent_B.Text))
+
         cExecute.sqlParameter_Value("@p51", "I", Val(txtNoin_B.Text))
         cExecute.sqlParameter_Value("@p52", "I", Val(txtNoinBreak_B.Text))
         cExecute.sqlParameter_Value("@p53", "I", Val(txtNoOut_B.Text))
@@ -159,16 +167,6 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p61", "I", Val(txttotalLatebreak.Text))
         cExecute.sqlParameter_Value("@p62", "I", Val(txtTotalEarly.Text))
         cExecute.sqlParameter_Value("@p63", "I", Val(txttotalearyBreak.Text))
-
-        ' Only the absent amount and the twenty leave amounts switch type code. They use "F" for
-        ' site 222 and "I" everywhere else.
-        Dim s_DiligentType = "I"
-        If LoginTime.TypeProcess = 222 Then
-            s_DiligentType = "F"
-        End If
-
-        ' Absent_B is column 50, although it is added here after @p51 to @p63.
-        cExecute.sqlParameter_Value("@p50", s_DiligentType, Val(txtabsent_B.Text))
 
         cExecute.sqlParameter_Value("@p64", s_DiligentType, Val(txtB1.Text & ""))
         cExecute.sqlParameter_Value("@p65", s_DiligentType, Val(txtB2.Text & ""))
