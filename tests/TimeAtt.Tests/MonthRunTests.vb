@@ -140,6 +140,26 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>The holiday pay run (frmHoliday_Month): a day's pay of 400 for the two holidays paid goes to Money_, the two days to fL5.</summary>
+    <Fact>
+    Public Sub The_holiday_pay_run_stores_the_pay_in_Money_()
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate) VALUES ('HM001', 'Name', 'HM001', 1, 1, 1, 'D', 400, '2020-01-01')",
+            "INSERT INTO TAP_DataTime (PersonID, ck3G2S) SELECT PersonID, 1 FROM PNT_Person WHERE PersonCode = 'HM001'", DayRow("HM001", New Date(2025, 11, 3), "480", "0", "0", "0", "0"))
+        Dim f As frmHoliday_Month = Ui.Open(Of frmHoliday_Month)(db.Main, "CommandBarButtonItem457")
+        Try
+            f.ccmYear.Value = New Date(2025, 11, 1) : f.mccMonth.Value = 11 : f.ccmPeriod.Text = "3"
+            f.ccb1.Value = New Date(2025, 11, 1) : f.ccb2.Value = New Date(2025, 11, 15)
+            f.TextBox1.Text = "15" : f.TextBox2.Text = "2" : f.TextBox3.Text = "2"
+            f.Button1.PerformClick()
+            Dim r As DataRow = SqlServerFixture.Table("SELECT Money_, fL5 FROM TAP_DataChie WHERE Year_ = 2025 AND Month_ = 11 AND Period_ = 3 AND PersonID = " & Ui.Id("HM001")).Rows(0)
+            Assert.Equal("800 2", CDbl(r(0)) & " " & CDbl(r(1)))
+        Finally
+            f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_DataChie WHERE PersonID = " & Ui.Id("HM001"), "DELETE FROM TAM_TimeDay WHERE PersonID = " & Ui.Id("HM001"),
+                "DELETE FROM TAP_DataTime WHERE PersonID = " & Ui.Id("HM001"), "DELETE FROM PNT_Person WHERE PersonCode = 'HM001'")
+        End Try
+    End Sub
+
     ''' <summary>CenBkk's diligence run for one employee code leaves the other employee's result of the period.</summary>
     <Fact>
     Public Sub A_diligence_run_for_one_employee_keeps_the_others_result()
