@@ -106,6 +106,24 @@ Public Class MonthRunTests
         Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(rule("ID_Diligent"), r(1)))
     End Sub
 
+    ''' <summary>A diligence rule edited and saved (frmDiligent's Edit, then Save) keeps the absent and missing-in amounts in their own columns.</summary>
+    <Fact>
+    Public Sub An_edited_diligence_rule_keeps_each_amount_in_its_column()
+        SqlServerFixture.Run("INSERT INTO TAM_SetDiligent (ID_Company, Diligent_Name, Diligent_Type) VALUES (1, '00 edited', 'F')")
+        Dim f As frmDiligent = Ui.Open(Of frmDiligent)(db.Main, "CommandBarButtonItem72")
+        Try
+            Ui.ToolbarClick(f.tlbMenubar, 2)
+            f.txtabsent_B.Text = "7"
+            f.txtNoin_B.Text = "3"
+            Ui.ToolbarClick(f.tlbMenubar, 4)
+            Dim r As DataRow = SqlServerFixture.Table("SELECT Absent_B, NoIN_B FROM TAM_SetDiligent WHERE Diligent_Name = '00 edited'").Rows(0)
+            Assert.Equal("7 3", CDbl(r(0)) & " " & CDbl(r(1)))
+        Finally
+            f.Close()
+            SqlServerFixture.Run("DELETE FROM TAM_SetDiligent WHERE Diligent_Name = '00 edited'")
+        End Try
+    End Sub
+
     ''' <summary>Case 79's own rate: a monthly employee's fixed-plus-percent rule pays Diligent_B2 percent of a day's pay (30000 / 30 * 20%).</summary>
     <Fact>
     Public Sub Case_79_pays_a_monthly_employee_the_rules_percent_of_a_days_pay()
