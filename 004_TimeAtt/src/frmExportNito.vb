@@ -65,7 +65,12 @@ Public Class frmExportNito
     End Sub
 #Region "Process"
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Process_()
+        Button1.Enabled = False
+        Try
+            Process_()
+        Finally
+            Button1.Enabled = True
+        End Try
     End Sub
     Dim PgBar(2) As Long
     Public Sub Process_()
@@ -264,6 +269,7 @@ Public Class frmExportNito
     Private ckcomboEmp As Boolean
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("Export") Is Nothing Then Exit Sub
         Dim f As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so a copy is handed to the export form.
         f.ds_.Tables.Add(ds_Table.Tables("Export").Copy)
