@@ -82,6 +82,7 @@ Public Class frmExport_ExcelTime
         End If
         ' Adds the row the grid cursor is on.
         Dim curRow As Integer = Me.BindingContext(ds_Navigation, "Navigation").Position
+        If curRow < 0 Then Exit Sub
         Dim Str(1) As String
 
         If Lang = "T" Then
@@ -598,7 +599,10 @@ Public Class frmExport_ExcelTime
             TableName = connection.GetSchema("Tables").Rows(0)("TABLE_NAME")
 
         Catch ex As Exception
-
+            If connection.State <> ConnectionState.Open Then
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
         End Try
         ' Fails when the sheet has no ImportData table yet; that error is ignored so the table can
         ' be created fresh.
@@ -610,6 +614,7 @@ Public Class frmExport_ExcelTime
         End Try
 
 
+        Try
         com = New OleDbCommand("create table ImportData([NO] varchar(250),[Name] varchar(250),PersonCode varchar(250),[Position] varchar(250),[Section] varchar(250),Sdate varchar(250),Edate varchar(250),EVSdate varchar(250),EVEdate varchar(250),[Verbal_warning] varchar(250),[WarningLetter] varchar(250),[Suspend] varchar(250),[Casual_Leave] varchar(250),[Sick_Leave] varchar(250),[Other_Leave] varchar(250), [Absent] varchar(250),ABSDate varchar(250),Late1 varchar(250),Late2 varchar(250) ) ", connection)
         com.ExecuteNonQuery()
 
@@ -646,7 +651,9 @@ Public Class frmExport_ExcelTime
 
         Next
 
-        connection.Close()
+        Finally
+            connection.Close()
+        End Try
         ' Opens the filled copy with whatever program is associated with its extension.
         System.Diagnostics.Process.Start(pathR)
     End Sub
