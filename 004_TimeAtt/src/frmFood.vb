@@ -534,7 +534,7 @@ Partial Public Class frmFood
              ConvertDate(ccbDate.Value.Date) & "'  and  No_=2  and  Type_Food ='A' and  ID_Company =1"
         da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
         If ds_Table.Tables("ck").Rows.Count > 0 Then
-            cry1.Formulas(4) = "FText2 = '" & ds_Table.Tables("ck").Rows(0).Item("Name_") & "" & "'"
+            cry1.Formulas(4) = "FText2 = '" & Replace(ds_Table.Tables("ck").Rows(0).Item("Name_") & "", "'", "''") & "'"
         Else
             cry1.Formulas(4) = "FText2 = 'อาหาร 2'"
         End If
@@ -546,7 +546,7 @@ Partial Public Class frmFood
              ConvertDate(ccbDate.Value.Date) & "'  and  No_=1  and  Type_Food ='B' and  ID_Company =1"
         da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
         If ds_Table.Tables("ck").Rows.Count > 0 Then
-            cry1.Formulas(5) = "FText3 = '" & ds_Table.Tables("ck").Rows(0).Item("Name_") & "" & "'"
+            cry1.Formulas(5) = "FText3 = '" & Replace(ds_Table.Tables("ck").Rows(0).Item("Name_") & "", "'", "''") & "'"
         Else
             cry1.Formulas(5) = "FText3 = 'ขนม'"
         End If
