@@ -484,9 +484,9 @@ Public Class frmExportSymelin
 
                 TE = New Date(Now.Year, Now.Month, 1, 0, 0, 0)
                 TE = TE.AddDays(-1)
-                ' The diligence window ends on the last day of last month. An end of 31 March
-                ' gives 1 January, but an end of 30 April gives 31 January.
-                TS = TE.AddMonths(-3).AddDays(1)
+                ' The diligence window ends on the last day of last month and starts on the first
+                ' day of the month three back. An end of 30 April gives 1 February.
+                TS = TE.AddDays(1).AddMonths(-3)
                 FileName = "PP1410_" + Now.ToString("yyyyMMddHHmmss") + "_THPECI_HRMDOO_DUT8G2I.SAP"
                 ' The automatic run always exports period 1 of the current month.
                 ExportData_Diligent(TS, TE, Now.Year, Now.Month, CInt("1"))
