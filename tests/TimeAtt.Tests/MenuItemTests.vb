@@ -63,6 +63,8 @@ Public Class MenuItemTests
             Dim ot As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(folder & "/ot", "*.SAP").Single())
             Assert.Equal({"EX001|2110|2", "EX001|2112|0.5", "EX002|2113|1"}, ot.Where(Function(l) l.StartsWith("P2010")).Select(Function(l) l.Split("|"c)(1).Trim(""""c) & "|" & l.Split("|"c)(6).Trim(""""c) & "|" & l.Split("|"c)(19).Trim(""""c)))
             Assert.Equal("TRAIL|""5", ot.Last())
+            ' each OT row's begin date (A8) is the window's first day, the 11th of last month
+            Assert.All(ot.Where(Function(l) l.StartsWith("P2010")), Sub(l) Assert.Equal("""" & te.AddMonths(-1).AddDays(1).ToString("yyyyMMdd"), l.Split("|"c)(7)))
             Dim diligence As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(folder & "/diligence", "*.SAP").Single())
             Assert.Equal({"P2010", """EX003", """3014", """500"}, diligence(1).Split("|"c).Where(Function(x, i) i = 0 Or i = 1 Or i = 6 Or i = 17))
             Assert.Equal("TRAIL|""3", diligence.Last())
