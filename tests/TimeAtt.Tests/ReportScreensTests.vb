@@ -164,6 +164,27 @@ Public Class ReportScreensTests
         End Try
     End Sub
 
+    ''' <summary>The leave statistics run lists an employee who has no day rows since the annual-leave start (an empty sum).</summary>
+    <Fact>
+    Public Sub The_leave_statistics_run_lists_an_employee_with_no_days_this_year()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        SqlServerFixture.Run("insert into PNM_Level (LevelCode, LevelT) values ('SL', 'Staff')", "insert into TAM_Shifttemplate (Shifttemplate_Name) values ('SainDay')",
+            "update PNT_Person set LevelID = (select max(LevelID) from PNM_Level) where PersonCode = 'S001'",
+            "insert into TAP_DataTime (PersonID, ID_Shifttemplate) values (" & Id("S001") & ", (select max(ID_Shifttemplate) from TAM_Shifttemplate))")
+        Try
+            LoginTime.TypeProcess = ModulBut.Company.Sain
+            Dim f As frmExportSain = Ui.Open(Of frmExportSain)(db.Main, "CommandBarButtonItem395")
+            f.Button1.PerformClick()
+            Dim rows As DataRow() = CType(f.gexPerson.DataSource, DataSet).Tables("Leave").Select("Personcode = 'S001'")
+            f.Close()
+            Assert.Equal(0.0, Val(Assert.Single(rows)("L1") & ""))
+        Finally
+            LoginTime.TypeProcess = keepType
+            SqlServerFixture.Run("delete from TAP_DataTime where PersonID = " & Id("S001"), "update PNT_Person set LevelID = null where PersonCode = 'S001'",
+                "delete from TAM_Shifttemplate where Shifttemplate_Name = 'SainDay'", "delete from PNM_Level where LevelCode = 'SL'")
+        End Try
+    End Sub
+
     ''' <summary>Takes the mails sent to server (the lines after DATA of each) until the test stops it.</summary>
     Private Shared Sub Receive(ByVal server As Net.Sockets.TcpListener, ByVal mails As List(Of String))
         Try
