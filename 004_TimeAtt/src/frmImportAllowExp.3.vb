@@ -231,7 +231,6 @@ Partial Public Class frmImportAllowExp
         If cu = "th-TH" Then
             Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
         End If
-        Thread.CurrentThread.CurrentCulture = New CultureInfo(cu)
         GroupBox4.Visible = True
         ' CheckBox2 selects ExportExcelBoss; otherwise ExportExcel runs. Both run after ds_table's
         ' Export table is filled.
@@ -240,6 +239,7 @@ Partial Public Class frmImportAllowExp
         Else
             ExportExcel()
         End If
+        Thread.CurrentThread.CurrentCulture = New CultureInfo(cu)
     End Sub
     ''' <summary>
     ''' Imports appraisal scores from a CSV for the chosen month, year and round. There is no Exit
