@@ -79,7 +79,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -104,7 +105,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -114,7 +116,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         Try
             cmdsqlStr = " update   EVM_SetEvolution set set_unup = 0    where Chk_close is  NULL"
@@ -131,7 +134,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -142,7 +146,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -152,7 +157,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         Try
             ' The copies still reference the closed set_id until the group-detail loop repoints
@@ -162,7 +168,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -172,7 +179,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         Try
             ' The copies still reference the closed grd_id until the last loop repoints them.
@@ -181,7 +189,8 @@ Partial Public Class frmImportAllowExp
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         ' This lists every header id that the closed header-set rows use, one entry per id.
         sql = "SELECT  distinct    EVM_EvolutionHeader.hev_id" & _
@@ -402,8 +411,9 @@ Partial Public Class frmImportAllowExp
             End Try
 
         Next
-        ' Apart from the header copy, SQL errors inside the Try blocks do not stop execution, so
-        ' this message is reached whenever the header copy succeeded and no unguarded lookup raised.
+        ' A failing label update or copy insert stops the close above. Other SQL errors inside the
+        ' Try blocks do not stop execution, so this message is reached whenever the labels and
+        ' copies were written and no unguarded lookup raised.
         MsgBox("บันทึกเรียบร้อย")
 
 
