@@ -216,7 +216,6 @@ Partial Public Class frmImportAllowExp0
         If lang = "th-TH" Then
             Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
         End If
-        Thread.CurrentThread.CurrentCulture = New CultureInfo(lang)
 
         GroupBox4.Visible = True
         ' Process type 58 exports without reading TN_Icom, so chkcom keeps whatever value it had
@@ -247,6 +246,7 @@ Partial Public Class frmImportAllowExp0
                 ExportExcelstd()
             End If
         End If
+        Thread.CurrentThread.CurrentCulture = New CultureInfo(lang)
 
     End Sub
 #Region "20161101 15:42  Save path"
