@@ -297,7 +297,7 @@ Partial Public Class frmImportAllowExp0
                             If ds_table.Tables("pointperavr").Rows.Count > 1 Then
 
                                 For Each dr1 As DataRow In ds_table.Tables("pointperavr").Rows
-                                    totol = dr1.Item("Finalpoint") + totol
+                                    totol = If(IsDBNull(dr1.Item("Finalpoint")), 0.0, dr1.Item("Finalpoint")) + totol
                                 Next
                                 totol = totol / CDec(ds_table.Tables("pointperavr").Rows.Count)
 
