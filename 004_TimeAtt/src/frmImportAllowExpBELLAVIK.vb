@@ -300,7 +300,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
               End If
               If ArrAllowCell(1) = j Then
                 ' The per-group sums from this query are added up in code.
-                sql = "SELECT    distinct  sum(EVP_DetailEvolution.dev_pointsum) as ss " _
+                sql = "SELECT    sum(EVP_DetailEvolution.dev_pointsum) as ss " _
                     & "    FROM      EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN" _
                     & " EVM_Month EVM_Month ON" _
                       & "        EVP_MainEvolution.mon_id = EVM_Month.mon_id" _
