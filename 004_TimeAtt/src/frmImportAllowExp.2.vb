@@ -732,7 +732,7 @@ Partial Public Class frmImportAllowExp
                                         Dim Suma As Double = 0
                                         For Each row3 As DataRow In ds_table.Tables("rowSumpoint").Rows
 
-                                            Suma = row3("ss") + Suma
+                                            If Not IsDBNull(row3("ss")) Then Suma = row3("ss") + Suma
                                         Next
                                         myrange.Cells(checkin, i + 1).value = Suma
                                     Catch ex As Exception
