@@ -297,7 +297,7 @@ Partial Public Class frmImportAllowExp
                                     Dim tt As Double
                                     tt = 0
                                     For Each Kdr As DataRow In ds_table.Tables("rowSumpoint").Rows
-                                        tt = Kdr.Item("ss") + tt
+                                        If Not IsDBNull(Kdr.Item("ss")) Then tt = Kdr.Item("ss") + tt
                                     Next
                                     myrange.Cells(nn, m + 1).value = tt
                                 Catch ex As Exception
