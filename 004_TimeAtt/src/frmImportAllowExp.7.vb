@@ -353,7 +353,7 @@ Partial Public Class frmImportAllowExp
                                     da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     Dim ii As Double = 0
                                     For Each rowSumpoint As DataRow In ds_table.Tables("rowSumpoint").Rows
-                                        ii = rowSumpoint.Item("ss") + ii
+                                        If Not IsDBNull(rowSumpoint.Item("ss")) Then ii = rowSumpoint.Item("ss") + ii
                                     Next
                                     hRange.Cells(istart, row + 1).value = ii
                                 Catch ex As Exception
