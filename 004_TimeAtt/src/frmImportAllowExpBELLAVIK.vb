@@ -340,7 +340,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                   da.GetDataset(ds_table, sql, "rowSumpoint", False)
                   StrSumpoint = 0
                   For Each sumRow As DataRow In ds_table.Tables("rowSumpoint").Rows
-                    StrSumpoint += sumRow("ss")
+                    If Not IsDBNull(sumRow("ss")) Then StrSumpoint += sumRow("ss")
                   Next
                   colsource.Cells(margin, j + 1).value = StrSumpoint
                 Catch ex As Exception
