@@ -496,6 +496,46 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>The evaluation screen's export (frmImportAllowExp Button7): criteria scored 2, 2 and 4 earn 8, and the summary headers stand over their values after the last criterion's remark.</summary>
+    <Fact>
+    Public Sub The_evaluation_export_sums_equal_point_groups_under_the_summary_headers()
+        People()
+        Dim setId As String = "(SELECT MAX(set_id) FROM EVM_SetEvolution WHERE set_CODE = 'MRX')"
+        Dim mevId As String = "(SELECT MAX(mev_id) FROM EVP_MainEvolution WHERE mev_code = 'MRX-1')"
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Export', 'MRX')",
+            "INSERT INTO EVP_MainEvolution (mev_evl, Personid, mev_code, mev_totalpoint, Set_id, yea_id, mev_no, mon_id) SELECT " & Ui.Id("MR002") & ", " & Ui.Id("MR001") & ", 'MRX-1', 30, " & setId & ", yea_id, '9', 11 FROM EVM_Year WHERE yea_nameT = '2568'")
+        For Each c As String() In {New String() {"MRXA", "2"}, New String() {"MRXB", "2"}, New String() {"MRXC", "4"}}
+            SqlServerFixture.Run("INSERT INTO EVM_EvolutionHeader (hev_code) VALUES ('" & c(0) & "')",
+                "INSERT INTO EVP_Header_SetEvolution (hev_id, set_id) SELECT MAX(hev_id), " & setId & " FROM EVM_EvolutionHeader WHERE hev_code = '" & c(0) & "'",
+                "INSERT INTO EVP_DetailEvolution (mev_id, hes_id, dev_pointsum, dev_memo) SELECT " & mevId & ", MAX(hes_id), " & c(1) & ", '" & c(0) & "' FROM EVP_Header_SetEvolution")
+        Next
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 125
+        Try
+            Ui.Messages.Clear()
+            Dim made As List(Of String) = ReportScreensTests.Workbooks(
+                Sub() Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                    Sub(ev) Ui.WhileShown(Of frmImportAllowExp)(Sub() ev.Button6.PerformClick(),
+                        Sub(d)
+                            d.ccmMonth.Value = 11 : d.ccmMonth.Text = "พฤศจิกายน"
+                            d.cmbYear.Value = SqlServerFixture.Scalar("SELECT yea_id FROM EVM_Year WHERE yea_nameT = '2568'") : d.cmbYear.Text = "2568"
+                            d.Txtno.Text = "9" : d.TextBox8.Text = "5"
+                            d.Button7.PerformClick()
+                        End Sub)))
+            Assert.Empty(Ui.Messages)
+            Using wb As New ClosedXML.Excel.XLWorkbook(Assert.Single(made))
+                ' columns G to L: the last criterion and its remark, then the four summary columns
+                Assert.Equal("MRXC หมายเหตุ รหัสเอกสารการประเมิน คะแนนได้รวม คะแนนเต็มรวม รหัสแบบฟอร์ม|4 MRXC MRX-1 8 30 MRX", String.Join("|", {2, 3}.Select(
+                    Function(r) String.Join(" ", Enumerable.Range(7, 6).Select(Function(c) wb.Worksheet(1).Cell(r, c).GetString())))))
+            End Using
+            IO.File.Delete(made(0))
+        Finally
+            LoginTime.TypeProcess = keep
+            SqlServerFixture.Run("DELETE FROM EVP_DetailEvolution WHERE mev_id = " & mevId, "DELETE FROM EVP_MainEvolution WHERE mev_code = 'MRX-1'",
+                "DELETE FROM EVP_Header_SetEvolution WHERE set_id = " & setId, "DELETE FROM EVM_EvolutionHeader WHERE hev_code LIKE 'MRX%'", "DELETE FROM EVM_SetEvolution WHERE set_CODE = 'MRX'")
+        End Try
+    End Sub
+
     ''' <summary>Type 195's piece pay (frmCal_Sys): a quantity over two bands pays each band's rate, fractions kept (10 * 1.5 + 5 * 2.25).</summary>
     <Fact>
     Public Sub Piece_pay_over_two_bands_keeps_the_fractional_baht()

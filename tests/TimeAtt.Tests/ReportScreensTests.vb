@@ -45,7 +45,7 @@ Public Class ReportScreensTests
     End Sub
 
     ''' <summary>The workbooks written while work ran: Excel's (BookN in the temp folder) and the ClosedXML export's.</summary>
-    Private Shared Function Workbooks(ByVal work As Action) As List(Of String)
+    Friend Shared Function Workbooks(ByVal work As Action) As List(Of String)
         Dim folders As String()() = {New String() {Path.GetTempPath(), "Book*.xlsx"}, New String() {Path.Combine(Application.StartupPath, "tmpExcel"), "*.xlsx"}}
         Dim files = Function() folders.Where(Function(d) Directory.Exists(d(0))).SelectMany(Function(d) Directory.GetFiles(d(0), d(1))).ToList()
         Dim before As New HashSet(Of String)(files())
