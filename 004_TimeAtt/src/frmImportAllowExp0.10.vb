@@ -353,7 +353,7 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_remarkself") = _row(13)
                         ' The flag is 1 only when hes_point is strictly above 0; for example, 0 or
                         ' -1 gives 0.
-                        If dr("hes_point") > 0 Then
+                        If Not IsDBNull(dr("hes_point")) AndAlso dr("hes_point") > 0 Then
                             dr("vstkpicompany") = 1
                         Else
                             dr("vstkpicompany") = 0
@@ -380,7 +380,7 @@ Partial Public Class frmImportAllowExp0
                         dr("Ckmemo") = _row(11)
                         dr("hes_pointself") = _row(12)
                         dr("mev_remarkself") = _row(13)
-                        If dr("hes_point") > 0 Then
+                        If Not IsDBNull(dr("hes_point")) AndAlso dr("hes_point") > 0 Then
                             dr("vstkpicompany") = 1
                         Else
                             dr("vstkpicompany") = 0
@@ -391,9 +391,8 @@ Partial Public Class frmImportAllowExp0
                     End If
                 End If
             Next
-            ' This branch leaves TextBox12 and TextBox13 filled after the loop. A later import
-            ' that meets the same duplicate codes reuses the earlier choice without asking; the
-            ' other branch clears them.
+            ' TextBox12 and TextBox13 stay filled after the loop; the next import clears them
+            ' before its first row, so it asks again at each duplicate code.
             MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
 
             'EDN เอาค่าเปอร์เซนท์
