@@ -682,7 +682,7 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_remarkself") = _row(13)
                         ' Here the flag depends on mev_sumpoint from column 8, not on hes_point. A
                         ' sum point of 0 gives 0 even when hes_point is positive.
-                        If dr("mev_sumpoint") > 0 Then
+                        If Not IsDBNull(dr("mev_sumpoint")) AndAlso dr("mev_sumpoint") > 0 Then
                             dr("vstkpicompany") = 1
                         Else
                             dr("vstkpicompany") = 0
@@ -711,7 +711,7 @@ Partial Public Class frmImportAllowExp0
                         dr("Ckmemo") = _row(11)
                         dr("hes_pointself") = _row(12)
                         dr("mev_remarkself") = _row(13)
-                        If dr("mev_sumpoint") > 0 Then
+                        If Not IsDBNull(dr("mev_sumpoint")) AndAlso dr("mev_sumpoint") > 0 Then
                             dr("vstkpicompany") = 1
                         Else
                             dr("vstkpicompany") = 0
