@@ -167,6 +167,7 @@ Partial Public Class frmImportAllowExp0
 
         Dim TimePigeonPoint, Time As Integer
 
+        TextBox12.Text = ""
         For Each row As DataRow In result.Tables(0).Rows
             PersonID = 0
 
@@ -196,8 +197,8 @@ Partial Public Class frmImportAllowExp0
                 da.GetDataset(ds, sql, "Person")
                 If ds.Tables("Person").Rows.Count <> 0 Then
                     ' More than one person has this code. TextBox12 holds the last code sent
-                    ' through the picker; a row whose code equals it takes the first match without
-                    ' asking again.
+                    ' through the picker; a row whose code equals it takes the person chosen there
+                    ' (TextBox11) without asking again.
                     If ds.Tables("Person").Rows.Count > 1 Then
                         If Trim(row(2)) <> Trim(TextBox12.Text) Then
                             MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง", MsgBoxStyle.Question, "แจ้งเตือน")
@@ -212,11 +213,11 @@ Partial Public Class frmImportAllowExp0
                                 MsgBox("รหัสพนักงานซ้ำ!!! กรุณาเลือกพนักงานที่ถูกต้อง")
                                 Exit Sub
                             End If
-                            TextBox12.Text = Val(row(2))
+                            TextBox12.Text = CStr(row(2))
                             ' The person ID is read from TextBox11 after the picker closes.
                             PersonID = Val(TextBox11.Text)
                         Else
-                            PersonID = ds.Tables("Person").Rows(0).Item("PersonID")
+                            PersonID = Val(TextBox11.Text)
                         End If
                     Else
                         dr = ds.Tables("Person").Rows(0)
