@@ -23,7 +23,7 @@ Partial Public Class frmImportAllowExp0
         End Try
         OpenFileDialog1.Filter = "EXCEL File|*.xlsx|All File|*.*"
         OpenFileDialog1.InitialDirectory = "c:\"
-        OpenFileDialog1.Filter = ""
+        OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.DefaultExt = ""
         If OpenFileDialog1.ShowDialog() = DialogResult.Cancel Then
 
