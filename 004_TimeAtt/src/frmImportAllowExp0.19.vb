@@ -199,9 +199,13 @@ Partial Public Class frmImportAllowExp0
                             ' the set, with no group detail row. The lookup above matches this row
                             ' through its second branch.
                             ModulClass.cmdsqlStr = "insert into EVM_PersonEvaluation(grd_id,Personid,set_rb_bel_id)  Values(0," & PersonID & "," & setid & ") "
-                            cExecute.sqlStr = ModulClass.cmdsqlStr
-                            cExecute.cmdConnection()
-                            cExecute.ExecuteNonQuery()
+                            Try
+                                cExecute.sqlStr = ModulClass.cmdsqlStr
+                                cExecute.cmdConnection()
+                                cExecute.ExecuteNonQuery()
+                            Catch ex2 As Exception
+                                MessageBox.Show(dc(0).ToString() & " : " & ex2.Message, "แจ้งเตือน")
+                            End Try
                         End Try
                     End If
 
