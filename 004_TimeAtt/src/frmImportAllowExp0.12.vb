@@ -57,9 +57,7 @@ Partial Public Class frmImportAllowExp0
             Catch ex As Exception
             End Try
 
-            ' Clearing the filter overrides the Excel filter set above, so this dialog lists every
-            ' file type.
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
@@ -445,9 +443,8 @@ Partial Public Class frmImportAllowExp0
             Catch ex As Exception
             End Try
 
-            ' Clearing the filter here also means the dialog lists every file type.
             OpenFileDialog1.InitialDirectory = "c:\"
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
