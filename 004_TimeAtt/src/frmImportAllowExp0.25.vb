@@ -54,7 +54,7 @@ Partial Public Class frmImportAllowExp0
 
             End Try
 
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             ' Cancelling here or answering No below returns before the workbook is opened, so
             ' nothing is read or saved.
@@ -460,7 +460,7 @@ Partial Public Class frmImportAllowExp0
             End Try
 
             OpenFileDialog1.InitialDirectory = "c:\"
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
