@@ -68,9 +68,9 @@ Partial Public Class FrmSavepath
 
             End Try
 
-            ' Clearing the filter replaces the xlsx filter set above, so any file can be picked. A
-            ' file that is not a workbook makes XLWorkbook throw, and the import then stops.
-            OpenFileDialog1.Filter = ""
+            ' The xlsx filter set above is shown first; with "All File" a file that is not a
+            ' workbook makes XLWorkbook throw, and the import then stops.
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
@@ -451,7 +451,7 @@ ChkSave1:
             End Try
 
             OpenFileDialog1.InitialDirectory = "c:\"
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
