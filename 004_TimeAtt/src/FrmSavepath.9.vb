@@ -46,7 +46,7 @@ Partial Public Class FrmSavepath
                 ds.Tables("Export").Clear()
             Catch ex As Exception
             End Try
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Return
@@ -377,7 +377,7 @@ ck:
             Catch ex As Exception
             End Try
             OpenFileDialog1.InitialDirectory = "c:\"
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Return
