@@ -50,7 +50,7 @@ Partial Public Class FrmSavepath
                 ds.Tables("Export").Clear()
             Catch ex As Exception
             End Try
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             ' Cancelling here or answering No below leaves the database untouched.
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
@@ -392,7 +392,7 @@ Partial Public Class FrmSavepath
             Catch ex As Exception
             End Try
             OpenFileDialog1.InitialDirectory = "c:\"
-            OpenFileDialog1.Filter = ""
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.DefaultExt = ""
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
             Dim key As Long
