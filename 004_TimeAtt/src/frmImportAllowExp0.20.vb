@@ -307,7 +307,8 @@ Partial Public Class frmImportAllowExp0
             Try
                 da.GetDataset(ds, sql, "LoopCompany", False)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             Try
                 For Each r As DataRow In ds.Tables("LoopCompany").Rows
