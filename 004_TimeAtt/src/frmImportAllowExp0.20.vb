@@ -261,6 +261,7 @@ Partial Public Class frmImportAllowExp0
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                        Continue For
                                     End Try
                                         r.Item("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติOTเรียบร้อย"
                                     End If
@@ -362,6 +363,7 @@ Partial Public Class frmImportAllowExp0
                                     End With
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0).Item("grd_id") & "")
+                                    Continue For
                                 End Try
                                 r.Item("EVLnew") = "" & r.Item("EVLnew") & "อัพเดตเรียบร้อย   "
                             Else
@@ -396,6 +398,7 @@ Partial Public Class frmImportAllowExp0
                                 End With
                             Catch ex As Exception
                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_GroupDetail โดยแบบฟอร์ม " & r.Item("set_rb_bel_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน 0")
+                                Continue For
                             End Try
                             r.Item("EVLnew") = "" & r.Item("EVLnew") & "อัพเดตเรียบร้อย   "
 
@@ -465,6 +468,7 @@ Partial Public Class frmImportAllowExp0
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                        Continue For
                                     End Try
                                     '-----ผู้ประเมินใหม่
                                     r.Item("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติOTเรียบร้อย"
@@ -497,6 +501,7 @@ Partial Public Class frmImportAllowExp0
                                         End With
                                     Catch ex As Exception
                                         MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & r.Item("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0).Item("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                        Continue For
                                     End Try
                                     r.Item("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติOTเรียบร้อย"
                                     End If
