@@ -524,7 +524,7 @@ Partial Public Class frmImportAllowExp0
                 GridEX2.DataSource = ds.Tables("LoopCompany")
                 GridEX2.RetrieveStructure()
             Catch ex As Exception
-                MsgBox("")
+                MsgBox(ex.Message)
                 ' The grid is still bound after a failure, so statuses set before the exception
                 ' stay visible and later rows show an empty status.
                 GroupBox15.Visible = True
