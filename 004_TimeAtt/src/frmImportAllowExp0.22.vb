@@ -133,6 +133,7 @@ Partial Public Class frmImportAllowExp0
                                     cExecute.Commit()
 
                                 Catch ex As Exception
+                                    Continue For
                                 End Try
                                 rowC("EVLnew") = "" & rowC("EVLnew") & "อัพเดตเรียบร้อย   "
 
@@ -147,6 +148,7 @@ Partial Public Class frmImportAllowExp0
 
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0)("grd_id") & "")
+                                    Continue For
                                 End Try
                                 rowC("EVLnew") = "" & rowC("EVLnew") & "อัพเดตเรียบร้อย   "
                             End If
@@ -213,6 +215,7 @@ Partial Public Class frmImportAllowExp0
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                                Continue For
 
                                             End Try
                                             rowC("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติใบลาเรียบร้อย"
@@ -255,6 +258,7 @@ Partial Public Class frmImportAllowExp0
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                                Continue For
 
                                             End Try
                                             rowC("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติใบลาเรียบร้อย"
@@ -388,6 +392,7 @@ Partial Public Class frmImportAllowExp0
 
                                 Catch ex As Exception
                                     MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_GroupDetail โดยแบบฟอร์ม " & rowC("set_rb_bel_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน 0")
+                                    Continue For
 
                                 End Try
                                 rowC("EVLnew") = "" & rowC("EVLnew") & "อัพเดตเรียบร้อย   "
@@ -403,6 +408,7 @@ Partial Public Class frmImportAllowExp0
 
                                 Catch ex As Exception
                                     MsgBox("ไม่สามารถบันทึกได้ถ้ามีให้อัพเดต grd_id แทนที่0 ใน EVM_PersonEvaluation  " & ds.Tables("Person5").Rows(0)("grd_id") & "")
+                                    Continue For
                                 End Try
                                 rowC("EVLnew") = "" & rowC("EVLnew") & "อัพเดตเรียบร้อย   "
                             End If
@@ -469,6 +475,7 @@ Partial Public Class frmImportAllowExp0
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("newPergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                                Continue For
 
                                             End Try
                                             rowC("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติใบลาเรียบร้อย"
@@ -505,6 +512,7 @@ Partial Public Class frmImportAllowExp0
 
                                             Catch ex As Exception
                                                 MsgBox("uไม่สามารถบันทึกได้ถ้าไม่มีให้เพิ่มหัวหน้าใน EVM_PersonEvaluation โดยแบบฟอร์ม " & rowC("Set_id") & " grd= " & ds.Tables("Pergrd").Rows(0)("grd_id") & " แล้วนำGrd_id แทน ผู้ประเมินเก่า")
+                                                Continue For
 
                                             End Try
                                             rowC("EVLnew") = "เปลี่ยนผู้ประเมินจากการอนุมัติใบลาเรียบร้อย"
