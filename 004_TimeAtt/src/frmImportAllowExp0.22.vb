@@ -37,7 +37,8 @@ Partial Public Class frmImportAllowExp0
             Try
                 da.GetDataset(ds, sql, "LoopCompany")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             Try
                 Dim rowC As DataRow
@@ -309,7 +310,8 @@ Partial Public Class frmImportAllowExp0
             Try
                 da.GetDataset(ds, sql, "LoopCompany")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             Try
                 Dim rowC As DataRow
