@@ -284,7 +284,10 @@ Partial Public Class frmImportAllowExp0
                 GridEX2.RetrieveStructure()
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                GroupBox15.Visible = True
+                GridEX2.DataSource = ds.Tables("LoopCompany")
+                GridEX2.RetrieveStructure()
             End Try
 
         Else
@@ -539,7 +542,7 @@ Partial Public Class frmImportAllowExp0
                 GridEX2.RetrieveStructure()
 
             Catch ex As Exception
-                MsgBox("")
+                MsgBox(ex.Message)
                 GroupBox15.Visible = True
                 GridEX2.DataSource = ds.Tables("LoopCompany")
                 GridEX2.RetrieveStructure()
