@@ -465,6 +465,41 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>The evaluation screen's evaluator run (Button45, "form" ticked): a record without a group whose OT approver has resigned is not reported as updated.</summary>
+    <Fact>
+    Public Sub The_evaluator_run_reports_no_update_when_the_approver_has_resigned()
+        People()
+        Dim setId As String = "(SELECT MAX(set_id) FROM EVM_SetEvolution WHERE set_CODE = 'MRA')"
+        Dim kept As Object = SqlServerFixture.Scalar("SELECT ApproveOtGroup FROM TAM_SETUPCompany WHERE ID_Company = 1")
+        ' MR001's overtime is approved by MRA01, who has resigned; MR001's record of the form has no group yet
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Approver', 'MRA')",
+            "UPDATE TAM_SETUPCompany SET ApproveOtGroup = 7 WHERE ID_Company = 1",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus) VALUES ('MRA01', 'Boss', 'MRA01', 1, 1, 0)",
+            "INSERT INTO TAM_ApproveGroup (groupcode, personid1, companyid) SELECT 'MRA', " & Ui.Id("MRA01") & ", 1",
+            "INSERT INTO TAM_ApproveCmb (CmbID, groupid) SELECT " & Ui.Id("MR001") & ", groupid FROM TAM_ApproveGroup WHERE groupcode = 'MRA'",
+            "INSERT INTO EVM_PersonEvaluation (PersonID, grd_id, set_rb_bel_id) SELECT " & Ui.Id("MR001") & ", 0, " & setId)
+        Dim status As String = Nothing
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev) Ui.WhileShown(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                    Sub(d)
+                        d.Button27.PerformClick()
+                        Ui.Raise(d.GroupBox14, "OnDoubleClick", EventArgs.Empty)
+                        d.CheckBox3.Checked = True
+                        d.MultiColumnCombo4.Value = SqlServerFixture.Scalar("SELECT " & setId)
+                        d.Button45.PerformClick()
+                        status = String.Join("|", CType(d.GridEX2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("EVLnew").ToString()))
+                    End Sub))
+            Assert.Empty(Ui.Messages)
+            Assert.Equal("หัวหน้าท่านนี้ได้ลาออกไปแล้ว", status)
+        Finally
+            SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = " & If(IsDBNull(kept), "NULL", kept.ToString()) & " WHERE ID_Company = 1",
+                "DELETE FROM EVM_PersonEvaluation WHERE set_rb_bel_id = " & setId, "DELETE FROM TAM_ApproveCmb WHERE CmbID = " & Ui.Id("MR001"),
+                "DELETE FROM TAM_ApproveGroup WHERE groupcode = 'MRA'", "DELETE FROM PNT_Person WHERE PersonCode = 'MRA01'", "DELETE FROM EVM_SetEvolution WHERE set_CODE = 'MRA'")
+        End Try
+    End Sub
+
     ''' <summary>The evaluation screen's weight settings (frmImportAllowExp Button17, FrmTraintype): a row edited in the grid is saved for its scheme.</summary>
     <Fact>
     Public Sub The_evaluation_weights_edited_in_the_grid_are_saved()
