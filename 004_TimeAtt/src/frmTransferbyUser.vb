@@ -80,9 +80,9 @@ Public Class frmTransferbyUser
             Exit Sub
         End If
         ''------------------------
-        If DateDiff(DateInterval.Day, ccbDate.Value, ccbEDate.Value) > 30 Then
+        If DateDiff(DateInterval.Day, ccbDate.Value, ccbEDate.Value) > 30 Or ccbEDate.Value.Date < ccbDate.Value.Date Then
             ' A difference of exactly 30 still passes. The 1st to the 31st is 30 days apart and
-            ' writes up to 31 rows.
+            ' writes up to 31 rows. An end before the start is refused as well.
             MessageBox.Show("มีการเลือกช่วงวันที่ มากกว่า 30 วันทำงาน  กรุณาตรวจสอบข้อมูลอีกครั้ง", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -113,8 +113,6 @@ Public Class frmTransferbyUser
         Else
             Type_Cost = "R"
         End If
-        ' The body runs at least once, so an end date earlier than the start date still writes the
-        ' start date.
         Do
             '************** Check  ***************
             Try
