@@ -50,7 +50,8 @@ Public Class frmTransferbyUser
             IDEmp = CInt(da_Table.DS_GetColum(Me, ds_Table, "PersonID", "Person") & "")
             TextBox1.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
         Else
-            ' An unknown code leaves IDEmp at 0, and the grid and any save then use PersonID 0.
+            ' An unknown code leaves IDEmp at 0: the grid then shows PersonID 0 and a save writes
+            ' nothing.
             IDEmp = 0
             TextBox1.Text = ""
         End If
@@ -75,8 +76,8 @@ Public Class frmTransferbyUser
         cProcessDay.Dispose()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' With no work center chosen, nothing is saved and no message is shown.
-        If mcc_CMID.Text.Trim() = "" Then
+        ' With no work center or no employee chosen, nothing is saved and no message is shown.
+        If mcc_CMID.Text.Trim() = "" Or IDEmp = 0 Then
             Exit Sub
         End If
         ''------------------------
