@@ -766,8 +766,8 @@ Public Class frmOTbyUser
         End If
         Dim DT As Date = ccbDate.Value.Date
         If TextBox2.Text.Trim = "" Then
-            ' Do...Loop While runs the body before the test, so at least one day is processed even
-            ' when the end date is before the start date.
+            ' An end date before the start date saves nothing.
+            If DT > ccbEDate.Value.Date Then Exit Sub
             Do
                 'Check
                 Try
