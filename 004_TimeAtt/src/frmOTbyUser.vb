@@ -738,8 +738,8 @@ Public Class frmOTbyUser
         ' The log key is the first word of the name shown in TextBox1, not the code in txtEmp.
         tmpPersonCode = TextBox1.Text.Trim.Split(" ")
         Dim CK As Boolean
-        ' Nothing is saved without an OT type.
-        If mcc_TypeOT.Text = "" Then
+        ' Nothing is saved without an OT type or an employee.
+        If mcc_TypeOT.Text = "" Or IDEmp = 0 Then
             Exit Sub
         End If
         ' A single space leaves the duplicate query unchanged when no shift filter applies.
