@@ -195,8 +195,8 @@ Public Class frmOTbyUsersp
             CkD = False
         End If
         Dim YY As Date = ccbDate.Value.Date
-        ' Do...Loop While runs the body before testing, so at least the start date is always
-        ' processed. If the end date is earlier than the start date, only the start date is saved.
+        ' An end date before the start date saves nothing.
+        If YY > ccbEDate.Value.Date Then Exit Sub
         Do
             Try
                 ds_Table.Tables("ckOT").Clear()
