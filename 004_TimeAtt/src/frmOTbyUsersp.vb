@@ -157,7 +157,8 @@ Public Class frmOTbyUsersp
             IDEmp = da_Table.DS_GetColum(Me, ds_Table, "PersonID", "Person") & ""
             TextBox1.Text = da_Table.DS_GetColum(Me, ds_Table, "NName", "Person") & ""
         Else
-            ' An unknown code resets IDEmp to 0. LoadOT then queries PersonID=0.
+            ' An unknown code resets IDEmp to 0. LoadOT then queries PersonID=0, and a save writes
+            ' nothing.
             IDEmp = 0
             TextBox1.Text = ""
         End If
@@ -185,6 +186,8 @@ Public Class frmOTbyUsersp
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
+        ' Nothing is saved without an employee.
+        If IDEmp = 0 Then Exit Sub
         Dim CkD As Boolean
         ' The first space-separated word of TextBox1 is used as the person key in the log.
         tmpPersonCode = TextBox1.Text().Split(" ")
