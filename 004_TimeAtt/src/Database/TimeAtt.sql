@@ -3665,6 +3665,7 @@ CREATE TABLE [dbo].[Tmp_CutOTTranfer] (
 	[tmpDay] [float] NULL,
 	[Old_hour] [float] NULL,
 	[Used] [nvarchar](250) NULL,
+	[Avg_] [nvarchar](250) NULL,
 	[userUpdate_] [nvarchar](250) NULL
 )
 GO
