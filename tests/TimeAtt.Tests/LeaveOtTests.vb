@@ -361,6 +361,28 @@ Public Class LeaveOtTests
         Assert.Empty(errors)
     End Sub
 
+    <Fact>
+    Public Sub OT_transfer_keeps_the_balance_left_after_the_time_taken()
+        Dim id As Integer = AddPerson("LO71")
+        ' 10 hours of OT carried, 2 of them taken as leave today
+        SqlServerFixture.Run("UPDATE TAP_DataTime SET OTSum_Year = '10:00' WHERE PersonID = " & id,
+                             "INSERT INTO TAM_TimeDay (PersonID, WorkDay, LeaveI21) VALUES (" & id & ", '" & Format(Now.Date, "yyyy-MM-dd") & "', 120)")
+        takeOut.Add("DELETE FROM TAM_TimeDay WHERE PersonID = " & id)
+        takeOut.Add("DELETE FROM Tmp_CutOTTranfer WHERE PersonID = " & id)
+        Dim f As frmCutOTTranfer = Ui.Open(Of frmCutOTTranfer)(db.Main, "ToolStripMenuItem44")
+        Try
+            f.rdb_IDEmp.Checked = True
+            f.mccS_Emp.Text = "LO71"
+            f.mccE_Emp.Text = "LO71"
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Equal("08:00", SqlServerFixture.Scalar("SELECT OTSum_Year FROM TAP_DataTime WHERE PersonID = " & id))
+        Assert.Empty(errors)
+    End Sub
+
     ''' <summary>The person codes in the approval group's member grid.</summary>
     Private Shared Function Codes(ByVal f As ApproveForm.frmApproveToPerson) As String()
         Dim data As DataSet = CType(f.GetType().GetField("ds_DataLoad", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataSet)
