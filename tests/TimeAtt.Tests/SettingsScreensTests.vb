@@ -198,6 +198,25 @@ Public Class SettingsScreensTests
         Assert.Equal("5 0", cut)
     End Sub
 
+    <Fact>
+    Public Sub A_ticked_shift_is_copied_to_a_ticked_company()
+        SqlServerFixture.Run("INSERT INTO COM_Company (Company_Code, Company_NameT) VALUES ('SETC2', N'สาขา 2')",
+                             "INSERT INTO TAM_Shift (ID_Company, Shift_Code, Shift_Name) VALUES (1, 'SETSH', N'กะเช้า')")
+        Dim target As String = SqlServerFixture.Scalar("select ID_Company from COM_Company where Company_Code = 'SETC2'").ToString()
+        Try
+            Ui.WhileShown(Of frmCopyShiftToNewCompany)(Sub() Ui.Click(db.Main, "CommandBarButtonItem248"),
+                Sub(f)
+                    Dim ds As DataSet = CType(f.GetType().GetField("ds_conFig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), DataSet)
+                    ds.Tables("Shift").Select("Shift_Code = 'SETSH'")(0)("CK_") = True
+                    ds.Tables("COM_Company").Select("ID_Company = " & target)(0)("CK_") = True
+                    f.Button1.PerformClick()
+                End Sub)
+            Assert.Equal("กะเช้า", SqlServerFixture.Scalar("select Shift_Name from TAM_Shift where Shift_Code = 'SETSH' and ID_Company = " & target))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAM_Shift WHERE Shift_Code = 'SETSH'", "DELETE FROM COM_Company WHERE Company_Code = 'SETC2'")
+        End Try
+    End Sub
+
     ' An employee of the company, working; sex "NULL" leaves it unknown.
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
