@@ -30,6 +30,7 @@ Public Class frmSetBackup
             Next
             MessageBox.Show("Backup ข้อมูลเรียบร้อยแล้ว ", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            If cExecute IsNot Nothing Then cExecute.Close()
             MessageBox.Show("ไม่สามารถ Backup ข้อมูลได้ เนื่องจาก " & ex.Message, "คำเตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
