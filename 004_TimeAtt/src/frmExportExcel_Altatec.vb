@@ -42,7 +42,7 @@ Public Class frmExportExcel_Altatec
 
             If txtEmp.Text <> "" Then
                 Dim str_1 As String = ""
-                ' Codes are split on commas and used as typed. For example, "1234,456" gives IN
+                ' Codes are split on commas and trimmed. For example, "1234, 456" gives IN
                 ' ('1234','456').
                 Dim arr() As String = txtEmp.Text.Split(",")
                 Dim kl As Integer
@@ -50,9 +50,9 @@ Public Class frmExportExcel_Altatec
                     If str_1 = "" Then
                         ' Doubling single quotes keeps a quote inside a code as part of the
                         ' literal.
-                        str_1 = "'" & Replace(arr(kl), "'", "''") & "'"
+                        str_1 = "'" & Replace(Trim(arr(kl)), "'", "''") & "'"
                     Else
-                        str_1 = str_1 & ",'" & Replace(arr(kl), "'", "''") & "'"
+                        str_1 = str_1 & ",'" & Replace(Trim(arr(kl)), "'", "''") & "'"
                     End If
 
                 Next
