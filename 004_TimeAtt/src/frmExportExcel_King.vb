@@ -47,14 +47,13 @@ Public Class frmExportExcel_King
             '//บอกรหัสเดียว
             If txtEmp.Text <> "" Then
                 Sitem = ""
-                ' Each comma-separated entry is used exactly as typed, including any spaces. A
-                ' listed code therefore only matches if its text is identical.
+                ' Each comma-separated entry is trimmed, so "1234, 456" lists '1234' and '456'.
                 ItmS = txtEmp.Text.Split(",")
                 For i = 0 To ItmS.Length - 1
                     If Sitem = "" Then
-                        Sitem = "'" & Replace(ItmS(i), "'", "''") & "'"
+                        Sitem = "'" & Replace(Trim(ItmS(i)), "'", "''") & "'"
                     Else
-                        Sitem = Sitem & ",'" & Replace(ItmS(i), "'", "''") & "'"
+                        Sitem = Sitem & ",'" & Replace(Trim(ItmS(i)), "'", "''") & "'"
                     End If
                 Next
                 strWhrsCmb = " and (PNT_Person.PersonCode in (" & Sitem & "))"
