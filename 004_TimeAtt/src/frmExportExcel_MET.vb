@@ -44,14 +44,14 @@ Public Class frmExportExcel_MET
         If rdb_IDEmp.Checked = True Then
             If txtEmp.Text <> "" Then
                 Dim ckstr As String = ""
-                ' txtEmp takes comma-separated codes, e.g. "1234,456" gives IN ('1234','456').
-                ' Each part is used exactly as typed.
+                ' txtEmp takes comma-separated codes, e.g. "1234, 456" gives IN ('1234','456').
+                ' Each part is trimmed.
                 Dim Data_() As String = txtEmp.Text.Split(",")
                 For i As Integer = 0 To Data_.Length - 1
                     If ckstr = "" Then
-                        ckstr = "'" & Replace(Data_(i), "'", "''") & "'"
+                        ckstr = "'" & Replace(Trim(Data_(i)), "'", "''") & "'"
                     Else
-                        ckstr = ckstr & ",'" & Replace(Data_(i), "'", "''") & "'"
+                        ckstr = ckstr & ",'" & Replace(Trim(Data_(i)), "'", "''") & "'"
                     End If
 
                 Next
