@@ -53,17 +53,17 @@ Public Class frmExportExcel_RALNODEX
             If txtEmp.Text <> "" Then
                 Dim strEmp As String = ""
 
-                ' Each comma-separated entry is quoted as typed, with single quotes doubled. For
-                ' example, 1234,456 becomes '1234','456'.
+                ' Each comma-separated entry is trimmed and quoted, with single quotes doubled. For
+                ' example, 1234, 456 becomes '1234','456'.
                 Dim word() As String = txtEmp.Text.Split(",")
                 Dim i As Integer
 
                 For i = 0 To word.Length - 1
 
                     If strEmp = "" Then
-                        strEmp = "'" & word(i).Replace("'", "''") & "'"
+                        strEmp = "'" & word(i).Trim().Replace("'", "''") & "'"
                     Else
-                        strEmp += ",'" & word(i).Replace("'", "''") & "'"
+                        strEmp += ",'" & word(i).Trim().Replace("'", "''") & "'"
                     End If
 
                 Next
