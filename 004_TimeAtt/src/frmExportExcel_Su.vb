@@ -43,14 +43,14 @@ Public Class frmExportExcel_Su
             If txtEmp.Text <> "" Then
                 Dim txt As String
                 txt = ""
-                ' Typed codes are comma separated and used as typed, so a space after a comma
-                ' stays part of the code. "1234,456" becomes '1234','456' with any quote doubled.
+                ' Typed codes are comma separated and trimmed, so "1234, 456" becomes
+                ' '1234','456' with any quote doubled.
                 Dim aStr() As String = CType(txtEmp.Text, String).Split(","c)
                 For i As Integer = 0 To aStr.Length - 1
                     If txt = "" Then
-                        txt = "'" & Replace(aStr(i), "'", "''") & "'"
+                        txt = "'" & Replace(Trim(aStr(i)), "'", "''") & "'"
                     Else
-                        txt = txt & ",'" & Replace(aStr(i), "'", "''") & "'"
+                        txt = txt & ",'" & Replace(Trim(aStr(i)), "'", "''") & "'"
                     End If
                 Next
 
