@@ -311,6 +311,7 @@ Public Class frmExportExcel_King
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("tmpExport") Is Nothing Then Exit Sub
         Dim frmE As New frmExportProcess
         ' The export form gets a copy, because a DataTable can belong to only one DataSet. The
         ' copy also stays fixed if the report is rebuilt later.
