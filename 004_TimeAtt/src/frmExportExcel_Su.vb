@@ -287,6 +287,7 @@ Public Class frmExportExcel_Su
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("tmpExport") Is Nothing Then Exit Sub
         Dim fExportProcess As New frmExportProcess
         ' The export form gets a copy, so a later Show does not change the exported rows.
         fExportProcess.ds_.Tables.Add(ds_Table.Tables("tmpExport").Copy)
