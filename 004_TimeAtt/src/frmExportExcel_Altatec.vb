@@ -615,11 +615,16 @@ Public Class frmExportExcel_Altatec
         End If
 
         ' grd_Detail is detached while Cal clears and refills tmpExport, then bound again.
-        grd_Detail.DataSource = Nothing
-        Call Cal()
-        grd_Detail.SetDataBinding(ds_Table, "tmpExport")
-        Call CalTotal()
-        GridEX1.SetDataBinding(ds_Table, "TotalExport")
+        BtnShow.Enabled = False
+        Try
+            grd_Detail.DataSource = Nothing
+            Call Cal()
+            grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+            Call CalTotal()
+            GridEX1.SetDataBinding(ds_Table, "TotalExport")
+        Finally
+            BtnShow.Enabled = True
+        End Try
 
     End Sub
     Sub Load_DataSelect()
