@@ -327,9 +327,14 @@ Public Class frmExportExcel_King
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
         ' The grid is detached before Cal clears and refills tmpExport, and it is rebound once the
         ' table is complete.
-        Me.grd_Detail.DataSource = Nothing
-        Call Cal()
-        Me.grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        BtnShow.Enabled = False
+        Try
+            Me.grd_Detail.DataSource = Nothing
+            Call Cal()
+            Me.grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        Finally
+            BtnShow.Enabled = True
+        End Try
 
 
     End Sub
