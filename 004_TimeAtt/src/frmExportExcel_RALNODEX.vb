@@ -241,9 +241,14 @@ Public Class frmExportExcel_RALNODEX
 
 
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
-        grd_Detail.DataSource = Nothing
-        Call Cal()
-        grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        BtnShow.Enabled = False
+        Try
+            grd_Detail.DataSource = Nothing
+            Call Cal()
+            grd_Detail.SetDataBinding(ds_Table, "tmpExport")
+        Finally
+            BtnShow.Enabled = True
+        End Try
     End Sub
 
 
