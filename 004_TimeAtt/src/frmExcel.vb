@@ -247,6 +247,7 @@ Public Class frmExcel
                 Dim Ds As New frmShowExcelandSave
                 Ds.WH_ = WH_ : Ds.str_ = str_
                 Ds.ShowDialog()
+                Ds.Dispose()
             End If
         End If
 
