@@ -273,6 +273,7 @@ Public Class frmExportAgility
             frm.Old_DaTA_ = "Export Excel"
             frm.New_DaTA_ = Me.Name
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
