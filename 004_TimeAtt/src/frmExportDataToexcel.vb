@@ -326,6 +326,7 @@ Public Class frmExportDataToexcel
         Frm.ds_table.Tables.Add(dtCopy)
         ' ShowDialog blocks until the preview closes, so the panels stay visible until then.
         Frm.ShowDialog()
+        Frm.Dispose()
         xgp1.Visible = False
         xgp2.Visible = False
         Call ckTh()
