@@ -384,6 +384,7 @@ Public Class frmExportDiligent
         f.ds_.Tables.Add(ds_Table.Tables("Export").Copy)
         f.gdxExport = gexTime
         f.ShowDialog()
+        f.Dispose()
         ckTh()
     End Sub
 
