@@ -606,6 +606,7 @@ Public Class frmExportExcel_Altatec
         a.Old_DaTA_ = "Export Excel"
         a.New_DaTA_ = Me.Name
         a.ShowDialog()
+        a.Dispose()
     End Sub
 
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
@@ -787,6 +788,7 @@ Public Class frmExportExcel_Altatec
         a.Old_DaTA_ = "Export Excel"
         a.New_DaTA_ = Me.Name
         a.ShowDialog()
+        a.Dispose()
     End Sub
 
     Private Sub mccMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccMonth.Click
