@@ -232,6 +232,7 @@ Public Class frmExportExcel_RALNODEX
             Export_Dialog.Old_DaTA_ = "Export Excel"
             Export_Dialog.New_DaTA_ = Me.Name
             Export_Dialog.ShowDialog()
+            Export_Dialog.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
