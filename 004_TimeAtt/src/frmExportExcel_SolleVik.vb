@@ -249,6 +249,7 @@ Public Class frmExportExcel_SolleVik
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
