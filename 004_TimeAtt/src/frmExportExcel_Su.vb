@@ -295,6 +295,7 @@ Public Class frmExportExcel_Su
         fExportProcess.Old_DaTA_ = "Export Excel"
         fExportProcess.New_DaTA_ = Me.Name
         fExportProcess.ShowDialog()
+        fExportProcess.Dispose()
     End Sub
 
 
