@@ -185,6 +185,33 @@ Public Class ReportScreensTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub The_shift_and_scanner_export_lists_the_typed_codes_over_a_range_that_meets_a_day_number_twice()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        SqlServerFixture.Run("insert into PNM_Level (LevelCode, LevelT) values ('SL', 'Staff')",
+                             "update PNT_Person set LevelID = (select max(LevelID) from PNM_Level) where PersonCode in ('S001', 'S002')",
+                             "insert into TAP_DataTime (PersonID) select PersonID from PNT_Person where PersonCode in ('S001', 'S002')")
+        Try
+            ' Menu button 273 opens this export for its customer.
+            LoginTime.TypeProcess = 21
+            Dim f As frmExportExcel_TA = Ui.Open(Of frmExportExcel_TA)(db.Main, "CommandBarButtonItem273")
+            Try
+                f.rdb_IDEmp.Checked = True
+                f.txtEmp.Text = "S001, S002"
+                f.ccb1.Value = #3/15/2025#
+                f.ccb2.Value = #4/15/2025#
+                f.BtnShow.PerformClick()
+                Assert.Equal({"S001", "S002"}, f.ds_Table.Tables("tmpExport").Rows.Cast(Of DataRow)().Select(Function(r) r("PersonCode").ToString()).ToArray())
+            Finally
+                f.Close()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keepType
+            SqlServerFixture.Run("delete from TAP_DataTime where PersonID in (select PersonID from PNT_Person where PersonCode in ('S001', 'S002'))",
+                                 "update PNT_Person set LevelID = null where PersonCode in ('S001', 'S002')", "delete from PNM_Level where LevelCode = 'SL'")
+        End Try
+    End Sub
+
     ''' <summary>Takes the mails sent to server (the lines after DATA of each) until the test stops it.</summary>
     Private Shared Sub Receive(ByVal server As Net.Sockets.TcpListener, ByVal mails As List(Of String))
         Try
