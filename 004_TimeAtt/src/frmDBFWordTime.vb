@@ -77,9 +77,10 @@ Public Class frmDBFWordTime
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Position is the grid's current row. With an empty Navigation table it is -1, and the row
-        ' lookup throws.
+        ' Position is the grid's current row. With an empty Navigation table it is -1, and nothing
+        ' is added.
         Dim Row As Integer = Me.BindingContext(ds_Navigation, "Navigation").Position
+        If Row < 0 Then Exit Sub
         If Lang = "T" Then
             ListBox1.Items.Add(ds_Navigation.Tables("Navigation").Rows(Row).Item("FnameT") & " " & ds_Navigation.Tables("Navigation").Rows(Row).Item("LnameT"))
         Else
@@ -480,6 +481,7 @@ Public Class frmDBFWordTime
         Dim i As Integer = 0
         file1 = New System.IO.FileStream("c:\Lanvavia\Emp.CSV", System.IO.FileMode.Append, IO.FileAccess.Write, IO.FileShare.Write)
         W1 = New System.IO.StreamWriter(file1)
+        Try
 
         ' Adds every row now listed, including people already added one by one.
         For Each dr In ds_Navigation.Tables("Navigation").Rows
@@ -494,8 +496,10 @@ Public Class frmDBFWordTime
 
         Next
 
-        W1.Close()
-        file1.Close()
+        Finally
+            W1.Close()
+            file1.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -883,6 +887,7 @@ Public Class frmDBFWordTime
         ' Word runs hidden for the merge and is quit before the saved result is opened through the
         ' shell.
         oApp = CreateObject("Word.Application")
+        Try
         oApp.Visible = False
 
         ' Only case_ 1 and 2 set a template path.
@@ -913,6 +918,12 @@ Public Class frmDBFWordTime
         oApp.Quit(SaveChanges:=False)
         oMainDoc = Nothing
         oApp = Nothing
+        Catch ex As Exception
+            oApp.Quit(SaveChanges:=False)
+            oMainDoc = Nothing
+            oApp = Nothing
+            Throw
+        End Try
         ' ShellExecute opens the saved file with its registered handler, maximized.
         returncode = ShellExecute(Me.Handle.ToInt32, "open", My.Application.Info.DirectoryPath & "\solrimex\foo.docx", "", "", SW_SHOWMAXIMIZED)
 
