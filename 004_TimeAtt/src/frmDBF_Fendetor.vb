@@ -400,6 +400,7 @@ Public Class frmDBF_Fendetor
             Try
                 ' Percen is (1 - SumLeave / NTotal) x 100. For example, SumLeave 4 over 20 days
                 ' gives 80.00. If this step throws, the Catch writes 0.00 instead.
+                If Val(ds_Table.Tables("TotalN").Rows(0).Item("C") & "") = 0 Then Throw New DivideByZeroException()
                 CkLate = CkLate & "," & Format(((1 - (SumLeave / Val(ds_Table.Tables("TotalN").Rows(0).Item("C") & ""))) * 100), "#.00")
             Catch ex As Exception
                 CkLate = CkLate & ",0.00"
@@ -440,6 +441,7 @@ Public Class frmDBF_Fendetor
 
             System.Diagnostics.Process.Start("C:\Lanvavia\TmpEVDi.doc")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -514,7 +516,8 @@ Public Class frmDBF_Fendetor
             StrD = Application.StartupPath & "\TmpPromotion.doc"
         End If
         ' ComboBox1.Text must exactly equal one of the listed items. Otherwise StrD stays Nothing
-        ' and File.Copy throws.
+        ' and nothing is copied or opened.
+        If StrD Is Nothing Then Exit Sub
         System.IO.File.Copy(StrD, "c:\Lanvavia\TmpEVDi.doc")
         System.Diagnostics.Process.Start("C:\Lanvavia\TmpEVDi.doc")
 
@@ -549,6 +552,8 @@ Public Class frmDBF_Fendetor
             ModulClass.cExecute.Commit()
         Catch ex As Exception
             ModulClass.cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         XpGradientPanel2.Visible = False
 
@@ -572,6 +577,7 @@ Public Class frmDBF_Fendetor
         file1 = New FileStream("c:\Lanvavia\EmpDi.CSV", FileMode.Append, FileAccess.Write, FileShare.Write)
         W1 = New StreamWriter(file1)
         Dim dr As DataRow
+        Try
         ' Writes one line per row currently in Navigation, so the rows exported follow the filter
         ' last applied by Load_DataOption.
         For Each dr In ds_Navigation.Tables("Navigation").Rows
@@ -583,8 +589,10 @@ Public Class frmDBF_Fendetor
 
             W1.WriteLine(dr.Item("InitialE") & "," & dr.Item("PositionNameT") & "," & dr.Item("Cmb1NameT") & "," & dr.Item("Cmb2NameT") & "," & dr.Item("Cmb3NameT") & "," & dr.Item("Cmb4NameT") & "," & dr.Item("Cmb5NameT") & "," & dr.Item("Cmb6NameT") & "," & dr.Item("PersonCardID") & "," & dr.Item("FnameT") & "," & dr.Item("LnameT") & "," & dr.Item("PersonCode") & "," & dr.Item("FnameE") & "," & dr.Item("LnameE") & "," & dr.Item("PositionNameE") & "," & dr.Item("Cmb1NameE") & "," & dr.Item("Cmb2NameE") & "," & dr.Item("Cmb3NameE") & "," & dr.Item("Cmb4NameE") & "," & dr.Item("Cmb5NameE") & "," & dr.Item("Cmb6NameE") & "," & Format(dr.Item("StartDate"), "dd-MMM-yyyy") & "," & Format(dr.Item("PassDate"), "dd-MMM-yyyy") & "," & Format(Now, "dd-MMM-yyyy") & "," & Format(CalendarCombo1.Value, "dd-MMM-yyyy") & "," & Format(CalendarCombo2.Value, "dd-MMM-yyyy") & "," & ck_Late(dr.Item("PersonID"), LoginTime.HP_D, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date))
         Next
-        W1.Close()
-        file1.Close()
+        Finally
+            W1.Close()
+            file1.Close()
+        End Try
 
 
     End Sub
@@ -625,6 +633,7 @@ Public Class frmDBF_Fendetor
                 ModulClass.cExecute.Commit()
             Catch ex As Exception
                 ModulClass.cExecute.Rollback()
+                MessageBox.Show(ex.Message)
             End Try
             LoadR()
         End If
