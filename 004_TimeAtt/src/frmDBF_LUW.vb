@@ -35,12 +35,12 @@ Public Class frmDBF_LUW
         Dim str As String
 
         olecon.Open()
-        Dim row As DataRow = ds_Navigation.Tables("Navigation").Rows(pos)
         ' OleDb placeholders are positional and the parameter names are ignored. The twelve values
         ' must follow the column order of CREATE TABLE in the Load handler, so the PersonCode
         ' value lands in ID_Emp.
         str = "insert into Emp values(?,?,?,?,?,?,?,?,?,?,?,?);"
         Try
+            Dim row As DataRow = ds_Navigation.Tables("Navigation").Rows(pos)
             objcom = New OleDbCommand(str, olecon)
             ' Appending "" turns DBNull into an empty string, so no null is sent to the dBASE
             ' table.
