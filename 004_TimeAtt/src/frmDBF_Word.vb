@@ -56,6 +56,7 @@ Public Class frmDBF_Word
         ' The grid is bound to the same Navigation table, so this position is the row currently
         ' selected in grd_Detail.
         position = Me.BindingContext(ds_Navigation, "Navigation").Position
+        If position < 0 Then Exit Sub
         Dim str_money As String
         Dim str_moneyText As String
         ' When salary access is off, the two salary fields are still written as empty values, so
@@ -148,8 +149,9 @@ Public Class frmDBF_Word
         Try
             Dim Buffer As [Byte]()
             ' ValueMember is Word_File, so Value holds the stored document bytes. When nothing is
-            ' selected, Buffer.Length throws and the error is swallowed without opening anything.
+            ' selected, Buffer is Nothing and the method leaves without opening anything.
             Buffer = mcc_GroupReport.Value
+            If Buffer Is Nothing Then Exit Sub
             ' Paths differ only in letter case from c:\Lanvavia\tmp.doc, which Windows treats as
             ' the same file. Button5 reads that file back when the user saves.
             Dim fs As New FileStream("C:\Lanvavia\Tmp.doc", FileMode.Create, FileAccess.Write)
@@ -231,8 +233,10 @@ Public Class frmDBF_Word
             cExecute.Commit()
         Catch exp As Exception
             cExecute.Rollback()
+            MessageBox.Show(exp.Message)
+            Exit Sub
         End Try
-        ' The panel is hidden and the file removed even when the insert was rolled back.
+        ' The panel is hidden and the file removed only after the insert is committed.
         XpGradientPanel2.Visible = False
         Try
             File.Delete("c:\Lanvavia\tmp.doc")
@@ -381,6 +385,10 @@ Public Class frmDBF_Word
         mcc_SelectGroup.SetDataBinding(ds_Table, "TAM_SelectGroup")
     End Sub
 
+    Private Function CsvField(ByVal v As Object) As String
+        Return Replace("" & v & "", ",", " ")
+    End Function
+
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim Count_grd As Integer = 0
 
@@ -402,12 +410,12 @@ Public Class frmDBF_Word
             End If
             If Lang = "T" Then
                 ListBox1.Items.Add(dr("FnameT") & "   " & dr("LnameT"))
-                str = "" & dr("CurrentAddress") & "," & dr("CurrentBuilding") & "," & dr("CurrentSoi") & "," & dr("CurrentRoad") & "," & dr("DistrictT") & "," & dr("AmphurT") & "," & dr("ProveNameT") & "," & dr("CardAddress") & "," & dr("CardBuilding") & "," & dr("CardSoi") & "," & dr("CardRoad") & "," & dr("CardDistrictT") & "," & dr("CardAmphurT") & "," & dr("CardProveNameT") & ""
+                str = CsvField(dr("CurrentAddress")) & "," & CsvField(dr("CurrentBuilding")) & "," & CsvField(dr("CurrentSoi")) & "," & CsvField(dr("CurrentRoad")) & "," & CsvField(dr("DistrictT")) & "," & CsvField(dr("AmphurT")) & "," & CsvField(dr("ProveNameT")) & "," & CsvField(dr("CardAddress")) & "," & CsvField(dr("CardBuilding")) & "," & CsvField(dr("CardSoi")) & "," & CsvField(dr("CardRoad")) & "," & CsvField(dr("CardDistrictT")) & "," & CsvField(dr("CardAmphurT")) & "," & CsvField(dr("CardProveNameT"))
             Else
                 ListBox1.Items.Add(dr("FnameE") & "   " & dr("LnameE"))
-                str = "" & dr("CurrentAddress") & "," & dr("CurrentBuilding") & "," & dr("CurrentSoi") & "," & dr("CurrentRoad") & "," & dr("DistrictE") & "," & dr("AmphurE") & "," & dr("ProveNameE") & "," & dr("CardAddress") & "," & dr("CardBuilding") & "," & dr("CardSoi") & "," & dr("CardRoad") & "," & dr("CardDistrictE") & "," & dr("CardAmphurE") & "," & dr("CardProveNameE") & ""
+                str = CsvField(dr("CurrentAddress")) & "," & CsvField(dr("CurrentBuilding")) & "," & CsvField(dr("CurrentSoi")) & "," & CsvField(dr("CurrentRoad")) & "," & CsvField(dr("DistrictE")) & "," & CsvField(dr("AmphurE")) & "," & CsvField(dr("ProveNameE")) & "," & CsvField(dr("CardAddress")) & "," & CsvField(dr("CardBuilding")) & "," & CsvField(dr("CardSoi")) & "," & CsvField(dr("CardRoad")) & "," & CsvField(dr("CardDistrictE")) & "," & CsvField(dr("CardAmphurE")) & "," & CsvField(dr("CardProveNameE"))
             End If
-            W1.WriteLine(dr("InitialT") & "," & dr("PositionNameT") & "," & dr("Cmb1NameT") & "," & dr("Cmb2NameT") & "," & dr("Cmb3NameT") & "," & dr("Cmb4NameT") & "," & dr("Cmb5NameT") & "," & dr("Cmb6NameT") & "," & dr("PersonCardID") & "," & dr("FnameT") & "," & dr("LnameT") & "," & dr("PersonCode") & "," & str_money & "," & str_moneyText & "," & str)
+            W1.WriteLine(CsvField(dr("InitialT")) & "," & CsvField(dr("PositionNameT")) & "," & CsvField(dr("Cmb1NameT")) & "," & CsvField(dr("Cmb2NameT")) & "," & CsvField(dr("Cmb3NameT")) & "," & CsvField(dr("Cmb4NameT")) & "," & CsvField(dr("Cmb5NameT")) & "," & CsvField(dr("Cmb6NameT")) & "," & CsvField(dr("PersonCardID")) & "," & CsvField(dr("FnameT")) & "," & CsvField(dr("LnameT")) & "," & CsvField(dr("PersonCode")) & "," & CsvField(str_money) & "," & CsvField(str_moneyText) & "," & str)
             Count_grd = Count_grd + 1
         Next
 
