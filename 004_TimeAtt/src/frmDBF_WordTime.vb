@@ -88,27 +88,30 @@ Public Class frmDBF_WordTime
 
                 file1 = New FileStream("c:\Lanvavia\Emp.CSV", IO.FileMode.Append, IO.FileAccess.Write, FileShare.Write)
                 W1 = New StreamWriter(file1)
+                Try
 
                 ' Commas inside these values would split them into extra CSV columns, so they are
                 ' replaced with spaces.
-                sqlStr = Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb5NameT"), ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb6NameT"), ",", " ") & ","
+                sqlStr = Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb5NameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb6NameT") & "", ",", " ") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCardID") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCode") & ck_Late(ds_Navigation.Tables("Navigation").Rows(I).Item("Personid"), LoginTime.HP_M, ds_Navigation.Tables("Navigation").Rows(I).Item("StartDate"), ds_Navigation.Tables("Navigation").Rows(I).Item("PassDate"))
                 sqlStr = sqlStr & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("FnameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("LnameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameE")
-                sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialE"), ",", " ")
+                sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialE") & "", ",", " ")
 
                 W1.WriteLine(sqlStr)
+                Finally
                 W1.Close()
                 file1.Close()
+                End Try
 
             
         End If
@@ -458,6 +461,8 @@ Public Class frmDBF_WordTime
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         XpGradientPanel2.Visible = False
         Try
@@ -656,6 +661,7 @@ Public Class frmDBF_WordTime
         ' One stream is held open for the whole list and is closed after the loop.
         file1 = New FileStream("c:\Lanvavia\Emp.CSV", IO.FileMode.Append, IO.FileAccess.Write, FileShare.Write)
         W1 = New StreamWriter(file1)
+        Try
 
         ' Every person in the current filtered list is added, including any already added by
         ' Button1.
@@ -689,8 +695,10 @@ Public Class frmDBF_WordTime
 
         Next
 
+        Finally
         W1.Close()
         file1.Close()
+        End Try
     End Sub
 
 
@@ -812,9 +820,8 @@ Public Class frmDBF_WordTime
 
                 Dim oBitmap1 As New Bitmap(ms)
                 Dim I1 As Double
-                ' The height is scaled as if the width were 80, but the width is set to 90. A
-                ' 400x300 photo becomes 90x60.
-                I1 = (80 * oBitmap1.Height) / oBitmap1.Width
+                ' The height is scaled so the photo keeps its proportions at a width of 90.
+                I1 = (90 * oBitmap1.Height) / oBitmap1.Width
 
                 Dim Resized1 As New Bitmap(System.Drawing.Image.FromStream(ms), 90, I1)
                 Resized1.Save(Application.StartupPath & "\TmpPic\" & Personid & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -1068,7 +1075,8 @@ Public Class frmDBF_WordTime
         ' which is saved and opened.
         oMainDoc.Close(False)
 
-        oApp.ActiveDocument.SaveAs("c:\foo.docx")
+        Dim outPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".docx")
+        oApp.ActiveDocument.SaveAs(outPath)
 
 
         oApp.Quit(False)
@@ -1076,7 +1084,7 @@ Public Class frmDBF_WordTime
         oApp = Nothing
 
         Dim x, h
-        x = ShellExecute(Me.Handle.ToInt32, "open", "c:\foo.docx", "", "", SW_SHOWMAXIMIZED)
+        x = ShellExecute(Me.Handle.ToInt32, "open", outPath, "", "", SW_SHOWMAXIMIZED)
 
     End Sub
 

@@ -206,7 +206,7 @@ Public Class ReportTests
         UseDataSource()
         Dim keepType As Integer = LoginTime.TypeProcess
         Dim casino As String = Path.Combine(Path.GetDirectoryName(GetType(frmDBF_WordTime).Assembly.Location), "Casino")
-        Dim merged As String = Path.GetFullPath("c:/foo.docx")
+        Dim before As New HashSet(Of String)(Directory.GetFiles(Path.GetTempPath(), "*.docx"))
         ' The list of people goes to c:\Lanvavia, a folder made at setup (under Mono the path lands in the working folder).
         Dim lanvavia As String = Path.GetFullPath("c:/Lanvavia")
         Dim madeFolder As Boolean = Not Directory.Exists(lanvavia)
@@ -220,7 +220,6 @@ Public Class ReportTests
                     New Run(New Text("Code ") With {.Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve}), New SimpleField With {.Instruction = " MERGEFIELD N6 "},
                     New Run(New Text(" from ") With {.Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve}), New SimpleField With {.Instruction = " MERGEFIELD N11 "})))
             End Using
-            File.Delete(merged)
             Ui.Messages.Clear()
             Ui.WhileShown(Of frmDBF_WordTime)(Sub() Ui.Click(db.Main, "CommandBarButtonItem130"),
                                               Sub(f)
@@ -235,13 +234,16 @@ Public Class ReportTests
                                                   End Try
                                               End Sub)
             Assert.Empty(Ui.Messages)
-            Using doc As WordprocessingDocument = WordprocessingDocument.Open(merged, False)
+            ' The merged document is saved under a new name in the temp folder.
+            Using doc As WordprocessingDocument = WordprocessingDocument.Open(Assert.Single(Directory.GetFiles(Path.GetTempPath(), "*.docx").Where(Function(x) Not before.Contains(x))), False)
                 Assert.Contains("Code R001 from 03/Mar/25", doc.MainDocumentPart.Document.Body.InnerText)
             End Using
         Finally
             LoginTime.TypeProcess = keepType
             If Directory.Exists(casino) Then Directory.Delete(casino, True)
-            File.Delete(merged)
+            For Each x As String In Directory.GetFiles(Path.GetTempPath(), "*.docx").Where(Function(d) Not before.Contains(d))
+                File.Delete(x)
+            Next
             If madeFolder Then Directory.Delete(lanvavia, True)
         End Try
     End Sub
