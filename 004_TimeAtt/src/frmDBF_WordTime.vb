@@ -71,8 +71,10 @@ Public Class frmDBF_WordTime
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim I As Integer
-        ' Only the person at the grid's current position is added.
+        ' Only the person at the grid's current position is added; with an empty list it is -1
+        ' and nothing is added.
         I = Me.BindingContext(ds_Navigation, "Navigation").Position
+        If I < 0 Then Exit Sub
 
         If Lang = "T" Then
             ListBox1.Items.Add(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & " " & ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT")) 'เก็บค่าโดยพจกตัว Key ลงใน ListBox1
