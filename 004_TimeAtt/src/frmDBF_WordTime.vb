@@ -1048,6 +1048,8 @@ Public Class frmDBF_WordTime
         ' Late binding needs Word installed. It stays hidden until ShellExecute opens the saved
         ' file.
         oApp = CreateObject("Word.Application")
+        Dim outPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".docx")
+        Try
         oApp.Visible = False ' make word invisible (appear in task manager)
 
         If LoginTime.TypeProcess = 107 Then
@@ -1077,13 +1079,18 @@ Public Class frmDBF_WordTime
         ' which is saved and opened.
         oMainDoc.Close(False)
 
-        Dim outPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".docx")
         oApp.ActiveDocument.SaveAs(outPath)
 
 
         oApp.Quit(False)
         oMainDoc = Nothing
         oApp = Nothing
+        Catch ex As Exception
+            oApp.Quit(False)
+            oMainDoc = Nothing
+            oApp = Nothing
+            Throw
+        End Try
 
         Dim x, h
         x = ShellExecute(Me.Handle.ToInt32, "open", outPath, "", "", SW_SHOWMAXIMIZED)
