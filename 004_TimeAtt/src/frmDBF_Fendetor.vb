@@ -71,6 +71,7 @@ Public Class frmDBF_Fendetor
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim ds_NavigationPosition As Integer = Me.BindingContext.Item(ds_Navigation, "Navigation").Position
+        If ds_NavigationPosition < 0 Then Exit Sub
         ' Equal start and end dates are rejected. Both ends of the range are inclusive in the
         ' BETWEEN queries.
         If CalendarCombo1.Value = CalendarCombo2.Value Then
