@@ -83,11 +83,14 @@ Public Class frmDBF_Fendetor
         ' when it closes, the export exists only while the form is open.
         file1 = New FileStream("c:\Lanvavia\EmpDi.CSV", FileMode.Append, FileAccess.Write, FileShare.Write)
         W1 = New StreamWriter(file1)
+        Try
         ListBox1.Items.Add(ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("FnameT") & "   " & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("LnameT"))
 
         W1.WriteLine(ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("InitialE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("PositionNameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb1NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb2NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb3NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb4NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb5NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb6NameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("PersonCardID") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("FnameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("LnameT") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("personCode") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("FnameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("LnameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("PositionNameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb1NameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb2NameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb3NameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb4NameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb5NameE") & "," & ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("Cmb6NameE") & "," & Format(ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("StartDate"), "dd-MMM-yyyy") & "," & Format(ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("PassDate"), "dd-MMM-yyyy") & "," & Format(Now, "dd-MMM-yyyy") & "," & Format(CalendarCombo1.Value, "dd-MMM-yyyy") & "," & Format(CalendarCombo2.Value, "dd-MMM-yyyy") & "," & ck_Late(ds_Navigation.Tables("Navigation").Rows(ds_NavigationPosition).Item("PersonID"), LoginTime.HP_D, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date))
-        W1.Close()
-        file1.Close()
+        Finally
+            W1.Close()
+            file1.Close()
+        End Try
 
 
 
