@@ -103,10 +103,10 @@ Public Class frmDBF_WordTime
                 sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb5NameT") & "", ",", " ") & ","
                 sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb6NameT") & "", ",", " ") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCardID") & ","
-                sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & ","
-                sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & "", ",", " ") & ","
+                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT") & "", ",", " ") & ","
                 sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCode") & ck_Late(ds_Navigation.Tables("Navigation").Rows(I).Item("Personid"), LoginTime.HP_M, ds_Navigation.Tables("Navigation").Rows(I).Item("StartDate"), ds_Navigation.Tables("Navigation").Rows(I).Item("PassDate"))
-                sqlStr = sqlStr & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("FnameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("LnameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameE") & "," & ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameE")
+                sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameE") & "", ",", " ")
                 sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialE") & "", ",", " ")
 
                 W1.WriteLine(sqlStr)
@@ -687,8 +687,8 @@ Public Class frmDBF_WordTime
                 sqlStr = sqlStr & "," & Replace(dr.Item("Cmb2NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameT") & "", ",", " ")
                 sqlStr = sqlStr & "," & Replace(dr.Item("Cmb4NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb5NameT") & "", ",", " ")
                 sqlStr = sqlStr & "," & Replace(dr.Item("Cmb6NameT") & "", ",", " ") & "," & dr.Item("PersonCardID")
-                sqlStr = sqlStr & "," & dr.Item("FnameT") & "," & dr.Item("LnameT") & "," & dr.Item("PersonCode") & ck_Late(dr.Item("Personid"), LoginTime.HP_M, dr.Item("StartDate"), dr.Item("PassDate"))
-                sqlStr = sqlStr & "," & dr.Item("PositionNameE") & "," & dr.Item("FnameE") & "," & dr.Item("LnameE") & "," & dr.Item("Cmb1NameE") & "," & dr.Item("Cmb2NameE") & "," & dr.Item("Cmb3NameE") & "," & dr.Item("Cmb4NameE")
+                sqlStr = sqlStr & "," & Replace(dr.Item("FnameT") & "", ",", " ") & "," & Replace(dr.Item("LnameT") & "", ",", " ") & "," & dr.Item("PersonCode") & ck_Late(dr.Item("Personid"), LoginTime.HP_M, dr.Item("StartDate"), dr.Item("PassDate"))
+                sqlStr = sqlStr & "," & Replace(dr.Item("PositionNameE") & "", ",", " ") & "," & Replace(dr.Item("FnameE") & "", ",", " ") & "," & Replace(dr.Item("LnameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb1NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb2NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb4NameE") & "", ",", " ")
                 sqlStr = sqlStr & "," & Replace(dr.Item("InitialE") & "", ",", " ")
                 W1.WriteLine(sqlStr)
 
