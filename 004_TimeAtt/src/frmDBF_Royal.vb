@@ -133,8 +133,8 @@ Public Class frmDBF_Royal
     End Sub
     ''' <summary>
     ''' Builds one CSV line per employee: 5 identity fields, 12 time fields, 3 counts and 10
-    ''' trailing zeros, for 30 in all. Values are not quoted, so a comma inside a name or group
-    ''' field shifts every later column in both the CSV and Button5's split.
+    ''' trailing zeros, for 30 in all. Values are not quoted, so commas inside the name and group
+    ''' fields are replaced with spaces to keep the columns of the CSV and Button5's split.
     ''' </summary>
     Function ck_Late(ByVal dr As DataRow, ByVal HD As Integer, ByVal DST As DateTime, ByVal DPT As DateTime) As String
         Dim tdt(5) As Integer
@@ -176,15 +176,15 @@ Public Class frmDBF_Royal
         ' Checked picks the ...T name columns and unchecked picks the ...E columns. Either way,
         ' four fields are added here.
         If CheckBox1.Checked = False Then
-            Schr = Schr & (dr("ComNameE") & "")
-            Schr = Schr & "," & dr("FnameE") & " " & dr("LnameE") & ""
+            Schr = Schr & Replace(dr("ComNameE") & "", ",", " ")
+            Schr = Schr & "," & Replace(dr("FnameE") & " " & dr("LnameE") & "", ",", " ")
             Schr = Schr & ("," & dr("PersonCode"))
-            Schr = Schr & ("," & dr("Cmb2NameE"))
+            Schr = Schr & ("," & Replace(dr("Cmb2NameE") & "", ",", " "))
         Else
-            Schr = Schr & (dr("ComName") & "")
-            Schr = Schr & "," & dr("FnameT") & " " & dr("LnameT") & ""
+            Schr = Schr & Replace(dr("ComName") & "", ",", " ")
+            Schr = Schr & "," & Replace(dr("FnameT") & " " & dr("LnameT") & "", ",", " ")
             Schr = Schr & ("," & dr("PersonCode"))
-            Schr = Schr & ("," & dr("Cmb2NameT"))
+            Schr = Schr & ("," & Replace(dr("Cmb2NameT") & "", ",", " "))
         End If
 
         ' The month abbreviation follows the current culture, e.g. 05/Jan/2006 under English.
