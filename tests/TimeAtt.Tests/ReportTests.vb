@@ -247,4 +247,24 @@ Public Class ReportTests
             If madeFolder Then Directory.Delete(lanvavia, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Adding_from_an_empty_list_adds_nobody()
+        Dim lanvavia As String = Path.GetFullPath("c:/Lanvavia")
+        Dim madeFolder As Boolean = Not Directory.Exists(lanvavia)
+        Try
+            Directory.CreateDirectory(lanvavia)
+            Ui.WhileShown(Of frmDBF_WordTime)(Sub() Ui.Click(db.Main, "CommandBarButtonItem130"),
+                                              Sub(f)
+                                                  ' No employee code lies between ZZ1 and ZZ2.
+                                                  f.mccS_Emp.Text = "ZZ1"
+                                                  f.mccE_Emp.Text = "ZZ2"
+                                                  f.rdb_IDEmp.PerformClick()
+                                                  f.Button1.PerformClick()
+                                                  Assert.Equal(0, f.ListBox1.Items.Count)
+                                              End Sub)
+        Finally
+            If madeFolder Then Directory.Delete(lanvavia, True)
+        End Try
+    End Sub
 End Class
