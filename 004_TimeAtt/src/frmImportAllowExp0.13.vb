@@ -21,6 +21,7 @@ Partial Public Class frmImportAllowExp0
     ''' columns 1 to 22 hold the figures.
     ''' </summary>
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        cExecute = New connExecute("")
         Try
             ' Each ALTER has its own Try with an empty Catch. If one statement fails, for example
             ' because the column already exists, the remaining ALTERs and the import still run, so
