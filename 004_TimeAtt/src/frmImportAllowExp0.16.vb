@@ -21,6 +21,7 @@ Partial Public Class frmImportAllowExp0
     ''' one.
     ''' </summary>
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        cExecute = New connExecute("")
 
 
 
