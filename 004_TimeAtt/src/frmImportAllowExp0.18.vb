@@ -2,6 +2,7 @@ Partial Public Class frmImportAllowExp0
     Inherits System.Windows.Forms.Form
 
     Private Sub Button40_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button40.Click
+        cExecute = New connExecute("")
         GroupBox7.Visible = True
         Dim id As Double
         Dim parsonid1 As Long
