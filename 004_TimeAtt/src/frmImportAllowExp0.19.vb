@@ -7,6 +7,7 @@ Partial Public Class frmImportAllowExp0
 
 
     Private Sub Button42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button42.Click
+        cExecute = New connExecute("")
         Dim PersonID As Long
 
         Try
