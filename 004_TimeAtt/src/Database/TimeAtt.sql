@@ -3662,8 +3662,8 @@ GO
 CREATE TABLE [dbo].[Tmp_CutOTTranfer] (
 	[PersonID] [numeric](18, 0) NULL,
 	[Year_] [int] NULL,
-	[tmpDay] [float] NULL,
-	[Old_hour] [float] NULL,
+	[tmpDay] [nvarchar](50) NULL,
+	[Old_hour] [nvarchar](50) NULL,
 	[Used] [nvarchar](250) NULL,
 	[Avg_] [nvarchar](250) NULL,
 	[userUpdate_] [nvarchar](250) NULL
