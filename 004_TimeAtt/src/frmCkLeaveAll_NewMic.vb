@@ -270,111 +270,111 @@ Public Class frmCkLeaveAll_NewMic
         cExecute = New connExecute("")
         Me.Enabled = False
         Try
-        For Each dtRow As DataRow In ds_Table.Tables("Load_ConfigLeave").Rows
-            dr = ds_Table.Tables("Leave").NewRow
-            ' The default minutes per day depends on pay basis. "D" uses HP_D and any other value
-            ' uses HP_M.
-            If dtRow("TypeProcessSalary") = "D" Then
-                HP = LoginTime.HP_D
-            Else
-                HP = LoginTime.HP_M
-            End If
-            Try
-                ' An HperUser value in "h:mm" form overrides the default hours per day. For
-                ' example, "7:30" gives 7 * 60 + 30 = 450 minutes.
-                If dtRow("HperUser") & "" <> "" Then
-                    Dim s() As String = Split(dtRow("HperUser"), ":")
-                    HP = (CDbl(Val(s(0))) * 60) + CDbl(Val(s(1)))
+            For Each dtRow As DataRow In ds_Table.Tables("Load_ConfigLeave").Rows
+                dr = ds_Table.Tables("Leave").NewRow
+                ' The default minutes per day depends on pay basis. "D" uses HP_D and any other value
+                ' uses HP_M.
+                If dtRow("TypeProcessSalary") = "D" Then
+                    HP = LoginTime.HP_D
+                Else
+                    HP = LoginTime.HP_M
                 End If
-            Catch ex As Exception
-            End Try
-            dr("Name") = dtRow("Name")
-            dr("Personcode") = dtRow("Personcode")
-            dr("PersonID") = dtRow("PersonID")
-            dr("Cmb1NameT") = dtRow("Cmb1NameT")
-            dr("Cmb2NameT") = dtRow("Cmb2NameT")
-            dr("Cmb3NameT") = dtRow("Cmb3NameT")
-            dr("Cmb4NameT") = dtRow("Cmb4NameT")
-            dr("Cmb5NameT") = dtRow("Cmb5NameT")
-            dr("Cmb6NameT") = dtRow("Cmb6NameT")
+                Try
+                    ' An HperUser value in "h:mm" form overrides the default hours per day. For
+                    ' example, "7:30" gives 7 * 60 + 30 = 450 minutes.
+                    If dtRow("HperUser") & "" <> "" Then
+                        Dim s() As String = Split(dtRow("HperUser"), ":")
+                        HP = (CDbl(Val(s(0))) * 60) + CDbl(Val(s(1)))
+                    End If
+                Catch ex As Exception
+                End Try
+                dr("Name") = dtRow("Name")
+                dr("Personcode") = dtRow("Personcode")
+                dr("PersonID") = dtRow("PersonID")
+                dr("Cmb1NameT") = dtRow("Cmb1NameT")
+                dr("Cmb2NameT") = dtRow("Cmb2NameT")
+                dr("Cmb3NameT") = dtRow("Cmb3NameT")
+                dr("Cmb4NameT") = dtRow("Cmb4NameT")
+                dr("Cmb5NameT") = dtRow("Cmb5NameT")
+                dr("Cmb6NameT") = dtRow("Cmb6NameT")
 
-            dr("StartDate") = dtRow("StartDate")
-            dr("WorkLife") = dtRow("WorkLife")
+                dr("StartDate") = dtRow("StartDate")
+                dr("WorkLife") = dtRow("WorkLife")
 
-            Try
-                ds_DataLoad.Tables("Leave_Process").Clear()
-            Catch
-            End Try
-            ' Both ends of the range are inclusive and use only the date part. The query has no
-            ' GROUP BY, so it always returns exactly one row, even when the person has no days in
-            ' the range.
-            sqlStr = "SELECT sum(LeaveI1) as L1,sum(LeaveD1) as D1,sum(LeaveI2) as L2,sum(LeaveD2) as D2,sum(LeaveI3) as L3,sum(LeaveD3) as D3" &
-            " ,sum(LeaveI4) as L4,sum(LeaveD4) as D4,sum(LeaveI5) as L5,sum(LeaveD5) as D5,sum(LeaveI6) as L6,sum(LeaveD6) as D6,sum(LeaveI7) as L7,sum(LeaveD7) as D7,sum(LeaveI8) as L8,sum(LeaveD8) as D8,sum(LeaveI9) as L9,sum(LeaveD9) as D9,sum(LeaveI10) as L10,sum(LeaveD10) as D10" &
-            ",sum(LeaveI11) as L11,sum(LeaveD11) as D11,sum(LeaveI12) as L12,sum(LeaveD12) as D12,sum(LeaveI13) as L13,sum(LeaveD13) as D13,sum(LeaveI14) as L14,sum(LeaveD14) as D14,sum(LeaveI15) as L15,sum(LeaveD15) as D15,sum(LeaveI16) as L16,sum(LeaveD16) as D16,sum(LeaveI17) as L17,sum(LeaveD17) as D17,sum(LeaveI18) as L18,sum(LeaveD18) as D18,sum(LeaveI19) as L19,sum(LeaveD19) as D19,sum(LeaveI20) as L20,sum(LeaveD20) as D20 ,sum(LeaveI21) as L21,sum(LeaveD21) as D21 " &
-            ",sum(Beforce_TimeOut) as BF  " &
-            " FROM TAM_TimeDay Where WorkDay>='" & ConvertDate(TDate1.Value.Date) & "' and WorkDay<='" & ConvertDate(TDate2.Value.Date) & "' and  PersonID =" & dtRow("PersonID")
-            da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Leave_Process", False)
-            If ds_DataLoad.Tables("Leave_Process").Rows.Count > 0 Then
+                Try
+                    ds_DataLoad.Tables("Leave_Process").Clear()
+                Catch
+                End Try
+                ' Both ends of the range are inclusive and use only the date part. The query has no
+                ' GROUP BY, so it always returns exactly one row, even when the person has no days in
+                ' the range.
+                sqlStr = "SELECT sum(LeaveI1) as L1,sum(LeaveD1) as D1,sum(LeaveI2) as L2,sum(LeaveD2) as D2,sum(LeaveI3) as L3,sum(LeaveD3) as D3" &
+                " ,sum(LeaveI4) as L4,sum(LeaveD4) as D4,sum(LeaveI5) as L5,sum(LeaveD5) as D5,sum(LeaveI6) as L6,sum(LeaveD6) as D6,sum(LeaveI7) as L7,sum(LeaveD7) as D7,sum(LeaveI8) as L8,sum(LeaveD8) as D8,sum(LeaveI9) as L9,sum(LeaveD9) as D9,sum(LeaveI10) as L10,sum(LeaveD10) as D10" &
+                ",sum(LeaveI11) as L11,sum(LeaveD11) as D11,sum(LeaveI12) as L12,sum(LeaveD12) as D12,sum(LeaveI13) as L13,sum(LeaveD13) as D13,sum(LeaveI14) as L14,sum(LeaveD14) as D14,sum(LeaveI15) as L15,sum(LeaveD15) as D15,sum(LeaveI16) as L16,sum(LeaveD16) as D16,sum(LeaveI17) as L17,sum(LeaveD17) as D17,sum(LeaveI18) as L18,sum(LeaveD18) as D18,sum(LeaveI19) as L19,sum(LeaveD19) as D19,sum(LeaveI20) as L20,sum(LeaveD20) as D20 ,sum(LeaveI21) as L21,sum(LeaveD21) as D21 " &
+                ",sum(Beforce_TimeOut) as BF  " &
+                " FROM TAM_TimeDay Where WorkDay>='" & ConvertDate(TDate1.Value.Date) & "' and WorkDay<='" & ConvertDate(TDate2.Value.Date) & "' and  PersonID =" & dtRow("PersonID")
+                da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "Leave_Process", False)
+                If ds_DataLoad.Tables("Leave_Process").Rows.Count > 0 Then
+                    i = 1
+                    Do While i <= 21
+                        ' Each leave type's hours and days columns are added together in minutes, then
+                        ' divided by HP to get days. For example, 600 + 360 = 960 minutes at HP 480
+                        ' gives 2 days. A sum over no matching days comes back as NULL, which Val
+                        ' reads as 0.
+                        dr("Leave" & i & "I") = CDbl(Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L" & i) & "") + Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("D" & i) & ""))
+                        dr("Leave" & i & "I") = Format(dr("Leave" & i & "I") / HP, CkDigi)
+                        i += 1
+                    Loop
+                End If
+                cExecute.BeginTransaction()
+                ' Rows for this person and the same year, month and period are deleted first.
+                ' Processing the same period again therefore replaces the saved totals instead of
+                ' adding a second set.
+                cmdsqlStr = "Delete From TAP_MicroTotalLeave Where TAP_MicroTotalLeave.PersonID=" & dtRow("PersonID") & "  and TAP_MicroTotalLeave.TSYear='" & tmpYear & "' and TAP_MicroTotalLeave.TSMonth='" & tmpMoth & "' and TAP_MicroTotalLeave.TSPeriod='" & tmpPeriod & "' "
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
+
+                cExecute.BeginTransaction()
+                cmdsqlStr = " insert into TAP_MicroTotalLeave (PersonID ,TSYear ,TSMonth ,TSPeriod,WorkLife, Leave1I, Leave2I, Leave3I, Leave4I, Leave5I, Leave6I," &
+                " Leave7I, Leave8I, Leave9I, Leave10I, Leave11I, Leave12I, Leave13I, Leave14I, Leave15I, Leave16I, Leave17I, Leave18I, Leave19I, Leave20I, Leave21I, SDate, EDate ) " &
+                "  values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.sqlParameter_Value("@P1", "NM", dtRow("PersonID"))
+                cExecute.sqlParameter_Value("@P2", "NV", tmpYear)
+                cExecute.sqlParameter_Value("@P3", "NV", tmpMoth)
+                cExecute.sqlParameter_Value("@P4", "NV", tmpPeriod)
+                cExecute.sqlParameter_Value("@P5", "NV", dtRow("WorkLife") & "")
                 i = 1
                 Do While i <= 21
-                    ' Each leave type's hours and days columns are added together in minutes, then
-                    ' divided by HP to get days. For example, 600 + 360 = 960 minutes at HP 480
-                    ' gives 2 days. A sum over no matching days comes back as NULL, which Val
-                    ' reads as 0.
-                    dr("Leave" & i & "I") = CDbl(Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("L" & i) & "") + Val(ds_DataLoad.Tables("Leave_Process").Rows(0)("D" & i) & ""))
-                    dr("Leave" & i & "I") = Format(dr("Leave" & i & "I") / HP, CkDigi)
+                    ' Parameter numbers follow the insert's column order. P1 to P5 are the key and
+                    ' WorkLife, P6 to P26 hold Leave1I to Leave21I (5 + i), and P27 and P28 are the
+                    ' range dates. Adding a column means renumbering these and the placeholders
+                    ' together.
+                    cExecute.sqlParameter_Value("@P" & 5 + i, "F", dr("Leave" & i & "I") & "")
                     i += 1
+
                 Loop
-            End If
-            cExecute.BeginTransaction()
-            ' Rows for this person and the same year, month and period are deleted first.
-            ' Processing the same period again therefore replaces the saved totals instead of
-            ' adding a second set.
-            cmdsqlStr = "Delete From TAP_MicroTotalLeave Where TAP_MicroTotalLeave.PersonID=" & dtRow("PersonID") & "  and TAP_MicroTotalLeave.TSYear='" & tmpYear & "' and TAP_MicroTotalLeave.TSMonth='" & tmpMoth & "' and TAP_MicroTotalLeave.TSPeriod='" & tmpPeriod & "' "
-            cExecute.sqlStr = cmdsqlStr
-            cExecute.cmdConnection()
-            cExecute.Transaction()
-            cExecute.ExecuteNonQuery()
-            cExecute.Commit()
-
-            cExecute.BeginTransaction()
-            cmdsqlStr = " insert into TAP_MicroTotalLeave (PersonID ,TSYear ,TSMonth ,TSPeriod,WorkLife, Leave1I, Leave2I, Leave3I, Leave4I, Leave5I, Leave6I," &
-            " Leave7I, Leave8I, Leave9I, Leave10I, Leave11I, Leave12I, Leave13I, Leave14I, Leave15I, Leave16I, Leave17I, Leave18I, Leave19I, Leave20I, Leave21I, SDate, EDate ) " &
-            "  values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-            cExecute.sqlStr = cmdsqlStr
-            cExecute.cmdConnection()
-            cExecute.Transaction()
-            cExecute.sqlParameter_Value("@P1", "NM", dtRow("PersonID"))
-            cExecute.sqlParameter_Value("@P2", "NV", tmpYear)
-            cExecute.sqlParameter_Value("@P3", "NV", tmpMoth)
-            cExecute.sqlParameter_Value("@P4", "NV", tmpPeriod)
-            cExecute.sqlParameter_Value("@P5", "NV", dtRow("WorkLife") & "")
-            i = 1
-            Do While i <= 21
-                ' Parameter numbers follow the insert's column order. P1 to P5 are the key and
-                ' WorkLife, P6 to P26 hold Leave1I to Leave21I (5 + i), and P27 and P28 are the
-                ' range dates. Adding a column means renumbering these and the placeholders
-                ' together.
-                cExecute.sqlParameter_Value("@P" & 5 + i, "F", dr("Leave" & i & "I") & "")
-                i += 1
-
-            Loop
-            cExecute.sqlParameter_Value("@P27", "DT", TDate1.Value.Date)
-            cExecute.sqlParameter_Value("@P28", "DT", TDate2.Value.Date)
-            cExecute.ExecuteNonQuery()
-            cExecute.Commit()
-            ds_Table.Tables("Leave").Rows.Add(dr)
-            Tbar(1) += 1
-            ' The bar value is updated only while it is below BarMax.
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                If Tbar(1) Mod 10 <> 0 Then
-                    XtraProgressBar1.BarValue = Int((Tbar(1) / Tbar(0)) * 100)
+                cExecute.sqlParameter_Value("@P27", "DT", TDate1.Value.Date)
+                cExecute.sqlParameter_Value("@P28", "DT", TDate2.Value.Date)
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
+                ds_Table.Tables("Leave").Rows.Add(dr)
+                Tbar(1) += 1
+                ' The bar value is updated only while it is below BarMax.
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    If Tbar(1) Mod 10 <> 0 Then
+                        XtraProgressBar1.BarValue = Int((Tbar(1) / Tbar(0)) * 100)
+                    End If
                 End If
-            End If
-            ' DoEvents lets the form repaint during the loop. The form is disabled meanwhile, so
-            ' other clicks on the form do not run before processing finishes.
-            System.Windows.Forms.Application.DoEvents()
-        Next
+                ' DoEvents lets the form repaint during the loop. The form is disabled meanwhile, so
+                ' other clicks on the form do not run before processing finishes.
+                System.Windows.Forms.Application.DoEvents()
+            Next
         Finally
             cExecute.Close()
             Me.Enabled = True
