@@ -68,75 +68,78 @@ Public Class frmCopyDataToNewCompany
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Button1.Enabled = False
-        getCompanyNum()
-
-        xgp1.Visible = True
-        xgp2.Visible = True
-        Dim sWhere As String = ""
-        ' With a person code, only that employee is copied and the company settings are not. An
-        ' empty box copies all settings first through PayrollConfig.
-        If Not (TextBox1.Text.Trim = "") Then
-
-            sWhere = "  and PNT_Person.PersonCode ='" & Replace(TextBox1.Text.Trim, "'", "''") & "'"
-        Else
-            PayrollConfig()
-        End If
         Try
-            ds_LoadData.Tables("Emp").Clear()
-        Catch ex As Exception
+            getCompanyNum()
 
-        End Try
-        ' Only employees of the source company with TAP_DataTime.ck3G2S = 1 are copied.
-        sqlStr = " SELECT  PNT_Person.PersonID, PNT_Person.PersonCode, PNT_Person.PersonCardID, PNT_Person.FnameT, PNT_Person.LnameT " & _
-                    " FROM    PNT_Person INNER JOIN " & _
-                    " TAP_DataTime ON PNT_Person.PersonID = TAP_DataTime.PersonID " & _
-                      "  Where   PNT_Person.CompanyID = " & mccCompany & _
-                      "and TAP_DataTime.ck3G2S = 1  " & sWhere
+            xgp1.Visible = True
+            xgp2.Visible = True
+            Dim sWhere As String = ""
+            ' With a person code, only that employee is copied and the company settings are not. An
+            ' empty box copies all settings first through PayrollConfig.
+            If Not (TextBox1.Text.Trim = "") Then
 
-        da_LoadData.GetDataset(ds_LoadData, sqlStr, "Emp")
-        Try
-            ds_LoadData.Tables("ConFig").Clear()
-        Catch ex As Exception
-
-        End Try
-        ' ConFig holds the target company's income settings. payroll_ maps each pay item to it by
-        ' IncomeCode and IncomeType.
-        sqlStr = " select * from PR_ConfigIncome where    [ID_Company]=" & To_MccCompany & "  "
-        da_LoadData.GetDataset(ds_LoadData, sqlStr, "ConFig")
-
-        Dim TimeCal(2) As Long
-        Dim MId As Double
-        TimeCal(0) = 0
-        TimeCal(1) = 0
-        TimeCal(2) = 0
-        XtraProgressBar1.BarValue = 0
-        TimeCal(0) = ds_LoadData.Tables("Emp").Rows.Count
-        For Each Dr As DataRow In ds_LoadData.Tables("Emp").Rows
-            TimeCal(1) = TimeCal(1) + 1
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' Percent done, truncated: the 3rd of 8 employees gives Int(37.5) = 37. With no
-                ' employees the loop body never runs, so there is no division by zero.
-                XtraProgressBar1.BarValue = CInt(Int((TimeCal(1) / TimeCal(0)) * 100))
-                XtraProgressBar1.TextBegin = Dr("PersonCode") & "   " & "... "
-
-                XtraProgressBar1.BarPerformStep()
+                sWhere = "  and PNT_Person.PersonCode ='" & Replace(TextBox1.Text.Trim, "'", "''") & "'"
             Else
-                XtraProgressBar1.TextBegin = Dr("PersonCode") & "   " & "... "
+                PayrollConfig()
             End If
-            MId = Dr("personid")
-            ' Person_ID returns the target company's PersonID. Despite its name, PersonOldID holds
-            ' that new id and goes in as the second argument of Time and payroll_, while MId is
-            ' the source id.
-            Dim PersonOldID As Double = Person_ID(MId)
-            Time(MId, PersonOldID, Dr("PersonCardID"))
-            payroll_(MId, PersonOldID)
-            ' Lets the progress panel repaint between employees, since the loop runs on the UI
-            ' thread.
-            Application.DoEvents()
-        Next
-        xgp1.Visible = False
-        xgp2.Visible = False
-        Button1.Enabled = True
+            Try
+                ds_LoadData.Tables("Emp").Clear()
+            Catch ex As Exception
+
+            End Try
+            ' Only employees of the source company with TAP_DataTime.ck3G2S = 1 are copied.
+            sqlStr = " SELECT  PNT_Person.PersonID, PNT_Person.PersonCode, PNT_Person.PersonCardID, PNT_Person.FnameT, PNT_Person.LnameT " & _
+                        " FROM    PNT_Person INNER JOIN " & _
+                        " TAP_DataTime ON PNT_Person.PersonID = TAP_DataTime.PersonID " & _
+                          "  Where   PNT_Person.CompanyID = " & mccCompany & _
+                          "and TAP_DataTime.ck3G2S = 1  " & sWhere
+
+            da_LoadData.GetDataset(ds_LoadData, sqlStr, "Emp")
+            Try
+                ds_LoadData.Tables("ConFig").Clear()
+            Catch ex As Exception
+
+            End Try
+            ' ConFig holds the target company's income settings. payroll_ maps each pay item to it by
+            ' IncomeCode and IncomeType.
+            sqlStr = " select * from PR_ConfigIncome where    [ID_Company]=" & To_MccCompany & "  "
+            da_LoadData.GetDataset(ds_LoadData, sqlStr, "ConFig")
+
+            Dim TimeCal(2) As Long
+            Dim MId As Double
+            TimeCal(0) = 0
+            TimeCal(1) = 0
+            TimeCal(2) = 0
+            XtraProgressBar1.BarValue = 0
+            TimeCal(0) = ds_LoadData.Tables("Emp").Rows.Count
+            For Each Dr As DataRow In ds_LoadData.Tables("Emp").Rows
+                TimeCal(1) = TimeCal(1) + 1
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    ' Percent done, truncated: the 3rd of 8 employees gives Int(37.5) = 37. With no
+                    ' employees the loop body never runs, so there is no division by zero.
+                    XtraProgressBar1.BarValue = CInt(Int((TimeCal(1) / TimeCal(0)) * 100))
+                    XtraProgressBar1.TextBegin = Dr("PersonCode") & "   " & "... "
+
+                    XtraProgressBar1.BarPerformStep()
+                Else
+                    XtraProgressBar1.TextBegin = Dr("PersonCode") & "   " & "... "
+                End If
+                MId = Dr("personid")
+                ' Person_ID returns the target company's PersonID. Despite its name, PersonOldID holds
+                ' that new id and goes in as the second argument of Time and payroll_, while MId is
+                ' the source id.
+                Dim PersonOldID As Double = Person_ID(MId)
+                Time(MId, PersonOldID, Dr("PersonCardID"))
+                payroll_(MId, PersonOldID)
+                ' Lets the progress panel repaint between employees, since the loop runs on the UI
+                ' thread.
+                Application.DoEvents()
+            Next
+            xgp1.Visible = False
+            xgp2.Visible = False
+        Finally
+            Button1.Enabled = True
+        End Try
         MessageBox.Show("โอนข้อมูลเสร็จเรียบร้อย ", TMsg.ข้อความ, MessageBoxButtons.OK)
     End Sub
     Public Sub PayrollConfig()
