@@ -825,37 +825,37 @@ Public Class frmCopyDataToNewCompany
             ' itself and one for the next day, with different notes and Type_Holiday values.
             If DS.DayOfWeek = Holiday Then
                 If Not HolidayExists(PersonNewID, DS.Date) Then
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.sqlParameter_Value("@P1", "NM", PersonNewID)
-                cExecute.sqlParameter_Value("@P2", "D", DS.Date)
-                cExecute.sqlParameter_Value("@P3", "NV", "-")
-                cExecute.sqlParameter_Value("@P4", "B", 0)
-                cExecute.sqlParameter_Value("@P5", "NV", LoginTime.L_User)
-                cExecute.sqlParameter_Value("@P6", "NV", "N")
-                cExecute.Transaction()
-                cExecute.ExecuteNonQuery()
-                cExecute.Commit()
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.sqlParameter_Value("@P1", "NM", PersonNewID)
+                    cExecute.sqlParameter_Value("@P2", "D", DS.Date)
+                    cExecute.sqlParameter_Value("@P3", "NV", "-")
+                    cExecute.sqlParameter_Value("@P4", "B", 0)
+                    cExecute.sqlParameter_Value("@P5", "NV", LoginTime.L_User)
+                    cExecute.sqlParameter_Value("@P6", "NV", "N")
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 End If
 
                 If Not HolidayExists(PersonNewID, DS.AddDays(1).Date) Then
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.sqlParameter_Value("@P1", "NM", PersonNewID)
-                cExecute.sqlParameter_Value("@P2", "D", DS.AddDays(1).Date)
-                cExecute.sqlParameter_Value("@P3", "NV", "ชดเชย")
-                cExecute.sqlParameter_Value("@P4", "B", 0)
-                cExecute.sqlParameter_Value("@P5", "NV", LoginTime.L_User)
-                cExecute.sqlParameter_Value("@P6", "NV", "")
-                cExecute.Transaction()
-                cExecute.ExecuteNonQuery()
-                cExecute.Commit()
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = " insert into   TAP_HolidayYear_Emp(PersonID,DateH_,Note_,CKDel,UserAddDatd,Type_Holiday) values(?,?,?,?,?,?) "
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.sqlParameter_Value("@P1", "NM", PersonNewID)
+                    cExecute.sqlParameter_Value("@P2", "D", DS.AddDays(1).Date)
+                    cExecute.sqlParameter_Value("@P3", "NV", "ชดเชย")
+                    cExecute.sqlParameter_Value("@P4", "B", 0)
+                    cExecute.sqlParameter_Value("@P5", "NV", LoginTime.L_User)
+                    cExecute.sqlParameter_Value("@P6", "NV", "")
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
                 End If
 
 
