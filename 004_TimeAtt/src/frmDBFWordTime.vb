@@ -483,18 +483,18 @@ Public Class frmDBFWordTime
         W1 = New System.IO.StreamWriter(file1)
         Try
 
-        ' Adds every row now listed, including people already added one by one.
-        For Each dr In ds_Navigation.Tables("Navigation").Rows
-            If Lang = "T" Then
-                ListBox1.Items.Add(dr("FnameT") & " " & dr("LnameT"))
-            Else
-                ListBox1.Items.Add(dr("FnameE") & " " & dr("LnameE"))
-            End If
+            ' Adds every row now listed, including people already added one by one.
+            For Each dr In ds_Navigation.Tables("Navigation").Rows
+                If Lang = "T" Then
+                    ListBox1.Items.Add(dr("FnameT") & " " & dr("LnameT"))
+                Else
+                    ListBox1.Items.Add(dr("FnameE") & " " & dr("LnameE"))
+                End If
 
-            AddPerson(dr("PersonID"))
-            i = i + 1
+                AddPerson(dr("PersonID"))
+                i = i + 1
 
-        Next
+            Next
 
         Finally
             W1.Close()
@@ -888,36 +888,36 @@ Public Class frmDBFWordTime
         ' shell.
         oApp = CreateObject("Word.Application")
         Try
-        oApp.Visible = False
+            oApp.Visible = False
 
-        ' Only case_ 1 and 2 set a template path.
-        If case_ = 1 Then
-            fileName = My.Application.Info.DirectoryPath & "\solrimex\สัญญาจ้าง.docx"
-        End If
-        If case_ = 2 Then
-            fileName = My.Application.Info.DirectoryPath & "\solrimex\ประเมินทดลองงาน.doc"
-        End If
-        oMainDoc = oApp.Documents.Open(FileName:=fileName)
+            ' Only case_ 1 and 2 set a template path.
+            If case_ = 1 Then
+                fileName = My.Application.Info.DirectoryPath & "\solrimex\สัญญาจ้าง.docx"
+            End If
+            If case_ = 2 Then
+                fileName = My.Application.Info.DirectoryPath & "\solrimex\ประเมินทดลองงาน.doc"
+            End If
+            oMainDoc = oApp.Documents.Open(FileName:=fileName)
 
-        Dim Source As String = "SELECT  *   FROM TMP_Doc_MailMerge  Where ComName ='" & Replace(Com_name & "", "'", "''") & "' "
+            Dim Source As String = "SELECT  *   FROM TMP_Doc_MailMerge  Where ComName ='" & Replace(Com_name & "", "'", "''") & "' "
 
-        ' The merge reads through the CPerson DSN with the same ComName filter as the count above.
-        ' The DSN must reach the same database as ModulClass.adoConn, or the check and the merge
-        ' see different rows.
-        oMainDoc.MailMerge.OpenDataSource(Name:="", _
-                                          Connection:="DSN=CPerson;uid=" & TUID & ";pwd=" & TPW, _
-                                          SQLStatement:=Source)
+            ' The merge reads through the CPerson DSN with the same ComName filter as the count above.
+            ' The DSN must reach the same database as ModulClass.adoConn, or the check and the merge
+            ' see different rows.
+            oMainDoc.MailMerge.OpenDataSource(Name:="", _
+                                              Connection:="DSN=CPerson;uid=" & TUID & ";pwd=" & TPW, _
+                                              SQLStatement:=Source)
 
-        oMainDoc.MailMerge.Destination = Microsoft.Office.Interop.Word.WdMailMergeDestination.wdSendToNewDocument
-        oMainDoc.MailMerge.Execute(Pause:=False)
-        ' Closing the template unsaved leaves it unchanged; ActiveDocument below is the new
-        ' document the merge created.
-        oMainDoc.Close(SaveChanges:=False)
-        ' foo.docx is rewritten on every print and deleted when the form closes.
-        oApp.ActiveDocument.SaveAs(FileName:=My.Application.Info.DirectoryPath & "\solrimex\foo.docx")
-        oApp.Quit(SaveChanges:=False)
-        oMainDoc = Nothing
-        oApp = Nothing
+            oMainDoc.MailMerge.Destination = Microsoft.Office.Interop.Word.WdMailMergeDestination.wdSendToNewDocument
+            oMainDoc.MailMerge.Execute(Pause:=False)
+            ' Closing the template unsaved leaves it unchanged; ActiveDocument below is the new
+            ' document the merge created.
+            oMainDoc.Close(SaveChanges:=False)
+            ' foo.docx is rewritten on every print and deleted when the form closes.
+            oApp.ActiveDocument.SaveAs(FileName:=My.Application.Info.DirectoryPath & "\solrimex\foo.docx")
+            oApp.Quit(SaveChanges:=False)
+            oMainDoc = Nothing
+            oApp = Nothing
         Catch ex As Exception
             oApp.Quit(SaveChanges:=False)
             oMainDoc = Nothing
