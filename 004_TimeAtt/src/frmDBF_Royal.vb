@@ -118,14 +118,14 @@ Public Class frmDBF_Royal
         file1 = New System.IO.FileStream("c:\Lanvavia\TmpRoyal.CSV", System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
         W1 = New System.IO.StreamWriter(file1)
         Try
-        ' The header names 30 columns. Every row from ck_Late must carry exactly 30
-        ' comma-separated values to line up with it.
-        St = "L1,L2,L3,L4,L5,L6,L7,L8,L9,L10,L11,L12,L13,L14,L15,L16,L17,L18,L19,L20,L21,L22,L23,L24,L25,L26,L27,L28,L29,L30"
-        W1.WriteLine(St)
-        Dim dr As DataRow
-        For Each dr In ds_Table.Tables("tmp").Rows
-            W1.WriteLine(ck_Late(dr, LoginTime.HP_D, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date))
-        Next
+            ' The header names 30 columns. Every row from ck_Late must carry exactly 30
+            ' comma-separated values to line up with it.
+            St = "L1,L2,L3,L4,L5,L6,L7,L8,L9,L10,L11,L12,L13,L14,L15,L16,L17,L18,L19,L20,L21,L22,L23,L24,L25,L26,L27,L28,L29,L30"
+            W1.WriteLine(St)
+            Dim dr As DataRow
+            For Each dr In ds_Table.Tables("tmp").Rows
+                W1.WriteLine(ck_Late(dr, LoginTime.HP_D, CalendarCombo1.Value.Date, CalendarCombo2.Value.Date))
+            Next
         Finally
             W1.Close()
             file1.Close()
