@@ -219,8 +219,6 @@ Public Class frmCopyShiftToNewCompany
         End If
 
 
-        i = 0
-
         ' Every checked company is processed. Its shift codes already exist when it is the source,
         ' so they are only logged, and each settings block below repeats the TmpID check for its
         ' own company.
