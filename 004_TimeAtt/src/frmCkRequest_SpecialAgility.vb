@@ -134,6 +134,7 @@ Public Class frmCkRequest_SpecialAgility
             End If
             Me.Close()
         Catch ex As Exception
+            cExecute.Rollback()
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
