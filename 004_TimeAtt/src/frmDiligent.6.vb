@@ -211,7 +211,12 @@ Partial Public Class frmDiligent
                 End If
                 ' These extra steps run after the save only for process types 35 and 28.
                 If LoginTime.TypeProcess = 35 Then
-                    Call ShoThaiHUSueSave()
+                    Try
+                        Call ShoThaiHUSueSave()
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End Try
                 End If
                 '20080225
 
