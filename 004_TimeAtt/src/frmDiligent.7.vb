@@ -144,8 +144,8 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p47", "B", CkTotalEarlyBreak.Checked)
         cExecute.sqlParameter_Value("@p48", "B", ckTotallate.Checked)
         cExecute.sqlParameter_Value("@p49", "B", ckTotalLateBreak.Checked)
-        ' Under TypeWithdraw, Absent_B and L1_B-L20_B are sent with type code "F" instead of "I".
-        ' The other amounts around here keep "I".
+        ' Under TypeWithdraw, Absent_B and L1_B-L20_B are sent with type code "F" instead of "I",
+        ' and the block after @p102 switches @p51-@p54, @p56-@p59 and @p102 to "F" in place.
         Dim TypeValue As String = "I"
         If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then TypeValue = "F"
         cExecute.sqlParameter_Value("@p50", TypeValue, Val(txtabsent_B.Text))
