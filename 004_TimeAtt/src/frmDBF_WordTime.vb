@@ -92,27 +92,27 @@ Public Class frmDBF_WordTime
                 W1 = New StreamWriter(file1)
                 Try
 
-                ' Commas inside these values would split them into extra CSV columns, so they are
-                ' replaced with spaces.
-                sqlStr = Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb5NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb6NameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCardID") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT") & "", ",", " ") & ","
-                sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCode") & ck_Late(ds_Navigation.Tables("Navigation").Rows(I).Item("Personid"), LoginTime.HP_M, ds_Navigation.Tables("Navigation").Rows(I).Item("StartDate"), ds_Navigation.Tables("Navigation").Rows(I).Item("PassDate"))
-                sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameE") & "", ",", " ")
-                sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialE") & "", ",", " ")
+                    ' Commas inside these values would split them into extra CSV columns, so they are
+                    ' replaced with spaces.
+                    sqlStr = Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb5NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb6NameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCardID") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & ds_Navigation.Tables("Navigation").Rows(I).Item("PersonCode") & ck_Late(ds_Navigation.Tables("Navigation").Rows(I).Item("Personid"), LoginTime.HP_M, ds_Navigation.Tables("Navigation").Rows(I).Item("StartDate"), ds_Navigation.Tables("Navigation").Rows(I).Item("PassDate"))
+                    sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("PositionNameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("FnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("LnameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb1NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb2NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb3NameE") & "", ",", " ") & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("Cmb4NameE") & "", ",", " ")
+                    sqlStr = sqlStr & "," & Replace(ds_Navigation.Tables("Navigation").Rows(I).Item("InitialE") & "", ",", " ")
 
-                W1.WriteLine(sqlStr)
+                    W1.WriteLine(sqlStr)
                 Finally
-                W1.Close()
-                file1.Close()
+                    W1.Close()
+                    file1.Close()
                 End Try
 
             
@@ -665,41 +665,41 @@ Public Class frmDBF_WordTime
         W1 = New StreamWriter(file1)
         Try
 
-        ' Every person in the current filtered list is added, including any already added by
-        ' Button1.
-        For Each dr In ds_Navigation.Tables("Navigation").Rows
+            ' Every person in the current filtered list is added, including any already added by
+            ' Button1.
+            For Each dr In ds_Navigation.Tables("Navigation").Rows
 
 
-            If Lang = "T" Then
-                ListBox1.Items.Add(dr.Item("FnameT") & " " & dr.Item("LnameT"))
-            Else
-                ListBox1.Items.Add(dr.Item("FnameE") & " " & dr.Item("LnameE"))
-            End If
+                If Lang = "T" Then
+                    ListBox1.Items.Add(dr.Item("FnameT") & " " & dr.Item("LnameT"))
+                Else
+                    ListBox1.Items.Add(dr.Item("FnameE") & " " & dr.Item("LnameE"))
+                End If
 
-            If LoginTime.TypeProcess = 107 Or LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 4 Then
-                AddPerson(dr.Item("PersonID"))
+                If LoginTime.TypeProcess = 107 Or LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 4 Then
+                    AddPerson(dr.Item("PersonID"))
 
-            Else
+                Else
 
 
-                sqlStr = Replace(dr.Item("InitialT") & "", ",", " ") & ","
-                sqlStr = sqlStr & Replace(dr.Item("PositionNameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb1NameT") & "", ",", " ")
-                sqlStr = sqlStr & "," & Replace(dr.Item("Cmb2NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameT") & "", ",", " ")
-                sqlStr = sqlStr & "," & Replace(dr.Item("Cmb4NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb5NameT") & "", ",", " ")
-                sqlStr = sqlStr & "," & Replace(dr.Item("Cmb6NameT") & "", ",", " ") & "," & dr.Item("PersonCardID")
-                sqlStr = sqlStr & "," & Replace(dr.Item("FnameT") & "", ",", " ") & "," & Replace(dr.Item("LnameT") & "", ",", " ") & "," & dr.Item("PersonCode") & ck_Late(dr.Item("Personid"), LoginTime.HP_M, dr.Item("StartDate"), dr.Item("PassDate"))
-                sqlStr = sqlStr & "," & Replace(dr.Item("PositionNameE") & "", ",", " ") & "," & Replace(dr.Item("FnameE") & "", ",", " ") & "," & Replace(dr.Item("LnameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb1NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb2NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb4NameE") & "", ",", " ")
-                sqlStr = sqlStr & "," & Replace(dr.Item("InitialE") & "", ",", " ")
-                W1.WriteLine(sqlStr)
+                    sqlStr = Replace(dr.Item("InitialT") & "", ",", " ") & ","
+                    sqlStr = sqlStr & Replace(dr.Item("PositionNameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb1NameT") & "", ",", " ")
+                    sqlStr = sqlStr & "," & Replace(dr.Item("Cmb2NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameT") & "", ",", " ")
+                    sqlStr = sqlStr & "," & Replace(dr.Item("Cmb4NameT") & "", ",", " ") & "," & Replace(dr.Item("Cmb5NameT") & "", ",", " ")
+                    sqlStr = sqlStr & "," & Replace(dr.Item("Cmb6NameT") & "", ",", " ") & "," & dr.Item("PersonCardID")
+                    sqlStr = sqlStr & "," & Replace(dr.Item("FnameT") & "", ",", " ") & "," & Replace(dr.Item("LnameT") & "", ",", " ") & "," & dr.Item("PersonCode") & ck_Late(dr.Item("Personid"), LoginTime.HP_M, dr.Item("StartDate"), dr.Item("PassDate"))
+                    sqlStr = sqlStr & "," & Replace(dr.Item("PositionNameE") & "", ",", " ") & "," & Replace(dr.Item("FnameE") & "", ",", " ") & "," & Replace(dr.Item("LnameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb1NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb2NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb3NameE") & "", ",", " ") & "," & Replace(dr.Item("Cmb4NameE") & "", ",", " ")
+                    sqlStr = sqlStr & "," & Replace(dr.Item("InitialE") & "", ",", " ")
+                    W1.WriteLine(sqlStr)
 
-            End If
-            I += 1
+                End If
+                I += 1
 
-        Next
+            Next
 
         Finally
-        W1.Close()
-        file1.Close()
+            W1.Close()
+            file1.Close()
         End Try
     End Sub
 
@@ -1050,41 +1050,41 @@ Public Class frmDBF_WordTime
         oApp = CreateObject("Word.Application")
         Dim outPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".docx")
         Try
-        oApp.Visible = False ' make word invisible (appear in task manager)
+            oApp.Visible = False ' make word invisible (appear in task manager)
 
-        If LoginTime.TypeProcess = 107 Then
-            docPath = My.Application.Info.DirectoryPath & "\Casino\" & ComboBox1.Text
-        End If
-        ' This overrides the Casino path when both conditions hold.
-        If LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 4 Then
-            docPath = My.Application.Info.DirectoryPath & "\TELVATO\" & ComboBox1.Text
-        End If
+            If LoginTime.TypeProcess = 107 Then
+                docPath = My.Application.Info.DirectoryPath & "\Casino\" & ComboBox1.Text
+            End If
+            ' This overrides the Casino path when both conditions hold.
+            If LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 4 Then
+                docPath = My.Application.Info.DirectoryPath & "\TELVATO\" & ComboBox1.Text
+            End If
 
-        oMainDoc = oApp.Documents.Open(docPath)
+            oMainDoc = oApp.Documents.Open(docPath)
 
-        selectSql = "SELECT  *   FROM TMP_DocEV"
+            selectSql = "SELECT  *   FROM TMP_DocEV"
 
-        ' The merge reads TMP_DocEV through the ODBC DSN CPerson, so that DSN must exist on this
-        ' machine.
-        oMainDoc.MailMerge.OpenDataSource(Name:="", _
-                                      Connection:="DSN=CPerson;uid=" & TUID & ";pwd=" & TPW, _
-                                      SQLStatement:=selectSql)
-
-
-        oMainDoc.MailMerge.Destination = Word.WdMailMergeDestination.wdSendToNewDocument
-
-        oMainDoc.MailMerge.Execute(False)
-
-        ' The template is closed without saving. The merged result is then the active document,
-        ' which is saved and opened.
-        oMainDoc.Close(False)
-
-        oApp.ActiveDocument.SaveAs(outPath)
+            ' The merge reads TMP_DocEV through the ODBC DSN CPerson, so that DSN must exist on this
+            ' machine.
+            oMainDoc.MailMerge.OpenDataSource(Name:="", _
+                                          Connection:="DSN=CPerson;uid=" & TUID & ";pwd=" & TPW, _
+                                          SQLStatement:=selectSql)
 
 
-        oApp.Quit(False)
-        oMainDoc = Nothing
-        oApp = Nothing
+            oMainDoc.MailMerge.Destination = Word.WdMailMergeDestination.wdSendToNewDocument
+
+            oMainDoc.MailMerge.Execute(False)
+
+            ' The template is closed without saving. The merged result is then the active document,
+            ' which is saved and opened.
+            oMainDoc.Close(False)
+
+            oApp.ActiveDocument.SaveAs(outPath)
+
+
+            oApp.Quit(False)
+            oMainDoc = Nothing
+            oApp = Nothing
         Catch ex As Exception
             oApp.Quit(False)
             oMainDoc = Nothing
