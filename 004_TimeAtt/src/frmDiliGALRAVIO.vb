@@ -440,192 +440,192 @@ Public Class frmDiliGALRAVIO
 
 
         Try
-        For Each dr In ds_Table.Tables("Person").Rows
+            For Each dr In ds_Table.Tables("Person").Rows
 
-            count_sum(1) += 1
+                count_sum(1) += 1
 
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' Percentage of rows done, e.g. row 3 of 12 gives 25. count_sum(0) is at least 1
-                ' here because the loop has a row.
-                XtraProgressBar1.BarValue = Int(count_sum(1) / count_sum(0) * 100)
-                XtraProgressBar1.TextBegin = dr.Item("NName") & "... "
-                XtraProgressBar1.BarPerformStep(False)
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    ' Percentage of rows done, e.g. row 3 of 12 gives 25. count_sum(0) is at least 1
+                    ' here because the loop has a row.
+                    XtraProgressBar1.BarValue = Int(count_sum(1) / count_sum(0) * 100)
+                    XtraProgressBar1.TextBegin = dr.Item("NName") & "... "
+                    XtraProgressBar1.BarPerformStep(False)
 
-            End If
-            ' Lets the progress panel repaint. The form is disabled while CallChi runs, so no
-            ' click reaches another handler here.
-            Application.DoEvents()
+                End If
+                ' Lets the progress panel repaint. The form is disabled while CallChi runs, so no
+                ' click reaches another handler here.
+                Application.DoEvents()
 
-            ' Si is Integer, so a fractional Money_Service is rounded to a whole number before any
-            ' deduction is worked out.
-            Dim Si As Integer = CDbl(Val("" & dr.Item("Money_Service") & ""))
+                ' Si is Integer, so a fractional Money_Service is rounded to a whole number before any
+                ' deduction is worked out.
+                Dim Si As Integer = CDbl(Val("" & dr.Item("Money_Service") & ""))
 
-            If Si <= 0 Then Continue For
+                If Si <= 0 Then Continue For
 
-            AbI = 0
-            AbS = 0
-            AbTL = 0
-            Late = 0
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
+                AbI = 0
+                AbS = 0
+                AbTL = 0
+                Late = 0
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
 
-            End Try
+                End Try
 
-            ' Counts days in the chosen range, both ends included, where C_DayAbs_D is above zero.
-            ' The result is stored as ABsent.
-            Wh = " and (C_DayAbs_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "') "
+                ' Counts days in the chosen range, both ends included, where C_DayAbs_D is above zero.
+                ' The result is stored as ABsent.
+                Wh = " and (C_DayAbs_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "') "
 
-            sqlStr = "SELECT  Count(WorkDay) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
-            Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+                sqlStr = "SELECT  Count(WorkDay) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
+                Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
 
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
 
-                ' A COUNT query always returns one row. Val turns a null into 0, so the counter
-                ' keeps its reset value of 0.
-                If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
+                    ' A COUNT query always returns one row. Val turns a null into 0, so the counter
+                    ' keeps its reset value of 0.
+                    If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
 
-                    AbI = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                        AbI = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                    End If
+
                 End If
 
-            End If
+
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
+
+                End Try
+
+                ' Days with tleaved above zero. They are stored in L1 and deducted at the full daily
+                ' rate.
+                Wh = " and (tleaved > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "')   "
+
+                sqlStr = "SELECT  Count(*) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
+                Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
 
 
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
+                    If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
 
-            End Try
+                        AbS = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                    End If
 
-            ' Days with tleaved above zero. They are stored in L1 and deducted at the full daily
-            ' rate.
-            Wh = " and (tleaved > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "')   "
-
-            sqlStr = "SELECT  Count(*) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
-            Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
-
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-
-
-                If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
-
-                    AbS = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
                 End If
 
-            End If
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
 
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
+                End Try
 
-            End Try
+                ' Days with OTH6B not zero. They are stored in L2 and deducted at a quarter of the
+                ' daily rate.
+                Wh = " and (OTH6B  <> 0)  and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "') "
 
-            ' Days with OTH6B not zero. They are stored in L2 and deducted at a quarter of the
-            ' daily rate.
-            Wh = " and (OTH6B  <> 0)  and  (TAM_TimeDay.WorkDay between '" & ConvertDate(strDate(1)) & "' and '" & ConvertDate(strDate(2)) & "') "
+                sqlStr = "SELECT count(*) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
+                Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
 
-            sqlStr = "SELECT count(*) as C1 From TAM_TimeDay Where Personid=" & dr.Item("personID") & "" & Wh & ""
-            Call da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-
-                If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
-                    AbTL = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                    If Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "") > 0 Then
+                        AbTL = Val("" & ds_Table.Tables("ckLeave").Rows(0).Item("C1") & "")
+                    End If
                 End If
-            End If
 
-            Try
-                If (dr.Item("StartDate") > ccb1.Value) And (dr.Item("StartDate") <= ccb2.Value) Then
-                    ' A start date after the first day of the range counts every day from the
-                    ' range start up to the day before the start date. Example: range from the 1st,
-                    ' started on the 4th, gives 3 days. A null StartDate throws in the
-                    ' comparison and leaves Late at 0.
-                    Late = DateDiff(DateInterval.Day, ccb1.Value.Date, dr.Item("StartDate"))
+                Try
+                    If (dr.Item("StartDate") > ccb1.Value) And (dr.Item("StartDate") <= ccb2.Value) Then
+                        ' A start date after the first day of the range counts every day from the
+                        ' range start up to the day before the start date. Example: range from the 1st,
+                        ' started on the 4th, gives 3 days. A null StartDate throws in the
+                        ' comparison and leaves Late at 0.
+                        Late = DateDiff(DateInterval.Day, ccb1.Value.Date, dr.Item("StartDate"))
+                    End If
+                Catch ex As Exception
+
+                End Try
+                Try
+                    ds_Table.Tables("Resign").Clear()
+                    Reset()
+                Catch ex As Exception
+
+                End Try
+                ' .Date drops the time of day, so both ends of BETWEEN fall on whole days.
+                sqlStr = " Select  Resigndate  FROM  PNT_Resign  Where  ResignStatus=0 and  PersonID=" & dr.Item("PersonID") & " and  (Resigndate   between '" & ConvertDate(ccb1.Value.Date) & "' and '" & ConvertDate(ccb2.Value.Date) & "')"
+                Call da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
+                If ds_Table.Tables("Resign").Rows.Count > 0 Then
+                    ' A resignation inside the range adds the days from the resign date through the
+                    ' range end, both included. Example: resigned on the 10th with the range ending on
+                    ' the 15th gives 5 + 1 = 6. Only the first matching row is used.
+                    Late += DateDiff(DateInterval.Day, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"), ccb2.Value) + 1
+
                 End If
-            Catch ex As Exception
-
-            End Try
-            Try
-                ds_Table.Tables("Resign").Clear()
-                Reset()
-            Catch ex As Exception
-
-            End Try
-            ' .Date drops the time of day, so both ends of BETWEEN fall on whole days.
-            sqlStr = " Select  Resigndate  FROM  PNT_Resign  Where  ResignStatus=0 and  PersonID=" & dr.Item("PersonID") & " and  (Resigndate   between '" & ConvertDate(ccb1.Value.Date) & "' and '" & ConvertDate(ccb2.Value.Date) & "')"
-            Call da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
-            If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                ' A resignation inside the range adds the days from the resign date through the
-                ' range end, both included. Example: resigned on the 10th with the range ending on
-                ' the 15th gives 5 + 1 = 6. Only the first matching row is used.
-                Late += DateDiff(DateInterval.Day, ds_Table.Tables("Resign").Rows(0).Item("Resigndate"), ccb2.Value) + 1
-
-            End If
 
 
-            ' Parameters are positional "?" markers, so these calls must stay in the same order as
-            ' the INSERT column list, 22 in all.
-            cExecute.sqlParameter_Value("@p1", "NM", dr.Item("Personid"))
-            'ปี
-            cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
-            ''''''Month_()
-            cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
-            'Period_()
-            cExecute.sqlParameter_Value("@p4", "I", Val("" & ccmPeriod.Text & ""))
-            'Absent()
-            cExecute.sqlParameter_Value("@p5", "I", AbI)
-            ' Not_inOUT()
-            cExecute.sqlParameter_Value("@p6", "I", 0)
-            ' Late_()
-            cExecute.sqlParameter_Value("@p7", "I", 0)
-            ' Early()
-            cExecute.sqlParameter_Value("@p8", "I", 0)
-            '' L1()
-            cExecute.sqlParameter_Value("@p9", "I", AbS)
-            ' L2()
-            cExecute.sqlParameter_Value("@p10", "I", AbTL)
-            ' L3()
-            cExecute.sqlParameter_Value("@p11", "I", Late)
-            ' L4()
-            cExecute.sqlParameter_Value("@p12", "I", 0)
-            ' L5()
-            cExecute.sqlParameter_Value("@p13", "I", 0)
-            ''L6()
-            cExecute.sqlParameter_Value("@p14", "I", 0)
-            'Total_Cout()
-            cExecute.sqlParameter_Value("@p15", "I", AbI + AbS + AbTL + Late)
-            'DisCount_total()
+                ' Parameters are positional "?" markers, so these calls must stay in the same order as
+                ' the INSERT column list, 22 in all.
+                cExecute.sqlParameter_Value("@p1", "NM", dr.Item("Personid"))
+                'ปี
+                cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+                ''''''Month_()
+                cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+                'Period_()
+                cExecute.sqlParameter_Value("@p4", "I", Val("" & ccmPeriod.Text & ""))
+                'Absent()
+                cExecute.sqlParameter_Value("@p5", "I", AbI)
+                ' Not_inOUT()
+                cExecute.sqlParameter_Value("@p6", "I", 0)
+                ' Late_()
+                cExecute.sqlParameter_Value("@p7", "I", 0)
+                ' Early()
+                cExecute.sqlParameter_Value("@p8", "I", 0)
+                '' L1()
+                cExecute.sqlParameter_Value("@p9", "I", AbS)
+                ' L2()
+                cExecute.sqlParameter_Value("@p10", "I", AbTL)
+                ' L3()
+                cExecute.sqlParameter_Value("@p11", "I", Late)
+                ' L4()
+                cExecute.sqlParameter_Value("@p12", "I", 0)
+                ' L5()
+                cExecute.sqlParameter_Value("@p13", "I", 0)
+                ''L6()
+                cExecute.sqlParameter_Value("@p14", "I", 0)
+                'Total_Cout()
+                cExecute.sqlParameter_Value("@p15", "I", AbI + AbS + AbTL + Late)
+                'DisCount_total()
 
-            cExecute.sqlParameter_Value("@p16", "I", 0)
-            'De_Money()
-            ck = Si / Val(txtDayInPeriod.Text)
-            ' Per-day rate is the allowance divided by the days typed for the period. Days counted
-            ' in AbI, AbS and Late cost a full day each, while AbTL days cost a quarter day.
-            ' Example: allowance 3000 over 15 days gives 200 a day. With AbI=1, AbS=0, Late=2 and
-            ' AbTL=2 the deduction is 3*200 + 2*200*0.25 = 700.
-            ck_ = (AbI + AbS + Late) * ck
-            ck_ += (AbTL * ck * 0.25)
-            ' Rounds the deduction to two decimals through the string format, then converts it
-            ' back to Double.
-            ck_ = ck_.ToString("0.00")
-            cExecute.sqlParameter_Value("@p17", "F", ck_)
-            'Money_()
-            cExecute.sqlParameter_Value("@p18", "F", Si)
-            ' Avg_()
-            cExecute.sqlParameter_Value("@p19", "F", 0)
-            ' Top_()
-            cExecute.sqlParameter_Value("@p20", "I", 0)
-
-
-            ' Net amount is the allowance minus the rounded deduction, e.g. 3000 - 700 = 2300.
-            cExecute.sqlParameter_Value("@p21", "F", Si - ck_)
-            'Cout_TotalSP()
-            cExecute.sqlParameter_Value("@p22", "I", 0)
-
-            cExecute.ExecuteNonQuery()
+                cExecute.sqlParameter_Value("@p16", "I", 0)
+                'De_Money()
+                ck = Si / Val(txtDayInPeriod.Text)
+                ' Per-day rate is the allowance divided by the days typed for the period. Days counted
+                ' in AbI, AbS and Late cost a full day each, while AbTL days cost a quarter day.
+                ' Example: allowance 3000 over 15 days gives 200 a day. With AbI=1, AbS=0, Late=2 and
+                ' AbTL=2 the deduction is 3*200 + 2*200*0.25 = 700.
+                ck_ = (AbI + AbS + Late) * ck
+                ck_ += (AbTL * ck * 0.25)
+                ' Rounds the deduction to two decimals through the string format, then converts it
+                ' back to Double.
+                ck_ = ck_.ToString("0.00")
+                cExecute.sqlParameter_Value("@p17", "F", ck_)
+                'Money_()
+                cExecute.sqlParameter_Value("@p18", "F", Si)
+                ' Avg_()
+                cExecute.sqlParameter_Value("@p19", "F", 0)
+                ' Top_()
+                cExecute.sqlParameter_Value("@p20", "I", 0)
 
 
-        Next
-        cExecute.Commit()
+                ' Net amount is the allowance minus the rounded deduction, e.g. 3000 - 700 = 2300.
+                cExecute.sqlParameter_Value("@p21", "F", Si - ck_)
+                'Cout_TotalSP()
+                cExecute.sqlParameter_Value("@p22", "I", 0)
+
+                cExecute.ExecuteNonQuery()
+
+
+            Next
+            cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
             Throw
