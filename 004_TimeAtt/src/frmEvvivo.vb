@@ -339,163 +339,163 @@ Public Class frmEvvivo
         ModulClass.cExecute.cmdConnection()
         ModulClass.cExecute.Transaction()
         Try
-        For Each R In ds_Table.Tables("Person").Rows
-            ICNave(1) += 1
-            If Me.XtraProgressBar1.BarValue < Me.XtraProgressBar1.BarMax Then
-                ' The bar shows the percentage of persons processed, e.g. 30 of 120 shows 25.
-                Me.XtraProgressBar1.BarValue = Int((ICNave(1) / ICNave(0)) * 100)
-                Me.XtraProgressBar1.TextBegin = R("NName") & "... "
-                Me.XtraProgressBar1.BarPerformStep(False)
-            End If
-            ' DoEvents keeps the form painting during the loop. The form is disabled meanwhile,
-            ' so no other click runs while the transaction is open.
-            Application.DoEvents()
-            Salery_ = Val(R("Money_Service") & "")
-            ' Money_Service is held as an Integer, so any fraction is rounded away. Persons at 0
-            ' or below are skipped and get no row.
-            If Salery_ <= 0 Then GoTo Next_
-            If R("TypeProcessSalary") = "M" Then
-                WorkDay = LoginTime.HP_M
-            Else
-                WorkDay = LoginTime.HP_D
-            End If
-            Total_Salary = 0
-            TimeDECEXC = 0
-            TimeLeaveD = 0
-            TimeLeaveI = 0
-            Cnt_DayWork = 0
-            DayAbsen = 0
-            stralert = ""
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
-            End Try
-            ' Each sum counts only rows with a positive value between WP(1) and WP(2), both ends
-            ' included.
-            ckAbs = " and (C_DayAbs_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "') "  '//สาย
-            ModulClass.sqlStr = "SELECT  sum(C_DayAbs_D) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
-            da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
-            ' When nothing matches, one row with a NULL sum still comes back. Val turns it into 0,
-            ' so the total stays 0.
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-                If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
-                    DayAbsen = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
+            For Each R In ds_Table.Tables("Person").Rows
+                ICNave(1) += 1
+                If Me.XtraProgressBar1.BarValue < Me.XtraProgressBar1.BarMax Then
+                    ' The bar shows the percentage of persons processed, e.g. 30 of 120 shows 25.
+                    Me.XtraProgressBar1.BarValue = Int((ICNave(1) / ICNave(0)) * 100)
+                    Me.XtraProgressBar1.TextBegin = R("NName") & "... "
+                    Me.XtraProgressBar1.BarPerformStep(False)
                 End If
-            End If
-
-
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
-            End Try
-            ckAbs = " and (TleaveD > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "')   "  '//สาย
-            ModulClass.sqlStr = "SELECT  sum(TleaveD) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
-            da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-                If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
-                    TimeLeaveD = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
+                ' DoEvents keeps the form painting during the loop. The form is disabled meanwhile,
+                ' so no other click runs while the transaction is open.
+                Application.DoEvents()
+                Salery_ = Val(R("Money_Service") & "")
+                ' Money_Service is held as an Integer, so any fraction is rounded away. Persons at 0
+                ' or below are skipped and get no row.
+                If Salery_ <= 0 Then GoTo Next_
+                If R("TypeProcessSalary") = "M" Then
+                    WorkDay = LoginTime.HP_M
+                Else
+                    WorkDay = LoginTime.HP_D
                 End If
-            End If
-
-            Try
-                ds_Table.Tables("ckLeave").Clear()
-            Catch ex As Exception
-            End Try
-            ckAbs = " and (TleaveI > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "')   "  '//สาย
-            ModulClass.sqlStr = "SELECT  sum(TleaveI) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
-            da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
-            If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-                If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
-                    TimeLeaveI = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
-                End If
-            End If
-            DayWork = 0
-            Try
-                ds_Table.Tables("CountDay").Clear()
-            Catch ex As Exception
-            End Try
-            ckOT = " and (C_DayInc_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "') "  '//OT
-            ModulClass.sqlStr = "SELECT  sum(C_DayInc_D) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckOT
-            da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "CountDay", False)  '//ข้อมูลพนักงาน
-            If ds_Table.Tables("CountDay").Rows.Count > 0 Then
-                DayWork = Val(ds_Table.Tables("CountDay").Rows(0)("C1") & "")
-            End If
-            Try
-                ' Days before hiring are deducted, not the start day itself. Example: ccb1 on the
-                ' 1st and StartDate on the 10th give 9. A StartDate that cannot be compared is
-                ' ignored by the catch.
-                If R("StartDate") > ccb1.Value And R("StartDate") <= ccb2.Value Then
-                    Cnt_DayWork = DateDiff(DateInterval.Day, ccb1.Value.Date, R("StartDate"))
-                End If
-            Catch ex As Exception
-            End Try
-            Try
-                ds_Table.Tables("Resign").Clear()
-                Reset()
-            Catch ex As Exception
-            End Try
-            '//ลาออก
-            ModulClass.sqlStr = " Select  Resigndate  FROM  PNT_Resign  Where  ResignStatus=0 and  PersonID=" & R("PersonID") & " and  (Resigndate   between '" & ConvertDate(ccb1.Value.Date) & "' and '" & ConvertDate(ccb2.Value.Date) & "')"
-            da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "Resign", False)  '//ลาออก
-            If ds_Table.Tables("Resign").Rows.Count > 0 Then
-                ' Days from resignation to ccb2 are added, with both ends included. Example:
-                ' resigning on the 25th with ccb2 on the 30th adds 6. Only the first matching row
-                ' counts. A person who is hired and resigns in the same range gets both counts
-                ' summed.
-                Cnt_DayWork = Cnt_DayWork + DateDiff(DateInterval.Day, ds_Table.Tables("Resign").Rows(0)("Resigndate"), ccb2.Value) + 1
-            End If
-
-
-            ' The ? placeholders are positional, so the binding order must follow the column list
-            ' of the INSERT.
-            ModulClass.cExecute.sqlParameter_Value("@p1", "NM", R("Personid"))
-            ModulClass.cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
-            ModulClass.cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
-            ModulClass.cExecute.sqlParameter_Value("@p4", "I", Val(ccmPeriod.Text & ""))
-            ModulClass.cExecute.sqlParameter_Value("@p5", "F", Salery_)
-            ' This branch runs when TimeLeaveD is non-zero or either count is positive. Otherwise
-            ' the deduction stays 0 and the full allowance is payable.
-            If (TimeLeaveD Or Cnt_DayWork > 0 Or DayAbsen > 0) Then
-                ' Total_Salary is the deduction and is stored as De_Money. A month is always taken
-                ' as 30 days, and minute totals become days by dividing by WorkDay. Example:
-                ' Salery_ 3000, Cnt_DayWork 5, TimeLeaveD 480, DayAbsen 0 and WorkDay 480 give 100
-                ' x (5 + 1) = 600.
-                Total_Salary = (Salery_ / 30) * (Cnt_DayWork + ((TimeLeaveD + DayAbsen) / WorkDay))
-            End If
-            ModulClass.cExecute.sqlParameter_Value("@p6", "F", Format(Total_Salary, CkDigi))
-            ' The payable amount is stored as Total_. It is the allowance less the deduction,
-            ' never below 0, so the example above gives 3000 - 600 = 2400.
-            TimeDECEXC = Salery_ - Total_Salary
-            If TimeDECEXC <= 0 Then TimeDECEXC = 0
-            ' If there is no C_DayInc_D in the date range, nothing is payable, whatever the
-            ' deduction.
-            If DayWork = 0 Then
+                Total_Salary = 0
                 TimeDECEXC = 0
-            End If
-            ModulClass.cExecute.sqlParameter_Value("@p7", "F", Format(TimeDECEXC, CkDigi))
+                TimeLeaveD = 0
+                TimeLeaveI = 0
+                Cnt_DayWork = 0
+                DayAbsen = 0
+                stralert = ""
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
+                End Try
+                ' Each sum counts only rows with a positive value between WP(1) and WP(2), both ends
+                ' included.
+                ckAbs = " and (C_DayAbs_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "') "  '//สาย
+                ModulClass.sqlStr = "SELECT  sum(C_DayAbs_D) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
+                da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
+                ' When nothing matches, one row with a NULL sum still comes back. Val turns it into 0,
+                ' so the total stays 0.
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                    If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
+                        DayAbsen = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
+                    End If
+                End If
 
-            stralert = ""
-            ' Minute totals are shown as days-hours:minutes, with WorkDay as minutes per day.
-            ' Example: 600 with WorkDay 480 gives "1-2:0". The integer division throws if WorkDay
-            ' is 0, so WorkDay must be non-zero.
-            stralert = (TimeLeaveI \ WorkDay) & "-" & ((TimeLeaveI Mod WorkDay) \ 60) & ":" & ((TimeLeaveI Mod WorkDay) Mod 60)
-            ModulClass.cExecute.sqlParameter_Value("@p8", "NV", stralert)
-            stralert = (TimeLeaveD \ WorkDay) & "-" & ((TimeLeaveD Mod WorkDay) \ 60) & ":" & ((TimeLeaveD Mod WorkDay) Mod 60)
-            ModulClass.cExecute.sqlParameter_Value("@p9", "NV", stralert)
-            stralert = ""
-            If (TimeLeaveD Or Cnt_DayWork > 0 Or DayAbsen > 0) Then
-                stralert = Salery_ & "/30 X " & Cnt_DayWork & "+" & TimeLeaveD / WorkDay & "+" & DayAbsen / WorkDay & "=" & Format(Total_Salary, CkDigi)
-            End If
-            If DayWork = 0 Then stralert = "ไม่มีการทำงานในรอบวันที่คำนวน"
-            ModulClass.cExecute.sqlParameter_Value("@p10", "NV", stralert & "")
-            ModulClass.cExecute.sqlParameter_Value("@p11", "NV", Cnt_DayWork & "")
-            stralert = ""
-            stralert = (DayAbsen \ WorkDay) & "-" & ((DayAbsen Mod WorkDay) \ 60) & ":" & ((DayAbsen Mod WorkDay) Mod 60)
-            ModulClass.cExecute.sqlParameter_Value("@p12", "NV", stralert & "")
-            ModulClass.cExecute.ExecuteNonQuery()
+
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
+                End Try
+                ckAbs = " and (TleaveD > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "')   "  '//สาย
+                ModulClass.sqlStr = "SELECT  sum(TleaveD) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
+                da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                    If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
+                        TimeLeaveD = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
+                    End If
+                End If
+
+                Try
+                    ds_Table.Tables("ckLeave").Clear()
+                Catch ex As Exception
+                End Try
+                ckAbs = " and (TleaveI > 0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "')   "  '//สาย
+                ModulClass.sqlStr = "SELECT  sum(TleaveI) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckAbs
+                da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)  '//ข้อมูลพนักงาน
+                If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
+                    If Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "") > 0 Then
+                        TimeLeaveI = Val(ds_Table.Tables("ckLeave").Rows(0)("C1") & "")
+                    End If
+                End If
+                DayWork = 0
+                Try
+                    ds_Table.Tables("CountDay").Clear()
+                Catch ex As Exception
+                End Try
+                ckOT = " and (C_DayInc_D>0 ) and  (TAM_TimeDay.WorkDay between '" & ConvertDate(WP(1)) & "' and '" & ConvertDate(WP(2)) & "') "  '//OT
+                ModulClass.sqlStr = "SELECT  sum(C_DayInc_D) as C1 From TAM_TimeDay Where Personid=" & R("personID") & ckOT
+                da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "CountDay", False)  '//ข้อมูลพนักงาน
+                If ds_Table.Tables("CountDay").Rows.Count > 0 Then
+                    DayWork = Val(ds_Table.Tables("CountDay").Rows(0)("C1") & "")
+                End If
+                Try
+                    ' Days before hiring are deducted, not the start day itself. Example: ccb1 on the
+                    ' 1st and StartDate on the 10th give 9. A StartDate that cannot be compared is
+                    ' ignored by the catch.
+                    If R("StartDate") > ccb1.Value And R("StartDate") <= ccb2.Value Then
+                        Cnt_DayWork = DateDiff(DateInterval.Day, ccb1.Value.Date, R("StartDate"))
+                    End If
+                Catch ex As Exception
+                End Try
+                Try
+                    ds_Table.Tables("Resign").Clear()
+                    Reset()
+                Catch ex As Exception
+                End Try
+                '//ลาออก
+                ModulClass.sqlStr = " Select  Resigndate  FROM  PNT_Resign  Where  ResignStatus=0 and  PersonID=" & R("PersonID") & " and  (Resigndate   between '" & ConvertDate(ccb1.Value.Date) & "' and '" & ConvertDate(ccb2.Value.Date) & "')"
+                da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "Resign", False)  '//ลาออก
+                If ds_Table.Tables("Resign").Rows.Count > 0 Then
+                    ' Days from resignation to ccb2 are added, with both ends included. Example:
+                    ' resigning on the 25th with ccb2 on the 30th adds 6. Only the first matching row
+                    ' counts. A person who is hired and resigns in the same range gets both counts
+                    ' summed.
+                    Cnt_DayWork = Cnt_DayWork + DateDiff(DateInterval.Day, ds_Table.Tables("Resign").Rows(0)("Resigndate"), ccb2.Value) + 1
+                End If
+
+
+                ' The ? placeholders are positional, so the binding order must follow the column list
+                ' of the INSERT.
+                ModulClass.cExecute.sqlParameter_Value("@p1", "NM", R("Personid"))
+                ModulClass.cExecute.sqlParameter_Value("@p2", "I", ccmYear.Value.Year)
+                ModulClass.cExecute.sqlParameter_Value("@p3", "I", mccMonth.Value)
+                ModulClass.cExecute.sqlParameter_Value("@p4", "I", Val(ccmPeriod.Text & ""))
+                ModulClass.cExecute.sqlParameter_Value("@p5", "F", Salery_)
+                ' This branch runs when TimeLeaveD is non-zero or either count is positive. Otherwise
+                ' the deduction stays 0 and the full allowance is payable.
+                If (TimeLeaveD Or Cnt_DayWork > 0 Or DayAbsen > 0) Then
+                    ' Total_Salary is the deduction and is stored as De_Money. A month is always taken
+                    ' as 30 days, and minute totals become days by dividing by WorkDay. Example:
+                    ' Salery_ 3000, Cnt_DayWork 5, TimeLeaveD 480, DayAbsen 0 and WorkDay 480 give 100
+                    ' x (5 + 1) = 600.
+                    Total_Salary = (Salery_ / 30) * (Cnt_DayWork + ((TimeLeaveD + DayAbsen) / WorkDay))
+                End If
+                ModulClass.cExecute.sqlParameter_Value("@p6", "F", Format(Total_Salary, CkDigi))
+                ' The payable amount is stored as Total_. It is the allowance less the deduction,
+                ' never below 0, so the example above gives 3000 - 600 = 2400.
+                TimeDECEXC = Salery_ - Total_Salary
+                If TimeDECEXC <= 0 Then TimeDECEXC = 0
+                ' If there is no C_DayInc_D in the date range, nothing is payable, whatever the
+                ' deduction.
+                If DayWork = 0 Then
+                    TimeDECEXC = 0
+                End If
+                ModulClass.cExecute.sqlParameter_Value("@p7", "F", Format(TimeDECEXC, CkDigi))
+
+                stralert = ""
+                ' Minute totals are shown as days-hours:minutes, with WorkDay as minutes per day.
+                ' Example: 600 with WorkDay 480 gives "1-2:0". The integer division throws if WorkDay
+                ' is 0, so WorkDay must be non-zero.
+                stralert = (TimeLeaveI \ WorkDay) & "-" & ((TimeLeaveI Mod WorkDay) \ 60) & ":" & ((TimeLeaveI Mod WorkDay) Mod 60)
+                ModulClass.cExecute.sqlParameter_Value("@p8", "NV", stralert)
+                stralert = (TimeLeaveD \ WorkDay) & "-" & ((TimeLeaveD Mod WorkDay) \ 60) & ":" & ((TimeLeaveD Mod WorkDay) Mod 60)
+                ModulClass.cExecute.sqlParameter_Value("@p9", "NV", stralert)
+                stralert = ""
+                If (TimeLeaveD Or Cnt_DayWork > 0 Or DayAbsen > 0) Then
+                    stralert = Salery_ & "/30 X " & Cnt_DayWork & "+" & TimeLeaveD / WorkDay & "+" & DayAbsen / WorkDay & "=" & Format(Total_Salary, CkDigi)
+                End If
+                If DayWork = 0 Then stralert = "ไม่มีการทำงานในรอบวันที่คำนวน"
+                ModulClass.cExecute.sqlParameter_Value("@p10", "NV", stralert & "")
+                ModulClass.cExecute.sqlParameter_Value("@p11", "NV", Cnt_DayWork & "")
+                stralert = ""
+                stralert = (DayAbsen \ WorkDay) & "-" & ((DayAbsen Mod WorkDay) \ 60) & ":" & ((DayAbsen Mod WorkDay) Mod 60)
+                ModulClass.cExecute.sqlParameter_Value("@p12", "NV", stralert & "")
+                ModulClass.cExecute.ExecuteNonQuery()
 Next_:
-        Next
-        ModulClass.cExecute.Commit()
+            Next
+            ModulClass.cExecute.Commit()
         Catch ex As Exception
             ModulClass.cExecute.Rollback()
             Throw
