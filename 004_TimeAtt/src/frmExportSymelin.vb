@@ -736,167 +736,167 @@ Public Class frmExportSymelin
         sw = New StreamWriter(fs, Encoding.Default)
         Try
 
-        mTime(0) = 0 : mTime(1) = 0 : mTime(2) = 0
+            mTime(0) = 0 : mTime(1) = 0 : mTime(2) = 0
 
-        XtraProgressBar1.BarValue = 0
+            XtraProgressBar1.BarValue = 0
 
-        Dim lines As String() = IO.File.ReadAllLines(FileN)
-        Dim contador As Integer = lines.Count()
+            Dim lines As String() = IO.File.ReadAllLines(FileN)
+            Dim contador As Integer = lines.Count()
 
-        mTime(0) = contador
-        XtraProgressBar1.TextBegin = "Read Text File "
-        xgp1.Visible = True : xgp2.Visible = True
+            mTime(0) = contador
+            XtraProgressBar1.TextBegin = "Read Text File "
+            xgp1.Visible = True : xgp2.Visible = True
 
-        For Each fileName As String In lines
-            ' The split is a plain split on commas with no quote handling, so no field may hold a
-            ' comma. An empty line gives one empty field, and that is logged as an unknown person
-            ' code.
-            arr = Split(fileName, ",")
-            Try
-                ds_Table.Tables("ID").Clear()
-                Reset()
-            Catch ex As Exception
+            For Each fileName As String In lines
+                ' The split is a plain split on commas with no quote handling, so no field may hold a
+                ' comma. An empty line gives one empty field, and that is logged as an unknown person
+                ' code.
+                arr = Split(fileName, ",")
+                Try
+                    ds_Table.Tables("ID").Clear()
+                    Reset()
+                Catch ex As Exception
 
-            End Try
-            Dim Personid As Integer
-            Dim Start1 As DateTime
-            Dim End1 As DateTime
-            Dim Array As String()
+                End Try
+                Dim Personid As Integer
+                Dim Start1 As DateTime
+                Dim End1 As DateTime
+                Dim Array As String()
 
-            Try
-                ' Only active persons are matched: Resignstatus=1 and chkDeletePerson=1.
-                sqlStr = "SELECT PersoniD FROM PNT_Person Where PersonCode='" & Replace(arr(0).Trim(), "'", "''") & "' and  PNT_Person.Resignstatus=1 and PNT_Person.chkDeletePerson=1  "
-                da_Table.GetDataset(ds_Table, sqlStr, "ID", False)
-                If ds_Table.Tables("ID").Rows.Count > 0 Then
-                    Personid = ds_Table.Tables("ID").Rows(0).Item("PersoniD")
-                Else
-                    sw.WriteLine(fileName & "+++++++++++  ไม่พบรหัสพนักงาน ")
-                    ' Skips the rest of the line but still counts it for progress.
-                    GoTo Next_file
-                End If
-            Catch ex As Exception
-                sw.WriteLine(fileName & "+++++++++++  Error + +++  " & ex.Message & " +++  " & sqlStr)
-                GoTo Next_file
-            End Try
-
-
-            Try
-                ds_Table.Tables("ckleave").Clear()
-                Reset()
-            Catch ex As Exception
-
-            End Try
-            Dim Id_Leave As Integer
-            Try
-                'ชนิดการลา
-
-                Id_Leave = CkIDLeave(arr(2))
-                ' Id_Leave 0 means the code was not found in TAM_Leave.
-                If Id_Leave = 0 Then
-                    sw.WriteLine(fileName & "+++++++++++  ชนิดการลาไม่ถูกต้อง ++++  ")
-                    GoTo Next_file
-
-                End If
-                ' Field layout by position: 0 person code, 1 document no, 2 leave code, 3 save
-                ' date, 4 memo, 5 leave type, 6 start date, 7 end date, 8 day total, 9 start time,
-                ' 10 end time, 11 time total, 12 money type, 13 the 0/1 action flag. A line with
-                ' fewer fields throws, and the catch below logs the message.
-                arr2(2) = arr(5)
-                Array = Split(arr(6), "-")
-                ' Dates must be year-month-day joined by "-", so "2-5-1" would be read as year 2,
-                ' month 5, day 1.
-                Start1 = New DateTime(Array(0), Array(1), Array(2))
-
-                Array = Split(arr(7), "-")
-                End1 = New DateTime(Array(0), Array(1), Array(2))
-                arr2(0) = arr(8)
-                arr1(1) = arr(9)
-                arr1(2) = arr(10)
-                arr2(1) = arr(11)
-                Array = Split(arr(3), "-")
-                ' The duplicate check matches person, leave type, start and end date, and start
-                ' and end time. With no match, flag "0" inserts and flag "1" does nothing and
-                ' writes no log line. With a match, "0" is logged as already present and "1"
-                ' cancels every matching row.
-                sqlStr = "SELECT * FROM  TAP_LeaveForm Where  PersonID= " & Personid & "  and ID_Leave=" & Id_Leave & "  and Leave_DateS='" & ConvertDate(Start1) & "' and  Leave_DateE='" & ConvertDate(End1) & "'" & "and  Leave_TimeS='" & Replace(arr1(1), "'", "''") & "' and  Leave_TimeE ='" & Replace(arr1(2), "'", "''") & "'"
-                da_Table.GetDataset(ds_Table, sqlStr, "ckleave", False)
-                If ds_Table.Tables("ckleave").Rows.Count <= 0 Then
-                    'เลือก
-                    If Trim(arr(13) & "") = "0" Then
-                        cExecute = New connExecute("")
-                        cExecute.BeginTransaction()
-                        ' Val turns arr(12) into a number before it goes into the text, and a
-                        ' non-numeric field gives 0.
-                        cmdsqlStr = " INSERT INTO TAP_LeaveForm(PersonID, ID_Leave, Leave_type, Leave_DateS, Leave_DateE, Leave_DateTotal, Leave_TimeS, Leave_TimeE, Leave_TimeTotal, Type_Money,StatusDel, Document_No, Data_Save, Leave_Memo, Approve, Shift_Order, Doc_Sick ,Createby) " &
-                                    "VALUES(?,?,?,?,?,?,?,?,?," & Val(arr(12)) & ",0,?,?,?,?,?,?,?)"
-                        cExecute.sqlStr = cmdsqlStr
-                        cExecute.cmdConnection()
-                        cExecute.sqlParameter_Value("@p1", "NM", Personid)
-                        cExecute.sqlParameter_Value("@p2", "NM", Id_Leave)
-                        cExecute.sqlParameter_Value("@p3", "I", Val(arr2(2)))
-                        cExecute.sqlParameter_Value("@p4", "D", Start1)
-                        cExecute.sqlParameter_Value("@p5", "D", End1)
-                        cExecute.sqlParameter_Value("@p6", "I", Val(arr2(0)))
-                        cExecute.sqlParameter_Value("@p7", "NV", arr1(1))
-                        cExecute.sqlParameter_Value("@p8", "NV", arr1(2))
-                        cExecute.sqlParameter_Value("@p9", "NV", arr2(1))
-                        cExecute.sqlParameter_Value("@p10", "NV", arr(1))
-                        cExecute.sqlParameter_Value("@p11", "D", New Date(Array(0), Array(1), Array(2)))
-                        cExecute.sqlParameter_Value("@p12", "NV", arr(4))
-                        cExecute.sqlParameter_Value("@p13", "NV", "A")
-                        cExecute.sqlParameter_Value("@p14", "B", 1)
-                        cExecute.sqlParameter_Value("@p15", "B", 0)
-
-                        cExecute.sqlParameter_Value("@p16", "NV", "Import-" & LoginTime.L_User & "-" & idName)
-                        cExecute.Transaction()
-                        cExecute.ExecuteNonQuery()
-                        cExecute.Commit()
+                Try
+                    ' Only active persons are matched: Resignstatus=1 and chkDeletePerson=1.
+                    sqlStr = "SELECT PersoniD FROM PNT_Person Where PersonCode='" & Replace(arr(0).Trim(), "'", "''") & "' and  PNT_Person.Resignstatus=1 and PNT_Person.chkDeletePerson=1  "
+                    da_Table.GetDataset(ds_Table, sqlStr, "ID", False)
+                    If ds_Table.Tables("ID").Rows.Count > 0 Then
+                        Personid = ds_Table.Tables("ID").Rows(0).Item("PersoniD")
+                    Else
+                        sw.WriteLine(fileName & "+++++++++++  ไม่พบรหัสพนักงาน ")
+                        ' Skips the rest of the line but still counts it for progress.
+                        GoTo Next_file
                     End If
-                Else
-                    '3 Update 
-                    Select Case Trim(arr(13) & "")
-                        Case "0"
-                            sw.WriteLine(fileName & "+++++++++++  มีข้อมูลอยู่แล้ว ++++  ")
-                        Case "1"
-                            'Cancel
-                            sw.WriteLine(fileName & "+++++++++++ ยกเลิกการลา  ++++  ")
+                Catch ex As Exception
+                    sw.WriteLine(fileName & "+++++++++++  Error + +++  " & ex.Message & " +++  " & sqlStr)
+                    GoTo Next_file
+                End Try
+
+
+                Try
+                    ds_Table.Tables("ckleave").Clear()
+                    Reset()
+                Catch ex As Exception
+
+                End Try
+                Dim Id_Leave As Integer
+                Try
+                    'ชนิดการลา
+
+                    Id_Leave = CkIDLeave(arr(2))
+                    ' Id_Leave 0 means the code was not found in TAM_Leave.
+                    If Id_Leave = 0 Then
+                        sw.WriteLine(fileName & "+++++++++++  ชนิดการลาไม่ถูกต้อง ++++  ")
+                        GoTo Next_file
+
+                    End If
+                    ' Field layout by position: 0 person code, 1 document no, 2 leave code, 3 save
+                    ' date, 4 memo, 5 leave type, 6 start date, 7 end date, 8 day total, 9 start time,
+                    ' 10 end time, 11 time total, 12 money type, 13 the 0/1 action flag. A line with
+                    ' fewer fields throws, and the catch below logs the message.
+                    arr2(2) = arr(5)
+                    Array = Split(arr(6), "-")
+                    ' Dates must be year-month-day joined by "-", so "2-5-1" would be read as year 2,
+                    ' month 5, day 1.
+                    Start1 = New DateTime(Array(0), Array(1), Array(2))
+
+                    Array = Split(arr(7), "-")
+                    End1 = New DateTime(Array(0), Array(1), Array(2))
+                    arr2(0) = arr(8)
+                    arr1(1) = arr(9)
+                    arr1(2) = arr(10)
+                    arr2(1) = arr(11)
+                    Array = Split(arr(3), "-")
+                    ' The duplicate check matches person, leave type, start and end date, and start
+                    ' and end time. With no match, flag "0" inserts and flag "1" does nothing and
+                    ' writes no log line. With a match, "0" is logged as already present and "1"
+                    ' cancels every matching row.
+                    sqlStr = "SELECT * FROM  TAP_LeaveForm Where  PersonID= " & Personid & "  and ID_Leave=" & Id_Leave & "  and Leave_DateS='" & ConvertDate(Start1) & "' and  Leave_DateE='" & ConvertDate(End1) & "'" & "and  Leave_TimeS='" & Replace(arr1(1), "'", "''") & "' and  Leave_TimeE ='" & Replace(arr1(2), "'", "''") & "'"
+                    da_Table.GetDataset(ds_Table, sqlStr, "ckleave", False)
+                    If ds_Table.Tables("ckleave").Rows.Count <= 0 Then
+                        'เลือก
+                        If Trim(arr(13) & "") = "0" Then
                             cExecute = New connExecute("")
                             cExecute.BeginTransaction()
-                            ' Cancelling keeps the row. It sets StatusDel=1 and appends a cancel
-                            ' marker with this run's idName to Createby.
-                            cmdsqlStr = "Update  TAP_LeaveForm set StatusDel=1 ,Createby= Createby + ',ยกเลิก-" & idName & "'  Where  PersonID= " & Personid & "  and ID_Leave=" & Id_Leave & "  and Leave_DateS='" & ConvertDate(Start1) & "' and  Leave_DateE='" & ConvertDate(End1) & "'" & "and  Leave_TimeS=? and  Leave_TimeE =?"
+                            ' Val turns arr(12) into a number before it goes into the text, and a
+                            ' non-numeric field gives 0.
+                            cmdsqlStr = " INSERT INTO TAP_LeaveForm(PersonID, ID_Leave, Leave_type, Leave_DateS, Leave_DateE, Leave_DateTotal, Leave_TimeS, Leave_TimeE, Leave_TimeTotal, Type_Money,StatusDel, Document_No, Data_Save, Leave_Memo, Approve, Shift_Order, Doc_Sick ,Createby) " &
+                                        "VALUES(?,?,?,?,?,?,?,?,?," & Val(arr(12)) & ",0,?,?,?,?,?,?,?)"
                             cExecute.sqlStr = cmdsqlStr
                             cExecute.cmdConnection()
-                            cExecute.sqlParameter_Value("@p1", "NV", arr1(1))
-                            cExecute.sqlParameter_Value("@p2", "NV", arr1(2))
+                            cExecute.sqlParameter_Value("@p1", "NM", Personid)
+                            cExecute.sqlParameter_Value("@p2", "NM", Id_Leave)
+                            cExecute.sqlParameter_Value("@p3", "I", Val(arr2(2)))
+                            cExecute.sqlParameter_Value("@p4", "D", Start1)
+                            cExecute.sqlParameter_Value("@p5", "D", End1)
+                            cExecute.sqlParameter_Value("@p6", "I", Val(arr2(0)))
+                            cExecute.sqlParameter_Value("@p7", "NV", arr1(1))
+                            cExecute.sqlParameter_Value("@p8", "NV", arr1(2))
+                            cExecute.sqlParameter_Value("@p9", "NV", arr2(1))
+                            cExecute.sqlParameter_Value("@p10", "NV", arr(1))
+                            cExecute.sqlParameter_Value("@p11", "D", New Date(Array(0), Array(1), Array(2)))
+                            cExecute.sqlParameter_Value("@p12", "NV", arr(4))
+                            cExecute.sqlParameter_Value("@p13", "NV", "A")
+                            cExecute.sqlParameter_Value("@p14", "B", 1)
+                            cExecute.sqlParameter_Value("@p15", "B", 0)
+
+                            cExecute.sqlParameter_Value("@p16", "NV", "Import-" & LoginTime.L_User & "-" & idName)
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
                             cExecute.Commit()
-                        Case Else
+                        End If
+                    Else
+                        '3 Update 
+                        Select Case Trim(arr(13) & "")
+                            Case "0"
+                                sw.WriteLine(fileName & "+++++++++++  มีข้อมูลอยู่แล้ว ++++  ")
+                            Case "1"
+                                'Cancel
+                                sw.WriteLine(fileName & "+++++++++++ ยกเลิกการลา  ++++  ")
+                                cExecute = New connExecute("")
+                                cExecute.BeginTransaction()
+                                ' Cancelling keeps the row. It sets StatusDel=1 and appends a cancel
+                                ' marker with this run's idName to Createby.
+                                cmdsqlStr = "Update  TAP_LeaveForm set StatusDel=1 ,Createby= Createby + ',ยกเลิก-" & idName & "'  Where  PersonID= " & Personid & "  and ID_Leave=" & Id_Leave & "  and Leave_DateS='" & ConvertDate(Start1) & "' and  Leave_DateE='" & ConvertDate(End1) & "'" & "and  Leave_TimeS=? and  Leave_TimeE =?"
+                                cExecute.sqlStr = cmdsqlStr
+                                cExecute.cmdConnection()
+                                cExecute.sqlParameter_Value("@p1", "NV", arr1(1))
+                                cExecute.sqlParameter_Value("@p2", "NV", arr1(2))
+                                cExecute.Transaction()
+                                cExecute.ExecuteNonQuery()
+                                cExecute.Commit()
+                            Case Else
 
-                    End Select
-                End If
+                        End Select
+                    End If
 
-            Catch ex As Exception
-                sw.WriteLine(fileName & "-" & ex.Message)
+                Catch ex As Exception
+                    sw.WriteLine(fileName & "-" & ex.Message)
 
-            End Try
+                End Try
 Next_file:
-            Cal_Total = Cal_Total + 1
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' Progress moves only every 300 lines, so 300 of 1200 shows 25.
-                If Cal_Total Mod 300 = 0 Then
-                    XtraProgressBar1.BarValue = (Cal_Total / contador * 100)
+                Cal_Total = Cal_Total + 1
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    ' Progress moves only every 300 lines, so 300 of 1200 shows 25.
+                    If Cal_Total Mod 300 = 0 Then
+                        XtraProgressBar1.BarValue = (Cal_Total / contador * 100)
+                    End If
+                Else
+                    XtraProgressBar1.BarValue = 100
                 End If
-            Else
-                XtraProgressBar1.BarValue = 100
-            End If
-            Application.DoEvents()
+                Application.DoEvents()
 
-        Next
+            Next
         Finally
-        sw.Close()
-        fs.Close()
+            sw.Close()
+            fs.Close()
         End Try
         XtraProgressBar1.BarValue = 100
         xgp1.Visible = False : xgp2.Visible = False
