@@ -42,71 +42,71 @@ Public Class frmExportTxtTopayrollVB6
         ' The file uses the machine's ANSI code page, not UTF-8.
         Mystreamwriter = New StreamWriter(IOFileObject, System.Text.Encoding.Default)
         Try
-        sqlStr = " SELECT  TAP_TimeSheet.*, PNM_Initial.InitialT, PNT_Person.PersonCode, PNT_Person.FnameT, PNT_Person.LnameT, COM_Company.Company_Code, PNT_Person.TypeProcessSalary FROM   PNT_Person INNER JOIN   PNM_Initial ON PNT_Person.InitialID = PNM_Initial.InitialID INNER JOIN    COM_Company ON PNT_Person.CompanyID = COM_Company.ID_Company   INNER Join TAP_TimeSheet ON  PNT_Person.PersonID =  TAP_TimeSheet.PersonID  Where       TAP_TimeSheet.TSYear='" & ccmYear.Value.Year & "'  and   TAP_TimeSheet.TSMonth='" & mccMonth.Value & "'  and  TAP_TimeSheet.TSPeriod='" & Val(ccmPeriod.Text) & "' and   COM_Company.ID_Company= " & LoginTime.ID_Company
-        da_Table.GetDataset(ds_Table, sqlStr, "PNT_Person", False)
-        For Each myr1 In ds_Table.Tables("PNT_Person").Rows
-            L2 = ""
-            L2 = myr1("PersonCode")
-            ' Appending "" turns a DBNull into text first, so Val gives 0 instead of failing.
-            L2 = L2 & "," & Val(myr1("TSMonth") & "")
-            L2 = L2 & "," & Val(myr1("TSPeriod") & "")
-            L2 = L2 & "," & Val(myr1("WorkD") & "")
-            L2 = L2 & "," & Val(myr1("WorkH") & "")
-            L2 = L2 & "," & Val(myr1("WorkM") & "")
+            sqlStr = " SELECT  TAP_TimeSheet.*, PNM_Initial.InitialT, PNT_Person.PersonCode, PNT_Person.FnameT, PNT_Person.LnameT, COM_Company.Company_Code, PNT_Person.TypeProcessSalary FROM   PNT_Person INNER JOIN   PNM_Initial ON PNT_Person.InitialID = PNM_Initial.InitialID INNER JOIN    COM_Company ON PNT_Person.CompanyID = COM_Company.ID_Company   INNER Join TAP_TimeSheet ON  PNT_Person.PersonID =  TAP_TimeSheet.PersonID  Where       TAP_TimeSheet.TSYear='" & ccmYear.Value.Year & "'  and   TAP_TimeSheet.TSMonth='" & mccMonth.Value & "'  and  TAP_TimeSheet.TSPeriod='" & Val(ccmPeriod.Text) & "' and   COM_Company.ID_Company= " & LoginTime.ID_Company
+            da_Table.GetDataset(ds_Table, sqlStr, "PNT_Person", False)
+            For Each myr1 In ds_Table.Tables("PNT_Person").Rows
+                L2 = ""
+                L2 = myr1("PersonCode")
+                ' Appending "" turns a DBNull into text first, so Val gives 0 instead of failing.
+                L2 = L2 & "," & Val(myr1("TSMonth") & "")
+                L2 = L2 & "," & Val(myr1("TSPeriod") & "")
+                L2 = L2 & "," & Val(myr1("WorkD") & "")
+                L2 = L2 & "," & Val(myr1("WorkH") & "")
+                L2 = L2 & "," & Val(myr1("WorkM") & "")
 
-            L2 = L2 & "," & Val(myr1("LateH") & "")
-            L2 = L2 & "," & Val(myr1("LateM") & "")
-            L2 = L2 & "," & Val(myr1("LateB") & "")
+                L2 = L2 & "," & Val(myr1("LateH") & "")
+                L2 = L2 & "," & Val(myr1("LateM") & "")
+                L2 = L2 & "," & Val(myr1("LateB") & "")
 
-            L2 = L2 & "," & Val(myr1("EarlyH") & "")
-            L2 = L2 & "," & Val(myr1("EarlyM") & "")
-            L2 = L2 & "," & Val(myr1("EarlyB") & "")
+                L2 = L2 & "," & Val(myr1("EarlyH") & "")
+                L2 = L2 & "," & Val(myr1("EarlyM") & "")
+                L2 = L2 & "," & Val(myr1("EarlyB") & "")
 
-            L2 = L2 & "," & Val(myr1("AbsentD") & "")
-            L2 = L2 & "," & Val(myr1("AbsentH") & "")
-            L2 = L2 & "," & Val(myr1("AbsentM") & "")
-            L2 = L2 & "," & Val(myr1("AbsentB") & "")
+                L2 = L2 & "," & Val(myr1("AbsentD") & "")
+                L2 = L2 & "," & Val(myr1("AbsentH") & "")
+                L2 = L2 & "," & Val(myr1("AbsentM") & "")
+                L2 = L2 & "," & Val(myr1("AbsentB") & "")
 
-            L2 = L2 & "," & Val(myr1("LeaveDD") & "")
-            L2 = L2 & "," & Val(myr1("LeaveDH") & "")
-            L2 = L2 & "," & Val(myr1("LeaveDM") & "")
+                L2 = L2 & "," & Val(myr1("LeaveDD") & "")
+                L2 = L2 & "," & Val(myr1("LeaveDH") & "")
+                L2 = L2 & "," & Val(myr1("LeaveDM") & "")
 
-            ' Plus binds tighter than the ampersand, so the three shift counts add up to one field
-            ' before being appended.
-            L2 = L2 & "," & Val(myr1("ShiftN") & "") + Val(myr1("ShiftOT") & "") + Val(myr1("ShiftOVOT") & "")
-            ' The food field also includes Special1, so payroll receives a single total rather
-            ' than its parts.
-            L2 = L2 & "," & Val(myr1("FoodN") & "") + Val(myr1("FoodOT") & "") + Val(myr1("FoodOVOT") & "") + Val(myr1("Special1") & "")
-            L2 = L2 & "," & Val(myr1("OT1N_H") & "")
-            L2 = L2 & "," & Val(myr1("OT1N_M") & "")
-            L2 = L2 & "," & Val(myr1("OT1N_B") & "")
+                ' Plus binds tighter than the ampersand, so the three shift counts add up to one field
+                ' before being appended.
+                L2 = L2 & "," & Val(myr1("ShiftN") & "") + Val(myr1("ShiftOT") & "") + Val(myr1("ShiftOVOT") & "")
+                ' The food field also includes Special1, so payroll receives a single total rather
+                ' than its parts.
+                L2 = L2 & "," & Val(myr1("FoodN") & "") + Val(myr1("FoodOT") & "") + Val(myr1("FoodOVOT") & "") + Val(myr1("Special1") & "")
+                L2 = L2 & "," & Val(myr1("OT1N_H") & "")
+                L2 = L2 & "," & Val(myr1("OT1N_M") & "")
+                L2 = L2 & "," & Val(myr1("OT1N_B") & "")
 
-            L2 = L2 & "," & Val(myr1("OT2N_H") & "")
-            L2 = L2 & "," & Val(myr1("OT2N_M") & "")
-            L2 = L2 & "," & Val(myr1("OT2N_B") & "")
+                L2 = L2 & "," & Val(myr1("OT2N_H") & "")
+                L2 = L2 & "," & Val(myr1("OT2N_M") & "")
+                L2 = L2 & "," & Val(myr1("OT2N_B") & "")
 
-            L2 = L2 & "," & Val(myr1("OT3N_H") & "")
-            L2 = L2 & "," & Val(myr1("OT3N_M") & "")
-            L2 = L2 & "," & Val(myr1("OT3N_B") & "")
+                L2 = L2 & "," & Val(myr1("OT3N_H") & "")
+                L2 = L2 & "," & Val(myr1("OT3N_M") & "")
+                L2 = L2 & "," & Val(myr1("OT3N_B") & "")
 
-            L2 = L2 & "," & Val(myr1("OT5N_H") & "")
-            L2 = L2 & "," & Val(myr1("OT5N_M") & "")
-            L2 = L2 & "," & Val(myr1("OT5N_B") & "")
+                L2 = L2 & "," & Val(myr1("OT5N_H") & "")
+                L2 = L2 & "," & Val(myr1("OT5N_M") & "")
+                L2 = L2 & "," & Val(myr1("OT5N_B") & "")
 
-            L2 = L2 & "," & Val(myr1("LeaveID") & "")
-            L2 = L2 & "," & Val(myr1("LeaveIH") & "")
-            L2 = L2 & "," & Val(myr1("LeaveIM") & "")
+                L2 = L2 & "," & Val(myr1("LeaveID") & "")
+                L2 = L2 & "," & Val(myr1("LeaveIH") & "")
+                L2 = L2 & "," & Val(myr1("LeaveIM") & "")
 
-            ' This runs one extra query per employee and returns 0 when there is no diligence row.
-            L2 = L2 & "," & CalDili(myr1("Personid"))
+                ' This runs one extra query per employee and returns 0 when there is no diligence row.
+                L2 = L2 & "," & CalDili(myr1("Personid"))
 
-            Mystreamwriter.WriteLine(L2)
-        Next
+                Mystreamwriter.WriteLine(L2)
+            Next
         Finally
-        ' The writer is closed first so that buffered lines reach the file before Notepad opens
-        ' it.
-        Mystreamwriter.Close()
-        IOFileObject.Close()
+            ' The writer is closed first so that buffered lines reach the file before Notepad opens
+            ' it.
+            Mystreamwriter.Close()
+            IOFileObject.Close()
         End Try
         System.Diagnostics.Process.Start("notepad.exe", Fname)
     End Sub
