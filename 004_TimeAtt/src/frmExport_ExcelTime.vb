@@ -615,41 +615,41 @@ Public Class frmExport_ExcelTime
 
 
         Try
-        com = New OleDbCommand("create table ImportData([NO] varchar(250),[Name] varchar(250),PersonCode varchar(250),[Position] varchar(250),[Section] varchar(250),Sdate varchar(250),Edate varchar(250),EVSdate varchar(250),EVEdate varchar(250),[Verbal_warning] varchar(250),[WarningLetter] varchar(250),[Suspend] varchar(250),[Casual_Leave] varchar(250),[Sick_Leave] varchar(250),[Other_Leave] varchar(250), [Absent] varchar(250),ABSDate varchar(250),Late1 varchar(250),Late2 varchar(250) ) ", connection)
-        com.ExecuteNonQuery()
-
-        com.CommandText = "INSERT INTO ImportData([NO] ,[Name] ,PersonCode ,[Position] ,[Section] ,Sdate ,Edate ,EVSdate ,EVEdate ,[Verbal_warning] ,[WarningLetter] ,[Suspend] ,[Casual_Leave] ,[Sick_Leave] ,[Other_Leave] , [Absent] ,ABSDate ,Late1 ,Late2 ) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-
-        Dim _FieldName As String
-        _FieldName = "[NO] ,[Name] ,PersonCode ,[Position] ,[Section] ,Sdate ,Edate ,EVSdate ,EVEdate ,[Verbal_warning] ,[WarningLetter] ,[Suspend] ,[Casual_Leave] ,[Sick_Leave] ,[Other_Leave] , [Absent] ,ABSDate ,Late1 ,Late2 "
-        ' OLE DB matches "?" placeholders by position, not by name. The parameters must be added
-        ' in the same order as the INSERT column list.
-        Dim fields() As String = _FieldName.Split(",")
-        For Each Str As String In fields
-            com.Parameters.Add(Str, OleDbType.VarChar)
-        Next
-        Dim i As Integer = 0
-
-        For Each dr As DataRow In DTShow.Rows
-
-            ' The running number starts at 1 and fills the NO column.
-            i += 1
-
-            Dim Namedata As String = ((i) & "," & dr.Item("data") & "")
-            Dim ckStr() As String = Namedata.Split(",")
-
-            ' A comma inside any value splits it into extra fields. The count then no longer
-            ' matches the 19 columns, and the export stops.
-            If fields.Length <> ckStr.Length Then
-                MsgBox("Error : ข้อมูลมีตัว , ", MsgBoxStyle.Exclamation)
-                Exit Sub
-            End If
-            For _i As Integer = 0 To fields.Length() - 1
-                com.Parameters(_i).Value = ckStr(_i)
-            Next
+            com = New OleDbCommand("create table ImportData([NO] varchar(250),[Name] varchar(250),PersonCode varchar(250),[Position] varchar(250),[Section] varchar(250),Sdate varchar(250),Edate varchar(250),EVSdate varchar(250),EVEdate varchar(250),[Verbal_warning] varchar(250),[WarningLetter] varchar(250),[Suspend] varchar(250),[Casual_Leave] varchar(250),[Sick_Leave] varchar(250),[Other_Leave] varchar(250), [Absent] varchar(250),ABSDate varchar(250),Late1 varchar(250),Late2 varchar(250) ) ", connection)
             com.ExecuteNonQuery()
 
-        Next
+            com.CommandText = "INSERT INTO ImportData([NO] ,[Name] ,PersonCode ,[Position] ,[Section] ,Sdate ,Edate ,EVSdate ,EVEdate ,[Verbal_warning] ,[WarningLetter] ,[Suspend] ,[Casual_Leave] ,[Sick_Leave] ,[Other_Leave] , [Absent] ,ABSDate ,Late1 ,Late2 ) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+
+            Dim _FieldName As String
+            _FieldName = "[NO] ,[Name] ,PersonCode ,[Position] ,[Section] ,Sdate ,Edate ,EVSdate ,EVEdate ,[Verbal_warning] ,[WarningLetter] ,[Suspend] ,[Casual_Leave] ,[Sick_Leave] ,[Other_Leave] , [Absent] ,ABSDate ,Late1 ,Late2 "
+            ' OLE DB matches "?" placeholders by position, not by name. The parameters must be added
+            ' in the same order as the INSERT column list.
+            Dim fields() As String = _FieldName.Split(",")
+            For Each Str As String In fields
+                com.Parameters.Add(Str, OleDbType.VarChar)
+            Next
+            Dim i As Integer = 0
+
+            For Each dr As DataRow In DTShow.Rows
+
+                ' The running number starts at 1 and fills the NO column.
+                i += 1
+
+                Dim Namedata As String = ((i) & "," & dr.Item("data") & "")
+                Dim ckStr() As String = Namedata.Split(",")
+
+                ' A comma inside any value splits it into extra fields. The count then no longer
+                ' matches the 19 columns, and the export stops.
+                If fields.Length <> ckStr.Length Then
+                    MsgBox("Error : ข้อมูลมีตัว , ", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+                For _i As Integer = 0 To fields.Length() - 1
+                    com.Parameters(_i).Value = ckStr(_i)
+                Next
+                com.ExecuteNonQuery()
+
+            Next
 
         Finally
             connection.Close()
