@@ -604,6 +604,7 @@ Partial Public Class frmImportAllowExp
         Catch ex As Exception
             MsgBox(Err.Description)
             Try
+                obj_app.DisplayAlerts = False
                 obj_app.Quit()
             Catch
             End Try
