@@ -173,6 +173,7 @@ Partial Public Class frmImportAllowExp
 
             ' Existing group rows for the set are removed before they are re-inserted from the
             ' person list. A failing delete stops the update before any insert runs.
+            cExecute = New connExecute(adoConn)
             Try
                 cmdsqlStr = " delete    FROM EVM_GroupDetail where set_id = " & Str_set_id & ""
                 cExecute.sqlStr = cmdsqlStr
