@@ -181,6 +181,7 @@ Partial Public Class frmImportAllowExp
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Me.Label14.Visible = False
                 Exit Sub
             End Try
 
