@@ -365,17 +365,13 @@ Partial Public Class frmImportAllowExp
                                 Catch ex As Exception
 
                                 End Try
-                                Try
-                                    da.GetDataset(ds_table, sql, "rowSumpoint", False)
-                                    Dim sums As Double = 0
-                                    For Each drwSumpoint As DataRow In ds_table.Tables("rowSumpoint").Rows
-                                        If Not IsDBNull(drwSumpoint("ss")) Then sums = drwSumpoint("ss") + sums
-                                    Next
+                                da.GetDataset(ds_table, sql, "rowSumpoint", False)
+                                Dim sums As Double = 0
+                                For Each drwSumpoint As DataRow In ds_table.Tables("rowSumpoint").Rows
+                                    If Not IsDBNull(drwSumpoint("ss")) Then sums = drwSumpoint("ss") + sums
+                                Next
 
-                                    xlRg.Cells(num2, mid + 1).value = sums
-                                Catch ex As Exception
-                                    Throw
-                                End Try
+                                xlRg.Cells(num2, mid + 1).value = sums
                             End If
                             If grouppoint(2) = mid Then
                                 xlRg.Cells(num2, mid + 1).value = (drw("mev_totalpoint"))
