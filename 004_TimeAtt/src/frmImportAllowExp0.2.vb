@@ -295,8 +295,6 @@ Partial Public Class frmImportAllowExp0
                 System.Windows.Forms.Application.DoEvents()
                 GroupBox4.Visible = True
 
-                MaxcolValue(1) = MaxcolValue(1) + 1
-
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                     ' The percentage is the current sheet column over Maxcol, truncated. For
                     ' example, column 13 of 26 gives 50.
