@@ -28,8 +28,6 @@ Partial Public Class frmImportAllowExp0
         Catch ex As Exception
         End Try
         da_tmp.GetDataset(ds_tmp, sqlStr, "GetDrPerson", False)
-        Dim Tam As DataTable = ds_tmp.Tables("GetDrPerson")
-        Dim dr_tmp As DataRow = If(Tam.Rows.Count > 0, Tam.Rows(0), Nothing)
         If ds_tmp.Tables("GetDrPerson").Rows.Count > 0 Then
             Try
                 ' Concatenating with "" turns a NULL setting into an empty string.
@@ -75,8 +73,6 @@ Partial Public Class frmImportAllowExp0
         Catch ex As Exception
         End Try
         da_tmp.GetDataset(ds_tmp, sqlStr, "GetDrPerson", False)
-        Dim Tam As DataTable = ds_tmp.Tables("GetDrPerson")
-        Dim dr_tmp As DataRow = If(Tam.Rows.Count > 0, Tam.Rows(0), Nothing)
         If ds_tmp.Tables("GetDrPerson").Rows.Count > 0 Then
             Try
                 xiCmb = "" & ds_tmp.Tables("GetDrPerson").Rows(0)("ApproveOtGroup") & ""
