@@ -31,12 +31,8 @@ Module cal_SummerApex
         Catch ex As Exception
 
         End Try
-        Try
-            sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
-            Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
-        Catch ex As Exception
-            Throw
-        End Try
+        sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
+        Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
       Dim myarr1 As String()
       Dim i As Double = 0
       Dim j As Double = 0
@@ -105,12 +101,8 @@ Module cal_SummerApex
         Catch ex As Exception
 
         End Try
-        Try
-            sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
-            Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
-        Catch ex As Exception
-            Throw
-        End Try
+        sqlStr = "Select * FROM TAM_ConfigSummerClass " & " Where " & " ID_Company = " & LoginTime.ID_Company & " and ID_Class = " & IDClass
+        Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
         Dim myarr1 As String()
         Dim i As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
@@ -169,13 +161,9 @@ Module cal_SummerApex
         Catch ex As Exception
 
         End Try
-        Try
-            ' This reads the company-wide table, not the per-class one.
-            sqlStr = "Select * FROM TAM_ConfigSummer " & " Where " & " ID_Company = " & LoginTime.ID_Company
-            Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
-        Catch ex As Exception
-            Throw
-        End Try
+        ' This reads the company-wide table, not the per-class one.
+        sqlStr = "Select * FROM TAM_ConfigSummer " & " Where " & " ID_Company = " & LoginTime.ID_Company
+        Mydt.GetDataset(ds, sqlStr, "SummerClass", False)
         Dim myarr1 As String()
         Dim i As Double = 0
         Dim j As Double = 0
