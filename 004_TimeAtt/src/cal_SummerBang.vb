@@ -24,18 +24,12 @@ Module cal_SummerBang
         Dim codeShift As String = ""
         Dim ShiftCls As Integer = 0
         Dim ValueSummer As String = ""
-        Try
-
-            sqlStr = "Select  summerClass " &
-                " FROM    TAM_SETUPCompany  Where   ID_Company= " & LoginTime.ID_Company
-            db.GetDataset(msData, sqlStr, "ShiftClass", False)
-            If msData.Tables("ShiftClass").Rows.Count > 0 Then
-                ShiftCls = Val(msData.Tables("ShiftClass").Rows(0)("summerClass") & "")
-            End If
-        Catch ex As Exception
-            Throw
-
-        End Try
+        sqlStr = "Select  summerClass " &
+            " FROM    TAM_SETUPCompany  Where   ID_Company= " & LoginTime.ID_Company
+        db.GetDataset(msData, sqlStr, "ShiftClass", False)
+        If msData.Tables("ShiftClass").Rows.Count > 0 Then
+            ShiftCls = Val(msData.Tables("ShiftClass").Rows(0)("summerClass") & "")
+        End If
 
         Dim LbByte2 As Double = 0
 
@@ -102,13 +96,8 @@ Module cal_SummerBang
             Catch ex As Exception
 
             End Try
-            Try
-
-                sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
-                db.GetDataset(msData, sqlStr, "SummerClass", False)
-            Catch ex As Exception
-                Throw
-            End Try
+            sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
+            db.GetDataset(msData, sqlStr, "SummerClass", False)
 
 
             If msData.Tables("SummerClass").Rows.Count > 0 Then
