@@ -89,13 +89,8 @@ Module M_CalSummerRallaFen
                         dsATTStatus.Tables("SummerClass").Clear()
                     Catch ex As Exception
                     End Try
-                    Try
-                        sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
-                        obj.GetDataset(dsATTStatus, sqlStr, "SummerClass", False)
-
-                    Catch ex As Exception
-                        Throw
-                    End Try
+                    sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
+                    obj.GetDataset(dsATTStatus, sqlStr, "SummerClass", False)
                     If dsATTStatus.Tables("SummerClass").Rows.Count > 0 Then
                         For i As Integer = 1 To 12
                             a = Split(dsATTStatus.Tables("SummerClass").Rows(0)("Sum" & i), ",")
