@@ -14,12 +14,8 @@ Public Class Micro_Annal
             ds.Tables("SummerClass").Clear()
         Catch ex As Exception
         End Try
-        Try
-            sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
-            da.GetDataset(ds, sqlStr, "SummerClass")
-        Catch ex As Exception
-            Throw
-        End Try
+        sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
+        da.GetDataset(ds, sqlStr, "SummerClass")
         Dim tmpA As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
             For i As Integer = 1 To 12
