@@ -143,7 +143,6 @@ Public Class TranferShift
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-            cExecute.Close()
             MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -200,7 +199,6 @@ Public Class TranferShift
                     cExecute.Rollback()
                     MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
-                cExecute.Close()
                 cExecute = Nothing
             End If
         End If
