@@ -106,10 +106,11 @@ Partial Public Class FrmreportEvaQUAVITIX
                 checkPointEva = 0
             End Try
 
+            ' Reset here for each person because every band below adds to it.
+            TimeDamage = 0
             ' A zero Finalpoint skips all attendance deductions. Only FinalPointINK and the
             ' grade text are written for that record.
             If checkPointEva = 0 Then
-                TimeDamage = 0
                 Try
                     ' Every update uses the same six-part key as the outer row, so it touches
                     ' only that person's record for this year, round, month, evaluator and
@@ -125,8 +126,6 @@ Partial Public Class FrmreportEvaQUAVITIX
 
                 End Try
             Else
-                ' Reset here for each person because every band below adds to it.
-                TimeDamage = 0
 
                 'มาสายไม่เกิน 15 นาที
                 cploopfilter = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & date1 & "' and '" & date2 & "'  and PersonID=" & dr("Personid") & "    and  late_timein_cut <= 15          And late_timein_cut <= 60  "
