@@ -153,8 +153,6 @@ Partial Public Class FrmreportEvaQUAVITIX
 
             Else
 
-                LateAll = 0
-
                 sql9 = "select sum(C_Late)as LateCount  from TAM_TimeDay where WorkDay between '" & dtccb1value & "' and '" & dtccb2value & "'  and PersonID=" & PID("Personid") & "    and  late_timein_cut <= 15          And late_timein_cut <= 60  "
 
                 Try
