@@ -66,8 +66,6 @@ Partial Public Class frmAfterProcessDay
                         ' FileOpen functions.
                         FileSystem.Reset()
 
-                        wkDay = gexTime.GetValue("WorkDay")
-
 
                         ' TAM_Work holds one row per person per month and year. Each day is a
                         ' numbered column (DS, DB, CKH, CKOTDS, CKOTDB), so the row must exist
