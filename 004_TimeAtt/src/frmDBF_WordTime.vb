@@ -1082,14 +1082,10 @@ Public Class frmDBF_WordTime
             oApp.ActiveDocument.SaveAs(outPath)
 
 
+        Finally
             oApp.Quit(False)
             oMainDoc = Nothing
             oApp = Nothing
-        Catch ex As Exception
-            oApp.Quit(False)
-            oMainDoc = Nothing
-            oApp = Nothing
-            Throw
         End Try
 
         Dim x, h
