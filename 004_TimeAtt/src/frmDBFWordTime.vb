@@ -915,14 +915,10 @@ Public Class frmDBFWordTime
             oMainDoc.Close(SaveChanges:=False)
             ' foo.docx is rewritten on every print and deleted when the form closes.
             oApp.ActiveDocument.SaveAs(FileName:=My.Application.Info.DirectoryPath & "\solrimex\foo.docx")
+        Finally
             oApp.Quit(SaveChanges:=False)
             oMainDoc = Nothing
             oApp = Nothing
-        Catch ex As Exception
-            oApp.Quit(SaveChanges:=False)
-            oMainDoc = Nothing
-            oApp = Nothing
-            Throw
         End Try
         ' ShellExecute opens the saved file with its registered handler, maximized.
         returncode = ShellExecute(Me.Handle.ToInt32, "open", My.Application.Info.DirectoryPath & "\solrimex\foo.docx", "", "", SW_SHOWMAXIMIZED)
