@@ -126,9 +126,9 @@ Public Class frmCalSummerProrateObririo
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Dim f As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export gets a copy.
-        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         f.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         f.gdxExport = Me.GridEX1
         f.ShowDialog()
