@@ -123,11 +123,11 @@ Public Class frmCalSummerProrate_Sup
     End Sub
 
     Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
-        Dim FrmEx As New frmExportProcess
-        ' The export gets a copy, so it cannot alter the bound grid data.
         If ds_.Tables("tmp") Is Nothing Then
             Exit Sub
         End If
+        Dim FrmEx As New frmExportProcess
+        ' The export gets a copy, so it cannot alter the bound grid data.
         FrmEx.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         FrmEx.gdxExport = GridEX1
         FrmEx.ShowDialog()
