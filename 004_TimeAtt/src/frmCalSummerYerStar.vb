@@ -197,9 +197,9 @@ Public Class frmCalSummerYerStar
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         Dim xExport As New frmExportProcess
 
-        If ds_.Tables("tmp") Is Nothing Then Exit Sub
         ' A copy is passed because a DataTable can belong to only one DataSet.
         xExport.ds_.Tables.Add(ds_.Tables("tmp").Copy())
         xExport.gdxExport = GridEX1
