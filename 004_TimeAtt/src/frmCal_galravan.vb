@@ -701,10 +701,10 @@ Public Class frmCal_galravan
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("Tmp_WorkLoss") Is Nothing Then Exit Sub
         Dim ef As New frmExportProcess
         ' A copy is added because a DataTable can belong to only one DataSet. Tmp_WorkLoss must
         ' already be loaded by Load_DataOption.
-        If ds_Table.Tables("Tmp_WorkLoss") Is Nothing Then Exit Sub
         ef.ds_.Tables.Add(ds_Table.Tables("Tmp_WorkLoss").Copy)
         ef.gdxExport = gexPerson
         ckTE()
