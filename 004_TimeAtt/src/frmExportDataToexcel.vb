@@ -24,19 +24,15 @@ Public Class frmExportDataToexcel
         Catch ex As Exception
 
         End Try
-        Try
-            sqlStr = "SELECT  Sum(TAM_TimeDay.Day_Wages) as Wages  From  TAM_TimeDay   Where " & _
-                          " ( TAM_TimeDay.WorkDay between '" & ConvertDate(ot1.Value) & _
-                          "' and '" & ConvertDate(ot2.Value) & _
-                          "') and  PersonID= " & personID & S
+        sqlStr = "SELECT  Sum(TAM_TimeDay.Day_Wages) as Wages  From  TAM_TimeDay   Where " & _
+                      " ( TAM_TimeDay.WorkDay between '" & ConvertDate(ot1.Value) & _
+                      "' and '" & ConvertDate(ot2.Value) & _
+                      "') and  PersonID= " & personID & S
 
-            da_Table.GetDataset(ds_Table, sqlStr, "Shift", False)
-            ' Appending "" before Val turns a NULL sum, which happens when no day matches, into 0.
-            ' If the query or Rows(0) fails, the Catch passes the error on to the caller.
-            CalShift = Val(ds_Table.Tables("Shift").Rows(0).Item("Wages") & "")
-        Catch ex As Exception
-            Throw
-        End Try
+        da_Table.GetDataset(ds_Table, sqlStr, "Shift", False)
+        ' Appending "" before Val turns a NULL sum, which happens when no day matches, into 0.
+        ' If the query or Rows(0) fails, the error passes on to the caller.
+        CalShift = Val(ds_Table.Tables("Shift").Rows(0).Item("Wages") & "")
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Frm As frmShowExcelandSave
