@@ -144,20 +144,20 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p47", "B", CkTotalEarlyBreak.Checked)
         cExecute.sqlParameter_Value("@p48", "B", ckTotallate.Checked)
         cExecute.sqlParameter_Value("@p49", "B", ckTotalLateBreak.Checked)
-        ' Under TypeWithdraw, Absent_B and L1_B-L20_B are sent with type code "F" instead of "I",
-        ' and the block after @p102 switches @p51-@p54, @p56-@p59 and @p102 to "F" in place.
+        ' Under TypeWithdraw, Absent_B, L1_B-L20_B, @p51-@p54, @p56-@p59 and @p102 are sent with
+        ' type code "F" instead of "I".
         Dim TypeValue As String = "I"
         If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then TypeValue = "F"
         cExecute.sqlParameter_Value("@p50", TypeValue, Val(txtabsent_B.Text))
-        cExecute.sqlParameter_Value("@p51", "I", Val(txtNoin_B.Text))
-        cExecute.sqlParameter_Value("@p52", "I", Val(txtNoinBreak_B.Text))
-        cExecute.sqlParameter_Value("@p53", "I", Val(txtNoOut_B.Text))
-        cExecute.sqlParameter_Value("@p54", "I", Val(txtNooutBreak_B.Text))
+        cExecute.sqlParameter_Value("@p51", TypeValue, Val(txtNoin_B.Text))
+        cExecute.sqlParameter_Value("@p52", TypeValue, Val(txtNoinBreak_B.Text))
+        cExecute.sqlParameter_Value("@p53", TypeValue, Val(txtNoOut_B.Text))
+        cExecute.sqlParameter_Value("@p54", TypeValue, Val(txtNooutBreak_B.Text))
         cExecute.sqlParameter_Value("@p55", "I", Val(txtNoOT_B.Text))
-        cExecute.sqlParameter_Value("@p56", "I", Val(txtLate_B.Text))
-        cExecute.sqlParameter_Value("@p57", "I", Val(txtLateBreak_B.Text))
-        cExecute.sqlParameter_Value("@p58", "I", Val(txtEarly_B.Text))
-        cExecute.sqlParameter_Value("@p59", "I", Val(txtEarlyBreak_B.Text))
+        cExecute.sqlParameter_Value("@p56", TypeValue, Val(txtLate_B.Text))
+        cExecute.sqlParameter_Value("@p57", TypeValue, Val(txtLateBreak_B.Text))
+        cExecute.sqlParameter_Value("@p58", TypeValue, Val(txtEarly_B.Text))
+        cExecute.sqlParameter_Value("@p59", TypeValue, Val(txtEarlyBreak_B.Text))
         cExecute.sqlParameter_Value("@p60", "I", Val(txtLateTotal_B.Text))
         cExecute.sqlParameter_Value("@p61", "I", Val(txttotalLatebreak.Text))
         cExecute.sqlParameter_Value("@p62", "I", Val(txtTotalEarly.Text))
@@ -202,18 +202,7 @@ Partial Public Class frmDiligent
         cExecute.sqlParameter_Value("@p99", "I", Val(D11.Text & ""))
         cExecute.sqlParameter_Value("@p100", "I", Val(D12.Text & ""))
         cExecute.sqlParameter_Value("@p101", "I", Val(SELMEDOR2.Text & ""))
-        cExecute.sqlParameter_Value("@p102", "I", Val(CountAddTimeinout.Text & ""))
-        If LoginTime.TypeProcess = TypeDiligent.TypeWithdraw Then
-            cExecute.sqlParameter_Value("@p51", "F", Val(txtNoin_B.Text))
-            cExecute.sqlParameter_Value("@p52", "F", Val(txtNoinBreak_B.Text))
-            cExecute.sqlParameter_Value("@p53", "F", Val(txtNoOut_B.Text))
-            cExecute.sqlParameter_Value("@p54", "F", Val(txtNooutBreak_B.Text))
-            cExecute.sqlParameter_Value("@p56", "F", Val(txtLate_B.Text))
-            cExecute.sqlParameter_Value("@p57", "F", Val(txtLateBreak_B.Text))
-            cExecute.sqlParameter_Value("@p58", "F", Val(txtEarly_B.Text))
-            cExecute.sqlParameter_Value("@p59", "F", Val(txtEarlyBreak_B.Text))
-            cExecute.sqlParameter_Value("@p102", "F", Val(CountAddTimeinout.Text & ""))
-        End If
+        cExecute.sqlParameter_Value("@p102", TypeValue, Val(CountAddTimeinout.Text & ""))
         ' This is saved as typed, not through Val, and & "" turns Nothing into "".
         cExecute.sqlParameter_Value("@p103", "NV", (ManchineNopay.Text & ""))
         cExecute.sqlParameter_Value("@p104", "NM", Val(MaskAge.Text & ""))
