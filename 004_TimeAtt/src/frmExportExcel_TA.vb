@@ -128,23 +128,24 @@ Public Class frmExportExcel_TA
             If col.Key.StartsWith("D") AndAlso IsNumeric(col.Key.Substring(1)) Then col.Visible = False
         Next
         Do While Date_Start <= ccb2.Value.Date
+            Dim DayCol As String = DayKey(Date_Start)
             ' Day columns are keyed by position in the range ("D1" is the start date), so each
             ' date in the range gets its own column.
-            tbl.Columns.Add(New DataColumn(DayKey(Date_Start), GetType(System.String)))
+            tbl.Columns.Add(New DataColumn(DayCol, GetType(System.String)))
             Try
                 ' The grid lookup throws when the column is missing, so the Catch is where new day
                 ' columns are added. Grid columns from earlier runs are reused by position with
                 ' their captions refreshed.
-                If grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Key = DayKey(Date_Start) Then
-                    grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Caption = Format(Date_Start, "dd/MM/yy")
-                    grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Visible = True
+                If grd_Detail.Tables(0).Columns(DayCol).Key = DayCol Then
+                    grd_Detail.Tables(0).Columns(DayCol).Caption = Format(Date_Start, "dd/MM/yy")
+                    grd_Detail.Tables(0).Columns(DayCol).Visible = True
                 End If
             Catch ex As Exception
-                grd_Detail.Tables(0).Columns.Add(DayKey(Date_Start))
-                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Caption = Format(Date_Start, "dd/MM/yy")
-                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).DataMember = DayKey(Date_Start)
-                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).Width = 80
-                grd_Detail.Tables(0).Columns(DayKey(Date_Start)).TextAlignment = Janus.Windows.GridEX.TextAlignment.Far
+                grd_Detail.Tables(0).Columns.Add(DayCol)
+                grd_Detail.Tables(0).Columns(DayCol).Caption = Format(Date_Start, "dd/MM/yy")
+                grd_Detail.Tables(0).Columns(DayCol).DataMember = DayCol
+                grd_Detail.Tables(0).Columns(DayCol).Width = 80
+                grd_Detail.Tables(0).Columns(DayCol).TextAlignment = Janus.Windows.GridEX.TextAlignment.Far
             End Try
             Date_Start = Date_Start.AddDays(1)
         Loop
