@@ -214,11 +214,9 @@ Partial Public Class frmImportAllowExp0
                                 Exit Sub
                             End If
                             TextBox12.Text = CStr(row(2))
-                            ' The person ID is read from TextBox11 after the picker closes.
-                            PersonID = Val(TextBox11.Text)
-                        Else
-                            PersonID = Val(TextBox11.Text)
                         End If
+                        ' The person ID is read from TextBox11, which the picker set for this code.
+                        PersonID = Val(TextBox11.Text)
                     Else
                         dr = ds.Tables("Person").Rows(0)
                         PersonID = ds.Tables("Person").Rows(0).Item("PersonID")
