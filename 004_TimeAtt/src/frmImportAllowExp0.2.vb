@@ -30,7 +30,7 @@ Partial Public Class frmImportAllowExp0
         Dim i As Integer
 
         Dim Maxcol As Integer
-        ' Index 0 is the progress denominator and index 1 the number of column passes done so far.
+        ' Only index 0 is read: it is the progress denominator, the number of sheet columns.
         Dim MaxcolValue() As Long = {0, 0, 0}
         Dim n As Integer
         Dim MaxRow As Integer
