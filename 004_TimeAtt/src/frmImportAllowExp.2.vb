@@ -916,15 +916,23 @@ Partial Public Class frmImportAllowExp
             ' Reports the message of the exception that stopped the export. The hidden Excel
             ' instance is then closed without saving.
             MsgBox(Err.Description)
-            Try
-                Oexcel.DisplayAlerts = False
-                Oexcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(Oexcel)
-            Catch ex2 As Exception
-            End Try
+            QuitUnsaved(Oexcel)
         End Try
         ' Runs after both success and failure, because it sits outside the Try.
         GroupBox4.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Closes the hidden Excel of an export that failed, without a save prompt, and releases it.
+    ''' An error while closing is ignored.
+    ''' </summary>
+    Private Sub QuitUnsaved(ByVal app As Microsoft.Office.Interop.Excel.Application)
+        Try
+            app.DisplayAlerts = False
+            app.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>

@@ -467,12 +467,7 @@ Err_Exit:
         Catch
 
             MsgBox(Err.Description) ' ในกรณีที่เกิดข้อผิดพลาดขึ้น
-            Try
-                xlApp.DisplayAlerts = False
-                xlApp.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
-            Catch ex As Exception
-            End Try
+            QuitUnsaved(xlApp)
         End Try
         ' Runs after both success and error because it sits outside the Try.
         GroupBox4.Visible = False

@@ -526,12 +526,7 @@ Partial Public Class frmImportAllowExp
             XtraProgressBar1.Visible = False
         Catch ex As Exception
             MsgBox(Err.Description)
-            Try
-                objexcel.DisplayAlerts = False
-                objexcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objexcel)
-            Catch ex2 As Exception
-            End Try
+            QuitUnsaved(objexcel)
         End Try
         ' Runs after both success and failure, since it sits outside the outer Try.
         GroupBox4.Visible = False

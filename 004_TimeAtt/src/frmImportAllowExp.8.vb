@@ -534,12 +534,7 @@ Partial Public Class frmImportAllowExp
             ' Any failure above, including a missing return set or a bad pad width, ends the
             ' export here with the error text.
             MsgBox(Err.Description)
-            Try
-                objExcel.DisplayAlerts = False
-                objExcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcel)
-            Catch
-            End Try
+            QuitUnsaved(objExcel)
         End Try
         GroupBox4.Visible = False
     End Sub
