@@ -46,6 +46,7 @@ Partial Public Class frmImportAllowExp0
 
         Dim Tagevl, coun As Double
         coun = 0
+        Dim saveError As String = ""
         Dim dr As DataRow
         cExecute = New connExecute("")
         For Each dr In ds.Tables("Cploop1").Rows
@@ -87,11 +88,17 @@ Partial Public Class frmImportAllowExp0
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
+                    cExecute.Rollback()
+                    saveError = ex.Message
                 End Try
             End If
         Next
 
-        MsgBox("คำนวนเกรดสำเร็จ")
+        If saveError = "" Then
+            MsgBox("คำนวนเกรดสำเร็จ")
+        Else
+            MsgBox(saveError)
+        End If
     End Sub
 
     Private Sub Button49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button49.Click
