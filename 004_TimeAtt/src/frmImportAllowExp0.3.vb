@@ -573,6 +573,10 @@ Partial Public Class frmImportAllowExp0
             ' Any failure in the export is reported in a message box, and the rows written so far
             ' stay in the open workbook.
             MsgBox(Err.Description)
+            Try
+                xlApp.Visible = True
+            Catch ex2 As Exception
+            End Try
         End Try
 
         ' Runs on both the success and the error path, so the progress group never stays visible.
