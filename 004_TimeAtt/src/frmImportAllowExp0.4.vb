@@ -52,7 +52,7 @@ Microsoft.Office.Interop.Excel.Worksheet)
             Max = ds_table.Tables("Export").Rows.Count
             Endrow = ds_table.Tables("Export").Rows.Count
             Dim oRange As Excel.Range
-            oRange = oSheet.Range("A1", "Z" & Endrow)
+            oRange = oSheet.Range("A1", "Z" & System.Math.Max(Endrow, 1))
 
             Dim Srow, Scol As Integer
             Srow = 0
