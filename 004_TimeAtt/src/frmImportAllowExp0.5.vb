@@ -496,7 +496,7 @@ Partial Public Class frmImportAllowExp0
                                 wksMaster.Cells(Row1, f + 1).value = dr_row("mev_code")
                             End If
                             If starCol(1) = f Then
-
+                                wksMaster.Cells(Row1, f + 1).value = dr_row("mev_sumpoint")
                                 If CheckBox4.Checked = True Then  '''' REPORT BY POINT
                                     ' Both variants group by dev_pointsum, so several groups can
                                     ' come back. The loop below adds them together. A null ss or a
@@ -526,9 +526,6 @@ Partial Public Class frmImportAllowExp0
                                 Catch ex As Exception
                                 End Try
 
-                            End If
-                            If starCol(1) = f Then
-                                wksMaster.Cells(Row1, f + 1).value = dr_row("mev_sumpoint")
                             End If
                             If starCol(2) = f Then
                                 wksMaster.Cells(Row1, f + 1).value = dr_row("mev_totalpoint")
@@ -646,8 +643,8 @@ Partial Public Class frmImportAllowExp0
                     ' starts two columns later. starCol(0..15) are consecutive, so their order
                     ' must match the trailing headers hevRow 0..15. Whenever col is beyond the
                     ' array, the index throws and the Catch still resets Row1. With no criteria,
-                    ' kcolCount - 1 is -1, and starCol is never set.
-                    If hevCode(col) = hevCode(kcolCount - 1) Then ''''''CHECK REPEAT header and detail
+                    ' the block is set on the pass at column 10, so it starts at column 12.
+                    If (kcolCount = 0 AndAlso f = 10) OrElse (f >= 12 AndAlso hevCode(col) = hevCode(kcolCount - 1)) Then ''''''CHECK REPEAT header and detail
                         iCollEv = f + 2
                         starCol(0) = iCollEv  ''''''CHECK REPEAT header and detail
                         starCol(1) = starCol(0) + 1
