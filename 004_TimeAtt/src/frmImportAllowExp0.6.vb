@@ -20,7 +20,7 @@ Partial Public Class frmImportAllowExp0
 
         Dim myExcel As New Excel.Application
         ' Set before the first workbook call so Excel interop runs under en-US. The UI thread
-        ' keeps this culture after the export returns.
+        ' gets its previous culture back from Button7 after the export returns.
         System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
         Dim dbLocal As New Mydata(adoConn, "", ""), ds As New DataSet
         Dim I As Integer, J As Integer, EndTstd As Integer, StddCode As String, Tt As Integer
@@ -190,30 +190,37 @@ Partial Public Class frmImportAllowExp0
 
                             If NumCol(9) = M Then
                                 ' The evaluator's code and name are looked up per row by mev_evl.
-                                ' Rows(0) needs a match, so an evaluator missing from pnt_person
-                                ' throws and stops the export. Cells already written stay in the
-                                ' sheet.
-                                sql = " " + "SELECT   personcode    as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
-                                Try
-                                    ds_table.Tables("EVL").Clear()
-                                Catch ex As Exception
-                                End Try
+                                ' A null evaluator, or one missing from pnt_person, leaves the
+                                ' cell empty.
+                                If Not IsDBNull(rows("mev_evl")) Then
+                                    sql = " " + "SELECT   personcode    as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
+                                    Try
+                                        ds_table.Tables("EVL").Clear()
+                                    Catch ex As Exception
+                                    End Try
 
-                                da.GetDataset(ds_table, sql, "EVL", False)
-                                ' The evaluator code gets the same apostrophe and zero padding as
-                                ' the employee code.
-                                MyRange.Cells(Rsd, M + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                    da.GetDataset(ds_table, sql, "EVL", False)
+                                    ' The evaluator code gets the same apostrophe and zero padding as
+                                    ' the employee code.
+                                    If ds_table.Tables("EVL").Rows.Count <> 0 Then
+                                        MyRange.Cells(Rsd, M + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                    End If
+                                End If
                             End If
 
                             If NumCol(10) = M Then
-                                sql = " " + "SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
-                                Try
-                                    ds_table.Tables("EVL").Clear()
-                                Catch ex As Exception
-                                End Try
+                                If Not IsDBNull(rows("mev_evl")) Then
+                                    sql = " " + "SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
+                                    Try
+                                        ds_table.Tables("EVL").Clear()
+                                    Catch ex As Exception
+                                    End Try
 
-                                da.GetDataset(ds_table, sql, "EVL", False)
-                                MyRange.Cells(Rsd, M + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
+                                    da.GetDataset(ds_table, sql, "EVL", False)
+                                    If ds_table.Tables("EVL").Rows.Count <> 0 Then
+                                        MyRange.Cells(Rsd, M + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
+                                    End If
+                                End If
                             End If
 
                         Else
@@ -327,6 +334,12 @@ Partial Public Class frmImportAllowExp0
             ' An error from any pass ends the whole export here. Nothing resumes from the failed
             ' column.
             MsgBox(Err.Description)
+            Try
+                myExcel.DisplayAlerts = False
+                myExcel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(myExcel)
+            Catch
+            End Try
         End Try
         ' Runs after both success and failure.
         GroupBox4.Visible = False
