@@ -20,7 +20,7 @@ Partial Public Class frmImportAllowExp0
     ''' </summary>
     Sub ExportExcelstd91()
         ' Each call starts its own Excel instance. It is shown to the user only at the end and is
-        ' never saved or closed here.
+        ' never saved here; it is closed only when the export fails.
         Dim oExcel As New Excel.Application
         Dim oBook As Excel.Workbook
         Dim oSheet As Excel.Worksheet
@@ -468,15 +468,15 @@ Partial Public Class frmImportAllowExp0
 
                                 End Try
                                 Try
-                                    da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     sumrowpoint = 0
                                     sumrowpointt = 0
+                                    da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     For Each rm2 As DataRow In ds_table.Tables("rowSumpoint").Rows
                                         sumrowpoint = rm2("ss") + sumrowpoint
                                         sumrowpointt = rm2("tt") + sumrowpointt
                                     Next
 
-                                    range.Cells(i, row + 1).value = da
+                                    range.Cells(i, row + 1).value = sumrowpoint
 
                                 Catch Kp As Exception
 
@@ -520,15 +520,15 @@ Partial Public Class frmImportAllowExp0
 
                                 End Try
                                 Try
-                                    da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     sumrowpoint = 0
                                     sumrowpointt = 0
+                                    da.GetDataset(ds_table, sql, "rowSumpoint", False)
                                     For Each rm2 As DataRow In ds_table.Tables("rowSumpoint").Rows
                                         sumrowpoint = rm2("ss") + sumrowpoint
                                         sumrowpointt = rm2("tt") + sumrowpointt
                                     Next
 
-                                    range.Cells(i, row + 1).value = da
+                                    range.Cells(i, row + 1).value = sumrowpointt
 
                                 Catch Kp As Exception
 
@@ -714,9 +714,16 @@ Partial Public Class frmImportAllowExp0
             End Try
             XtraProgressBar1.Visible = False
         Catch ex As Exception
-            ' Any exception in the export lands here, and cells already written stay in the unseen
-            ' workbook.
+            ' Any exception in the export lands here, and the unseen Excel instance is closed
+            ' without saving.
             MsgBox(Err.Description)
+            Try
+                oExcel.DisplayAlerts = False
+                oExcel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcel)
+            Catch Qx As Exception
+
+            End Try
         End Try
 
         ' Runs after both success and failure, whereas the progress bar is hidden only on success.
