@@ -76,10 +76,11 @@ Partial Public Class frmImportAllowExp0
 
             da.GetDataset(ds_table, sql, "Maxcol", False)
             maxcol = ds_table.Tables("Maxcol").Rows.Count
-            ' Each topic takes a score column and a note column. The factor of four also leaves
-            ' room for the two leading and eleven trailing columns. Example: 7 topics give 28
-            ' columns.
-            maxcol = maxcol * 4
+            ' Each topic takes a score column and a note column, and the two leading and eleven
+            ' trailing columns are added. Example: 7 topics give 27 columns.
+            If maxcol > 0 Then
+                maxcol = maxcol * 2 + 13
+            End If
 
             g(0) = maxcol
 
@@ -115,7 +116,7 @@ Partial Public Class frmImportAllowExp0
             Sheet.Cells(1, 1).value = StrToHeadFile
             ' With N topics, topic k's code goes in column index 2+2k and its note header in the
             ' next column. The trailing headers start at index 2+2N. Only headers below maxcol are
-            ' written, so all eleven fit only when 2N+13 <= 4N.
+            ' written, and maxcol is 2N+13, so all eleven fit.
             For i = 0 To maxcol - 1
 
                 If i = 0 Then
@@ -394,7 +395,7 @@ Partial Public Class frmImportAllowExp0
                     ' the pass for the last topic. The eleven trailing columns then start after
                     ' that topic's note. Example: seven topics put the last topic at i=14, so
                     ' m(0)=16 through m(10)=26.
-                    If setEvo(setEvo_nu) = setEvo(maxrowi - 1) Then
+                    If i >= 2 AndAlso setEvo(setEvo_nu) = setEvo(maxrowi - 1) Then
                         maxcolnu = i + 2
                         m(0) = maxcolnu
                         m(1) = m(0) + 1
@@ -452,6 +453,15 @@ Partial Public Class frmImportAllowExp0
         Catch exp As Exception
             ' On failure XtraProgressBar1 stays visible. GroupBox4 is hidden either way.
             MsgBox(Err.Description)
+            Try
+                If Not objExcel.Visible Then
+                    objExcel.DisplayAlerts = False
+                    objExcel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objExcel)
+                End If
+            Catch ex As Exception
+
+            End Try
         End Try
 
         GroupBox4.Visible = False
