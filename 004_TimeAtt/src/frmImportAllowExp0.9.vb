@@ -32,7 +32,7 @@ Partial Public Class frmImportAllowExp0
     Public chkcom As String
 
     Private Sub getcardid()
-        sql = "select Len (PersonCardID) as digi, COUNT(*) as M from PNT_Person  group by  Len (PersonCardID) order by m desc"
+        sql = "select Len (PersonCardID) as digi, COUNT(*) as M from PNT_Person where PersonCardID is not null group by  Len (PersonCardID) order by m desc"
         Try
             ' On the first run the "cardid" table is absent, and the empty Catch lets the fill go
             ' ahead.
@@ -47,6 +47,7 @@ Partial Public Class frmImportAllowExp0
         End Try
         ' The query sorts lengths by how many PersonCardIDs have them, so row 0 is the most common
         ' card-ID length.
+        If ds.Tables("cardid").Rows.Count = 0 Then Exit Sub
         TextBox8.Text = ds.Tables("cardid").Rows(0).Item("digi")
     End Sub
 
