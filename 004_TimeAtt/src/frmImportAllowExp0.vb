@@ -158,7 +158,7 @@ Partial Public Class frmImportAllowExp0
             ds_table.Tables("Col4_5row").Clear()
         Catch ex As Exception
         End Try
-        ' If the query fails, the grid keeps its previous contents and no message is shown.
+        ' If the query fails, the error message is shown.
         Try
             da.GetDataset(ds_table, sql, "Col4_5row")
             GroupBox15.Visible = True
@@ -166,6 +166,7 @@ Partial Public Class frmImportAllowExp0
             GridEX2.RetrieveStructure()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -316,7 +317,7 @@ Partial Public Class frmImportAllowExp0
 
                             End Try
                             da.GetDataset(ds, sql, "setid")
-                            If ds.Tables("Person").Rows.Count <> 0 Then
+                            If ds.Tables("setid").Rows.Count <> 0 Then
                                 ' If the form code is not found, Set_id keeps the value from the
                                 ' previous line or 0.
                                 Set_id = ds.Tables("setid").Rows(0)("set_id")
@@ -394,12 +395,13 @@ Partial Public Class frmImportAllowExp0
                 End If
 
 
-                sr.Close()
-                SourceStream.Close()
             Catch ex As Exception
                 MessageBox.Show("ไม่สามารถบันทึกได้ ", "ผลการทำงาน")
 
 
+            Finally
+                sr.Close()
+                SourceStream.Close()
             End Try
 
         End If
