@@ -18,10 +18,12 @@ Partial Public Class frmImportAllowExpBELLAVIK
         Dim rng As Excel.Range
         Dim myMaxRow, myMaxCol, maxpoint As Integer
         Dim intRow, sRow, cRow, myCurCol As Integer
+        Dim sumError As String = ""
         xlApp = New Excel.ApplicationClass
         ' Excel interop calls are known to fail with a format error when the thread culture
-        ' differs from Excel's language, and en-US avoids that. The culture stays changed on
-        ' this thread after the method returns.
+        ' differs from Excel's language, and en-US avoids that. The previous culture is put
+        ' back on this thread at the end of the method.
+        Dim oldCulture As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
         Dim vsys As New Mydata(adoConn, "", "")
         Dim dss As New DataSet
@@ -311,8 +313,9 @@ Partial Public Class frmImportAllowExpBELLAVIK
                                 ' Grouping by dev_pointsum returns one partial sum per
                                 ' distinct score, and the loop below adds them back into one
                                 ' total. Example: scores 3, 3 and 5 give rows 6 and 5, so the
-                                ' cell gets 11. Any failure in this block is swallowed and
-                                ' leaves the cell empty.
+                                ' cell gets 11. Null partial sums are skipped; any other
+                                ' failure in this block leaves the cell empty and is reported
+                                ' once per export.
                                 sql = "SELECT     sum(EVP_DetailEvolution.dev_pointsum) as ss     FROM      " & _
                                       "EVP_MainEvolution EVP_MainEvolution LEFT OUTER JOIN EVM_Month EVM_Month ON        EVP_MainEvolution.mon_id = EVM_Month.mon_id     " & _
                                       "LEFT OUTER JOIN EVM_Year EVM_Year ON        EVP_MainEvolution.yea_id = EVM_Year.yea_id     " & _
@@ -343,13 +346,14 @@ Partial Public Class frmImportAllowExpBELLAVIK
                                     End If
                                     For Each row2 As DataRow In ds_table.Tables("rowSumpoint").Rows
 
-                                        sumpoint = row2("ss") + sumpoint
+                                        If Not IsDBNull(row2("ss")) Then sumpoint = row2("ss") + sumpoint
 
                                     Next
                                     rng.Cells(sRow, intRow + 1).value = sumpoint
 
                                 Catch ex As Exception
-
+                                    If sumError = "" Then MsgBox(ex.Message)
+                                    sumError = ex.Message
                                 End Try
 
                             End If
@@ -470,7 +474,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                     ' fields then take consecutive columns, starting right after that pair's
                     ' note column. Example: with 3 criteria the last pair sits at columns 6
                     ' and 7, so ar(0) = 8 and ar(10) = 18.
-                    If cl(kn) = cl(myCurCol - 1) Then
+                    If intRow >= 2 AndAlso cl(kn) = cl(myCurCol - 1) Then
 
                         startrow = intRow + 2
 
@@ -527,9 +531,16 @@ Partial Public Class frmImportAllowExpBELLAVIK
 
         Catch ex As Exception
             MsgBox(Err.Description)
+            Try
+                xlApp.DisplayAlerts = False
+                xlApp.Quit()
+            Catch er As Exception
+                Debug.Print(er.Message)
+            End Try
         End Try
         ' This runs after both success and failure.
         GroupBox4.Visible = False
+        System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
 
     End Sub
 
