@@ -94,8 +94,10 @@ Partial Public Class frmImportAllowExpBELLAVIK
                             Catch ex As Exception
                             End Try
                             da.GetDataset(ds, sql, "setid", False)
-                            If ds.Tables("Person").Rows.Count <> 0 Then
+                            If ds.Tables("setid").Rows.Count <> 0 Then
                                 set_id = ds.Tables("setid").Rows(0)("set_id")
+                            Else
+                                set_id = 0
                             End If
                             sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(data(1), "'", "''") & "' and CompanyID='" & LoginTime.ID_Company & "'"
                             Try
@@ -105,12 +107,16 @@ Partial Public Class frmImportAllowExpBELLAVIK
                             da.GetDataset(ds, sql, "Person5", False)
                             If ds.Tables("Person5").Rows.Count <> 0 Then
                                 PersonID2 = ds.Tables("Person5").Rows(0)("PersonID")
+                            Else
+                                PersonID2 = 0
                             End If
 
 
                             ' This runs once per matched employee, before that employee's score
                             ' record is written.
                             GetEVP_Header_SetEvolutionseftSUS4(set_id, PersonID, Txtno.Text, cmbYear.Value, ccmMonth.Value, PersonID2, data(3))
+                        Else
+                            Continue While
                         End If
                         Try
                             ds.Tables("Amount").Clear()
@@ -171,14 +177,15 @@ Partial Public Class frmImportAllowExpBELLAVIK
 
                     MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
                 End If
-                sr.Close()
-                fs.Close()
 
             Catch ex As Exception
                 ' data still holds the line being processed, so the message shows the employee,
                 ' evaluator and set codes of the row that failed. Rows saved before it stay saved,
                 ' because each row is written to the database on its own.
                 MessageBox.Show("ไม่สามารถบันทึกได้   " + data(0) + "   " + data(1) + "   " + data(2) + "", "ผลการทำงาน")
+            Finally
+                sr.Close()
+                fs.Close()
             End Try
         End If
 
@@ -235,6 +242,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
         Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         Dim sr As System.IO.StreamReader
         sr = New System.IO.StreamReader(fs, System.Text.Encoding.Default)
+        sr.Close()
         dtNew = New DataTable()
         If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่ !!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
@@ -286,9 +294,9 @@ Partial Public Class frmImportAllowExpBELLAVIK
         ' This loop has no per-row error handling, so an exception leaves the handler. Rows
         ' handled before it are already saved.
         For Each xlsRow As DataRow In result.Tables(0).Rows
-            ' The Excel path matches on ResignStatus and chkDeletePerson rather than on the
-            ' company, unlike the CSV path.
-            sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(xlsRow(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1"
+            ' The Excel path matches on the company and also on ResignStatus and chkDeletePerson,
+            ' unlike the CSV path.
+            sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(xlsRow(0).ToString(), "'", "''") & "'  and ResignStatus  = 1 and chkDeletePerson=1 and CompanyID='" & LoginTime.ID_Company & "'"
             Try
                 ds.Tables("Person").Clear()
             Catch ex As Exception
@@ -305,7 +313,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                 Catch ex As Exception
                 End Try
                 da.GetDataset(ds, sql, "setid", False)
-                If ds.Tables("Person").Rows.Count <> 0 Then
+                If ds.Tables("setid").Rows.Count <> 0 Then
                     set_id = ds.Tables("setid").Rows(0)("set_id")
                 End If
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(xlsRow(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
@@ -361,7 +369,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                     dr("mev_code") = xlsRow(3)
                     dr("headname") = xlsRow(4)
                     ' Only on insert in this branch is hes_point trimmed.
-                    dr("hes_point") = Trim(xlsRow(5))
+                    dr("hes_point") = If(IsDBNull(xlsRow(5)), xlsRow(5), Trim(xlsRow(5).ToString()))
                     dr("hes_weigth") = xlsRow(6)
                     dr("hev_Target") = xlsRow(7)
                     dr("mev_sumpoint") = xlsRow(8)
