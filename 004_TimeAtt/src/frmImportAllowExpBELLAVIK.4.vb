@@ -13,7 +13,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
     Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button15.Click
         Try
             ' New rows default to 0. The count views below include only rows where Friend = 0.
-            cmdsqlStr = " ALTER TABLE EVM_PersonEvaluation   Add Friend  bit  default 0  "
+            cmdsqlStr = " ALTER TABLE EVM_PersonEvaluation   Add Friend  bit  default 0 WITH VALUES "
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.ExecuteNonQuery()
@@ -284,6 +284,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
         Catch ex As Exception
         End Try
         da.GetDataset(ds, sql, "Personnewcmb1", False)
+        Dim saveError As String = ""
         If ds.Tables("Personnewcmb1").Rows.Count = 0 Then
         Else
             For Each dr As DataRow In ds.Tables("Personnewcmb1").Rows
@@ -318,6 +319,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                         cExecute.cmdConnection()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        saveError = ex.Message
                     End Try
                 Else
                     'check newcmb1
@@ -339,13 +341,18 @@ Partial Public Class frmImportAllowExpBELLAVIK
                         Try
 
 
-                            ' Cmb1ID is not supplied, so the new row's key depends on how the
-                            ' table fills it.
-                            cmdsqlStr = " insert into  EVM_Cmb1CP( cmb1nameT ,cmb1nameE , Cmb1code) values('" & SqlText(dr("cmb1nameT")) & "' ,'" & SqlText(dr("cmb1nameE")) & "', '" & SqlText(dr("Cmb1code")) & "')"
+                            ' Cmb1ID is copied from PNM_Cmb1, so the new row keeps the
+                            ' source key. The copy's Cmb1ID is an identity column (SELECT INTO
+                            ' keeps PNM_Cmb1's), so IDENTITY_INSERT is switched on for the insert.
+                            cmdsqlStr = " SET IDENTITY_INSERT EVM_Cmb1CP ON; " & _
+                                " insert into  EVM_Cmb1CP( Cmb1ID , cmb1nameT ,cmb1nameE , Cmb1code) values(? ,'" & SqlText(dr("cmb1nameT")) & "' ,'" & SqlText(dr("cmb1nameE")) & "', '" & SqlText(dr("Cmb1code")) & "'); " & _
+                                " SET IDENTITY_INSERT EVM_Cmb1CP OFF "
                             cExecute.sqlStr = cmdsqlStr
                             cExecute.cmdConnection()
+                            cExecute.sqlParameter_Value("@p1", "NM", dr("Cmb1ID"))
                             cExecute.ExecuteNonQuery()
                         Catch ex As Exception
+                            saveError = ex.Message
                         End Try
 
                     End If
@@ -353,8 +360,12 @@ Partial Public Class frmImportAllowExpBELLAVIK
 
             Next
         End If
-        ' Shown after the loop regardless of how many rows were updated, inserted or failed.
-        MsgBox("บันทึกสำเร็จ")
+        ' Shown after the loop when no update or insert failed; otherwise the last error is shown.
+        If saveError = "" Then
+            MsgBox("บันทึกสำเร็จ")
+        Else
+            MsgBox(saveError)
+        End If
 
     End Sub
 
