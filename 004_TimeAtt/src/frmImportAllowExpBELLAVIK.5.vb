@@ -24,6 +24,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
 
         da.GetDataset(ds, sql, "Personnewcmb1", False)
         Dim dr As DataRow
+        Dim saveError As String = ""
         If ds.Tables("Personnewcmb1").Rows.Count = 0 Then
         Else
             For Each dr In ds.Tables("Personnewcmb1").Rows
@@ -57,6 +58,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                             cExecute.cmdConnection()
                             cExecute.ExecuteNonQuery()
                         Catch ex13 As Exception
+                            saveError = ex13.Message
 
                         End Try
 
@@ -87,8 +89,13 @@ Partial Public Class frmImportAllowExpBELLAVIK
         End If
 
 
-        ' This message appears after every run, including when no new names were found.
-        MsgBox("บันทึกสำเร็จ")
+        ' This message appears after every run, including when no new names were found, unless
+        ' an update failed; the last error is then shown instead.
+        If saveError = "" Then
+            MsgBox("บันทึกสำเร็จ")
+        Else
+            MsgBox(saveError)
+        End If
 
     End Sub
 
