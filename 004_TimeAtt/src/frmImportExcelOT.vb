@@ -35,6 +35,7 @@ Public Class frmImportExcelOT
             Dim sr1 As System.IO.StreamWriter
 
             sr1 = New System.IO.StreamWriter(fs)
+            Try
 
             For i As Integer = 0 To objFile.Length - 1
                 ' The file name is written first, so in the Excel path the log is never empty and
@@ -128,10 +129,18 @@ Public Class frmImportExcelOT
             Me.xgp2.Visible = False
 
 
-            ' The writer is closed before FileInfo reads the length, so buffered lines are flushed
-            ' and counted.
-            sr1.Close()
-            fs.Close()
+            Catch ex As Exception
+                ' A workbook that cannot be read, or a row with fewer than seven columns, stops the
+                ' import here; the rows before it stay saved and the log shows them.
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                Me.xgp1.Visible = False
+                Me.xgp2.Visible = False
+            Finally
+                ' The writer is closed before FileInfo reads the length, so buffered lines are flushed
+                ' and counted.
+                sr1.Close()
+                fs.Close()
+            End Try
 
 
             Dim fi As New System.IO.FileInfo(Application.StartupPath & "\TmpFileTime\importExcelError.txt")
@@ -203,9 +212,9 @@ Public Class frmImportExcelOT
                             New_DaTA = "Update"
                             Call UpdateLogfile("Import OT", Old_DaTA, New_DaTA, strLine(0))
                         End If
-                        ' count is set to 2 before the update runs, and the inner Catch does not
-                        ' change it. The caller therefore logs "Update" whether or not the update
-                        ' commits.
+                        ' count is set to 2 before the update runs, and the inner Catch sets it to
+                        ' 1 when the update fails, so the caller logs "Update" only for an update
+                        ' that commits.
                         count = 2
 
                         Try
@@ -271,6 +280,7 @@ Public Class frmImportExcelOT
 
 
                         Catch ex As Exception
+                            count = 1
                             cExecute.Rollback()
                         End Try
 
@@ -392,6 +402,7 @@ Public Class frmImportExcelOT
             Dim sr1 As System.IO.StreamWriter
 
             sr1 = New System.IO.StreamWriter(fs)
+            Try
 
             For i As Integer = 0 To objFile.Length - 1
                 Dim fr As System.IO.FileStream
@@ -400,6 +411,7 @@ Public Class frmImportExcelOT
                 ' StreamReader decodes as UTF-8 unless the file starts with a byte-order mark, so
                 ' a file saved in another code page needs converting first.
                 sr = New System.IO.StreamReader(fr)
+                Try
                 Dim totalReadAll(2) As Long
                 totalReadAll(0) = 0
                 totalReadAll(1) = 0
@@ -437,16 +449,20 @@ Public Class frmImportExcelOT
                 End While
 
 
-                sr.Close()
-                fr.Close()
+                Finally
+                    sr.Close()
+                    fr.Close()
+                End Try
 
             Next
             Call ckTh()
             System.Windows.Forms.MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Me.xgp1.Visible = False
             Me.xgp2.Visible = False
-            sr1.Close()
-            fs.Close()
+            Finally
+                sr1.Close()
+                fs.Close()
+            End Try
             Dim fi As New System.IO.FileInfo(Application.StartupPath & "\TmpFileTime\importExcelError.txt")
             If fi.Length > 0 Then
                 System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importExcelError.txt")
@@ -454,7 +470,8 @@ Public Class frmImportExcelOT
         End If
     End Sub
     ''' <summary>
-    ''' Data_SaveTime returns True only when the employee code is not matched or a write fails.
+    ''' Data_SaveTime returns True only when the date cannot be read, the employee code is not
+    ''' matched or a write fails.
     ''' Existing records are skipped and return False, so they never appear in the CSV error log.
     ''' </summary>
     Public Function Data_SaveTime(ByVal txtStr As String) As Boolean
@@ -476,10 +493,14 @@ Public Class frmImportExcelOT
         End Try
         y = False
         ' The date field must be year-month-day separated by "-", so "2005-1-01" gives New
-        ' Date(2005, 1, 1). This parse is outside the Try, so a bad or missing date throws out to
-        ' Button1_Click instead of returning True.
-        Dim tmpDate As String() = Split(strLine(2), "-")
-        Dim datesData As Date = New Date(Val(tmpDate(0)), Val(tmpDate(1)), Val(tmpDate(2)))
+        ' Date(2005, 1, 1). A bad or missing date returns True.
+        Dim datesData As Date
+        Try
+            Dim tmpDate As String() = Split(strLine(2), "-")
+            datesData = New Date(Val(tmpDate(0)), Val(tmpDate(1)), Val(tmpDate(2)))
+        Catch ex As Exception
+            Return True
+        End Try
         Dim Tmp_Str As String
         '    ck   PersonID
         Try
