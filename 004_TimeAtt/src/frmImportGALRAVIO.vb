@@ -101,6 +101,7 @@ Public Class frmImportGALRAVIO
                     sheetName = icn.GetSchema("Tables").Rows(0)("TABLE_NAME") & ""
                 Catch ex As Exception
                     MsgBox("หา SheetName ไม่ได้ : " & ex.Message)
+                    icn.Close()
                     Exit Sub
                 End Try
 
@@ -145,9 +146,8 @@ Public Class frmImportGALRAVIO
             xgp1.Visible = True
             xgp2.Visible = True
 
-            ' int_total only scales the progress bar. No row is taken from Contents.
-            Dim Contents() As String = File.ReadAllLines(OpenFileDialog1.FileName)
-            Dim int_total As Integer = Contents.Count()
+            ' int_total only scales the progress bar.
+            Dim int_total As Integer = Dt.Rows.Count + 1
 
             Dim leavecodeDict As New Dictionary(Of String, String)()
             ' Dictionary keys are compared case-sensitively, unlike the = tests in this file. A
@@ -578,7 +578,7 @@ Public Class frmImportGALRAVIO
                             ' the remaining 5 follow unflagged. CInt uses banker's rounding, so
                             ' 14.5 left becomes 14.
                             If sumleavetime + DateDiff((DateInterval.Day), _datestart, _dateend) + 1 > 45 Then
-                                If sumleavetime > 45 Then
+                                If CInt(45 - sumleavetime) < 1 Then
                                     flgLeaveForDoc = False
                                 Else
 
