@@ -83,7 +83,7 @@ Public Class frmImportLeave4
 
                     ' Column 1 replaces Year_Leave4 as text, in the days-hours:minutes form shown
                     ' on the form, for example 2-4:30.
-                    cmdsqlStr = "update TAP_DataTime set Year_Leave4='" & StArrayName(1).Trim.Replace("'", "''") & " '  Where PersonID=" & IDPerson
+                    cmdsqlStr = "update TAP_DataTime set Year_Leave4='" & StArrayName(1).Trim.Replace("'", "''") & "'  Where PersonID=" & IDPerson
                     cExecute.sqlStr = cmdsqlStr
                     Call cExecute.cmdConnection()
 
