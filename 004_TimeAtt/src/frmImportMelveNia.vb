@@ -8,10 +8,10 @@ Public Class frmImportMelveNia
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            If IO.Path.GetExtension(OpenFileDialog1.FileName) = ".xls" Then
+            If IO.Path.GetExtension(OpenFileDialog1.FileName).ToLowerInvariant() = ".xls" Then
 
                 Provider = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Extended Properties='Excel 8.0;HDR=YES'"
-            ElseIf IO.Path.GetExtension(OpenFileDialog1.FileName) = ".xlsx" Then
+            ElseIf IO.Path.GetExtension(OpenFileDialog1.FileName).ToLowerInvariant() = ".xlsx" Then
                 Provider = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Extended Properties='Excel 12.0;HDR=YES'"
             Else
                 If Lang = "E" Then
@@ -62,11 +62,11 @@ Public Class frmImportMelveNia
                         If ds_Table.Tables("CkData").Rows.Count > 0 Then
                             ' The values are set in the same order as the three placeholders.
                             cExecute.sqlParameter_Value("@p1", "NV", ds_Table.Tables("CkData").Rows(0)("PersonID"))
-                            ' Dates must be text in yyyy-MM-dd form, read by fixed positions; for
-                            ' example "2012-01-15" gives year 2012, month 01 and day 15. A cell in
-                            ' any other form throws, and that row is skipped.
-                            cExecute.sqlParameter_Value("@p2", "D", New Date(dr(1).Substring(0, 4), dr(1).Substring(5, 2), dr(1).Substring(8, 2)))
-                            cExecute.sqlParameter_Value("@p3", "D", New Date(dr(2).Substring(0, 4), dr(2).Substring(5, 2), dr(2).Substring(8, 2)))
+                            ' Dates are Excel date cells or text in yyyy-MM-dd form, read by fixed
+                            ' positions; for example "2012-01-15" gives year 2012, month 01 and day 15.
+                            ' A cell in any other form throws, and that row is skipped.
+                            cExecute.sqlParameter_Value("@p2", "D", If(TypeOf dr(1) Is Date, CType(dr(1), Date), New Date(dr(1).Substring(0, 4), dr(1).Substring(5, 2), dr(1).Substring(8, 2))))
+                            cExecute.sqlParameter_Value("@p3", "D", If(TypeOf dr(2) Is Date, CType(dr(2), Date), New Date(dr(2).Substring(0, 4), dr(2).Substring(5, 2), dr(2).Substring(8, 2))))
                             cExecute.Transaction()
                             cExecute.ExecuteNonQuery()
                         End If
@@ -93,6 +93,8 @@ Public Class frmImportMelveNia
                 Else
                     MsgBox("บันทึกไม่สำเร็จ เพราะ " & ex.Message, MsgBoxStyle.Exclamation)
                 End If
+                xgp1.Visible = False
+                xgp2.Visible = False
                 Exit Sub
             End Try
         Else
