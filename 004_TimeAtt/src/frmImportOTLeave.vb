@@ -11,6 +11,7 @@ Public Class frmImportOTLeave
 
         OpenFileDialog1.Filter = "Text File|*.txt|All File|*.*"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Directory.CreateDirectory(Application.StartupPath & "\TmpFileTime")
             Dim File1 As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim FileImportReader As New StreamReader(File1, System.Text.Encoding.Default)
 
