@@ -33,8 +33,7 @@ Public Class frmImportShift_Holiday
         OpenFileDialog1.InitialDirectory = "c:\"
         If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         LoadData()
-        ' Adds bold black conditions for codes flagged by the previous import, since the error
-        ' lists are cleared only in AddData.
+        ' Removes the previous import's highlights from the new data.
         DefaultErrorColor()
     End Sub
 
@@ -44,7 +43,7 @@ Public Class frmImportShift_Holiday
 
         ' Encoding.Default is the machine's ANSI code page, so the file must be saved in that code
         ' page for non-ASCII names to read correctly.
-        Dim moveFile As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.Default)
+        Using moveFile As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.Default)
         Dim columnNumber As Integer
 
         ' On a second load the column adds throw because the names already exist; the catch keeps
@@ -101,6 +100,7 @@ Public Class frmImportShift_Holiday
 
             End If
         End While
+        End Using
 
         GridEX1.SetDataBinding(ds, "ShowData")
 
@@ -129,39 +129,15 @@ Public Class frmImportShift_Holiday
 
 
     End Sub
-    ''' <summary>
-    ''' Every condition matches on column 1, so all rows sharing a flagged code are styled.
-    ''' </summary>
     Sub DefaultErrorColor()
 
-        For i = 0 To erorrID.Count - 1
-            fc = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns(1), Janus.Windows.GridEX.ConditionOperator.Equal, erorrID.Item(i))
-            fc.FormatStyle.FontBold = Janus.Windows.GridEX.TriState.True
-            fc.FormatStyle.ForeColor = Color.Black
-            GridEX1.RootTable.FormatConditions.Add(fc)
-        Next
-
-        For i = 0 To erorrShift.Count - 1
-            fc = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns(1), Janus.Windows.GridEX.ConditionOperator.Equal, erorrShift.Item(i))
-            fc.FormatStyle.FontBold = Janus.Windows.GridEX.TriState.True
-            fc.FormatStyle.ForeColor = Color.Black
-            GridEX1.RootTable.FormatConditions.Add(fc)
-        Next
-
-        'ตรวจวันหยุดประจำปี
-        For i = 0 To erorrHoliday.Count - 1
-            fc = New Janus.Windows.GridEX.GridEXFormatCondition(GridEX1.RootTable.Columns(1), Janus.Windows.GridEX.ConditionOperator.Equal, erorrHoliday.Item(i))
-            fc.FormatStyle.FontBold = Janus.Windows.GridEX.TriState.True
-            fc.FormatStyle.ForeColor = Color.Black
-            GridEX1.RootTable.FormatConditions.Add(fc)
-        Next
+        GridEX1.RootTable.FormatConditions.Clear()
     End Sub
 
     Private Sub AddData()
 
         Dim c(2) As Long
 
-        ' Must run before the lists are cleared, because it reads them.
         DefaultErrorColor()
         erorrID.Clear()
         erorrShift.Clear()
@@ -280,10 +256,10 @@ Public Class frmImportShift_Holiday
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit() '  4.  Commit เพื่อให้บันทึกลง DB จริง
 
-                                ' Both entries are logged with the file values, even when only one
-                                ' ID was found.
-                                Call UpdateLogfile("Import กะแม่แบบ", OldShift, dr("A2"), dr(1))
-                                Call UpdateLogfile("Import รูปแบบวันหยุดประจำปี", OldHoliday, dr("A3"), dr(1))
+                                ' Each entry is logged with the file value only when its ID was
+                                ' found.
+                                If tmp1.StartsWith("ID_Shifttemplate=") Then Call UpdateLogfile("Import กะแม่แบบ", OldShift, dr("A2"), dr(1))
+                                If tmp2 <> "" Then Call UpdateLogfile("Import รูปแบบวันหยุดประจำปี", OldHoliday, dr("A3"), dr(1))
 
 
                             Catch ex As Exception
