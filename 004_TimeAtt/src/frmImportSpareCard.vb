@@ -13,7 +13,13 @@ Public Class frmImportSpareCard
             Dim ReadTxt As New StreamReader(objfile, Encoding.Default)
             ' FileMode.Create empties the error file on every run. The TmpFileTime folder must
             ' already exist or this throws.
-            Dim objErrInsert As New FileStream(Application.StartupPath & "\TmpFileTime\importSpError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim objErrInsert As FileStream = Nothing
+            Try
+                objErrInsert = New FileStream(Application.StartupPath & "\TmpFileTime\importSpError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Catch
+                ReadTxt.Close()
+                Throw
+            End Try
             Dim WriteErrTxt As New StreamWriter(objErrInsert)
             Do While ReadTxt.Peek() > -1
                 Dim ReadLine As String = ""
@@ -58,6 +64,7 @@ Public Class frmImportSpareCard
                     sqlStr = "SELECT * FROM  TAP_SpareCard Where PersonID= " & ID _
                     & "  and PersonCardID='" & Replace(ary_ReadLine(1).Trim, "'", "''") & "'  and Spare_DateS='" _
                     & ConvertDate(pfDateS) & "' and  Spare_DateE='" & ConvertDate(pfDateE) & "' "
+                    If mydt.Tables.Contains("ckleave") Then mydt.Tables("ckleave").Clear()
                     rdPerson.GetDataset(mydt, sqlStr, "ckleave", False)
                     ' A row is added only when no row has the same person, card and both dates.
                     ' Otherwise the line is logged as already present.
