@@ -63,6 +63,7 @@ Public Class frmImportSummer
             ' All rows share one transaction, committed only after the whole file is read.
             cExecute.BeginTransaction()
 
+            Try
             Do While sio.Peek > -1
                 strTmp = sio.ReadLine()
                 strS = Split(strTmp, ",")
@@ -89,6 +90,7 @@ Public Class frmImportSummer
                     End If
                 Catch ex As Exception
                     MsgBox(strS(0).Trim & "      หารหัสพนักงานนี้ไม่เจอ ในบริษัทนี้ ")
+                    GoTo LL
                 End Try
                 Try
                     Dim strT() As String
@@ -141,18 +143,24 @@ LL:
             Loop
 
             cExecute.Commit()
-            sw.Close()
-            Fs1.Close()
-            sio.Close()
-            Fs.Close()
-        End If
+            Catch ex As Exception
+                cExecute.Rollback()
+                MsgBox(ex.Message)
+                Exit Sub
+            Finally
+                sw.Close()
+                Fs1.Close()
+                sio.Close()
+                Fs.Close()
+            End Try
 
-        ' A non-empty error file is opened in Notepad so unmatched codes can be checked.
-        Dim Rfile As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
-        If Rfile.Length > 0 Then
-            Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importError.txt")
+            ' A non-empty error file is opened in Notepad so unmatched codes can be checked.
+            Dim Rfile As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
+            If Rfile.Length > 0 Then
+                Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importError.txt")
+            End If
+            MsgBox(" โอนข้อมูลเสร็จเรียบร้อย  ")
         End If
-        MsgBox(" โอนข้อมูลเสร็จเรียบร้อย  ")
 
     End Sub
 
@@ -184,6 +192,8 @@ LL:
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         cExecute.Close()
         MsgBox(" ลบข้อมูลเสร็จเรียบร้อย ")
