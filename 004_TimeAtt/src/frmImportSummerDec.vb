@@ -24,7 +24,7 @@ Public Class frmImportSummerDec
             Dim bFile As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
 
             ' FileMode.Create empties the error file, so it lists only this import's unmatched
-            ' lines.
+            ' or incomplete lines.
             Dim sw As New StreamWriter(bFile)
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
@@ -59,12 +59,17 @@ Public Class frmImportSummerDec
                     End If
                 Catch ex As Exception
                     MsgBox(strSplit(0).Trim() & "      หารหัสพนักงานนี้ไม่เจอ ในบริษัทนี้ ")
+                    Continue While
                 End Try
 
 
                 ' The third field holds the amount. A leading minus is dropped because the update
                 ' always stores the amount negated, so "-1:2:30" and "1:2:30" both become D=-1,
                 ' H=-2, M=-30.
+                If strSplit.Length < 3 Then
+                    sw.WriteLine(strLine)
+                    Continue While
+                End If
                 If strSplit(2).StartsWith("-") Then
 
                     strSplit(2) = strSplit(2).Substring(1, strSplit(2).Length - 1)
@@ -110,6 +115,8 @@ Public Class frmImportSummerDec
             bFile.Close()
             sr.Close()
             aFile.Close()
+        Else
+            Exit Sub
         End If
         Dim strLog As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
         If strLog.Exists AndAlso strLog.Length > 0 Then
