@@ -24,10 +24,13 @@ Partial Public Class frmImportTime
                 ckPic = True
             End If
             Dim newImage As New Bitmap(OpenFileDialog1.FileName)
+            Dim oldImage As Image = im1
             ' Always scaled to exactly 100x100, ignoring aspect ratio; a 400x200 picture is
             ' stretched to 100x100.
             im1 = New Bitmap(newImage, 100, 100)
+            newImage.Dispose()
             PictureBox1.Image = im1
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
         End If
     End Sub
@@ -37,17 +40,18 @@ Partial Public Class frmImportTime
         Dim ms As MemoryStream
         ''' ในการ บันทัก รูป'''''''''''''''
         If CkAED = "E" And ckPic = True Then
-            ms = New MemoryStream()
-            im1.Save(ms, ImageFormat.Jpeg)
-            data = ms.GetBuffer()
-            ms.Close()
+            If PictureBox1.Image IsNot Nothing Then
+                ms = New MemoryStream()
+                im1.Save(ms, ImageFormat.Jpeg)
+                data = ms.ToArray()
+                ms.Close()
+            End If
             cExecute = New connExecute("")
             cmdsqlStr = " Update TAM_Machine set  MachinePic=?  Where  ID_Machine=" & tmpID
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
 
-            ' After the remove menu item clears the box, the column is set to DBNull even though
-            ' im1 was still encoded above.
+            ' After the remove menu item clears the box, the column is set to DBNull.
             If PictureBox1.Image Is Nothing Then
                 cExecute.sqlParameter_Value("@p1", "IM", DBNull.Value)
             Else
@@ -63,5 +67,8 @@ Partial Public Class frmImportTime
 #End Region
     Private Sub ลบรปToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ลบรปToolStripMenuItem.Click
         PictureBox1.Image = Nothing
+        If CkAED = "E" Then
+            ckPic = True
+        End If
     End Sub
 End Class
