@@ -69,6 +69,7 @@ Public Class frmImportVelnoRio
         dataLine_ck(3) = ""
         Row = 0
         Dim sLine As String
+        Try
         While sr.Peek() > -1
             sLine = sr.ReadLine
             If Trim(sLine & "") <> "" Then
@@ -165,10 +166,12 @@ L1:
         End While
         xgp1.Visible = False
         xgp2.Visible = False
+        Finally
         swt.Close()
         fst.Close()
         sr.Close()
         fs.Close()
+        End Try
 
         Dim f As New System.IO.FileInfo(Application.StartupPath & "\TmpFileTime\" & "importError.txt")
         ' Notepad opens only when at least one line was logged.
@@ -200,7 +203,8 @@ L1:
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.ข้อความ)
+            Exit Sub
         End Try
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ)
     End Sub
@@ -254,10 +258,9 @@ L1:
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 Dim sqlStr_xx(4) As String
-                ' Between includes both bounds, so each pass also matches rows stamped exactly at
-                ' the next midnight.
-                sqlStr_xx(0) = "  DELETE FROM tmpFandT_Food  WHERE   Date_   Between  '" & ConvertDate(Dates(1).Date) _
-                    & "'  and '" & ConvertDate(Dates(1).AddDays(1).Date) & "' "
+                ' The upper bound is excluded, so each pass matches only rows of its own day.
+                sqlStr_xx(0) = "  DELETE FROM tmpFandT_Food  WHERE   Date_ >= '" & ConvertDate(Dates(1).Date) _
+                    & "'  and Date_ < '" & ConvertDate(Dates(1).AddDays(1).Date) & "' "
                 cmdsqlStr = sqlStr_xx(0)
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
