@@ -39,6 +39,7 @@ Partial Public Class frmImportWingSpan
         ' already exist.
         Dim fs As New FileStream(System.Windows.Forms.Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As New StreamWriter(fs)
+        Try
         Dim fromNumBy As Integer
         Dim toNumBy As Integer
         fromNumBy = 0
@@ -64,6 +65,7 @@ Partial Public Class frmImportWingSpan
                     isError = True
                 Else
                     tmpData(2) = tmpData(2).Trim
+                    Try
                     ' Fields 4 and 5 are read as yyyyMMdd dates.
                     Dim tmpEffecttive As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
                     Dim tmpExpireDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
@@ -81,7 +83,6 @@ Partial Public Class frmImportWingSpan
                     End If
 
                     Dim Sumdate As Integer = tmpData(8).Trim
-                    Try
                         ' The date span must equal the total count. For example, day 1 to day 28
                         ' of one month gives 27 + 1 = 28.
                         If tmpExpireDate.Subtract(tmpEffecttive).Days + 1 = Sumdate Then
@@ -197,8 +198,10 @@ Partial Public Class frmImportWingSpan
         End If
         xgp1.Visible = False
         xgp2.Visible = False
-        sw.Close()
-        fs.Close()
+        Finally
+            sw.Close()
+            fs.Close()
+        End Try
         If sumCount > 0 Then
             MessageBox.Show("Convert WORKSCHED Error", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
