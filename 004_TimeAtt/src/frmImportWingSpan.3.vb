@@ -53,6 +53,7 @@ Partial Public Class frmImportWingSpan
             ' open it.
             Dim fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim sw = New StreamWriter(fs)
+            Try
 
             Seq = 0
             ErrorCount = 0
@@ -144,6 +145,7 @@ Partial Public Class frmImportWingSpan
                                                 ' The HashSet keeps each missing time pair once for
                                                 ' the summary.
                                                 HashWorkSched.Add(RowFilter)
+                                                Exit For
                                             End If
 
                                         End If
@@ -222,8 +224,8 @@ Partial Public Class frmImportWingSpan
             sw.WriteLine("===========กะที่ Convert มาได้===========")
             Dim IsErrorTotalSeqNotEqualShiftNo As Boolean = False
             For Each m As KeyValuePair(Of String, Cls_WORKSCHED) In dicWorkSched
-                ' Keys whose TotalSeq is not a multiple of 7 get no summary line and do not set
-                ' the error flag.
+                ' Keys whose TotalSeq is not a multiple of 7 are logged as errors and set the
+                ' error flag.
                 If m.Value.TotalSeq Mod 7 = 0 Then 'บังคับ totalseq  ต้อง / 7 ลงตัว
                     ' For example, TotalSeq 14 needs two valid 7-day lines, giving 14 entries.
                     If m.Value.TotalSeq = m.Value.ShiftList.Count Then
@@ -239,6 +241,9 @@ Partial Public Class frmImportWingSpan
                         sw.WriteLine("ERROR จำนวนกะไม่เท่ากับ Total Seq Line={0} , DATA={1} ", m.Value.Line, m.Value.TXT)
                         IsErrorTotalSeqNotEqualShiftNo = True
                     End If
+                Else
+                    sw.WriteLine("ERROR Total Seq ไม่ลงตัวกับ 7 Line={0} , DATA={1} ", m.Value.Line, m.Value.TXT)
+                    IsErrorTotalSeqNotEqualShiftNo = True
                 End If
             Next
             ' The log is closed before notepad opens it. fs.Name stays readable after Close.
@@ -443,6 +448,10 @@ Partial Public Class frmImportWingSpan
             xgp1.Visible = False
             xgp2.Visible = False
             Process.Start("notepad.exe", fs.Name)
+            Finally
+                sw.Close()
+                fs.Close()
+            End Try
         End With
 
     End Sub
