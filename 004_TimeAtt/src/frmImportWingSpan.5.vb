@@ -119,6 +119,7 @@ Partial Public Class frmImportWingSpan
             Dim arrText() As String = File.ReadAllLines(OpenFileDialog1.FileName)
             Dim allRow As Integer = arrText.Count
 
+            Try
             For Each tmpLine As String In arrText
                 importAll += 1
 
@@ -257,7 +258,7 @@ Partial Public Class frmImportWingSpan
                                 dr_.Item("PersonID") = 0
                                 dr_.Item("PersonCode") = tmpData(1)
                                 dr_.Item("Name") = dtv_Person(0)("FnameT") & "  " & dtv_Person(0)("LnameT")
-                                dr_.Item("Type_") = "ข้อมูลไม่ตรง " & da
+                                dr_.Item("Type_") = "ข้อมูลไม่ตรง "
                                 dr_.Item("Data_") = tmpLine
                                 dr_.Item("Data_Error") = 1
                                 dr_.Item("Tel_") = dtv_Person(0)("tel") & ""
@@ -447,8 +448,11 @@ Partial Public Class frmImportWingSpan
                                             ExcuteUpdate.sqlStr = "update TAM_Work set DS" & tmpdatedata.Day & "='" & dtv_Shift(0)("Shift_Code") & "' where id_work=" & ds.Tables("Shift").Rows(0)("id_work")
 
                                             ExcuteUpdate.cmdConnection()
-                                            ExcuteUpdate.ExecuteNonQuery()
-                                            ExcuteUpdate.Close()
+                                            Try
+                                                ExcuteUpdate.ExecuteNonQuery()
+                                            Finally
+                                                ExcuteUpdate.Close()
+                                            End Try
 
                                             sr.WriteLine("Pass Line=" & importAll & " ," & tmpLine & " -------------------------------------------------------" & "-[" & ds.Tables("Shift").Rows(0)("Shift") & "  " & dtv_Shift(0)("TimeIn") & "-" & dtv_Shift(0)("TimeOUT") & da & "] ข้อมูลไม่ตรง แต่เป็นวันหยุดปกติ  จึงหากะใหม่ใช้แทน " & stime & "-" & etime)
 
@@ -679,6 +683,12 @@ Partial Public Class frmImportWingSpan
                     End If
                 End If
             Next
+            Catch
+                Excutecmd.Close()
+                sr.Close()
+                fs.Close()
+                Throw
+            End Try
 
 
             Excutecmd.Close()
