@@ -54,7 +54,13 @@ Partial Public Class frmImportWingSpan
 
             Dim tmpfile() As String
             Dim TmpOutLeave() As String
-            tmpfile = File.ReadAllLines(OpenFileDialog1.FileName)
+            Try
+                tmpfile = File.ReadAllLines(OpenFileDialog1.FileName)
+            Catch
+                sw.Close()
+                fs.Close()
+                Throw
+            End Try
 
             countIR = tmpfile.Count
             ReDim tmpout(2)
@@ -326,6 +332,7 @@ NextR1:
         Dim DvPerson As New DataView(DsData.Tables("Person"))
         Dim fs As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As New StreamWriter(fs)
+        Try
         '==== Month
         str = ("select id_work,work_year,work_month,personid, DS1,ckh1 from tam_work where work_year>=2014 and DS1 = 'OFF'")
         Try
@@ -407,6 +414,11 @@ NextR1:
 
             MyData.UpdateNoTry(DsData2, "tam_work")
         Next
+        Catch
+            sw.Close()
+            fs.Close()
+            Throw
+        End Try
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         sw.Close()
         fs.Close()
