@@ -54,6 +54,7 @@ Partial Public Class frmImportWingSpan
         ' run.
         Dim fs1 As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw = New StreamWriter(fs1)
+        Try
 
         ncountRow = 0
         countdata = 0
@@ -212,8 +213,10 @@ nextline:
             Next
         Next
 
-        sw.Close()
-        fs1.Close()
+        Finally
+            sw.Close()
+            fs1.Close()
+        End Try
         XtraProgressBar1.BarValue = 100
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         xgp1.Visible = False
