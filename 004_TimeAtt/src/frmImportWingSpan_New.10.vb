@@ -27,6 +27,7 @@ Partial Public Class frmImportWingSpan_New
         Dim YearMin As Integer
         Dim CheckPerson As Boolean
         tmpFile = System.IO.Path.GetTempFileName
+        System.IO.File.Delete(tmpFile)
         ' Notepad is given a .txt path. The file itself is created later by WriteAllText.
         tmpFile = IO.Path.ChangeExtension(tmpFile, ".txt")
         I = 0
