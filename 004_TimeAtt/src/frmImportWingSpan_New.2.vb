@@ -58,6 +58,7 @@ Partial Public Class frmImportWingSpan_New
         ' FileMode.Create overwrites the log from the previous run.
         stream = New FileStream(Application.StartupPath + "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim file As New StreamWriter(stream)
+        Try
 
         gnopass = 0
         countline = 0
@@ -244,8 +245,10 @@ Partial Public Class frmImportWingSpan_New
         Next
 
         ' The log is closed before Notepad opens it, so all lines are written to disk.
-        file.Close()
-        stream.Close()
+        Finally
+            file.Close()
+            stream.Close()
+        End Try
         Me.XtraProgressBar1.BarValue = 100
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
