@@ -75,6 +75,7 @@ Partial Public Class frmImportWingSpan_New
                     chkError = True
                 Else
                     tmpData(2) = tmpData(2).Trim()
+                    Try
                     Dim stDate As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
                     Dim endDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
 
@@ -93,8 +94,6 @@ Partial Public Class frmImportWingSpan_New
                     End If
 
                     Dim iSeq As Integer = CInt(tmpData(8).Trim)
-
-                    Try
 
                         ' The day span, counting both ends, must equal the total sequence count.
                         ' For example, the 1st to the 28th gives 27 + 1 = 28.
