@@ -49,6 +49,7 @@ Partial Public Class frmImportWingSpan_New
             ' the startup path, or this throws before anything is read.
             fileLogError = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             wriError = New StreamWriter(fileLogError)
+            Try
 
             NoChk = 0
             totalNull = 0
@@ -134,16 +135,15 @@ Partial Public Class frmImportWingSpan_New
                                         If dv.Count > 0 Then
                                             newrw("S" & iseq + 1) = dv(0)("Shift_Code")
                                         Else
-                                            ' Clearing the row rejects the whole line. Any later
-                                            ' day in this loop then throws on the cleared row and
-                                            ' lands in the Catch below, which logs the same line a
-                                            ' second time.
+                                            ' Clearing the row rejects the whole line. The loop
+                                            ' then stops, so the line is logged only once.
                                             newrw = Nothing 'จบการทำงาน
                                             wriError.WriteLine(NoChk & " " & sqlShift & "    " & Datastring & " ,Convert Data Worksched Error +-- ไม่พบกะงาน ")
                                             sumError += 1
                                             ' Each unmatched time pair is kept once so the summary
                                             ' lists it only once.
                                             DaysExceptionHs.Add(sqlShift)
+                                            Exit For
 
                                         End If
                                     End If
@@ -443,7 +443,7 @@ Partial Public Class frmImportWingSpan_New
                         iPer = Tcode
                         If (iPer Mod 5) = 0 Then
                             ' Progress is updated only every fifth line.
-                            XtraProgressBar1.BarValue = CInt(iPer / total_rec * 100)
+                            XtraProgressBar1.BarValue = CInt(iPer / allSchedAssign.Length * 100)
                             Application.DoEvents()
                         End If
                     Else
@@ -511,6 +511,10 @@ Partial Public Class frmImportWingSpan_New
                 xgp2.Visible = False
                 System.Diagnostics.Process.Start("notepad.exe", fileLogError.Name)
             End If
+            Finally
+                wriError.Close()
+                fileLogError.Close()
+            End Try
 
         End If
 
