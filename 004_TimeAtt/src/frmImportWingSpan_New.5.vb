@@ -73,6 +73,7 @@ Partial Public Class frmImportWingSpan_New
             ' does not create folders, and it empties the log from any earlier run.
             Dim fsFile As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim swFile As New StreamWriter(fsFile)
+            Try
 
             XtraProgressBar1.TextBegin = "Read Text File "
             xgp1.Visible = True
@@ -105,6 +106,7 @@ Partial Public Class frmImportWingSpan_New
             Dim cmdSQL2 As New connExecute("")
             cmdSQL2.sqlStr = sSQL
             cmdSQL2.cmdConnection()
+            Try
 
             '=============================================================
 
@@ -643,14 +645,20 @@ SaveOT:
                 End If
 
             Next
-
-            cmdSQL2.Close()
+            Finally
+                cmdSQL2.Close()
+            End Try
             swFile.WriteLine("===================")
             ' Blank lines are left out of the total, and passed includes duplicates. For example,
             ' 10 lines with 1 blank, 7 saved and 2 failed print 9, 7 and 2.
             swFile.WriteLine("ทั้งหมด {0} ผ่าน  {1} ไม่ผ่าน {2} ", nCount - nSaveError, nSave, nError)
             swFile.Close()
             fsFile.Close()
+            Catch
+                swFile.Close()
+                fsFile.Close()
+                Throw
+            End Try
 
             XtraProgressBar1.BarValue = 100
 
