@@ -57,6 +57,8 @@ Partial Public Class frmImportWingSpan_New
         sqlStr = "SELECT PersonID,PersonCode,FnameE FROM PNT_Person Where ResignStatus=1"
         objData.GetDataset(ds, sqlStr, "Person", False)
         Dim dvperson As New DataView(ds.Tables("Person"))
+        Dim pathFile As String = OpenFileDialog1.FileName
+        Dim Lines As String() = File.ReadAllLines(pathFile)
         ' The error log is recreated on every run and is opened in Notepad after the import.
         streamVar = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As StreamWriter = New StreamWriter(streamVar)
@@ -74,8 +76,6 @@ Partial Public Class frmImportWingSpan_New
         cnn1.sqlStr = ""
         cnn1.cmdConnection()
         Dim txtLine As String = ""
-        Dim pathFile As String = OpenFileDialog1.FileName
-        Dim Lines As String() = File.ReadAllLines(pathFile)
         Dim nLine As Integer = Lines.Count
         For Each txtLine In Lines
 
