@@ -55,13 +55,15 @@ Partial Public Class frmImportWingSpan_New
             ' The log file opened above is recreated on every run, and FileShare.Read lets it be
             ' read while it is still being written.
             Dim sw As New StreamWriter(swFile)
+            Dim objCon As connExecute = Nothing
+            Try
             XtraProgressBar1.TextBegin = "Read Text File "
             xgp1.Visible = True
             xgp2.Visible = True
             Dim lines() As String = System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
             Dim count As Integer = lines.Count
             Dim tmpTime(2), tmpleave(2) As String
-            Dim objCon As New connExecute("")
+            objCon = New connExecute("")
             ' The ten ? placeholders map in order to PersonID through Type_Money, and the
             ' parameters added below follow the same order. The remaining columns are always fixed
             ' values.
@@ -131,8 +133,10 @@ Partial Public Class frmImportWingSpan_New
 
                                     ' Only leave types A, F and S run a duplicate check and set
                                     ' l_FormCode, tmpleave and tmpTime. For any other letter these
-                                    ' keep the values from the previous line, and no duplicate
-                                    ' check runs.
+                                    ' stay at 0 and empty, cleared here for each line, and no
+                                    ' duplicate check runs.
+                                    l_FormCode = 0
+                                    ReDim tmpTime(2), tmpleave(2)
                                     If tmpData(5) = "A" Then ''*** ลาป่วยบางคน
                                         ' Type A counts as a duplicate if the date falls inside
                                         ' any existing sick-leave range. F and S only match an
@@ -269,13 +273,15 @@ cknext:
 
             Next
 
-            objCon.Close()
             sw.WriteLine("===================")
             ' Blank lines are left out of the total. Every other line ends either inserted or
             ' logged, so passed plus failed equals the total.
             sw.WriteLine("ทั้งหมด {0} ผ่าน  {1} ไม่ผ่าน {2} ", nok - nook, cknook, num_bad)
-            sw.Close()
-            swFile.Close()
+            Finally
+                If objCon IsNot Nothing Then objCon.Close()
+                sw.Close()
+                swFile.Close()
+            End Try
             XtraProgressBar1.BarValue = 100
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             xgp1.Visible = False
@@ -345,6 +351,7 @@ cknext:
         ' log.
         Dim swFile As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As New StreamWriter(swFile)
+        Try
 
         sqlStr = "select id_work,work_year,work_month,personid, DS1,ckh1 from tam_work where work_year>=2014 and DS1 = 'OFF'"
 
@@ -431,8 +438,10 @@ cknext:
             sqlk.UpdateNoTry(objds, "tam_work")
         Next
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
-        sw.Close()
-        swFile.Close()
+        Finally
+            sw.Close()
+            swFile.Close()
+        End Try
         System.Diagnostics.Process.Start("notepad.exe", swFile.Name)
     End Sub
 
