@@ -72,7 +72,14 @@ Partial Public Class frmImportWingSpan_New
                 Dim cnUp As New connExecute("")
                 cnUp.sqlStr = ""
                 cnUp.cmdConnection()
-                Dim AllLines As String() = File.ReadAllLines(OpenFileDialog1.FileName)
+                Dim AllLines As String()
+                Try
+                    AllLines = File.ReadAllLines(OpenFileDialog1.FileName)
+                Catch
+                    cnUp.Close()
+                    MyCn.Close()
+                    Throw
+                End Try
                 Dim LineCount As Integer = AllLines.Count
                 For Each StrLine As String In AllLines
                     iLine += 1
@@ -173,6 +180,11 @@ Partial Public Class frmImportWingSpan_New
                                 Dim DatePreOff As Date = StartDate.AddDays(-1)
                                 sqlStr = "select DS" & DatePreOff.Day & " as before from tam_work where work_year=" & DatePreOff.Year & " and work_month = " & DatePreOff.Month & " and personid=" & PID
                                 Dim beforeConstDate As String = cnUp.ExecuteScalar(sqlStr, Nothing)
+                                If beforeConstDate Is Nothing Then
+                                    iErrorDate += 1
+                                    tNotePad.AppendLine("ERROR Line : " & iLine & "," & StrLine & " ,-- ไม่พบกะงานวันก่อนหน้า " & DatePreOff.ToString("yyyyMMdd"))
+                                    GoTo Continue_Bot_Line
+                                End If
 
                                 'สลับวันหยุดไปก่อนวันที่ ตามกะปกติ แทน สลักหัก ดูตามไฟล์ ondate_import_wing  
                                 cnUp.sqlStr = " Update TAM_Work set DS" & StartDate.Day & "='" & Replace(beforeConstDate, "'", "''") & "',ckh" & StartDate.Day & "=1" &
