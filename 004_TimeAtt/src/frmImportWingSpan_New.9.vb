@@ -10,9 +10,10 @@ Partial Public Class frmImportWingSpan_New
         Dim dataAccess As New Mydata(adoConn, "", "")
         Dim sb As New Text.StringBuilder
         Dim dr1 As DataRow
-        ' GetTempFileName creates an empty .tmp file. Only the name is changed here. The .txt file
+        ' GetTempFileName creates an empty .tmp file. It is removed and only its name is kept. The .txt file
         ' is written once the loop ends.
         Dim targetFile_ As String = IO.Path.GetTempFileName
+        IO.File.Delete(targetFile_)
         targetFile_ = IO.Path.ChangeExtension(targetFile_, ".txt")
 
         Dim intpointer, Counterall, CounterOK, counterError As Integer
@@ -97,6 +98,7 @@ Partial Public Class frmImportWingSpan_New
             Dim mycmd3 As New connExecute("")
             mycmd3.sqlStr = sql4
             mycmd3.cmdConnection()
+            Try
 
             Dim objReader As String()
 
@@ -133,6 +135,11 @@ Partial Public Class frmImportWingSpan_New
                     tmpData(3) = strLine.Substring(8, 8)
                     tmpData(4) = strLine.Substring(16, 4).Trim
                     tmpData(5) = strLine.Substring(20, 4).Trim
+                    c_date_table = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))
+                    Integer.Parse(tmpData(4).Substring(0, 2), System.Globalization.NumberStyles.None)
+                    Integer.Parse(tmpData(4).Substring(2, 2), System.Globalization.NumberStyles.None)
+                    Integer.Parse(tmpData(5).Substring(0, 2), System.Globalization.NumberStyles.None)
+                    Integer.Parse(tmpData(5).Substring(2, 2), System.Globalization.NumberStyles.None)
 
                 Catch ex As Exception
                     sb.AppendLine("ERROR Line=" & intpointer & " ," & strLine & " , " & ex.Message)
@@ -612,7 +619,7 @@ ProcessSave:
                     dr1("PersonID") = 0
                     dr1("PersonCode") = tmpData(1)
                     dr1("Name") = viewPerson(0).Item("FnameT") & "  " & viewPerson(0).Item("LnameT")
-                    dr1("Type_") = "ข้อมูลไม่ตรง " & Wage_Type
+                    dr1("Type_") = "ข้อมูลไม่ตรง "
                     dr1("Data_") = strLine
                     dr1("Data_Error") = 1
                     dr1("Tel_") = viewPerson(0).Item("tel") & ""
@@ -625,7 +632,9 @@ ProcessSave:
 skip:
             Next
 
-            mycmd3.Close()
+            Finally
+                mycmd3.Close()
+            End Try
 
             sb.AppendLine("===================")
             ' The total is the number of non-blank lines. Passed includes duplicates and notes
