@@ -13,9 +13,6 @@ Public Class frmImport_Shift
 
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' FileMode.Create empties the previous log on every import.
-            tmp = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
-            Dim sw As New StreamWriter(tmp)
             Dim _dt As New DataTable
             Using workBook As New XLWorkbook(OpenFileDialog1.FileName)
                 Dim workSheet = workBook.Worksheet(1)
@@ -37,6 +34,9 @@ Public Class frmImport_Shift
                     Application.DoEvents()
                 Next
             End Using
+            ' FileMode.Create empties the previous log on every import.
+            tmp = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
+            Dim sw As New StreamWriter(tmp)
             Try
                 nPos(0) = 0
                 nPos(1) = 0
@@ -64,7 +64,7 @@ Public Class frmImport_Shift
                             Dim txts As String = dr.Item(1)
                             txts = txts.Replace(".", ":")
                             ' Hour 24 must become 00 because a DateTime hour only takes 0 to 23.
-                            txts = txts.Replace("24", "00")
+                            txts = System.Text.RegularExpressions.Regex.Replace(txts, "(?<=^|-)(\s*)24(?=\s*:)", "${1}00")
                             Dim sArr() As String = Split(txts, "-")
                             Dim _in() As String = Split(sArr(0), ":")
                             Dim _out() As String = Split(sArr(1), ":")
@@ -190,6 +190,11 @@ Public Class frmImport_Shift
                     Application.DoEvents()
                 Next
             Catch ex As Exception
+                sw.WriteLine(ex.Message)
+                sw.Close()
+                tmp.Close()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             sw.Close()
             tmp.Close()
