@@ -127,6 +127,8 @@ Public Class frmIncomGarvoria
         Else
             If R1.Checked Then
                 txtAllowance.Text = Incom_1
+            Else
+                txtAllowance.Text = Incom_2
             End If
         End If
         LoadOT()
@@ -248,9 +250,9 @@ Public Class frmIncomGarvoria
 
         cExecute.ExecuteNonQuery()
 
-        ' This runs after the insert and swallows its own errors, so the saved row keeps its File_
-        ' name even when the folder or the copy fails. File.Copy does not overwrite, so a name
-        ' already in the employee's folder is not replaced.
+        ' This runs after the insert, so the saved row keeps its File_ name even when the folder
+        ' or the copy fails; a failed copy is reported in place of the success message. File.Copy
+        ' does not overwrite, so a name already in the employee's folder is not replaced.
         If Not F_upload = "" Then
             Try
                 If Not System.IO.Directory.Exists(Path_incom & "\" & IDEmp) Then
@@ -264,7 +266,9 @@ Public Class frmIncomGarvoria
 
                 File.Copy(F_upload, Path_incom & "\" & IDEmp & "\" & System.IO.Path.GetFileName(txtFile_.Text.Trim))
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                LoadOT()
+                Exit Sub
             End Try
 
         End If
@@ -338,6 +342,8 @@ Public Class frmIncomGarvoria
         Else
             If R1.Checked Then
                 txtAllowance.Text = Incom_1
+            Else
+                txtAllowance.Text = Incom_2
             End If
 
         End If
