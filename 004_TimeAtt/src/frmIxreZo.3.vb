@@ -134,14 +134,15 @@ Partial Public Class frmIxreZo
             ' Results for this mode are stored under period + 10, and the insert below uses the
             ' same offset. Deleting every row for that year, month and offset period first makes a
             ' rerun replace the results instead of adding to them. If the delete fails, it is
-            ' rolled back and processing still goes on.
+            ' rolled back and processing stops.
             cmdsqlStr = "Delete TAP_DataChie  Where  Period_ =" & Val(ccmPeriod.Text & "") + 10 & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & "  "
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection() : cExecute.Transaction() : cExecute.ExecuteNonQuery() : cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
         Dim SSS As String
         SSS = ""
@@ -251,6 +252,7 @@ Partial Public Class frmIxreZo
             cExecute = New connExecute("")
             ' Each person's insert is committed on its own. Rows committed before a failure stay
             ' in the table.
+            Try
             cExecute.BeginTransaction()
             cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_, Avg_ ,fL1 , fL2 ,fL3 ,fL4, fL5, Total_ ,Note_ )  VALUES(?,?,?,?,?,?,?,?,?,?,?,?) "
             cExecute.sqlStr = cmdsqlStr : cExecute.cmdConnection()
@@ -314,6 +316,11 @@ Partial Public Class frmIxreZo
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             cExecute = Nothing
             ' Lets the progress bar repaint during the long synchronous loop.
             System.Windows.Forms.Application.DoEvents()
