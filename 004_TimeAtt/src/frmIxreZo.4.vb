@@ -41,7 +41,7 @@ Partial Public Class frmIxreZo
         cExecute = New connExecute("")
         Try
             ' The ? placeholders are filled in the order the values are added: period, year, month
-            ' here. If the delete fails it is rolled back and the loop still runs.
+            ' here. If the delete fails it is rolled back and the sub stops before the loop.
             cmdsqlStr = "Delete TAP_DataChie  Where  Period_ =? and   Year_=? and Month_ =?  "
             cExecute.BeginTransaction()     'เริ่มทำรายการ
             cExecute.sqlStr = cmdsqlStr
@@ -54,6 +54,8 @@ Partial Public Class frmIxreZo
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         w = ""
         For Each Rd In ds_Table.Tables("Person").Rows   'รายการที่ ประมวลผล
@@ -180,6 +182,7 @@ Partial Public Class frmIxreZo
             ' Each person is committed in a separate transaction. An exception in a later person
             ' leaves earlier rows saved.
             cExecute = New connExecute("")
+            Try
             cExecute.BeginTransaction()     'เริ่มทำรายการ
 
             cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_, Late , Early , Money_, Avg_ ,De_Money,fABsent,Note_,fL1,FL2,Total_) " & _
@@ -245,6 +248,12 @@ Partial Public Class frmIxreZo
             cExecute.Transaction()  'ดำเนิน
             cExecute.ExecuteNonQuery()
             cExecute.Commit()       'บันทึก
+            Catch ex As Exception
+                cExecute.Rollback()
+                cExecute = Nothing
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             cExecute = Nothing
             ' This lets the form repaint the progress bar between persons, and pending user input
             ' is handled here too.
