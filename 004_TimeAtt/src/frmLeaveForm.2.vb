@@ -189,17 +189,18 @@ Partial Public Class frmLeaveForm
                                 If DEnd <= Dr("Leave_DateS") Then
 
                                 Else
-                                    ' The stored request's times are placed on the new request's
-                                    ' start date, not on the stored row's own date, so the two
-                                    ' periods are compared as clock times on one day.
+                                    ' The stored request's times are placed on the stored row's
+                                    ' own start date, so the two periods are compared as real
+                                    ' date and time spans.
+                                    Dim SaveDay As Date = CDate(Dr("Leave_DateS")).Date
                                     StrTime = CStr(Dr("Leave_TimeS")).Trim.Split(":")
-                                    Dim StartSave As Object = New Date(ccbLeave_DateS.BindableValue.Year, ccbLeave_DateS.BindableValue.Month, _
-                                                                  ccbLeave_DateS.BindableValue.Day, Val(StrTime(0)), _
+                                    Dim StartSave As Object = New Date(SaveDay.Year, SaveDay.Month, _
+                                                                  SaveDay.Day, Val(StrTime(0)), _
                                                                   Val(StrTime(1)), 0)
 
                                     StrTime = CStr(Dr("Leave_TimeE")).Trim.Split(":")
-                                    Dim EndSave As Object = New Date(ccbLeave_DateS.BindableValue.Year, ccbLeave_DateS.BindableValue.Month, _
-                                                                  ccbLeave_DateS.BindableValue.Day, Val(StrTime(0)), _
+                                    Dim EndSave As Object = New Date(SaveDay.Year, SaveDay.Month, _
+                                                                  SaveDay.Day, Val(StrTime(0)), _
                                                                   Val(StrTime(1)), 0)
 
                                     If StartSave > EndSave Then
@@ -397,7 +398,7 @@ Partial Public Class frmLeaveForm
         CkError = False
 
         ' The file is copied only after the row is inserted. A failure to create the folder or
-        ' copy the file shows no message and leaves the row saved. File.Copy does not overwrite,
+        ' copy the file shows the error message and leaves the row saved. File.Copy does not overwrite,
         ' so an existing file with that name makes the copy fail.
         If F_upload <> "" Then
             Try
@@ -412,6 +413,7 @@ Partial Public Class frmLeaveForm
             Try
                 System.IO.File.Copy(F_upload, P_LeavePath & "\" & tmpID & "\" & doc_sick_filename.Text.Trim())
             Catch ex As Exception
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
         End If
 
