@@ -155,10 +155,15 @@ Partial Public Class frmLeaveForm
                         Catch ex As Exception
 
                         End Try
-                        ' This overwrites the minutes parsed above, so the check compares whole
-                        ' days times HP. For example, 2.5 days with HP = 480 gives 1200, which is
-                        ' then compared with Tmp_TotalLeave.
-                        Tmp_T_Total = Val(txt_Leave_DateTotal.Text) * HP
+                        ' For full-day leave this replaces the minutes parsed above, so the check
+                        ' compares whole days times HP. For example, 2.5 days with HP = 480 gives
+                        ' 1200, which is then compared with Tmp_TotalLeave. Half days use HP / 2.
+                        If mccType_Leave.Value = M_Num.TypeLeave.OneDay Then '1
+                            Tmp_T_Total = Val(txt_Leave_DateTotal.Text) * HP
+                        End If
+                        If mccType_Leave.Value = M_Num.TypeLeave.BeforeHalfDay Or mccType_Leave.Value = M_Num.TypeLeave.NoonHalfDay Then
+                            Tmp_T_Total = HP / 2
+                        End If
                         If Tmp_T_Total > Tmp_TotalLeave Then
                             ' Choosing Yes still saves despite the shortage.
                             If MessageBox.Show("สิทธิ์คงเหลือไม่เพียงพอสำหรับการลา คุณต้องการที่จะทำการบันทึกใช่หรือไม่ ", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
@@ -269,6 +274,7 @@ Partial Public Class frmLeaveForm
                 SearchForm.Case_ = "frmLeaveForm"
                 SearchForm.fMe = Me
                 SearchForm.ShowDialog()
+                SearchForm.Dispose()
 
             Case M_Num.mDBType.Help
             Case M_Num.mDBType.About
@@ -378,6 +384,8 @@ Partial Public Class frmLeaveForm
             fShowData.TE = ccbLeave_DateE.Value
             fShowData.ShowDialog()
         Catch ex As Exception
+        Finally
+            fShowData.Dispose()
         End Try
     End Sub
 
