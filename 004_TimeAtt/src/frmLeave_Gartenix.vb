@@ -42,14 +42,14 @@ Public Class frmLeave_Gartenix
         ElseIf rdb_IDEmp.Checked = True Then
             If txtEmp.Text <> "" Then
                 Dim xNo As String = ""
-                ' Codes are split on commas only. Surrounding spaces are kept, so "1234, 456"
-                ' looks for " 456".
+                ' Codes are split on commas only. Surrounding spaces are removed, so "1234, 456"
+                ' looks for "456".
                 Dim sp() As String = txtEmp.Text.Split(",")
                 For i As Integer = 0 To sp.Length - 1
                     If xNo = "" Then
-                        xNo = "'" & sp(i).Replace("'", "''") & "'"
+                        xNo = "'" & sp(i).Trim.Replace("'", "''") & "'"
                     Else
-                        xNo = xNo & ",'" & sp(i).Replace("'", "''") & "'"
+                        xNo = xNo & ",'" & sp(i).Trim.Replace("'", "''") & "'"
                     End If
                 Next
                 xSearch = " and (PNT_Person.PersonCode in (" & xNo & "))"
@@ -72,7 +72,7 @@ Public Class frmLeave_Gartenix
         Catch ex As Exception
         End Try
 
-        ' The start date is inclusive and the end date is exclusive (leave_dates < end).
+        ' The start date and the end date are both inclusive (leave_dates < day after end).
         Dim dtmS1 As Date = ccb_S1.Value
         Dim dtmS2 As Date = ccb_S2.Value
 
@@ -98,7 +98,7 @@ Public Class frmLeave_Gartenix
                         LoginTime.L_Wh & "" & _
                         " and TAP_LeaveForm.StatusDel=0" & _
                         " and PNT_Person.companyid = " & LoginTime.ID_Company & "" & _
-                        xSearch & " and leave_dates >= '" & ConvertDate(dtmS1) & "' and leave_dates < '" & ConvertDate(dtmS2) & "' order by PersonCardID asc"
+                        xSearch & " and leave_dates >= '" & ConvertDate(dtmS1) & "' and leave_dates < '" & ConvertDate(dtmS2.Date.AddDays(1)) & "' order by PersonCardID asc"
 
         da_Table.GetDataset(ds_Table, sqlStr, "Leave", False)
 
@@ -132,11 +132,11 @@ Public Class frmLeave_Gartenix
                 ' Hours are days times 8, plus the hours and minutes of Leave_TimeTotal. For
                 ' example, 1 day and "2:30" gives 8 + 2 + 30/60 = 10.5.
                 dc("total") = Val(dc("Leave_DateTotal") & "") * 8
-                ' If Leave_TimeTotal has no ":", sTT(1) throws and the Catch skips the rest of the
-                ' row, so that row never reaches the per-type columns or arrTotal.
+                ' If Leave_TimeTotal has no ":", only its hours part is added and the row still
+                ' reaches the per-type columns and arrTotal.
                 Dim sTT() As String = (dc("Leave_TimeTotal") & "").Split(":")
                 dc("total") += Val(sTT(0) & "")
-                If Val(sTT(1) & "") > 0 Then
+                If sTT.Length > 1 AndAlso Val(sTT(1) & "") > 0 Then
                     dc("total") += Val(sTT(1) & "") / 60
                 End If
                 dc("anl") = ""
@@ -240,8 +240,8 @@ Public Class frmLeave_Gartenix
         Return txtApprove
     End Function
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' The count includes the totals row that Ck_ appends.
-        If ds_Table.Tables("Leave").Rows.Count = 0 Then
+        ' The count includes the totals row that Ck_ appends, so one row means no leave records.
+        If ds_Table.Tables("Leave").Rows.Count <= 1 Then
             MsgBox("Empty data please choose month & year.")
             Exit Sub
         End If
