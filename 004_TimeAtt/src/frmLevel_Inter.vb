@@ -38,6 +38,7 @@ Public Class frmLevel_Inter
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน)
         End Try
         Try
             ds_Table.Tables("TAM_ConFigGarvoRia").Clear()
@@ -89,6 +90,8 @@ Public Class frmLevel_Inter
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน)
+            Exit Sub
         End Try
         SaveFile()
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.คำเตือน)
