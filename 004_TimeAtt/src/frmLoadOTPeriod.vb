@@ -64,8 +64,8 @@ Public Class frmLoadOTPeriod
 
                 ' Spreadsheet exports can leave trailing commas on header lines, for example
                 ' "2024,,," becomes "2024".
-                TYear = Trim(TYear.Replace(",", " "))
-                TMonth = Trim(TMonth.Replace(",", " ")) & ""
+                TYear = Trim((TYear & "").Replace(",", " "))
+                TMonth = Trim((TMonth & "").Replace(",", " ")) & ""
                 ' Val drops leading zeros, so "03" is stored and matched as "3".
                 TMonth = Val(TMonth) & ""
                 TP = Val(TP) & ""
@@ -97,6 +97,8 @@ Public Class frmLoadOTPeriod
                     ' Lets the progress bar repaint, since the loop runs on the UI thread.
                     Application.DoEvents()
                 Loop
+                srfile.Close()
+                fs2.Close()
             Next
             Call ckTh()
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
