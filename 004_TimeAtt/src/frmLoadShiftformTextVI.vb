@@ -41,14 +41,15 @@ Public Class frmLoadShiftformTextVI
             ' under the startup path.
             Dim fs As FileStream = New FileStream(Application.StartupPath & "\TmpFileTime\importExcelError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim sw As StreamWriter = New StreamWriter(fs)
+            Try
             For i = 0 To aExcelFile.Length - 1
                 Dim ff As New System.IO.StreamReader(aExcelFile(i), System.Text.Encoding.Default)
                 sw.WriteLine(aExcelFile(i) & "==========================")
                 Dim strContent As String = ff.ReadToEnd
                 ff.Close()
-                ' Lines are split on CR only, so each line after the first keeps a leading LF. The
-                ' later Trim calls and Val remove it.
-                Dim strline() As String = strContent.Split(Microsoft.VisualBasic.vbCr)
+                ' Lines are split on CR LF, CR or LF, so any of these line endings is accepted.
+                Dim strline() As String = strContent.Split(New String() {Microsoft.VisualBasic.vbCrLf, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf}, StringSplitOptions.None)
+                If strline.Length < 2 Then Continue For
                 ' Quotes are stripped before splitting, so a quoted field that contains a comma
                 ' still splits into two cells.
                 strline(0) = strline(0).Replace("""", "")
@@ -162,7 +163,7 @@ Public Class frmLoadShiftformTextVI
                         GoTo PP1
                     End Try
                 End While
-                nLine = 32
+                nLine = Math.Min(nLine - 1, 32)
                 Dim lngSaveRowanCount(2) As Long
 
                 ' Progress is J divided by this count. For example, with 12 rows the first
@@ -224,10 +225,12 @@ PP1:
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             xgp1.Visible = False
             xgp2.Visible = False
+            Finally
             ' The writer is closed before the length check so its buffered text reaches the file
             ' that Notepad opens.
             sw.Close()
             fs.Close()
+            End Try
             Dim FileErr As New FileInfo(Application.StartupPath & "\TmpFileTime\importExcelError.txt")
             If FileErr.Length > 0 Then
                 System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importExcelError.txt")
