@@ -397,12 +397,13 @@ Partial Public Class frmMainE_Plus
         FRV._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptCutTime.rpt")
         FRV._ReportFile.Refresh()
         ' Only the login company's settings are fetched. If that company has no TAM_CutTime row,
-        ' Rows(0) in the loop below throws before the report opens.
+        ' the loop below is skipped and the report opens without data.
         myd.GetDataset(mydt, "SELECT TAM_CutTime.*  FROM TAM_CutTime Where TAM_CutTime.ID_Company=" & LoginTime.ID_Company, "TAM_CutTime")
 
         ' Each of the seven column groups is numbered 1 to 8, so all 56 names built here must
         ' exist in TAM_CutTime. The values are overwritten only in the in-memory DataSet, so the
         ' report gets the formatted text instead of the stored comma lists.
+        If mydt.Tables("TAM_CutTime").Rows.Count > 0 Then
         For iii = 1 To 8
             mydt.Tables("TAM_CutTime").Rows(0).Item("CutLate" & CStr(iii) & "_D") = CA_(mydt.Tables("TAM_CutTime").Rows(0).Item("CutLate" & CStr(iii) & "_D"))
             mydt.Tables("TAM_CutTime").Rows(0).Item("CutLate" & CStr(iii) & "_P") = CA_(mydt.Tables("TAM_CutTime").Rows(0).Item("CutLate" & CStr(iii) & "_P"))
@@ -412,6 +413,7 @@ Partial Public Class frmMainE_Plus
             mydt.Tables("TAM_CutTime").Rows(0).Item("CountBeforce" & CStr(iii) & "_P") = CA_(mydt.Tables("TAM_CutTime").Rows(0).Item("CountBeforce" & CStr(iii) & "_P"))
             mydt.Tables("TAM_CutTime").Rows(0).Item("CutOT" & CStr(iii) & "_D") = CA_(mydt.Tables("TAM_CutTime").Rows(0).Item("CutOT" & CStr(iii) & "_D"))
         Next
+        End If
         ' Ck_ReportISO is called with this report's code just before T_TigerNo and T_ISONo go into
         ' formula fields. The other settings reports follow the same order with their own codes,
         ' 237 to 240. Keep the call ahead of those two lines.
