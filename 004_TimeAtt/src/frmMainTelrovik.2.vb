@@ -173,7 +173,7 @@ Partial Public Class frmMainTelrovik
         TAR2_6.Visible = Report_View("TAR2_6")
         TAR2_7.Visible = Report_View("TAR2_7")
         TAR2_8.Visible = Report_View("TAR2_8")
-        TAR2_9.Visible = Report_View("TAR2_7")
+        TAR2_9.Visible = Report_View("TAR2_9")
         TAR3.Visible = Report_View("TAR3")
         TAR3_1.Visible = Report_View("TAR3_1")
         TAR3_2.Visible = Report_View("TAR3_2")
