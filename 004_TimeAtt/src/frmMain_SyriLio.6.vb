@@ -406,11 +406,12 @@ Partial Public Class frmMain_SyriLio
         bc._ReportFile.Load(Application.StartupPath + "\Reports\ReportTime\rptCutTime.rpt")
         bc._ReportFile.Refresh()
         ' The report reads only the first row of the result. If the company has no TAM_CutTime
-        ' row, Rows(0) below throws before the dialog opens.
+        ' row, the loop below is skipped and the report opens with no data.
         cCutTime.GetDataset(dssCutTime, "SELECT TAM_CutTime.* " & _
                                         " FROM TAM_CutTime Where TAM_CutTime.ID_Company=" & LoginTime.ID_Company, "TAM_CutTime", False)
         ' Handles eight numbered tiers, 1 to 8. Each tier's CutLate, CountLate, CutBeforce,
         ' CountBeforce and CutOT columns must exist with exactly these names.
+        If dssCutTime.Tables("TAM_CutTime").Rows.Count > 0 Then
         For i As Integer = 1 To 8
             ' Rewrites each cell in place with its display form, so these columns must be able to
             ' hold text. Rows after the first are left unchanged.
@@ -422,6 +423,7 @@ Partial Public Class frmMain_SyriLio
             dssCutTime.Tables("TAM_CutTime").Rows(0).Item("CountBeforce" & i & "_P") = CA_(dssCutTime.Tables("TAM_CutTime").Rows(0).Item("CountBeforce" & i & "_P"))
             dssCutTime.Tables("TAM_CutTime").Rows(0).Item("CutOT" & i & "_D") = CA_(dssCutTime.Tables("TAM_CutTime").Rows(0).Item("CutOT" & i & "_D"))
         Next i
+        End If
         LoginTime.Ck_ReportISO("235")
         bc._ReportFile.DataDefinition.FormulaFields.Item("TigerNo").Text = "'" & T_TigerNo & "'"
         bc._ReportFile.DataDefinition.FormulaFields.Item("ISONo").Text = "'" & T_ISONo & "'"
