@@ -464,11 +464,9 @@ Partial Public Class frmMain_SyriLio
         Dim frmapp As New ApproveForm.frmApproveToPerson(LoginTime.ID_Company)
 
         frmapp.MdiParent = Me
-        ' The child copies the main title before the tag is appended, so only the main window
-        ' shows "[Approve OT]". Each click appends another tag, and nothing here removes it, e.g.
-        ' "Main [Approve OT] [Approve Leave]".
-        frmapp.Text = Me.Text
-        Me.Text += " [Approve OT]"
+        ' The child takes the main title with the tag appended, so only the child shows
+        ' "[Approve OT]" and the main window title stays as it was.
+        frmapp.Text = Me.Text & " [Approve OT]"
         frmapp.iCmb = cmbGroup
         ' "ot", "timeinout" and "leave" are the three modes passed in this file. One form class
         ' serves all three approval buttons.
@@ -478,8 +476,8 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     ''' <summary>
-    ''' Same flow as the OT approval button, in time in/out mode. The child's title is again copied
-    ''' before the tag is appended.
+    ''' Same flow as the OT approval button, in time in/out mode. The child's title is again the
+    ''' main title with the tag appended.
     ''' </summary>
     Private Sub CommandBarButtonItem300_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem300.Click
         Dim cmbGroup As Integer
@@ -490,8 +488,7 @@ Partial Public Class frmMain_SyriLio
         Dim frmapp As New ApproveForm.frmApproveToPerson(LoginTime.ID_Company)
         frmapp.MdiParent = Me
         frmapp.iCmb = cmbGroup
-        frmapp.Text = Me.Text
-        Me.Text += " [Approve Time In-Out]"
+        frmapp.Text = Me.Text & " [Approve Time In-Out]"
 
         frmapp.m_OtLeave = "timeinout"
         frmapp.Show()
@@ -510,8 +507,7 @@ Partial Public Class frmMain_SyriLio
         frmapp.MdiParent = Me
         frmapp.iCmb = cmbGroup
         frmapp.m_OtLeave = "leave"
-        frmapp.Text = Me.Text
-        Me.Text += " [Approve Leave]"
+        frmapp.Text = Me.Text & " [Approve Leave]"
         ' Here Dock is set before Show, and elsewhere after it. Either order leaves the child
         ' filling the client area.
         frmapp.Dock = DockStyle.Fill
