@@ -140,10 +140,10 @@ Partial Public Class frmMain_SyriLio
         ' the training/meeting topics (frmVelnoLiaAdd).
         If LoginTime.TypeProcess = 45 Or LoginTime.TypeProcess = 76 Then
             Dim ck As New FrmMisTime
-            ck.ShowDialog()
             ck.Button2.Visible = False
             ck.Button3.Visible = False
             ck.Button4.Visible = False
+            ck.ShowDialog()
         Else
             Dim db As New frmVelnoLiaAdd
             db.ShowDialog()
