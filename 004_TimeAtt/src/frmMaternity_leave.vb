@@ -71,8 +71,9 @@ Public Class frmMaternity_leave
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
-                ' Any failure rolls back with no message, and the list is still reloaded.
+                ' Any failure rolls back and shows the error, and the list is still reloaded.
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             cExecute.Close()
@@ -93,7 +94,7 @@ Public Class frmMaternity_leave
         ' again.
         sqlStr = "SELECT TAP_Maternity_leave.* " & _
                 " FROM  TAP_Maternity_leave Where  DateH_='" & _
-        M_Num.ConvertDate(ccb2.Value.Date) & "'  and    CKDel=0 and      personID =" & IDEmp & "  " & sqlStr
+        M_Num.ConvertDate(ccb2.Value.Date) & "'  and    CKDel=0 and      personID =" & IDEmp & "  "
 
         da_.GetDataset(ds_Table, sqlStr, "CkEmp", False)
 
@@ -123,6 +124,7 @@ Public Class frmMaternity_leave
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             cExecute.Close()
