@@ -95,6 +95,7 @@ Public Class frmObmevikShifttemplpate
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
         ' Runs whether the insert committed or was rolled back, so the grid always shows the
         ' stored state.
@@ -104,16 +105,21 @@ Public Class frmObmevikShifttemplpate
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             If ds_Table.Tables("TAP_ObmevikShifttemplate").Rows.Count > 0 Then
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = "delete from  TAP_ObmevikShifttemplate  Where ID_ObmevikShifttemplate =" & da_Table.DS_GetColum(Me, ds_Table, "ID_ObmevikShifttemplate", "TAP_ObmevikShifttemplate") & ""
+                Try
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = "delete from  TAP_ObmevikShifttemplate  Where ID_ObmevikShifttemplate =" & da_Table.DS_GetColum(Me, ds_Table, "ID_ObmevikShifttemplate", "TAP_ObmevikShifttemplate") & ""
 
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.Transaction()
-                cExecute.ExecuteNonQuery()
-                cExecute.Commit()
-                cExecute = Nothing
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
+                    cExecute = Nothing
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    MessageBox.Show(ex.Message)
+                End Try
             End If
         End If
         Load_PersonID()
