@@ -69,7 +69,7 @@ Public Class frmObnedor
         End Try
 
 
-        ' Runs until a TAM_ObnedorCutTime row exists for the company. When none is found, a row
+        ' Runs until a TAM_ObnedorCutTime row exists for the company or the insert fails. When none is found, a row
         ' with only ID_Company is inserted and the select runs again.
         Do
             sqlStr = "select * from  TAM_ObnedorCutTime  Where Id_Company= " & LoginTime.ID_Company
@@ -127,6 +127,9 @@ Public Class frmObnedor
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                cExecute.Close()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Do
             End Try
             cExecute.Close()
 
@@ -175,11 +178,13 @@ Public Class frmObnedor
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
-
+                cExecute.Close()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             cExecute.Close()
         End If
-        ' The form closes on both answers; No discards the grid and radio edits. Shift rows are
+        ' The form closes on both answers unless the save fails; No discards the grid and radio edits. Shift rows are
         ' saved on their own, on Enter or delete.
         Me.Close()
     End Sub
