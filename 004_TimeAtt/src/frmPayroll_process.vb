@@ -290,11 +290,11 @@ Public Class frmPayroll_process
         sqlStr = " SELECT OT1,OT2,OT3,OT4,OT5 FROM   PR_Configcompany  Where ID_Company=" & LoginTime.ID_Company
         da_Label.GetDataset(ds_Label, sqlStr, "PR_Configcompany", False)
         If ds_Label.Tables("PR_Configcompany").Rows.Count > 0 Then
-            TxtShift(1) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT1")
-            TxtShift(2) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT2")
-            TxtShift(3) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT3")
-            TxtShift(4) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT4")
-            TxtShift(5) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT5")
+            TxtShift(1) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT1") & ""
+            TxtShift(2) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT2") & ""
+            TxtShift(3) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT3") & ""
+            TxtShift(4) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT4") & ""
+            TxtShift(5) = ds_Label.Tables("PR_Configcompany").Rows(0).Item("OT5") & ""
         Else
             ' Without a company row, the OT rows are labelled with the numbers 1 to 5.
             TxtShift(1) = " 1"
@@ -1281,6 +1281,7 @@ Public Class frmPayroll_process
            MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         If TmpTxt <> TextBox1.Text Then
             SaveEditData()
+            If TmpTxt <> TextBox1.Text Then Exit Sub
         End If
 
         ' Commits the cell still in edit mode into tmpPayroll. Without it, the last typed amount
@@ -1298,7 +1299,7 @@ Public Class frmPayroll_process
                 ' calling AcceptChanges after building the grid: reading DataRowVersion.Original
                 ' on a row still in the Added state throws.
                 If (dv(i).Row("InComeAuto_Time") & "") <> "" And (Val(dv(i).Row("Payment_TotalTime", DataRowVersion.Original) & "") = Val(dv(i).Row("Payment_TotalTime") & "")) = False Then
-                    SavePayment(tmpID, YLoad, MLoad, PLoad, dv(i).Row("InComeAuto_Time"), Val(dv(i).Row("Payment_TotalTime") & ""))
+                    If SavePayment(tmpID, YLoad, MLoad, PLoad, dv(i).Row("InComeAuto_Time"), Val(dv(i).Row("Payment_TotalTime") & "")) = False Then Exit Sub
                     SavePaymentTmp(tmpID, YLoad, MLoad, PLoad, dv(i).Row("InComeAuto_Time"), Val(dv(i).Row("Payment_TotalTime") & ""), Val(dv(i).Row("Payment_TotalTime", DataRowVersion.Original) & ""))
 
                 End If
@@ -1321,7 +1322,7 @@ Public Class frmPayroll_process
             ' The net is stored under code A0, the same code Load_PayrollProcess reads back into
             ' the net row. Rows without a code and the A0 row itself are left out of SumMain and
             ' SumOT.
-            SavePayment(tmpID, YLoad, MLoad, PLoad, "A0", (SumMain - SumOT))
+            If SavePayment(tmpID, YLoad, MLoad, PLoad, "A0", (SumMain - SumOT)) = False Then Exit Sub
 
             CkloadData()
         End If
@@ -1330,7 +1331,7 @@ Public Class frmPayroll_process
     ''' <summary>
     ''' Writes one amount per person, year, month, period and IncomeAuto: an update when a row
     ''' exists, an insert otherwise. Each write runs in its own transaction. On failure it is rolled
-    ''' back and nothing is reported to the caller, so Button2_Click still shows its completion
+    ''' back, the error is shown and False is returned, so Button2_Click stops without its completion
     ''' message.
     ''' </summary>
     Public Function SavePayment(ByVal V_PersonID As Double, ByVal V_Year As String, ByVal V_Month As String, ByVal V_Period As String, ByVal IncomeAuto As String, ByVal Amount As Double)
@@ -1370,6 +1371,8 @@ Public Class frmPayroll_process
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, ModulClass.TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
 
@@ -1393,9 +1396,12 @@ Public Class frmPayroll_process
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, ModulClass.TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
         End If
+        Return True
 
     End Function
 
@@ -1482,7 +1488,7 @@ Public Class frmPayroll_process
     ''' <summary>
     ''' The period key maps 1 and 2 to themselves and 3 or higher to 0, the same as LoadTxtMemo.
     ''' Example: PLoad "04" is stored as P_ 0. Insert or update depends on what LoadTxtMemo loaded,
-    ''' so it must have run for the same person and period. Errors are ignored.
+    ''' so it must have run for the same person and period. Errors are rolled back and shown.
     ''' </summary>
     Public Sub SaveEditData()
         Dim p1 As Integer = Val(PLoad)
@@ -1511,8 +1517,11 @@ Public Class frmPayroll_process
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            TmpTxt = TextBox1.Text
 
         Catch ex As Exception
+            cExecute.Rollback()
+            MessageBox.Show(ex.Message, ModulClass.TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
