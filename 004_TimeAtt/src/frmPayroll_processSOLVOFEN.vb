@@ -588,36 +588,47 @@ Public Class frmPayroll_processSOLVOFEN
 
                     If DtlCost.Count = 0 Then
                         drD = ds_DataLoad.Tables("Cost").NewRow
+                        drD.Item("TAM_GroupProduct1ID") = drC.Item("Cmb3ID")
+                        drD.Item("Cmb3NameT") = drC.Item("Cmb3NameT")
+                        ck = 0
                         If TotalWH = 0 Then
-                            DtlCost(0).Item("WH") = -1
+                            drD.Item("WH") = -1
                             TotalWH = 1
+                            ck = 1
                         End If
-                        drD.Item("O1") = -1
                         If Total01 = 0 Then
+                            drD.Item("O1") = -1
                             Total01 = 1
+                            ck = 1
                         End If
 
-                        drD.Item("O2") = -1
                         If Total02 = 0 Then
+                            drD.Item("O2") = -1
                             Total02 = 1
+                            ck = 1
                         End If
 
-                        drD.Item("O3") = -1
                         If Total03 = 0 Then
+                            drD.Item("O3") = -1
                             Total03 = 1
+                            ck = 1
                         End If
 
-                        drD.Item("O4") = -1
                         If Total04 = 0 Then
+                            drD.Item("O4") = -1
                             Total04 = 1
+                            ck = 1
                         End If
 
-                        drD.Item("O5") = -1
                         If Total05 = 0 Then
+                            drD.Item("O5") = -1
                             Total05 = 1
+                            ck = 1
                         End If
 
-                        ds_DataLoad.Tables("Cost").Rows.Add(drD)
+                        If ck = 1 Then
+                            ds_DataLoad.Tables("Cost").Rows.Add(drD)
+                        End If
 
                     Else
                         ' A zero total would make the division below fail, so the total becomes 1.
@@ -911,6 +922,7 @@ Public Class frmPayroll_processSOLVOFEN
         xx.New_DaTA_ = Me.Name
 
         xx.ShowDialog()
+        xx.Dispose()
 
 
     End Sub
