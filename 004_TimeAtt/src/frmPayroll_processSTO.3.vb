@@ -310,9 +310,11 @@ Partial Public Class frmPayroll_processSTO
                 gexTime.Tables(0).Columns("A0").AggregateFunction = Janus.Windows.GridEX.AggregateFunction.Sum
                 gexTime.Tables(0).Columns("A0").TotalFormatString = "#,###,##0.00"
             End Try
-            ' Only the first call's table is stored. On later calls a "tmpPayroll" table already
-            ' exists, this Add throws, and the outer Catch swallows it, so columns added to
-            ' TTableX on those calls are dropped.
+            ' A "tmpPayroll" table left from an earlier call is replaced, so the columns added to
+            ' TTableX on this call are kept.
+            If ds_Table.Tables.Contains("tmpPayroll") Then
+                ds_Table.Tables.Remove("tmpPayroll")
+            End If
             ds_Table.Tables.Add(TTableX)
         Catch ex As Exception
 
