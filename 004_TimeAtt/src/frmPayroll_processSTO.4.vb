@@ -61,9 +61,9 @@ Partial Public Class frmPayroll_processSTO
                 ArrID_Emp = txtEmp.Text.Split(",")
                 For J As Integer = 0 To ArrID_Emp.Length - 1
                     If C_Emp = "" Then
-                        C_Emp = "'" + ArrID_Emp(J).Replace("'", "''") + "'"
+                        C_Emp = "'" + ArrID_Emp(J).Trim().Replace("'", "''") + "'"
                     Else
-                        C_Emp = C_Emp + ",'" + ArrID_Emp(J).Replace("'", "''") + "'"
+                        C_Emp = C_Emp + ",'" + ArrID_Emp(J).Trim().Replace("'", "''") + "'"
                     End If
                 Next
 
