@@ -41,8 +41,8 @@ Public Class frmPrintBus
                     ' single quotes with one space of padding on each side.
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = stCry
                     ' Starts the report run with the settings above, so every property must be
                     ' assigned before this line.
@@ -82,7 +82,7 @@ Public Class frmPrintBus
                                     "ON PNT_Person.Cmb2ID = PNM_Cmb2.Cmb2ID INNER JOIN PNM_Position AS PNM_Position ON PNT_Person.PositionID = PNM_Position.PositionID " & _
                                     "INNER JOIN  TAP_BusChange AS TAP_BusChange ON PNT_Person.PersonID = TAP_BusChange.PersonID " & _
                                               "INNER JOIN PNM_Cmb3 AS PNM_Cmb3 ON PNT_Person.Cmb3ID = PNM_Cmb3.Cmb3ID LEFT OUTER JOIN PNT_Bus AS PNT_Bus " & _
-                                                "ON TAP_BusChange.BusIdOld = PNT_Bus.BusID LEFT OUTER JOIN  PNT_Bus AS PNT_Bus_1 ON TAP_BusChange.BusIdNew = PNT_Bus_1.BusID LEFT OUTER JOIN " & _
+                                                "ON TAP_BusChange.BusIdOld = PNT_Bus.BusID LEFT OUTER JOIN " & _
                                                 "PNT_Bus AS PNT_Bus_1 ON TAP_BusChange.BusIdNew = PNT_Bus_1.BusID " & _
                                                 " Where (  TAP_BusChange.DateI Between '" & ConvertDate(ccbDate.Value.Date) & "' and '" & _
                                                 ConvertDate(ccbDate.Value.Date) & "' )" & _
@@ -203,9 +203,9 @@ Public Class frmPrintBus
                     cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
                     cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
                     If CheckBox1.Checked Then
-                        cry1.Formulas(4) = "ckdetial =  1"
+                        cry1.Formulas(5) = "ckdetial =  1"
                     Else
-                        cry1.Formulas(4) = "ckdetial =  2"
+                        cry1.Formulas(5) = "ckdetial =  2"
                     End If
 
                     Dim ds_ As New DataSet
@@ -275,7 +275,7 @@ Public Class frmPrintBus
                                     "ON PNT_Person.Cmb2ID = PNM_Cmb2.Cmb2ID INNER JOIN PNM_Position AS PNM_Position ON PNT_Person.PositionID = PNM_Position.PositionID " & _
                                     "INNER JOIN  TAP_BusChange AS TAP_BusChange ON PNT_Person.PersonID = TAP_BusChange.PersonID " & _
                                               "INNER JOIN PNM_Cmb3 AS PNM_Cmb3 ON PNT_Person.Cmb3ID = PNM_Cmb3.Cmb3ID LEFT OUTER JOIN PNT_Bus AS PNT_Bus " & _
-                                                "ON TAP_BusChange.BusIdOld = PNT_Bus.BusID LEFT OUTER JOIN  PNT_Bus AS PNT_Bus_1 ON TAP_BusChange.BusIdNew = PNT_Bus_1.BusID LEFT OUTER JOIN " & _
+                                                "ON TAP_BusChange.BusIdOld = PNT_Bus.BusID LEFT OUTER JOIN " & _
                                                 "PNT_Bus AS PNT_Bus_1 ON TAP_BusChange.BusIdNew = PNT_Bus_1.BusID " & _
                                                 " Where (  TAP_BusChange.DateI Between '" & ConvertDate(ccbDate.Value.Date) & "' and '" & _
                                                 ConvertDate(ccbDate.Value.Date) & "' )" & _
