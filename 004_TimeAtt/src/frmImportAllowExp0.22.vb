@@ -349,7 +349,13 @@ Partial Public Class frmImportAllowExp0
                         Catch ex As Exception
 
                         End Try
-                        rowC("EVLnew") = "" & ds.Tables("pernamerb").Rows(0)("name") & ""
+                        Try
+                            rowC("EVLnew") = "" & ds.Tables("pernamerb").Rows(0)("name") & ""
+
+                        Catch ex As Exception
+                            rowC("EVLnew") = "หัวหน้าท่านนี้ได้ลาออกไปแล้ว"
+                            Continue For
+                        End Try
 
                         If rowC("Grd_id") = 0 Then
                             sql = "SELECT        EVM_GroupDetail.grd_id FROM    EVM_GroupDetail where EVM_GroupDetail.Personid= " & ds_tmp.Tables("Chkold5").Rows(0)("id") & " and  EVM_GroupDetail.set_id = " & rowC("set_rb_bel_id") & " "
