@@ -506,7 +506,7 @@ Partial Public Class frmImportAllowExp0
             For Each drExcel As DataRow In result.Tables(0).Rows
                 ' The first row with an empty column 0 is treated as the end of the data. The
                 ' success message is shown, and any rows below it are never imported.
-                If IsDBNull(drExcel(0)) = True Or drExcel(0) = "" Then
+                If IsDBNull(drExcel(0)) = True OrElse drExcel(0) = "" Then
                     MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
                     Exit Sub
                 End If
@@ -714,27 +714,26 @@ Partial Public Class frmImportAllowExp0
                         dr("mev_no") = Txtno.Text
                         dr("yea_id") = cmbYear.Value
                         dr("mon_id") = ccmMonth.Value
-                        dr("GBRevTargetM") = drExcel(2)
-                        dr("GBRevTargetP") = drExcel(3)
-                        dr("GBRevOutcomeM") = drExcel(4)
-                        dr("GBRevOutcomeP") = drExcel(5)
-                        dr("GBNincTargetM") = drExcel(6)
-                        dr("GBNincTargetP") = drExcel(7)
-                        dr("GBNincOutcomeM") = drExcel(8)
-                        dr("GBNincOutcomeP") = drExcel(9)
-                        dr("GBTargetTotal") = drExcel(10)
-                        dr("GBOutccomeTotal") = drExcel(11)
+                        dr("ID_Company") = LoginTime.ID_Company
+                        dr("mev_ceoapprove") = 0
+                        dr("mev_managerapprove") = 0
+                        dr("Set_id") = mySetid
+                        dr("mev_evl") = By3
 
-                        dr("BURevTargetM") = drExcel(12)
-                        dr("BURevTargetP") = drExcel(13)
-                        dr("BURevOutcomeM") = drExcel(14)
-                        dr("BURevOutcomeP") = drExcel(15)
-                        dr("BUNincTargetM") = drExcel(16)
-                        dr("BUNincTargetP") = drExcel(17)
-                        dr("BUNincOutcomeM") = drExcel(18)
-                        dr("BUNincOutcomeP") = drExcel(19)
-                        dr("BUTargetTotal") = drExcel(20)
-                        dr("BUOutccomeTotal") = drExcel(21)
+                        dr("mev_code") = drExcel(3)
+                        dr("headname") = drExcel(4)
+                        dr("hes_point") = Trim(drExcel(5))
+                        dr("hes_weigth") = drExcel(6)
+                        dr("hev_Target") = drExcel(7)
+                        dr("mev_sumpoint") = drExcel(8)
+                        dr("Mev_remark") = drExcel(9)
+                        dr("Tarmemo") = drExcel(10)
+                        dr("Ckmemo") = drExcel(11)
+                        dr("ex5") = drExcel(12)
+                        dr("ve4") = drExcel(13)
+                        dr("me3") = drExcel(14)
+                        dr("be2") = drExcel(15)
+                        dr("un1") = drExcel(16)
 
                         ds.Tables("Amount").Rows.Add(dr)
 
