@@ -337,10 +337,14 @@ Partial Public Class frmImportAllowExp0
 
                         End Try
 
-                        ' Unlike 57, there is no Try here: if the supervisor row is not returned,
-                        ' Rows(0) throws, the Catch at 457 ends the whole loop, and the remaining
-                        ' records keep an empty status.
-                        r.Item("EVLnew") = "" & ds.Tables("pernamerb").Rows(0).Item("name") & ""
+                        ' As at 57, a supervisor row that is not returned marks the record, and
+                        ' the loop goes on with the next record.
+                        Try
+                            r.Item("EVLnew") = "" & ds.Tables("pernamerb").Rows(0).Item("name") & ""
+                        Catch ex As Exception
+                            r.Item("EVLnew") = "หัวหน้าท่านนี้ได้ลาออกไปแล้ว"
+                            Continue For
+                        End Try
                         If r.Item("Grd_id") = 0 Then
                             sql = "SELECT        EVM_GroupDetail.grd_id" &
                             " FROM    EVM_GroupDetail" &
@@ -367,9 +371,8 @@ Partial Public Class frmImportAllowExp0
                                 End Try
                                 r.Item("EVLnew") = "" & r.Item("EVLnew") & "อัพเดตเรียบร้อย   "
                             Else
-                            ' Unlike 89, the insert is not guarded by the name lookup, so a group
-                            ' row is added for the supervisor whether or not the name query
-                            ' returned a row.
+                            ' Unlike 89, the insert needs no guard: a record whose supervisor the
+                            ' name query did not return has already gone on to the next record.
                             cmdsqlStr = "insert into EVM_GroupDetail(set_id,Personid)  Values(" & r.Item("set_rb_bel_id") & "," & ds_tmp.Tables("Chkold5").Rows(0).Item("id") & ") "
                             Try
                                 With cExecute
