@@ -548,9 +548,10 @@ Partial Public Class frmImportAllowExp0
                             If starCol(8) = f Then
                                 wksMaster.Cells(Row1, f + 1).value = dr_row("mev_remarkself") ''' SELF mev_remark
                             End If
-                            If starCol(9) = f Then
+                            If starCol(9) = f AndAlso Not IsDBNull(dr_row("mev_evl")) Then
                                 ' The evaluator's code and name are looked up by mev_evl for every
-                                ' row. Rows(0) throws when no person matches.
+                                ' row. A null evaluator, or one no person matches, leaves the cell
+                                ' empty.
                                 sql = " SELECT   personcode    as  t FROM   pnt_person  where personid  = " & dr_row("mev_evl") & ""
                                 Try
                                     ds_table.Tables("EVL").Clear()
@@ -560,18 +561,18 @@ Partial Public Class frmImportAllowExp0
 
                                 ' The evaluator code is padded with zeros to the width typed in
                                 ' TextBox8, and the leading apostrophe keeps Excel from dropping
-                                ' those zeros. A non-numeric width or an unknown evaluator ID
-                                ' throws into the outer Catch, which ends the export.
-                                wksMaster.Cells(Row1, f + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                ' those zeros. A non-numeric width throws into the outer Catch,
+                                ' which ends the export.
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then wksMaster.Cells(Row1, f + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
                             End If
-                            If starCol(10) = f Then
+                            If starCol(10) = f AndAlso Not IsDBNull(dr_row("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & dr_row("mev_evl") & ""
                                 Try
                                     ds_table.Tables("EVL").Clear()
                                 Catch ex As Exception
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
-                                wksMaster.Cells(Row1, f + 1).value = ds_table.Tables("EVL").Rows(0)("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then wksMaster.Cells(Row1, f + 1).value = ds_table.Tables("EVL").Rows(0)("T")
 
                             End If
                             If starCol(11) = f Then
