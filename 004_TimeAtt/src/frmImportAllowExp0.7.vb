@@ -562,7 +562,7 @@ Partial Public Class frmImportAllowExp0
 
                                 range.Cells(i, row + 1).value = rm("mev_remark")
                             End If
-                            If arr2(9) = row Then
+                            If arr2(9) = row AndAlso Not IsDBNull(rm("mev_evl")) Then
                                 ' mev_evl is concatenated unquoted as a numeric PersonID.
                                 sql = " SELECT   personcode    as  t FROM   pnt_person  where personid  = " & rm("mev_evl") & ""
                                 Try
@@ -571,12 +571,11 @@ Partial Public Class frmImportAllowExp0
 
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
-                                ' If no person has that id, Rows(0) throws and the whole export
-                                ' stops at the outer handler. The evaluator code is padded the
-                                ' same way as the employee code.
-                                range.Cells(i, row + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                ' If no person has that id, the cell stays empty. The evaluator
+                                ' code is padded the same way as the employee code.
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then range.Cells(i, row + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
                             End If
-                            If arr2(10) = row Then
+                            If arr2(10) = row AndAlso Not IsDBNull(rm("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & rm("mev_evl") & ""
                                 Try
                                     ds_table.Tables("EVL").Clear()
@@ -584,7 +583,7 @@ Partial Public Class frmImportAllowExp0
 
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
-                                range.Cells(i, row + 1).value = ds_table.Tables("EVL").Rows(0)("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then range.Cells(i, row + 1).value = ds_table.Tables("EVL").Rows(0)("T")
 
                             End If
 
