@@ -316,7 +316,7 @@ Partial Public Class frmImportAllowExp0
                             If m(8) = i Then
                                 Sheet.Cells(excelrow, i + 1).value = rw("mev_remark")
                             End If
-                            If m(9) = i Then
+                            If m(9) = i AndAlso Not IsDBNull(rw("mev_evl")) Then
                                 sql = " SELECT   personcode    as  t " & _
              "FROM   pnt_person  where personid  = " & rw("mev_evl") & ""
                                 Try
@@ -327,11 +327,11 @@ Partial Public Class frmImportAllowExp0
                                 da.GetDataset(ds_table, sql, "EVL", False)
 
                                 ' The evaluator code is padded to the same width as the employee
-                                ' code.
-                                Sheet.Cells(excelrow, i + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                ' code. An evaluator no person matches leaves the cell empty.
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then Sheet.Cells(excelrow, i + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
 
                             End If
-                            If m(10) = i Then
+                            If m(10) = i AndAlso Not IsDBNull(rw("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t " & _
                                "FROM   pnt_person  where personid  = " & rw("mev_evl") & ""
                                 Try
@@ -341,7 +341,7 @@ Partial Public Class frmImportAllowExp0
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
 
-                                Sheet.Cells(excelrow, i + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then Sheet.Cells(excelrow, i + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
 
                             End If
 
