@@ -389,7 +389,7 @@ Partial Public Class frmImportAllowExp
                                 If ds_table.Tables("ichk36").Rows(0)("Month6_") = 1 Then stryear = "ประเมินแบบ 6 เดือน"
                                 hRange.Cells(istart, row + 1).value = stryear
                             End If
-                            If inrowl(5) = row Then
+                            If inrowl(5) = row AndAlso Not IsDBNull(c("mev_evl")) Then
                                 sql = " SELECT   personcode    as  t FROM   pnt_person " & _
                                   " where personid  = " & c("mev_evl") & ""
                                 Try
@@ -403,10 +403,11 @@ Partial Public Class frmImportAllowExp
                                 ' Pads the evaluator code with zeros to the width in TextBox8, so
                                 ' "123" with width 6 becomes "000123". A longer code is left as
                                 ' is. The apostrophe keeps the leading zeros as text. Non-numeric
-                                ' TextBox8 text makes CInt throw into the outer Catch.
-                                hRange.Cells(istart, row + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                ' TextBox8 text makes CInt throw into the outer Catch. An evaluator
+                                ' no person matches leaves the cell empty.
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then hRange.Cells(istart, row + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
                             End If
-                            If inrowl(6) = row Then
+                            If inrowl(6) = row AndAlso Not IsDBNull(c("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person " & _
                                   " where personid  = " & c("mev_evl") & ""
                                 Try
@@ -417,7 +418,7 @@ Partial Public Class frmImportAllowExp
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
 
-                                hRange.Cells(istart, row + 1).value = ds_table.Tables("EVL").Rows(0)("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then hRange.Cells(istart, row + 1).value = ds_table.Tables("EVL").Rows(0)("T")
                             End If
 
                         Else
