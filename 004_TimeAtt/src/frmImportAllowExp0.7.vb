@@ -652,7 +652,7 @@ Partial Public Class frmImportAllowExp0
                     ' the first trailing column and arr2 to the next 11 indexes. Once the topics
                     ' are done, clsno soon runs past the array, and with no topics NCol - 1 is -1;
                     ' both cases throw here, and every path sets i back to 2.
-                    If arrRate(clsno) = arrRate(NCol - 1) Then
+                    If row >= 2 AndAlso arrRate(clsno) = arrRate(NCol - 1) Then
 
                         ' With 2 topics, the last topic pass starts at row 4, so j = 6 and arr2
                         ' runs from 6 to 16, which are sheet columns 7 to 17.
