@@ -100,7 +100,7 @@ Partial Public Class frmImportAllowExp0
 
             intLastrowMaster = ds_table.Tables("Export").Rows.Count
 
-            rngMaster = wksMaster.Range("A1", "Z" & intLastrowMaster) ''' SHEET BHENCH MARK
+            rngMaster = wksMaster.Range("A1", "Z" & System.Math.Max(intLastrowMaster, 1)) ''' SHEET BHENCH MARK
 
             '''''''''''' CHECK VST
             Row2 = 0
