@@ -39,7 +39,7 @@ Partial Public Class frmImportAllowExp0
             ' ds_table must already hold an "Export" table. Only its row count is used, to size
             ' MyRange. The exported rows come from the "row" query below.
             EndTstd = ds_table.Tables("Export").Rows.Count
-            MyRange = MyWorkSheet.Range("A1", "Z" & EndTstd)
+            MyRange = MyWorkSheet.Range("A1", "Z" & System.Math.Max(EndTstd, 1))
             EndTstd = 0
             Rsd = 2
             Dim NT, Pre As Integer
