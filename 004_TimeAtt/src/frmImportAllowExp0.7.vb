@@ -54,12 +54,11 @@ Partial Public Class frmImportAllowExp0
             'Add table headers going cell by cell
             oSheet = oBook.Worksheets("sheet1")
             ' ds_table.Tables("Export") must already exist here. With no rows the second address
-            ' becomes Z0, which is not a valid cell, so the call throws and the outer handler
-            ' shows the message.
+            ' is kept at Z1, as Z0 is not a valid cell.
             dtrow = ds_table.Tables("Export").Rows.Count
             ' Cells(r, c) on this range counts from A1 and may reach beyond column Z and row
             ' dtrow, so the range serves as an anchor, not a limit.
-            range = oSheet.Range("A1", "Z" & dtrow)
+            range = oSheet.Range("A1", "Z" & System.Math.Max(dtrow, 1))
             Dim i0 As Integer = 0
             ' i is the sheet row. It is set back to 2 after each pass and incremented before the
             ' employee loop, so data always starts on row 3.
