@@ -32,7 +32,7 @@ Partial Public Class frmImportAllowExp0
 
             Dim Rng As Microsoft.Office.Interop.Excel.Range
             t = ds_table.Tables("Export").Rows.Count
-            Rng = Sheet.Range("A1", "Z" & t)
+            Rng = Sheet.Range("A1", "Z" & System.Math.Max(t, 1))
 
 
             Dim rowi As Integer, colj As Integer, excelrow As Integer, excelcol As Integer, maxcolnu As Integer
