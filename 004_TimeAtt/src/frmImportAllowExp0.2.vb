@@ -506,9 +506,15 @@ Partial Public Class frmImportAllowExp0
             XtraProgressBar1.Visible = False
 
         Catch ex As Exception
-            ' Any failure ends the export at that point, leaving whatever cells were already
-            ' written.
+            ' Any failure ends the export at that point, and the unseen Excel is closed without
+            ' saving.
             MsgBox(Err.Description)
+            Try
+                xlapp.DisplayAlerts = False
+                xlapp.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlapp)
+            Catch
+            End Try
         End Try
         ' Runs whether or not the export succeeded.
         GroupBox4.Visible = False
