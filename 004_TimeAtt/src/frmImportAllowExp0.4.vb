@@ -548,8 +548,15 @@ halt2:
 
         Catch ex As Exception
             ' Any error in the export ends it here with a message. The progress bar is hidden only
-            ' on the success path above, while GroupBox4 is hidden on both paths.
+            ' on the success path above, while GroupBox4 is hidden on both paths. The unseen Excel
+            ' is closed without saving.
             MsgBox(Err.Description)
+            Try
+                C1Excel.DisplayAlerts = False
+                C1Excel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(C1Excel)
+            Catch
+            End Try
         End Try
         GroupBox4.Visible = False
     End Sub
