@@ -700,8 +700,14 @@ Partial Public Class frmImportAllowExp0
             XtraProgressBar1.Visible = False
         Catch ex As Exception
             ' On failure the message is shown and the progress bar is left visible. GroupBox4 is
-            ' hidden on both paths.
+            ' hidden on both paths. The unseen Excel is closed without saving.
             MsgBox(Err.Description)
+            Try
+                appexcel.DisplayAlerts = False
+                appexcel.Quit()
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(appexcel)
+            Catch
+            End Try
         End Try
         GroupBox4.Visible = False
 
