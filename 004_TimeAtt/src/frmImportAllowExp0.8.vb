@@ -19,8 +19,9 @@ Partial Public Class frmImportAllowExp0
         Dim Book As Excel.Workbook
         Dim Sheet As Microsoft.Office.Interop.Excel.Worksheet
         ' Excel automation calls can fail when the thread culture does not match the installed
-        ' Excel language, so the export runs under en-US. The change is not undone, so the UI
-        ' thread stays en-US afterwards.
+        ' Excel language, so the export runs under en-US. The previous culture is restored when
+        ' the method ends.
+        Dim oldCulture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
         Dim d_data As New Mydata(AdoConn, "", "")
@@ -465,6 +466,7 @@ Partial Public Class frmImportAllowExp0
         End Try
 
         GroupBox4.Visible = False
+        Threading.Thread.CurrentThread.CurrentCulture = oldCulture
 
     End Sub
 #End Region
