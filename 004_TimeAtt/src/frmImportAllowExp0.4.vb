@@ -397,7 +397,7 @@ Microsoft.Office.Interop.Excel.Worksheet)
                             End If
 
 
-                            If setfield(9) = C Then
+                            If setfield(9) = C AndAlso Not IsDBNull(Rowim("mev_evl")) Then
                                 sql = " SELECT   personcode    as  t FROM   pnt_person  where personid  = " & Rowim("mev_evl") & ""
                                 Try
 
@@ -407,14 +407,14 @@ Microsoft.Office.Interop.Excel.Worksheet)
                                 End Try
 
                                 da.GetDataset(ds_table, sql, "EVL")
-                                ' Rows(0) throws when no person matches mev_evl. CInt throws when
-                                ' TextBox8 is not numeric. Either one ends the whole export in the
+                                ' The cell stays empty when no person matches mev_evl. CInt throws
+                                ' when TextBox8 is not numeric, which ends the whole export in the
                                 ' outer Catch.
-                                oSheet.Cells(sumrow2, C + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then oSheet.Cells(sumrow2, C + 1).value = "'" & ds_table.Tables("EVL").Rows(0)("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
 
                             End If
 
-                            If setfield(10) = C Then
+                            If setfield(10) = C AndAlso Not IsDBNull(Rowim("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & Rowim("mev_evl") & ""
                                 Try
 
@@ -424,7 +424,7 @@ Microsoft.Office.Interop.Excel.Worksheet)
                                 End Try
 
                                 da.GetDataset(ds_table, sql, "EVL")
-                                oSheet.Cells(sumrow2, C + 1).value = ds_table.Tables("EVL").Rows(0)("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then oSheet.Cells(sumrow2, C + 1).value = ds_table.Tables("EVL").Rows(0)("T")
 
                             End If
 
