@@ -327,10 +327,9 @@ Partial Public Class frmImportAllowExp
                             If ary_pr_row(8) = m Then 'mev_remark
                                 myrange.Cells(nn, m + 1).value = pDr.Item("mev_remark")
                             End If
-                            ' The evaluator's code is padded the same way as the employee code. If
-                            ' no person matches mev_evl, Rows(0) throws and the outer handler ends
-                            ' the export without showing Excel.
-                            If ary_pr_row(9) = m Then
+                            ' The evaluator's code is padded the same way as the employee code. A
+                            ' null mev_evl, or one no person matches, leaves the cell empty.
+                            If ary_pr_row(9) = m AndAlso Not IsDBNull(pDr.Item("mev_evl")) Then
                                 sql = " SELECT   personcode    as  t" & _
                                     " FROM   pnt_person" & _
                                     "  where personid  = " & pDr.Item("mev_evl") & ""
@@ -340,9 +339,9 @@ Partial Public Class frmImportAllowExp
 
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
-                                myrange.Cells(nn, m + 1).value = "'" & CStr(ds_table.Tables("EVL").Rows(0).Item("T").Trim().PadLeft(CInt(TextBox8.Text), "0"))
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then myrange.Cells(nn, m + 1).value = "'" & CStr(ds_table.Tables("EVL").Rows(0).Item("T").Trim().PadLeft(CInt(TextBox8.Text), "0"))
                             End If
-                            If ary_pr_row(10) = m Then
+                            If ary_pr_row(10) = m AndAlso Not IsDBNull(pDr.Item("mev_evl")) Then
                                 sql = " SELECT fnamet +'   '+   lnamet   as  t" & _
                              " FROM   pnt_person " & _
                              " where personid  = " & pDr.Item("mev_evl") & ""
@@ -354,7 +353,7 @@ Partial Public Class frmImportAllowExp
 
                                 End Try
                                 da.GetDataset(ds_table, sql, "EVL", False)
-                                myrange.Cells(nn, m + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then myrange.Cells(nn, m + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
                             End If
 
 
