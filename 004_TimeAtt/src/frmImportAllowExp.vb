@@ -31,9 +31,9 @@ Partial Public Class frmImportAllowExp
             Dim objSheet As Excel.Worksheet = objbook.Worksheets("sheet1")
             rowcount = ds_table.Tables("Export").Rows.Count
             ' All writes go through Rangedata.Cells, which counts from A1. Cells past column Z or
-            ' past the Export row count still land on the sheet. An Export count of 0 gives the
-            ' address Z0, which Excel rejects, so the export ends in the outer Catch.
-            Rangedata = objSheet.Range("A1", "Z" & CStr(rowcount))
+            ' past the Export row count still land on the sheet. An Export count of 0 keeps the
+            ' address at Z1, as Excel rejects Z0.
+            Rangedata = objSheet.Range("A1", "Z" & CStr(System.Math.Max(rowcount, 1)))
             colH = 0
             rowcount1 = 2
             i = 1
