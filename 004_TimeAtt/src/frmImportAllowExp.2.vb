@@ -35,7 +35,7 @@ Partial Public Class frmImportAllowExp
             ' Cells(row, col) on a range is counted from its top-left cell and is not limited to
             ' the range. So writes beyond column Z or below the last row still land on the sheet.
             ' Only the A1 origin matters here.
-            myrange = osheet.Range("A1", "Z" & ototal)
+            myrange = osheet.Range("A1", "Z" & System.Math.Max(ototal, 1))
 
             nstep = 0
             checkin = 2
