@@ -39,7 +39,7 @@ Partial Public Class frmImportAllowExp
             Dim myrange As Microsoft.Office.Interop.Excel.Range
             ' Cells(row, col) on a range counts from its top-left cell, here A1, and may go past
             ' the range. So the Z bound does not limit where values land.
-            myrange = xlWS.Range("A1", "Z" & num_r)
+            myrange = xlWS.Range("A1", "Z" & System.Math.Max(num_r, 1))
             Dim rownum, nn, count_monpro As Integer
 
             count_monpro = 0
