@@ -61,7 +61,7 @@ Partial Public Class frmImportAllowExp
             TotalCountAll = ds_table.Tables("Export").Rows.Count
             ' Cells on this range are indexed from A1, so the row and column numbers used below
             ' match sheet row and column numbers.
-            Dim hRange As Microsoft.Office.Interop.Excel.Range = wSheet.Range("A1", "Z" & TotalCountAll)
+            Dim hRange As Microsoft.Office.Interop.Excel.Range = wSheet.Range("A1", "Z" & System.Math.Max(TotalCountAll, 1))
             Dim TotalCount1 As Integer = 0
             Dim istart As Integer = 2
             Dim MaxCol As Integer = 1
