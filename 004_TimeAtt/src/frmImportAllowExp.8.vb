@@ -57,7 +57,7 @@ Partial Public Class frmImportAllowExp
             num = ds_table.Tables("Export").Rows.Count
             ' Cells on this range are counted from A1, so Cells(r, c) is sheet row r, column c,
             ' even beyond Z. The "Z" & num reference needs Export to have at least one row.
-            xlRg = xlWS.Range("A1", "Z" & CStr(num))
+            xlRg = xlWS.Range("A1", "Z" & CStr(System.Math.Max(num, 1)))
             num = 0
             num2 = 2
 
