@@ -493,7 +493,8 @@ Microsoft.Office.Interop.Excel.Worksheet)
                     ' out in consecutive columns. They start two columns on, past that heading's
                     ' note column. For example, 3 codes put the scores at C = 5, 7 and 9, and the
                     ' trailing fields at 11 through 21. Until this point setfield stays all zero.
-                    If C >= 5 AndAlso hevcode(eok) = hevcode(fieldcolumn - 1) Then
+                    ' With no codes the fields are set on the pass at C = 3, so they start at 5.
+                    If (fieldcolumn = 0 AndAlso C = 3) OrElse (C >= 5 AndAlso hevcode(eok) = hevcode(fieldcolumn - 1)) Then
                         mark2 = True
                         I = C + 2
 
