@@ -649,9 +649,10 @@ Partial Public Class frmImportAllowExp0
                 Try
                     ' Compares codes, not indexes. The pass that wrote the last topic sets j to
                     ' the first trailing column and arr2 to the next 11 indexes. Once the topics
-                    ' are done, clsno soon runs past the array, and with no topics NCol - 1 is -1;
-                    ' both cases throw here, and every path sets i back to 2.
-                    If row >= 2 AndAlso arrRate(clsno) = arrRate(NCol - 1) Then
+                    ' are done, clsno soon runs past the array and throws here; every path sets i
+                    ' back to 2. With no topics j is set on the first pass, so the trailing
+                    ' columns start at column 2.
+                    If (NCol = 0 AndAlso row = 0) OrElse (row >= 2 AndAlso arrRate(clsno) = arrRate(NCol - 1)) Then
 
                         ' With 2 topics, the last topic pass starts at row 4, so j = 6 and arr2
                         ' runs from 6 to 16, which are sheet columns 7 to 17.
