@@ -35,7 +35,7 @@ Partial Public Class frmImportAllowExp0
 
             End Try
             Try
-                da.GetDataset(ds, sql, "LoopCompany")
+                da.GetDataset(ds, sql, "LoopCompany", False)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
@@ -311,7 +311,7 @@ Partial Public Class frmImportAllowExp0
 
             End Try
             Try
-                da.GetDataset(ds, sql, "LoopCompany")
+                da.GetDataset(ds, sql, "LoopCompany", False)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
