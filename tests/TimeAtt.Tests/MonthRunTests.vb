@@ -500,6 +500,47 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>The evaluation screen's leave-approver run (Button44, "form" not ticked): a record whose leave approver has resigned does not stop the records after it.</summary>
+    <Fact>
+    Public Sub The_leave_approver_run_goes_on_past_a_resigned_approver()
+        People()
+        Dim setId As String = "(SELECT MAX(set_id) FROM EVM_SetEvolution WHERE set_CODE = 'MRL')"
+        Dim kept As Object = SqlServerFixture.Scalar("SELECT ApproveOtGroup FROM TAM_SETUPCompany WHERE ID_Company = 1")
+        ' MR001's leave approver MRL01 has resigned, MR002's is MRL02, who has a group of the form; neither record has a group yet
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Leave approver', 'MRL')",
+            "UPDATE TAM_SETUPCompany SET ApproveOtGroup = 7 WHERE ID_Company = 1",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus) VALUES ('MRL01', 'Boss', 'MRL01', 1, 1, 0)",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus) VALUES ('MRL02', 'Boss', 'MRL02', 1, 1, 1)",
+            "INSERT INTO EVM_GroupDetail (grd_id, PersonID, set_id) SELECT 9101, " & Ui.Id("MRL02") & ", " & setId)
+        For Each p As String() In {New String() {"MR001", "MRL01"}, New String() {"MR002", "MRL02"}}
+            SqlServerFixture.Run("INSERT INTO TAM_ApproveLeaveGroup (groupcode, personid1, companyid) SELECT '" & p(1) & "', " & Ui.Id(p(1)) & ", 1",
+                "INSERT INTO TAM_ApproveLeaveCmb (CmbID, groupid) SELECT " & Ui.Id(p(0)) & ", groupid FROM TAM_ApproveLeaveGroup WHERE groupcode = '" & p(1) & "'",
+                "INSERT INTO EVM_PersonEvaluation (PersonID, grd_id, set_rb_bel_id) SELECT " & Ui.Id(p(0)) & ", 0, " & setId)
+        Next
+        Dim status As String = Nothing
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev) Ui.WhileShown(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                    Sub(d)
+                        d.Button27.PerformClick()
+                        Ui.Raise(d.GroupBox14, "OnDoubleClick", EventArgs.Empty)
+                        d.CheckBox3.Checked = False
+                        d.Button44.PerformClick()
+                        status = String.Join("|", CType(d.GridEX2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("EVLnew").ToString().Trim()))
+                    End Sub))
+            Assert.Empty(Ui.Messages)
+            Assert.Equal("หัวหน้าท่านนี้ได้ลาออกไปแล้ว|Boss MRL02อัพเดตเรียบร้อย", status)
+            Assert.Equal(9101, CInt(SqlServerFixture.Scalar("SELECT grd_id FROM EVM_PersonEvaluation WHERE PersonID = " & Ui.Id("MR002"))))
+        Finally
+            SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET ApproveOtGroup = " & If(IsDBNull(kept), "NULL", kept.ToString()) & " WHERE ID_Company = 1",
+                "DELETE FROM EVM_PersonEvaluation WHERE set_rb_bel_id = " & setId, "DELETE FROM EVM_GroupDetail WHERE set_id = " & setId,
+                "DELETE FROM TAM_ApproveLeaveCmb WHERE CmbID IN (" & Ui.Id("MR001") & ", " & Ui.Id("MR002") & ")",
+                "DELETE FROM TAM_ApproveLeaveGroup WHERE groupcode IN ('MRL01', 'MRL02')", "DELETE FROM PNT_Person WHERE PersonCode IN ('MRL01', 'MRL02')",
+                "DELETE FROM EVM_SetEvolution WHERE set_CODE = 'MRL'")
+        End Try
+    End Sub
+
     ''' <summary>The evaluation screen's weight settings (frmImportAllowExp Button17, FrmTraintype): a row edited in the grid is saved for its scheme.</summary>
     <Fact>
     Public Sub The_evaluation_weights_edited_in_the_grid_are_saved()
