@@ -315,6 +315,8 @@ Partial Public Class frmImportAllowExpBELLAVIK
                 da.GetDataset(ds, sql, "setid", False)
                 If ds.Tables("setid").Rows.Count <> 0 Then
                     set_id = ds.Tables("setid").Rows(0)("set_id")
+                Else
+                    set_id = 0
                 End If
                 sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(xlsRow(1).ToString(), "'", "''") & "'   and ResignStatus  = 1 and chkDeletePerson=1 "
                 Try
@@ -324,10 +326,14 @@ Partial Public Class frmImportAllowExpBELLAVIK
                 da.GetDataset(ds, sql, "Person5", False)
                 If ds.Tables("Person5").Rows.Count <> 0 Then
                     PersonID2 = ds.Tables("Person5").Rows(0)("PersonID")
+                Else
+                    PersonID2 = 0
                 End If
 
 
                 GetEVP_Header_SetEvolutionseftSUS4(set_id, PersonID, Txtno.Text, cmbYear.Value, ccmMonth.Value, PersonID2, xlsRow(3))
+            Else
+                Continue For
             End If
             Try
                 ds.Tables("Amount").Clear()
