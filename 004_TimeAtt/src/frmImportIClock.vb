@@ -53,7 +53,8 @@ Public Class frmImportIClock
             rk = Registry.CurrentUser.OpenSubKey("Software\Tiger\HR")
         End If
         ' Appending "" turns a missing registry value into an empty string.
-        Dim ck As String = rk.GetValue("ckProgramIclock") & ""
+        Dim ck As String = ""
+        If rk IsNot Nothing Then ck = rk.GetValue("ckProgramIclock") & ""
 
 
         If ck = "AUTO" Then
@@ -239,39 +240,44 @@ Public Class frmImportIClock
 
         ' This connection goes to the HR database, not to the clock server connection opened in
         ' Load.
-        Using conM As New SqlConnection(ModulClass.sqlcon)
-        conM.Open()
-        ' The temp table is emptied first so that the insert below only sees rows from this run.
-        Dim cmdSQL As New SqlCommand("truncate table TAP_TimeInOutTemp", conM)
-        cmdSQL.ExecuteNonQuery()
+        Try
+            Using conM As New SqlConnection(ModulClass.sqlcon)
+                conM.Open()
+                ' The temp table is emptied first so that the insert below only sees rows from this run.
+                Dim cmdSQL As New SqlCommand("truncate table TAP_TimeInOutTemp", conM)
+                cmdSQL.ExecuteNonQuery()
 
-        Dim sqlCB As SqlBulkCopy = New SqlBulkCopy(conM)
-        ' Rows are sent to the server in batches of 1000.
-        sqlCB.BatchSize = 1000
-        sqlCB.NotifyAfter = 10000
-        sqlCB.DestinationTableName = "TAP_TimeInOutTemp"
-        sqlCB.ColumnMappings.Add("ID_Card", "ID_Card")
-        sqlCB.ColumnMappings.Add("DateInOut", "DateInOut")
-        sqlCB.ColumnMappings.Add("MachineNo", "MachineNo")
-        sqlCB.ColumnMappings.Add("AddMemo", "AddMemo")
-        sqlCB.ColumnMappings.Add("DateI", "DateI")
+                Using sqlCB As SqlBulkCopy = New SqlBulkCopy(conM)
+                    ' Rows are sent to the server in batches of 1000.
+                    sqlCB.BatchSize = 1000
+                    sqlCB.NotifyAfter = 10000
+                    sqlCB.DestinationTableName = "TAP_TimeInOutTemp"
+                    sqlCB.ColumnMappings.Add("ID_Card", "ID_Card")
+                    sqlCB.ColumnMappings.Add("DateInOut", "DateInOut")
+                    sqlCB.ColumnMappings.Add("MachineNo", "MachineNo")
+                    sqlCB.ColumnMappings.Add("AddMemo", "AddMemo")
+                    sqlCB.ColumnMappings.Add("DateI", "DateI")
 
-        sqlCB.WriteToServer(dtC)
+                    sqlCB.WriteToServer(dtC)
 
-        sqlCB.Close()
+                End Using
 
-        ' A punch is skipped when TAP_TimeInOut already has the same card and minute. Because
-        ' seconds were cut off, a punch stored earlier with seconds would not match and would be
-        ' inserted again.
-        cmdSQL.CommandText = "INSERT into TAP_TimeInOut(ID_Card,DateInOut,ID_SInOut,MachineNo,AddMemo,StatusDel,DateI) " & _
-                    "SELECT ID_Card,DateInOut,1,MachineNo,AddMemo,0,DateI FROM TAP_TimeInOutTemp" & _
-                    " WHERE not exists (select * from TAP_TimeInOut where TAP_TimeInOutTemp.ID_Card=TAP_TimeInOut.ID_Card" & _
-                    " and TAP_TimeInOutTemp.DateInOut = TAP_TimeInOut.DateInOut )"
-        cmdSQL.ExecuteNonQuery()
-        conM.Close()
-        End Using
-        MessageBox.Show("Import success", "Time", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        xgp1.Visible = False
+                ' A punch is skipped when TAP_TimeInOut already has the same card and minute. Because
+                ' seconds were cut off, a punch stored earlier with seconds would not match and would be
+                ' inserted again.
+                cmdSQL.CommandText = "INSERT into TAP_TimeInOut(ID_Card,DateInOut,ID_SInOut,MachineNo,AddMemo,StatusDel,DateI) " & _
+                            "SELECT ID_Card,DateInOut,1,MachineNo,AddMemo,0,DateI FROM TAP_TimeInOutTemp" & _
+                            " WHERE not exists (select * from TAP_TimeInOut where TAP_TimeInOutTemp.ID_Card=TAP_TimeInOut.ID_Card" & _
+                            " and TAP_TimeInOutTemp.DateInOut = TAP_TimeInOut.DateInOut )"
+                cmdSQL.ExecuteNonQuery()
+                conM.Close()
+            End Using
+            MessageBox.Show("Import success", "Time", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MsgBox("Connect Error" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            xgp1.Visible = False
+        End Try
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
@@ -287,39 +293,35 @@ Public Class frmImportIClock
                     MsgBox("กรุณาระบุจำนวนนาที!!!")
                     TextBox1.Focus()
                     Exit Sub
-                ElseIf TextBox1.Text < 1 Then
+                ElseIf Not IsNumeric(TextBox1.Text) OrElse CDbl(TextBox1.Text) < 1 Then
                     MsgBox("กรุณาระบุตัวเลขนาทีอย่างน้อยสุด 1 นาที")
                     TextBox1.Text = 1
                     TextBox1.Focus()
                     Exit Sub
                 End If
-                If CheckBox1.Checked = True Then
+                ' The setting is written only when the question is answered Yes; No unticks the box
+                ' again without writing (fload is emptied so that this handler skips that change).
+                If MessageBox.Show("คุณต้องการที่จะตั้งค่าในการดึงข้อมูลเวลาการทำงานอัตโนมัติเข้าระบบใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
                     rk.SetValue("ckProgramIclock", "AUTO")
                     ' The interval is saved in ckProgramIclockfreq1, which Load reads back into
                     ' TextBox1. ckProgramIclockfreq is always written empty.
                     rk.SetValue("ckProgramIclockfreq", "")
                     rk.SetValue("ckProgramIclockfreq1", "" & TextBox1.Text & "")
+                    MessageBox.Show(ModulClass.TMsg.บันทึกเสร็จเรียบร้อย_เข้าโปรแกรมใหม่, ModulClass.TMsg.การติดตั้งค่า, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
+                    fload = ""
+                    CheckBox1.Checked = False
+                End If
+            Else
+                If MessageBox.Show("คุณต้องการยกเลิกการดึงข้อมูลเวลาการทำงานอัตโนมัติเข้าระบบใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
                     rk.SetValue("ckProgramIclock", "")
                     rk.SetValue("ckProgramIclockfreq", "")
                     rk.SetValue("ckProgramIclockfreq1", "")
+                    MessageBox.Show(ModulClass.TMsg.บันทึกเสร็จเรียบร้อย_เข้าโปรแกรมใหม่, ModulClass.TMsg.การติดตั้งค่า, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    fload = ""
+                    CheckBox1.Checked = True
                 End If
-                If MessageBox.Show("คุณต้องการที่จะตั้งค่าในการดึงข้อมูลเวลาการทำงานอัตโนมัติเข้าระบบใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
-                End If
-                MessageBox.Show(ModulClass.TMsg.บันทึกเสร็จเรียบร้อย_เข้าโปรแกรมใหม่, ModulClass.TMsg.การติดตั้งค่า, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Else
-                If MessageBox.Show("คุณต้องการยกเลิกการดึงข้อมูลเวลาการทำงานอัตโนมัติเข้าระบบใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
-                    If CheckBox1.Checked = True Then
-                        rk.SetValue("ckProgramIclock", "AUTO")
-                        rk.SetValue("ckProgramIclockfreq", "")
-                        rk.SetValue("ckProgramIclockfreq1", "" & TextBox1.Text & "")
-                    Else
-                        rk.SetValue("ckProgramIclock", "")
-                        rk.SetValue("ckProgramIclockfreq", "")
-                        rk.SetValue("ckProgramIclockfreq1", "")
-                    End If
-                End If
-                MessageBox.Show(ModulClass.TMsg.บันทึกเสร็จเรียบร้อย_เข้าโปรแกรมใหม่, ModulClass.TMsg.การติดตั้งค่า, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
         End If
