@@ -1,10 +1,11 @@
 Imports System.Reflection
+Imports Microsoft.Win32
 
 ''' <summary>
 ''' The small file imports, each opened from the screen the main menu opens for its customer: the
 ''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader), the
-''' shift schedule (frmImportWingSpan, process 137) and the special shifts (frmImportShifrAero); and the refund run
-''' of that refund screen.
+''' shift schedule (frmImportWingSpan, process 137), the special shifts (frmImportShifrAero), the OT lines
+''' (frmImportExcelOT) and the iClock import's automatic setting (frmImportIClock); and the refund run of that refund screen.
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
@@ -136,6 +137,61 @@ Public Class ImportTests
             IO.Directory.Delete(folder, True)
             SqlServerFixture.Run("delete from TAM_ShifttemplateDetail where ID_Shifttemplate in (select ID_Shifttemplate from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST')",
                 "delete from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST'", "delete from TAM_Work where PersonID = " & Ui.Id("WS011"), "delete from PNT_Person where PersonCode = 'WS011'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_OT_line_with_an_unreadable_date_is_listed_and_the_next_lines_are_taken()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-ot-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "ot.csv")
+        IO.File.WriteAllText(file, "E010,E,15/12/2026,17:05,20:05,03:00" & vbCrLf & "E010,E,2026-12-15,17:05,20:05,03:00" & vbCrLf)
+        ' The import lists the lines it cannot take beside the program and shows them with notepad.
+        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
+        IO.Directory.CreateDirectory(errors)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Try
+            Ui.WhileShown(Of frmImportExcelOT)(Sub() Ui.Click(db.Main, "CommandBarButtonItem137"),
+                                               Sub(f)
+                                                   f.RadioButton1.Checked = True
+                                                   Ui.ChooseFile(file, AddressOf f.Button1.PerformClick)
+                                               End Sub)
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_OTNormal where PersonID = " & Ui.Id("E010"))))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+            If madeErrors Then IO.Directory.Delete(errors, True)
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAP_OTNormal where PersonID = " & Ui.Id("E010"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Answering_no_to_the_automatic_iClock_import_writes_no_setting()
+        Dim hive As RegistryKey = If(ckRegistry.ck_type_Registry = 0, Registry.LocalMachine, Registry.CurrentUser)
+        Dim kept As Object
+        Using k As RegistryKey = hive.CreateSubKey("Software\Tiger\HR")
+            kept = k.GetValue("ckProgramIclock")
+        End Using
+        Ui.Agree = False
+        Try
+            Ui.WhileShown(Of frmImportIClock)(Sub() Ui.Click(db.Main, "CommandBarButtonItem443"),
+                                              Sub(f)
+                                                  f.TextBox1.Text = "5"
+                                                  f.CheckBox1.Checked = True
+                                                  Assert.False(f.CheckBox1.Checked)
+                                              End Sub)
+            Using k As RegistryKey = hive.OpenSubKey("Software\Tiger\HR")
+                Assert.Equal(kept & "", k.GetValue("ckProgramIclock") & "")
+            End Using
+        Finally
+            Ui.Agree = True
+            Using k As RegistryKey = hive.CreateSubKey("Software\Tiger\HR")
+                If kept Is Nothing Then k.DeleteValue("ckProgramIclock", False) Else k.SetValue("ckProgramIclock", kept)
+            End Using
         End Try
     End Sub
 End Class
