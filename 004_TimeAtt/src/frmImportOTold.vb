@@ -16,9 +16,6 @@ Public Class frmImportOTold
         Dim arrFoodCalc(2) As Long
         OpenFileDialog1.Filter = ("Text File|*.xlsx|All File|*.*")
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' FileMode.Create empties the log on every run, so it lists only this import.
-            Dim fsef As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim sr As New StreamWriter(fsef)
             Dim table As New DataTable
             Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
 
@@ -39,7 +36,7 @@ Public Class frmImportOTold
                         flag = False
                     Else
                         table.Rows.Add()
-                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells()
+                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells(1, table.Columns.Count)
                             table.Rows(table.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         Next
 
@@ -47,6 +44,11 @@ Public Class frmImportOTold
                 Next
             End Using
 
+            ' FileMode.Create empties the log on every run, so it lists only this import.
+            Dim fsef As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim sr As New StreamWriter(fsef)
+
+            Dim importFailed As Boolean = False
             Try
 
                 arrFoodCalc(0) = 0
@@ -153,7 +155,8 @@ Public Class frmImportOTold
                     End If
                 Next
             Catch ex As Exception
-
+                importFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             xgp1.Visible = False
             xgp2.Visible = False
@@ -162,7 +165,9 @@ Public Class frmImportOTold
             sr.Close()
             fsef.Close()
 
-            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not importFailed Then
+                MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
 
             Dim f3 As New System.IO.FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             ' Notepad opens only when at least one row was logged.
