@@ -10,13 +10,10 @@ Public Class frmImportProfitSharing
         Dim C As String = ""
         Dim fs As FileStream
         Dim C_Nu(2) As Long
+        Dim importFailed As Boolean = False
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
 
         If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            ' FileMode.Create empties the error file on every import, so its length afterwards
-            ' reflects only this run.
-            fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
-            Dim fs1 As New System.IO.StreamWriter(fs)
             Dim dt As New DataTable
             Using workbook = New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
                 Dim worksheet = workbook.Worksheet(1)
@@ -31,13 +28,18 @@ Public Class frmImportProfitSharing
                         firstRow = False
                     Else
                         dt.Rows.Add()
-                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells
+                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                         Next
                     End If
 
                 Next
             End Using
+
+            ' FileMode.Create empties the error file on every import, so its length afterwards
+            ' reflects only this run.
+            fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.Read)
+            Dim fs1 As New System.IO.StreamWriter(fs)
 
             Try
 
@@ -99,12 +101,15 @@ Public Class frmImportProfitSharing
                     End If
                 Next
             Catch ex As Exception
-
+                importFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             xgp1.Visible = False : xgp2.Visible = False
             fs1.Close()
             fs.Close()
-            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not importFailed Then
+                MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
             Dim fi As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             ' Notepad opens only when at least one duplicate or error line was written.
             If fi.Length > 0 Then
