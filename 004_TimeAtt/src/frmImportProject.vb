@@ -16,11 +16,6 @@ Public Class frmImportProject
         OpenFileDialog1.Filter = ("Text File|*.xlsx|All File|*.*")
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            ' FileMode.Create empties the log on every run, so the length check after the loop
-            ' only sees this run's rejects.
-            Dim streamFileErr As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim objWriter As New StreamWriter(streamFileErr)
-
             Dim tb As New DataTable
 
             'Excel
@@ -37,12 +32,18 @@ Public Class frmImportProject
                         first = False
                     Else
                         tb.Rows.Add()
-                        For Each xlCell As IXLCell In row.Cells()
+                        For Each xlCell As IXLCell In row.Cells(1, tb.Columns.Count)
                             tb.Rows(tb.Rows.Count - 1).Item(xlCell.Address.ColumnNumber - 1) = xlCell.Value.ToString
                         Next
                     End If
                 Next
             End Using
+
+            ' FileMode.Create empties the log on every run, so the length check after the loop
+            ' only sees this run's rejects.
+            Dim streamFileErr As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim objWriter As New StreamWriter(streamFileErr)
+
             Try
                 ' The table is absent on the first run, so the failed Clear is ignored.
                 ds_Table.Tables("TAM_GroupProduct1").Rows.Clear()
