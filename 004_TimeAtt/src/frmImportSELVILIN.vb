@@ -18,10 +18,6 @@ Public Class frmImportSELVILIN
 		Dim FileSink(2) As Long
 		OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
 		If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-			' FileMode.Create truncates the log, so it holds only this run's unknown codes and
-			' failed rows.
-			Dim FileErr As New IO.FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
-			Dim sw As New IO.StreamWriter(FileErr)
 			Dim dt1 As New DataTable
 			Using workbook As New XLWorkbook(OpenFileDialog1.FileName)
 				Dim worksheet = workbook.Worksheet(1)
@@ -36,12 +32,16 @@ Public Class frmImportSELVILIN
 						firstRow = False
 					Else
 						dt1.Rows.Add()
-						For Each cell In row.Cells()
+						For Each cell In row.Cells(1, dt1.Columns.Count)
 							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
 						Next
 					End If
 				Next
 			End Using
+			' FileMode.Create truncates the log, so it holds only this run's unknown codes and
+			' failed rows.
+			Dim FileErr As New IO.FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
+			Dim sw As New IO.StreamWriter(FileErr)
 			Try
 				FileSink(0) = 0
 				FileSink(1) = 0
@@ -57,6 +57,7 @@ Public Class frmImportSELVILIN
 				Dim sID As Double
 				Dim sdate As Date
 				For Each Row As DataRow In dt1.Rows
+					Try
 					sValue = 0 : sWValue = 0 : sSValue = 0 : sValue2 = 0 : sWValue2 = 0 : sSValue2 = 0
 					sID = 0
 					' Rows with a blank employee code are skipped without a log entry, but they
@@ -78,9 +79,8 @@ Public Class frmImportSELVILIN
 						da_Table.GetDataset(ds_Table, sqlStr, "ID", False)
 						If ds_Table.Tables("ID").Rows.Count > 0 Then
 							sID = ds_Table.Tables("ID").Rows(0).Item("PersoniD")
-							' A date that cannot be converted throws out of the row loop into the
-							' outer Catch. That ends the import, and the remaining rows are
-							' neither processed nor logged.
+							' A date that cannot be converted throws to the row Catch, which logs
+							' the code, and the import goes on with the next row.
 							sdate = CType(Trim(Row(1) & ""), Date)
 							' Val returns 0 for a blank or non-numeric cell and reads "12.5" as
 							' 12.5.
@@ -155,6 +155,9 @@ Public Class frmImportSELVILIN
 							sw.WriteLine("ไม่พบรหัสพนักงาน - " & Trim(Row(0) & ""))
 						End If
 					End If
+					Catch ex As Exception
+						sw.WriteLine("Error - " & Trim(Row(0) & ""))
+					End Try
 
 					' Keeps the window and progress bar repainting during this synchronous loop.
 					System.Windows.Forms.Application.DoEvents()
@@ -213,8 +216,6 @@ Public Class frmImportSELVILIN
 		Dim FileSink(2) As Long
 		OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
 		If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-			Dim FileErr As New IO.FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
-			Dim sw As New IO.StreamWriter(FileErr)
 			Dim dt1 As New DataTable
 			Using workbook As New XLWorkbook(OpenFileDialog1.FileName)
 				Dim worksheet = workbook.Worksheet(1)
@@ -227,12 +228,14 @@ Public Class frmImportSELVILIN
 						firstRow = False
 					Else
 						dt1.Rows.Add()
-						For Each cell In row.Cells()
+						For Each cell In row.Cells(1, dt1.Columns.Count)
 							dt1.Rows(dt1.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
 						Next
 					End If
 				Next
 			End Using
+			Dim FileErr As New IO.FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
+			Dim sw As New IO.StreamWriter(FileErr)
 			Try
 				FileSink(0) = 0
 				FileSink(1) = 0
@@ -246,6 +249,7 @@ Public Class frmImportSELVILIN
 				Dim sShift, sShiftTo, sReason As String
 				Dim sID As Double
 				For Each Row As DataRow In dt1.Rows
+					Try
 					sID = 0
 
 					If Trim(Row(0) & "") <> "" Then
@@ -314,6 +318,9 @@ Public Class frmImportSELVILIN
 
 
 					End If
+					Catch ex As Exception
+						sw.WriteLine("Error - " & Trim(Row(0) & ""))
+					End Try
 
 					System.Windows.Forms.Application.DoEvents()
 					FileSink(1) += 1
