@@ -18,10 +18,6 @@ Public Class frmImportSP1_3
         Dim wSplit(2) As Long
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' FileMode.Create empties the previous run's log, so the log holds only this import's
-            ' entries.
-            Dim myStream As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim file As New StreamWriter(myStream)
             Dim dt As New DataTable
             Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
                 '---------- Add A Worksheet ------------
@@ -48,7 +44,12 @@ Public Class frmImportSP1_3
                 Next
             End Using
 
+            ' FileMode.Create empties the previous run's log, so the log holds only this import's
+            ' entries.
+            Dim myStream As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim file As New StreamWriter(myStream)
 
+            Dim importFailed As Boolean = False
             Try
                 'IMPORT
                 wSplit(0) = 0 : wSplit(1) = 0 : wSplit(2) = 0
@@ -164,13 +165,16 @@ ErrLine:
                         XtraProgressBar1.BarPerformStep(False)
                     End If
                 Next
-            Catch : End Try
+            Catch ex As Exception
+                importFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
             xgp1.Visible = False : xgp2.Visible = False
             ' The writer is closed before the length check below, so buffered lines count toward
             ' FileInfo.Length.
             file.Close()
             myStream.Close()
-            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not importFailed Then MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Dim FileInfo As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             ' Notepad opens only when at least one line was logged.
             If FileInfo.Length > 0 Then System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importError.txt")
@@ -207,9 +211,6 @@ ErrLine:
 
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim myStream As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim file As New StreamWriter(myStream)
-
             Dim dt As New DataTable
             Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
                 '---------- Add A Worksheet ------------
@@ -232,7 +233,10 @@ ErrLine:
                 Next
             End Using
 
+            Dim myStream As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim file As New StreamWriter(myStream)
 
+            Dim importFailed As Boolean = False
             Try
                 'IMPORT
                 wSplit(0) = 0 : wSplit(1) = 0 : wSplit(2) = 0
@@ -320,11 +324,14 @@ ErrLine:
                         XtraProgressBar1.BarPerformStep(False)
                     End If
                 Next
-            Catch : End Try
+            Catch ex As Exception
+                importFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
             xgp1.Visible = False : xgp2.Visible = False
             file.Close()
             myStream.Close()
-            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not importFailed Then MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Dim FileInfo As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             If FileInfo.Length > 0 Then System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importError.txt")
         End If
