@@ -30,8 +30,6 @@ Public Class frmImportServiceFu
             Exit Sub
         End If
 
-        Dim MyStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
-        Dim MyReader As New StreamReader(MyStream)
         Dim dt As New DataTable
         Using wbk As New XLWorkbook(OpenFileDialog1.FileName)
             With wbk
@@ -50,7 +48,7 @@ Public Class frmImportServiceFu
                         xFirst = False
                     Else
                         dt.Rows.Add()
-                        For Each cel As IXLCell In row.Cells
+                        For Each cel As IXLCell In row.Cells(1, dt.Columns.Count)
                             ' Cell values are placed by position under the header columns.
                             dt.Rows(dt.Rows.Count - 1)(cel.Address.ColumnNumber - 1) = cel.Value.ToString
 
@@ -72,6 +70,7 @@ Public Class frmImportServiceFu
 
         xgp1.Visible = True
         xgp2.Visible = True
+        Try
         For Each row As DataRow In dt.Rows
             ' Rows with no Branch are skipped but still count toward progress.
             If row("Branch") & "" = "" Then
@@ -182,12 +181,12 @@ NextLine:
             Application.DoEvents()
 
         Next
+        Finally
         xgp1.Visible = False
         xgp2.Visible = False
         MyWriterError.Close()
         FileStreamError.Close()
-        MyReader.Close()
-        MyStream.Close()
+        End Try
         'Update LogFile
         Old_DaTA = "" & ccmYear.Value.Year & "/" & mccMonth.Text
         New_DaTA = ""
@@ -222,6 +221,7 @@ NextLine:
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If mccMonth.Text = "" Then Exit Sub
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลระบบใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error) = Windows.Forms.DialogResult.No Then Exit Sub
         ' The log entry is written before the delete runs.
         Call UpdateLogfile("Delete Data Service Obmevik", ccmYear.Text & "", mccMonth.Text & "", "")
