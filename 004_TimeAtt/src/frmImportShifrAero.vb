@@ -25,9 +25,10 @@ Public Class frmImportShifrAero
                         IsFirstRow = False
                     Else
                         tbRead.Rows.Add()
-                        For Each cell As ClosedXML.Excel.IXLCell In xlRow.Cells
+                        For Each cell As ClosedXML.Excel.IXLCell In xlRow.Cells(1, tbRead.Columns.Count)
                             ' Cells are placed by their sheet column, so each value goes to the
-                            ' header column above it, an empty cell left empty.
+                            ' header column above it, an empty cell left empty; cells beyond the
+                            ' header columns are not read.
                             tbRead.Rows(tbRead.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                         Next
                     End If
@@ -101,7 +102,7 @@ Public Class frmImportShifrAero
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit()
                             Catch ex As Exception
-
+                                MessageBox.Show(Trim(row0.Item(0) & "") & ": " & ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End Try
                         End If
                     End If
@@ -116,7 +117,10 @@ Public Class frmImportShifrAero
                     End If
                 Next
             Catch ex As Exception
-
+                xgp1.Visible = False
+                xgp2.Visible = False
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
         End If
 
