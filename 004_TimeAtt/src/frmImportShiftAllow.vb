@@ -21,6 +21,7 @@ Public Class frmImportShiftAllow
             fsFilehistory = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim sw As New StreamWriter(fsFilehistory)
             Dim dt1 As New DataTable
+            Try
             Using doc As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
                 With doc.Worksheet(1)
 
@@ -35,7 +36,7 @@ Public Class frmImportShiftAllow
                             first = False
                         Else
                             dt1.Rows.Add()
-                            For Each c As ClosedXML.Excel.IXLCell In dr.Cells
+                            For Each c As ClosedXML.Excel.IXLCell In dr.Cells(1, dt1.Columns.Count)
                                 dt1.Rows(dt1.Rows.Count - 1)(c.Address.ColumnNumber - 1) = c.Value.ToString
                             Next
                         End If
@@ -43,6 +44,12 @@ Public Class frmImportShiftAllow
 
                 End With
             End Using
+            Catch ex As Exception
+                sw.Close()
+                fsFilehistory.Close()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
             ' Any other error ends the loop early, but the panels still hide and the log is still
             ' closed.
@@ -133,7 +140,8 @@ Public Class frmImportShiftAllow
                     End If
                 Next
             Catch ex As Exception
-
+                textError = ex.Message
+                sw.WriteLine("Error - " & ex.Message)
             End Try
             xgp1.Visible = False
             xgp2.Visible = False
@@ -142,7 +150,11 @@ Public Class frmImportShiftAllow
             sw.Close()
             ' Closed before FileInfo reads it, so Length counts every line written.
             fsFilehistory.Close()
-            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If textError = "" Then
+                MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show(textError, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
             Dim ifo As New System.IO.FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             If ifo.Length > 0 Then
                 System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\importError.txt")
