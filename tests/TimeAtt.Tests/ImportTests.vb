@@ -5,7 +5,9 @@ Imports Microsoft.Win32
 ''' The small file imports, each opened from the screen the main menu opens for its customer: the
 ''' annual-leave refunds (frmAnnalRefund, Mic), the card scans (frmImportTime, the FingerScult reader), the
 ''' shift schedule (frmImportWingSpan, process 137), the special shifts (frmImportShifrAero), the OT lines
-''' (frmImportExcelOT) and the iClock import's automatic setting (frmImportIClock); and the refund run of that refund screen.
+''' (frmImportExcelOT), the iClock import's automatic setting (frmImportIClock), the special days
+''' (frmImportSELVILIN, process 307) and the shift and holiday patterns (frmImportShift_Holiday); and the refund run
+''' of that refund screen.
 ''' </summary>
 <Collection("db")>
 Public Class ImportTests
@@ -62,6 +64,70 @@ Public Class ImportTests
         Finally
             IO.Directory.Delete(IO.Path.GetDirectoryName(file), True)
             SqlServerFixture.Run("delete from TAP_DataTime where PersonID = " & Ui.Id("E010"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_special_shift_row_with_a_note_past_the_header_still_imports_its_shifts()
+        SqlServerFixture.Run("insert into TAP_DataTime (PersonID) select PersonID from PNT_Person where PersonCode = 'E010'")
+        Dim file As String = MonthRunTests.NewSheet("shifts", {New Object() {"code", "shift 1", "shift 2", "shift 3"}, New Object() {"E010", "A01", "B02", "A1", "note"}})
+        Try
+            Ui.WhileShown(Of frmImportShifrAero)(Sub() Ui.Click(db.Main, "ToolStripMenuItem40"), Sub(f) Ui.ChooseFile(file, AddressOf f.Button2.PerformClick))
+            Dim shifts As DataRow = SqlServerFixture.Table("select Shift_SP1, Shift_SP2, Shift_SP3 from TAP_DataTime where PersonID = " & Ui.Id("E010")).Rows(0)
+            Assert.Equal("A01|B02|A1", String.Join("|", shifts.ItemArray))
+        Finally
+            IO.Directory.Delete(IO.Path.GetDirectoryName(file), True)
+            SqlServerFixture.Run("delete from TAP_DataTime where PersonID = " & Ui.Id("E010"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_special_day_row_with_a_bad_date_is_logged_and_the_next_rows_are_still_imported()
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, CompanyID, ResignStatus, chkDeletePerson) values ('E011', " & LoginTime.ID_Company & ", 1, 1)")
+        Dim file As String = MonthRunTests.NewSheet("special", {New Object() {"code", "date", "f1", "f2", "f3", "f1s2", "f2s2", "f3s2"},
+            New Object() {"E010", "not a date", 1, 1, 1, 0, 0, 0}, New Object() {"E011", "2026-12-01", 10, 20, 30, 0, 0, 0}})
+        ' The import lists the bad row beside the program and shows the list with notepad.
+        Dim folder As String = IO.Path.GetDirectoryName(file)
+        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
+        IO.Directory.CreateDirectory(errors)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 307
+        Try
+            Ui.WhileShown(Of frmImportSELVILIN)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"), Sub(f) Ui.ChooseFile(file, AddressOf f.Button2.PerformClick))
+            Assert.Equal("10 20 30", String.Join(" ", SqlServerFixture.Table("select Special_F1, Special_F2, Special_F3 from TAP_specialday where PersonID = " & Ui.Id("E011")).Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2))))
+            Assert.Equal("Error - E010", IO.File.ReadAllText(IO.Path.Combine(errors, "importError.txt")).Trim())
+        Finally
+            LoginTime.TypeProcess = keep
+            Environment.SetEnvironmentVariable("PATH", path)
+            If madeErrors Then IO.Directory.Delete(errors, True)
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAP_specialday where PersonID = " & Ui.Id("E011"), "delete from PNT_Person where PersonCode = 'E011'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_shift_holiday_import_logs_only_the_field_it_changed()
+        SqlServerFixture.Run("insert into TAP_DataTime (PersonID) select PersonID from PNT_Person where PersonCode = 'E010'",
+            "insert into TAM_Shifttemplate (Shifttemplate_Name, Id_Company) values ('SHTEST', " & LoginTime.ID_Company & ")")
+        ' The shift template is known, the holiday pattern is not: only the shift is changed
+        Dim file As String = IO.Path.GetTempFileName() & ".csv"
+        IO.File.WriteAllText(file, "E010,SHTEST,NOPATTERN" & vbCrLf)
+        Try
+            Using f As frmImportShift_Holiday = Ui.Open(Of frmImportShift_Holiday)(db.Main, "CommandBarButtonItem469")
+                Ui.ChooseFile(file, AddressOf f.Button1.PerformClick)
+                f.Button2.PerformClick()
+            End Using
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_DataTime where ID_Shifttemplate = (select max(ID_Shifttemplate) from TAM_Shifttemplate where Shifttemplate_Name = 'SHTEST') and PersonID = " & Ui.Id("E010"))))
+            Assert.Equal("SHTEST", String.Join(",", SqlServerFixture.Table("select NewValue from TAP_Logfile where PersonCode = 'E010'").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "")))
+        Finally
+            IO.File.Delete(file)
+            SqlServerFixture.Run("delete from TAP_Logfile where PersonCode = 'E010'", "delete from TAP_DataTime where PersonID = " & Ui.Id("E010"),
+                "delete from TAM_Shifttemplate where Shifttemplate_Name = 'SHTEST'")
         End Try
     End Sub
 
