@@ -29,6 +29,7 @@ Public Class frmImportSummerDec
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
 
+            Try
             While sr.Peek <> -1
 
                 Dim strLine As String = sr.ReadLine
@@ -111,10 +112,16 @@ Public Class frmImportSummerDec
 
             ' All updates commit together, only after the last line.
             cExecute.Commit()
-            sw.Close()
-            bFile.Close()
-            sr.Close()
-            aFile.Close()
+            Catch ex As Exception
+                cExecute.Rollback()
+                MsgBox(ex.Message)
+                Exit Sub
+            Finally
+                sw.Close()
+                bFile.Close()
+                sr.Close()
+                aFile.Close()
+            End Try
         Else
             Exit Sub
         End If
