@@ -39,11 +39,14 @@ Partial Public Class frmImportTime
 
             Dim fs As FileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
             Dim sRead As StreamReader = New StreamReader(fs)
+            Dim fsError As FileStream = Nothing
+            Dim swError As StreamWriter = Nothing
+            Try
 
             ' Created fresh each run, so errors from a previous import are lost; the TmpFileTime
             ' folder must exist under the program folder.
-            Dim fsError As FileStream = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim swError As StreamWriter = New StreamWriter(fsError)
+            fsError = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            swError = New StreamWriter(fsError)
 
             N0_ = 1
             myPercent(0) = sRead.BaseStream.Length
@@ -184,10 +187,12 @@ Partial Public Class frmImportTime
 
             xgp1.Visible = False
             xgp2.Visible = False
-            swError.Close()
-            fsError.Close()
+            Finally
+            If swError IsNot Nothing Then swError.Close()
+            If fsError IsNot Nothing Then fsError.Close()
             sRead.Close()
             fs.Close()
+            End Try
 
             Dim fInfo As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             ' Notepad opens only when at least one line failed.
