@@ -152,6 +152,7 @@ Partial Public Class frmImportTime
 
             xgp1.Visible = True
             xgp2.Visible = True
+            Try
             Do While sr.Peek() > -1
                 businessProperty = sr.ReadLine()
 
@@ -191,12 +192,14 @@ Partial Public Class frmImportTime
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             xgp1.Visible = False
             xgp2.Visible = False
+            Finally
             ' The writer is closed before the file length is read. Buffered lines that are not yet
             ' on disk would make the length read as 0.
             sw.Close()
             fs2.Close()
             sr.Close()
             fs.Close()
+            End Try
             file2 = New System.IO.FileInfo(Application.StartupPath + "\TmpFileTime\importError.txt")
             ' Notepad is opened only when at least one line was logged.
             If file2.Length > 0 Then
@@ -232,6 +235,7 @@ Partial Public Class frmImportTime
 
             Dim fs2 As FileStream = New FileStream(Application.StartupPath + "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim sw As New System.IO.StreamWriter(fs2)
+            Try
 
             counter = 1
 
@@ -250,10 +254,15 @@ Partial Public Class frmImportTime
             myDataTable.PrimaryKey = New DataColumn() {myDataTable.Columns("ID_Card"), myDataTable.Columns("DateInOut")}
             Dim unzipper As New C_UnzipFile
             Try
-                ' A failed unzip is ignored and reading still goes ahead from the Transaction
+                ' A failed unzip stops the import before anything is read from the Transaction
                 ' folder.
                 unzipper.UnZipFile(OpenFileDialog1.FileName, System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName))
             Catch ex As Exception
+                Call ckTh()
+                xgp1.Visible = False
+                xgp2.Visible = False
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
 
             Dim fia As String = ""
@@ -383,8 +392,10 @@ Partial Public Class frmImportTime
             MessageBox.Show(TMsg.เสร็จเรียบร้อย & vbCr & " Totoal Time = " & sww.Elapsed.TotalSeconds & "  Second", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             xgp1.Visible = False
             xgp2.Visible = False
+            Finally
             sw.Close()
             fs2.Close()
+            End Try
 
             Dim file2 As System.IO.FileInfo = New System.IO.FileInfo(Application.StartupPath + "\TmpFileTime\importError.txt")
             If file2.Length > 0 Then
@@ -429,6 +440,7 @@ Partial Public Class frmImportTime
                 Dim businessProperty As String
                 counter = 1
                 Dim file2 As System.IO.FileInfo
+                Try
                 ByteLength(0) = sr.BaseStream.Length
                 XtraProgressBar1.TextBegin = "Read Text File "
                 xgp1.Visible = True
@@ -532,10 +544,12 @@ Partial Public Class frmImportTime
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย & vbCr & " Totoal Time = " & sww.Elapsed.TotalSeconds & "  Second", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 xgp1.Visible = False
                 xgp2.Visible = False
+                Finally
                 sw.Close()
                 fs2.Close()
                 sr.Close()
                 fs.Close()
+                End Try
                 file2 = New System.IO.FileInfo(Application.StartupPath + "\TmpFileTime\importError.txt")
                 If file2.Length > 0 Then
                     System.Diagnostics.Process.Start("notepad.exe", Application.StartupPath + "\TmpFileTime\importError.txt")
