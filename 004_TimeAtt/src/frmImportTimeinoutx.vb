@@ -19,9 +19,6 @@ Public Class frmImportTimeinoutx
 
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
-            ' The log is overwritten on every import. The TmpFileTime folder must already exist.
-            fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-            Dim writer As StreamWriter = New StreamWriter(fs)
 
             Dim dt As DataTable
             dt = New DataTable
@@ -41,12 +38,16 @@ Public Class frmImportTimeinoutx
                     Else
 
                         dt.Rows.Add()
-                        For Each cell As IXLCell In row.Cells
-                            dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
+                        For a = 0 To dt.Columns.Count - 1
+                            dt.Rows(dt.Rows.Count - 1)(a) = row.Cell(a + 1).Value.ToString
                         Next
                     End If
                 Next
             End Using
+
+            ' The log is overwritten on every import. The TmpFileTime folder must already exist.
+            fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+            Dim writer As StreamWriter = New StreamWriter(fs)
 
             TotalRow(0) = 0
             TotalRow(1) = 0
@@ -159,7 +160,12 @@ Public Class frmImportTimeinoutx
                 Next
 
             Catch ex As Exception
-
+                xgp1.Visible = False
+                xgp2.Visible = False
+                writer.Close()
+                fs.Close()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
 
 
