@@ -231,7 +231,7 @@ Partial Public Class frmImportTime
         Try
             Dim workSTR As New System.IO.MemoryStream()
             Me.PictureBox1.Image.Save(workSTR, Drawing.Imaging.ImageFormat.Jpeg)
-            mm = workSTR.GetBuffer()
+            mm = workSTR.ToArray()
             workSTR.Close()
             cExecute.parameter("@p20", mm)
             mm = Nothing
