@@ -172,6 +172,27 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub Deleting_the_food_records_of_a_day_keeps_those_of_the_next_midnight()
+        Dim hadConfig As Boolean = CInt(SqlServerFixture.Scalar("select count(*) from TAM_ConFigVelnoRio")) > 0
+        SqlServerFixture.Run("insert into tmpFandT_Food (PersonID, Date_, Food_) select PersonID, '2026-12-10 12:00', 1 from PNT_Person where PersonCode = 'E010'",
+            "insert into tmpFandT_Food (PersonID, Date_, Food_) select PersonID, '2026-12-11 00:00', 1 from PNT_Person where PersonCode = 'E010'")
+        Try
+            Ui.WhileShown(Of frmImportVelnoRio)(Sub() Ui.Click(db.Main, "CommandBarButtonItem283"),
+                                                Sub(f)
+                                                    f.Button4.PerformClick()
+                                                    f.ccb1.Value = #12/10/2026#
+                                                    f.ccb2.Value = #12/10/2026#
+                                                    f.Button5.PerformClick()
+                                                End Sub)
+            Dim left As DataTable = SqlServerFixture.Table("select Date_ from tmpFandT_Food where PersonID = " & Ui.Id("E010"))
+            Assert.Equal({#12/11/2026#}, left.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+        Finally
+            SqlServerFixture.Run("delete from tmpFandT_Food where PersonID = " & Ui.Id("E010"))
+            If Not hadConfig Then SqlServerFixture.Run("delete from TAM_ConFigVelnoRio")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A_schedule_import_over_a_planned_month_writes_each_days_shift_in_its_own_column()
         SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameE, CompanyID, ResignStatus, chkDeletePerson) values ('WS011', 'Wing', " & LoginTime.ID_Company & ", 1, 1)",
             "insert into TAM_Work (Work_Year, work_Month, PersonID, DS1) values (2024, 3, " & Ui.Id("WS011") & ", 'OLD')",
