@@ -131,6 +131,10 @@ Partial Public Class frmImportWingSpan
                                             DsPerson.Tables("ckleave").Clear()
                                         Catch ex As Exception
                                         End Try
+                                        ' Only A, F and S set these; any other letter is saved with
+                                        ' them at 0 and empty, not with the previous line's values.
+                                        TypeAbsent = 0
+                                        ReDim tmpout(2), TmpOutLeave(2)
                                         If tmpData(5) = "A" Then
                                             ' A full-day absence is a duplicate if its date falls
                                             ' inside any existing type 1 range. F and S lines only
