@@ -116,10 +116,10 @@ Partial Public Class frmImportWingSpan
             Excutecmd.sqlStr = s
             Excutecmd.cmdConnection()
 
+            Try
             Dim arrText() As String = File.ReadAllLines(OpenFileDialog1.FileName)
             Dim allRow As Integer = arrText.Count
 
-            Try
             For Each tmpLine As String In arrText
                 importAll += 1
 
