@@ -43,6 +43,7 @@ Partial Public Class frmImportWingSpan_New
         Dim DV As New DataView(dsTime.Tables("TAM_Shift"))
 
         Dim fs As FileStream
+        Dim mdata() As String = IO.File.ReadAllLines(OpenFileDialog1.FileName)
 
         ' FileMode.Create replaces the log from any earlier run.
         fs = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
@@ -51,7 +52,6 @@ Partial Public Class frmImportWingSpan_New
         nday = 0
         ErrorNoLinktemp = 0
         XtraProgressBar1.TextBegin = "Read Text File "
-        Dim mdata() As String = IO.File.ReadAllLines(OpenFileDialog1.FileName)
 
         Dim nChk As Integer = mdata.Count
         xgp1.Visible = True
