@@ -75,6 +75,11 @@ Partial Public Class frmImportWingSpan
             '-->  เรียกใช้   
             Dim tmpPerson As New DataView(rdata.Tables("Person")) 'Table Person 
 
+            ' The whole file is read at once, before the log and the connections are opened. An
+            ' empty file skips the loop, so there is no division by a zero iCount.
+            Dim tmpLines As String() = File.ReadAllLines(OpenFileDialog1.FileName)
+            Dim iCount As Integer = tmpLines.Count
+
             '### Create File Error #################################
             Dim fsErr As New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim swErr As New StreamWriter(fsErr)
@@ -129,10 +134,6 @@ Partial Public Class frmImportWingSpan
             UPEXC.sqlStr = ""
             UPEXC.cmdConnection()
 
-            ' The whole file is read at once. An empty file skips the loop, so there is no
-            ' division by a zero iCount.
-            Dim tmpLines As String() = File.ReadAllLines(OpenFileDialog1.FileName)
-            Dim iCount As Integer = tmpLines.Count
             For Each sLine In tmpLines
 
                 ct += 1
