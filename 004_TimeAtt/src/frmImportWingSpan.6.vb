@@ -269,6 +269,11 @@ Partial Public Class frmImportWingSpan
                                 Dim DayBefore As Date = tdate.AddDays(-1)
                                 sqlStr = "select DS" & DayBefore.Day & " as before from tam_work where work_year=" & DayBefore.Year & " and work_month = " & DayBefore.Month & " and personid=" & Work_EmpID
                                 Dim ResultDS As String = UPEXC.ExecuteScalar(sqlStr, Nothing)
+                                If ResultDS Is Nothing Then
+                                    cerror = cerror + 1
+                                    swErr.WriteLine("ERROR Line : " & ct & "," & sLine & " ,-- ไม่พบกะงานวันก่อนหน้า " & DayBefore.ToString("yyyyMMdd"))
+                                    GoTo NEXTLINE
+                                End If
                                 ' ckh is set to 1 for a day copied from the day before. Quotes are
                                 ' doubled because the code is joined into the SQL text.
                                 UPEXC.sqlStr = " Update TAM_Work set DS" & tdate.Day & "='" & Replace(ResultDS, "'", "''") & "',ckh" & tdate.Day & _
