@@ -187,6 +187,11 @@ Partial Public Class frmImportWingSpan_New
                             sqlStr = "select DS" & BeforeDay.Day & " as before from tam_work where work_year=" & BeforeDay.Year & " and work_month = " & BeforeDay.Month & " and personid=" & PersonID
                             Dim txtBefore As String
                             txtBefore = CStr(cnn1.ExecuteScalar(sqlStr, Nothing))
+                            If txtBefore Is Nothing Then
+                                num3 = num3 + 1
+                                sw.WriteLine("ERROR Line : " & num & "," & txtLine & " ,-- ไม่พบกะงานวันก่อนหน้า " & BeforeDay.ToString("yyyyMMdd"))
+                                Continue For
+                            End If
                             cnn1.sqlStr = " Update TAM_Work set DS" & workDate.Day & "='" & Replace(txtBefore, "'", "''") & "',ckh" & workDate.Day & "=1 Where Work_Year=" & workDate.Year & " and work_Month=" & workDate.Month & " and PersonID=" & PersonID
                             cnn1.cmdTxt()
                             cnn1.ExecuteNonQuery()
