@@ -24,6 +24,11 @@ Partial Public Class frmImportWingSpan_New
             tmpData(6) = txtStr.Substring(23, 6)
             tmpData(7) = txtStr.Substring(29, 3)
             tmpData(8) = txtStr.Substring(32, 1)
+            ' The date and the HHmm of both times are read here as the import reads them, so a
+            ' line that cannot be read is rejected instead of stopping the import.
+            Dim ckDate As New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))
+            ckDate = ckDate.AddHours(tmpData(5).Substring(0, 2)).AddMinutes(tmpData(5).Substring(2, 2))
+            ckDate = ckDate.AddHours(tmpData(6).Substring(0, 2)).AddMinutes(tmpData(6).Substring(2, 2))
             Convert_OVerTime = ""
         Catch ex As Exception
             Return ex.Message & ""
