@@ -631,7 +631,7 @@ SaveOT:
                     R1("PersonID") = 0
                     R1("PersonCode") = tmpData(1)
                     R1("Name") = Ds_Person(0)("FnameT") & "  " & Ds_Person(0)("LnameT")
-                    R1("Type_") = "ข้อมูลไม่ตรง " & TextHoliday
+                    R1("Type_") = "ข้อมูลไม่ตรง "
                     R1("Data_") = lnTime
                     R1("Data_Error") = 1
                     R1("Tel_") = Ds_Person(0)("tel") & ""
