@@ -399,8 +399,11 @@ Partial Public Class frmImportWingSpan_New
                                     ' because that re-query does not select id_work.
                                     udCmd2.sqlStr = "update TAM_Work set DS" & Tmpdate.Day & "='" & ds_Shift(0)("Shift_Code") & "' where id_work=" & ds.Tables("Shift").Rows(0)("id_work")
                                     udCmd2.cmdConnection()
-                                    udCmd2.ExecuteNonQuery()
-                                    udCmd2.Close()
+                                    Try
+                                        udCmd2.ExecuteNonQuery()
+                                    Finally
+                                        udCmd2.Close()
+                                    End Try
 
 
                                     swFile.WriteLine("Pass Line=" & nCount & " ," & lnTime & " -------------------------------------------------------" & "-[" & ds.Tables("Shift").Rows(0)("Shift") & "  " & ds_Shift(0)("TimeIn") & "-" & ds_Shift(0)("TimeOUT") & TextHoliday & "] ข้อมูลไม่ตรง แต่เป็นวันหยุดปกติ  จึงหากะใหม่ใช้แทน " & strTimeS & "-" & strTimeE)
