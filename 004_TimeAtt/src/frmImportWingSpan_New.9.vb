@@ -401,8 +401,11 @@ Partial Public Class frmImportWingSpan_New
                                     Dim mycmd1 As New connExecute("")
                                     mycmd1.sqlStr = "update TAM_Work set DS" & c_date_table.Day & "='" & viewShift(0).Item("Shift_Code") & "' where id_work=" & ds.Tables("Shift").Rows(0).Item("id_work")
                                     mycmd1.cmdConnection()
-                                    mycmd1.ExecuteNonQuery()
-                                    mycmd1.Close()
+                                    Try
+                                        mycmd1.ExecuteNonQuery()
+                                    Finally
+                                        mycmd1.Close()
+                                    End Try
 
                                     sb.AppendLine("Pass Line=" & intpointer & " ," & strLine & " -------------------------------------------------------" & "-[" & ds.Tables("Shift").Rows(0).Item("Shift") & "  " & viewShift(0).Item("TimeIn") & "-" & viewShift(0).Item("TimeOUT") & Wage_Type & "] ข้อมูลไม่ตรง แต่เป็นวันหยุดปกติ  จึงหากะใหม่ใช้แทน " & t_in & "-" & t_out)
 
