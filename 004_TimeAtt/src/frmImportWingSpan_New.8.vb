@@ -19,6 +19,7 @@ Partial Public Class frmImportWingSpan_New
         Dim tNotePad As New System.Text.StringBuilder
         Dim tFilePath As String
         tFilePath = System.IO.Path.GetTempFileName
+        System.IO.File.Delete(tFilePath)
         tFilePath = System.IO.Path.ChangeExtension(tFilePath, ".txt")
 
         Dim iLine As Integer
