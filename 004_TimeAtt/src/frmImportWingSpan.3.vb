@@ -81,8 +81,6 @@ Partial Public Class frmImportWingSpan
             dt.PrimaryKey = {dt.Columns("Line")}
             '-----------READ WORKSCHED DATA-------------
             Dim lines() As String = ReadAllLines(.FileName)
-            ' Used as the progress denominator while the second file is read. For example, 300
-            ' WORKSCHED lines give 900.
             Dim TestLine As Integer = lines.Count * 3
 
             Dim HashWorkSched As New HashSet(Of String) 'เก็บชื่อกะถ้าอ่าน worksched ถูกต้อง แต่มาเช็คจับกะ ไม่อยู่ใน WorkSched
@@ -393,7 +391,7 @@ Partial Public Class frmImportWingSpan
                 End If
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                     If xLine Mod 5 = 0 Then
-                        XtraProgressBar1.BarValue = xLine / TestLine * 100 '-- ถ้า Error 8 รายการ  Progressbar จะไม่เป็น 100%
+                        XtraProgressBar1.BarValue = xLine / lines1.Length * 100
                         Application.DoEvents()
                     End If
                 Else
