@@ -281,4 +281,93 @@ Public Class ImportTests
             End Using
         End Try
     End Sub
+
+    ''' <summary>Runs the import with the TmpFileTime folder beside the program and, on the PATH, a notepad in folder that does nothing.</summary>
+    Private Shared Sub WithNotepad(ByVal folder As String, ByVal import As Action)
+        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
+        IO.Directory.CreateDirectory(errors)
+        Dim path As String = Environment.GetEnvironmentVariable("PATH")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
+        Try
+            import()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+            If madeErrors Then IO.Directory.Delete(errors, True)
+        End Try
+    End Sub
+
+    ''' <summary>A WORKSCHED line of seven blank days: the template name, its first and last day (yyyyMMdd) and its day count.</summary>
+    Private Shared Function WorkSched(ByVal name As String, ByVal first As String, ByVal last As String, ByVal days As Integer) As String
+        Dim line As String = name.PadRight(15) & first & last & Space(6) & CStr(days).PadLeft(5)
+        For d As Integer = 1 To 7
+            line &= CStr(d).PadLeft(3) & Space(12)
+        Next
+        Return line & Space(3)
+    End Function
+
+    <Fact>
+    Public Sub A_worksched_line_with_an_impossible_date_is_logged_and_the_next_line_is_still_saved()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-worksched-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "worksched.txt")
+        IO.File.WriteAllLines(file, {WorkSched("WSBAD", "20261341", "20261347", 7), WorkSched("WSGOOD", "20261201", "20261207", 7)})
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 137
+        Try
+            Ui.Messages.Clear()
+            WithNotepad(folder, Sub() Ui.WhileShown(Of frmImportWingSpan)(Sub() Ui.Click(db.Main, "CommandBarButtonItem458"),
+                                                                         Sub(f) Ui.ChooseFile(file, Sub() f.Button5.PerformClick())))
+            Assert.Contains("Convert WORKSCHED Error", Ui.Messages)
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAM_ShifttemplateDetail where Work_Year = 2026 and work_Month = 12 and ID_Shifttemplate in (select ID_Shifttemplate from TAM_Shifttemplate where Shifttemplate_Name = 'WSGOOD')")))
+        Finally
+            LoginTime.TypeProcess = keep
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAM_ShifttemplateDetail where ID_Shifttemplate in (select ID_Shifttemplate from TAM_Shifttemplate where Shifttemplate_Name in ('WSBAD', 'WSGOOD'))",
+                "delete from TAM_Shifttemplate where Shifttemplate_Name in ('WSBAD', 'WSGOOD')")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_absence_line_of_another_kind_takes_no_form_code_or_days_from_the_line_before()
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameE, CompanyID, ResignStatus, chkDeletePerson) values ('WS012', 'Wing', " & LoginTime.ID_Company & ", 1, 1)")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-absence-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "absencecode.txt")
+        ' a sick day (kind A, one day) and then a day of kind T, for which the import sets no form code or days
+        IO.File.WriteAllLines(file, {"WS012WIN202612010A71100       ", "WS012WIN202612020T71100       "})
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 137
+        Try
+            WithNotepad(folder, Sub() Ui.WhileShown(Of frmImportWingSpan)(Sub() Ui.Click(db.Main, "CommandBarButtonItem458"),
+                                                                         Sub(f) Ui.ChooseFile(file, Sub() f.Button4.PerformClick())))
+            Dim rows As DataTable = SqlServerFixture.Table("select Leave_type, Leave_DateTotal from TAP_LeaveForm where PersonID = " & Ui.Id("WS012") & " order by Leave_DateS")
+            Assert.Equal("1 1,0 0", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1))))
+        Finally
+            LoginTime.TypeProcess = keep
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAP_LeaveForm where PersonID = " & Ui.Id("WS012"), "delete from PNT_Person where PersonCode = 'WS012'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_off_day_on_the_first_of_a_month_without_the_previous_month_is_not_marked_as_moved()
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameE, CompanyID, ResignStatus, chkDeletePerson) values ('WS013', 'Wing', " & LoginTime.ID_Company & ", 1, 1)")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeatt-reschedule-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim file As String = IO.Path.Combine(folder, "reschedule.txt")
+        ' an OFF day takes the shift of the day before, here 30 November, of which there is no work row
+        IO.File.WriteAllLines(file, {"WS013WIN20261201OFF OFF "})
+        Try
+            WithNotepad(folder, Sub() Ui.WhileShown(Of frmImportWingSpan_New)(Sub() Ui.Click(db.Main, "ToolStripMenuItem20"),
+                                                                             Sub(f) Ui.ChooseFile(file, Sub() f.Button8.PerformClick())))
+            Dim row As DataRow = SqlServerFixture.Table("select DS1, CKH1 from TAM_Work where Work_Year = 2026 and work_Month = 12 and PersonID = " & Ui.Id("WS013")).Rows(0)
+            Assert.Equal(" False", row(0) & " " & row(1))
+        Finally
+            IO.Directory.Delete(folder, True)
+            SqlServerFixture.Run("delete from TAM_Work where PersonID = " & Ui.Id("WS013"), "delete from PNT_Person where PersonCode = 'WS013'")
+        End Try
+    End Sub
 End Class
