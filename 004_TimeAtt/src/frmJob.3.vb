@@ -89,7 +89,9 @@ Partial Public Class frmJob
                     ' Unchanged is included so that a save with only position or point edits still
                     ' refreshes the header totals.
                     If ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Unchanged Or _
-                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Modified Then
+                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Modified Or _
+                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Added Or _
+                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Deleted Then
 
                         .ExecuteNonQuery()
                     End If
@@ -215,6 +217,10 @@ Partial Public Class frmJob
                     ' The commit comes only after every child table has been written, so a failure
                     ' anywhere rolls back the job row too.
                     .Commit()
+                    ' A written income now has its setting row, so a later save updates it.
+                    For Each gdrow1 In ds_Table.Tables("Incom").Rows
+                        If gdrow1!JobID & "" = "" Then gdrow1!JobID = chk_id
+                    Next
                 Catch ex As DBConcurrencyException
                     .Rollback()
                     Throw ex
