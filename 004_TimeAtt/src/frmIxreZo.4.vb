@@ -347,6 +347,8 @@ Partial Public Class frmIxreZo
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         Dim LeaveNo() As TextBox = {L1, L2, L3, L4, L5, L6}
         Dim n As Long = 0, nMax As Long = ds_Table.Tables("Person").Rows.Count
@@ -386,6 +388,7 @@ Partial Public Class frmIxreZo
             Dim Total As Double = Val(TXTMoney.Text) - DeMoney
             If Total < 0 Then Total = 0
             cExecute = New connExecute("")
+            Try
             cExecute.BeginTransaction()
             cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_, Late , Early , Money_, De_Money, fABsent, fL1, Note_, Total_) VALUES(?,?,?,?,?,?,?,?,?,?,?,?) "
             cExecute.sqlStr = cmdsqlStr
@@ -405,6 +408,12 @@ Partial Public Class frmIxreZo
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                cExecute = Nothing
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             cExecute = Nothing
             Application.DoEvents()
         Next
