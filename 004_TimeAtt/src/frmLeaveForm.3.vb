@@ -404,6 +404,7 @@ Partial Public Class frmLeaveForm
                 IO.Directory.CreateDirectory(P_LeavePath & "\" & tmpID)
                 IO.File.Copy(F_upload, P_LeavePath & "\" & tmpID & "\" & doc_sick_filename.Text.Trim(), True)
             Catch ex As Exception
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
         End If
         LoadData(tmpID)
