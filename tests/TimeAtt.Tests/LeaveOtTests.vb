@@ -100,6 +100,54 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Leave_form_refuses_an_overnight_hourly_leave_over_one_stored_early_the_next_day()
+        Dim id As Integer = AddPerson("LO02")
+        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_Code, ckLeaveAll) VALUES (N'ลากิจ', 'LOA2', 0)")
+        takeOut.Add("DELETE FROM TAM_Leave WHERE Leave_Code = 'LOA2'")
+        Dim kind As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(ID_Leave) FROM TAM_Leave"))
+        Dim f As frmLeaveForm = Ui.Open(Of frmLeaveForm)(db.Main, "CommandBarButtonItem4")
+        Try
+            f.mcc_PersonID.Text = "LO02"
+            Ui.Raise(f.mcc_PersonID, "OnKeyPress", New KeyPressEventArgs(vbCr))
+            Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.NEW)
+            ' 02:00 to 04:00 on 6 March, then 22:00 on 5 March to 06:00 on 6 March, which covers it
+            For Each leave As String() In {New String() {"2026-03-06", "02:00", "04:00"}, New String() {"2026-03-05", "22:00", "06:00"}}
+                f.mcc_Type_Leave.Value = kind
+                f.mccType_Leave.Value = 2
+                Ui.Raise(f.mccType_Leave, "OnDropDownClosed", EventArgs.Empty)
+                f.ccbLeave_DateS.Value = Date.Parse(leave(0), Globalization.CultureInfo.InvariantCulture)
+                f.txt_leave_TimeS.Text = leave(1)
+                f.txt_leave_TimeE.Text = leave(2)
+                Ui.Raise(f.txt_leave_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                Ui.Messages.Clear()
+                Ui.ToolbarClick(f.tlbMenubar, M_Num.mDBType.Save)
+            Next
+            Assert.Contains(TMsg.ช่วงเวลาทับซ้อนกัน, Ui.Messages)
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_LeaveForm WHERE PersonID = " & id)))
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Gartenix_leave_list_shows_the_leave_of_the_day_it_opens_on()
+        Dim id As Integer = AddPerson("LO03")
+        SqlServerFixture.Run("INSERT INTO TAM_Leave (Leave_NameT, Leave_NameE, Leave_Code, ckLeaveAll) VALUES (N'ลาป่วย', 'Sick', 'LOA3', 0)")
+        takeOut.Add("DELETE FROM TAM_Leave WHERE Leave_Code = 'LOA3'")
+        Dim kind As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(ID_Leave) FROM TAM_Leave"))
+        Dim today As String = Date.Today.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
+        SqlServerFixture.Run("INSERT INTO TAP_LeaveForm (PersonID, ID_Leave, Leave_type, Leave_DateS, Leave_DateE, Leave_DateTotal, Leave_TimeTotal, StatusDel, Approve) " &
+                             "VALUES (" & id & ", " & kind & ", 1, '" & today & "', '" & today & "', 1, ':', 0, 'A')")
+        ' The list opens on today to today.
+        Dim listed As Integer = -1
+        Ui.WhileShown(Of frmLeave_Gartenix)(Sub() Ui.Click(db.Main, "ToolStripMenuItem3"),
+                                            Sub(f) listed = f.ds_Table.Tables("Leave").Select("PersonCode = 'LO03'").Length)
+        Assert.Equal(1, listed)
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Waiting_leave_and_OT_requests_are_approved_from_their_notices()
         Dim id As Integer = AddPerson("LO11")
         ' Nothing waits for approval yet: the OT notice says so.
