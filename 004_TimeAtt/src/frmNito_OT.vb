@@ -530,6 +530,7 @@ Public Class frmNito_OT
             End If
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
+            Try
             ' Parameters are positional. The sqlParameter_Value calls below must follow this
             ' column order: L1 is the TypeOT 'N' day count, Money_ is the rate, L2 is the other OT
             ' day count, and L3 is the streak.
@@ -552,6 +553,9 @@ Public Class frmNito_OT
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
             cExecute = Nothing
+            Catch ex As Exception
+                cExecute.Rollback()
+            End Try
             ' This lets the progress bar repaint between persons during the long loop.
             Application.DoEvents()
         Next
@@ -648,6 +652,7 @@ Public Class frmNito_OT
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim fExport As New frmExportProcess
         ' The export dialog receives a copy, so changes it makes do not touch the bound table.
+        If ds_Table.Tables("TAP_DataChie") Is Nothing Then Exit Sub
         fExport.ds_.Tables.Add(ds_Table.Tables("TAP_DataChie").Copy)
         fExport.gdxExport = gexPerson
         ckTE()
