@@ -470,7 +470,7 @@ Public Class frmOTbyUser
         If LoginTime.TypeProcess = 69 Then
             Dim f As New frmjobot
             f.TopMost = True
-            f.Show()
+            f.ShowDialog()
         Else
             Dim f As New frmShifttemplate
             f._Case = "3"
@@ -478,8 +478,7 @@ Public Class frmOTbyUser
             f.ShowDialog()
         End If
 
-        ' Under TypeProcess 69 Show returns at once, so this reload runs before frmjobot is
-        ' closed.
+        ' Both editors open modal, so this reload runs after the editor is closed.
         LoadTableMaster.TAM_JobOT(ds_Table, da_Table)
     End Sub
 
@@ -888,11 +887,12 @@ Public Class frmOTbyUser
         Else
 
             Dim Tmp() = Split(TextBox2.Text, ",")
+            Dim dayNo As Integer
             For I As Integer = 0 To Tmp.Length - 1
-                ' Each entry is a day in the month and year of ccbDate. A day that month lacks, a
-                ' non-number, or an empty entry from a trailing comma makes this line throw. That
-                ' ends the save part way, with earlier days already inserted.
-                DT = New Date(ccbDate.Value.Year, ccbDate.Value.Month, Tmp(I))
+                ' Each entry is a day in the month and year of ccbDate. An empty entry, a
+                ' non-number, or a day that month lacks is skipped.
+                If Not Integer.TryParse(CStr(Tmp(I)).Trim, dayNo) OrElse dayNo < 1 OrElse dayNo > Date.DaysInMonth(ccbDate.Value.Year, ccbDate.Value.Month) Then Continue For
+                DT = New Date(ccbDate.Value.Year, ccbDate.Value.Month, dayNo)
                 'Check
                 Try
                     ds_Table.Tables("ckOT").Clear()
@@ -990,13 +990,12 @@ Public Class frmOTbyUser
                     End If
 
                     cExecute.ExecuteNonQuery()
+                    ' The log entry is written only for days that are inserted.
+                    Old_DaTA = "Add"
+                    New_DaTA = Format(DT.Date, "dd/MM/yy") & " " & mkeOT_TimeS.Text & "-" & mkeOT_TimeE.Text
+                    UpdateLogfile("OT byUser", Old_DaTA, New_DaTA, tmpPersonCode(0))
 
                 End If
-                ' The log entry is written for every listed day, including days skipped as
-                ' duplicates.
-                Old_DaTA = "Add"
-                New_DaTA = Format(DT.Date, "dd/MM/yy") & " " & mkeOT_TimeS.Text & "-" & mkeOT_TimeE.Text
-                UpdateLogfile("OT byUser", Old_DaTA, New_DaTA, tmpPersonCode(0))
             Next
         End If
 
@@ -1026,7 +1025,7 @@ Public Class frmOTbyUser
                        MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             ' With no rows loaded there is nothing to delete. The ID, date, times and status all
             ' come from the row DS_GetColum reads from TAP_OTNormal.
-            If ds_Table.Tables("TAP_OTNormal").Rows.Count > 0 Then
+            If ds_Table.Tables("TAP_OTNormal") IsNot Nothing AndAlso ds_Table.Tables("TAP_OTNormal").Rows.Count > 0 Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 ' Deleting only sets StatusDel = 1. LoadOT and the duplicate check skip such rows,
