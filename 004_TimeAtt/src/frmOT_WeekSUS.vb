@@ -512,6 +512,7 @@ Public Class frmOT_WeekSUS
             '*******************************************************************
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
+            Try
             ' Each person is inserted and committed in a separate transaction. A failure part way
             ' through leaves the people before it already saved.
             cmdsqlStr = " INSERT INTO TAP_DataChie(PersonID, Year_, Month_, Period_,Total_,DisCount_total,Note_)  " & _
@@ -532,6 +533,9 @@ Public Class frmOT_WeekSUS
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
             cExecute = Nothing
+            Catch ex As Exception
+                cExecute.Rollback()
+            End Try
             Application.DoEvents()
             '*****************************************************************
         Next
