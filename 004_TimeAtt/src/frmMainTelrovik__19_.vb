@@ -230,10 +230,11 @@ Partial Public Class frmMainTelrovik
         ' company only.
         Data.GetDataset(Ds, "SELECT TAM_CutTime.*  FROM TAM_CutTime Where TAM_CutTime.ID_Company=" & LoginTime.ID_Company, "TAM_CutTime", False)
         ' Rewrites the fetched values in place before the table is bound at SetDataSource, so the
-        ' report prints the formatted text rather than the raw comma lists. Only Rows(0) is used,
-        ' so the company must have at least one TAM_CutTime row or this throws. For each i from 1
-        ' to 8 the columns CutLate, CutBeforce and CutOT with _D, and CutLate, CutBeforce,
-        ' CountLate and CountBeforce with _P, must exist.
+        ' report prints the formatted text rather than the raw comma lists. Only Rows(0) is used;
+        ' a company with no TAM_CutTime row skips the loop and the report opens with no data. For
+        ' each i from 1 to 8 the columns CutLate, CutBeforce and CutOT with _D, and CutLate,
+        ' CutBeforce, CountLate and CountBeforce with _P, must exist.
+        If Ds.Tables("TAM_CutTime").Rows.Count > 0 Then
         For i As Integer = 1 To 8
             ' Every column passed to CA_ must hold a value with at least three comma-separated
             ' parts.
@@ -247,6 +248,7 @@ Partial Public Class frmMainTelrovik
 
             Ds.Tables("TAM_CutTime").Rows(0)("CutOT" & i & "_D") = CA_(Ds.Tables("TAM_CutTime").Rows(0)("CutOT" & i & "_D"))
         Next
+        End If
         ' In every handler in this file that sets the TigerNo and ISONo formulas, Ck_ReportISO
         ' runs before T_TigerNo and T_ISONo are read. Keep that order when moving lines.
         LoginTime.Ck_ReportISO("TAR15_4")
