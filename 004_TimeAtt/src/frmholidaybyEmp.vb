@@ -97,6 +97,7 @@ Public Class frmholidaybyEmp
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
             ' The log gets the first space-separated word of Label1.
@@ -156,6 +157,7 @@ Public Class frmholidaybyEmp
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
             Old_DaTA = Format(ccb2.Value.Date, "dd/MMM/yyyy")
