@@ -227,6 +227,29 @@ Public Class LeaveOtTests
         Assert.Empty(errors)
     End Sub
 
+    ''' <summary>OT asked for a list of days (TextBox2) typed with a trailing comma: the listed days are saved.</summary>
+    <Fact>
+    Public Sub OT_for_a_list_of_days_typed_with_a_trailing_comma_is_saved_for_those_days()
+        Dim id As Integer = AddPerson("LO23")
+        Ui.WhileShown(Of frmOTbyUser)(Sub() Ui.Click(db.Main, "CommandBarButtonItem99"),
+            Sub(f)
+                f.ccbDate.Value = #4/8/2026#
+                f.ccbEDate.Value = #4/8/2026#
+                f.txtEmp.Text = "LO23"
+                Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(vbCr))
+                f.mcc_TypeOT.Value = "E"
+                f.mkeOT_TimeS.Text = "17:00"
+                f.mkeOT_TimeE.Text = "19:30"
+                Ui.Raise(f.mkeOT_TimeE, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                f.TextBox2.Text = "8,9,"
+                Ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({TMsg.บันทึกเสร็จเรียบร้อย}, Ui.Messages.ToArray())
+            End Sub)
+        Assert.Equal({"2026-04-08", "2026-04-09"}, SqlServerFixture.Table("SELECT OT_Date FROM TAP_OTNormal WHERE PersonID = " & id & " ORDER BY OT_Date").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("yyyy-MM-dd")).ToArray())
+        Assert.Empty(errors)
+    End Sub
+
     <Fact>
     Public Sub Annual_leave_run_and_job_screen_work_on_people_with_and_without_a_group()
         Dim grouped As Integer = AddPerson("LO31", "LOG1")
