@@ -85,6 +85,21 @@ Public Class ReportScreensTests
         Return Application.OpenForms.Cast(Of Form)().Where(Function(x) Not before.Contains(x)).ToList()
     End Function
 
+    ''' <summary>The rounding settings report (CommandBarButtonItem45) of a company that has no TAM_CutTime row yet opens, with no rows.</summary>
+    <Fact>
+    Public Sub The_rounding_settings_report_opens_for_a_company_with_no_settings_yet()
+        Dim keep As Integer = LoginTime.ID_Company
+        Dim shown As Integer = -1
+        Try
+            LoginTime.ID_Company = 2
+            Ui.WhileShown(Of FrmReportView)(Sub() Ui.Click(db.Main, "CommandBarButtonItem45"),
+                                            Sub(v) shown = Ui.Shown(v, "TAM_CutTime").Rows.Count)
+        Finally
+            LoginTime.ID_Company = keep
+        End Try
+        Assert.Equal(0, shown)
+    End Sub
+
     <Fact>
     Public Sub FrmReport2_previews_the_leave_forms_of_the_chosen_days()
         Ui.Messages.Clear()
