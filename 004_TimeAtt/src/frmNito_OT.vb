@@ -423,7 +423,8 @@ Public Class frmNito_OT
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         ck = ""
         For Each dRow_Tap In ds_Table.Tables("Person").Rows
