@@ -1270,7 +1270,7 @@ Public Class frmOTbyUser
     End Sub
 
     Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
-        If ds_Table.Tables("TAP_OTNormal").Rows.Count > 0 Then
+        If ds_Table.Tables("TAP_OTNormal") IsNot Nothing AndAlso ds_Table.Tables("TAP_OTNormal").Rows.Count > 0 Then
             'Export Excel
             Dim frm As New frmExportProcess
             frm.Old_DaTA_ = "Export Excel"
