@@ -182,8 +182,8 @@ Public Class frmPigeon2
                                     Try
                                         cExecute = New connExecute("")
                                         cExecute.BeginTransaction()
-                                        ' No Exit Do here: the loop repeats to read the new
-                                        ' group's ID.
+                                        ' No Exit Do after a successful insert: the loop repeats to
+                                        ' read the new group's ID. A failed insert leaves the row.
                                         cmdsqlStr = " INSERT INTO TAM_GroupProduct1(Code_,NameProduct)" & _
                                                     " VALUES(?,?)"
                                         cExecute.sqlStr = cmdsqlStr
@@ -195,7 +195,8 @@ Public Class frmPigeon2
                                         cExecute.ExecuteNonQuery()
                                         cExecute.Commit()
                                     Catch ex As Exception
-
+                                        cExecute.Rollback()
+                                        Exit Do
                                     End Try
 
                                 End If
