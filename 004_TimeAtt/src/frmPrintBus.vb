@@ -54,8 +54,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\obtavik\rptBus2.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
 
                     ' Only this report gets an ORDER BY appended here, so stCry for this mode must
                     ' not already end with one.
@@ -71,8 +71,8 @@ Public Class frmPrintBus
                     ' Becomes the TDate formula, not TXT_ReportName, for rptBus3.
                     ReporS = "'รายงานการเปลี่ยนสายรถ   ประจำวันที่ " & Format(ccbDate.Value, "dd/MMM/yyyy") & "'"
                     cry1.Formulas(2) = "TDate = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     ' Both ends of the Between are the same day, so only bus changes dated on
                     ' ccbDate are listed.
                     cry1.SQLQuery = " FROM   PNT_Person AS PNT_Person INNER JOIN  PNM_Cmb4 AS PNM_Cmb4 ON PNT_Person.Cmb4ID = PNM_Cmb4.Cmb4ID" & _
@@ -149,8 +149,8 @@ Public Class frmPrintBus
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     ReporS = "'สรุปจำนวนรถ   ประจำวันที่ " & Format(ccbDate.Value, "dd/MMM/yyyy") & " - " & Format(ccbDate2.Value, "dd/MMM/yyyy") & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     ' The report expects 1 for checked and 2 for unchecked.
                     If CheckBox1.Checked Then
                         cry1.Formulas(5) = "ckEmp =  1"
@@ -178,8 +178,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\brirerix\rptBus.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = stCry
                     cry1.Action = 1
                 End If
@@ -189,8 +189,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\brirerix\rptBus2.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = stCry
                     cry1.Action = 1
                 End If
@@ -200,8 +200,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\brirerix\rptBus4.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     If CheckBox1.Checked Then
                         cry1.Formulas(5) = "ckdetial =  1"
                     Else
@@ -242,8 +242,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\Eltezo\rptBus.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = stCry
                     cry1.Action = 1
                 End If
@@ -253,8 +253,8 @@ Public Class frmPrintBus
                     cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\ByCustomer\Eltezo\rptBus2.rpt"
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = stCry
                     cry1.Action = 1
                 End If
@@ -266,8 +266,8 @@ Public Class frmPrintBus
                     ' Becomes the TDate formula, not TXT_ReportName, for rptBus3.
                     ReporS = "'รายงานการเปลี่ยนสายรถ   ประจำวันที่ " & Format(ccbDate.Value, "dd/MMM/yyyy") & "'"
                     cry1.Formulas(2) = "TDate = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     cry1.SQLQuery = " FROM   PNT_Person AS PNT_Person INNER JOIN  PNM_Cmb4 AS PNM_Cmb4 ON PNT_Person.Cmb4ID = PNM_Cmb4.Cmb4ID" & _
                                       " INNER JOIN PNM_Cmb5 AS PNM_Cmb5 ON PNT_Person.Cmb5ID = PNM_Cmb5.Cmb5ID " & _
                                     "INNER JOIN PNM_Cmb6 AS PNM_Cmb6 ON PNT_Person.cmb6ID = PNM_Cmb6.cmb6ID INNER JOIN PNM_Initial " & _
@@ -326,8 +326,8 @@ Public Class frmPrintBus
                     cry1.Formulas(1) = "TXT_Company =  ' " & LoginTime.Company_Name & " '"
                     ReporS = "'สรุปจำนวนรถ   ประจำวันที่ " & Format(ccbDate.Value, "dd/MMM/yyyy") & " - " & Format(ccbDate2.Value, "dd/MMM/yyyy") & " '"
                     cry1.Formulas(2) = "TXT_ReportName = " & ReporS
-                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text & " '"
-                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text & " '"
+                    cry1.Formulas(3) = "T1 =  ' " & TextBox1.Text.Replace("'", "''") & " '"
+                    cry1.Formulas(4) = "T2 =  ' " & TextBox2.Text.Replace("'", "''") & " '"
                     If CheckBox1.Checked Then
                         cry1.Formulas(5) = "ckEmp =  1"
                     Else
