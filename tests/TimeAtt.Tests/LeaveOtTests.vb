@@ -490,6 +490,45 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Bus_change_report_of_the_bus_screen_reads_its_rows()
+        UseDataSource()
+        Dim id As Integer = AddPerson("LO52")
+        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('LOB2', '12')")
+        takeOut.Add("DELETE FROM PNT_Bus WHERE BusCode = 'LOB2'")
+        Dim bus As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(BusID) FROM PNT_Bus"))
+        SqlServerFixture.Run("INSERT INTO TAP_BusChange (DateI, PersonID, BusIdOld, BusIdNew, StatusDel) VALUES ('" & Format(Now.Date, "yyyy-MM-dd") & "', " & id & ", " & bus & ", " & bus & ", 0)")
+        ' The print dialog keeps its two text boxes in TmpFileTime\Co.txt beside the program.
+        Dim folder As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
+        Dim made As Boolean = Not IO.Directory.Exists(folder)
+        IO.Directory.CreateDirectory(folder)
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 302
+        Try
+            Dim f As frmcarsetEX = Ui.Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Try
+                ' the bus-change tab's report button
+                f.TabControl1.SelectedTab = f.TabPage3
+                Application.DoEvents()
+                Ui.WhileShown(Of frmPrintBus)(Sub() f.Button8.PerformClick(),
+                    Sub(p)
+                        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+                        p.Button3.PerformClick()
+                        Dim view As Form = Application.OpenForms.Cast(Of Form)().Single(Function(x) Not before.Contains(x))
+                        ' the report's query was read, so its rows are handed to the report
+                        Ui.Shown(view, "SQLQuery")
+                        view.Close()
+                    End Sub)
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+            If made Then IO.Directory.Delete(folder, True)
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Work_owed_is_saved_with_its_no_late_mark()
         Dim id As Integer = AddPerson("LO61")
         Ui.WhileShown(Of frm_Mission1)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"),
