@@ -63,7 +63,7 @@ Public Class FrmLoadShutExcelMicro
                 Else
                     dta_Table.Rows.Add()
                     i = 0
-                    For Each cell As IXLCell In dtRows.Cells
+                    For Each cell As IXLCell In dtRows.Cells(1, dta_Table.Columns.Count)
                         dta_Table.Rows(dta_Table.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         i = i + 1
                     Next
