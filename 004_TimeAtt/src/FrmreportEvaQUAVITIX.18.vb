@@ -69,9 +69,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     dt.Rows.Add()
                     Dim i = 0
 
-                    For Each seet As IXLCell In row.Cells()
-                        ' Cells are placed by their sheet column under the header columns, so a
-                        ' data row must not use a column beyond the header row.
+                    For Each seet As IXLCell In row.Cells(1, dt.Columns.Count)
                         dt.Rows(dt.Rows.Count - 1)(seet.Address.ColumnNumber - 1) = seet.Value.ToString()
                         i += 1
                     Next
@@ -224,7 +222,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                     dt.Rows.Add()
                     Dim i = 0
 
-                    For Each seet As IXLCell In row.Cells()
+                    For Each seet As IXLCell In row.Cells(1, dt.Columns.Count)
                         dt.Rows(dt.Rows.Count - 1)(seet.Address.ColumnNumber - 1) = seet.Value.ToString()
                         i += 1
                     Next
