@@ -225,7 +225,7 @@ Public Class frmCalSkill_GH
                     Else
                         dt.Rows.Add()
                         Dim i = 0
-                        For Each cell In row.Cells()
+                        For Each cell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                             i += 1
                         Next
