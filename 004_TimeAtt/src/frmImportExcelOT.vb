@@ -68,9 +68,7 @@ Public Class frmImportExcelOT
                             FisrtRow = False
                         Else
                             dt.Rows.Add()
-                            For Each cell In row.Cells
-                                ' Cells are placed by their sheet column. A data row with a cell
-                                ' past the last header column throws.
+                            For Each cell In row.Cells(1, dt.Columns.Count)
                                 dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                             Next
                         End If
