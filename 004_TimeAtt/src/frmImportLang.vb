@@ -34,7 +34,7 @@ Public Class frmImportLang
                         firstRow = False
                     Else
                         ExcelTable.Rows.Add()
-                        For Each cell In row.Cells
+                        For Each cell In row.Cells(1, ExcelTable.Columns.Count)
                             ExcelTable.Rows(ExcelTable.Rows.Count - 1)(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         Next
                     End If
