@@ -35,9 +35,7 @@ Public Class frmImportSP1_3
                         i = False
                     Else           '-------- Add Rows Of DataTable -----------
                         dt.Rows.Add()
-                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells
-                            ' Cells are placed by their sheet column, so a data row must not use a
-                            ' column past the header row.
+                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         Next
                     End If
@@ -226,7 +224,7 @@ ErrLine:
                         i = False
                     Else           '-------- Add Rows Of DataTable -----------
                         dt.Rows.Add()
-                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells
+                        For Each cell As ClosedXML.Excel.IXLCell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         Next
                     End If
