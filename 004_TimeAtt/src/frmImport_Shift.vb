@@ -27,7 +27,7 @@ Public Class frmImport_Shift
                         firstRow = False
                     Else
                         _dt.Rows.Add()
-                        For Each cell As IXLCell In row.Cells
+                        For Each cell As IXLCell In row.Cells(1, _dt.Columns.Count)
                             _dt.Rows(_dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString
                         Next
                     End If
