@@ -32,7 +32,7 @@ Public Class frmPigeon2
                         firstRowIsColName = False
                     Else
                         dt.Rows.Add()
-                        For Each cell In row.Cells
+                        For Each cell In row.Cells(1, dt.Columns.Count)
                             dt.Rows(dt.Rows.Count - 1).Item(cell.Address.ColumnNumber - 1) = cell.Value.ToString()
                         Next
                     End If
