@@ -351,9 +351,7 @@ Public Class frmSetWorkCenter
                     m_r = False
                 Else
                     tb.Rows.Add()
-                    For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells
-                        ' Cells are stored by their sheet column under the header's. A row with a
-                        ' cell past the last header throws.
+                    For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells(1, tb.Columns.Count)
                         tb.Rows(tb.Rows.Count - 1)(da_Cell2.Address.ColumnNumber - 1) = da_Cell2.Value.ToString
                     Next
                 End If
