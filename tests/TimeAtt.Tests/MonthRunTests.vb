@@ -465,6 +465,39 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>The evaluation screen's grade run (Button48): an evaluation whose grade cannot be saved does not stop the grades after it, and its error is shown instead of the success message.</summary>
+    <Fact>
+    Public Sub The_grade_run_goes_on_past_an_evaluation_it_cannot_save()
+        People()
+        Dim setId As String = "(SELECT MAX(set_id) FROM EVM_SetEvolution WHERE set_CODE = 'MRF')"
+        SqlServerFixture.Run("INSERT INTO EVM_SetEvolution (set_name, set_CODE) VALUES ('Grades', 'MRF')",
+            "INSERT INTO EVM_Grade (gde_id, gde_name, set_id, gde_startpoint, gde_endpoint) SELECT 93, 'A', " & setId & ", 0, 100")
+        ' MR001's evaluation, first, has no evaluator, so its grade update fails; MR002's is evaluated by MR001
+        For Each p As String() In {New String() {"MR001", "NULL"}, New String() {"MR002", Ui.Id("MR001")}}
+            SqlServerFixture.Run("INSERT INTO EVP_MainEvolution (mev_evl, Personid, mev_code, Finalpoint, Set_id, yea_id, mev_no, mon_id) SELECT " & p(1) & ", " & Ui.Id(p(0)) & ", 'G', 50, " & setId & ", yea_id, '1', 11 FROM EVM_Year WHERE yea_nameT = '2568'")
+        Next
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of EV)(Sub() Ui.Click(db.Main, "CommandBarButtonItem301"),
+                Sub(ev) Ui.WhileShown(Of frmImportAllowExp0)(Sub() ev.Button6.PerformClick(),
+                    Sub(d)
+                        d.Button27.PerformClick()
+                        Ui.Raise(d.GroupBox14, "OnDoubleClick", EventArgs.Empty)
+                        d.CheckBox3.Checked = True
+                        d.ccmMonth.SelectedIndex = d.ccmMonth.FindStringExact("พฤศจิกายน")
+                        d.cmbYear.SelectedIndex = d.cmbYear.FindStringExact("2568")
+                        d.Txtno.Text = "1"
+                        d.MultiColumnCombo4.Value = SqlServerFixture.Scalar("SELECT " & setId)
+                        d.Button48.PerformClick()
+                    End Sub))
+            Assert.NotEqual("คำนวนเกรดสำเร็จ", Assert.Single(Ui.Messages))
+            Assert.Equal("MR001 |MR002 A", String.Join("|", SqlServerFixture.Table("SELECT p.PersonCode, Grade_Name FROM EVP_MainEvolution m INNER JOIN PNT_Person p ON m.Personid = p.PersonID WHERE m.Set_id = " & setId & " ORDER BY p.PersonCode").Rows.Cast(Of DataRow).Select(
+                Function(r) r(0) & " " & r(1))))
+        Finally
+            SqlServerFixture.Run("DELETE FROM EVP_MainEvolution WHERE Set_id = " & setId, "DELETE FROM EVM_Grade WHERE set_id = " & setId, "DELETE FROM EVM_SetEvolution WHERE set_CODE = 'MRF'")
+        End Try
+    End Sub
+
     ''' <summary>The evaluation screen's evaluator run (Button45, "form" ticked): a record without a group whose OT approver has resigned is not reported as updated.</summary>
     <Fact>
     Public Sub The_evaluator_run_reports_no_update_when_the_approver_has_resigned()
