@@ -43,7 +43,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
             myMaxRow = ds_table.Tables("Export").Rows.Count
             ' Range.Cells indexes from the range's top-left cell and is not bounded by the
             ' range. Writes past column Z or past row myMaxRow still land on the sheet.
-            rng = xlSheet.Range("A1", "Z" & CStr(myMaxRow))
+            rng = xlSheet.Range("A1", "Z" & CStr(System.Math.Max(myMaxRow, 1)))
 
             intRow = 0
             sRow = 2
