@@ -66,9 +66,6 @@ Partial Public Class frmImportWingSpan
                 Else
                     tmpData(2) = tmpData(2).Trim
                     Try
-                    ' Fields 4 and 5 are read as yyyyMMdd dates.
-                    Dim tmpEffecttive As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
-                    Dim tmpExpireDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
                     ' Sequence 1 starts a new template. It resets the cached month rows and looks
                     ' the template up by name. A result of 0 means it is not in the database yet.
                     If Val(tmpData(9)) = 1 Then
@@ -81,6 +78,9 @@ Partial Public Class frmImportWingSpan
                         Catch ex As Exception
                         End Try
                     End If
+                    ' Fields 4 and 5 are read as yyyyMMdd dates.
+                    Dim tmpEffecttive As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
+                    Dim tmpExpireDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
 
                     Dim Sumdate As Integer = tmpData(8).Trim
                         ' The date span must equal the total count. For example, day 1 to day 28
