@@ -76,9 +76,6 @@ Partial Public Class frmImportWingSpan_New
                 Else
                     tmpData(2) = tmpData(2).Trim()
                     Try
-                    Dim stDate As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
-                    Dim endDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
-
                     ' A sequence number of 1 marks the first line of a new template. The template
                     ' id and the cached month rows are reset so that days from the previous
                     ' template are not saved under this one.
@@ -92,6 +89,8 @@ Partial Public Class frmImportWingSpan_New
                         Catch ex As Exception
                         End Try
                     End If
+                    Dim stDate As New Date(Val(tmpData(4).Substring(0, 4)), Val(tmpData(4).Substring(4, 2)), Val(tmpData(4).Substring(6, 2)))
+                    Dim endDate As New Date(Val(tmpData(5).Substring(0, 4)), Val(tmpData(5).Substring(4, 2)), Val(tmpData(5).Substring(6, 2)))
 
                     Dim iSeq As Integer = CInt(tmpData(8).Trim)
 
