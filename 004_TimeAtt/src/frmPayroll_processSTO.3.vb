@@ -310,12 +310,13 @@ Partial Public Class frmPayroll_processSTO
                 gexTime.Tables(0).Columns("A0").AggregateFunction = Janus.Windows.GridEX.AggregateFunction.Sum
                 gexTime.Tables(0).Columns("A0").TotalFormatString = "#,###,##0.00"
             End Try
-            ' A "tmpPayroll" table left from an earlier call is replaced, so the columns added to
-            ' TTableX on this call are kept.
+            ' A "tmpPayroll" table left from an earlier call takes the columns added to TTableX on
+            ' this call. It is kept, not replaced, because the grid stays bound to it.
             If ds_Table.Tables.Contains("tmpPayroll") Then
-                ds_Table.Tables.Remove("tmpPayroll")
+                ds_Table.Tables("tmpPayroll").Merge(TTableX)
+            Else
+                ds_Table.Tables.Add(TTableX)
             End If
-            ds_Table.Tables.Add(TTableX)
         Catch ex As Exception
 
         End Try
