@@ -9,6 +9,7 @@ Public Class frmImportShifrAero
     End Sub
     Sub Import()
         Dim time(2) As Long
+        Dim sFailed As String = ""
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim tbRead As DataTable = New DataTable()
@@ -102,7 +103,7 @@ Public Class frmImportShifrAero
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit()
                             Catch ex As Exception
-                                MessageBox.Show(Trim(row0.Item(0) & "") & ": " & ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                sFailed &= Trim(row0.Item(0) & "") & ": " & ex.Message & vbCrLf
                             End Try
                         End If
                     End If
@@ -128,7 +129,11 @@ Public Class frmImportShifrAero
         xgp1.Visible = False
         xgp2.Visible = False
         ' Also shown when the file dialog is cancelled.
-        MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If sFailed <> "" Then
+            MessageBox.Show(sFailed, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
     End Sub
 
