@@ -184,6 +184,7 @@ Partial Public Class frmImportAllowExp0
         ccmMonth.SetDataBinding(ds_table, "EVM_Month")
         MultiColumnCombo1.SetDataBinding(ds_table, "EVM_Month")
         MultiColumnCombo3.SetDataBinding(ds_table, "EVM_SetEvolution")
+        getcardid()
     End Sub
 
     ''' <summary>
