@@ -88,23 +88,16 @@ Public Class ImportTests
             New Object() {"E010", "not a date", 1, 1, 1, 0, 0, 0}, New Object() {"E011", "2026-12-01", 10, 20, 30, 0, 0, 0}})
         ' The import lists the bad row beside the program and shows the list with notepad.
         Dim folder As String = IO.Path.GetDirectoryName(file)
-        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
-        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
-        IO.Directory.CreateDirectory(errors)
-        Dim path As String = Environment.GetEnvironmentVariable("PATH")
-        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
-        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
         Dim keep As Integer = LoginTime.TypeProcess
         LoginTime.TypeProcess = 307
         Try
-            Ui.WhileShown(Of frmImportSELVILIN)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"), Sub(f) Ui.ChooseFile(file, AddressOf f.Button2.PerformClick))
+            WithNotepad(folder, Sub()
+                                    Ui.WhileShown(Of frmImportSELVILIN)(Sub() Ui.Click(db.Main, "CommandBarButtonItem271"), Sub(f) Ui.ChooseFile(file, AddressOf f.Button2.PerformClick))
+                                    Assert.Equal("Error - E010", IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "TmpFileTime", "importError.txt")).Trim())
+                                End Sub)
             Assert.Equal("10 20 30", String.Join(" ", SqlServerFixture.Table("select Special_F1, Special_F2, Special_F3 from TAP_specialday where PersonID = " & Ui.Id("E011")).Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2))))
-            Assert.Equal("Error - E010", IO.File.ReadAllText(IO.Path.Combine(errors, "importError.txt")).Trim())
         Finally
             LoginTime.TypeProcess = keep
-            Environment.SetEnvironmentVariable("PATH", path)
-            If madeErrors Then IO.Directory.Delete(errors, True)
             IO.Directory.Delete(folder, True)
             SqlServerFixture.Run("delete from TAP_specialday where PersonID = " & Ui.Id("E011"), "delete from PNT_Person where PersonCode = 'E011'")
         End Try
@@ -234,23 +227,14 @@ Public Class ImportTests
         Dim file As String = IO.Path.Combine(folder, "ot.csv")
         IO.File.WriteAllText(file, "E010,E,15/12/2026,17:05,20:05,03:00" & vbCrLf & "E010,E,2026-12-15,17:05,20:05,03:00" & vbCrLf)
         ' The import lists the lines it cannot take beside the program and shows them with notepad.
-        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
-        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
-        IO.Directory.CreateDirectory(errors)
-        Dim path As String = Environment.GetEnvironmentVariable("PATH")
-        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
-        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
         Try
-            Ui.WhileShown(Of frmImportExcelOT)(Sub() Ui.Click(db.Main, "CommandBarButtonItem137"),
-                                               Sub(f)
-                                                   f.RadioButton1.Checked = True
-                                                   Ui.ChooseFile(file, AddressOf f.Button1.PerformClick)
-                                               End Sub)
+            WithNotepad(folder, Sub() Ui.WhileShown(Of frmImportExcelOT)(Sub() Ui.Click(db.Main, "CommandBarButtonItem137"),
+                                                                        Sub(f)
+                                                                            f.RadioButton1.Checked = True
+                                                                            Ui.ChooseFile(file, AddressOf f.Button1.PerformClick)
+                                                                        End Sub))
             Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_OTNormal where PersonID = " & Ui.Id("E010"))))
         Finally
-            Environment.SetEnvironmentVariable("PATH", path)
-            If madeErrors Then IO.Directory.Delete(errors, True)
             IO.Directory.Delete(folder, True)
             SqlServerFixture.Run("delete from TAP_OTNormal where PersonID = " & Ui.Id("E010"))
         End Try
