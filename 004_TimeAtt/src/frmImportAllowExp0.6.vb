@@ -188,39 +188,31 @@ Partial Public Class frmImportAllowExp0
                             If NumCol(7) = M Then MyRange.Cells(Rsd, M + 1).value = rows("Kpimemo")
                             If NumCol(8) = M Then MyRange.Cells(Rsd, M + 1).value = rows("mev_remark")
 
-                            If NumCol(9) = M Then
+                            If NumCol(9) = M AndAlso Not IsDBNull(rows("mev_evl")) Then
                                 ' The evaluator's code and name are looked up per row by mev_evl.
                                 ' A null evaluator, or one missing from pnt_person, leaves the
                                 ' cell empty.
-                                If Not IsDBNull(rows("mev_evl")) Then
-                                    sql = " " + "SELECT   personcode    as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
-                                    Try
-                                        ds_table.Tables("EVL").Clear()
-                                    Catch ex As Exception
-                                    End Try
+                                sql = " " + "SELECT   personcode    as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
+                                Try
+                                    ds_table.Tables("EVL").Clear()
+                                Catch ex As Exception
+                                End Try
 
-                                    da.GetDataset(ds_table, sql, "EVL", False)
-                                    ' The evaluator code gets the same apostrophe and zero padding as
-                                    ' the employee code.
-                                    If ds_table.Tables("EVL").Rows.Count <> 0 Then
-                                        MyRange.Cells(Rsd, M + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
-                                    End If
-                                End If
+                                da.GetDataset(ds_table, sql, "EVL", False)
+                                ' The evaluator code gets the same apostrophe and zero padding as
+                                ' the employee code.
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then MyRange.Cells(Rsd, M + 1).value = "'" & ds_table.Tables("EVL").Rows(0).Item("T").Trim.PadLeft(CInt(TextBox8.Text), "0")
                             End If
 
-                            If NumCol(10) = M Then
-                                If Not IsDBNull(rows("mev_evl")) Then
-                                    sql = " " + "SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
-                                    Try
-                                        ds_table.Tables("EVL").Clear()
-                                    Catch ex As Exception
-                                    End Try
+                            If NumCol(10) = M AndAlso Not IsDBNull(rows("mev_evl")) Then
+                                sql = " " + "SELECT fnamet +'   '+   lnamet   as  t FROM   pnt_person  where personid  = " & rows("mev_evl") & ""
+                                Try
+                                    ds_table.Tables("EVL").Clear()
+                                Catch ex As Exception
+                                End Try
 
-                                    da.GetDataset(ds_table, sql, "EVL", False)
-                                    If ds_table.Tables("EVL").Rows.Count <> 0 Then
-                                        MyRange.Cells(Rsd, M + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
-                                    End If
-                                End If
+                                da.GetDataset(ds_table, sql, "EVL", False)
+                                If ds_table.Tables("EVL").Rows.Count <> 0 Then MyRange.Cells(Rsd, M + 1).value = ds_table.Tables("EVL").Rows(0).Item("T")
                             End If
 
                         Else
