@@ -418,14 +418,11 @@ NextR1:
 
             MyData.UpdateNoTry(DsData2, "tam_work")
         Next
-        Catch
+        MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
             sw.Close()
             fs.Close()
-            Throw
         End Try
-        MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
-        sw.Close()
-        fs.Close()
         System.Diagnostics.Process.Start("notepad.exe", fs.Name)
     End Sub
 End Class
