@@ -655,12 +655,9 @@ SaveOT:
             ' Blank lines are left out of the total, and passed includes duplicates. For example,
             ' 10 lines with 1 blank, 7 saved and 2 failed print 9, 7 and 2.
             swFile.WriteLine("ทั้งหมด {0} ผ่าน  {1} ไม่ผ่าน {2} ", nCount - nSaveError, nSave, nError)
-            swFile.Close()
-            fsFile.Close()
-            Catch
+            Finally
                 swFile.Close()
                 fsFile.Close()
-                Throw
             End Try
 
             XtraProgressBar1.BarValue = 100
