@@ -55,6 +55,7 @@ Partial Public Class frmImportWingSpan_New
                 xgp1.Visible = True
                 xgp2.Visible = True
 
+                Dim AllLines As String() = File.ReadAllLines(OpenFileDialog1.FileName)
                 Dim MyCn As New connExecute("")
 
                 Qry = " INSERT INTO TAM_Work( Work_Year, work_Month, PersonID, " &
@@ -73,14 +74,6 @@ Partial Public Class frmImportWingSpan_New
                 Dim cnUp As New connExecute("")
                 cnUp.sqlStr = ""
                 cnUp.cmdConnection()
-                Dim AllLines As String()
-                Try
-                    AllLines = File.ReadAllLines(OpenFileDialog1.FileName)
-                Catch
-                    cnUp.Close()
-                    MyCn.Close()
-                    Throw
-                End Try
                 Dim LineCount As Integer = AllLines.Count
                 For Each StrLine As String In AllLines
                     iLine += 1
