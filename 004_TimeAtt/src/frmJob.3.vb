@@ -86,15 +86,9 @@ Partial Public Class frmJob
                     End Select
 
 
-                    ' Unchanged is included so that a save with only position or point edits still
-                    ' refreshes the header totals.
-                    If ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Unchanged Or _
-                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Modified Or _
-                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Added Or _
-                      ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Deleted Then
-
-                        .ExecuteNonQuery()
-                    End If
+                    ' Every state of the job row runs its statement; Unchanged too, so that a save
+                    ' with only position or point edits still refreshes the header totals.
+                    .ExecuteNonQuery()
 
                     If ds_DataLoad.Tables("grp_job").Rows(0).RowState = DataRowState.Added Then
                         ' @@identity returns the last identity made on this connection in any
