@@ -127,7 +127,6 @@ Public Class frmObnedor
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
-                cExecute.Close()
                 MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Do
             End Try
@@ -178,7 +177,6 @@ Public Class frmObnedor
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
-                cExecute.Close()
                 MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End Try
