@@ -31,7 +31,6 @@ Partial Public Class frmPayroll_processSTO
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-            cExecute.Close()
             MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK)
             Exit Sub
         End Try
