@@ -104,8 +104,6 @@ Public Class frmLoadOTPeriod
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             xgp1.Visible = False
             xgp2.Visible = False
-            srfile.Close()
-            fs2.Close()
             ErrStreamWriter.Close()
             fsError.Close()
             Dim objFile As FileInfo
