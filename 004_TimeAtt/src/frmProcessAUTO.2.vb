@@ -25,10 +25,11 @@ Partial Public Class frmProcessAUTO
         ' 40 lines makes the loop throw. The Catch below then swallows it, and none of the
         ' settings are applied.
         Dim infoReadB(40) As String
+        Dim fs As FileStream = Nothing
         Try
             ' If the file is missing, the error is swallowed and the controls keep their designer
             ' values.
-            Dim fs As New FileStream(Application.StartupPath & "\ConfigProcessAuto.txt", FileMode.Open, FileAccess.Read)
+            fs = New FileStream(Application.StartupPath & "\ConfigProcessAuto.txt", FileMode.Open, FileAccess.Read)
             Dim sr As New StreamReader(fs)
             Dim i As Integer
             i = 1
@@ -62,7 +63,7 @@ Partial Public Class frmProcessAUTO
             End Try
             fs.Close()
         Catch ex As Exception
-
+            If fs IsNot Nothing Then fs.Close()
         End Try
         NotifyIcon1.Visible = True
         Timer1.Start()
@@ -257,6 +258,7 @@ Partial Public Class frmProcessAUTO
             Call Load_DataOption()
         Catch ex As Exception
             ListBox1.Items.Add(TMsg.ตรวจสอบการเลือกเงื่อนไข)
+            con._Close()
             Exit Sub
         End Try
         ' This is the total number of person-days and the divisor for the progress bar. For
@@ -468,7 +470,7 @@ Partial Public Class frmProcessAUTO
 
             ' The day is part of the file name. Together with the Exists check below, only the
             ' first failing run of a day writes a file, and later errors that day are dropped.
-            Dim tmpPathError As String = System.Windows.Forms.Application.StartupPath + "\LogFileBTProcessAuto\Error" + Now.ToString("yyyy-MM-dd", CIEn) & ".txt"
+            Dim tmpPathError As String = System.Windows.Forms.Application.StartupPath + "\LogFileBTProcessAuto\Error\" + Now.ToString("yyyy-MM-dd", CIEn) & ".txt"
             If Not (System.IO.File.Exists(tmpPathError)) Then
                 My.Computer.FileSystem.WriteAllText(tmpPathError, errStack, False)
             End If
