@@ -201,7 +201,7 @@ Partial Public Class frmProcessAUTO
         file.Close()
     End Sub
     Sub SaveSABBT()
-        Dim file As FileStream
+        Dim file As FileStream = Nothing
         Dim MyCouter() As Long = {0, 0, 0}
         XtraProgressBar1.BarValue = 0
         Try
@@ -358,8 +358,9 @@ Partial Public Class frmProcessAUTO
 
 
         Catch ex As Exception
+            If file IsNot Nothing Then file.Close()
         End Try
-        ' The Catch above is empty, so the panels are hidden after both a finished and a failed
+        ' The Catch above only closes the file, so the panels are hidden after both a finished and a failed
         ' export.
         Me.xgp1.Visible = False
         Me.xgp2.Visible = False
