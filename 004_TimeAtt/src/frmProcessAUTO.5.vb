@@ -39,9 +39,10 @@ Partial Public Class frmProcessAUTO
         ' throws; the empty Catch absorbs that first-run case.
         Try : Ads1.Tables("TAP_LeaveForm").Rows.Clear() : Catch ex As Exception : End Try
         Dim Myrec As Integer
+        Dim okLeave As New List(Of Object)
 
-        ' All six source tables are read before any write. The flag reset further down clears A/E
-        ' rows by filter, not by the row lists loaded here.
+        ' All six source tables are read before any write. The flag resets further down clear A/E
+        ' rows by filter; only the TAP_LeaveForm reset is limited to the rows handled here.
         sqlStr = "  SELECT  * From  TAP_LeaveForm  Where  SyncStatus='A' or SyncStatus='E' "
         dtConn.GetDataset(Ads1, sqlStr, "TAP_LeaveForm", False)
         ListBox1.Items.Add("Load TAP_LeaveForm Success   Data =" & Ads1.Tables("TAP_LeaveForm").Rows.Count)
@@ -169,6 +170,7 @@ Partial Public Class frmProcessAUTO
                     cExecute.Commit()
                 End If
 ContinueTaNa:
+                okLeave.Add(MyTable("ID_LeaveForm"))
 
             Catch ex As Exception
                 ' A failing row is logged and the loop carries on with the next row.
@@ -342,7 +344,7 @@ ContinueTaNa:
                     cExecute.Commit()
                 End If
             Catch ex As Exception
-                ListBox1.Items.Add("Error TAP_OTNormal=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID") & "  " & M_Num.ConvertDate(CDate(MyTable("OT_Date"))))
+                ListBox1.Items.Add("Error TAP_OTNormal=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID") & "  " & MyTable("OT_Date"))
             End Try
         Next
         '========================
@@ -430,14 +432,16 @@ ContinueTaNa:
         ' Each reset sits in its own Try, so one failure does not stop the others.
         Dim adotest As New ConnExecuteOther("", TextBox3.Text)
         Try
-            ' This reset clears every A/E row by filter. It does not depend on whether each row
-            ' was written above.
-            cmdsqlStr = " Update TAP_LeaveForm Set  SyncStatus=''  Where  SyncStatus='A' or SyncStatus='E' "
+            ' This reset clears only the A/E rows whose step above finished without an error.
+            cmdsqlStr = " Update TAP_LeaveForm Set  SyncStatus=''  Where  (SyncStatus='A' or SyncStatus='E') and ID_LeaveForm=? "
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okID As Object In okLeave
+                adotest.sqlParameter_Value("@p1", "NM", okID)
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_LeaveFrom  Error")
@@ -504,6 +508,7 @@ ContinueTaNa:
         ListBox1.Items.Add("Load PNT_TmpEss  Success   Data =" & Ads1.Tables("PNT_TmpEss").Rows.Count)
         '====================================
         Dim MaxtmpEss As Double
+        Dim okEss As New List(Of Object)
         Dim MyRow As DataRow
         ListBox1.Items.Add("+++++++++โอนข้อมุลลงฐานประวัติ ++++++++++  ")
         ' A person is copied only when the destination has no PNT_Person row with the same
@@ -514,7 +519,7 @@ ContinueTaNa:
             sqlStr = "  SELECT personid From PNT_Person  Where  personid=" & SqlNumber(MyTable("PersonID"))
 
             da_Table.GetDataset(Ads1, sqlStr, "CK_PNT_Person", False)
-            ' Any failure in the person copy is swallowed with no log line. Steps already written
+            ' Any failure in the person copy is logged and keeps the flag. Steps already written
             ' for that person stay in the destination.
             Try
                 If Ads1.Tables("CK_PNT_Person").Rows.Count <= 0 Then
@@ -537,7 +542,7 @@ ContinueTaNa:
                     sqlStr = "SELECT  " & sqlStr & " From   PNT_Person  Where personid=0 "
                     da_Table.GetDataset(Ads1, sqlStr, "Cy_PNT_Person", False)
                     '-------------------------------------
-                    Ads1.Tables("Cy_PNT_Person").Columns.Remove("P_ID")
+                    If Ads1.Tables("Cy_PNT_Person").Columns.Contains("P_ID") Then Ads1.Tables("Cy_PNT_Person").Columns.Remove("P_ID")
                     For Each MyRow In Ads1.Tables("PNT_Person").Rows
                         ' LoadDataRow matches values by position, so the destination columns must
                         ' come in the same order as the source columns that remain after the
@@ -573,10 +578,10 @@ ContinueTaNa:
                     sqlStr = "SELECT  " & sqlStr & " From  TAP_DataTime  Where personid=0 "
                     da_Table.GetDataset(Ads1, sqlStr, "Cy_TAP_DataTime", False)
                     '-------------------------------------
-                    Ads1.Tables("Cy_TAP_DataTime").Columns.Remove("P_ID")
+                    If Ads1.Tables("Cy_TAP_DataTime").Columns.Contains("P_ID") Then Ads1.Tables("Cy_TAP_DataTime").Columns.Remove("P_ID")
                     For Each MyRow In Ads1.Tables("TAP_DataTime").Rows
                         Ads1.Tables("Cy_TAP_DataTime").LoadDataRow(MyRow.ItemArray, False)
-                        Ads1.Tables("Cy_TAP_DataTime").Rows(0).Item("personid") = MaxtmpEss
+                        Ads1.Tables("Cy_TAP_DataTime").Rows(Ads1.Tables("Cy_TAP_DataTime").Rows.Count - 1).Item("personid") = MaxtmpEss
                         da_Table.UpdateNoTry(Ads1, "Cy_TAP_DataTime")
                     Next
 
@@ -595,10 +600,10 @@ ContinueTaNa:
                     sqlStr = "SELECT  " & sqlStr & " From  PRT_DataPay  Where personid=0 "
                     da_Table.GetDataset(Ads1, sqlStr, "Cy_PRT_DataPay", False)
                     '-------------------------------------
-                    Ads1.Tables("Cy_PRT_DataPay").Columns.Remove("P_ID")
+                    If Ads1.Tables("Cy_PRT_DataPay").Columns.Contains("P_ID") Then Ads1.Tables("Cy_PRT_DataPay").Columns.Remove("P_ID")
                     For Each MyRow In Ads1.Tables("PRT_DataPay").Rows
                         Ads1.Tables("Cy_PRT_DataPay").LoadDataRow(MyRow.ItemArray, False)
-                        Ads1.Tables("Cy_PRT_DataPay").Rows(0).Item("personid") = MaxtmpEss
+                        Ads1.Tables("Cy_PRT_DataPay").Rows(Ads1.Tables("Cy_PRT_DataPay").Rows.Count - 1).Item("personid") = MaxtmpEss
                         da_Table.UpdateNoTry(Ads1, "Cy_PRT_DataPay")
                     Next
 
@@ -617,10 +622,10 @@ ContinueTaNa:
                     sqlStr = "SELECT  " & sqlStr & " From  PNT_PersonDetail  Where personid=0 "
                     da_Table.GetDataset(Ads1, sqlStr, "Cy_PNT_PersonDetail", False)
                     '-------------------------------------
-                    Ads1.Tables("Cy_PNT_PersonDetail").Columns.Remove("P_ID")
+                    If Ads1.Tables("Cy_PNT_PersonDetail").Columns.Contains("P_ID") Then Ads1.Tables("Cy_PNT_PersonDetail").Columns.Remove("P_ID")
                     For Each MyRow In Ads1.Tables("PNT_PersonDetail").Rows
                         Ads1.Tables("Cy_PNT_PersonDetail").LoadDataRow(MyRow.ItemArray, False)
-                        Ads1.Tables("Cy_PNT_PersonDetail").Rows(0).Item("personid") = MaxtmpEss
+                        Ads1.Tables("Cy_PNT_PersonDetail").Rows(Ads1.Tables("Cy_PNT_PersonDetail").Rows.Count - 1).Item("personid") = MaxtmpEss
                         da_Table.UpdateNoTry(Ads1, "Cy_PNT_PersonDetail")
                     Next
                     '========================
@@ -653,20 +658,24 @@ ContinueTaNa:
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 End If
+                okEss.Add(MyTable("PersonID"))
             Catch ex As Exception
-
+                ListBox1.Items.Add("Error PNT_TmpEss=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID"))
             End Try
         Next
         ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ PNT_TmpEss")
         Try
-            ' This clears every 'A' row in the source PNT_TmpEss, including people skipped because
-            ' they already existed and people whose copy failed.
-            cmdsqlStr = " Update PNT_TmpEss  Set  SyncStatus=''  Where  SyncStatus='A'"
+            ' This clears the 'A' rows in the source PNT_TmpEss for people copied or skipped because
+            ' they already existed; people whose copy failed keep their flag.
+            cmdsqlStr = " Update PNT_TmpEss  Set  SyncStatus=''  Where  SyncStatus='A' and PersonID=?"
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okID As Object In okEss
+                adotest.sqlParameter_Value("@p1", "NM", okID)
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ PNT_TmpEss Error")
