@@ -85,16 +85,16 @@ Partial Public Class frmProcessAUTO
             Catch ex As Exception
             End Try
             If txtComCode.Text & "" <> "" Then
-                ' Each code is taken as typed: "A01, B02" gives ' B02' with the leading space.
+                ' Spaces around each code are dropped: "A01, B02" gives 'B02'.
                 Dim splitArray As String() = (txtComCode.Text).Split(","c)
                 Dim str As String = ""
                 For i = 0 To splitArray.Length - 1
                     If str = "" Then
                         ' Doubling single quotes keeps each code a single SQL literal, e.g. B'2
                         ' becomes 'B''2'.
-                        str = "'" & splitArray(i).Replace("'", "''") & "'"
+                        str = "'" & splitArray(i).Trim.Replace("'", "''") & "'"
                     Else
-                        str &= ",'" & splitArray(i).Replace("'", "''") & "'"
+                        str &= ",'" & splitArray(i).Trim.Replace("'", "''") & "'"
                     End If
                 Next
                 sqlStr = "SELECT ID_Company,Company_NameT FROM COM_Company Where Company_Code in (" & str & ")"
@@ -150,9 +150,9 @@ Partial Public Class frmProcessAUTO
         Dim Years As Integer
         Dim Month As Integer
 
-        Years = InputBox("ปี คศ 4 หลัก  เช่น 2009 ", "", "0")
+        Integer.TryParse(InputBox("ปี คศ 4 หลัก  เช่น 2009 ", "", "0"), Years)
 
-        Month = InputBox("เดือนตัวเลข เช่น   1", "", "0")
+        Integer.TryParse(InputBox("เดือนตัวเลข เช่น   1", "", "0"), Month)
 
         ' The default "0" in each prompt stops the procedure here.
         If Years = 0 Then
@@ -187,12 +187,15 @@ Partial Public Class frmProcessAUTO
                 cRalvebexWEB.GetDataset(dsgwWeb, sqlStr, "DupTAM_Work", False)
                 If dsgwWeb.Tables("DupTAM_Work").Rows.Count >= 2 Then
                     Try
-                        ' Deletes only one row per person per run, so a person with three rows
-                        ' still has two afterwards. With no ORDER BY, the row removed is the first
-                        ' one the server returns.
-                        cmdsqlStr = "  DELETE Tam_work WHERE id_work = " & dsgwWeb.Tables("DupTAM_Work").Rows(0).Item("id_work")
+                        ' Deletes every row for the person and month except one. With no ORDER BY,
+                        ' the row kept is the last one the server returns.
+                        cmdsqlStr = "  DELETE Tam_work WHERE PersonID=? and work_Month=? and Work_Year=? and id_work <> ?"
                         cExe.sqlStr = cmdsqlStr
                         cExe.cmdConnection()
+                        cExe.sqlParameter_Value("@p1", "NM", drGW("PersonID"))
+                        cExe.sqlParameter_Value("@p2", "I", drGW("work_Month"))
+                        cExe.sqlParameter_Value("@p3", "I", drGW("Work_Year"))
+                        cExe.sqlParameter_Value("@p4", "NM", dsgwWeb.Tables("DupTAM_Work").Rows(dsgwWeb.Tables("DupTAM_Work").Rows.Count - 1).Item("id_work"))
                         ' Each delete commits in its own transaction; a failed delete is skipped
                         ' and the loop goes on.
                         cExe.Transaction()
@@ -242,9 +245,9 @@ Partial Public Class frmProcessAUTO
         Dim Years As Integer
         Dim Month As Integer
         Dim DayProcess As String
-        Years = InputBox("ปี คศ 4 หลัก  เช่น 2009 ", "", "0")
+        Integer.TryParse(InputBox("ปี คศ 4 หลัก  เช่น 2009 ", "", "0"), Years)
 
-        Month = InputBox("เดือนตัวเลข เช่น   1", "", "0")
+        Integer.TryParse(InputBox("เดือนตัวเลข เช่น   1", "", "0"), Month)
 
         DayProcess = InputBox("ใส่วันที่ เช่น   5,6,7,9,10 ")
         Dim listField As String = ""
@@ -401,9 +404,8 @@ Partial Public Class frmProcessAUTO
                 Catch ex As Exception
                 End Try
                 Try
-                    ' File.Copy does not overwrite, so if a backup with that name exists the copy
-                    ' fails silently and the source is still deleted.
-                    System.IO.File.Copy(file.FullName, txtDir.Text & "\BkupData\" & file.Name)
+                    ' A backup with the same name is replaced by this archive.
+                    System.IO.File.Copy(file.FullName, txtDir.Text & "\BkupData\" & file.Name, True)
                 Catch ex As Exception
 
                 End Try
@@ -433,7 +435,7 @@ Partial Public Class frmProcessAUTO
 
                     ' A file that failed to load is still backed up and deleted.
                     Try
-                        System.IO.File.Copy(fi0.FullName, txtDir.Text & "\0000\Transaction\BkupData\" & fi0.Name)
+                        System.IO.File.Copy(fi0.FullName, txtDir.Text & "\0000\Transaction\BkupData\" & fi0.Name, True)
                     Catch ex As Exception
 
                     End Try
