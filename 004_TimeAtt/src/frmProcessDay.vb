@@ -375,7 +375,7 @@ Public Class frmProcessDay
                 End If
 
             Else
-                If ccb_S1.Value.Date <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess") Then
+                If Not IsDBNull(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess")) AndAlso ccb_S1.Value.Date <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess") Then
                     MessageBox.Show(TMsg.วันที่ห้ามประมวลมากกว่าวันที่เริ่มประมวล & "  " & Format(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess"), "dd/MMM/yyyy"), TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
                     ccb_S1.Value = ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess")
                     ccb_S1.Value = ccb_S1.Value.AddDays(1)
@@ -454,7 +454,9 @@ Public Class frmProcessDay
             cn.Commit()
 
         Catch ex As Exception
-
+            If cn IsNot Nothing Then cn.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
 
         Dim servicePoint1 As System.Net.WebClient = New System.Net.WebClient()
@@ -471,7 +473,9 @@ Public Class frmProcessDay
 
         Dim ds As New DataSet
         Dim da As Mydata = New Mydata(adoConn, "server=" & TSVName & ";database= " & "MicrosoftDataBase" & ";" & "uid=" & TUID & ";pwd=" & TPW & "", "")
+        Button3.Visible = True
         Do Until ckclose = True
+            If ckStop = True Then Exit Do
             If Now.Second Mod 5 = 1 Then
                 Try
                     Try
@@ -722,8 +726,8 @@ CkProcessDay:
         Next
 
 
-        CheckProcessDay()
-        If ckShowMsg <> 1 Then
+        If ckStop = False Then CheckProcessDay()
+        If ckShowMsg <> 1 And ckStop = False Then
             If Lang = "T" Then
                 sqlStr = TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย & _
                 vbCr & TMsg.รวมเวลา & T_s & " - " & Now & vbCr & "=" & _
