@@ -457,26 +457,6 @@ Public Class frmProcessMonth
         ' still logged.
         Call UpdateLogfile("ส่งระบบเงินเดือน", Old_DaTA, New_DaTA, "")
 
-        ' For type 17 the send-to-payroll log is written here, before any person is processed.
-        If LoginTime.TypeProcess = 17 Then
-            sqlStr = ""
-            If rdb_All.Checked = True Then
-                sqlStr = "All"
-            End If
-            If rdb_Cm1.Checked = True Then
-                If mcc_SelectGroup.Value > 0 Then
-                    sqlStr = mcc_SelectGroup.Text & "=" & mccS_Cm1.Text & "-" & mccE_Cm1.Text
-                End If
-            End If
-
-            If rdb_IDEmp.Checked = True Then
-                sqlStr = "รหัส " & mccS_Emp.Text & "-" & mccE_Emp.Text & "[" & Trim(txtEmp.Text) & "]"
-            End If
-            sqlStr = sqlStr & vbCrLf & "รายวัน " & ccb_D1.Text & "|" & ccb_D2.Text & "|" & ccb_D3.Text & "|" & ccb_D4.Text
-            sqlStr = sqlStr & vbCrLf & "รายเดือน " & ccb_M1.Text & "|" & ccb_M2.Text & "|" & ccb_M3.Text & "|" & ccb_M4.Text
-            Call UpdateLogfileProcessSendTopayroll(ccmYear.Value.Year, mccMonth.Value, ccmPeriod.Text, sqlStr)
-        End If
-
         ' If either setup read throws, the run stops before any person is processed.
         Try
             c.TAM_SETUPCompany()
@@ -576,6 +556,26 @@ Public Class frmProcessMonth
             xgp1.Visible = False
             xgp2.Visible = False
             Exit Sub
+        End If
+
+        ' For type 17 the send-to-payroll log is written here, before any person is processed.
+        If LoginTime.TypeProcess = 17 Then
+            sqlStr = ""
+            If rdb_All.Checked = True Then
+                sqlStr = "All"
+            End If
+            If rdb_Cm1.Checked = True Then
+                If mcc_SelectGroup.Value > 0 Then
+                    sqlStr = mcc_SelectGroup.Text & "=" & mccS_Cm1.Text & "-" & mccE_Cm1.Text
+                End If
+            End If
+
+            If rdb_IDEmp.Checked = True Then
+                sqlStr = "รหัส " & mccS_Emp.Text & "-" & mccE_Emp.Text & "[" & Trim(txtEmp.Text) & "]"
+            End If
+            sqlStr = sqlStr & vbCrLf & "รายวัน " & ccb_D1.Text & "|" & ccb_D2.Text & "|" & ccb_D3.Text & "|" & ccb_D4.Text
+            sqlStr = sqlStr & vbCrLf & "รายเดือน " & ccb_M1.Text & "|" & ccb_M2.Text & "|" & ccb_M3.Text & "|" & ccb_M4.Text
+            Call UpdateLogfileProcessSendTopayroll(ccmYear.Value.Year, mccMonth.Value, ccmPeriod.Text, sqlStr)
         End If
 
         For Each dr In ds_Table.Tables("Person").Rows
