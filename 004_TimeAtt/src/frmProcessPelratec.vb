@@ -191,17 +191,23 @@ Public Class frmProcessPelratec
         CountNumUpdate(0) = ds_Table.Tables("Person").Rows.Count
         Me.xgp1.Visible = True
         Me.xgp2.Visible = True
+        Dim errPerson As String = ""
 
         For Each dr In ds_Table.Tables("Person").Rows
 
             ' Staff whose TypeProcessSalary is "D" use the daily overtime range. Everyone else
             ' uses the monthly overtime range. The work-day ranges in ccb_D1/D2 and ccb_M1/M2 are
             ' not used here.
-            If dr("TypeProcessSalary") = "D" Then
-                CalPelratecTa(ccb_D3.Value.Date, ccb_D4.Value.Date, dr("PersonID"))
-            Else
-                CalPelratecTa(ccb_M3.Value.Date, ccb_M4.Value.Date, dr("PersonID"))
-            End If
+            Try
+                If dr("TypeProcessSalary") = "D" Then
+                    CalPelratecTa(ccb_D3.Value.Date, ccb_D4.Value.Date, dr("PersonID"))
+                Else
+                    CalPelratecTa(ccb_M3.Value.Date, ccb_M4.Value.Date, dr("PersonID"))
+                End If
+            Catch ex As Exception
+                ' The person's summary row is not written; the others are still processed.
+                errPerson &= dr("NName") & " : " & ex.Message & vbCr
+            End Try
 
             CountNumUpdate(1) += 1
             If Me.XtraProgressBar1.BarValue < Me.XtraProgressBar1.BarMax Then
@@ -216,7 +222,11 @@ Public Class frmProcessPelratec
         Next
 
 
-        MessageBox.Show(TMsg.ประมวลผลวันทำงานสรุปต่องวดเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If errPerson <> "" Then
+            MessageBox.Show(errPerson, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.ประมวลผลวันทำงานสรุปต่องวดเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
         Me.xgp1.Visible = False
         Me.xgp2.Visible = False
     End Sub
@@ -275,10 +285,10 @@ Public Class frmProcessPelratec
             If CountRow > 31 Then Exit Sub
         Next
 
-        ' This branch runs only when CountNOT exceeds 21, and the results are negative. For
-        ' example, 23 days gives -2 days and -16 hours. At 21 days or fewer, both values stay 0.
+        ' This branch runs only when CountNOT exceeds 21, and the results are the days and hours
+        ' over 21. For example, 23 days gives 2 days and 16 hours. At 21 days or fewer, both values stay 0.
         If CountNOT > NumPayFullDay Then
-            NumPayLose_Day = NumPayFullDay - CountNOT
+            NumPayLose_Day = CountNOT - NumPayFullDay
             NumPayLose_Hour = NumPayLose_Day * 8
         End If
 
@@ -404,9 +414,10 @@ Public Class frmProcessPelratec
             cExecute.Commit()
 
         Catch ex As Exception
-            ' A failed write is rolled back for this person only. No message is shown, and the
-            ' caller goes on to the next person.
+            ' A failed write is rolled back for this person only, and the error is passed on to
+            ' the caller.
             cExecute.Rollback()
+            Throw
         End Try
     End Sub
     Sub Load_DataOption()
