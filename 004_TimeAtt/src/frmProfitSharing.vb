@@ -114,8 +114,7 @@ Public Class frmProfitSharing
             MessageBox.Show("กรุณาเลือกเดือน ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Exit Sub
         End If
-        ' The log entry below is written whether or not the delete succeeded, because errors are
-        ' swallowed.
+        ' The log entry below is written only when the delete succeeded.
         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
             Try
                 cExecute = New connExecute("")
@@ -129,6 +128,9 @@ Public Class frmProfitSharing
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                Exit Sub
             End Try
             Call Load_Data()
             Old_DaTA = "" & Format(Now, "yyyy/MMM") & ""
@@ -182,7 +184,12 @@ Public Class frmProfitSharing
 
         If MessageBox.Show("คุณต้องการที่จะประมวลผล ปี " & CP1.Value.Year & " เดือน " & CP2.Text & " งวด " & CP3.Text & vbCr & "ระหว่างวันที่ " & Format(ccb1.Value, "dd/MMM/yyyy") & "   " & Format(ccb2.Value, "dd/MMM/yyyy") & " ใช่หรือไม่", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
 
-            Call Cal()
+            Me.Enabled = False
+            Try
+                Call Cal()
+            Finally
+                Me.Enabled = True
+            End Try
             Call Load_Data2()
             G3.Visible = False
             G4.Visible = False
@@ -265,8 +272,8 @@ Public Class frmProfitSharing
                     XtraProgressBar1.BarValue = Int((aP(1) / aP(0)) * 100)
                 End If
             End If
-            ' DoEvents lets the progress bar repaint, and it also lets other clicks on the form
-            ' run during the loop.
+            ' DoEvents lets the progress bar repaint. The form is disabled while the loop runs, so
+            ' other clicks on it do not run during the loop.
             System.Windows.Forms.Application.DoEvents()
             '*****************************************************
             If Val(dr("Cmb3Code") & "") = 0 Or Val(dr("Cmb3Code") & "") >= 8 Then
