@@ -113,6 +113,8 @@ Public Class frmRaldaVanMachine
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
+        ' IDEmp 0 means no employee is loaded, so there is no person to link.
+        If IDEmp = 0 Then Exit Sub
         ' Empty text means no machine has been picked, so there is no Value to insert.
         If mcc_Machine.Text = "" Then
             MessageBox.Show("กรุณา เลือกสาขาก่อน", TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -127,7 +129,7 @@ Public Class frmRaldaVanMachine
 "LEFT OUTER JOIN PNT_Person ON TAP_NameMachine_RaldaVan.PersonID = PNT_Person.PersonID " & _
 "LEFT OUTER JOIN TAM_NameMachine ON TAP_NameMachine_RaldaVan.N_MachineID = TAM_NameMachine.N_MachineID " & _
 "where PNT_Person.PersonID = " & IDEmp & _
-"and TAM_NameMachine.N_MachineID = " & mcc_Machine.Value
+" and TAM_NameMachine.N_MachineID = " & mcc_Machine.Value
 
 
         da_Ma.GetDataset(ds_Table, sqlStr, "LoadTAP_NameMachine")
@@ -202,13 +204,18 @@ Public Class frmRaldaVanMachine
         ' the list is empty.
         If ds_Table.Tables("TAP_NameMachine").Rows.Count > 0 Then
             cExecute = New connExecute("")
-            cExecute.BeginTransaction()
-            cmdsqlStr = "Delete From TAP_NameMachine_RaldaVan Where ID_Machine =" & gexTime.GetValue("ID_Machine")
-            cExecute.sqlStr = cmdsqlStr
-            cExecute.cmdConnection()
-            cExecute.Transaction()
-            cExecute.ExecuteNonQuery()
-            cExecute.Commit()
+            Try
+                cExecute.BeginTransaction()
+                cmdsqlStr = "Delete From TAP_NameMachine_RaldaVan Where ID_Machine =" & gexTime.GetValue("ID_Machine")
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.ExecuteNonQuery()
+                cExecute.Commit()
+            Catch ex As Exception
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message)
+            End Try
             cExecute = Nothing
         End If
 
