@@ -6,7 +6,7 @@ Partial Public Class FrmReport
         ' swallowed, so TmpSelect is still cleared.
         Try
             Kill(Application.StartupPath & "\TmpSelectReport\" & rpt_Name & Case_ & "S.xml")
-            Kill(Application.StartupPath & "\TmpSelectReport" & rpt_Name & Case_ & "T.xml")
+            Kill(Application.StartupPath & "\TmpSelectReport\" & rpt_Name & Case_ & "T.xml")
         Catch ex As Exception
         End Try
         Try
@@ -232,7 +232,7 @@ Partial Public Class FrmReport
         Cn = Split(C & "", ",")
 
         For L = 0 To Cn.Length - 1
-            If ShowC <> "" Then
+            If ShowC <> "" And Val(Cn(L)) >= 1 And Val(Cn(L)) <= 29 Then
                 ShowC = ShowC & " + "
             End If
 
