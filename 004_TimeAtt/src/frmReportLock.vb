@@ -6,12 +6,12 @@ Public Class frmReportLock
         'Report 
         cry1.Connect = "dsn=cperson;" & "uid=" & TUID & ";pwd=" & TPW
         cry1.ReportFileName = Application.StartupPath & "\Reports\ReportTime\rptLojR.rpt"
-        ' The upper bound is the day after c2, so entries timed during the last selected day still
-        ' fall inside the BETWEEN range.
+        ' The upper bound is the day after c2, excluded, so entries timed during the last selected day still
+        ' fall inside the range.
         cry1.SQLQuery = " FROM  TAP_LogProcessSentTopayroll  " & _
                  "Where  IDCompany=" & LoginTime.ID_Company & _
-                 " and DateProcess BETWEEN '" & M_Num.ConvertDate(c1.Value) & _
-                 "' AND '" & M_Num.ConvertDate(c2.Value.AddDays(1)) & "'   order by DateProcess  "
+                 " and DateProcess >= '" & M_Num.ConvertDate(c1.Value) & _
+                 "' AND DateProcess < '" & M_Num.ConvertDate(c2.Value.AddDays(1)) & "'   order by DateProcess  "
         cry1.set_Formulas(1, "TXT_ReportName = 'รายงานผู้ประมวลผลเวลาการทำงานส่งระบบเงินเดือน'")
         cry1.set_Formulas(2, "TXT_Company = '" & LoginTime.Company_Name & "'")
 
