@@ -53,6 +53,9 @@ Public Class frmRequest_Special
     Private Sub gexStatus_AddingRecord(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles gexStatus.AddingRecord
         Try
             gexStatus.SetValue("PersonID", PersonID)
+            ' StatusDel 0 keeps the new row in the active list.
+            gexStatus.SetValue("StatusDel", 0)
+            gexStatus.SetValue("Status", "A")
 
             ' Index 0 is never used. sDate(1) holds the S_Date time, then the E_Date time.
             Dim sDate(3) As Date
@@ -66,15 +69,12 @@ Public Class frmRequest_Special
             sDate(1) = gexStatus.GetValue("E_Date")
             sDate(3) = sDate(3).AddHours(sDate(1).Hour).AddMinutes(sDate(1).Minute)
             gexStatus.SetValue("S_Date", sDate(2))
-            ' StatusDel 0 keeps the new row in the active list.
-            gexStatus.SetValue("StatusDel", 0)
             ' An end before the start means the shift runs past midnight. With start 22:00 and end
             ' 06:00, the end becomes 06:00 on the next day. Equal times stay on the same day.
             If sDate(2) > sDate(3) Then
                 sDate(3) = sDate(3).AddDays(1)
             End If
             gexStatus.SetValue("E_Date", sDate(3))
-            gexStatus.SetValue("Status", "A")
 
         Catch ex As Exception
 
