@@ -79,6 +79,8 @@ Public Class frmSETFood
                     cExecute.Commit()
                 Catch ex33 As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(ex33.Message, TMsg.ข้อความ, MessageBoxButtons.OK)
+                    Exit Sub
                 End Try
 
                 ' Seeds 51 rows, years 0 to 50, each with Money 0 for the logged-in company. Each
