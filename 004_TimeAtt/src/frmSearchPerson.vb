@@ -195,7 +195,7 @@ Public Class frmSearchPerson
             Case 8
                 ' Age always uses exact match and ignores the radio buttons, in line with
                 ' GroupBox2 being disabled for this index.
-                dv.RowFilter = "Age='" & searchText & "'"
+                dv.RowFilter = "Convert(Age, 'System.String')='" & searchText & "'"
             Case 9
                 dv.RowFilter = "AmphurT " & sqlSearch
         End Select
@@ -230,7 +230,7 @@ Public Class frmSearchPerson
         ' not listed here just closes the form.
         Select Case Case_
             Case "frmOTbyUser", "frmTmpEmp", "frmTmpLeave", "frmLeaveForm", _
-                "frmSelectPersonHoliday", "frmSetShift", "frmObmevikShift", _
+                "frmSelectPersonHoliday", "frmSetShift", "frmsetShift", "frmObmevikShift", _
                 "frmBeforeProcess", "frmAfterProcessDay", "frmAfterProcessMonth"
                 fMe._Find(Me.GridEX1.GetValue(0))
             Case "frmChangeTimeInout"
@@ -292,6 +292,7 @@ Public Class frmSearchPerson
         Dim frm As New frmExportProcess, DT As Object
         ' dv is created only by F_find, which Load does not call; this button is shown only in the
         ' frmsetShift mode.
+        If dv Is Nothing Then Call F_find()
         DT = dv.ToTable
         frm.ds_.Tables.Add(DT)
         frm.gdxExport = GridEX1
