@@ -161,6 +161,17 @@ Public Class frmSearchPersonAll
         F_find()
 
     End Sub
+    Private Function EscapeLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In s
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString().Replace("'", "''")
+    End Function
     ''' <summary>
     ''' The view is rebuilt from the cached Person table each time, so filters never stack.
     ''' </summary>
@@ -173,9 +184,9 @@ Public Class frmSearchPersonAll
             ' Single quotes are doubled so the text stays one DataView literal. For example,
             ' O'Neil becomes PersonCode Like 'O''Neil%', a prefix match; the next branch matches
             ' anywhere in the value.
-            sqlSearch = "Like '" + txtSearch.Text.Replace("'", "''") + "%'"
+            sqlSearch = "Like '" + EscapeLike(txtSearch.Text) + "%'"
         ElseIf RadioButton2.Checked = True Then
-            sqlSearch = "Like '%" + txtSearch.Text.Replace("'", "''") + "%'"
+            sqlSearch = "Like '%" + EscapeLike(txtSearch.Text) + "%'"
         ElseIf RadioButton3.Checked = True Then
             sqlSearch = "='" + txtSearch.Text.Replace("'", "''") + "'"
         End If
@@ -279,6 +290,7 @@ Public Class frmSearchPersonAll
         Catch ex As Exception
             PictureBox1.Image = Nothing
         End Try
+        If ds.Tables("pic") Is Nothing OrElse ds.Tables("pic").Rows.Count = 0 Then Exit Sub
         r = ds.Tables("pic").Rows(0)
         ' Thai captions are written on every call and replaced below when Lang is "E", so the
         ' English block must stay after this one. t5 to t10 always take their captions from
