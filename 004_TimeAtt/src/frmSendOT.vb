@@ -94,7 +94,7 @@ Public Class frmSendOT
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim f As New FrmSenTopayroll
+        Using f As New FrmSenTopayroll
         ' Without both a month and a period, nothing is transferred and the dialog is not shown.
         If mccMonth.Text = "" Then Exit Sub
         If ccmPeriod.Text = "" Then Exit Sub
@@ -109,5 +109,6 @@ Public Class frmSendOT
         f.Button2.Visible = False
         f.Case_ = 100
         f.ShowDialog()
+        End Using
     End Sub
 End Class
