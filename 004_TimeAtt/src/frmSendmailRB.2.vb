@@ -86,7 +86,7 @@ Partial Public Class FrmSendmailRB
                 GridEX4.RootTable.Columns(5).Caption = "ส่งEmailแจ้งพนักงานคีย์KPI"
                 ' KPI entry is checked against EVP_MainEvolutionBySeft, not EVP_MainEvolution.
                 ' Email is the employee's.
-                str = "SELECT DISTINCT   PNT_PersonDetail.Email AS Email ผู้ประเมิน, PNT_Person.PersonCode, PNT_Person_1.PersonCode  as PersonCodeEMP , PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name,                       " & _
+                str = "SELECT DISTINCT   PNT_PersonDetail.Email AS Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode  as PersonCodeEMP , PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name,                       " & _
                    "PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNM_Cmb2.Cmb2NameT,                       " & _
                    "EVM_PersonEvaluation.PersonID,  cast(1 as bit) as pt FROM         PNT_Person RIGHT OUTER JOIN                      " & _
                    "EVM_PersonEvaluation LEFT OUTER JOIN                      EVM_GroupDetail ON EVM_PersonEvaluation.grd_id = EVM_GroupDetail.grd_id ON                       " & _
@@ -162,6 +162,7 @@ Partial Public Class FrmSendmailRB
             frmExport.New_DaTA_ = Me.Name
             ' The dialog is modal, so this handler does not return until the export window closes.
             frmExport.ShowDialog()
+            frmExport.Dispose()
 
         End If
     End Sub
