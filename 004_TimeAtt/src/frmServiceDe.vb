@@ -55,19 +55,18 @@ Public Class frmServiceDe
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Select Case MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
             Case Windows.Forms.DialogResult.Yes
-                ' Only checks that the loaded list is not empty; it does not check that any row
-                ' matches the chosen date.
+                ' Only checks that the loaded list is not empty.
                 If ds_Table.Tables("TAP_BrilanixDeducService").Rows.Count > 0 Then
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
-                    ' Deletes every deduction this employee has on the picker's date, not just the
-                    ' row selected in the grid.
+                    ' Deletes the deduction of the row selected in the grid (one row per person and date).
                     cmdsqlStr = "Delete TAP_BrilanixDeducService " & _
                     " Where  PersonID=" & IDEmp & _
-                    " and Date_Deduc='" & ConvertDate(CmdoldY.Value.Date) & "'"
+                    " and Date_Deduc=?"
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
+                    cExecute.sqlParameter_Value("@p1", "D", gexTime.GetValue("Date_Deduc"))
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                     cExecute = Nothing
