@@ -58,7 +58,8 @@ Public Class frmSetALNONOReport
 
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
         Else
             Try
@@ -76,11 +77,12 @@ Public Class frmSetALNONOReport
                 cExecute.sqlParameter_Value("@p7", "I", Val(TM.Text))
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
         End If
 
-        ' Reached after either branch, also when the save threw.
+        ' Reached after either branch, only when the save succeeded.
         Me.Close()
 
 
