@@ -20,13 +20,21 @@ Public Class frmSetBackup
         ' becomes 'C:\A''B.bak'.
         SqlScript(3) = String.Format(SqlScript(3), TDBName, SaveFile.Replace("'", "''"))
         Try
-            ' Runs the statements in array order, so the first one that throws skips the rest and
+            ' Runs the statements in array order. The two log statements may be rejected by the
+            ' server and are then passed over; any other statement that throws skips the rest and
             ' no backup is written. The upper bound 3 must match the array length.
             For i As Integer = 0 To 3
                 cExecute = New connExecute("")
                 cExecute.sqlStr = SqlScript(i)
                 cExecute.cmdConnection()
-                cExecute.ExecuteNonQuery()
+                If i < 2 Then
+                    Try
+                        cExecute.ExecuteNonQuery()
+                    Catch
+                    End Try
+                Else
+                    cExecute.ExecuteNonQuery()
+                End If
             Next
             MessageBox.Show("Backup ข้อมูลเรียบร้อยแล้ว ", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
