@@ -4,12 +4,26 @@ Imports System.IO
 Partial Public Class frmSetConfigEmail_com
     Inherits System.Windows.Forms.Form
 
+    Private ReadOnly previewFiles As New System.Collections.Generic.List(Of String)
+
+    Private Sub DeletePreviewFiles(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        For Each f In previewFiles
+            Try
+                File.Delete(f)
+            Catch
+            End Try
+        Next
+        previewFiles.Clear()
+    End Sub
+
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         ' GetTempFileName gives a unique name, and the .html extension makes Process.Start open
         ' the preview with the default HTML handler.
-        Dim filename = System.IO.Path.GetTempFileName()
-        filename = System.IO.Path.ChangeExtension(filename, ".html")
         Try
+            Dim filename = System.IO.Path.GetTempFileName()
+            previewFiles.Add(filename)
+            filename = System.IO.Path.ChangeExtension(filename, ".html")
+            previewFiles.Add(filename)
 
             ' Replace is exact and case-sensitive, so a placeholder spelled differently in the
             ' template stays as literal text in the preview.
@@ -58,9 +72,11 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        Dim filename = System.IO.Path.GetTempFileName()
-        filename = System.IO.Path.ChangeExtension(filename, ".html")
         Try
+            Dim filename = System.IO.Path.GetTempFileName()
+            previewFiles.Add(filename)
+            filename = System.IO.Path.ChangeExtension(filename, ".html")
+            previewFiles.Add(filename)
 
             Dim x = txtCancelLeave.Text
             x = x.Replace("{สิทธิ์ตามระเบียบบริษัท}", "30-0:0")
@@ -90,9 +106,11 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        Dim filename = System.IO.Path.GetTempFileName()
-        filename = System.IO.Path.ChangeExtension(filename, ".html")
         Try
+            Dim filename = System.IO.Path.GetTempFileName()
+            previewFiles.Add(filename)
+            filename = System.IO.Path.ChangeExtension(filename, ".html")
+            previewFiles.Add(filename)
 
             ' Only this preview trims the template before filling it.
             Dim x = txtApproveLeave.Text.Trim
