@@ -2,13 +2,14 @@ Partial Public Class frmSetConfigEmail_com
     Inherits System.Windows.Forms.Form
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        ' GetTempFileName creates an empty, uniquely named .tmp file, which gives each preview its
-        ' own base name.
-        Dim html As Object = System.IO.Path.GetTempFileName()
+        ' GetRandomFileName builds a random name in the temp folder without creating a file, which
+        ' gives each preview its own base name.
+        Dim html As Object = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
         ' ChangeExtension only builds a new path string. The .html file is created by WriteAllText
         ' below. The .html extension is what makes Process.Start open the file with the default
         ' browser.
         html = System.IO.Path.ChangeExtension(html, ".html")
+        previewFiles.Add(html)
         Try
             ' ss is declared Object, so each Replace is bound at run time, and this compiles only
             ' with Option Strict Off.
@@ -46,8 +47,9 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        Dim html As Object = System.IO.Path.GetTempFileName()
+        Dim html As Object = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
         html = System.IO.Path.ChangeExtension(html, ".html")
+        previewFiles.Add(html)
         Try
             Dim ss As Object = txtApproveOT.Text.Trim
             ss = ss.Replace("{คุณคือผู้อนุมัติลำดับที่}", "You are apporve second (คุณคือผู้อนุมัติลำดับที่ 2)")
@@ -92,8 +94,9 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
-        Dim html As Object = System.IO.Path.GetTempFileName()
+        Dim html As Object = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
         html = System.IO.Path.ChangeExtension(html, ".html")
+        previewFiles.Add(html)
         Try
             Dim ss As Object = txtNoteTimeInOut.Text.Trim
 
@@ -119,8 +122,9 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
-        Dim html As Object = System.IO.Path.GetTempFileName()
+        Dim html As Object = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
         html = System.IO.Path.ChangeExtension(html, ".html")
+        previewFiles.Add(html)
         Try
             Dim ss As Object = txtApproveTimeInOut.Text.Trim
             ss = ss.Replace("{คุณคือผู้อนุมัติลำดับที่}", "You are apporve second (คุณคือผู้อนุมัติลำดับที่ 2)")
