@@ -69,9 +69,10 @@ Partial Public Class frmSetConfigEmail_com
     End Sub
 
     Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
-        Dim obj As New Frm_LeavesetbyName()
-        ' ShowDialog is modal. This window waits here until the leave dialog closes.
-        obj.ShowDialog()
+        Using obj As New Frm_LeavesetbyName()
+            ' ShowDialog is modal. This window waits here until the leave dialog closes.
+            obj.ShowDialog()
+        End Using
 
     End Sub
 
