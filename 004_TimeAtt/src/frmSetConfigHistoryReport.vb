@@ -3,6 +3,7 @@ Public Class frmSetConfigHistoryReport
     Dim da_Navigation As New Mydata(adoConn, "", "")
     Dim L As New ArrayList
     Dim LO As New ArrayList
+    Dim InCL As Boolean = False
     Public R_Name As String
     ''' <summary>
     ''' The list order is the index contract: L(n-1) is TLn and LO(n-1) is Ln. ShowC, Button2_Click
@@ -188,6 +189,7 @@ Public Class frmSetConfigHistoryReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            Throw
         End Try
     End Sub
     Private Sub frmSetConfigHistoryReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -215,7 +217,12 @@ Public Class frmSetConfigHistoryReport
         ' and LS columns. If none is checked, no update runs.
         For Run = 0 To 27
             If LO.Item(Run).Checked = True Then
-                SaveEdit(Run + 1, S)
+                Try
+                    SaveEdit(Run + 1, S)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
+                End Try
                 LO.Item(Run).text = TextBox2.Text & ""
                 Exit For
             End If
@@ -380,12 +387,15 @@ Public Class frmSetConfigHistoryReport
     Sub CL()
         Dim Run As Integer = 0
 
+        If InCL Then Exit Sub
+        InCL = True
         For Run = 0 To 19
             L.Item(Run).Checked = False
         Next
         TL21.Checked = False
         TL22.Checked = False
         TL29.Checked = False
+        InCL = False
     End Sub
 
     Private Sub TL22_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TL24.CheckedChanged
@@ -414,15 +424,20 @@ Public Class frmSetConfigHistoryReport
     Private Sub TL29_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TL29.CheckedChanged
         Dim Run As Integer = 0
 
+        If InCL Then Exit Sub
+        InCL = True
         For Run = 0 To 27
             L.Item(Run).Checked = False
         Next
+        InCL = False
     End Sub
     ''' <summary>
     ''' Runs when any of TL1 to TL22 changes, so leave types and day counters do not stay ticked
     ''' together with OT grades or TL29. Neither this nor CL touches TL30.
     ''' </summary>
     Sub CLt()
+        If InCL Then Exit Sub
+        InCL = True
         TL23.Checked = False
         TL24.Checked = False
         TL25.Checked = False
@@ -430,6 +445,7 @@ Public Class frmSetConfigHistoryReport
         TL27.Checked = False
         TL28.Checked = False
         TL29.Checked = False
+        InCL = False
     End Sub
     Private Sub TL1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TL1.CheckedChanged
         Call CLt()
@@ -540,6 +556,8 @@ Public Class frmSetConfigHistoryReport
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย)
         ' With the row gone, LoadNew inserts a blank one, so deleting resets this report's
