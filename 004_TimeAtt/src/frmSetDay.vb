@@ -53,6 +53,7 @@ Public Class frmSetDay
         Dim D As Date = S1.Value.Date
         Dim cnn1 As New connExecute("")
         Dim cm1 As Integer = 0
+        Dim errMsg As String = ""
         cnn1.Open()
         ' Walks one day at a time from S1 to S2, both ends included. For example, 1 to 3 June
         ' checks three days. If S2 is earlier than S1, the loop does not run and nothing is
@@ -77,6 +78,7 @@ Public Class frmSetDay
 
                     cnn1.ExecuteNonQuery()
                 Catch ex As Exception
+                    errMsg = ex.Message
                 End Try
             End If
 
@@ -84,6 +86,9 @@ Public Class frmSetDay
         Loop
 
         cnn1.Close()
+        If errMsg <> "" Then
+            MessageBox.Show(errMsg, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         ' Moves the grid range to the range just filled so the new rows show after reloading.
         CalendarCombo1.Value = S1.Value.Date
         CalendarCombo2.Value = S2.Value.Date
