@@ -222,17 +222,23 @@ Public Class frmSetGroup2
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If MessageBox.Show("คุณต้องการบันทึกข้อมูลใช่หรือไม่", "ข้อความ", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Exit Sub
-        Call Data_SaveTime()
-        MessageBox.Show("บันทึกเสร็จเรียบร้อย", "ข้อความ", MessageBoxButtons.OK)
+        If Data_SaveTime() Then
+            MessageBox.Show("บันทึกเสร็จเรียบร้อย", "ข้อความ", MessageBoxButtons.OK)
+        Else
+            MessageBox.Show("บันทึกข้อมูลไม่สำเร็จบางรายการ", "ข้อความ", MessageBoxButtons.OK)
+        End If
     End Sub
 
 
     Function Data_SaveTime() As Boolean
         gexPerson.UpdateData()
         G1.UpdateData()
+        Data_SaveTime = True
+        If ds_Table.Tables("Person") Is Nothing Then Return True
 
         xgp1.Visible = True
         xgp2.Visible = True
+        Try
 
         Dim Dr_G1 As DataRow
         Dim Dr, dr2 As DataRow
@@ -279,6 +285,8 @@ Public Class frmSetGroup2
 
                             Catch ex As Exception
                                 cExecute.Rollback()
+                                ' A pair already stored (the key of Tmp_InDirect) is no failure.
+                                If InStr(ex.Message, "Cannot insert duplicate key") = 0 Then Data_SaveTime = False
 
                             End Try
 
@@ -296,8 +304,10 @@ Public Class frmSetGroup2
             End If
 
         Next
+        Finally
         xgp1.Visible = False
         xgp2.Visible = False
+        End Try
 
 
     End Function
