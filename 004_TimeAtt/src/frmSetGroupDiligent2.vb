@@ -8,6 +8,7 @@ Public Class frmSetGroupDiligent2
     Dim CkAED As String
     Dim LoadTableMaster As New ConnLoadTableMaster
     Dim ckcomboEmp As Boolean
+    Dim saveComFailed As Boolean
     ''' <summary>
     ''' Indexes 1 to 7 are used. Each holds the caption of one amount column, and an empty entry
     ''' keeps that column out of the bulk-fill list.
@@ -261,9 +262,10 @@ Public Class frmSetGroupDiligent2
         End If
     End Sub
     Public Sub saveComRalrabex()
-        ' This runs for TypeProcess 135 only. ID_Company limits the update to the logged-in
+        ' This runs for TypeProcess 135 with case_ 1 only. ID_Company limits the update to the logged-in
         ' company's row.
-        If LoginTime.TypeProcess = 135 Then
+        saveComFailed = False
+        If LoginTime.TypeProcess = 135 And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = " Update  TAM_SETUPCompany set DORDEVO_OTN1=" & Val(DORDEVO_OTN1.Text) & ",DORDEVO_OTH1=" & Val(DORDEVO_OTH1.Text) & ",DORDEVO_OTH2=" & Val(DORDEVO_OTH2.Text) & "  Where  ID_Company=" & LoginTime.ID_Company
@@ -271,6 +273,8 @@ Public Class frmSetGroupDiligent2
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                saveComFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
@@ -547,6 +551,7 @@ Public Class frmSetGroupDiligent2
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         saveComRalrabex()
+        If saveComFailed Then Exit Sub
         Me.Close()
     End Sub
 
