@@ -52,9 +52,9 @@ Public Class frmSetHolidayYear
             gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
             gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
             gexStatus.Delete()
-            ' Adding rows stays off after this, although the designer enabled it.
-            gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
-            gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.False
+            ' Adding rows stays on after this, as the designer enabled it.
+            gexStatus.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
+            gexStatus.RootTable.AllowAddNew = Janus.Windows.GridEX.InheritableBoolean.True
             gexStatus.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.False
             gexStatus.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.False
             da_Table.UpdateNoTry(ds_Table, "HDEmp")
