@@ -133,7 +133,9 @@ Public Class frmSetLateNewTime
         If e.KeyCode = Keys.Enter Or e.KeyValue = Keys.Enter Then
 
             gexStatus.UpdateData()
-            ds_Table.Tables("TAP_ObmevikLate").Rows(Me.BindingContext(ds_Table, "TAP_ObmevikLate").Position).Item("ID_Company") = LoginTime.ID_Company
+            If Me.BindingContext(ds_Table, "TAP_ObmevikLate").Position >= 0 Then
+                ds_Table.Tables("TAP_ObmevikLate").Rows(Me.BindingContext(ds_Table, "TAP_ObmevikLate").Position).Item("ID_Company") = LoginTime.ID_Company
+            End If
 
             da_Table.Update(ds_Table, "TAP_ObmevikLate")
             Me.BindingContext(ds_Table).EndCurrentEdit()
