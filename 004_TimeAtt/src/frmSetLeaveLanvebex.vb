@@ -16,11 +16,17 @@ Public Class frmSetLeaveLanvebex
 
             cExecute.BeginTransaction()
             ' This statement has no WHERE, so every row is updated; the load reads only the first
-            ' row. If the table has no rows, nothing is stored. Doubling single quotes keeps names
+            ' row. If the table has no rows, one is inserted. Doubling single quotes keeps names
             ' with apostrophes inside the string literals.
-            cmdsqlStr = " update  [TAM_setReportLanvebex] set L1=" & mcc_Type_Leave.Value & " , L2= " & MultiColumnCombo1.Value & " ,Approve ='" & TextBox1.Text.Replace("'", "''") & "' ,ckApprove ='" & TextBox2.Text.Replace("'", "''") & "'  "
+            Dim names As String = ""
+            If case_ = 1 Then names = " ,Approve ='" & TextBox1.Text.Replace("'", "''") & "' ,ckApprove ='" & TextBox2.Text.Replace("'", "''") & "'"
+            cmdsqlStr = " if exists (select * from [TAM_setReportLanvebex]) update  [TAM_setReportLanvebex] set L1=" & mcc_Type_Leave.Value & " , L2= " & MultiColumnCombo1.Value & names & "  else insert into [TAM_setReportLanvebex] (L1,L2,Approve,ckApprove) values (?,?,?,?)"
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
+            cExecute.sqlParameter_Value("@p1", "I", mcc_Type_Leave.Value)
+            cExecute.sqlParameter_Value("@p2", "I", MultiColumnCombo1.Value)
+            cExecute.sqlParameter_Value("@p3", "V", TextBox1.Text)
+            cExecute.sqlParameter_Value("@p4", "V", TextBox2.Text)
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
@@ -97,8 +103,8 @@ Public Class frmSetLeaveLanvebex
         End If
         Call LoadLang()
 
-        ' Unless case_ is 1, the name boxes are cleared and disabled, so a later save writes empty
-        ' names.
+        ' Unless case_ is 1, the name boxes are cleared and disabled, and a later save leaves the
+        ' stored names as they are.
         If case_ <> 1 Then
 
             TextBox1.Text = ""
