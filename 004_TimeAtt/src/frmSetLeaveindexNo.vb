@@ -16,22 +16,23 @@ Public Class frmSetLeaveindexNo
             ds.Tables("TAM_ConfigRateBonusSelrozo").Clear()
         Catch ex As Exception
         End Try
-        ds = da.GetDataset(ds, "Select  id_Leave From TAM_ConfigRateBonusSelrozo Where Companyid =" & M_Declared.LoginTime.ID_Company, "TAM_ConfigRateBonusSelrozo", False)
+        ds = da.GetDataset(ds, "Select  id_Leave, LeaveType From TAM_ConfigRateBonusSelrozo Where Companyid =" & M_Declared.LoginTime.ID_Company, "TAM_ConfigRateBonusSelrozo", False)
         dt = New DataTable
         dt.Columns.Add("Leave_NameT", GetType(String))
         dt.Columns.Add("id_Leave", GetType(Integer))
         dt.Columns.Add("id_LeaveOld", GetType(Integer))
         If ds.Tables("TAM_ConfigRateBonusSelrozo").Rows.Count > 0 Then
             Dim j As Integer
-            ' Stops one short because the last stored row is the extra id_Leave 0 row written on
+            ' Stops one short because one stored row is the extra id_Leave 0 row written on
             ' first save; with six stored rows, five are shown.
             For j = 0 To ds.Tables("TAM_ConfigRateBonusSelrozo").Rows.Count - 2
                 Row = dt.NewRow
-                ' Names come from position in Str_Leave, not from the table, so stored row order
-                ' decides which name each row gets.
+                ' Each name in Str_Leave is matched to the stored row with the same LeaveType,
+                ' so stored row order does not matter.
+                Dim Found As DataRow() = ds.Tables("TAM_ConfigRateBonusSelrozo").Select("LeaveType = '" & Str_Leave(j) & "'")
                 Row("Leave_NameT") = Str_Leave(j)
-                Row("id_Leave") = ds.Tables("TAM_ConfigRateBonusSelrozo").Rows(j).Item("id_Leave")
-                Row("id_LeaveOld") = ds.Tables("TAM_ConfigRateBonusSelrozo").Rows(j).Item("id_Leave")
+                Row("id_Leave") = Found(0).Item("id_Leave")
+                Row("id_LeaveOld") = Found(0).Item("id_Leave")
                 dt.Rows.Add(Row)
             Next
         Else
@@ -88,10 +89,10 @@ Public Class frmSetLeaveindexNo
             Dim j As Integer = 0
             For Each Row1 As DataRow In ds.Tables("Update").Rows
                 Try
-                    ' Written back by position, so dt row order must match the stored row order
-                    ' read on load. The sixth stored row has no grid row; the error is ignored and
-                    ' it keeps its id_Leave.
-                    Row1("id_Leave") = dt.Rows(j).Item("id_Leave")
+                    ' Written back by the position of the row's LeaveType in Str_Leave, which is
+                    ' the dt row order built on load. The sixth stored row has no grid row; the
+                    ' error is ignored and it keeps its id_Leave.
+                    Row1("id_Leave") = dt.Rows(Array.IndexOf(Str_Leave, Row1("LeaveType").ToString)).Item("id_Leave")
                 Catch ex As Exception
                 End Try
                 j = j + 1
