@@ -86,7 +86,7 @@ Public Class frmSetOT
                 Old_DaTA = Old_DaTA & " ลำดับ " & Val(dv(i).Row("Ord", DataRowVersion.Original) & "") & "[" & Val(dv(i).Row("BFrom", DataRowVersion.Original) & "") & "-" & Val(dv(i).Row("BTo", DataRowVersion.Original) & "") & "=" & Val(dv(i).Row("BRate", DataRowVersion.Original) & "") & "]"
                 New_DaTA = New_DaTA & " ลำดับ " & Val(dv(i).Row("Ord") & "") & "[" & Val(dv(i).Row("BFrom") & "") & "-" & Val(dv(i).Row("BTo") & "") & "=" & Val(dv(i).Row("BRate") & "") & "]"
             Next
-            UpdateLogfile("ลบข้อมูล การตั้งค่าเบี้ยเลี้ยงหัวหน้างาน", Old_DaTA, New_DaTA, "")
+            UpdateLogfile("แก้ไขข้อมูล การตั้งค่าเบี้ยเลี้ยงหัวหน้างาน", Old_DaTA, New_DaTA, "")
         End If
         da_Table.Update(ds_Table, "TAM_ConfigBonusBrilanix")
         Call LoadData()
