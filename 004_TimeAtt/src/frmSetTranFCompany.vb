@@ -53,6 +53,8 @@ Public Class frmSetTranFCompany
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "คำเตือน")
+            Exit Sub
         End Try
         MsgBox("บันทึกเสร็จเรียบร้อย", MsgBoxStyle.Information, "คำเตือน")
 
