@@ -22,7 +22,7 @@ Public Class frmSetWorkCenter
                 ' Blank cells count as 0. Any single branch over 100 stops the whole save, so
                 ' valid rows are not written either. For example, 60 + 50 = 110 blocks the save,
                 ' while 60 + 40 = 100 is allowed.
-                If Val(ROW_data("percentageGroup1") & "") + Val(ROW_data("percentageGroup2") & "") > 100 Then
+                If ROW_data.RowState <> DataRowState.Deleted AndAlso Val(ROW_data("percentageGroup1") & "") + Val(ROW_data("percentageGroup2") & "") > 100 Then
                     MessageBox.Show(ROW_data("Cmb4NameT") & " % รวม กลุ่มเล็ก + กลุ่มใหญ่ เกิน 100 %", TMsg.คำเตือน, MessageBoxButtons.OK)
                     Exit Sub
 
@@ -48,6 +48,8 @@ Public Class frmSetWorkCenter
 
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK)
+                Exit Sub
             End Try
         End If
 
@@ -336,6 +338,7 @@ Public Class frmSetWorkCenter
         Dim filein As New IO.StreamReader(fsin)
         Dim tb As New DataTable
 
+        Try
         Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
             Dim ws0 = wb.Worksheet(1)
 
@@ -359,6 +362,11 @@ Public Class frmSetWorkCenter
                 System.Windows.Forms.Application.DoEvents()
             Next
         End Using
+        Catch
+            filein.Close()
+            fsin.Close()
+            Throw
+        End Try
 
         ' FileMode.Create truncates the file, so it lists only this run's unknown branches. The
         ' TmpFileTime folder must already exist.
@@ -368,6 +376,7 @@ Public Class frmSetWorkCenter
 
         xgp1.Visible = True
         xgp2.Visible = True
+        Try
         For Each da_Row As DataRow In tb.Rows
 
             ' Rows with a blank Branch are skipped but still advance the progress bar.
@@ -396,6 +405,7 @@ Public Class frmSetWorkCenter
                     cExecute = New connExecute("")
 
                     cExecute.BeginTransaction()
+                    Try
                     ' Val returns 0 for text with no leading number. The 100% group check from
                     ' btnexit_Click is not applied on this path.
                     cmdsqlStr = " Update PNM_Cmb4 set  Budget =" & Val(da_Row("Budget") & "") & ",Budget_percentage =" & Val(da_Row("% Budget") & "") & ",percentageGroup1=" & Val(da_Row("% ตำแหน่งเล็ก") & "") & ",percentageGroup2=" & Val(da_Row("% ตำแหน่งใหญ่") & "") & "  Where  Cmb4ID = " & ds_table.Tables("CMB").Rows(0)("Cmb4ID")
@@ -404,6 +414,10 @@ Public Class frmSetWorkCenter
                     cExecute.Transaction()
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
+                    Catch
+                        cExecute.Rollback()
+                        Throw
+                    End Try
                 Else
                     file.WriteLine(da_Row("Branch") & "- ไม่มีข้อมูลสาขานี้ ")
                 End If
@@ -421,6 +435,13 @@ Public Class frmSetWorkCenter
             End If
             System.Windows.Forms.Application.DoEvents()
         Next
+        Catch
+            file.Close()
+            fs.Close()
+            filein.Close()
+            fsin.Close()
+            Throw
+        End Try
         xgp1.Visible = False
         xgp2.Visible = False
         file.Close()
