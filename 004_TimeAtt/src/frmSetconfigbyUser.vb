@@ -27,7 +27,7 @@ Public Class frmSetconfigbyUser
         Try
             ' The file is saved before this; a registry failure is ignored and leaves Lang
             ' unchanged.
-            Dim rk As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Tiger\HR")
+            Using rk As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Tiger\HR")
             If Rd_T.Checked = True Then
                 rk.SetValue("Lang", "T")
                 Lang = "T"
@@ -35,6 +35,7 @@ Public Class frmSetconfigbyUser
                 rk.SetValue("Lang", "E")
                 Lang = "E"
             End If
+            End Using
         Catch ex As Exception
         End Try
     End Sub
