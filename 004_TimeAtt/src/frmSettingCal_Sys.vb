@@ -98,9 +98,8 @@ Public Class frmSettingCal_Sys
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
-            ' Before a contract is chosen "LoadData" does not exist; the resulting exception also
-            ' exits.
-            If ds_Table.Tables("LoadData").Rows.Count = 0 Then
+            ' With no rows in the grid there is no CalId to delete, so this exits.
+            If Me.gexTime.RowCount = 0 Then
                 Exit Sub
             End If
         Catch ex As Exception
@@ -119,15 +118,22 @@ Public Class frmSettingCal_Sys
             ' and nothing is deleted.
             If ds_Table.Tables("chkData").Rows.Count = 1 Then
                 cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = "Delete From TAM_SetingCal_Sys  Where CalId =" & Me.gexTime.GetValue("CalId")
-                With cExecute
-                    .sqlStr = cmdsqlStr
-                    .cmdConnection()
-                    .Transaction()
-                    .ExecuteNonQuery()
-                    .Commit()
-                End With
+                Try
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = "Delete From TAM_SetingCal_Sys  Where CalId =" & Me.gexTime.GetValue("CalId")
+                    With cExecute
+                        .sqlStr = cmdsqlStr
+                        .cmdConnection()
+                        .Transaction()
+                        .ExecuteNonQuery()
+                        .Commit()
+                    End With
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    cExecute = Nothing
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
+                End Try
                 cExecute = Nothing
                 MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' After a delete, the grid goes back to all jobs of the contract, so the job
