@@ -77,7 +77,7 @@ Public Class frmSettingSP
         Catch ex As Exception
 
         End Try
-        sqlStr = "select * from TAM_SetSPCI_Group"
+        sqlStr = "select * from TAM_SetSPCI_Group Where id_company=" & LoginTime.ID_Company
         da_Table.GetDataset(ds_Table, sqlStr, "TAM_SetSPCI_Group", False)
 
         Me.grd_Detail.SetDataBinding(ds_Table, "TAM_SetSPCI_Group")
