@@ -47,7 +47,7 @@ Public Class frmSetting_Sys
             End Try
             ' The duplicate check matches contract id, job name and unit exactly, with single
             ' quotes doubled so names containing a quote still match.
-            sqlStr = "select * from TAM_NameJob_Sys where cmb5ID = " & mcc_job1.Value & " and Name_Job='" & Replace(CMBjob2.Text, "'", "''") & "' and Unit_Job='" & Replace(txt_Unit.Text, "'", "''") & "'"
+            sqlStr = "select * from TAM_NameJob_Sys where cmb5ID = " & mcc_job1.Value & " and Name_Job='" & Replace(Trim(CMBjob2.Text), "'", "''") & "' and Unit_Job='" & Replace(Trim(txt_Unit.Text), "'", "''") & "'"
             da_Ma.GetDataset(ds_Table, sqlStr, "LoadTAM_SetingCal_Sys", False)
 
             If ds_Table.Tables("LoadTAM_SetingCal_Sys").Rows.Count = 0 Then
@@ -135,20 +135,25 @@ Public Class frmSetting_Sys
                 If ds_Table.Tables("LoadData").Rows.Count > 0 Then
                     cExecute = New connExecute("")
 
-                    cExecute.BeginTransaction()
-                    ' Name and unit are matched as well as Id_Job, so only the row shown in the
-                    ' grid is removed.
-                    cmdsqlStr = "Delete From TAM_NameJob_Sys  Where Id_Job =? and Name_Job=? and Unit_Job=?"
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.sqlParameter_Value("@p1", "NM", gexTime.GetValue("Id_Job"))
-                    cExecute.sqlParameter_Value("@p2", "V", gexTime.GetValue("Name_Job") & "")
-                    cExecute.sqlParameter_Value("@p3", "V", gexTime.GetValue("Unit_Job") & "")
-                    cExecute.Transaction()
-                    cExecute.ExecuteNonQuery()
-                    cExecute.Commit()
-                    cExecute = Nothing
-                    MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Try
+                        cExecute.BeginTransaction()
+                        ' Name and unit are matched as well as Id_Job, so only the row shown in the
+                        ' grid is removed.
+                        cmdsqlStr = "Delete From TAM_NameJob_Sys  Where Id_Job =? and Name_Job=? and Unit_Job=?"
+                        cExecute.sqlStr = cmdsqlStr
+                        cExecute.cmdConnection()
+                        cExecute.sqlParameter_Value("@p1", "NM", gexTime.GetValue("Id_Job"))
+                        cExecute.sqlParameter_Value("@p2", "V", gexTime.GetValue("Name_Job") & "")
+                        cExecute.sqlParameter_Value("@p3", "V", gexTime.GetValue("Unit_Job") & "")
+                        cExecute.Transaction()
+                        cExecute.ExecuteNonQuery()
+                        cExecute.Commit()
+                        cExecute = Nothing
+                        MessageBox.Show(TMsg.ลบข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Catch ex As Exception
+                        cExecute.Rollback()
+                        MessageBox.Show(ex.Message)
+                    End Try
                 End If
                 LoadData()
 
