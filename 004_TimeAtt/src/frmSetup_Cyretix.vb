@@ -68,9 +68,10 @@ Public Class frmSetup_Cyretix
                 StatusBarPanel2.Text = ModulClass.TMsg.สถานะแก้ไข
             Case 3 'ลบ
             Case 4 'save
-                If CkAED = "E" Then
+                If CkAED = "E" OrElse CkAED = "A" Then
                     Call Data_SaveEdit(tmpID)
                     ckEdit = False
+                    ckAdd = False
                 End If
                 MessageBox.Show(ModulClass.TMsg.เสร็จเรียบร้อย, ModulClass.TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Case 5 'cancel
