@@ -81,10 +81,12 @@ Partial Public Class frmShiftSummer
                     cExecute.Commit()
 
                 Catch Ex As Exception
-                    ' A failed update is rolled back silently, with no message shown.
+                    ' A failed update is rolled back and its message is shown.
                     cExecute.Rollback()
+                    MessageBox.Show(Ex.Message)
+                    Exit Sub
                 End Try
-                ' Runs whether or not the update committed.
+                ' Runs only after the update committed.
                 SaveEdit()
 
             Case 5
