@@ -113,7 +113,11 @@ Partial Public Class frmShiftSummer
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            cExecute.Rollback()
+            Try
+                If cExecute IsNot Nothing Then cExecute.Rollback()
+            Catch
+            End Try
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Call LoadData()
     End Sub
@@ -158,6 +162,7 @@ Partial Public Class frmShiftSummer
         Dim vSum(12)() As String
         Dim i As Integer
         r = ds_Table.Tables("summer").Rows(0)
+        Call Clr()
 
         Try
             ' Val of an empty or non-numeric value is 0, so a null, blank or zero start month all
