@@ -102,6 +102,7 @@ Partial Public Class frmShift_LanleNex
                 Dim A As DataRow
                 Dim cmCm3 As String = ""
                 Dim SumWorkDay As Integer
+                Dim ErrMSg As String = ""
 
                 For Each A In ds_Table.Tables("Person").Rows
                     Num(1) = Num(1) + 1
@@ -131,6 +132,8 @@ Partial Public Class frmShift_LanleNex
                         cExecute.Commit()
                     Catch ex As Exception
                         cExecute.Rollback()
+                        ErrMSg = ex.Message
+                        Continue For
                     End Try
 
                     ' Rates come from the Navigation row matching the employee's Cmb3ID. With no
@@ -467,8 +470,12 @@ Partial Public Class frmShift_LanleNex
                     ' Lets the form repaint the progress bar between employees.
                     System.Windows.Forms.Application.DoEvents()
                 Next
-                MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, _
-                          MessageBoxIcon.Information)
+                If ErrMSg <> "" Then
+                    MessageBox.Show(ErrMSg, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Else
+                    MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, _
+                              MessageBoxIcon.Information)
+                End If
             End Sub
 
 End Class
