@@ -136,6 +136,10 @@ Public Class frmShiftbyEmp
                 gexDay.Tables(0).Columns("DS" & dateA).CellStyle.BackColor = Color.Silver
                 gexDay.Tables(0).Columns("DB" & dateA).CellStyle.BackColor = Color.Silver
                 gexDay.Tables(0).Columns("CKH" & dateA).CellStyle.BackColor = Color.Silver
+            Else
+                gexDay.Tables(0).Columns("DS" & dateA).CellStyle.BackColor = Color.Empty
+                gexDay.Tables(0).Columns("DB" & dateA).CellStyle.BackColor = Color.Empty
+                gexDay.Tables(0).Columns("CKH" & dateA).CellStyle.BackColor = Color.Empty
             End If
             Datetmp = Datetmp.AddDays(1)
         Next
@@ -298,6 +302,7 @@ Public Class frmShiftbyEmp
             cExecute.sqlParameter_Value("@p156", "NV", mccS_Cm1.Value)
 
             cExecute.ExecuteNonQuery()
+            cExecute.Close()
 
         Else
             If MessageBox.Show("คุณต้องการเพิ่มหน่วยงานนี้ใช่หรือไม่ เนื่องจากมีหน่วยงานนี้อยู่แล้ว", "คำเตือน", System.Windows.Forms.MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
@@ -325,6 +330,7 @@ Public Class frmShiftbyEmp
                 cExecute.sqlParameter_Value("@p156", "NV", mccS_Cm1.Value)
 
                 cExecute.ExecuteNonQuery()
+                cExecute.Close()
             End If
 
         End If
@@ -355,7 +361,7 @@ Public Class frmShiftbyEmp
         ' The logged data is the 31 DS codes joined by commas, then "|", then each DB code
         ' preceded by a comma, taken from the current grid row.
         For i As Integer = 1 To 31
-            If NewDta = "" Then
+            If i = 1 Then
                 NewDta = NewDta & "" & gexDay.GetValue("DS" & i) & ""
             Else
                 NewDta = NewDta & "," & gexDay.GetValue("DS" & i) & ""
