@@ -151,8 +151,8 @@ Public Class frmShifttemplate
         For i3 As Integer = 0 To view3.Count - 1
             ' ModifiedCurrent also holds rows changed in other columns, so only a changed name is
             ' logged. Appending "" turns DBNull into "" so the comparison cannot fail on nulls.
-            If view3(i3).Row!Job_Name(DataRowVersion.Original) & "" <> view3(i3).Row!Job_Name & "" Then
-                Old_DaTA = view3(i3).Row!Job_Name(DataRowVersion.Original) & ""
+            If view3(i3).Row("Job_Name", DataRowVersion.Original) & "" <> view3(i3).Row!Job_Name & "" Then
+                Old_DaTA = view3(i3).Row("Job_Name", DataRowVersion.Original) & ""
                 New_DaTA = view3(i3).Row!Job_Name & ""
 
                 UpdateLogfile("แก้ไขชื่องาน", Old_DaTA, New_DaTA, "")
