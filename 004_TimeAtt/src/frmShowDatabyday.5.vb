@@ -136,16 +136,16 @@ Partial Public Class frmShowDatabyday
             If LoginTime.TypeProcess = 6 Then
                 Dim frmAddTimePerson As New frmAddTimePerson2()
 
-                ' This guard keeps Rows(Position) from indexing into an empty table.
+                ' This guard keeps Current from being read on an empty table.
                 If ds_DataLoad.Tables("DataLoad").Rows.Count <= 0 Then
                     Exit Sub
                 End If
 
                 ' The card ID, person ID and day come from the binding position, but the name
                 ' comes from the grid's current row. Both must point at the same record.
-                frmAddTimePerson.IDcard = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonCardID")
-                frmAddTimePerson.IDEmp = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonID")
-                frmAddTimePerson.TDateTime = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("WorkDay")
+                frmAddTimePerson.IDcard = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonCardID")
+                frmAddTimePerson.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
+                frmAddTimePerson.TDateTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("WorkDay")
                 frmAddTimePerson.NameEmp = gexTime.GetValue("NName")
                 frmAddTimePerson.ShowDialog()
             Else
@@ -155,9 +155,9 @@ Partial Public Class frmShowDatabyday
                     Exit Sub
                 End If
 
-                frmAddTimePerson.IDcard = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonCardID")
-                frmAddTimePerson.IDEmp = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonID")
-                frmAddTimePerson.TDateTime = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("WorkDay")
+                frmAddTimePerson.IDcard = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonCardID")
+                frmAddTimePerson.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
+                frmAddTimePerson.TDateTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("WorkDay")
                 frmAddTimePerson.NameEmp = gexTime.GetValue("NName")
                 frmAddTimePerson.ShowDialog()
             End If
