@@ -16,6 +16,7 @@ Partial Public Class frmShowDatabyday
     ' skipped.
     Ds_DataLoad_Copy.RowStateFilter = DataViewRowState.ModifiedCurrent
     xgp2.Visible = True
+    Try
     For Idx As Integer = 0 To Ds_DataLoad_Copy.Count - 1
       ' The figures are written only if at least one of these columns differs from its loaded
       ' value. A row changed only in ckpayOT skips this block but still reaches the paid-overtime
@@ -174,9 +175,11 @@ Partial Public Class frmShowDatabyday
 
 
     Next
-    ' The process form is disposed only once, after the last row is done.
+    Finally
+    ' The process form is disposed only once, after the last row is done or the loop stops early.
     frm.Dispose()
     xgp2.Visible = False
+    End Try
 
     ' Reloads only after all writes and recalculations have finished.
     LoadData() ' addd 09/08/2559
@@ -202,6 +205,7 @@ Partial Public Class frmShowDatabyday
 
       frm.LoadOT()
       frm.ShowDialog()
+      frm.Dispose()
 
     End If
   End Sub
