@@ -150,7 +150,7 @@ Public Class frmShowExcelandSave
             frm.Show_Title = Show_Title
             frm.ShowDialog()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
 
