@@ -1,9 +1,11 @@
 ''' <summary>
-''' Every exit only closes the form. None of them clears txtInput or sets DialogResult.
+''' Cancel clears txtInput and sets DialogResult to Cancel. The other exits only close the form.
 ''' </summary>
 Public Class frmShowInpout
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        txtInput.Clear()
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 
