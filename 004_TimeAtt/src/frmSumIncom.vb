@@ -9,6 +9,9 @@ Public Class frmSumIncom
         Dim C_C() As Long = {0, 0, 0}
 
         Dim ABS, MAbsence As String
+        If Val(txtDaypermonth.Text & "") = 0 Then
+            Exit Sub
+        End If
         Try
             ' On the first run table "T" does not exist yet, and the exception is swallowed.
             ds_Table.Tables("T").Clear()
@@ -59,8 +62,7 @@ Public Class frmSumIncom
 
                     ' This is the pay per leave minute: salary / working-day base / minutes per
                     ' day. For example, 15000/30/480 ≈ 1.0417, so 1000 minutes pay about 1041.67.
-                    ' An empty, zero or non-numeric base makes Val return 0, and the result
-                    ' becomes infinite.
+                    ' The run does not start with an empty, zero or non-numeric base.
                     SSum = (Val(dr("Salary") & "") / Val(txtDaypermonth.Text & "") / LoginTime.HP_M)
 
                 Else
@@ -198,12 +200,14 @@ Public Class frmSumIncom
             For i As Integer = 0 To dv.Count - 1
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
-                cmdsqlStr = " Update TAP_LerCALSUMLeave  set  Sum_Bath=?   Where PersonID =" & dv(i)("PersonID") & " and  Y_Sum='" & ccmYear.Value.Year & "' and M_Sum ='" & mccMonth.Value & "'"
+                cmdsqlStr = " Update TAP_LerCALSUMLeave  set  Sum_Bath=?   Where PersonID =" & dv(i)("PersonID") & " and  Y_Sum=? and M_Sum =?"
 
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
-                ' Fills the ? placeholder with the edited amount.
+                ' Fills the ? placeholders with the edited amount, then the row's own year and month.
                 cExecute.sqlParameter_Value("@p1", "DO", dv(i)("Sum_Bath"))
+                cExecute.sqlParameter_Value("@p2", "I", dv(i)("Y_Sum"))
+                cExecute.sqlParameter_Value("@p3", "I", dv(i)("M_Sum"))
 
                 '------------------------
                 cExecute.Transaction()
