@@ -112,9 +112,10 @@ Public Class frmSummerUniming
                         _Summer = _Summer.Split(",")(2)
                     Else
 
-                        ' Exit Sub stops the whole loop. Every later person keeps new_annal and
-                        ' move_annal at 0, and the date is not added to the title.
+                        ' Exit Sub stops the whole loop, and the date is not added to the title.
+                        ' Every later person keeps 0 days, so the transfer is turned off.
                         MsgBox("คุณไม่ได้ตั้งค่า สิทธิ์พักร้อนตามระดับ ของ : " & NameClass)
+                        Button2.Enabled = False
                         Exit Sub
                     End If
                 Catch ex As Exception
@@ -161,7 +162,7 @@ Public Class frmSummerUniming
                 Ts366 = Ts366.ToString("0") ' ปัดเศษ
                 xrow.Item("t_4") = (_Summer) & "-0:0"
                 xrow.Item("t_5") = (Ts366) & "-0:0"
-                xrow.Item("new_annal") = (_Summer)
+                xrow.Item("new_annal") = Val(_Summer)
                 xrow.Item("move_annal") = Ts366
 
             End If
