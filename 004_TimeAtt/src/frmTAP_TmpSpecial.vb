@@ -76,6 +76,7 @@ Public Class frmTAP_TmpSpecial
             ' The row's values are read and logged before the delete, while the selected row still
             ' exists. They are split across two log entries that share the same action text and
             ' date.
+            If ds_Table.Tables("User").Rows.Count > 0 Then
             Old_DaTA = ConvertDate(da_Table.DS_GetColum(Me, ds_Table, "Date_OTSpecial", "User"))
             New_DaTA = "[ot1-" & da_Table.DS_GetColum(Me, ds_Table, "OT1", "User") & "]"
             New_DaTA = New_DaTA & "[ot2-" & da_Table.DS_GetColum(Me, ds_Table, "OT2", "User") & "]"
@@ -101,7 +102,6 @@ Public Class frmTAP_TmpSpecial
             New_DaTA = New_DaTA & "[Ot6B-" & da_Table.DS_GetColum(Me, ds_Table, "OTH6B", "User") & "]"
             Call UpdateLogfile("ลบข้อมูลที่มีการแก้ไขหลังหารประมวล", Old_DaTA, New_DaTA, strs(0))
 
-            If ds_Table.Tables("User").Rows.Count > 0 Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 ' The delete matches on shift key, person and date, so every row with those three
