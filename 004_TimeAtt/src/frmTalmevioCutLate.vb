@@ -127,6 +127,7 @@ Public Class frmTalmevioCutLate
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim saved As Boolean = True
 
         Try
             cExecute = New connExecute("")
@@ -153,11 +154,15 @@ Public Class frmTalmevioCutLate
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            saved = False
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' Saves the position grid separately, whether or not the settings update above committed.
         da_Navigation.Update(ds_Navigation, "Tmp_TalmevioLatePosition")
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If saved Then
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
     End Sub
 
