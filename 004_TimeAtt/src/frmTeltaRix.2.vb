@@ -70,6 +70,7 @@ Partial Public Class frmTeltaRix
         Dim M10 As Double
         Dim SumT(12) As Double
         Dim SumH3(4) As Double
+        Dim ErrMSg As String = ""
         ' Day(1) and Day(2) bound every TAM_TimeDay query below. Day(1) is moved to StartDate for
         ' a person who starts inside the period.
         Day(1) = ccb1.Value
@@ -119,7 +120,8 @@ Partial Public Class frmTeltaRix
                 Try
                     ' The old row is deleted first so a rerun replaces the person's figures
                     ' instead of adding a second row. The delete runs in its own transaction, and
-                    ' if it fails it is rolled back and the insert still runs.
+                    ' if it fails it is rolled back, the person is skipped and the error is shown
+                    ' after the run.
                     cmdsqlStr = "Delete TMP_SEECalToPayroll  Where  Period_ =" & Val(ccmPeriod.Text & "") & " and   " & _
                     "Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & "  and  Personid=" & P_Dr("Personid")
                     cExecute.BeginTransaction()
@@ -130,6 +132,8 @@ Partial Public Class frmTeltaRix
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    ErrMSg = ex.Message
+                    Continue For
                 End Try
                 CkNews = 0
 
@@ -141,6 +145,7 @@ Partial Public Class frmTeltaRix
                     CkNews = 1
                 Else
                     DateRange = ccb1.Value.ToString("dd/MM/yy") & "-" & ccb2.Value.ToString("dd/MM/yy")
+                    Day(1) = ccb1.Value
                 End If
 
 
@@ -591,7 +596,11 @@ Partial Public Class frmTeltaRix
             ' Lets the form repaint the progress bar between persons.
             System.Windows.Forms.Application.DoEvents()
         Next
-        MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If ErrMSg <> "" Then
+            MessageBox.Show(ErrMSg, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
 End Class
