@@ -456,6 +456,7 @@ Public Class frmTestProcess
         Try
             Call Load_DataOption()
         Catch ex As Exception
+            C_ProcTime._Close()
             Exit Sub
         End Try
         Count(0) = ds_Table.Tables("Person").Rows.Count
@@ -582,6 +583,7 @@ Public Class frmTestProcess
                 cExecute.Commit()
 
             Catch ex As Exception
+                Call Even_Log("Update TAM_ProcessLog Error " & ex.Message, 0)
                 cExecute.Rollback()
             End Try
         End If
@@ -631,6 +633,7 @@ Public Class frmTestProcess
         Try
             Call Load_DataOption()
         Catch ex As Exception
+            C_Diligent._Close()
             Exit Sub
         End Try
 
@@ -642,6 +645,7 @@ Public Class frmTestProcess
         Try
             C_Diligent.LoadTAM_SETDiligent()
         Catch ex As Exception
+            C_Diligent._Close()
             Exit Sub
         End Try
         Call Even_Log("ck_countLeave", 0)
@@ -653,6 +657,7 @@ Public Class frmTestProcess
                 End If
             Next
         Catch ex As Exception
+            C_Diligent._Close()
             Exit Sub
         End Try
         C_Diligent._Month(1) = _month
@@ -675,7 +680,11 @@ Public Class frmTestProcess
 
             Catch ex As Exception
                 Call Even_Log("Error LoadDataTime", 0)
-                MessageBox.Show(ex.Message & " " & ex.Message.GetHashCode, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                If Case_ = 2 Then
+                    Call Even_Log(ex.Message, 0)
+                Else
+                    MessageBox.Show(ex.Message & " " & ex.Message.GetHashCode, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
 
             End Try
 
