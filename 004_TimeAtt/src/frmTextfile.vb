@@ -114,7 +114,13 @@ Public Class frmTextfile
             objFs.Close()
 
         Catch ex As Exception
-
+            xgp1.Visible = False
+            xgp2.Visible = False
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        Finally
+            If objR IsNot Nothing Then objR.Close()
+            If objFs IsNot Nothing Then objFs.Close()
         End Try
         xgp1.Visible = False
         xgp2.Visible = False
