@@ -45,6 +45,8 @@ Public Class frmTextfile_Q
         End Try
 
         Dim w As String = ""
+        Dim FS As IO.FileStream = Nothing
+        Dim sw As IO.StreamWriter = Nothing
         ' The salary-type filter applies only when exactly one box is ticked. If both or neither
         ' are ticked, daily and monthly staff are exported together.
         If CheckBox1.Checked <> CheckBox2.Checked Then
@@ -89,9 +91,9 @@ Public Class frmTextfile_Q
             Catch ex As Exception
 
             End Try
-            Dim FS As New IO.FileStream(TextBox1.Text, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
+            FS = New IO.FileStream(TextBox1.Text, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
             ' Encoding.Default writes in the system ANSI code page.
-            Dim sw As New IO.StreamWriter(FS, System.Text.Encoding.Default)
+            sw = New IO.StreamWriter(FS, System.Text.Encoding.Default)
             tRunRec(0) = ds_Table.Tables("DOC_DocumentName").Rows.Count
             xgp1.Visible = True
             xgp2.Visible = True
@@ -216,6 +218,8 @@ Public Class frmTextfile_Q
             xgp2.Visible = False
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
+            If FS IsNot Nothing Then FS.Close()
             MessageBox.Show(ex.Message)
             xgp1.Visible = False
             xgp2.Visible = False
