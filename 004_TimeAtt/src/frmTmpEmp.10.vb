@@ -195,6 +195,7 @@ Partial Public Class frmTmpEmp
             im = New Bitmap(OpenFileDialog1.FileName)
             ' The stored signature is always scaled to 90x100 pixels.
             im_Signature = New Bitmap(im, 90, 100)
+            im.Dispose()
 
             P_Signature.Image = im_Signature
             P_Signature.SizeMode = PictureBoxSizeMode.StretchImage
@@ -337,10 +338,10 @@ Partial Public Class frmTmpEmp
         End If
 
         '----------------
-        If (HperUser.Text & "") <> "" Then
+        If (HperUser.Text & "") <> "" AndAlso InStr(HperUser.Text, ":") > 0 Then
             Dim s1() As String
             s1 = Split(HperUser.Text, ":")
-            ' Unlike Button1_Click, there is no catch here, so HperUser text with no colon throws.
+            ' As in Button1_Click, HperUser text with no colon falls back to the salary-type hours.
             HP = Val(s1(0)) * 60 + Val(s1(1))
         Else
             If ("" & da_Dx.DS_GetColum(Me, ds_Dx, "TypeProcessSalary", "DataLoad")) = "M" Then
