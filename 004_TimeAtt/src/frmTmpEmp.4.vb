@@ -287,7 +287,7 @@ Partial Public Class frmTmpEmp
         End If
         If M_Declared.LoginTime.TypeProcess = 167 Then Label106.Visible = False : Shift_OTBPlus.Visible = False : S_OTBPlus.Visible = False : Label107.Visible = False
 
-        If M_Declared.LoginTime.Type_CaseProgram = 1 Then Me.TabControl1.Controls.Add(Me.TabPage11)
+        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> 21 Then Me.TabControl1.Controls.Add(Me.TabPage11)
         ' Mode 21 gets TabPage11 whatever Type_CaseProgram is, with its own title and label texts.
         If M_Declared.LoginTime.TypeProcess = 21 Then
             Me.TabControl1.Controls.Add(Me.TabPage11) : TabPage11.Text = "ตั้งค่าเงิน ต่อ ชม รายเหมา / โอทีหลังเลิกงานแต่ละคน"
