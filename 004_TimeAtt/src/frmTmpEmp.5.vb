@@ -33,7 +33,7 @@ Partial Public Class frmTmpEmp
             dtsp.Columns.Add(New DataColumn("P_Name", GetType(System.String)))
             ' NameSP is added only on a pass that found rows. The empty-table path recurses before
             ' reaching this line.
-            Me.ds_Table.Tables.Add(dtsp)
+            If Not Me.ds_Table.Tables.Contains("NameSP") Then Me.ds_Table.Tables.Add(dtsp)
             Try
                 Me.ds_Table.Tables("NameSP").Clear()
                 Reset()
