@@ -111,6 +111,7 @@ Partial Public Class frmTmpEmp
             '' The following code changes the displayed bitmap to a 100 by 100 pixel representation of the file selected
             '' If you don't specify the width and height, it just shows it at its natural size.
             im1 = New Bitmap(bmt, 100, 100)
+            bmt.Dispose()
             ''displays picture
             PictureBox1.Image = im1
 
@@ -129,12 +130,12 @@ Partial Public Class frmTmpEmp
                 Dim arrayPict As Byte()
                 Dim ms As New System.IO.MemoryStream()
                 im1.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-                arrayPict = ms.GetBuffer
+                arrayPict = ms.ToArray
                 ms.Close()
                 SavePicture = arrayPict
                 arrayPict = Nothing
             Else
-                Dim arrayPict As Byte()
+                Dim arrayPict As Object
                 ' Editing without picking a new file keeps the stored bytes from the current
                 ' DataLoad row instead of re-encoding.
                 arrayPict = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonPic")
@@ -159,7 +160,9 @@ Partial Public Class frmTmpEmp
             Dim arrayPict As Byte()
             arrayPict = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("PersonPic")
             Dim ms As New System.IO.MemoryStream(arrayPict)
-            PictureBox1.Image = System.Drawing.Image.FromStream(ms)
+            Using img As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                PictureBox1.Image = New Bitmap(img)
+            End Using
             ms.Close()
             arrayPict = Nothing
         Catch ex As Exception
