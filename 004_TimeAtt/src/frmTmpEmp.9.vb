@@ -106,7 +106,7 @@ Partial Public Class frmTmpEmp
             sqlStr = "SELECT  ckIncYearsummer ,SF_travel FROM TAM_SETUPCompany Where ID_Company=" & LoginTime.ID_Company & "  "
             da_Table.GetDataset(ds_Table, sqlStr, "TAM_SETUPCompany", False)
             If ds_Table.Tables("TAM_SETUPCompany").Rows.Count > 0 Then
-                If ds_Table.Tables("TAM_SETUPCompany").Rows(0)("ckIncYearsummer") = True Then
+                If ds_Table.Tables("TAM_SETUPCompany").Rows(0)("ckIncYearsummer") IsNot DBNull.Value AndAlso ds_Table.Tables("TAM_SETUPCompany").Rows(0)("ckIncYearsummer") = True Then
                     AddyearSummer = 1
                 End If
                 ' The travel labels are filled only when LoginTime.TypeProcess is 291. Otherwise
@@ -327,8 +327,11 @@ Partial Public Class frmTmpEmp
         If e.Row.RowType = Janus.Windows.GridEX.RowType.GroupHeader Then
             Dim row As Janus.Windows.GridEX.GridEXRow = e.Row
             ' A header captioned "X" covering 12 records becomes "X (12 " & TMsg.คน & ")".
-            ' FormattingRow can run again for a row, and each run appends to GroupCaption.
-            row.GroupCaption &= " (" & e.Row.GetRecordCount(e.Row.Table) & " " & TMsg.คน & ")"
+            ' FormattingRow can run again for a row, so the count is appended only once.
+            Dim countSuffix As String = " (" & e.Row.GetRecordCount(e.Row.Table) & " " & TMsg.คน & ")"
+            If Not (row.GroupCaption & "").EndsWith(countSuffix) Then
+                row.GroupCaption &= countSuffix
+            End If
         ElseIf e.Row.RowType = Janus.Windows.GridEX.RowType.Record Then
 
             ' SexID 1 shows image 2. Any other value shows image 4.
