@@ -50,6 +50,7 @@ Public Class frmToolDel
             ' The log entry is written before any row is removed, so it is recorded even if every
             ' day's delete then rolls back.
             UpdateLogfile("Delete Data Time In OUT", TimeDip1.Value.Date & "", TimeDip2.Value.Date & "", "")
+            Dim errText As String = ""
 
             PageS(0) = 0
             PageS(1) = 0
@@ -89,6 +90,8 @@ Public Class frmToolDel
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    PageS(2) = PageS(2) + 1
+                    errText = ex.Message
                 End Try
 
                 Page(1) = Page(1).AddDays(1)
@@ -98,7 +101,11 @@ Public Class frmToolDel
             End While
             cExecute.Close()
 
-            MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ข้อมูลดิบ  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If PageS(2) > 0 Then
+                MessageBox.Show(errText, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ข้อมูลดิบ  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
 
         If ChkOT.Checked = True Then
@@ -214,12 +221,12 @@ Public Class frmToolDel
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ใบลา  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
-
-            MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ใบลา  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
         If ckOTS.Checked = True Then
@@ -267,6 +274,7 @@ Public Class frmToolDel
         End If
         If ckWork.Checked = True Then
             UpdateLogfile("Delete Data  TAM_Work", String.Concat(txtWork.Text, ""), "", "")
+            Dim workFailed As Boolean = False
 
             Try
                 cExecute = New connExecute("")
@@ -281,11 +289,14 @@ Public Class frmToolDel
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                workFailed = True
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
 
             ' The shift template details use a second, separate transaction. TAM_Work rows stay
             ' deleted even if this part rolls back.
+            If Not workFailed Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -297,10 +308,13 @@ Public Class frmToolDel
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                workFailed = True
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             cExecute.Close()
+            End If
 
-            MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ข้อมูลการตั้งกะงาน (แม่แบบ/แต่ละคน)  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not workFailed Then MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ข้อมูลการตั้งกะงาน (แม่แบบ/แต่ละคน)  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         If ckDiligent.Checked = True Then
             UpdateLogfile("Delete Data  TAP_Diligent", String.Concat(TxtDiligent.Text, ""), "", "")
@@ -462,7 +476,8 @@ Public Class frmToolDel
         End If
 
         If ckdel1.Checked = True Then
-            UpdateLogfile("Delete Data After Process Day", ccb1.Value.Date & "", ccb2.Value.Date & "", "")
+            UpdateLogfile("Restore Data After Process Day", ccb1.Value.Date & "", ccb2.Value.Date & "", "")
+            Dim errText As String = ""
 
             PageS(0) = 0
             PageS(1) = 0
@@ -505,6 +520,8 @@ Public Class frmToolDel
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    PageS(2) = PageS(2) + 1
+                    errText = ex.Message
                 End Try
 
                 Page(1) = Page(1).AddDays(1)
@@ -512,7 +529,11 @@ Public Class frmToolDel
             End While
             cExecute.Close()
 
-            MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " หลังการประมวล  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If PageS(2) > 0 Then
+                MessageBox.Show(errText, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " หลังการประมวล  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
 
     End Sub
