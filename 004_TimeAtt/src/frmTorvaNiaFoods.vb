@@ -47,12 +47,16 @@ Public Class frmTorvaNiaFoods
         txtOut2.Text = ""
         txtOut3.Text = ""
         txtOut4.Text = ""
-        ' If the company has no saved row, Rows(0) throws here. The error is swallowed and the
-        ' boxes stay blank.
+        ' If the company has no saved row, Rows(0) throws here and the boxes stay blank. Any
+        ' other load error is shown and saving is turned off, so blank boxes cannot overwrite
+        ' the stored settings.
         Try
             LoadTAM_ConfigRoundInOut()
         Catch ex As Exception
-
+            If ds_Table.Tables("LoadTAM_ConfigRoundInOut") Is Nothing OrElse ds_Table.Tables("LoadTAM_ConfigRoundInOut").Rows.Count > 0 Then
+                Button1.Enabled = False
+                MessageBox.Show(ex.Message)
+            End If
         End Try
     End Sub
 
@@ -176,6 +180,7 @@ Public Class frmTorvaNiaFoods
         Else
             ' Update
             cExecute = New connExecute(adoConn)
+            Try
             ' The company id is written into this statement's text rather than bound, so the
             ' update binds 24 values against the insert's 25, and each @p number here is one lower
             ' than for the same field in the insert.
@@ -213,6 +218,14 @@ Public Class frmTorvaNiaFoods
             cExecute.Close()
             cExecute = Nothing
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Catch ex As Exception
+                ' A failed update closes the connection and the error text is shown.
+                If cExecute IsNot Nothing Then
+                    cExecute.Close()
+                    cExecute = Nothing
+                End If
+                MessageBox.Show(ex.Message)
+            End Try
         End If
         ' Reloading shows the values as stored. A box holding "abc" comes back as 0.
         LoadTAM_ConfigRoundInOut()
