@@ -71,6 +71,7 @@ Public Class frmUnfinish
 
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
         End If
@@ -265,6 +266,7 @@ Public Class frmUnfinish
     ''' DateTr. A later calculation whose range includes DateTr counts it as earned time.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("Data") Is Nothing Then Exit Sub
         If MessageBox.Show("คุณต้องการที่จะทำการโอนข้อมูลคงเหลือใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.No Then Exit Sub
 
         Dim RESULT(2) As Long
@@ -280,7 +282,7 @@ Public Class frmUnfinish
         Dim FS As New FileStream(Application.StartupPath & "\TmpFileTime\TAP_Unfinish_Work.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim SW As New StreamWriter(FS)
 
-        Dim ErrMSg As String
+        Dim ErrMSg As String = ""
 
         For Each dr As DataRow In ds_Table.Tables("Data").Rows
             If dr("T2") & "" <> "" Then
@@ -336,10 +338,14 @@ Public Class frmUnfinish
 
         Catch ex As Exception
             cExecute.Rollback()
-
+            ErrMSg = ex.Message
         End Try
 
-        MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If ErrMSg = "" Then
+            MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show(ErrMSg, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         xgp1.Visible = False
         xgp2.Visible = False
         Dim info1 As New IO.FileInfo(Application.StartupPath & "\TmpFileTime\TAP_Unfinish_Work.txt")
@@ -398,11 +404,10 @@ Public Class frmUnfinish
             cExecute.sqlParameter_Value("@P1", "D", CalendarCombo1.Value.Date)
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
-
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             cExecute.Rollback()
-
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 End Class
