@@ -113,6 +113,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             cExecute = New connExecute("")
             Try
@@ -123,6 +124,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             cExecute = New connExecute("")
             Try
@@ -133,6 +135,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             cExecute = New connExecute("")
             Try
@@ -143,6 +146,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
             cExecute = New connExecute("")
             Try
@@ -204,6 +208,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
 
         End If
