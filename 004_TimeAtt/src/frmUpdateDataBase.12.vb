@@ -316,6 +316,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAM_CutTime Add ck_notCalOTH_HD  bit  null"
@@ -325,6 +326,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
         End If
 
@@ -344,6 +346,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAP_TimeInOut_Approve Add User_Approve5 varchar(100) null"
@@ -353,6 +356,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAP_TimeInOut_Approve Add User_Approve6 varchar(100) null"
@@ -362,6 +366,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAP_TimeInOut_Approve Add User_Approve4Memo varchar(250) null"
@@ -371,6 +376,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAP_TimeInOut_Approve Add User_Approve5Memo varchar(250) null"
@@ -380,6 +386,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = "ALTER TABLE TAP_TimeInOut_Approve Add User_Approve6Memo varchar(250) null"
@@ -389,6 +396,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
 
             Try
@@ -402,6 +410,7 @@ Partial Public Class frmUpdateDataBase
             Catch ex As Exception
                 cExecute.Rollback()
             End Try
+            cExecute.Close()
 
         End If
 
@@ -494,6 +503,7 @@ Partial Public Class frmUpdateDataBase
                 Catch ex As Exception
                     cExecute.Rollback()
                 End Try
+                cExecute.Close()
 
             Next
 
