@@ -152,52 +152,83 @@ Partial Public Class frmUpdateDataBase
 
         End If
      
-        ' Unlike the other blocks, all seven ALTERs and the UPDATE share one Try with no
-        ' transaction and no rollback. The first statement that fails, for example because its
-        ' column already exists, ends the block. Every later ALTER and the UPDATE are then
-        ' skipped, and the error is discarded. Columns added before the failure stay in place.
+        ' Unlike the other blocks, the seven ALTERs and the UPDATE run with no transaction and
+        ' no rollback. Each statement has its own Try, so one that fails, for example because
+        ' its column already exists, is skipped and the later ALTERs still run.
+        ' The error is discarded.
         If ckLase_UpdateinDataBase <= 300 Then
+            Dim addedCols As String = ""
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = " Alter table  TAM_SETUPCompany  add ot_show_s bit null "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",ot_show_s=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add ot_show_e  bit null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",ot_show_e=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add ot_show_b  bit null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",ot_show_b=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_full bit  null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",leave_show_full=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_rang  bit null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",leave_show_rang=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_half1  bit null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",leave_show_half1=1"
+            Catch ex As Exception
+            End Try
 
+            Try
                 cExecute.sqlStr = " Alter table  TAM_SETUPCompany  add leave_show_half2  bit null "
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
+                addedCols &= ",leave_show_half2=1"
+            Catch ex As Exception
+            End Try
 
+            If addedCols <> "" Then
+            Try
                 ' Only rows present at this moment get 1 in every flag. The columns were added
                 ' with no default, so rows inserted later get NULL unless the insert sets them.
-                ' This UPDATE runs only when all seven ALTERs above succeeded in this same pass.
-                cExecute.sqlStr = " update TAM_SETUPCompany  set ot_show_s=1,ot_show_e=1,ot_show_b=1, leave_show_full=1, leave_show_rang=1, leave_show_half1=1, leave_show_half2=1"
+                ' Only the columns added in this pass are set; on a rerun stored values stay.
+                cExecute.sqlStr = " update TAM_SETUPCompany  set " & addedCols.Substring(1)
                 cExecute.cmdTxt()
                 cExecute.ExecuteNonQuery()
 
             Catch ex As Exception
 
             End Try
+            End If
         End If
 
 
