@@ -565,7 +565,7 @@ Partial Public Class frmUpdateDataBase
             Try
                 cExecute = New connExecute("")
                 Call cExecute.BeginTransaction()
-                ' Unlike the other steps, a failure here is caught without a rollback call.
+                ' As in the other steps, a failure here is rolled back.
                 cmdsqlStr = " ALTER TABLE  TAP_Request_Special ADD  MEMO_ varchar(250) null "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
@@ -573,6 +573,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
             Catch ex As Exception
+                cExecute.Rollback()
             End Try
 
         End If
