@@ -136,7 +136,7 @@ Partial Public Class frmUpdateDataBase
                                   ,[LeaveVocation_DayFrom1] = 1
                                   ,[LeaveVocation_DayTo1] = 3
                                   ,[LeaveVocation_DayFrom2] =4 
-                                  ,[LeaveVocation_DayTo2] = 999
+                                  ,[LeaveVocation_DayTo2] = 7
                                   ,[LeaveVocation_DayFrom3] =8 
                                   ,[LeaveVocation_DayTo3] = 15
                                   ,[LeaveVocation_DayFrom4] = 16
