@@ -230,7 +230,7 @@ Partial Class frmUpdateDataBase
         i_Temp = 14
         j = 0
         code_(add_J()) = i_Temp & ",NV,-,----- ข้อมูลส่วนตัว----,,1,1,Personal Information"
-        code_(add_J()) = i_Temp & ",NV,PNM_Bureaucrat.BureT,เป็นลูกคนที่.., LEFT OUTER JOIN  PNM_Bureaucrat  ON  PNT_Person.BureID =  PNM_Bureaucrat.BureID,1,1,Children number.."
+        code_(add_J()) = i_Temp & ",NV,PNM_Bureaucrat.BureT,สถานะข้าราชการ, LEFT OUTER JOIN  PNM_Bureaucrat  ON  PNT_Person.BureID =  PNM_Bureaucrat.BureID,1,1,Bureaucrat status"
         code_(add_J()) = i_Temp & ",NV,PNT_Person.BureExpire,วันครบเกษีรณ ,,1,1,Retirement Date"
         code_(add_J()) = i_Temp & ",B,PNT_Person.ChkDeletePerson,1=พนักงานปกติ 0 = ถูกลบจากระบบ ,,1,1,1=Employee Normal 0 = Deleted from System"
         code_(add_J()) = i_Temp & ",NV,PNT_Person.ResignStatus,1 = พนักงานที่ยังอยู่ 0=พนักงานลาออกแล้ว ,,1,1,1 = Employee Normal 0=Resigned Employee"
@@ -322,12 +322,12 @@ Partial Class frmUpdateDataBase
         code_(10) = i_Temp & ",B,TAP_DataTime.CkPayShift,ได้ค่ากะ," & tableJoin & ",1,0,Received shift payment"
         code_(11) = i_Temp & ",B,TAP_DataTime.CkPayFood,ได้ค่าอาหาร," & tableJoin & ",1,0,Received food allowances"
         code_(12) = i_Temp & ",B,TAP_DataTime.CkPayOT,คิดโอที," & tableJoin & ",1,0,Calculate OT"
-        code_(13) = i_Temp & ",B,TAP_DataTime.CkPayFood,ได้ค่าอาหาร," & tableJoin & ",1,0,Received food allowances"
+        code_(13) = i_Temp & ",B,TAP_DataTime.CK_OTPayB,เช็คจ่ายโอที ต่อชั่วโมง," & tableJoin & ",1,0,Cheack Pay OT/Hour"
         code_(14) = i_Temp & ",I,TAP_DataTime.Old_Annal_D,สิทธิ์ จน.พักร้อน(วัน) เก่า," & tableJoin & ",1,0,Rights for statutory holidays(day)old"
         code_(15) = i_Temp & ",I,TAP_DataTime.Old_Annal_H,สิทธิ์ จน.พักร้อน(ชม.) เก่า," & tableJoin & ",1,0,Rights for statutory holidays(hour)old"
         code_(16) = i_Temp & ",I,TAP_DataTime.Old_Annal_M,สิทธิ์ จน.พักร้อน(นาที) เก่า," & tableJoin & ",1,0,Rights for statutory holidays(minute)old"
         code_(17) = i_Temp & ",I,TAP_DataTime.New_Annal_D,สิทธิ์ จน.พักร้อน(วัน) ปัจจุบัน," & tableJoin & ",1,0,Rights for statutory holidays(day)current "
-        code_(18) = i_Temp & ",I,TAP_DataTime.New_Annal_D,สิทธิ์ จน.พักร้อน(วัน) ปัจจุบัน," & tableJoin & ",1,0,Rights for statutory holidays(day)current"
+        code_(18) = i_Temp & ",F,TAP_DataTime.OT_PayBH,โอที่ต่อชั่วโมง," & tableJoin & ",1,0,OT/Hour"
         code_(19) = i_Temp & ",I,TAP_DataTime.New_Annal_H,สิทธิ์ จน.พักร้อน(ชม.) ปัจจุบัน," & tableJoin & ",1,0,Rights for statutory holidays(hour)current"
         code_(20) = i_Temp & ",I,TAP_DataTime.New_Annal_M,สิทธิ์ จน.พักร้อน(เดือน) ปัจจุบัน," & tableJoin & ",1,0,Rights for statutory holidays(minute)current"
         code_(21) = i_Temp & ",I,TAP_DataTime.Move_Annal_D,จน.พักร้อน(วัน) เก่า," & tableJoin & ",1,0,Statutory holiday No.(day)old"
@@ -356,10 +356,8 @@ Partial Class frmUpdateDataBase
         code_(42) = i_Temp & ",I,TAP_DataTime.Money_Food4NotINout,สัญลักษณ์ 4 ไม่รูดบัตร," & tableJoin & ",1,0,Special 4 Noinout"
         code_(43) = i_Temp & ",I,TAP_DataTime.Money_Food5NotINout,สัญลักษณ์ 5 ไม่รูดบัตร," & tableJoin & ",1,0,Special 5 Noinout"
         code_(44) = i_Temp & ",I,TAP_DataTime.Money_Food6NotINout,สัญลักษณ์ 6 ไม่รูดบัตร," & tableJoin & ",1,0,Special 6 Noinout"
-        code_(45) = i_Temp & ",B,TAP_DataTime.CK_OTPayB,เช็คจ่ายโอที ต่อชั่วโมง," & tableJoin & ",1,0,Cheack Pay OT/Hour"
-        code_(46) = i_Temp & ",F,TAP_DataTime.OT_PayBH,โอที่ต่อชั่วโมง," & tableJoin & ",1,0,OT/Hour"
 
-        Call InsertInot(46, 1)
+        Call InsertInot(44, 1)
 
         i_Temp = 102
         ' With this INNER JOIN, an employee appears once per matching TimeInOut row, and not at
@@ -383,7 +381,7 @@ Partial Class frmUpdateDataBase
         tableJoin = "  INNER JOIN TAM_TimeDay ON  PNT_Person.PersonID = TAM_TimeDay.PersonID "
         code_(1) = i_Temp & ",NV,-,----- ข้อมูลเวลาหลังการประมวลผลวันทำงาน----,,1,0,Data time after working hour processing"
         code_(2) = i_Temp & ",DT,TAM_TimeDay.WorkDay,วันที่," & tableJoin & ",1,0,Date"
-        code_(3) = i_Temp & ",DT,TAM_TimeDay.No_ofShift,กะที่," & tableJoin & ",1,0,Shift No."
+        code_(3) = i_Temp & ",I,TAM_TimeDay.No_ofShift,กะที่," & tableJoin & ",1,0,Shift No."
         code_(4) = i_Temp & ",NV,TAM_TimeDay.ShiftCode,กะงาน," & tableJoin & ",1,0,Shiftwork"
         code_(5) = i_Temp & ",DT,TAM_TimeDay.TimeIN,เวลาเข้า," & tableJoin & ",1,0,Check-in"
         code_(6) = i_Temp & ",DT,TAM_TimeDay.TimeOut_Break,เวลาออกพัก," & tableJoin & ",1,0,out for breaktime"
@@ -437,6 +435,8 @@ Partial Class frmUpdateDataBase
         code_(44) = i_Temp & ",I,TAM_TimeDay.OTHBB,โอที หลังเวลา บาท," & tableJoin & ",1,0,OT after time baht"
 
         code_(45) = i_Temp & ",I,TAM_TimeDay.OTHH1,โอที หลังเวลา เลิกงาน 1," & tableJoin & ",1,0,OT after finsh working 1"
+        code_(46) = i_Temp & ",B,TAM_TimeDay.CKRequestOT,มีการขอโอที," & tableJoin & ",1,0,Will be OT asking"
+        code_(47) = i_Temp & ",B,TAM_TimeDay.Ck_Day_Dec,เช็คนับหักวันทำงาน," & tableJoin & ",1,0,Count deduct working day checking"
 
 
         code_(48) = i_Temp & ",I,TAM_TimeDay.OTHH2,โอที หลังเวลา เลิกงาน 2," & tableJoin & ",1,0,OT after finsh working 2"
@@ -517,11 +517,9 @@ Partial Class frmUpdateDataBase
         code_(113) = i_Temp & ",NV,TAM_TimeDay.C_DayInc_S,นับวันทำงาน," & tableJoin & ",1,0,Count for working days"
         code_(114) = i_Temp & ",I,TAM_TimeDay.C_DayAbs_D,ขาดงาน," & tableJoin & ",1,0,Unauthorised leave"
         code_(115) = i_Temp & ",NV,TAM_TimeDay.C_DayAbs_S,ขาดงาน," & tableJoin & ",1,0,Unauthorised leave"
-        code_(116) = i_Temp & ",B,TAM_TimeDay.CKRequestOT,มีการขอโอที," & tableJoin & ",1,0,Will be OT asking"
-        code_(117) = i_Temp & ",B,TAM_TimeDay.Ck_Day_Dec,เช็คนับหักวันทำงาน," & tableJoin & ",1,0,Count deduct working day checking"
 
-        ' This is the largest batch, so code_ must accept index 117.
-        Call InsertInot(117, 1) ' ข้อมูลเวลา หลังการทำงาน
+        ' This is the largest batch, so code_ must accept index 115.
+        Call InsertInot(115, 1) ' ข้อมูลเวลา หลังการทำงาน
 
 
         i_Temp = 104
@@ -640,7 +638,7 @@ Partial Class frmUpdateDataBase
         ' INNER JOIN to TAM_Leave: a leave form whose ID_Leave has no TAM_Leave row is dropped
         ' when this field is picked. The lookup join and the TAP_LeaveForm join share the field,
         ' separated by " - ".
-        code_(3) = i_Temp & ",DT,LeaveF.Leave_NameT,ลา, INNER JOIN TAM_Leave LeaveF ON  TAP_LeaveForm.ID_Leave = LeaveF.ID_Leave - " & tableJoin & ",1,0,Leave"
+        code_(3) = i_Temp & ",NV,LeaveF.Leave_NameT,ลา, INNER JOIN TAM_Leave LeaveF ON  TAP_LeaveForm.ID_Leave = LeaveF.ID_Leave - " & tableJoin & ",1,0,Leave"
         code_(4) = i_Temp & ",DT,TAP_LeaveForm.Data_Save,วันที่บันทึกใบลา," & tableJoin & ",1,0,Date of leave record"
         code_(5) = i_Temp & ",NV,TAP_LeaveForm.Leave_Memo,หมายเหตุการลา," & tableJoin & ",1,0,Leave reason"
         code_(6) = i_Temp & ",NV,TAP_LeaveForm.Leave_type,ชนิดการลา," & tableJoin & ",1,0,Type of leave"
@@ -653,9 +651,9 @@ Partial Class frmUpdateDataBase
         code_(13) = i_Temp & ",B,TAP_LeaveForm.Type_Money,1 หักเงิน," & tableJoin & ",1,0,Deduct payment "
         code_(14) = i_Temp & ",B,TAP_LeaveForm.Approve,การอนุมัติ," & tableJoin & ",1,0,Approve"
 
-        code_(16) = i_Temp & ",B,TAP_LeaveForm.StatusDel,สถาณะการลบใบลา," & tableJoin & ",1,0,Status Delete Leave asking"
+        code_(15) = i_Temp & ",B,TAP_LeaveForm.StatusDel,สถาณะการลบใบลา," & tableJoin & ",1,0,Status Delete Leave asking"
 
-        Call InsertInot(16, 1)
+        Call InsertInot(15, 1)
 
         ' Group 16 is personnel data again, so TA and PN are both 1.
         i_Temp = 16
