@@ -105,6 +105,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute.sqlParameter_Value("@p23", "NV", "0")
                 cExecute.sqlParameter_Value("@p24", "NV", "0")
                 cExecute.ExecuteNonQuery()
+                cExecute.Close()
             End If
 
 
