@@ -314,8 +314,9 @@ Partial Public Class frmUpdateDataBase
                 cExecute.BeginTransaction()
                 ' This must run after the three column adds. If any of the three columns is
                 ' missing, the whole update fails and is rolled back. It runs on every call and
-                ' touches every position row, so flags set after an earlier run are put back to 0.
-                cmdsqlStr = "  update PNM_Position Set StatusBonusSelrozo = 0 ,StatusBenefitRateSelrozo = 0 ,StatusBenefitBathSelrozo = 0"
+                ' touches every position row, but only NULL flags become 0, so flags set after an
+                ' earlier run are kept.
+                cmdsqlStr = "  update PNM_Position Set StatusBonusSelrozo = ISNULL(StatusBonusSelrozo, 0) ,StatusBenefitRateSelrozo = ISNULL(StatusBenefitRateSelrozo, 0) ,StatusBenefitBathSelrozo = ISNULL(StatusBenefitBathSelrozo, 0)"
 
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
