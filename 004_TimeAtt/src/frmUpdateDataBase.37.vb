@@ -102,7 +102,7 @@ Partial Public Class frmUpdateDataBase
             Case 35
                 sql(1) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ','ไม่จ่ายเงิน ถ้าทำงานไม่ครบ',240,35,'01')"
                 sql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าค่าอาหาร','ไม่จ่ายเงิน ถ้าทำงานไม่ครบ',240,35,'02')"
-                btn = 3
+                btn = 2
                 NP = 35
         End Select
 
@@ -184,7 +184,7 @@ Partial Public Class frmUpdateDataBase
         Ex_(" CREATE INDEX  IX_TAP_LeaveForm  ON TAP_LeaveForm ( PersonID, Leave_DateS, Leave_DateE, Approve )")
         Ex_(" CREATE INDEX  IX_TAP_TimeSheet  ON  TAP_TimeSheet  (PersonID, TYMP, TSYear, TSMonth, TSPeriod )")
         Ex_(" CREATE INDEX  IX_TAP_OTNormal  ON  TAP_OTNormal  ( PersonID, TypeOT, OT_Date  )")
-        Ex_(" CREATE INDEX  IX_TAM_Work   ON  TAP_OTNormal  ( PersonID, Work_Year, work_Month )")
+        Ex_(" CREATE INDEX  IX_TAM_Work   ON  TAM_Work  ( PersonID, Work_Year, work_Month )")
         Ex_(" CREATE INDEX  IX_TAM_ShifttemplateDetail   ON  TAM_ShifttemplateDetail  ( ID_Shifttemplate, Work_Year, work_Month )")
         Ex_(" CREATE INDEX  IX_TAM_Holiday   ON   TAM_Holiday (  ID_PlateHoliday, ID_Company, Holiday_Date )")
         Ex_(" CREATE INDEX  IX_TAP_OTSpecial  ON   TAP_OTSpecial ( PersonID, Date_OTSpecial )")
@@ -276,7 +276,7 @@ Partial Public Class frmUpdateDataBase
                 "	OT1 varchar(6) NULL," & _
                 "OT2 varchar(6) NULL," & _
                 "OT3 varchar(6) NULL," & _
-                "OT4 varchar(1) NULL," & _
+                "OT4 varchar(6) NULL," & _
                 "OT5 varchar(6) NULL," & _
                 "OT6 varchar(6) NULL," & _
                 "Note_ varchar(250) NULL," & _
