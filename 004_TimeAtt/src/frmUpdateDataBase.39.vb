@@ -258,13 +258,17 @@ Partial Public Class frmUpdateDataBase
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
 
-            ' This statement is not branched on adoConn, so the same bracketed, collated text is
-            ' sent to either engine.
-            cmdsqlStr = " CREATE TABLE [TAP_LerCALSUMLeave] ([Y_Sum] [int] NOT NULL ," & _
-            "[M_Sum] [int] NOT NULL ,[PersonID] [numeric](18, 0) NOT NULL ," & _
-            "[SumLeave] [nvarchar] (50) COLLATE Thai_CI_AS NULL ," & _
-            "[Sum_Bath] [float] NULL ,CONSTRAINT [PK_TAP_LerCALSUMLeave] PRIMARY KEY  " & _
-            "CLUSTERED ([Y_Sum],[M_Sum],[PersonID])  ON [PRIMARY] ) ON [PRIMARY]"
+            ' adoConn = 1 takes the bracketed, collated syntax. Any other value takes the
+            ' DBA-owned syntax.
+            If adoConn = 1 Then
+                cmdsqlStr = " CREATE TABLE [TAP_LerCALSUMLeave] ([Y_Sum] [int] NOT NULL ," & _
+                "[M_Sum] [int] NOT NULL ,[PersonID] [numeric](18, 0) NOT NULL ," & _
+                "[SumLeave] [nvarchar] (50) COLLATE Thai_CI_AS NULL ," & _
+                "[Sum_Bath] [float] NULL ,CONSTRAINT [PK_TAP_LerCALSUMLeave] PRIMARY KEY  " & _
+                "CLUSTERED ([Y_Sum],[M_Sum],[PersonID])  ON [PRIMARY] ) ON [PRIMARY]"
+            Else
+                cmdsqlStr = "CREATE TABLE DBA.TAP_LerCALSUMLeave (Y_Sum integer NOT NULL,M_Sum integer NOT NULL,PersonID numeric(30,0) NOT NULL,SumLeave varchar(50) NULL,Sum_Bath float NULL,PRIMARY KEY ( Y_Sum, M_Sum, PersonID ));"
+            End If
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.Transaction()
