@@ -458,7 +458,7 @@ Partial Public Class frmUpdateDataBase
 
                 ' The key is (ComName, Num), as in the other branch, so the same uniqueness rule
                 ' holds on both engines.
-                cmdsqlStr = "  CREATE TABLE DBA.Tmp_SumShift (ComName varchar(250) NOT NULL,Num integer NOT NULL,NameShift varchar(5) NOT NULL," & _
+                cmdsqlStr = "  CREATE TABLE DBA.Tmp_SumShift (ComName varchar(250) NOT NULL,Num integer NOT NULL,NameShift varchar(5) NULL," & _
                         "TimeShift varchar(20) NULL," & _
                         vbTab & "Name_ varchar(50) NULL," & _
                         vbTab & "Shift varchar(5) NULL," & _
