@@ -73,22 +73,28 @@ Partial Public Class frmUpdateDataBase
         Dim fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\T.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
 
         Dim s As New System.IO.StreamWriter(fs)
+        Dim stl As System.IO.StreamReader = Nothing
 
-        Dim fio As New System.IO.FileStream("C:\r.csv", FileMode.Open, FileAccess.Read)
-        ' Encoding.Default is the system ANSI code page, so the CSV must be saved in it.
-        Dim stl As New System.IO.StreamReader(fio, System.Text.Encoding.Default)
-        Dim j As Integer
-        j = 101
+        Try
+            Dim fio As New System.IO.FileStream("C:\r.csv", FileMode.Open, FileAccess.Read)
+            ' Encoding.Default is the system ANSI code page, so the CSV must be saved in it.
+            stl = New System.IO.StreamReader(fio, System.Text.Encoding.Default)
+            Dim j As Integer
+            j = 101
 
-        ' Each CSV line is "item number,menu code"; for 12,M01 it prints
-        ' CommandBarButtonItem12.Visible = LoginTime.Ck_MENU_VADE("M01", "V").
-        While stl.Peek > -1
-            Dim line As String = stl.ReadLine
-            Dim code_() As String = Split(line, ",")
-            Debug.WriteLine("CommandBarButtonItem" & code_(0) & ".Visible = LoginTime.Ck_MENU_VADE(""" & code_(1) & """, ""V"") ")
+            ' Each CSV line is "item number,menu code"; for 12,M01 it prints
+            ' CommandBarButtonItem12.Visible = LoginTime.Ck_MENU_VADE("M01", "V").
+            While stl.Peek > -1
+                Dim line As String = stl.ReadLine
+                Dim code_() As String = Split(line, ",")
+                Debug.WriteLine("CommandBarButtonItem" & code_(0) & ".Visible = LoginTime.Ck_MENU_VADE(""" & code_(1) & """, ""V"") ")
 
-            j = j + 1
-        End While
+                j = j + 1
+            End While
+        Finally
+            If stl IsNot Nothing Then stl.Close()
+            s.Close()
+        End Try
     End Sub
 
 
