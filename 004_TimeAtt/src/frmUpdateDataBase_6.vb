@@ -30,7 +30,7 @@ Partial Public Class frmUpdateDataBase
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
-
+                    cExecute.Rollback()
                 End Try
             End If
         End If
