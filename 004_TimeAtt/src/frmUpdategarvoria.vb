@@ -46,6 +46,9 @@ Public Class frmUpdategarvoria
 
         Catch ex As Exception
             cExecute.Rollback()
+            cksave = False
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         cExecute.Close()
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
