@@ -134,8 +134,10 @@ Public Class frmVelnoLiaAdd
             Dbinsert.Commit()
 
         Catch ex As Exception
-            ' After a rollback the panel still closes and the grid reloads, without any message.
+            ' After a rollback the error is shown and the panel stays open with the entry.
             Dbinsert.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
 
         End Try
 
