@@ -18,7 +18,7 @@ Public Class frmViewTime
         sqlStr = " SELECT * From V_Food    "
         ' Whatever T_'s time, e.g. 14:30, the range runs from that day's 00:00 to the next day's
         ' 00:00.
-        sqlStr = sqlStr & "  Where   TimeInout Between   '" & ConvertDate(T_.Date) & "' and   '" & ConvertDate(T_.AddDays(1).Date) & "' Order by TimeInout "
+        sqlStr = sqlStr & "  Where   TimeInout >=   '" & ConvertDate(T_.Date) & "' and  TimeInout <  '" & ConvertDate(T_.AddDays(1).Date) & "' Order by TimeInout "
         da_Table.GetDataset(ds_Table, sqlStr, "V_Food")
     End Sub
 
