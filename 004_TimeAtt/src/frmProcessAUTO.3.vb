@@ -59,6 +59,7 @@ Partial Public Class frmProcessAUTO
         Dim ID_2 As System.Data.DataRow
         Dim ckCardID As String
         Dim ckdatetime As DateTime
+        Dim newMark As String = Tmpiclockfreq
         For Each ID_1 In DTCheckInOut.Rows
             ckdatetime = ID_1("checktime")
             ' Seconds are zeroed, so punches in the same minute share a key. For example, 08:01:12
@@ -83,9 +84,9 @@ Partial Public Class frmProcessAUTO
             ID_2("MachineNo") = ""
             ID_2("AddMemo") = ID_1("sn") & ""
             ID_2("DateI") = ckdatetime.Date
-            ' Tmpiclockfreq is overwritten on every row, so after the loop it holds the id of the
-            ' last row read. The next pull only asks for ids above it.
-            Tmpiclockfreq = ID_1("id") & ""
+            ' newMark keeps the highest id read, and it becomes Tmpiclockfreq only after the
+            ' insert succeeds. The next pull only asks for ids above it.
+            If newMark = "" OrElse CLng(ID_1("id")) > CLng(newMark) Then newMark = ID_1("id") & ""
             Try
                 ' A repeat (ID_Card, DateInOut) breaks readAll's primary key. The resulting
                 ' ConstraintException is swallowed here, which is how same-minute duplicates are
@@ -99,13 +100,14 @@ Partial Public Class frmProcessAUTO
                 XtraProgressBar1.BarPerformStep(False)
             End If
         Next
-        Using sqlconnect As New SqlConnection(ModulClass.sqlcon)
+        Dim sqlconnect As New SqlConnection(ModulClass.sqlcon)
+        Dim s As New SqlBulkCopy(sqlconnect)
+        Try
         sqlconnect.Open()
         ' The staging table is emptied first, so it holds only this pull's rows when the insert
         ' below runs.
         Dim sqlcommand As New SqlCommand("truncate table TAP_TimeInOutTemp", sqlconnect)
         sqlcommand.ExecuteNonQuery()
-        Dim s As New SqlBulkCopy(sqlconnect)
         s.BatchSize = 1000
         s.NotifyAfter = 10000
         s.DestinationTableName = "TAP_TimeInOutTemp"
@@ -115,15 +117,21 @@ Partial Public Class frmProcessAUTO
         s.ColumnMappings.Add("AddMemo", "AddMemo")
         s.ColumnMappings.Add("DateI", "DateI")
         s.WriteToServer(readAll)
-        s.Close()
         ' Only pairs not already in TAP_TimeInOut are copied, so re-reading rows cannot duplicate
         ' punches. ID_SInOut is always 1 and StatusDel always 0 for these rows.
         sqlcommand.CommandText = "INSERT into TAP_TimeInOut(ID_Card,DateInOut,ID_SInOut,MachineNo,AddMemo,StatusDel,DateI) " _
         & "SELECT ID_Card,DateInOut,1,MachineNo,AddMemo,0,DateI FROM TAP_TimeInOutTemp " _
         & "WHERE not exists (select * from TAP_TimeInOut where TAP_TimeInOutTemp.ID_Card=TAP_TimeInOut.ID_Card and TAP_TimeInOutTemp.DateInOut = TAP_TimeInOut.DateInOut )"
         sqlcommand.ExecuteNonQuery()
-        sqlconnect.Close()
-        End Using
+        Tmpiclockfreq = newMark
+        Catch ex As Exception
+            ListBox1.Items.Add("Connect Error " & ex.Message)
+            xgp1.Visible = False
+            Exit Sub
+        Finally
+            s.Close()
+            sqlconnect.Close()
+        End Try
         xgp1.Visible = False
         If ckRegistry.ck_type_Registry = 0 Then
             rk = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\Tiger\HR")
@@ -365,6 +373,7 @@ Partial Public Class frmProcessAUTO
         End If
         Dim fs As New System.IO.FileStream(FName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         Dim sr As New System.IO.StreamReader(fs)
+        Try
         Dim tmp As Double
 
         Dim strRd As DateTime
@@ -481,8 +490,10 @@ skipLine3:
         End While
         xgp1.Visible = False
         xgp2.Visible = False
+        Finally
         sr.Close()
         fs.Close()
+        End Try
         ' A summary row is written only when at least one line failed. RCont counts every line
         ' read, blank ones included.
         If strB.Length > 0 Then
