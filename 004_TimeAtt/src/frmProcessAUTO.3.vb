@@ -340,9 +340,8 @@ Partial Public Class frmProcessAUTO
                 ListBox1.Items.Add("ไม่ บันทึกได้")
             End Try
             Try
-                ' File.Copy does not overwrite, so it throws when a backup of that name already
-                ' exists. The error is ignored, and the source file is still deleted below.
-                System.IO.File.Copy(fi.FullName, DirectoryName & "\BkupData\" & fi.Name)
+                ' A backup with the same name is replaced by this file.
+                System.IO.File.Copy(fi.FullName, DirectoryName & "\BkupData\" & fi.Name, True)
             Catch ex As Exception
             End Try
             Try
