@@ -40,9 +40,10 @@ Partial Public Class frmProcessAUTO
         Try : Ads1.Tables("TAP_LeaveForm").Rows.Clear() : Catch ex As Exception : End Try
         Dim Myrec As Integer
         Dim okLeave As New List(Of Object)
+        Dim okOT, okWork, okDT, okInOut As New List(Of DataRow)
 
-        ' All six source tables are read before any write. The flag resets further down clear A/E
-        ' rows by filter; only the TAP_LeaveForm reset is limited to the rows handled here.
+        ' All six source tables are read before any write. The flag resets further down clear only
+        ' the A/E rows handled here without an error, except in TAP_Logfile.
         sqlStr = "  SELECT  * From  TAP_LeaveForm  Where  SyncStatus='A' or SyncStatus='E' "
         dtConn.GetDataset(Ads1, sqlStr, "TAP_LeaveForm", False)
         ListBox1.Items.Add("Load TAP_LeaveForm Success   Data =" & Ads1.Tables("TAP_LeaveForm").Rows.Count)
@@ -202,6 +203,7 @@ ContinueTaNa:
                         cExecute.Commit()
                     End If
                 End If
+                okDT.Add(MyTable)
             Catch ex As Exception
                 ListBox1.Items.Add("Error TAP_Datatime=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID") & " - " & cmdsqlStr)
             End Try
@@ -272,6 +274,7 @@ ContinueTaNa:
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 End If
+                okWork.Add(MyTable)
             Catch ex As Exception
                 ListBox1.Items.Add("Error TAM_Work=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID") & " ปี " & MyTable("Work_Year") & " เดือน " & MyTable("work_Month"))
 
@@ -343,6 +346,7 @@ ContinueTaNa:
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 End If
+                okOT.Add(MyTable)
             Catch ex As Exception
                 ListBox1.Items.Add("Error TAP_OTNormal=" & MyTable("SyncStatus") & "   ---  " & MyTable("PersonID") & "  " & MyTable("OT_Date"))
             End Try
@@ -394,6 +398,7 @@ ContinueTaNa:
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 End If
+                okInOut.Add(MyTable)
             Catch ex As Exception
                 ListBox1.Items.Add("Error TAP_OTNormal=" & MyTable("SyncStatus") & "   ---  " & MyTable("ID_Card"))
             End Try
@@ -449,12 +454,15 @@ ContinueTaNa:
 
         ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_OTNormal")
         Try
-            cmdsqlStr = " Update TAP_OTNormal Set  SyncStatus=''  Where  SyncStatus='A' or SyncStatus='E' "
+            cmdsqlStr = " Update TAP_OTNormal Set  SyncStatus=''  Where  (SyncStatus='A' or SyncStatus='E') and ID_OTNormal=? "
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okRow As DataRow In okOT
+                adotest.sqlParameter_Value("@p1", "NM", okRow("ID_OTNormal"))
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_OTNormal  Error")
@@ -462,12 +470,15 @@ ContinueTaNa:
 
         ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAM_Work")
         Try
-            cmdsqlStr = " Update TAM_Work Set  SyncStatus=''  Where  SyncStatus='A' or SyncStatus='E' "
+            cmdsqlStr = " Update TAM_Work Set  SyncStatus=''  Where  (SyncStatus='A' or SyncStatus='E') and id_work=? "
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okRow As DataRow In okWork
+                adotest.sqlParameter_Value("@p1", "NM", okRow("id_work"))
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAM_Work  Error")
@@ -475,12 +486,15 @@ ContinueTaNa:
 
         ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_Datatime")
         Try
-            cmdsqlStr = " Update TAP_Datatime  Set  SyncStatus=''  Where  SyncStatus='A' or SyncStatus='E' "
+            cmdsqlStr = " Update TAP_Datatime  Set  SyncStatus=''  Where  (SyncStatus='A' or SyncStatus='E') and PersonID=? "
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okRow As DataRow In okDT
+                adotest.sqlParameter_Value("@p1", "NM", okRow("PersonID"))
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_Datatime Error")
@@ -488,12 +502,16 @@ ContinueTaNa:
 
         ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_TimeINOut")
         Try
-            cmdsqlStr = " Update TAP_TimeINOut  Set  SyncStatus=''  Where  SyncStatus='A' or SyncStatus='E' "
+            cmdsqlStr = " Update TAP_TimeINOut  Set  SyncStatus=''  Where  (SyncStatus='A' or SyncStatus='E') and ID_Card=? and DateInOut=? "
             adotest.BeginTransaction()
             adotest.sqlStr = cmdsqlStr
             adotest.cmdConnection()
             adotest.Transaction()
-            adotest.ExecuteNonQuery()
+            For Each okRow As DataRow In okInOut
+                adotest.sqlParameter_Value("@p1", "NV", okRow("ID_Card"))
+                adotest.sqlParameter_Value("@p2", "D", okRow("DateInOut"))
+                adotest.ExecuteNonQuery()
+            Next
             adotest.Commit()
         Catch ex As Exception
             ListBox1.Items.Add("+++++++++อัพสถาณะการโอน ++++++++++ TAP_TimeINOut Error")
