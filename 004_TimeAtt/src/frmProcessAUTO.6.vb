@@ -228,9 +228,13 @@ Partial Public Class frmProcessAUTO
                     Try
                         cExecute = New connExecute("")
                         cExecute.BeginTransaction()
-                        cmdsqlStr = "  DELETE Tam_work WHERE id_work = " & ds_Tmp.Tables("DupTAM_Work").Rows(0).Item("id_work")
+                        cmdsqlStr = "  DELETE Tam_work WHERE PersonID=? and work_Month=? and Work_Year=? and id_work <> ?"
                         cExecute.sqlStr = cmdsqlStr
                         cExecute.cmdConnection()
+                        cExecute.sqlParameter_Value("@p1", "NM", dr("PersonID"))
+                        cExecute.sqlParameter_Value("@p2", "I", dr("work_Month"))
+                        cExecute.sqlParameter_Value("@p3", "I", dr("Work_Year"))
+                        cExecute.sqlParameter_Value("@p4", "NM", ds_Tmp.Tables("DupTAM_Work").Rows(ds_Tmp.Tables("DupTAM_Work").Rows.Count - 1).Item("id_work"))
                         cExecute.Transaction()
                         cExecute.ExecuteNonQuery()
                         cExecute.Commit()
