@@ -402,14 +402,14 @@ Partial Public Class frmProcessAUTO
             Dim tmpComCode As String()
             Dim i As Integer
             Dim sWhere As String = ""
-            ' Codes are split on commas without trimming and quoted with doubled apostrophes. For
-            ' example, "A01,B02" becomes 'A01','B02', and "A01, B02" keeps the leading space.
+            ' Codes are split on commas, trimmed and quoted with doubled apostrophes. For
+            ' example, "A01, B02" becomes 'A01','B02'.
             tmpComCode = txtComCode.Text.Split(",")
             For i = 0 To tmpComCode.Length - 1
                 If sWhere = "" Then
-                    sWhere = "'" & tmpComCode(i).Replace("'", "''") & "'"
+                    sWhere = "'" & tmpComCode(i).Trim.Replace("'", "''") & "'"
                 Else
-                    sWhere = sWhere & ",'" & tmpComCode(i).Replace("'", "''") & "'"
+                    sWhere = sWhere & ",'" & tmpComCode(i).Trim.Replace("'", "''") & "'"
                 End If
             Next
             sqlStr = "SELECT ID_Company,Company_NameT FROM COM_Company Where Company_Code in (" & sWhere & ")"
