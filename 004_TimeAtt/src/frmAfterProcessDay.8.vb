@@ -171,7 +171,7 @@ Partial Public Class frmAfterProcessDay
                 ' When lock mode is off, a start date on or before the lock date is moved to the
                 ' day after it. For example, a lock date of 31/Jan moves the start to 1/Feb, so
                 ' locked days are never reprocessed.
-                If ccbStart.Value.Date <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0).Item("Date_LockProcess") Then
+                If Not IsDBNull(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0).Item("Date_LockProcess")) AndAlso ccbStart.Value.Date <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0).Item("Date_LockProcess") Then
                     MessageBox.Show(TMsg.วันที่ห้ามประมวลมากกว่าวันที่เริ่มประมวล & "  " & Format(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0).Item("Date_LockProcess"), "dd/MMM/yyyy"), TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                     ccbStart.Value = ds_Table.Tables("TAM_ConFigProcessTime").Rows(0).Item("Date_LockProcess")
                     ccbStart.Value = ccbStart.Value.AddDays(1)
