@@ -207,7 +207,7 @@ Partial Public Class frmProcessAUTO
         If ds_Table.Tables("TAM_ConFigProcessTime").Rows.Count > 0 Then
             ' When the start date is on or before the company's latest lock date, the start moves
             ' to the day after the lock. This drops the time of day carried from Now.
-            If WorkDate(1) <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess") Then
+            If Not IsDBNull(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess")) AndAlso WorkDate(1) <= ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess") Then
                 ListBox1.Items.Add(TMsg.วันที่ห้ามประมวลมากกว่าวันที่เริ่มประมวล & "  " & Format(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess"), "dd/MMM/yyyy"))
                 WorkDate(1) = CDate(ds_Table.Tables("TAM_ConFigProcessTime").Rows(0)("Date_LockProcess"))
                 WorkDate(1) = WorkDate(1).AddDays(1)
