@@ -718,6 +718,7 @@ Public Class frmTestProcess
                 cExecute.Commit()
 
             Catch ex As Exception
+                Call Even_Log("Update TAM_ProcessLog Error " & ex.Message, 0)
                 cExecute.Rollback()
             End Try
         End If
@@ -823,6 +824,7 @@ Public Class frmTestProcess
                 cExecute.Commit()
 
             Catch ex As Exception
+                Call Even_Log("Update TAM_ProcessLog Error " & ex.Message, 0)
                 cExecute.Rollback()
             End Try
         End If
