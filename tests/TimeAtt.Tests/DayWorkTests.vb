@@ -248,6 +248,32 @@ Public Class DayWorkTests
         End Try
         Assert.Equal({"0", "5"}, SqlServerFixture.Table("SELECT Late_TimeIn FROM TAM_TimeDay WHERE PersonID = " & id & " ORDER BY WorkDay").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "").ToArray())
     End Sub
+
+    <Fact>
+    Public Sub H_a_lock_setting_with_no_lock_date_lets_the_day_process_run()
+        SqlServerFixture.Run("INSERT INTO TAM_ConFigProcessTime (UserSave, ID_Company) VALUES ('DW no date', 1)")
+        Dim checks As String = IO.Path.Combine(Application.StartupPath, "TmpFileProcess")
+        Dim before As String() = If(IO.Directory.Exists(checks), IO.Directory.GetFiles(checks), {})
+        Try
+            Ui.WhileShown(Of frmProcessDay)(Sub() Ui.Click(db.Main, "CommandBarButtonItem23"),
+                Sub(f)
+                    f.ccb_S1.Value = New Date(2026, 12, 1)
+                    f.ccb_S2.Value = New Date(2026, 12, 2)
+                    f.rdb_IDEmp.Checked = True
+                    f.txtEmp.Text = "DW01,DW02"
+                    Ui.Messages.Clear()
+                    f.Button1.PerformClick()
+                    Assert.Contains(Ui.Messages, Function(m) m.StartsWith("ประมวลผลวันทำงานเสร็จเรียบร้อย"))
+                End Sub)
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAM_ConFigProcessTime WHERE UserSave = 'DW no date'")
+            If IO.Directory.Exists(checks) Then
+                For Each made As String In IO.Directory.GetFiles(checks).Except(before)
+                    IO.File.Delete(made)
+                Next
+            End If
+        End Try
+    End Sub
 End Class
 
 ''' <summary>
