@@ -104,10 +104,22 @@ Public Class frmSaveShift
 
         End Try
 
-        ' Nothing here leaves out people already in TAP_Emp, so a reload can list them again and >
-        ' can add them twice.
+        ' People already in TAP_Emp are removed from the reloaded list so they cannot be added
+        ' twice.
         sqlStr = LoginTime.sqlPersonName & LoginTime.sqlForm & LoginTime.L_Wh & "  " & strCon & "   Order by PNT_Person.PersonCode"
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
+        If ds_Table.Tables.Contains("TAP_Emp") Then
+            Dim tbPerson As DataTable = ds_Table.Tables("Person")
+            For i As Integer = tbPerson.Rows.Count - 1 To 0 Step -1
+                For Each r As DataRow In ds_Table.Tables("TAP_Emp").Rows
+                    If CDbl(tbPerson.Rows(i)("PersonID")) = CDbl(r("PersonID")) Then
+                        tbPerson.Rows(i).Delete()
+                        Exit For
+                    End If
+                Next
+            Next
+            tbPerson.AcceptChanges()
+        End If
         gexPerson.SetDataBinding(ds_Table, "Person")
 
     End Sub
