@@ -168,9 +168,9 @@ Public Class frmSearchPerson
         ' Doubled quotes keep the RowFilter literal intact, so O'Neil becomes 'O''Neil'.
         Dim searchText As String = Replace(txtSearch.Text, "'", "''")
         If RadioButton1.Checked = True Then
-            sqlSearch = "Like '" & searchText & "%'"
+            sqlSearch = "Like '" & frmSearchPersonAll.EscapeLike(txtSearch.Text) & "%'"
         ElseIf RadioButton2.Checked = True Then
-            sqlSearch = "Like '%" & searchText & "%'"
+            sqlSearch = "Like '%" & frmSearchPersonAll.EscapeLike(txtSearch.Text) & "%'"
         ElseIf RadioButton3.Checked = True Then
             sqlSearch = "='" & searchText & "'"
         End If

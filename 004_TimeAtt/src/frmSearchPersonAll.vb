@@ -161,7 +161,7 @@ Public Class frmSearchPersonAll
         F_find()
 
     End Sub
-    Private Function EscapeLike(ByVal s As String) As String
+    Friend Shared Function EscapeLike(ByVal s As String) As String
         Dim sb As New System.Text.StringBuilder
         For Each c As Char In s
             If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
