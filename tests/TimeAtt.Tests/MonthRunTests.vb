@@ -252,6 +252,31 @@ Public Class MonthRunTests
         Assert.Equal("MR001 700|MR002 251", Amounts())
     End Sub
 
+    ''' <summary>The leave pay screen (CommandBarButtonItem151, frmSumIncom): an amount edited and saved after the year box moved on goes to the month shown.</summary>
+    <Fact>
+    Public Sub An_edited_leave_pay_is_saved_to_the_month_shown()
+        People()
+        SqlServerFixture.Run("INSERT INTO TAP_LerCALSUMLeave (Y_Sum, M_Sum, PersonID, SumLeave, Sum_Bath) SELECT 2025, 11, PersonID, '1-00:00', 100 FROM PNT_Person WHERE PersonCode = 'MR001'")
+        Try
+            Ui.WhileShown(Of frmSumIncom)(Sub() Ui.Click(db.Main, "CommandBarButtonItem151"),
+                Sub(f)
+                    f.ccmYear.Value = New Date(2025, 11, 1)
+                    f.mccMonth.Value = 11
+                    Ui.Raise(f.mccMonth, "OnDropDownClosed", EventArgs.Empty)
+                    Assert.Equal(1, f.gexPerson.RowCount)
+                    f.ccmYear.Value = New Date(2026, 11, 1)
+                    f.gexPerson.SetValue("Sum_Bath", 250)
+                    f.gexPerson.UpdateData()
+                    Ui.Messages.Clear()
+                    f.Button2.PerformClick()
+                    Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+                End Sub)
+            Assert.Equal(250.0, CDbl(SqlServerFixture.Scalar("SELECT Sum_Bath FROM TAP_LerCALSUMLeave WHERE Y_Sum = 2025 AND M_Sum = 11 AND PersonID = " & Ui.Id("MR001"))))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAP_LerCALSUMLeave WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'MR%')")
+        End Try
+    End Sub
+
     ''' <summary>PRT_AMount's MRI amounts of 2025/11 period 2.</summary>
     Private Shared Function Amounts() As String
         Return String.Join("|", SqlServerFixture.Table("SELECT PNT_Person.PersonCode, Amountmoney FROM PRT_AMount INNER JOIN PNT_Person ON PRT_AMount.PersonID = PNT_Person.PersonID " &
