@@ -245,4 +245,25 @@ Public Class SettingsScreensTests
         Ui.Raise(f.txtPersonCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Contains(code, f.lblPerson.Text)
     End Sub
+
+    ''' <summary>The card reader of each employee (ToolStripMenuItem12, frmRaldaVanMachine): Add links the machine only to the employee looked up.</summary>
+    <Fact>
+    Public Sub A_card_reader_is_linked_only_to_the_employee_looked_up()
+        SqlServerFixture.Run("INSERT INTO TAM_NameMachine (N_MachineID, N_NameMachine) VALUES ('77', 'Gate 77')",
+            "INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary) VALUES ('RV001', 'Name', 'RV001', 1, 1, 1, 'D')")
+        Try
+            Ui.WhileShown(Of frmRaldaVanMachine)(Sub() Ui.Click(db.Main, "ToolStripMenuItem12"),
+                Sub(f)
+                    f.mcc_Machine.Value = "77"
+                    ' Add before any employee is looked up
+                    f.Button1.PerformClick()
+                    f.txtEmp.Text = "RV001"
+                    Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    Assert.Equal(Saved, Ui.Says(AddressOf f.Button1.PerformClick))
+                End Sub)
+            Assert.Equal({"RV001"}, SqlServerFixture.Table("SELECT PNT_Person.PersonCode FROM TAP_NameMachine_RaldaVan LEFT JOIN PNT_Person ON TAP_NameMachine_RaldaVan.PersonID = PNT_Person.PersonID WHERE N_MachineID = '77'").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ""))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAP_NameMachine_RaldaVan WHERE N_MachineID = '77'", "DELETE FROM TAM_NameMachine WHERE N_MachineID = '77'", "DELETE FROM PNT_Person WHERE PersonCode = 'RV001'")
+        End Try
+    End Sub
 End Class
