@@ -219,4 +219,28 @@ Public Class AfterProcessDayTests
                                  "DELETE FROM PNT_Person WHERE PersonCode = 'HP01'")
         End Try
     End Sub
+
+    ''' <summary>The days grid's MenuItem26 (frmTAP_TmpSpecial): a delete agreed to while the period lists no correction logs no deletion.</summary>
+    <Fact>
+    Public Sub A_delete_over_an_empty_correction_list_logs_no_deletion()
+        Dim logged As String = "SELECT COUNT(*) FROM TAP_Logfile WHERE EditType = N'ลบข้อมูลที่มีการแก้ไขหลังหารประมวล'"
+        Dim before As Integer = SqlServerFixture.Scalar(logged)
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            f = Days(db.Main, PutEmployee("TS01", "สมชาย", "2024-03-04|08:15|17:00|15|0"), #3/4/2024#, #3/4/2024#)
+            f.MenuItem26.PerformClick()
+            Application.DoEvents()
+            Dim s As frmTAP_TmpSpecial = Application.OpenForms.OfType(Of frmTAP_TmpSpecial)().Last()
+            Try
+                Assert.Equal(0, s.gex.RowCount)
+                s.Button1.PerformClick()
+            Finally
+                s.Close()
+            End Try
+            Assert.Equal(before, CInt(SqlServerFixture.Scalar(logged)))
+        Finally
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode = 'TS01')", "DELETE FROM PNT_Person WHERE PersonCode = 'TS01'")
+        End Try
+    End Sub
 End Class
