@@ -185,7 +185,9 @@ Public Class frmSetLateNewTime
         If e.KeyCode = Keys.Enter Or e.KeyValue = Keys.Enter Then
 
             GridEX1.UpdateData()
-            ds_Table.Tables("TAP_ObmevikTimeOut").Rows(Me.BindingContext(ds_Table, "TAP_ObmevikTimeOut").Position).Item("ID_Company") = LoginTime.ID_Company
+            If Me.BindingContext(ds_Table, "TAP_ObmevikTimeOut").Position >= 0 Then
+                ds_Table.Tables("TAP_ObmevikTimeOut").Rows(Me.BindingContext(ds_Table, "TAP_ObmevikTimeOut").Position).Item("ID_Company") = LoginTime.ID_Company
+            End If
 
             da2_Table.Update(ds_Table, "TAP_ObmevikTimeOut")
             Me.BindingContext(ds_Table).EndCurrentEdit()
