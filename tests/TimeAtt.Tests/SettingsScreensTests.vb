@@ -217,6 +217,35 @@ Public Class SettingsScreensTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub The_leave_report_settings_saved_from_the_second_statistics_report_keep_the_approver_names()
+        ' The first statistics report (Case_ 1) sets the names; the second (Case_ 2) shows them blank.
+        For Each report As String In {"CommandBarButtonItem353", "CommandBarButtonItem354"}
+            Dim item As String = report
+            Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, item),
+                Sub(r) Ui.WhileShown(Of frmSetLeaveLanvebex)(AddressOf r.Button8.PerformClick,
+                    Sub(f)
+                        If item = "CommandBarButtonItem353" Then f.TextBox1.Text = "สมชาย" : f.TextBox2.Text = "สมหญิง"
+                        Assert.Equal(Saved, Ui.Says(AddressOf f.Button1.PerformClick))
+                    End Sub))
+        Next
+        Dim t As DataTable = SqlServerFixture.Table("select Approve, ckApprove from TAM_setReportLanvebex")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"สมชาย", "สมหญิง"}, {t.Rows(0)(0) & "", t.Rows(0)(1) & ""})
+    End Sub
+
+    <Fact>
+    Public Sub Enter_in_the_empty_late_time_grids_saves_nothing()
+        Ui.WhileShown(Of frmSetLateNewTime)(Sub() Ui.Click(db.Main, "CommandBarButtonItem116"),
+            Sub(f)
+                Assert.Equal(0, f.gexStatus.RowCount)
+                Assert.Equal(0, f.GridEX1.RowCount)
+                Ui.Raise(f.gexStatus, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                Ui.Raise(f.GridEX1, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+            End Sub)
+        Assert.Equal(0, CInt(SqlServerFixture.Scalar("select count(*) from TAP_ObmevikLate")))
+    End Sub
+
     ' An employee of the company, working; sex "NULL" leaves it unknown.
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
