@@ -267,7 +267,7 @@ Partial Public Class frmSickRefund
             Case 4 '''''''''''############Save  Click''''''''''##########################
                 ' The flags record that a save happened in the current add or edit state.
                 If CkAED = "A" Then ckAdd = True
-                If CkAED = "E" Then ckEdit = False
+                If CkAED = "E" Then ckEdit = True
                 Try
 
                     cExecute = New connExecute("")
@@ -275,11 +275,13 @@ Partial Public Class frmSickRefund
                     ' Val reads only the leading number: "2.5x" gives 2.5, "2,5" gives 2, and
                     ' empty or non-numeric text gives 0.
                     cmdsqlStr = " Update TAM_SETUPCompany_ByCustomer  set SickRefund =" & Val(txtDateRefund.Text & "") & _
+                                " , SickRefundYear = ?" & _
                                 "  Where   ID_Company =" & LoginTime.ID_Company
                     '=====================Print Command String==============================
 
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
+                    cExecute.sqlParameter_Value("@P1", "F", Val(txtDateRefundYear.Text & ""))
                     '=====================End Print Command String==========================
                     cExecute.Transaction()
 
@@ -290,6 +292,8 @@ Partial Public Class frmSickRefund
                 Catch ex As Exception
                     'If the transaction throws an exception the roll back 
                     cExecute.Rollback()
+                    MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Select
 
                 End Try
 
