@@ -80,12 +80,12 @@ Partial Public Class frmWelnovioOTLeave
                     sqlwhere &= คนอนุมัติที่5 & dr.Item("P5NameE") & Chr(13)
                 End If
 
-                ' The sixth line has no trailing Chr(13), and its column depends on TypeProcess
-                ' rather than Lang.
+                ' The sixth line has no trailing Chr(13). With TypeProcess 133 its column does not
+                ' depend on Lang.
                 If M_Declared.LoginTime.TypeProcess = 133 Then
                     sqlwhere &= คนอนุมัติที่6 & dr.Item("MNameT") & ""
                 Else
-                    sqlwhere &= คนอนุมัติที่6 & dr.Item("P6NameT")
+                    sqlwhere &= คนอนุมัติที่6 & dr.Item(If(Lang = "T", "P6NameT", "P6NameE"))
                 End If
 
                 MessageBox.Show(sqlwhere, "ตรวจสอบการอนุมัติ / Check Approve", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -231,6 +231,7 @@ Partial Public Class frmWelnovioOTLeave
             MsgBox(ex.Message, 48)
         Finally
             If langSwitched Then ckTh()
+            frm.Dispose()
         End Try
 
     End Sub
@@ -336,8 +337,8 @@ Partial Public Class frmWelnovioOTLeave
 
     ''' <summary>
     ''' Each ticked row is updated in its own transaction. A failed row is rolled back alone and the
-    ''' loop goes on with the next row. The log entry is written whether or not the update
-    ''' succeeded.
+    ''' loop goes on with the next row. The log entry is written only when the update
+    ''' succeeded, and the last error is shown after the loop.
     ''' </summary>
     Public Sub SaveOT()
         Dim data(2) As Long
@@ -352,10 +353,12 @@ Partial Public Class frmWelnovioOTLeave
         xgp2.Visible = True
         XtraProgressBar1.TextBegin = " Save OT"
         Dim i As Double = 1
+        Dim ErrMSg As String = ""
         For Each dr As DataRow In ds_Table.Tables("PersonOT").Rows
             If dr.Item("ckHRApprove") = True Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
+                Dim saved As Boolean = False
                 Try
                     ' Single quotes are doubled in the user name and old Approve text. HR_Approve
                     ' holds the user, three spaces, the current time and the previous Approve
@@ -368,13 +371,17 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                     cExecute = Nothing
+                    saved = True
                 Catch ex As Exception
                     cExecute.Rollback()
+                    ErrMSg = ex.Message
                 End Try
 
-                Old_DaTA = dr.Item("Approve") & ""
-                New_DaTA = Format(dr.Item("OT_Date"), "dd/MMM/yyyy") & " " & dr.Item("OT_TimeS") & "-" & dr.Item("OT_TimeE")
-                UpdateLogfile("อนุมัติโอทีแทน", Old_DaTA, New_DaTA, dr.Item("PersonCode"))
+                If saved Then
+                    Old_DaTA = dr.Item("Approve") & ""
+                    New_DaTA = Format(dr.Item("OT_Date"), "dd/MMM/yyyy") & " " & dr.Item("OT_TimeS") & "-" & dr.Item("OT_TimeE")
+                    UpdateLogfile("อนุมัติโอทีแทน", Old_DaTA, New_DaTA, dr.Item("PersonCode"))
+                End If
             End If
             ' i counts every row, ticked or not. The bar moves every 50 rows: with 200 rows it
             ' shows 25 at row 50. An empty table never enters the loop, so data(0) is never a zero
@@ -391,6 +398,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMSg <> "" Then MessageBox.Show(ErrMSg, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 
@@ -421,8 +429,12 @@ Partial Public Class frmWelnovioOTLeave
             If CheckBox9.Checked = True Then
                 SaveTAP_IncomeSpecial_FENVEBEX()
             End If
-            ' Reloads with Load_DataOption whatever case_ holds.
-            Load_DataOption()
+            ' Reloads with the loader that matches case_.
+            If case_ = 1 Then
+                Load_DataOptionCase1()
+            Else
+                Load_DataOption()
+            End If
 
 
             MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK)
