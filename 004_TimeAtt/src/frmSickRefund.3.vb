@@ -52,7 +52,8 @@ Partial Public Class frmSickRefund
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
-
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         cExecute = New connExecute("")
