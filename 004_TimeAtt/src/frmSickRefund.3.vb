@@ -473,7 +473,12 @@ Partial Public Class frmSickRefund
 
         xgp1.Visible = True : xgp2.Visible = True
         Me.Refresh()
-        Call_Refund_Year()
+        Me.Enabled = False
+        Try
+            Call_Refund_Year()
+        Finally
+            Me.Enabled = True
+        End Try
 
         xgp1.Visible = False : xgp2.Visible = False
         GroupBox2.Visible = False
