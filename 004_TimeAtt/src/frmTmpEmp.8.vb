@@ -147,7 +147,7 @@ Partial Public Class frmTmpEmp
             Dim arrayPict As Byte()
             Dim ms As New System.IO.MemoryStream()
             im1.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-            arrayPict = ms.GetBuffer
+            arrayPict = ms.ToArray
             ms.Close()
             SavePicture = arrayPict
             arrayPict = Nothing
