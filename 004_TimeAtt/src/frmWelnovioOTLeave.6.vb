@@ -208,9 +208,8 @@ Partial Public Class frmWelnovioOTLeave
                     mySql2 &= คนอนุมัติที่5 & xrow.Item("P5NameE") & vbCr
 
                 End If
-                ' The sixth approver is added after the language branch, so this line is the same
-                ' for both languages.
-                mySql2 &= คนอนุมัติที่6 & xrow.Item("P6NameT")
+                ' The sixth approver is added after the language branch, in the same language.
+                mySql2 &= คนอนุมัติที่6 & xrow.Item(If(Lang = "T", "P6NameT", "P6NameE"))
 
                 MessageBox.Show(mySql2, "ตรวจสอบการอนุมัติ / Check Approve", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
