@@ -132,7 +132,7 @@ Partial Public Class frmWelnovioOTLeave
                     If LoginTime.TypeProcess = 133 Then
                         TxtApp = TxtApp & คนอนุมัติที่6 & .Item("MNameT") & ""
                     Else
-                        TxtApp = TxtApp & คนอนุมัติที่6 & .Item("P6NameT")
+                        TxtApp = TxtApp & คนอนุมัติที่6 & .Item(If(Lang = "T", "P6NameT", "P6NameE"))
                     End If
 
                     MessageBox.Show(TxtApp, _
