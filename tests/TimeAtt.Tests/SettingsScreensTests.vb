@@ -295,4 +295,36 @@ Public Class SettingsScreensTests
             SqlServerFixture.Run("DELETE FROM TAP_NameMachine_RaldaVan WHERE N_MachineID = '77'", "DELETE FROM TAM_NameMachine WHERE N_MachineID = '77'", "DELETE FROM PNT_Person WHERE PersonCode = 'RV001'")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Both_sick_refund_rates_are_kept_after_an_edit()
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = ModulBut.Company.Mic
+        Try
+            Dim f As frmSickRefund = Ui.Open(Of frmSickRefund)(db.Main, "CommandBarButtonItem413")
+            Try
+                Ui.ToolbarClick(f.tlbMenubar, 2)
+                f.txtDateRefund.Text = "3"
+                f.txtDateRefundYear.Text = "45"
+                Assert.Equal("เสร็จเรียบร้อย", Ui.Says(Sub() Ui.ToolbarClick(f.tlbMenubar, 4)))
+            Finally
+                f.Close()
+            End Try
+            Dim r As DataRow = SqlServerFixture.Table("select SickRefund, SickRefundYear from TAM_SETUPCompany_ByCustomer where ID_Company = 1").Rows(0)
+            Assert.Equal({3.0, 45.0}, {CDbl(r(0)), CDbl(r(1))})
+        Finally
+            LoginTime.TypeProcess = keep
+            SqlServerFixture.Run("DELETE FROM TAM_SETUPCompany_ByCustomer WHERE ID_Company = 1")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_balance_transfer_before_a_calculation_does_nothing()
+        Dim f As frmUnfinish = Ui.Open(Of frmUnfinish)(db.Main, "ToolStripMenuItem43")
+        Try
+            Assert.Equal("", Ui.Says(AddressOf f.Button2.PerformClick))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
