@@ -582,7 +582,7 @@ Partial Public Class frmImportTime
             Dim b() As Byte = ds.Tables("pic").Rows(0)("MachinePic")
             Dim ms As New MemoryStream(b)
             Dim bm As Image
-            bm = Image.FromStream(ms)
+            bm = New Bitmap(Image.FromStream(ms))
             ms.Close()
             b = Nothing
             Return bm
