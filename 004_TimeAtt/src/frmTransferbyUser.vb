@@ -130,6 +130,7 @@ Public Class frmTransferbyUser
                 ' skipped silently and the rest are still written.
                 If ckQuery = True Then
                     MessageBox.Show(TMsg.มีข้อมูลซ้ำ, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
                 End If
             Else
 
