@@ -127,8 +127,13 @@ Partial Public Class frmUpdateDataBase
                 Exit Sub
             Else
                 Create()
+                excelErr = ""
                 UpDateExcel()
-                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If excelErr <> "" Then
+                    MessageBox.Show(excelErr, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Else
+                    MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
 
 
             End If
@@ -189,6 +194,9 @@ Partial Public Class frmUpdateDataBase
                 ' The mode is written into Type_Process or Type_Process_E_Tiger, depending on
                 ' Ck_TypeProgram_Telrovik. Value is put into the SQL without quotes, so it must be
                 ' numeric.
+                If Not IsNumeric(mccTypeProcess.Value) Then
+                    Exit Sub
+                End If
                 If Ck_TypeProgram_Telrovik = 1 Then
                     cExecute = New connExecute("")
                     cmdsqlStr = " Update TAM_ConfigProgramTime set Type_Process=" & mccTypeProcess.Value
@@ -348,6 +356,8 @@ Partial Public Class frmUpdateDataBase
             InsertInot_2(i)
         Next
     End Sub
+    ' The last insert error of InsertInot_2, shown once after the export list is built.
+    Dim excelErr As String = ""
     ''' <summary>
     ''' code_(y) must hold at least 8 comma-separated fields. Fields 0, 5 and 6 go into the SQL
     ''' unquoted, so they must be numeric. Field 2 uses "|" where the stored Columns_Excel value has
@@ -380,6 +390,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                excelErr = ex.Message
 
             End Try
 
