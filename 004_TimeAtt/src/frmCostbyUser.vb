@@ -125,7 +125,10 @@ Public Class frmCostbyUser
                 "  and   TAP_WorkTeltezo.work_Date='" & M_Num.ConvertDate(dS.Date) & "' and   Work_TimeS='" & sTime1 & "'    "
             da_Table.GetDataset(ds_Table, sqlStr, "ckOT")
             If ds_Table.Tables("ckOT").Rows.Count > 0 Then
-                If Process_ = True Then MessageBox.Show(TMsg.มีข้อมูลซ้ำ, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If Process_ = True Then
+                    MessageBox.Show(TMsg.มีข้อมูลซ้ำ, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End If
                 ' The jump skips only the insert; the date must still advance or the loop never
                 ' ends.
                 GoTo NA1
