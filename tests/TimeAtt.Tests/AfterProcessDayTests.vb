@@ -243,4 +243,36 @@ Public Class AfterProcessDayTests
             SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode = 'TS01')", "DELETE FROM PNT_Person WHERE PersonCode = 'TS01'")
         End Try
     End Sub
+
+    ''' <summary>Type 281's work-time entry (the days grid's MenuItem41, frmCostbyUser): saving the same day and start again warns of the duplicate and does not report a save.</summary>
+    <Fact>
+    Public Sub A_work_time_saved_again_for_its_day_is_refused_as_a_duplicate()
+        Dim keepType As Integer = LoginTime.TypeProcess
+        Dim f As frmAfterProcessDay = Nothing
+        Try
+            LoginTime.TypeProcess = 281
+            PutDepartment()
+            Dim a As Decimal = PutEmployee("WT01", "สมชาย", "2024-03-04|08:15|17:00|15|0")
+            f = Days(db.Main, a, #3/4/2024#, #3/4/2024#)
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of frmCostbyUser)(Sub() f.MenuItem41.PerformClick(),
+                Sub(c)
+                    c.mcc_CMID.Value = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'AP'")
+                    c.TS.Text = "08:00" : c.TE.Text = "17:00"
+                    c.Button1.PerformClick()
+                    c.mcc_CMID.Value = SqlServerFixture.Scalar("SELECT MAX(Cmb1ID) FROM PNM_Cmb1 WHERE Cmb1Code = 'AP'")
+                    c.TS.Text = "08:00" : c.TE.Text = "17:00"
+                    c.Button1.PerformClick()
+                End Sub)
+            Assert.Equal({ModulClass.TMsg.บันทึกเสร็จเรียบร้อย, ModulClass.TMsg.มีข้อมูลซ้ำ}, Ui.Messages)
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_WorkTeltezo WHERE PersonID = " & a)))
+        Finally
+            LoginTime.TypeProcess = keepType
+            If f IsNot Nothing Then f.Close()
+            Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode = 'WT01')"
+            SqlServerFixture.Run("DELETE FROM TAP_WorkTeltezo WHERE PersonID" & mine, "DELETE FROM TAM_TimeDay WHERE PersonID" & mine,
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'WT01'")
+            DropDepartment()
+        End Try
+    End Sub
 End Class
