@@ -257,10 +257,9 @@ Partial Public Class DB_UpdateDB
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 ' Columns added with a DEFAULT but left nullable get NULL, not 0, in existing rows
-                ' on SQL Server, so this sets the three flags explicitly. It does not check
-                ' whether the columns are new, so every run of this step resets all positions to
-                ' 0.
-                cmdsqlStr = "  update PNM_Position Set StatusBonusSelrozo = 0 ,StatusBenefitRateSelrozo = 0 ,StatusBenefitBathSelrozo = 0"
+                ' on SQL Server, so this sets the three flags explicitly. Only NULL flags become
+                ' 0, so flags set after an earlier run are kept.
+                cmdsqlStr = "  update PNM_Position Set StatusBonusSelrozo = ISNULL(StatusBonusSelrozo, 0) ,StatusBenefitRateSelrozo = ISNULL(StatusBenefitRateSelrozo, 0) ,StatusBenefitBathSelrozo = ISNULL(StatusBenefitBathSelrozo, 0)"
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
