@@ -28,6 +28,20 @@ Public Class SqlStubTests
     End Sub
 
     <Fact>
+    Public Sub A_second_database_update_keeps_the_bonus_flags_set_on_a_position()
+        SqlServerFixture.Run("INSERT INTO PNM_Position (PositionNameT, PositionCode, StatusBonusSelrozo, StatusBenefitRateSelrozo, StatusBenefitBathSelrozo) VALUES ('Flag clerk', 'UFP', 1, 1, 0)")
+        Try
+            ' the update button again: update10 gives 0 only to flags that are NULL
+            Module_Telrovik.ckLase_UpdateinDataBase = 0
+            Call New DB_UpdateDB().UP_DB()
+            Dim r As DataRow = SqlServerFixture.Table("SELECT StatusBonusSelrozo, StatusBenefitRateSelrozo, StatusBenefitBathSelrozo FROM PNM_Position WHERE PositionCode = 'UFP'").Rows(0)
+            Assert.Equal("True True False", r(0) & " " & r(1) & " " & r(2))
+        Finally
+            SqlServerFixture.Run("DELETE FROM PNM_Position WHERE PositionCode = 'UFP'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub The_database_update_registers_the_food_money_report()
         ' report 247 (food money per month) of program TA, whose rights show its main-window item
         Assert.Equal(1L, CLng(SqlServerFixture.Scalar("SELECT count(*) FROM ADM_Report WHERE Report_Prog = 'TA' AND Report_Code = '247'")))
