@@ -302,6 +302,7 @@ Public Class frmSendMail
                                     MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 xgp1.Visible = False
                 xgp2.Visible = False
+                rptAddListAll.Dispose()
                 Exit Sub
             End If
             rptAddListAll.Dispose()
@@ -574,8 +575,8 @@ Public Class frmSendMail
             Else
                 mailClient.EnableSsl = False
             End If
-            ' HTMLメールにする 
-            .IsBodyHtml = True
+            ' テキストメールにする 
+            .IsBodyHtml = False
             ' From,To を設定できる。 
             .From = New System.Net.Mail.MailAddress(txtFrom.Text.Trim())
             .To.Add(mail_to.Trim())
@@ -611,6 +612,10 @@ Public Class frmSendMail
         Catch ex As Exception
             StrMailError = ex.Message
             Return False
+        Finally
+            msg.Attachments.Dispose()
+            msg.Dispose()
+            mailClient.Dispose()
         End Try
 
     End Function
