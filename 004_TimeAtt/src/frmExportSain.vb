@@ -573,7 +573,8 @@ Public Class frmExportSain
         Catch ex As Exception
         End Try
 
-
+        ' The warning count below runs on this connection, not on one another screen left.
+        cExecute = New connExecute("")
         For Each dt As DataRow In ds_Table.Tables("Load_ConfigLeave").Rows
             dr = ds_.Tables("Leave").NewRow
             dr("PersonID") = dt("PersonID")
@@ -655,6 +656,7 @@ Public Class frmExportSain
             End If
             Application.DoEvents()
         Next
+        cExecute.Close()
         xgp1.Visible = False
         xgp2.Visible = False
         gexPerson.SetDataBinding(ds_, "Leave")
