@@ -168,6 +168,29 @@ Public Class AfterProcessDayTests
         End Try
     End Sub
 
+    ''' <summary>The service deductions (the days grid's MenuItem28, frmServiceDe): delete takes the row picked in its grid.</summary>
+    <Fact>
+    Public Sub Deleting_a_service_deduction_takes_the_row_picked_in_its_grid()
+        Dim f As frmAfterProcessDay = Nothing
+        Dim id As Decimal = PutEmployee("SD01", "สมชาย", "2024-03-04|08:00|17:00|0|0")
+        Try
+            SqlServerFixture.Run("INSERT INTO TAP_BrilanixDeducService (PersonID, Date_Deduc, Money_Deduc, Memo_) VALUES (" & id & ", '2024-03-04', 100, N'a')",
+                                 "INSERT INTO TAP_BrilanixDeducService (PersonID, Date_Deduc, Money_Deduc, Memo_) VALUES (" & id & ", '2024-03-01', 50, N'b')")
+            f = Days(db.Main, id, #3/4/2024#, #3/4/2024#)
+            Ui.WhileShown(Of frmServiceDe)(Sub() f.MenuItem28.PerformClick(),
+                Sub(s)
+                    ' newest first: the second row is 1 March
+                    s.gexTime.Row = 1
+                    s.Button2.PerformClick()
+                End Sub)
+            Assert.Equal({#3/4/2024#}, SqlServerFixture.Table("SELECT Date_Deduc FROM TAP_BrilanixDeducService WHERE PersonID = " & id).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+        Finally
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_BrilanixDeducService WHERE PersonID = " & id, "DELETE FROM TAM_TimeDay WHERE PersonID = " & id,
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'SD01'")
+        End Try
+    End Sub
+
     ''' <summary>Type 166's time correction (the days grid's MenuItem40): a code typed over the picked employee's, without Enter, is the one the row is saved under.</summary>
     <Fact>
     Public Sub A_time_correction_is_saved_under_the_code_typed_in_its_box()

@@ -310,4 +310,44 @@ Public Class ReportScreensTests
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(pdf, 0, 4))
         Assert.Equal("%%EOF" & vbLf, Text.Encoding.ASCII.GetString(pdf, pdf.Length - 6, 6))
     End Sub
+
+    <Fact>
+    Public Sub The_working_days_mail_sends_the_typed_lines_as_plain_text_and_can_be_sent_again()
+        Dim server As Net.Sockets.TcpListener = Nothing
+        For port As Integer = 2525 To 10000
+            Try
+                server = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
+                server.Start()
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                server = Nothing
+            End Try
+        Next
+        Dim mails As New List(Of String)
+        Dim receiving As New Threading.Thread(Sub() Receive(server, mails)) With {.IsBackground = True}
+        receiving.Start()
+        SqlServerFixture.Run("update PNT_PersonDetail set Email = 'malee@example.com' where PersonID = " & Id("S001"))
+        Try
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of frmSendMail)(Sub() Ui.Click(db.Main, "CommandBarButtonItem215"),
+                                          Sub(f)
+                                              f.txtHost.Text = "127.0.0.1"
+                                              f.numPort.Value = CType(server.LocalEndpoint, Net.IPEndPoint).Port
+                                              f.txtUsername.Text = ""
+                                              f.txtFrom.Text = "hr@example.com"
+                                              f.txtBody.Text = "line one" & vbCrLf & "line two"
+                                              f.rdb_All.Checked = True
+                                              ' sent twice: the second run writes the PDF again
+                                              f.Button1.PerformClick()
+                                              f.Button1.PerformClick()
+                                          End Sub)
+        Finally
+            SqlServerFixture.Run("update PNT_PersonDetail set Email = null where PersonID = " & Id("S001"))
+            server.Stop()
+        End Try
+        Assert.Equal({TMsg.เสร็จเรียบร้อย, TMsg.เสร็จเรียบร้อย}, Ui.Messages.ToArray())
+        Assert.Equal(2, mails.Count)
+        Assert.Contains("text/plain", mails(0))
+        Assert.DoesNotContain("text/html", mails(0))
+    End Sub
 End Class
