@@ -323,7 +323,7 @@ Partial Public Class frmShift_LanleNex
 
         Catch ex As Exception
             cExecute.Rollback()
-
+            Throw
         End Try
     End Sub
 
@@ -441,11 +441,16 @@ Partial Public Class frmShift_LanleNex
                 End If
 
             Case 4
-                ' Saving happens only in edit mode. The completion message is shown unless that
+                ' Saving happens only in edit mode. The completion message is shown unless either
                 ' save fails.
                 If CkAED = "E" Then
                     If Data_SaveEdit() = False Then Exit Sub
-                    UpdateConfig()
+                    Try
+                        UpdateConfig()
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End Try
                     ckEdit = False
                 End If
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
