@@ -695,19 +695,9 @@ Public Class FrmShiftReportHospital
 
         ShiftEmp = ds_Table.Tables("TAM_Shift1_48").Select("Code='" & shift & "' ")
         If ShiftEmp.Length > 0 Then
-            ' Unlike SaveDay, this loop never creates rows. Only rows that already exist for the
-            ' person get the previous month's last day.
-            For i = 1 To 48
-
-                shiftItem = Dt.Select("personid='" & personid & "' and Time_=" & i)
-                If shiftItem.Length > 0 Then
-                    If Val(shiftItem(0)("D" & DateT) & "") = 0 Then
-                        shiftItem(0)("D" & DateT) = ShiftEmp(0)("Time" & i)
-                    End If
-                End If
-            Next
-            ' As in SaveDay, i is 49 here after the loop. Only a shift on the previous month's
-            ' last day that runs past midnight goes on.
+            ' Unlike SaveDay, the previous month's last day itself is not written: the current
+            ' month has no column for it. Only a shift on that day that runs past midnight goes on.
+            i = 49
             If Val(ShiftEmp(0)("Time" & i) & "") > 0 Then
                 For i = 49 To 96
                     shiftItem = Dt.Select("personid='" & personid & "' and Time_=" & i - 48)
@@ -768,9 +758,11 @@ Public Class FrmShiftReportHospital
                     shiftItem = Dt.Select("personid='" & personid & "' and Time_=" & i - 48)
                     If shiftItem.Length > 0 Then
                         ' Slots 49-96 go to the next day's column at Time_ = i - 48. For day 31
-                        ' that is D32, which is why Dt has 32 day columns. All 48 slots are
-                        ' written, unmarked ones too, so this replaces what the next day held.
-                        shiftItem(0)("D" & DateT + 1) = ShiftEmp(0)("Time" & i)
+                        ' that is D32, which is why Dt has 32 day columns. Only marked slots are
+                        ' written, so marks the next day already held are kept.
+                        If Val(ShiftEmp(0)("Time" & i) & "") > 0 Then
+                            shiftItem(0)("D" & DateT + 1) = ShiftEmp(0)("Time" & i)
+                        End If
                     Else
                         DTRow = Dt.NewRow
                         DTRow("personid") = personid
