@@ -703,8 +703,10 @@ Public Class FrmShiftReportHospital
                     shiftItem = Dt.Select("personid='" & personid & "' and Time_=" & i - 48)
                     If shiftItem.Length > 0 Then
                         ' The previous day's after-midnight slots go into D1 of the current month.
-                        ' They overwrite what D1 holds, unmarked slots included.
-                        shiftItem(0)("D" & 1) = ShiftEmp(0)("Time" & i)
+                        ' Only marked slots are written, so marks D1 already held are kept.
+                        If Val(ShiftEmp(0)("Time" & i) & "") > 0 Then
+                            shiftItem(0)("D" & 1) = ShiftEmp(0)("Time" & i)
+                        End If
                     Else
 
                         DTRow = Dt.NewRow
