@@ -178,8 +178,8 @@ Public Class frmShifttemplate
 
         view2.RowStateFilter = DataViewRowState.ModifiedCurrent
         For i2 As Integer = 0 To view2.Count - 1
-            If view2(i2).Row!NamePlateHoliday(DataRowVersion.Original) & "" <> view2(i2).Row!NamePlateHoliday & "" Then
-                Old_DaTA = view2(i2).Row!NamePlateHoliday(DataRowVersion.Original) & ""
+            If view2(i2).Row("NamePlateHoliday", DataRowVersion.Original) & "" <> view2(i2).Row!NamePlateHoliday & "" Then
+                Old_DaTA = view2(i2).Row("NamePlateHoliday", DataRowVersion.Original) & ""
                 New_DaTA = view2(i2).Row!NamePlateHoliday & ""
 
                 UpdateLogfile("แก้ไขชื่อกลุ่มวันหยุดประจำปี", Old_DaTA, New_DaTA, "")
@@ -208,8 +208,8 @@ Public Class frmShifttemplate
 
         view1.RowStateFilter = DataViewRowState.ModifiedCurrent
         For i1 As Integer = 0 To view1.Count - 1
-            If view1(i1).Row!Shifttemplate_Name(DataRowVersion.Original) & "" <> view1(i1).Row!Shifttemplate_Name & "" Then
-                Old_DaTA = view1(i1).Row!Shifttemplate_Name(DataRowVersion.Original) & ""
+            If view1(i1).Row("Shifttemplate_Name", DataRowVersion.Original) & "" <> view1(i1).Row!Shifttemplate_Name & "" Then
+                Old_DaTA = view1(i1).Row("Shifttemplate_Name", DataRowVersion.Original) & ""
                 New_DaTA = view1(i1).Row!Shifttemplate_Name & ""
 
                 UpdateLogfile("แก้ไขแม่แบบกะงาน", Old_DaTA, New_DaTA, "")
