@@ -187,8 +187,7 @@ Partial Public Class frmShowDatabyday
 
   Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
     If gexTime.RecordCount > 0 Then
-      ' PersonID is taken from the table row at the binding position of DataLoad.
-      Dim index As Integer = Me.BindingContext(ds_DataLoad, "DataLoad").Position
+      ' PersonID is taken from the DataLoad row at the binding position, the grid's current row.
       Dim frm As New frmOTbyUser
       frm.TextBox1.Text = " " & gexTime.GetValue("NName")
       If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
@@ -201,7 +200,7 @@ Partial Public Class frmShowDatabyday
         frm.ccbEDate.Value = Now
       End If
 
-      frm.IDEmp = ds_DataLoad.Tables("DataLoad").Rows(index).Item("PersonID")
+      frm.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
 
       frm.LoadOT()
       frm.ShowDialog()
@@ -213,7 +212,6 @@ Partial Public Class frmShowDatabyday
   Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
     If gexTime.RecordCount > 0 Then
       ' Same flow as the previous menu item, but it opens frmOTbyUsersp.
-      Dim index As Integer = Me.BindingContext(ds_DataLoad, "DataLoad").Position
       Dim frm As New frmOTbyUsersp
       frm.TextBox1.Text = " " & gexTime.GetValue("NName")
       If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
@@ -224,7 +222,7 @@ Partial Public Class frmShowDatabyday
         frm.ccbEDate.Value = Now
       End If
 
-      frm.IDEmp = ds_DataLoad.Tables("DataLoad").Rows(index).Item("PersonID")
+      frm.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
 
       frm.LoadOT()
       frm.ShowDialog()
