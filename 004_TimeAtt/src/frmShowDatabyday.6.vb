@@ -226,6 +226,7 @@ Partial Public Class frmShowDatabyday
 
       frm.LoadOT()
       frm.ShowDialog()
+      frm.Dispose()
 
     End If
   End Sub
