@@ -22,7 +22,7 @@ Partial Public Class frmShowDatabyday
                         tmp1 = New DateTime(tmp1.Year, tmp1.Month, tmp1.Day, Val(vTime(0)), Val(vTime(1)), 0)
                         ' Data_SaveTime returns True when the insert fails, so True here means the
                         ' save did not happen.
-                        If Data_SaveTime(tmp1, ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("PersonCardID")) = True Then
+                        If Data_SaveTime(tmp1, CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonCardID")) = True Then
                             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
                     End If
@@ -38,7 +38,7 @@ Partial Public Class frmShowDatabyday
                         Reset()
                         Dim ttTime As Date = gexTime.GetValue("WorkDay")
                         sqlStr = " SELECT * FROM  TAM_Work Where  PersonID=" & _
-                        Val(ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("PersonID")) & _
+                        Val(CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonID")) & _
                         " and  work_Month= " & ttTime.Month & "  and  Work_Year=" & ttTime.Year
 
                         dbData.GetDataset(ds, sqlStr, "DS", False)
@@ -86,7 +86,7 @@ Partial Public Class frmShowDatabyday
                             cmdsqlStr = " Update TAM_Work set DS" & ttTime.Day & "=?" & _
                                         " Where  Work_Year=" & ttTime.Year & _
                                         " and work_Month=" & ttTime.Month & _
-                                        " and PersonID=" & Val(ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("PersonID"))
+                                        " and PersonID=" & Val(CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonID"))
 
                             cExecute.sqlStr = cmdsqlStr
                             cExecute.cmdConnection()
@@ -161,7 +161,7 @@ Partial Public Class frmShowDatabyday
             frmOT.Text = gexTime.GetValue("NName")
             frmOT.ButtonBar1.Visible = False
             frmOT.ck_show = 1
-            frmOT.tmpID = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("PersonID")
+            frmOT.tmpID = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonID")
             frmOT.Left = 5
             frmOT.Width = 620
             frmOT.StartPosition = FormStartPosition.CenterScreen
@@ -338,9 +338,9 @@ Partial Public Class frmShowDatabyday
         Dim Frm1 As New frmChangeTimeInout
         ' With no rows, the dialog opens at the current time with no person looked up.
         If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
-            Frm1.TTime = ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("WorkDay")
+            Frm1.TTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("WorkDay")
             Frm1.ccbDate.Value = Frm1.TTime
-            Frm1._Find(ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position).Item("PersonID"))
+            Frm1._Find(CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonID"))
         Else
             Frm1.TTime = Now()
         End If
