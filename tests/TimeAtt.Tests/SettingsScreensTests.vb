@@ -246,6 +246,20 @@ Public Class SettingsScreensTests
         Assert.Equal(0, CInt(SqlServerFixture.Scalar("select count(*) from TAP_ObmevikLate")))
     End Sub
 
+    <Fact>
+    Public Sub A_renamed_OT_job_name_is_saved()
+        SqlServerFixture.Run("INSERT INTO TAM_JobOT (id_Company, Job_Name) VALUES (1, 'SET-JOB')")
+        Ui.WhileShown(Of frmOTbyUser)(Sub() Ui.Click(db.Main, "CommandBarButtonItem99"),
+            Sub(ot) Ui.WhileShown(Of frmShifttemplate)(AddressOf ot.Button5.PerformClick,
+                Sub(f)
+                    Assert.True(f.gexStatus.Find(f.gexStatus.RootTable.Columns(0), Janus.Windows.GridEX.ConditionOperator.Equal, "SET-JOB", -1, 1))
+                    f.gexStatus.SetValue(0, "SET-JOB2")
+                    ' Enter saves the grid
+                    Ui.Raise(f.gexStatus, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                End Sub))
+        Assert.Equal("SET-JOB2", SqlServerFixture.Scalar("select Job_Name from TAM_JobOT where Job_Name like 'SET-JOB%'"))
+    End Sub
+
     ' An employee of the company, working; sex "NULL" leaves it unknown.
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
