@@ -78,6 +78,31 @@ Public Class ReportScreensTests
         File.Delete(made(0))
     End Sub
 
+    ''' <summary>The half-hour duty table (CommandBarButtonItem415): a night shift's hours after midnight join the next day's own shift, they do not wipe it.</summary>
+    <Fact>
+    Public Sub The_half_hour_duty_table_keeps_the_day_shift_after_a_night_shift()
+        SqlServerFixture.Run("insert into TAM_Shift (ID_Company, Shift_Code, TimeIn, TimeOut) values (1, 'HDAY', '08:00', '16:00')",
+            "insert into TAM_Shift (ID_Company, Shift_Code, TimeIn, TimeOut) values (1, 'HNIGHT', '22:00', '06:00')",
+            "insert into TAP_DataTime (PersonID) select " & Id("S001") & " where not exists (select * from TAP_DataTime where PersonID = " & Id("S001") & ")",
+            "insert into TAM_Work (Work_Year, work_Month, PersonID, DB10, DS11, CKH11) values (2025, 5, " & Id("S001") & ", 'HNIGHT', 'HDAY', 0)")
+        Try
+            Ui.WhileShown(Of FrmReport)(Sub() Ui.WhileShown(Of FrmShiftReportHospital)(Sub() Ui.Click(db.Main, "CommandBarButtonItem415"),
+                                            Sub(f)
+                                                f.ccmYear.Value = #5/1/2025#
+                                                f.CCmMonth.Value = #5/1/2025#
+                                                f.rdb_IDEmp.Checked = True
+                                                f.mccS_Emp.Text = "S001"
+                                                f.mccE_Emp.Text = "S001"
+                                                f.Button1.PerformClick()
+                                            End Sub), Sub(r) r.Close())
+        Finally
+            SqlServerFixture.Run("delete from TAM_Shift where Shift_Code in ('HDAY', 'HNIGHT')", "delete from TAM_Work where Work_Year = 2025 and work_Month = 5 and PersonID = " & Id("S001"))
+        End Try
+        ' 11 May: 00:00-00:30 from the night shift, 08:00-08:30 from the day shift
+        Dim day11 As DataTable = SqlServerFixture.Table("select Time_, D11 from Tmp_Shift_Time1_48 where Time_ in (1, 17) and personid = " & Id("S001") & " order by Time_")
+        Assert.Equal({"1:1", "17:1"}, day11.Rows.Cast(Of DataRow)().Select(Function(r) r("Time_") & ":" & r("D11")).ToArray())
+    End Sub
+
     ''' <summary>The windows opened while work ran.</summary>
     Private Shared Function Opened(ByVal work As Action) As List(Of Form)
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
