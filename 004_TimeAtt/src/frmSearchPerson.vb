@@ -300,6 +300,7 @@ Public Class frmSearchPerson
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 
