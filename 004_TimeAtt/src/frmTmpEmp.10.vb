@@ -236,7 +236,9 @@ Partial Public Class frmTmpEmp
             ' throws, and the default EmpIm picture is shown.
             data = im
             Dim mstream As New System.IO.MemoryStream(data)
-            P_Signature.Image = Image.FromStream(mstream)
+            Using img As Image = Image.FromStream(mstream)
+                P_Signature.Image = New Bitmap(img)
+            End Using
             mstream.Close()
             data = Nothing
         Catch ex As Exception
@@ -268,7 +270,7 @@ Partial Public Class frmTmpEmp
                 ' This branch relies on im_Signature, which only SelectPicture_signature sets. The
                 ' bytes are saved as JPEG whatever the source format.
                 im_Signature.Save(mstream, System.Drawing.Imaging.ImageFormat.Jpeg)
-                im = mstream.GetBuffer()
+                im = mstream.ToArray()
                 mstream.Close()
                 cExecute.sqlParameter_Value("@p1", "IM", im)
                 im = Nothing
