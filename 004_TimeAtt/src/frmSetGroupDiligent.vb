@@ -231,8 +231,7 @@ Public Class frmSetGroupDiligent
             Button7.Visible = True
             TextBox4.Visible = True
             MultiColumnCombo1.Visible = True
-            ' The thresholds are loaded only in this mode. saveComRalrabex writes them back only
-            ' when TypeProcess is 135.
+            ' The thresholds are loaded only in this mode, and saveComRalrabex writes them back only in it.
             LoadComRalrabex()
         End If
         ' This must run after every ShowLabel assignment above, or the missing labels will not
@@ -264,10 +263,11 @@ Public Class frmSetGroupDiligent
     End Sub
     ''' <summary>
     ''' Only the exit button calls this, so closing the window any other way does not store the
-    ''' thresholds. A failed update is swallowed without a message.
+    ''' thresholds. A failed update is shown and keeps the form open.
     ''' </summary>
     Sub saveComRalrabex()
-        If LoginTime.TypeProcess = 135 Then
+        saveComFailed = False
+        If LoginTime.TypeProcess = 135 And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = " Update  " & _
@@ -280,6 +280,8 @@ Public Class frmSetGroupDiligent
                 Call cExecute.cmdConnection()
                 Call cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                saveComFailed = True
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
         End If
@@ -543,6 +545,7 @@ Public Class frmSetGroupDiligent
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Call saveComRalrabex()
+        If saveComFailed Then Exit Sub
         Me.Close()
     End Sub
 
@@ -712,6 +715,7 @@ Public Class frmSetGroupDiligent
     ''' This is reset in Load, so the employee combos are rebound only on the first click.
     ''' </summary>
     Dim ckcomboEmp As Boolean
+    Dim saveComFailed As Boolean
 
     Private Sub mccS_Emp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mccS_Emp.Click
         Call SetEmp()
