@@ -474,8 +474,7 @@ Public Class frmProcessDay
         Dim ds As New DataSet
         Dim da As Mydata = New Mydata(adoConn, "server=" & TSVName & ";database= " & "MicrosoftDataBase" & ";" & "uid=" & TUID & ";pwd=" & TPW & "", "")
         Button3.Visible = True
-        Do Until ckclose = True
-            If ckStop = True Then Exit Do
+        Do Until ckclose = True Or ckStop = True
             If Now.Second Mod 5 = 1 Then
                 Try
                     Try
