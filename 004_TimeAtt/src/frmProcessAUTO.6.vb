@@ -178,8 +178,8 @@ Partial Public Class frmProcessAUTO
             MessageBox.Show(" ซ้ำ" & dsgwWeb.Tables("TAM_Work").Rows.Count)
             For Each drGW In dsgwWeb.Tables("TAM_Work").Rows
                 Try
-                    ' Must be cleared before each fill, or Rows(0) could belong to an earlier
-                    ' person.
+                    ' Must be cleared before each fill, or the rows counted below could include an
+                    ' earlier person's.
                     dsgwWeb.Tables("DupTAM_Work").Rows.Clear()
                 Catch ex As Exception
                 End Try
