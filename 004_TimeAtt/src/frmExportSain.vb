@@ -573,7 +573,7 @@ Public Class frmExportSain
         Catch ex As Exception
         End Try
 
-        ' The warning count below runs on this connection, not on one another screen left.
+        ' The warning count below runs on this connection, not on one left open by another screen.
         cExecute = New connExecute("")
         For Each dt As DataRow In ds_Table.Tables("Load_ConfigLeave").Rows
             dr = ds_.Tables("Leave").NewRow
