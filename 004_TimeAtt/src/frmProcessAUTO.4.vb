@@ -360,8 +360,8 @@ Partial Public Class frmProcessAUTO
         Catch ex As Exception
             If file IsNot Nothing Then file.Close()
         End Try
-        ' The Catch above only closes the file, so the panels are hidden after both a finished and a failed
-        ' export.
+        ' The Catch above only closes the file, so the panels are hidden after both a finished
+        ' and a failed export.
         Me.xgp1.Visible = False
         Me.xgp2.Visible = False
     End Sub
