@@ -286,7 +286,8 @@ Public Class frmProcessPelratec
         Next
 
         ' This branch runs only when CountNOT exceeds 21, and the results are the days and hours
-        ' over 21. For example, 23 days gives 2 days and 16 hours. At 21 days or fewer, both values stay 0.
+        ' over 21. For example, 23 days gives 2 days and 16 hours. At 21 days or fewer, both
+        ' values stay 0.
         If CountNOT > NumPayFullDay Then
             NumPayLose_Day = CountNOT - NumPayFullDay
             NumPayLose_Hour = NumPayLose_Day * 8
