@@ -86,7 +86,6 @@ Public Class frmSetLeaveindexNo
         ds.Tables("Update").Columns("C4Leave").DefaultValue = "0,0,0,-"
         ds.Tables("Update").Columns("C5Leave").DefaultValue = "0,0,0,-"
         If ds.Tables("Update").Rows.Count > 0 Then
-            Dim j As Integer = 0
             For Each Row1 As DataRow In ds.Tables("Update").Rows
                 Try
                     ' Written back by the position of the row's LeaveType in Str_Leave, which is
@@ -95,7 +94,6 @@ Public Class frmSetLeaveindexNo
                     Row1("id_Leave") = dt.Rows(Array.IndexOf(Str_Leave, Row1("LeaveType").ToString)).Item("id_Leave")
                 Catch ex As Exception
                 End Try
-                j = j + 1
             Next
         Else
             Dim j As Integer = 0
