@@ -27,14 +27,10 @@ Public Class frmSetBackup
                 cExecute = New connExecute("")
                 cExecute.sqlStr = SqlScript(i)
                 cExecute.cmdConnection()
-                If i < 2 Then
-                    Try
-                        cExecute.ExecuteNonQuery()
-                    Catch
-                    End Try
-                Else
+                Try
                     cExecute.ExecuteNonQuery()
-                End If
+                Catch When i < 2
+                End Try
             Next
             MessageBox.Show("Backup ข้อมูลเรียบร้อยแล้ว ", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
