@@ -95,20 +95,20 @@ Public Class frmSendOT
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Using f As New FrmSenTopayroll
-        ' Without both a month and a period, nothing is transferred and the dialog is not shown.
-        If mccMonth.Text = "" Then Exit Sub
-        If ccmPeriod.Text = "" Then Exit Sub
+            ' Without both a month and a period, nothing is transferred and the dialog is not shown.
+            If mccMonth.Text = "" Then Exit Sub
+            If ccmPeriod.Text = "" Then Exit Sub
 
-        f.Y_ = ccmYear.Value
-        f.M_ = mccMonth.Text
-        f.P_ = ccmPeriod.Text
+            f.Y_ = ccmYear.Value
+            f.M_ = mccMonth.Text
+            f.P_ = ccmPeriod.Text
 
-        f.GroupBox2.Visible = True
-        f.gexIncom.Visible = False
-        f.gexDec.Visible = False
-        f.Button2.Visible = False
-        f.Case_ = 100
-        f.ShowDialog()
+            f.GroupBox2.Visible = True
+            f.gexIncom.Visible = False
+            f.gexDec.Visible = False
+            f.Button2.Visible = False
+            f.Case_ = 100
+            f.ShowDialog()
         End Using
     End Sub
 End Class
