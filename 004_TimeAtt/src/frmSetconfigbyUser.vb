@@ -28,13 +28,13 @@ Public Class frmSetconfigbyUser
             ' The file is saved before this; a registry failure is ignored and leaves Lang
             ' unchanged.
             Using rk As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Tiger\HR")
-            If Rd_T.Checked = True Then
-                rk.SetValue("Lang", "T")
-                Lang = "T"
-            Else
-                rk.SetValue("Lang", "E")
-                Lang = "E"
-            End If
+                If Rd_T.Checked = True Then
+                    rk.SetValue("Lang", "T")
+                    Lang = "T"
+                Else
+                    rk.SetValue("Lang", "E")
+                    Lang = "E"
+                End If
             End Using
         Catch ex As Exception
         End Try
