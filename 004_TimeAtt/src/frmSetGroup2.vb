@@ -240,73 +240,73 @@ Public Class frmSetGroup2
         xgp2.Visible = True
         Try
 
-        Dim Dr_G1 As DataRow
-        Dim Dr, dr2 As DataRow
-        Dim Vali(2) As Long
-        Dim i As Long = 0
-        Vali(0) = 0 : Vali(1) = 0 : Vali(2) = 0
-        Vali(0) = ds_Table.Tables("Person").Rows.Count * ds_Table.Tables("TAM_GroupProduct1").Rows.Count
-        For Each Dr In ds_Table.Tables("Person").Rows
+            Dim Dr_G1 As DataRow
+            Dim Dr, dr2 As DataRow
+            Dim Vali(2) As Long
+            Dim i As Long = 0
+            Vali(0) = 0 : Vali(1) = 0 : Vali(2) = 0
+            Vali(0) = ds_Table.Tables("Person").Rows.Count * ds_Table.Tables("TAM_GroupProduct1").Rows.Count
+            For Each Dr In ds_Table.Tables("Person").Rows
 
-            If Dr("ck") = True Then
+                If Dr("ck") = True Then
 
-                For Each Dr_G1 In ds_Table.Tables("TAM_GroupProduct1").Rows
-                    System.Windows.Forms.Application.DoEvents()
+                    For Each Dr_G1 In ds_Table.Tables("TAM_GroupProduct1").Rows
+                        System.Windows.Forms.Application.DoEvents()
 
-                    Vali(1) = Vali(1) + 1
-                    If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                        XtraProgressBar1.BarValue = Int((Vali(1) / Vali(0) * 100))
-                        XtraProgressBar1.TextBegin = "....    "
-                        XtraProgressBar1.BarPerformStep(False)
-                    End If
+                        Vali(1) = Vali(1) + 1
+                        If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                            XtraProgressBar1.BarValue = Int((Vali(1) / Vali(0) * 100))
+                            XtraProgressBar1.TextBegin = "....    "
+                            XtraProgressBar1.BarPerformStep(False)
+                        End If
 
-                    If Dr_G1("ck") = True Then
-                        Try
-                            ds_Table.Tables("TAM_GroupProduct2").Clear()
-                        Catch ex As Exception
-
-                        End Try
-
-                        ModulClass.sqlStr = " SELECT   TAM_GroupProduct2.TAM_GroupProduct2ID , TAM_GroupProduct2.Code_ ,  TAM_GroupProduct2.Name_,Code_ + ' ' +  Name_ as P_Name  " & _
-                        " FROM    TAM_GroupProduct2  Where  TAM_GroupProduct1ID=" & Dr_G1("TAM_GroupProduct1ID") & " order by  TAM_GroupProduct2.Code_ "
-                        da_Table.GetDataset(ds_Table, sqlStr, "TAM_GroupProduct2", False)
-
-                        For Each dr2 In ds_Table.Tables("TAM_GroupProduct2").Rows
-                            cExecute = New connExecute("")
+                        If Dr_G1("ck") = True Then
                             Try
-                                cExecute.BeginTransaction()
-
-                                cmdsqlStr = " insert into   Tmp_InDirect(personid,TAM_GroupProduct2ID)  values(" & Dr("PersonID") & ", " & dr2("TAM_GroupProduct2ID") & " )"
-                                cExecute.sqlStr = cmdsqlStr
-                                cExecute.cmdConnection()
-                                cExecute.Transaction()
-                                cExecute.ExecuteNonQuery()
-                                cExecute.Commit()
-
+                                ds_Table.Tables("TAM_GroupProduct2").Clear()
                             Catch ex As Exception
-                                cExecute.Rollback()
-                                ' A pair already stored (the key of Tmp_InDirect) is no failure.
-                                If InStr(ex.Message, "Cannot insert duplicate key") = 0 Then Data_SaveTime = False
 
                             End Try
 
-                        Next
+                            ModulClass.sqlStr = " SELECT   TAM_GroupProduct2.TAM_GroupProduct2ID , TAM_GroupProduct2.Code_ ,  TAM_GroupProduct2.Name_,Code_ + ' ' +  Name_ as P_Name  " & _
+                            " FROM    TAM_GroupProduct2  Where  TAM_GroupProduct1ID=" & Dr_G1("TAM_GroupProduct1ID") & " order by  TAM_GroupProduct2.Code_ "
+                            da_Table.GetDataset(ds_Table, sqlStr, "TAM_GroupProduct2", False)
+
+                            For Each dr2 In ds_Table.Tables("TAM_GroupProduct2").Rows
+                                cExecute = New connExecute("")
+                                Try
+                                    cExecute.BeginTransaction()
+
+                                    cmdsqlStr = " insert into   Tmp_InDirect(personid,TAM_GroupProduct2ID)  values(" & Dr("PersonID") & ", " & dr2("TAM_GroupProduct2ID") & " )"
+                                    cExecute.sqlStr = cmdsqlStr
+                                    cExecute.cmdConnection()
+                                    cExecute.Transaction()
+                                    cExecute.ExecuteNonQuery()
+                                    cExecute.Commit()
+
+                                Catch ex As Exception
+                                    cExecute.Rollback()
+                                    ' A pair already stored (the key of Tmp_InDirect) is no failure.
+                                    If InStr(ex.Message, "Cannot insert duplicate key") = 0 Then Data_SaveTime = False
+
+                                End Try
+
+                            Next
 
 
 
-                    End If
+                        End If
 
-                Next
+                    Next
 
-            Else
-                System.Windows.Forms.Application.DoEvents()
-                Vali(1) = Vali(1) + ds_Table.Tables("TAM_GroupProduct1").Rows.Count
-            End If
+                Else
+                    System.Windows.Forms.Application.DoEvents()
+                    Vali(1) = Vali(1) + ds_Table.Tables("TAM_GroupProduct1").Rows.Count
+                End If
 
-        Next
+            Next
         Finally
-        xgp1.Visible = False
-        xgp2.Visible = False
+            xgp1.Visible = False
+            xgp2.Visible = False
         End Try
 
 
