@@ -339,29 +339,29 @@ Public Class frmSetWorkCenter
         Dim tb As New DataTable
 
         Try
-        Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
-            Dim ws0 = wb.Worksheet(1)
+            Using wb As New ClosedXML.Excel.XLWorkbook(OpenFileDialog1.FileName)
+                Dim ws0 = wb.Worksheet(1)
 
-            Dim m_r = True
-            ' The first worksheet row supplies the column names. Later code reads "Branch",
-            ' "Budget", "% Budget", "% ตำแหน่งเล็ก" and "% ตำแหน่งใหญ่" by name, so the headers
-            ' must match exactly. A repeated header name throws when the column is added.
-            For Each da_In1 As ClosedXML.Excel.IXLRow In ws0.Rows()
-                If m_r = True Then
-                    For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells
-                        tb.Columns.Add(da_Cell2.Value.ToString)
-                    Next
-                    m_r = False
-                Else
-                    tb.Rows.Add()
-                    For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells(1, tb.Columns.Count)
-                        tb.Rows(tb.Rows.Count - 1)(da_Cell2.Address.ColumnNumber - 1) = da_Cell2.Value.ToString
-                    Next
-                End If
+                Dim m_r = True
+                ' The first worksheet row supplies the column names. Later code reads "Branch",
+                ' "Budget", "% Budget", "% ตำแหน่งเล็ก" and "% ตำแหน่งใหญ่" by name, so the headers
+                ' must match exactly. A repeated header name throws when the column is added.
+                For Each da_In1 As ClosedXML.Excel.IXLRow In ws0.Rows()
+                    If m_r = True Then
+                        For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells
+                            tb.Columns.Add(da_Cell2.Value.ToString)
+                        Next
+                        m_r = False
+                    Else
+                        tb.Rows.Add()
+                        For Each da_Cell2 As ClosedXML.Excel.IXLCell In da_In1.Cells(1, tb.Columns.Count)
+                            tb.Rows(tb.Rows.Count - 1)(da_Cell2.Address.ColumnNumber - 1) = da_Cell2.Value.ToString
+                        Next
+                    End If
 
-                System.Windows.Forms.Application.DoEvents()
-            Next
-        End Using
+                    System.Windows.Forms.Application.DoEvents()
+                Next
+            End Using
         Catch
             filein.Close()
             fsin.Close()
@@ -377,64 +377,64 @@ Public Class frmSetWorkCenter
         xgp1.Visible = True
         xgp2.Visible = True
         Try
-        For Each da_Row As DataRow In tb.Rows
+            For Each da_Row As DataRow In tb.Rows
 
-            ' Rows with a blank Branch are skipped but still advance the progress bar.
-            If (da_Row("Branch") & "") = "" Then
-            Else
-                Dim Value_Per As Double = 0
-
-                Dim Budget As Double = 0
-                Dim Budget_percentage As Double = 0
-                Dim percentageGroup1 As Double = 0
-                Dim percentageGroup2 As Double = 0
-                Dim Total_percentage As Double = 0
-
-                Dim Cmb4ID As Double = 0
-                Try
-                    ds_table.Tables("CMB").Clear()
-                Catch ex As Exception
-
-                End Try
-
-                ' When several branches share a code, only the first row's Cmb4ID is updated.
-                sqlStr = "SELECT * FROM  PNM_Cmb4  Where Cmb4Code= '" & Replace(da_Row("Branch") & "", "'", "''") & "'"
-                da_table.GetDataset(ds_table, sqlStr, "CMB", False)
-
-                If ds_table.Tables("CMB").Rows.Count > 0 Then
-                    cExecute = New connExecute("")
-
-                    cExecute.BeginTransaction()
-                    Try
-                    ' Val returns 0 for text with no leading number. The 100% group check from
-                    ' btnexit_Click is not applied on this path.
-                    cmdsqlStr = " Update PNM_Cmb4 set  Budget =" & Val(da_Row("Budget") & "") & ",Budget_percentage =" & Val(da_Row("% Budget") & "") & ",percentageGroup1=" & Val(da_Row("% ตำแหน่งเล็ก") & "") & ",percentageGroup2=" & Val(da_Row("% ตำแหน่งใหญ่") & "") & "  Where  Cmb4ID = " & ds_table.Tables("CMB").Rows(0)("Cmb4ID")
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
-                    cExecute.ExecuteNonQuery()
-                    cExecute.Commit()
-                    Catch
-                        cExecute.Rollback()
-                        Throw
-                    End Try
+                ' Rows with a blank Branch are skipped but still advance the progress bar.
+                If (da_Row("Branch") & "") = "" Then
                 Else
-                    file.WriteLine(da_Row("Branch") & "- ไม่มีข้อมูลสาขานี้ ")
-                End If
-            End If
+                    Dim Value_Per As Double = 0
 
-            Countindex_(1) += 1
-            If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                ' Countindex_(0) includes rows skipped for a blank Branch. For example, with 200
-                ' rows, the bar shows Int(50 / 200 * 100) = 25 after 50 rows. An empty sheet never
-                ' enters the loop, so there is no division by zero.
-                XtraProgressBar1.BarValue = Int((Countindex_(1) / Countindex_(0)) * 100)
-                XtraProgressBar1.BarPerformStep(False)
-            Else
-                XtraProgressBar1.BarValue = 100
-            End If
-            System.Windows.Forms.Application.DoEvents()
-        Next
+                    Dim Budget As Double = 0
+                    Dim Budget_percentage As Double = 0
+                    Dim percentageGroup1 As Double = 0
+                    Dim percentageGroup2 As Double = 0
+                    Dim Total_percentage As Double = 0
+
+                    Dim Cmb4ID As Double = 0
+                    Try
+                        ds_table.Tables("CMB").Clear()
+                    Catch ex As Exception
+
+                    End Try
+
+                    ' When several branches share a code, only the first row's Cmb4ID is updated.
+                    sqlStr = "SELECT * FROM  PNM_Cmb4  Where Cmb4Code= '" & Replace(da_Row("Branch") & "", "'", "''") & "'"
+                    da_table.GetDataset(ds_table, sqlStr, "CMB", False)
+
+                    If ds_table.Tables("CMB").Rows.Count > 0 Then
+                        cExecute = New connExecute("")
+
+                        cExecute.BeginTransaction()
+                        Try
+                            ' Val returns 0 for text with no leading number. The 100% group check from
+                            ' btnexit_Click is not applied on this path.
+                            cmdsqlStr = " Update PNM_Cmb4 set  Budget =" & Val(da_Row("Budget") & "") & ",Budget_percentage =" & Val(da_Row("% Budget") & "") & ",percentageGroup1=" & Val(da_Row("% ตำแหน่งเล็ก") & "") & ",percentageGroup2=" & Val(da_Row("% ตำแหน่งใหญ่") & "") & "  Where  Cmb4ID = " & ds_table.Tables("CMB").Rows(0)("Cmb4ID")
+                            cExecute.sqlStr = cmdsqlStr
+                            cExecute.cmdConnection()
+                            cExecute.Transaction()
+                            cExecute.ExecuteNonQuery()
+                            cExecute.Commit()
+                        Catch
+                            cExecute.Rollback()
+                            Throw
+                        End Try
+                    Else
+                        file.WriteLine(da_Row("Branch") & "- ไม่มีข้อมูลสาขานี้ ")
+                    End If
+                End If
+
+                Countindex_(1) += 1
+                If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
+                    ' Countindex_(0) includes rows skipped for a blank Branch. For example, with 200
+                    ' rows, the bar shows Int(50 / 200 * 100) = 25 after 50 rows. An empty sheet never
+                    ' enters the loop, so there is no division by zero.
+                    XtraProgressBar1.BarValue = Int((Countindex_(1) / Countindex_(0)) * 100)
+                    XtraProgressBar1.BarPerformStep(False)
+                Else
+                    XtraProgressBar1.BarValue = 100
+                End If
+                System.Windows.Forms.Application.DoEvents()
+            Next
         Catch
             file.Close()
             fs.Close()
