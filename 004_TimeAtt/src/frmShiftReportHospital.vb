@@ -697,8 +697,7 @@ Public Class FrmShiftReportHospital
         If ShiftEmp.Length > 0 Then
             ' Unlike SaveDay, the previous month's last day itself is not written: the current
             ' month has no column for it. Only a shift on that day that runs past midnight goes on.
-            i = 49
-            If Val(ShiftEmp(0)("Time" & i) & "") > 0 Then
+            If Val(ShiftEmp(0)("Time49") & "") > 0 Then
                 For i = 49 To 96
                     shiftItem = Dt.Select("personid='" & personid & "' and Time_=" & i - 48)
                     If shiftItem.Length > 0 Then
