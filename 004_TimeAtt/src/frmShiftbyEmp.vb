@@ -132,15 +132,11 @@ Public Class frmShiftbyEmp
             ' ColumnSets is indexed by day number, so set 0 is not a day. The caption is the day
             ' number followed by the short weekday name in the CITH culture.
             Me.gexDay.Tables(0).ColumnSets(dateA).Caption = Datetmp.ToString("d(ddd)", CITH)
-            If Datetmp.DayOfWeek = DayOfWeek.Saturday Or Datetmp.DayOfWeek = DayOfWeek.Sunday Then
-                gexDay.Tables(0).Columns("DS" & dateA).CellStyle.BackColor = Color.Silver
-                gexDay.Tables(0).Columns("DB" & dateA).CellStyle.BackColor = Color.Silver
-                gexDay.Tables(0).Columns("CKH" & dateA).CellStyle.BackColor = Color.Silver
-            Else
-                gexDay.Tables(0).Columns("DS" & dateA).CellStyle.BackColor = Color.Empty
-                gexDay.Tables(0).Columns("DB" & dateA).CellStyle.BackColor = Color.Empty
-                gexDay.Tables(0).Columns("CKH" & dateA).CellStyle.BackColor = Color.Empty
-            End If
+            Dim dayColor As Color = Color.Empty
+            If Datetmp.DayOfWeek = DayOfWeek.Saturday Or Datetmp.DayOfWeek = DayOfWeek.Sunday Then dayColor = Color.Silver
+            gexDay.Tables(0).Columns("DS" & dateA).CellStyle.BackColor = dayColor
+            gexDay.Tables(0).Columns("DB" & dateA).CellStyle.BackColor = dayColor
+            gexDay.Tables(0).Columns("CKH" & dateA).CellStyle.BackColor = dayColor
             Datetmp = Datetmp.AddDays(1)
         Next
 
