@@ -143,9 +143,10 @@ Partial Public Class frmShowDatabyday
 
                 ' The card ID, person ID and day come from the binding position, but the name
                 ' comes from the grid's current row. Both must point at the same record.
-                frmAddTimePerson.IDcard = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonCardID")
-                frmAddTimePerson.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
-                frmAddTimePerson.TDateTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("WorkDay")
+                Dim curRow As System.Data.DataRowView = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)
+                frmAddTimePerson.IDcard = curRow("PersonCardID")
+                frmAddTimePerson.IDEmp = curRow("PersonID")
+                frmAddTimePerson.TDateTime = curRow("WorkDay")
                 frmAddTimePerson.NameEmp = gexTime.GetValue("NName")
                 frmAddTimePerson.ShowDialog()
             Else
@@ -155,9 +156,10 @@ Partial Public Class frmShowDatabyday
                     Exit Sub
                 End If
 
-                frmAddTimePerson.IDcard = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonCardID")
-                frmAddTimePerson.IDEmp = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("PersonID")
-                frmAddTimePerson.TDateTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)("WorkDay")
+                Dim curRow As System.Data.DataRowView = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)
+                frmAddTimePerson.IDcard = curRow("PersonCardID")
+                frmAddTimePerson.IDEmp = curRow("PersonID")
+                frmAddTimePerson.TDateTime = curRow("WorkDay")
                 frmAddTimePerson.NameEmp = gexTime.GetValue("NName")
                 frmAddTimePerson.ShowDialog()
             End If
