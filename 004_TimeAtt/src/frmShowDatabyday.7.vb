@@ -338,9 +338,10 @@ Partial Public Class frmShowDatabyday
         Dim Frm1 As New frmChangeTimeInout
         ' With no rows, the dialog opens at the current time with no person looked up.
         If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
-            Frm1.TTime = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("WorkDay")
+            Dim curRow As System.Data.DataRowView = CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView)
+            Frm1.TTime = curRow.Item("WorkDay")
             Frm1.ccbDate.Value = Frm1.TTime
-            Frm1._Find(CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonID"))
+            Frm1._Find(curRow.Item("PersonID"))
         Else
             Frm1.TTime = Now()
         End If
