@@ -77,30 +77,30 @@ Public Class frmTAP_TmpSpecial
             ' exists. They are split across two log entries that share the same action text and
             ' date.
             If ds_Table.Tables("User").Rows.Count > 0 Then
-            Old_DaTA = ConvertDate(da_Table.DS_GetColum(Me, ds_Table, "Date_OTSpecial", "User"))
-            New_DaTA = "[ot1-" & da_Table.DS_GetColum(Me, ds_Table, "OT1", "User") & "]"
-            New_DaTA = New_DaTA & "[ot2-" & da_Table.DS_GetColum(Me, ds_Table, "OT2", "User") & "]"
-            New_DaTA = New_DaTA & "[ot3-" & da_Table.DS_GetColum(Me, ds_Table, "OT3", "User") & "]"
-            New_DaTA = New_DaTA & "[ot4-" & da_Table.DS_GetColum(Me, ds_Table, "OT4", "User") & "]"
-            New_DaTA = New_DaTA & "[ot5-" & da_Table.DS_GetColum(Me, ds_Table, "OT5", "User") & "]"
-            New_DaTA = New_DaTA & "[ot6-" & da_Table.DS_GetColum(Me, ds_Table, "OT6", "User") & "]"
-            New_DaTA = New_DaTA & "[Sp-" & da_Table.DS_GetColum(Me, ds_Table, "Special1", "User") & "]"
-            New_DaTA = New_DaTA & "[Sp2-" & da_Table.DS_GetColum(Me, ds_Table, "Special2", "User") & "]"
-            New_DaTA = New_DaTA & "[Sp3-" & da_Table.DS_GetColum(Me, ds_Table, "Special3", "User") & "]"
-            New_DaTA = New_DaTA & "[Sp4-" & da_Table.DS_GetColum(Me, ds_Table, "Special4", "User") & "]"
-            New_DaTA = New_DaTA & "[UCh-" & da_Table.DS_GetColum(Me, ds_Table, "UserObmevik", "User") & "]"
-            Call UpdateLogfile("ลบข้อมูลที่มีการแก้ไขหลังหารประมวล", Old_DaTA, New_DaTA, strs(0))
-            New_DaTA = "[DW-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Wages", "User") & "]"
-            New_DaTA = New_DaTA & "[DWOT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_WagesOT", "User") & "]"
-            New_DaTA = New_DaTA & "[DWOVT -" & da_Table.DS_GetColum(Me, ds_Table, "Day_Wages_OverOT", "User") & "]"
-            New_DaTA = New_DaTA & "[DF-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Food", "User") & "]"
-            New_DaTA = New_DaTA & "[DFOT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_FoodOT", "User") & "]"
-            New_DaTA = New_DaTA & "[DFOVT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Food_OverOT", "User") & "]"
-            New_DaTA = New_DaTA & "[DS-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Special", "User") & "]"
-            New_DaTA = New_DaTA & "[LTI-" & da_Table.DS_GetColum(Me, ds_Table, "Late_TimeIn", "User") & "]"
-            New_DaTA = New_DaTA & "[BTO-" & da_Table.DS_GetColum(Me, ds_Table, "Beforce_TimeOut", "User") & "]"
-            New_DaTA = New_DaTA & "[Ot6B-" & da_Table.DS_GetColum(Me, ds_Table, "OTH6B", "User") & "]"
-            Call UpdateLogfile("ลบข้อมูลที่มีการแก้ไขหลังหารประมวล", Old_DaTA, New_DaTA, strs(0))
+                Old_DaTA = ConvertDate(da_Table.DS_GetColum(Me, ds_Table, "Date_OTSpecial", "User"))
+                New_DaTA = "[ot1-" & da_Table.DS_GetColum(Me, ds_Table, "OT1", "User") & "]"
+                New_DaTA = New_DaTA & "[ot2-" & da_Table.DS_GetColum(Me, ds_Table, "OT2", "User") & "]"
+                New_DaTA = New_DaTA & "[ot3-" & da_Table.DS_GetColum(Me, ds_Table, "OT3", "User") & "]"
+                New_DaTA = New_DaTA & "[ot4-" & da_Table.DS_GetColum(Me, ds_Table, "OT4", "User") & "]"
+                New_DaTA = New_DaTA & "[ot5-" & da_Table.DS_GetColum(Me, ds_Table, "OT5", "User") & "]"
+                New_DaTA = New_DaTA & "[ot6-" & da_Table.DS_GetColum(Me, ds_Table, "OT6", "User") & "]"
+                New_DaTA = New_DaTA & "[Sp-" & da_Table.DS_GetColum(Me, ds_Table, "Special1", "User") & "]"
+                New_DaTA = New_DaTA & "[Sp2-" & da_Table.DS_GetColum(Me, ds_Table, "Special2", "User") & "]"
+                New_DaTA = New_DaTA & "[Sp3-" & da_Table.DS_GetColum(Me, ds_Table, "Special3", "User") & "]"
+                New_DaTA = New_DaTA & "[Sp4-" & da_Table.DS_GetColum(Me, ds_Table, "Special4", "User") & "]"
+                New_DaTA = New_DaTA & "[UCh-" & da_Table.DS_GetColum(Me, ds_Table, "UserObmevik", "User") & "]"
+                Call UpdateLogfile("ลบข้อมูลที่มีการแก้ไขหลังหารประมวล", Old_DaTA, New_DaTA, strs(0))
+                New_DaTA = "[DW-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Wages", "User") & "]"
+                New_DaTA = New_DaTA & "[DWOT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_WagesOT", "User") & "]"
+                New_DaTA = New_DaTA & "[DWOVT -" & da_Table.DS_GetColum(Me, ds_Table, "Day_Wages_OverOT", "User") & "]"
+                New_DaTA = New_DaTA & "[DF-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Food", "User") & "]"
+                New_DaTA = New_DaTA & "[DFOT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_FoodOT", "User") & "]"
+                New_DaTA = New_DaTA & "[DFOVT-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Food_OverOT", "User") & "]"
+                New_DaTA = New_DaTA & "[DS-" & da_Table.DS_GetColum(Me, ds_Table, "Day_Special", "User") & "]"
+                New_DaTA = New_DaTA & "[LTI-" & da_Table.DS_GetColum(Me, ds_Table, "Late_TimeIn", "User") & "]"
+                New_DaTA = New_DaTA & "[BTO-" & da_Table.DS_GetColum(Me, ds_Table, "Beforce_TimeOut", "User") & "]"
+                New_DaTA = New_DaTA & "[Ot6B-" & da_Table.DS_GetColum(Me, ds_Table, "OTH6B", "User") & "]"
+                Call UpdateLogfile("ลบข้อมูลที่มีการแก้ไขหลังหารประมวล", Old_DaTA, New_DaTA, strs(0))
 
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
