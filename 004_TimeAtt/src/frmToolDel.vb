@@ -294,24 +294,24 @@ Public Class frmToolDel
             End Try
             cExecute.Close()
 
-            ' The shift template details use a second, separate transaction. TAM_Work rows stay
-            ' deleted even if this part rolls back.
+            ' The shift template details use a second, separate transaction, run only when the
+            ' TAM_Work delete succeeded. TAM_Work rows stay deleted even if this part rolls back.
             If Not workFailed Then
-            Try
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = "  DELETE   FROM  TAM_ShifttemplateDetail  WHERE   TAM_ShifttemplateDetail.Work_Year=" & Val(txtWork.Text) & ""
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.Transaction()
-                cExecute.ExecuteNonQuery()
-                cExecute.Commit()
-            Catch ex As Exception
-                cExecute.Rollback()
-                workFailed = True
-                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            End Try
-            cExecute.Close()
+                Try
+                    cExecute = New connExecute("")
+                    cExecute.BeginTransaction()
+                    cmdsqlStr = "  DELETE   FROM  TAM_ShifttemplateDetail  WHERE   TAM_ShifttemplateDetail.Work_Year=" & Val(txtWork.Text) & ""
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+                    cExecute.Commit()
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    workFailed = True
+                    MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
+                cExecute.Close()
             End If
 
             If Not workFailed Then MessageBox.Show(TMsg.ลบ + TMsg.เสร็จเรียบร้อย + " ข้อมูลการตั้งกะงาน (แม่แบบ/แต่ละคน)  ", TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Information)
