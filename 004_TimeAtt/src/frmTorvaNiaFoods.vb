@@ -181,43 +181,43 @@ Public Class frmTorvaNiaFoods
             ' Update
             cExecute = New connExecute(adoConn)
             Try
-            ' The company id is written into this statement's text rather than bound, so the
-            ' update binds 24 values against the insert's 25, and each @p number here is one lower
-            ' than for the same field in the insert.
-            cmdsqlStr = "update TAM_ConfigRoundInOut set IS1=?,IF1=?,IR1=?,IS2=?,IF2=?,IR2=?,IS3=?,IF3=?,IR3=?,IS4=?,IF4=?,IR4=?," & _
-                        " OS1=?,OF1=?,OR1=?,OS2=?,OF2=?,OR2=?,OS3=?,OF3=?,OR3=?,OS4=?,OF4=?,OR4=? " & _
-                        " where ID_Company =" & LoginTime.ID_Company
-            cExecute.sqlStr = cmdsqlStr
-            cExecute.cmdConnection()
-            cExecute.sqlParameter_Value("@p1", "NM", Val(txtInRound1.Text) & "")
-            cExecute.sqlParameter_Value("@p2", "NM", Val(txtInRound2.Text) & "")
-            cExecute.sqlParameter_Value("@p3", "NM", Val(txtIn1.Text) & "")
-            cExecute.sqlParameter_Value("@p4", "NM", Val(txtInRound3.Text) & "")
-            cExecute.sqlParameter_Value("@p5", "NM", Val(txtInRound4.Text) & "")
-            cExecute.sqlParameter_Value("@p6", "NM", Val(txtIn2.Text) & "")
-            cExecute.sqlParameter_Value("@p7", "NM", Val(txtInRound5.Text) & "")
-            cExecute.sqlParameter_Value("@p8", "NM", Val(txtInRound6.Text) & "")
-            cExecute.sqlParameter_Value("@p9", "NM", Val(txtIn3.Text) & "")
-            cExecute.sqlParameter_Value("@p10", "NM", Val(txtInRound7.Text) & "")
-            cExecute.sqlParameter_Value("@p11", "NM", Val(txtInRound8.Text) & "")
-            cExecute.sqlParameter_Value("@p12", "NM", Val(txtIn4.Text) & "")
-            cExecute.sqlParameter_Value("@p13", "NM", Val(txtOutRound1.Text) & "")
-            cExecute.sqlParameter_Value("@p14", "NM", Val(txtOutRound2.Text) & "")
-            cExecute.sqlParameter_Value("@p15", "NM", Val(txtOut1.Text) & "")
-            cExecute.sqlParameter_Value("@p16", "NM", Val(txtOutRound3.Text) & "")
-            cExecute.sqlParameter_Value("@p17", "NM", Val(txtOutRound4.Text) & "")
-            cExecute.sqlParameter_Value("@p18", "NM", Val(txtOut2.Text) & "")
-            cExecute.sqlParameter_Value("@p19", "NM", Val(txtOutRound5.Text) & "")
-            cExecute.sqlParameter_Value("@p20", "NM", Val(txtOutRound6.Text) & "")
-            cExecute.sqlParameter_Value("@p21", "NM", Val(txtOut3.Text) & "")
-            cExecute.sqlParameter_Value("@p22", "NM", Val(txtOutRound7.Text) & "")
-            cExecute.sqlParameter_Value("@p23", "NM", Val(txtOutRound8.Text) & "")
-            cExecute.sqlParameter_Value("@p24", "NM", Val(txtOut4.Text) & "")
+                ' The company id is written into this statement's text rather than bound, so the
+                ' update binds 24 values against the insert's 25, and each @p number here is one lower
+                ' than for the same field in the insert.
+                cmdsqlStr = "update TAM_ConfigRoundInOut set IS1=?,IF1=?,IR1=?,IS2=?,IF2=?,IR2=?,IS3=?,IF3=?,IR3=?,IS4=?,IF4=?,IR4=?," & _
+                            " OS1=?,OF1=?,OR1=?,OS2=?,OF2=?,OR2=?,OS3=?,OF3=?,OR3=?,OS4=?,OF4=?,OR4=? " & _
+                            " where ID_Company =" & LoginTime.ID_Company
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.sqlParameter_Value("@p1", "NM", Val(txtInRound1.Text) & "")
+                cExecute.sqlParameter_Value("@p2", "NM", Val(txtInRound2.Text) & "")
+                cExecute.sqlParameter_Value("@p3", "NM", Val(txtIn1.Text) & "")
+                cExecute.sqlParameter_Value("@p4", "NM", Val(txtInRound3.Text) & "")
+                cExecute.sqlParameter_Value("@p5", "NM", Val(txtInRound4.Text) & "")
+                cExecute.sqlParameter_Value("@p6", "NM", Val(txtIn2.Text) & "")
+                cExecute.sqlParameter_Value("@p7", "NM", Val(txtInRound5.Text) & "")
+                cExecute.sqlParameter_Value("@p8", "NM", Val(txtInRound6.Text) & "")
+                cExecute.sqlParameter_Value("@p9", "NM", Val(txtIn3.Text) & "")
+                cExecute.sqlParameter_Value("@p10", "NM", Val(txtInRound7.Text) & "")
+                cExecute.sqlParameter_Value("@p11", "NM", Val(txtInRound8.Text) & "")
+                cExecute.sqlParameter_Value("@p12", "NM", Val(txtIn4.Text) & "")
+                cExecute.sqlParameter_Value("@p13", "NM", Val(txtOutRound1.Text) & "")
+                cExecute.sqlParameter_Value("@p14", "NM", Val(txtOutRound2.Text) & "")
+                cExecute.sqlParameter_Value("@p15", "NM", Val(txtOut1.Text) & "")
+                cExecute.sqlParameter_Value("@p16", "NM", Val(txtOutRound3.Text) & "")
+                cExecute.sqlParameter_Value("@p17", "NM", Val(txtOutRound4.Text) & "")
+                cExecute.sqlParameter_Value("@p18", "NM", Val(txtOut2.Text) & "")
+                cExecute.sqlParameter_Value("@p19", "NM", Val(txtOutRound5.Text) & "")
+                cExecute.sqlParameter_Value("@p20", "NM", Val(txtOutRound6.Text) & "")
+                cExecute.sqlParameter_Value("@p21", "NM", Val(txtOut3.Text) & "")
+                cExecute.sqlParameter_Value("@p22", "NM", Val(txtOutRound7.Text) & "")
+                cExecute.sqlParameter_Value("@p23", "NM", Val(txtOutRound8.Text) & "")
+                cExecute.sqlParameter_Value("@p24", "NM", Val(txtOut4.Text) & "")
 
-            cExecute.ExecuteNonQuery()
-            cExecute.Close()
-            cExecute = Nothing
-            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                cExecute.ExecuteNonQuery()
+                cExecute.Close()
+                cExecute = Nothing
+                MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
                 ' A failed update closes the connection and the error text is shown.
                 If cExecute IsNot Nothing Then
