@@ -217,17 +217,17 @@ Partial Public Class frmUpdateDataBase
             End Try
 
             If addedCols <> "" Then
-            Try
-                ' Only rows present at this moment get 1 in every flag. The columns were added
-                ' with no default, so rows inserted later get NULL unless the insert sets them.
-                ' Only the columns added in this pass are set; on a rerun stored values stay.
-                cExecute.sqlStr = " update TAM_SETUPCompany  set " & addedCols.Substring(1)
-                cExecute.cmdTxt()
-                cExecute.ExecuteNonQuery()
+                Try
+                    ' Only rows present at this moment get 1, and only in the flags added in this
+                    ' pass; on a rerun stored values stay. The columns were added with no default,
+                    ' so rows inserted later get NULL unless the insert sets them.
+                    cExecute.sqlStr = " update TAM_SETUPCompany  set " & addedCols.Substring(1)
+                    cExecute.cmdTxt()
+                    cExecute.ExecuteNonQuery()
 
-            Catch ex As Exception
+                Catch ex As Exception
 
-            End Try
+                End Try
             End If
         End If
 
