@@ -192,8 +192,8 @@ Partial Public Class frmUpdateDataBase
             Else
 
                 ' The mode is written into Type_Process or Type_Process_E_Tiger, depending on
-                ' Ck_TypeProgram_Telrovik. Value is put into the SQL without quotes, so it must be
-                ' numeric.
+                ' Ck_TypeProgram_Telrovik. Value is put into the SQL without quotes, so a
+                ' non-numeric value ends here: nothing is written, shown or restarted.
                 If Not IsNumeric(mccTypeProcess.Value) Then
                     Exit Sub
                 End If
