@@ -16,8 +16,8 @@ Public Class frmViewTime
         Catch ex As Exception
         End Try
         sqlStr = " SELECT * From V_Food    "
-        ' Whatever T_'s time, e.g. 14:30, the range runs from that day's 00:00 to the next day's
-        ' 00:00.
+        ' Whatever T_'s time, e.g. 14:30, the range runs from that day's 00:00 up to, but not
+        ' including, the next day's 00:00.
         sqlStr = sqlStr & "  Where   TimeInout >=   '" & ConvertDate(T_.Date) & "' and  TimeInout <  '" & ConvertDate(T_.AddDays(1).Date) & "' Order by TimeInout "
         da_Table.GetDataset(ds_Table, sqlStr, "V_Food")
     End Sub
