@@ -81,7 +81,6 @@ Partial Public Class frmImportWingSpan
             dt.PrimaryKey = {dt.Columns("Line")}
             '-----------READ WORKSCHED DATA-------------
             Dim lines() As String = ReadAllLines(.FileName)
-            Dim TestLine As Integer = lines.Count * 3
 
             Dim HashWorkSched As New HashSet(Of String) 'เก็บชื่อกะถ้าอ่าน worksched ถูกต้อง แต่มาเช็คจับกะ ไม่อยู่ใน WorkSched
 
@@ -412,7 +411,6 @@ Partial Public Class frmImportWingSpan
                               Select KeyYear, _
                                      month = From m1 In YearRows Group C3 = m1 By keyMonth = m1.Field(Of Object)("month") Into rows = Group
 
-            TestLine = resultLinq.Count
             For Each r In resultLinq
                 For Each y In r.year
                     For Each m In y.month
