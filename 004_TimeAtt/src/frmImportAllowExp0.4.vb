@@ -552,12 +552,7 @@ halt2:
             ' on the success path above, while GroupBox4 is hidden on both paths. The unseen Excel
             ' is closed without saving.
             MsgBox(Err.Description)
-            Try
-                C1Excel.DisplayAlerts = False
-                C1Excel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(C1Excel)
-            Catch
-            End Try
+            QuitUnseenExcel(C1Excel)
         End Try
         GroupBox4.Visible = False
     End Sub

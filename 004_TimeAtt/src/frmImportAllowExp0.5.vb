@@ -702,12 +702,7 @@ Partial Public Class frmImportAllowExp0
             ' On failure the message is shown and the progress bar is left visible. GroupBox4 is
             ' hidden on both paths. The unseen Excel is closed without saving.
             MsgBox(Err.Description)
-            Try
-                appexcel.DisplayAlerts = False
-                appexcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(appexcel)
-            Catch
-            End Try
+            QuitUnseenExcel(appexcel)
         End Try
         GroupBox4.Visible = False
 

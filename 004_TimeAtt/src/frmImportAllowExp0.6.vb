@@ -326,12 +326,7 @@ Partial Public Class frmImportAllowExp0
             ' An error from any pass ends the whole export here. Nothing resumes from the failed
             ' column.
             MsgBox(Err.Description)
-            Try
-                myExcel.DisplayAlerts = False
-                myExcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myExcel)
-            Catch
-            End Try
+            QuitUnseenExcel(myExcel)
         End Try
         ' Runs after both success and failure.
         GroupBox4.Visible = False

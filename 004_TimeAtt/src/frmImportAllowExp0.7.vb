@@ -716,13 +716,7 @@ Partial Public Class frmImportAllowExp0
             ' Any exception in the export lands here, and the unseen Excel instance is closed
             ' without saving.
             MsgBox(Err.Description)
-            Try
-                oExcel.DisplayAlerts = False
-                oExcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oExcel)
-            Catch Qx As Exception
-
-            End Try
+            QuitUnseenExcel(oExcel)
         End Try
 
         ' Runs after both success and failure, whereas the progress bar is hidden only on success.
