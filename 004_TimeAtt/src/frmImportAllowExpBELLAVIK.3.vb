@@ -239,10 +239,10 @@ Partial Public Class frmImportAllowExpBELLAVIK
         ' With an empty filter any file can be chosen, but only formats the ACE provider opens
         ' will load.
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        ' The file is only opened and closed here, so a file that cannot be read fails before the
+        ' question; the rows are read through the ACE provider below.
         Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim sr As System.IO.StreamReader
-        sr = New System.IO.StreamReader(fs, System.Text.Encoding.Default)
-        sr.Close()
+        fs.Close()
         dtNew = New DataTable()
         If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่ !!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
