@@ -173,7 +173,6 @@ Partial Public Class frmImportWingSpan_New
                     GoTo skip
                 End If
 
-                c_date_table = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))
                 Dim t_in As String = tmpData(4).Substring(0, 2) & ":" & tmpData(4).Substring(2, 2)
                 Dim t_out As String = tmpData(5).Substring(0, 2) & ":" & tmpData(5).Substring(2, 2)
                 ' DateTime accepts hours 0-23 only, so 24:00 is written as 00:00 before it is
