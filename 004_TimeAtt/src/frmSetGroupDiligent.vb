@@ -263,10 +263,9 @@ Public Class frmSetGroupDiligent
     End Sub
     ''' <summary>
     ''' Only the exit button calls this, so closing the window any other way does not store the
-    ''' thresholds. A failed update is shown and keeps the form open.
+    ''' thresholds. A failed update is shown and returns False, which keeps the form open.
     ''' </summary>
-    Sub saveComRalrabex()
-        saveComFailed = False
+    Function saveComRalrabex() As Boolean
         If LoginTime.TypeProcess = 135 And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
@@ -280,12 +279,13 @@ Public Class frmSetGroupDiligent
                 Call cExecute.cmdConnection()
                 Call cExecute.ExecuteNonQuery()
             Catch ex As Exception
-                saveComFailed = True
                 MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
         End If
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' These handlers are attached in code rather than with Handles. Calling this a second time
     ''' would attach them twice and reload the grid twice per click.
@@ -544,8 +544,7 @@ Public Class frmSetGroupDiligent
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Call saveComRalrabex()
-        If saveComFailed Then Exit Sub
+        If Not saveComRalrabex() Then Exit Sub
         Me.Close()
     End Sub
 
@@ -715,7 +714,6 @@ Public Class frmSetGroupDiligent
     ''' This is reset in Load, so the employee combos are rebound only on the first click.
     ''' </summary>
     Dim ckcomboEmp As Boolean
-    Dim saveComFailed As Boolean
 
     Private Sub mccS_Emp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mccS_Emp.Click
         Call SetEmp()
