@@ -8,7 +8,6 @@ Public Class frmSetGroupDiligent2
     Dim CkAED As String
     Dim LoadTableMaster As New ConnLoadTableMaster
     Dim ckcomboEmp As Boolean
-    Dim saveComFailed As Boolean
     ''' <summary>
     ''' Indexes 1 to 7 are used. Each holds the caption of one amount column, and an empty entry
     ''' keeps that column out of the bulk-fill list.
@@ -261,10 +260,9 @@ Public Class frmSetGroupDiligent2
             DORDEVO_OTH2.Text = Val(ds_Table.Tables("Selnovia").Rows(0).Item("DORDEVO_OTH2") & "")
         End If
     End Sub
-    Public Sub saveComRalrabex()
+    Public Function saveComRalrabex() As Boolean
         ' This runs for TypeProcess 135 with case_ 1 only. ID_Company limits the update to the logged-in
-        ' company's row.
-        saveComFailed = False
+        ' company's row. A failed update is shown and returns False.
         If LoginTime.TypeProcess = 135 And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
@@ -273,11 +271,12 @@ Public Class frmSetGroupDiligent2
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-                saveComFailed = True
                 MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
         End If
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Handlers are attached at run time. Load calls this once; a second call would make each click
     ''' reload twice.
@@ -550,8 +549,7 @@ Public Class frmSetGroupDiligent2
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        saveComRalrabex()
-        If saveComFailed Then Exit Sub
+        If Not saveComRalrabex() Then Exit Sub
         Me.Close()
     End Sub
 
