@@ -196,24 +196,15 @@ Public Class ImportTests
         IO.Directory.CreateDirectory(folder)
         Dim file As String = IO.Path.Combine(folder, "schedassign.txt")
         IO.File.WriteAllText(file, "WSTEST         20240301WS011WIN   20240301        ")
-        Dim errors As String = IO.Path.Combine(Application.StartupPath, "TmpFileTime")
-        Dim madeErrors As Boolean = Not IO.Directory.Exists(errors)
-        IO.Directory.CreateDirectory(errors)
-        Dim path As String = Environment.GetEnvironmentVariable("PATH")
-        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf)
-        Process.Start("chmod", "+x '" & folder & "/notepad.exe'").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", folder & IO.Path.PathSeparator & path)
         Dim keep As Integer = LoginTime.TypeProcess
         LoginTime.TypeProcess = 137
         Try
-            Ui.WhileShown(Of frmImportWingSpan)(Sub() Ui.Click(db.Main, "CommandBarButtonItem458"),
-                                                Sub(f) Ui.ChooseFile(file, Sub() f.Button6.PerformClick()))
+            WithNotepad(folder, Sub() Ui.WhileShown(Of frmImportWingSpan)(Sub() Ui.Click(db.Main, "CommandBarButtonItem458"),
+                                                                         Sub(f) Ui.ChooseFile(file, Sub() f.Button6.PerformClick())))
             Dim row As DataRow = SqlServerFixture.Table("select DS1, DS2, DS3, CKH1, DB1 from TAM_Work where PersonID = " & Ui.Id("WS011")).Rows(0)
             Assert.Equal("D1 D2 D3 False ", String.Join(" ", row.ItemArray.Select(Function(x) x & "")))
         Finally
             LoginTime.TypeProcess = keep
-            Environment.SetEnvironmentVariable("PATH", path)
-            If madeErrors Then IO.Directory.Delete(errors, True)
             IO.Directory.Delete(folder, True)
             SqlServerFixture.Run("delete from TAM_ShifttemplateDetail where ID_Shifttemplate in (select ID_Shifttemplate from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST')",
                 "delete from TAM_Shifttemplate where Shifttemplate_Name = 'WSTEST'", "delete from TAM_Work where PersonID = " & Ui.Id("WS011"), "delete from PNT_Person where PersonCode = 'WS011'")
