@@ -926,7 +926,7 @@ Partial Public Class frmImportAllowExp
     ''' Closes the hidden Excel of an export that failed, without a save prompt, and releases it.
     ''' An error while closing is ignored.
     ''' </summary>
-    Private Sub QuitUnsaved(ByVal app As Microsoft.Office.Interop.Excel.Application)
+    Friend Shared Sub QuitUnsaved(ByVal app As Microsoft.Office.Interop.Excel.Application)
         Try
             app.DisplayAlerts = False
             app.Quit()

@@ -509,24 +509,12 @@ Partial Public Class frmImportAllowExp0
             ' Any failure ends the export at that point, and the unseen Excel is closed without
             ' saving.
             MsgBox(Err.Description)
-            QuitUnseenExcel(xlapp)
+            frmImportAllowExp.QuitUnsaved(xlapp)
         End Try
         ' Runs whether or not the export succeeded.
         GroupBox4.Visible = False
         Thread.CurrentThread.CurrentCulture = oldCulture
     End Sub
 
-    ''' <summary>
-    ''' Closes an export's unseen Excel without saving after the export fails. Any error in
-    ''' closing it is ignored.
-    ''' </summary>
-    Private Sub QuitUnseenExcel(ByVal app As Microsoft.Office.Interop.Excel.Application)
-        Try
-            app.DisplayAlerts = False
-            app.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
-        Catch
-        End Try
-    End Sub
  
 End Class

@@ -552,7 +552,7 @@ halt2:
             ' on the success path above, while GroupBox4 is hidden on both paths. The unseen Excel
             ' is closed without saving.
             MsgBox(Err.Description)
-            QuitUnseenExcel(C1Excel)
+            frmImportAllowExp.QuitUnsaved(C1Excel)
         End Try
         GroupBox4.Visible = False
     End Sub

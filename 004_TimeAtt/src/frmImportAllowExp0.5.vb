@@ -702,7 +702,7 @@ Partial Public Class frmImportAllowExp0
             ' On failure the message is shown and the progress bar is left visible. GroupBox4 is
             ' hidden on both paths. The unseen Excel is closed without saving.
             MsgBox(Err.Description)
-            QuitUnseenExcel(appexcel)
+            frmImportAllowExp.QuitUnsaved(appexcel)
         End Try
         GroupBox4.Visible = False
 

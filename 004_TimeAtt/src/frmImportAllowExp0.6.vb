@@ -326,7 +326,7 @@ Partial Public Class frmImportAllowExp0
             ' An error from any pass ends the whole export here. Nothing resumes from the failed
             ' column.
             MsgBox(Err.Description)
-            QuitUnseenExcel(myExcel)
+            frmImportAllowExp.QuitUnsaved(myExcel)
         End Try
         ' Runs after both success and failure.
         GroupBox4.Visible = False

@@ -716,7 +716,7 @@ Partial Public Class frmImportAllowExp0
             ' Any exception in the export lands here, and the unseen Excel instance is closed
             ' without saving.
             MsgBox(Err.Description)
-            QuitUnseenExcel(oExcel)
+            frmImportAllowExp.QuitUnsaved(oExcel)
         End Try
 
         ' Runs after both success and failure, whereas the progress bar is hidden only on success.
