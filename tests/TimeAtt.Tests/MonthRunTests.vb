@@ -257,9 +257,11 @@ Public Class MonthRunTests
     Public Sub An_edited_leave_pay_is_saved_to_the_month_shown()
         People()
         SqlServerFixture.Run("INSERT INTO TAP_LerCALSUMLeave (Y_Sum, M_Sum, PersonID, SumLeave, Sum_Bath) SELECT 2025, 11, PersonID, '1-00:00', 100 FROM PNT_Person WHERE PersonCode = 'MR001'")
+        Dim shown As frmSumIncom = Nothing
         Try
             Ui.WhileShown(Of frmSumIncom)(Sub() Ui.Click(db.Main, "CommandBarButtonItem151"),
                 Sub(f)
+                    shown = f
                     f.ccmYear.Value = New Date(2025, 11, 1)
                     f.mccMonth.Value = 11
                     Ui.Raise(f.mccMonth, "OnDropDownClosed", EventArgs.Empty)
@@ -273,6 +275,8 @@ Public Class MonthRunTests
                 End Sub)
             Assert.Equal(250.0, CDbl(SqlServerFixture.Scalar("SELECT Sum_Bath FROM TAP_LerCALSUMLeave WHERE Y_Sum = 2025 AND M_Sum = 11 AND PersonID = " & Ui.Id("MR001"))))
         Finally
+            ' The menu never disposes this dialog; left to the finalizer, Mono's GDI+ may already be gone at shutdown.
+            If shown IsNot Nothing Then shown.Dispose()
             SqlServerFixture.Run("DELETE FROM TAP_LerCALSUMLeave WHERE PersonID IN (SELECT PersonID FROM PNT_Person WHERE PersonCode LIKE 'MR%')")
         End Try
     End Sub
