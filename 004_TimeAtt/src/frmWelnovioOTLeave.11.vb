@@ -38,15 +38,19 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(ex.Message)
                 End Try
-                ' Takes the name from the TAM_ZalviTorName row whose Code_ matches the grid's
-                ' current row. At least one row must match, since dr1(0) is read.
-                dr1 = ds_Table.Tables("TAM_ZalviTorName").Select("Code_=" & GridEX5.GetValue("Code_"))
-                ' The previous Approve status goes into the log as the old value.
-                Old_DaTA = dr("Approve") & ""
-                New_DaTA = Format(dr("DateS"), "dd/MMM/yyyy") & " = " & dr1(0)("Name") & " = " & dr("Income") & ""
+                ' Only a committed approval (cExecute set back to Nothing) is logged.
+                If cExecute Is Nothing Then
+                    ' Takes the name from the TAM_ZalviTorName row whose Code_ matches the looped
+                    ' row. At least one row must match, since dr1(0) is read.
+                    dr1 = ds_Table.Tables("TAM_ZalviTorName").Select("Code_=" & dr("Code_"))
+                    ' The previous Approve status goes into the log as the old value.
+                    Old_DaTA = dr("Approve") & ""
+                    New_DaTA = Format(dr("DateS"), "dd/MMM/yyyy") & " = " & dr1(0)("Name") & " = " & dr("Income") & ""
 
-                UpdateLogfile("อนุมัติเงินพิเศษแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                    UpdateLogfile("อนุมัติเงินพิเศษแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                End If
             End If
             ' The bar is only moved on every 50th row, to keep redraws cheap. For example, row 100
             ' of 400 sets it to 25. NumRow is a Double, so the division is not truncated.
@@ -84,20 +88,6 @@ Partial Public Class frmWelnovioOTLeave
         For Each dr In ds_Table.Tables("Timeinout").Rows
             If dr("ckHRApprove") = True Then
 
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                Try
-                    cmdsqlStr = "Update TAP_TimeInOut_Approve set Approve='A',User_ApproveHRMemo='HR อนุมัติแทน',User_ApproveHR='" & Replace(LoginTime.L_User & " " & Format(Now(), "dd/MMM/yyyy HH:mm"), "'", "''") & "'  Where ID_TimeInOut=" & dr("ID_TimeInOut")
-                    cExecute.sqlStr = cmdsqlStr
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
-                    cExecute.ExecuteNonQuery()
-                    cExecute.Commit()
-                    cExecute = Nothing
-                Catch ex As Exception
-                    cExecute.Rollback()
-                End Try
-
                 ' Text over 200 characters is cut to its first 199. For example, a 250-character
                 ' memo keeps 199.
                 Treason = "HR Approve(web) " & dr("AddMemo") & ""
@@ -108,6 +98,13 @@ Partial Public Class frmWelnovioOTLeave
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 Try
+                    cmdsqlStr = "Update TAP_TimeInOut_Approve set Approve='A',User_ApproveHRMemo='HR อนุมัติแทน',User_ApproveHR='" & Replace(LoginTime.L_User & " " & Format(Now(), "dd/MMM/yyyy HH:mm"), "'", "''") & "'  Where ID_TimeInOut=" & dr("ID_TimeInOut")
+                    cExecute.sqlStr = cmdsqlStr
+                    cExecute.cmdConnection()
+                    cExecute.Transaction()
+                    cExecute.ExecuteNonQuery()
+
+                    ' This runs in the same transaction as the update above.
                     ' ID_TimeInOut_Approve keeps the link from the live row back to its approval
                     ' request.
                     cExecute.sqlStr = "INSERT INTO TAP_TimeInOut([id_card],[DateI],[DateInOut],[ID_SInOut]," & _
@@ -115,19 +112,21 @@ Partial Public Class frmWelnovioOTLeave
                     "SELECT [id_card],[DateI],[DateInOut],[ID_SInOut],[UserChange],[MachineNo],'" & Replace(Treason, "'", "''") & "'  as addmemo,statusdel,ID_TimeInOut " & _
                     " FROM TAP_TimeInOut_Approve " & _
                     " WHERE ID_TimeInOut=" & dr("ID_TimeInOut")
-                    cExecute.cmdConnection()
-                    cExecute.Transaction()
+                    cExecute.cmdTxt()
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(ex.Message)
                 End Try
 
-                Old_DaTA = ""
-                New_DaTA = Format(dr("DateInOut"), "dd/MMM/yyyy HH:mm")
+                If cExecute Is Nothing Then
+                    Old_DaTA = ""
+                    New_DaTA = Format(dr("DateInOut"), "dd/MMM/yyyy HH:mm")
 
-                UpdateLogfile("อนุมัติการลงเวลาแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                    UpdateLogfile("อนุมัติการลงเวลาแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                End If
             End If
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                 If NumRow Mod 50 = 0 Then
@@ -162,9 +161,9 @@ Partial Public Class frmWelnovioOTLeave
         NumRow = 1
         For Each dr In ds_Table.Tables("Person").Rows
             If dr("ckHRApprove") = True Then
+                cExecute = New connExecute("")
+                cExecute.BeginTransaction()
                 Try
-                    cExecute = New connExecute("")
-                    cExecute.BeginTransaction()
                     cmdsqlStr = "Update TAP_LeaveForm set Meno_AppHR='HR อนุมัติใบลาแทน' , Meno_AppHR1='" & Replace(LoginTime.L_User & "   " & Now & "(" & dr("Approve") & ")", "'", "''") & "' , Approve='A'  Where ID_LeaveForm=" & dr("ID_LeaveForm")
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
@@ -174,11 +173,14 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MessageBox.Show(ex.Message)
                 End Try
-                Old_DaTA = dr("Approve") & ""
-                ' LoginTime.Leave maps ID_Leave to the text used in the log entry.
-                New_DaTA = LoginTime.Leave(dr("ID_Leave")) & "-" & Format(dr("Leave_DateS"), "dd/MMM/yyyy") & "[" & dr("Leave_type") & "]"
-                UpdateLogfile("อนุมัติใบลาแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                If cExecute Is Nothing Then
+                    Old_DaTA = dr("Approve") & ""
+                    ' LoginTime.Leave maps ID_Leave to the text used in the log entry.
+                    New_DaTA = LoginTime.Leave(dr("ID_Leave")) & "-" & Format(dr("Leave_DateS"), "dd/MMM/yyyy") & "[" & dr("Leave_type") & "]"
+                    UpdateLogfile("อนุมัติใบลาแทน", Old_DaTA, New_DaTA, dr("PersonCode"))
+                End If
             End If
 
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
@@ -288,7 +290,8 @@ Partial Public Class frmWelnovioOTLeave
                     Call Data_SaveAdd(dr)
 
                 Catch ex As Exception
-                    cExecute.Rollback()
+                    If cExecute IsNot Nothing Then cExecute.Rollback()
+                    MessageBox.Show(ex.Message)
                 End Try
                 Old_DaTA = dr("Approve") & ""
                 New_DaTA = Format(dr("Date_ObmevikShift"), "dd/MMM/yyyy") & " = " & dr("Old_Shift") & " =>  " & dr("New_Shift")
