@@ -119,9 +119,11 @@ Partial Public Class frmWelnovioOTLeave
                 ' The column name comes from the day of the month, so the 7th updates DS7.
                 cmdsqlStr = " Update TAM_Work set DS" & SDate.Day & "=?" & _
                 " Where  Work_Year=" & SDate.Year & " and work_Month=" & SDate.Month & " and PersonID=" & IDNo
-            Else
+            ElseIf ShiftNn = 2 Then
                 cmdsqlStr = " Update TAM_Work set DB" & SDate.Day & "=?" & _
                 " Where  Work_Year=" & SDate.Year & " and work_Month=" & SDate.Month & " and PersonID=" & IDNo
+            Else
+                Exit Function
             End If
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
@@ -283,6 +285,7 @@ Partial Public Class frmWelnovioOTLeave
     Sub SaveTAP_GarvoRiaIncom()
         Dim idx As Double
         Dim myProgress() As Long = {0, 0, 0}
+        Dim ErrMsg As String = ""
         XtraProgressBar1.BarValue = 0
         ' Pushes any pending cell edit in GridEX5 into its data source before the flags are read.
         GridEX5.UpdateData()
@@ -296,7 +299,7 @@ Partial Public Class frmWelnovioOTLeave
         For Each dr As DataRow In ds_Table.Tables("TAP_GarvoRiaIncom").Rows
             If dr("ckHRApprove") = True Then
                 ' Each row gets its own connection and transaction, so a failure rolls back only
-                ' that row and the loop goes on. The exception is discarded with no message.
+                ' that row and the loop goes on. The last error is shown once after the loop.
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 Try
@@ -316,6 +319,7 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
+                    ErrMsg = ex.Message
                 End Try
             End If
             ' idx counts every row, not only approved ones, and the bar moves only every 50 rows.
@@ -335,6 +339,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MsgBox(ErrMsg)
 
     End Sub
 
