@@ -779,7 +779,7 @@ Partial Public Class frmWelnovioOTLeave
                                 " LEFT OUTER JOIN   PNM_Cmb5 as TAM_JobOT ON TAP_GarvoRiaIncom.ID_JobOT = TAM_JobOT.cmb5id "
                 Else
                     sqlStr = "Select   0 as ckHRApprove , ' ' as UserAPP " & test1(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ," & _
-                           "TAP_GarvoRiaIncom.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID ,PNM_Cmb5_1.Cmb5NameT as Cm_5 ,TAM_JobOT.Cmb5NameT as Job_Name " & LoginTime.sqlForm & "  " & _
+                           "TAP_GarvoRiaIncom.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID ,PNM_Cmb5_1.Cmb5NameE as Cm_5 ,TAM_JobOT.Cmb5NameE as Job_Name " & LoginTime.sqlForm & "  " & _
                                 " INNER JOIN  TAP_GarvoRiaIncom AS TAP_GarvoRiaIncom ON PNT_Person.PersonID = TAP_GarvoRiaIncom.PersonID" & _
                                 " LEFT OUTER JOIN  PNM_Cmb5 AS PNM_Cmb5_1 ON TAP_GarvoRiaIncom.Cmb5ID = PNM_Cmb5_1.Cmb5ID" & _
                                 " LEFT OUTER JOIN   PNM_Cmb5 as TAM_JobOT ON TAP_GarvoRiaIncom.ID_JobOT = TAM_JobOT.cmb5id "
