@@ -185,7 +185,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim sqlStr As String
         Dim sqltable As String
         ' Thai names are not wrapped in isnull, so a missing part makes the whole name NULL.
-        ' English names become "  " instead, so an empty English name still counts as filled
+        ' English names become "  " instead, so an English name is trimmed before it is tested
         ' below.
         sqlStr = "SELECT TAP_LeaveForm.* ,p1.FnameT + '  ' + p1.LnameT as P1NameT , isnull(p1.FnameE,'') + '  ' + isnull(p1.LnameE,'') as P1NameE " & _
         ",p2.FnameT + '  ' + p2.LnameT as P2NameT , isnull(p2.FnameE,'') + '  ' + isnull(p2.LnameE,'') as P2NameE " & _
@@ -239,11 +239,11 @@ Partial Public Class frmWelnovioOTLeave
                     If ro("P6NameT") & "" <> "" Then sqltable &= คนอนุมัติที่6 & ro("P6NameT")
                 Else
                     sqltable = คนอนุมัติที่1 & ro("P1NameE") & vbCr
-                    If ro("P2NameE") & "" <> "" Then sqltable &= คนอนุมัติที่2 & ro("P2NameE") & vbCr
-                    If ro("P3NameE") & "" <> "" Then sqltable &= คนอนุมัติที่3 & ro("P3NameE") & vbCr
-                    If ro("P4NameE") & "" <> "" Then sqltable &= คนอนุมัติที่4 & ro("P4NameE") & vbCr
-                    If ro("P5NameE") & "" <> "" Then sqltable &= คนอนุมัติที่5 & ro("P5NameE") & vbCr
-                    If ro("P6NameE") & "" <> "" Then sqltable &= คนอนุมัติที่6 & ro("P6NameE")
+                    If Trim(ro("P2NameE") & "") <> "" Then sqltable &= คนอนุมัติที่2 & ro("P2NameE") & vbCr
+                    If Trim(ro("P3NameE") & "") <> "" Then sqltable &= คนอนุมัติที่3 & ro("P3NameE") & vbCr
+                    If Trim(ro("P4NameE") & "") <> "" Then sqltable &= คนอนุมัติที่4 & ro("P4NameE") & vbCr
+                    If Trim(ro("P5NameE") & "") <> "" Then sqltable &= คนอนุมัติที่5 & ro("P5NameE") & vbCr
+                    If Trim(ro("P6NameE") & "") <> "" Then sqltable &= คนอนุมัติที่6 & ro("P6NameE")
                 End If
                 MessageBox.Show(sqltable, "ตรวจสอบการอนุมัติ / Check Approve", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
