@@ -149,13 +149,14 @@ Public Class frmWorkOutside
         ' filled time is enough to save.
         If mkeOT_TimeS.Text.Trim = ":" And mkeOT_TimeE.Text.Trim = ":" Then Exit Sub
         If mcc_StatusInout.Text = "" Then Exit Sub
+        If Not TimeTextOk(mkeOT_TimeS.Text) Or Not TimeTextOk(mkeOT_TimeE.Text) Then Exit Sub
         If LoginTime.TypeProcess = 233 Then
             ' The date comes from the calendar and the time from the clock at saving. For example,
             ' 09/04/2004 saved at 14:05:33 gives 09/04/2004 14:05:33.
             Dim Tmp As DateTime = New DateTime(ccbDate.Value.Year, ccbDate.Value.Month, ccbDate.Value.Day, Now.Hour, Now.Minute, Now.Second)
-            Data_timeinput(IDEmp, Tmp, Me.TextBox2.Text, mcc_StatusInout.Value)
+            If Data_timeinput(IDEmp, Tmp, Me.TextBox2.Text, mcc_StatusInout.Value) Then Exit Sub
         Else
-            Data_timeinput(IDEmp, ccbDate.Value.Date, Me.TextBox2.Text, mcc_StatusInout.Value)
+            If Data_timeinput(IDEmp, ccbDate.Value.Date, Me.TextBox2.Text, mcc_StatusInout.Value) Then Exit Sub
         End If
         Dim TmpT As DateTime
         ' Each filled time adds one clock row at that date and minute. For example, "08:30" gives
@@ -173,6 +174,17 @@ Public Class frmWorkOutside
         loadData(IDEmp)
     End Sub
 
+
+    Private Function TimeTextOk(ByVal T As String) As Boolean
+        If T.Trim = ":" Or T.Trim = "" Then Return True
+        Try
+            Dim List() As String = Split(T, ":")
+            Dim TmpT As DateTime = New DateTime(2000, 1, 1, List(0), List(1), 0)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Adds the TAP_TimeInput row for an entry. Both time boxes are stored as raw mask text, so an
@@ -204,6 +216,7 @@ Public Class frmWorkOutside
         Catch ex As Exception
             Data_timeinput = True
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Function
 
@@ -316,6 +329,7 @@ Public Class frmWorkOutside
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
