@@ -99,7 +99,8 @@ Public Class frm_Mission1
 
         Catch ex As Exception
             cExecute.Rollback()
-
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         cExecute.Close()
         MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -143,7 +144,7 @@ Public Class frm_Mission1
             If ds_Table.Tables("TAP_Unfinish_Work").Rows.Count > 0 Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
-
+                Try
                 ' The delete matches on shift, date and person, so every record sharing those
                 ' three values is removed together.
                 cmdsqlStr = " Delete TAP_Unfinish_Work  Where Shift_='" & da_Table.DS_GetColum(Me, ds_Table, "Shift_", "TAP_Unfinish_Work") & "' and " & _
@@ -155,6 +156,10 @@ Public Class frm_Mission1
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
                 cExecute = Nothing
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    Throw
+                End Try
 
             End If
         End If
