@@ -117,6 +117,8 @@ Public Class frm_Mission2
 
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             cExecute.Close()
 
@@ -170,7 +172,7 @@ Public Class frm_Mission2
             If ds_Table.Tables("TAP_Unfinish_Work_Use").Rows.Count > 0 Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
-
+                Try
                 ' The delete matches on the current row's date and person only, so every record of
                 ' that person on that date is removed, not just the selected row.
                 cmdsqlStr = " Delete TAP_Unfinish_Work_Use " & _
@@ -183,6 +185,10 @@ Public Class frm_Mission2
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
+                Catch ex As Exception
+                    cExecute.Rollback()
+                    Throw
+                End Try
                 cExecute = Nothing
             End If
         End If
