@@ -54,8 +54,8 @@ Partial Public Class frm_Payroll
         cExecute.BeginTransaction()
 
         ' Clearing the month first lets the step be rerun without doubling rows. The delete
-        ' commits in its own transaction before any insert. On failure it only shows a message,
-        ' and the inserts below still run.
+        ' commits in its own transaction before any insert. On failure it shows a message and
+        ' the step stops before any insert.
         cmdsqlStr = "Delete From tmp_CostJob  Where   Y_ =? and  M_ =?  "
         cExecute.sqlStr = cmdsqlStr
         cExecute.cmdConnection()
@@ -70,6 +70,9 @@ Partial Public Class frm_Payroll
         Catch ex As Exception
             cExecute.Rollback()
             MsgBox("error:" & ex.Message)
+            xgp1.Visible = False
+            xgp2.Visible = False
+            Exit Sub
         End Try
 
         '-----------------------------------------------------------------------------------
