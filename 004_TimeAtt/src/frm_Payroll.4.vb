@@ -261,7 +261,7 @@ Partial Public Class frm_Payroll
             ' These are the wage and overtime amounts already charged to direct jobs for this
             ' person in the period. They are taken off so the same money is not allocated twice.
             sqlStr = " SELECT SUM(H1) AS W1, SUM(H2) AS W2, SUM(O1) AS OT1, " & _
-                                "SUM(O2) AS OT2, SUM(SH1) AS S_1, SUM(SH2) AS S_2,SUM(SH3) AS S_3, SUM(SO1) AS SO_1, SUM(SO1) AS SO_2    " & _
+                                "SUM(O2) AS OT2, SUM(SH1) AS S_1, SUM(SH2) AS S_2,SUM(SH3) AS S_3, SUM(SO1) AS SO_1, SUM(SO2) AS SO_2    " & _
                                      "FROM   tmp_CostJob   Where  Y_ =" & Val(mGroup2) & " and  M_ =" & Val(mMonth) & "  and TypeID ='Direct'  and   PersonID = " & Val(Emp("PersonID") & "") & ""
 
             da_DataLoad.GetDataset(ds_DataLoad, sqlStr, "jobByEmp", False)
@@ -408,13 +408,12 @@ Partial Public Class frm_Payroll
 
                             ' This is the group's direct hours as a percentage of all the
                             ' employee's direct hours. For example, 30 of 40 gives 75. The
-                            ' percentages are computed only when a row is written, and that only
-                            ' happens for groups that had direct hours.
-                            jb1 = Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            ' percentages are stored as 0 when the employee has no direct hours.
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             ' With no overtime pay left to allocate, the overtime percentages are
                             ' stored as 0.
@@ -477,11 +476,11 @@ Partial Public Class frm_Payroll
                             cExecute.sqlParameter_Value("@p27", "F", Job("TotalO1"))
                             cExecute.sqlParameter_Value("@p28", "F", Job("TotalO2"))
 
-                            jb1 = Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             If TotalW2 = 0 Then
                                 jb1 = 0
@@ -540,11 +539,11 @@ Partial Public Class frm_Payroll
                             cExecute.sqlParameter_Value("@p27", "F", Job("TotalO1"))
                             cExecute.sqlParameter_Value("@p28", "F", Job("TotalO2"))
 
-                            jb1 = Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)
+                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             If TotalW2 = 0 Then
                                 jb1 = 0
