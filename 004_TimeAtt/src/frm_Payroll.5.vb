@@ -5,6 +5,8 @@ Imports Utility
 Partial Public Class frm_Payroll
     Inherits System.Windows.Forms.Form
 
+    Private payrollCalFailed As Boolean
+
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         If MessageBox.Show("คุณต้องการทำการประมวลผลใช่หรือไม่", "ข้อความ", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then
@@ -18,6 +20,9 @@ Partial Public Class frm_Payroll
 
 
         Cal_Payroll()
+        If payrollCalFailed Then
+            Exit Sub
+        End If
         ' Reads the 'Payroll' rows that Cal_Payroll inserts, so it must run after it.
         Cal_Payroll_TypeEMP_M()
 
@@ -59,6 +64,7 @@ Partial Public Class frm_Payroll
 
     Public Sub Cal_Payroll()
 
+        payrollCalFailed = False
         XtraProgressBar1.BarValue = 0
 
         Me.xgp1.Visible = True
@@ -87,11 +93,11 @@ Partial Public Class frm_Payroll
 
         End Try
 
-        ' Returns one row per distinct PersonID, TypeEmp, Cm1 and Cm2. A person with two Cm1/Cm2
-        ' combinations gets two Payroll rows, each carrying the full pay.
-        sqlStr = "  SELECT DISTINCT PersonID,TypeEmp as TypeProcessSalary,Cm1,Cm2  FROM  tmp_CostJob  Where   tmp_CostJob.Y_ = " _
+        ' Returns one row per PersonID and TypeEmp. A person with several Cm1/Cm2 combinations
+        ' gets a single Payroll row, carrying the lowest Cm1 and Cm2.
+        sqlStr = "  SELECT PersonID,TypeEmp as TypeProcessSalary,MIN(Cm1) as Cm1,MIN(Cm2) as Cm2  FROM  tmp_CostJob  Where   tmp_CostJob.Y_ = " _
                          & Y_ & _
-                         "  and  tmp_CostJob.M_ = " & M_ & "   "
+                         "  and  tmp_CostJob.M_ = " & M_ & "  GROUP BY PersonID,TypeEmp "
         da_Table.GetDataset(ds_Table, sqlStr, "PNT_Person", False)
 
         cExecute = New connExecute("")
@@ -203,6 +209,7 @@ Partial Public Class frm_Payroll
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            payrollCalFailed = True
             MsgBox("error:" & ex.Message)
         End Try
 
@@ -280,9 +287,8 @@ Partial Public Class frm_Payroll
                 sqlStr = " SELECT   VelnoRio_Food  From TAP_DataTime  Where PersonID = " & dr("PersonID")
                 da_Table.GetDataset(ds_Table, sqlStr, "TAP_DataTime", False)
 
-                ' If the person has no TAP_DataTime row, Rows(0) throws. The outer Catch then ends
-                ' the loop and skips the remaining people.
-                If Trim(ds_Table.Tables("TAP_DataTime").Rows(0)("VelnoRio_Food") & "") = "No cal(I/D)" Then
+                ' If the person has no TAP_DataTime row, this check is skipped.
+                If ds_Table.Tables("TAP_DataTime").Rows.Count > 0 AndAlso Trim(ds_Table.Tables("TAP_DataTime").Rows(0)("VelnoRio_Food") & "") = "No cal(I/D)" Then
                     Try
                         ds_Table.Tables("CKDirec").Clear()
                     Catch ex As Exception
