@@ -138,7 +138,7 @@ Partial Public Class frm_Payroll
                     da_A.GetDataset(ds_A, sqlStr, "tmp_CostJob", False)
 
                     For Each dr_A2 In ds_A.Tables("tmp_CostJob").Rows
-                        Y = Val(dr_A2("SO1") & "") - Val(dr_A2("SO2") & "")
+                        Y = Val(dr_A2("SO1") & "") + Val(dr_A2("SO2") & "")
                         If Y > 0 Then
                             Y = Y / Val(dr_A1("O1") & "")  '  O2 =คูณ 2 
                             Y = Y * OT5
