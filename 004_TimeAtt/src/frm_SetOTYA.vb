@@ -84,7 +84,8 @@ Public Class frm_SetOTYA
         tb.RowStateFilter = DataViewRowState.ModifiedCurrent
         '_------------------------ อัพเดต
         Dim i As Integer
-        For i = 0 To tb.Count - 1
+        Dim ErrMsg As String = ""
+        For i = tb.Count - 1 To 0 Step -1
             ' An empty original CMBID means the left join found no config row for this company and
             ' category, so the row is inserted; otherwise the existing row is updated.
             If tb(i).Row("CMBID", DataRowVersion.Original) & "" = "" Then
@@ -105,10 +106,13 @@ Public Class frm_SetOTYA
                     cExecute.Commit()
                 Catch ex As Exception
                     ' Each row runs in its own transaction; a failing row is rolled back alone,
-                    ' and the loop still logs it and goes on.
+                    ' and the save goes on; the last error is shown once at the end.
                     cExecute.Rollback()
+                    ErrMsg = ex.Message
+                    Continue For
                 End Try
                 cExecute.Close()
+                tb(i).Row("CMBID") = tb(i)("Cmb2ID")
 
                 New_DaTA = tb(i)("Cmb2Code") & "=" & Val(tb(i)("LimitRate") & "")
             Else
@@ -126,6 +130,8 @@ Public Class frm_SetOTYA
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    ErrMsg = ex.Message
+                    Continue For
                 End Try
                 cExecute.Close()
                 New_DaTA = tb(i)("Cmb2Code") & "=" & tb(i).Row("LimitRate", DataRowVersion.Original) & "->" & Val(tb(i)("LimitRate") & "")
@@ -135,10 +141,11 @@ Public Class frm_SetOTYA
             Old_DaTA = TAM_ZalviTorName.Text & ""
 
             UpdateLogfile("ตั้งค่าประเภทเงินพิเศษ", Old_DaTA, New_DaTA, "")
+            tb(i).Row.AcceptChanges()
         Next
 
 
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK)
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg, TMsg.ข้อความ, MessageBoxButtons.OK) Else MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK)
 
     End Sub
 
