@@ -171,6 +171,7 @@ Public Class frm_Set_ShiftL
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
 
         cExecute.Close()
