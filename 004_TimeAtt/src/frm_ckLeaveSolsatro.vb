@@ -61,6 +61,7 @@ Public Class frm_ckLeaveSolsatro
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_DataLoad.Tables("DataLoad") Is Nothing Then Exit Sub
         Dim xFrm As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export gets a copy.
         xFrm.ds_.Tables.Add(ds_DataLoad.Tables("DataLoad").Copy)
@@ -68,6 +69,7 @@ Public Class frm_ckLeaveSolsatro
         xFrm.Old_DaTA_ = "Export Excel"
         xFrm.New_DaTA_ = Me.Name
         xFrm.ShowDialog()
+        xFrm.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
