@@ -233,9 +233,11 @@ Partial Public Class frmcarsetBeltalio
                     Dim dv = New DataView(ds.Tables("PNT_Bus"))
                     dv.RowFilter = "distance='" & Bus_Sql & "'"
                     Bus_Com = ""
+                    NoCar = 0
+                    NoCar2 = 0
                     If dv.Count > 0 Then
                         ' If no route matches, TimePerCar stays 0 and Bus_Com stays empty. NoCar
-                        ' and NoCar2 are not assigned in that case.
+                        ' and NoCar2 stay 0 in that case.
                         TimePerCar = Val(dv(0)("EmpCar") & "")
                         Bus_Com = dv(0)("Company_Bus") & ""
                         NoCar = Val(dv(0)("NoCar") & "")
@@ -278,12 +280,12 @@ Partial Public Class frmcarsetBeltalio
                         ds.Tables("P1").Clear()
                     Catch ex As Exception
                     End Try
-                    ' This reads every night row for the route, with no Ckount filter, and inserts
+                    ' This reads every night row for the route with Ckount '1', and inserts
                     ' a copy of each one under the selected date. Each copy has empty OT_Time,
                     ' Time_IN, TypeNote and TimeIn_Out, GroupTime 'กะดึก', Ckount 1 and Ptype '-'.
                     ' Because the copies have Ptype '-' and an empty TimeIn_Out, they stay out of
                     ' the Ptype counts and the header time query.
-                    sqlStr = " SELECT  *  FROM   tmp_ShuttleService   Where    Ptype ='ดึก'  and Bus_NO='" & Bus_Sql & "' and  Date_ ='" & ConvertDate(ccbDate.Value.Date) & "'" _
+                    sqlStr = " SELECT  *  FROM   tmp_ShuttleService   Where   Ckount ='1' and  Ptype ='ดึก'  and Bus_NO='" & Bus_Sql & "' and  Date_ ='" & ConvertDate(ccbDate.Value.Date) & "'" _
                              & " and  IDCompany= " & LoginTime.ID_Company
                     da_Table.GetDataset(ds, sqlStr, "P1", False)
 
@@ -358,7 +360,7 @@ Partial Public Class frmcarsetBeltalio
                         ds.Tables("P2").Clear()
                     Catch ex As Exception
                     End Try
-                    ' Unlike the night copy query, this one keeps only Ckount='1' rows. The rows
+                    ' Like the night copy query, this one keeps only Ckount='1' rows. The rows
                     ' come from the next day, but the copies at p2 are stored under the selected
                     ' date.
                     sqlStr = " SELECT  *  FROM   tmp_ShuttleService   Where   Ckount ='1' and  Ptype ='เช้า'  and Bus_NO='" & Bus_Sql & "' and  Date_ ='" & ConvertDate(ccbDate.Value.AddDays(1).Date) & "'" _
@@ -460,13 +462,13 @@ Partial Public Class frmcarsetBeltalio
                                 timeStr = ""
                             End If
                             CNT_Bus = 0
-                            ' TimePerCar must be nonzero here. If no PNT_Bus row matched, it is 0
-                            ' and the integer division throws. That exception is not caught
-                            ' locally, so every route row in this transaction is rolled back. The
-                            ' delete and the header row were already committed.
-                            CNT_Bus = Val(timeStr) \ TimePerCar
-                            If Val(timeStr) Mod TimePerCar > 0 Then
-                                CNT_Bus = CNT_Bus + 1
+                            ' If no PNT_Bus row matched, TimePerCar is 0, so the division is
+                            ' skipped and the vehicle count stays 0.
+                            If TimePerCar > 0 Then
+                                CNT_Bus = Val(timeStr) \ TimePerCar
+                                If Val(timeStr) Mod TimePerCar > 0 Then
+                                    CNT_Bus = CNT_Bus + 1
+                                End If
                             End If
                             If CNT_Bus = 0 Then
                                 numTime = ""
@@ -501,9 +503,11 @@ Partial Public Class frmcarsetBeltalio
                                     timeStr = ""
                                 End If
                                 CNT_Bus = 0
-                                CNT_Bus = Val(timeStr) \ TimePerCar
-                                If Val(timeStr) Mod TimePerCar > 0 Then
-                                    CNT_Bus = CNT_Bus + 1
+                                If TimePerCar > 0 Then
+                                    CNT_Bus = Val(timeStr) \ TimePerCar
+                                    If Val(timeStr) Mod TimePerCar > 0 Then
+                                        CNT_Bus = CNT_Bus + 1
+                                    End If
                                 End If
                                 If CNT_Bus = 0 Then
                                     numTime = ""
@@ -534,9 +538,11 @@ Partial Public Class frmcarsetBeltalio
                                     timeStr = ""
                                 End If
                                 CNT_Bus = 0
-                                CNT_Bus = Val(timeStr) \ TimePerCar
-                                If Val(timeStr) Mod TimePerCar > 0 Then
-                                    CNT_Bus = CNT_Bus + 1
+                                If TimePerCar > 0 Then
+                                    CNT_Bus = Val(timeStr) \ TimePerCar
+                                    If Val(timeStr) Mod TimePerCar > 0 Then
+                                        CNT_Bus = CNT_Bus + 1
+                                    End If
                                 End If
                                 If CNT_Bus = 0 Then
                                     numTime = ""
