@@ -40,6 +40,9 @@ Partial Public Class frmcarsetBeltalio
         Catch ex As Exception
             cExecute.Rollback()
             MsgBox("error:" & ex.Message)
+            xgp1.Visible = False
+            xgp2.Visible = False
+            Exit Sub
         End Try
 
         Try
