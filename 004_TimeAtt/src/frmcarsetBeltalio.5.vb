@@ -24,6 +24,7 @@ Partial Public Class frmcarsetBeltalio
 
             End Try
             Dim Note_ As String = ""
+            Dim ErrMsg As String = ""
             ' Slot columns run from T1 up to this bound. Every T and BusCount column up to it must
             ' exist, or the loop throws.
             Dim Count_Carrang As Integer = 50
@@ -79,9 +80,10 @@ Partial Public Class frmcarsetBeltalio
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit()
                             Catch ex As Exception
-                                ' A failed insert rolls back only its own row and is dropped
-                                ' without a message, so the printout can lack that bus and slot.
+                                ' A failed insert rolls back only its own row and is shown once
+                                ' after the loop, so the printout can lack that bus and slot.
                                 cExecute.Rollback()
+                                ErrMsg = ex.Message
                             End Try
 
                         End If
@@ -110,6 +112,7 @@ Partial Public Class frmcarsetBeltalio
                             Debug.Print(ex.Message)
 
                             cExecute.Rollback()
+                            ErrMsg = ex.Message
                         End Try
                     End If
                     If Val(row__("NoCar_2") & "") > 0 Then
@@ -138,10 +141,12 @@ Partial Public Class frmcarsetBeltalio
                         Catch ex As Exception
                             Debug.Print(ex.Message)
                             cExecute.Rollback()
+                            ErrMsg = ex.Message
                         End Try
                     End If
                 End If
             Next
+            If ErrMsg <> "" Then MsgBox("error:" & ErrMsg)
             Dim f As New frmPrintBus
             ' The title is wrapped in single quotes for the report and stripped again for the
             ' window caption.
@@ -214,6 +219,7 @@ Partial Public Class frmcarsetBeltalio
             f.New_DaTA_ = Me.Name
             f.ShowDialog()
         Catch ex As Exception
+            MsgBox("error:" & ex.Message)
         End Try
 
     End Sub
@@ -263,7 +269,7 @@ Partial Public Class frmcarsetBeltalio
             G2.Visible = True
             Label2.Text = "สายรถ  : " & grdBus.GetValue("Bus_NO")
 
-            Label3.Text = "ช่วงเวลา  : " & grdBus.GetValue(e.Column.Key)
+            Label3.Text = "ช่วงเวลา  : " & grdBus.Tables(0).Columns(e.Column.Key).Caption.Trim
 
 
             ' The group time comes from the column caption with the tags removed, to match the
