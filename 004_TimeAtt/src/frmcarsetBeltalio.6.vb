@@ -18,15 +18,16 @@ Partial Public Class frmcarsetBeltalio
 
         ' Pushes the cell still being edited into ckObmevikBus, so the loop below reads the latest
         ' choice.
-        Me.GridEX1.Update()
+        Me.GridEX1.UpdateData()
 
         G1.Visible = False
         G2.Visible = False
 
-        ' These keep their last value when a lookup below finds no bus, because they are declared
-        ' outside the loop.
+        ' These are reset to 0 when a lookup below finds no bus, so a row never reuses the
+        ' previous row's values.
         Dim LockidOLD As Double = 0
         Dim LockidNew As Double = 0
+        Dim ErrMsg As String = ""
         For Each _rs As DataRow In ds.Tables("ckObmevikBus").Rows
             ' Only rows where a new bus was picked are saved. Appending "" turns DBNull into an
             ' empty string.
@@ -38,12 +39,14 @@ Partial Public Class frmcarsetBeltalio
                 Try
                     LockidNew = dr(0)("BusID")
                 Catch ex As Exception
+                    LockidNew = 0
 
                 End Try
                 dr = ds.Tables("PNT_Bus").Select("distance='" & _rs("Bus_NO") & "'")
                 Try
                     LockidOLD = dr(0)("BusID")
                 Catch ex As Exception
+                    LockidOLD = 0
 
                 End Try
 
@@ -85,8 +88,9 @@ Partial Public Class frmcarsetBeltalio
                         cExecute.sqlParameter_Value("@p6", "NM", _rs("PersonID"))
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
-                        ' A failed row is rolled back and the loop moves on to the next person.
+                        ' A failed row is rolled back; its error is shown after the loop.
                         cExecute.Rollback()
+                        ErrMsg = ex.Message
                     End Try
                 Else
                     Try
@@ -103,10 +107,12 @@ Partial Public Class frmcarsetBeltalio
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
                         cExecute.Rollback()
+                        ErrMsg = ex.Message
                     End Try
                 End If
             End If
         Next
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         ObmevikBus()
     End Sub
 
@@ -315,11 +321,9 @@ Partial Public Class frmcarsetBeltalio
 
         End Try
 
-        ' Single quotes are doubled so the bus code can sit inside the SQL string literal.
-        Dim busCode As String = Replace(DirectCast(GridEX1.DropDowns(0), Janus.Windows.GridEX.GridEX).GetValue("BusID") & "", "'", "''")
         sqlStr = "  SELECT     PNT_Bus.BusID, PNT_Bus.BusCode, PNT_Bus.distance, PNT_BusStop.BusStop, PNT_BusStop.Station,PNT_BusStop.StationID " & _
                         " FROM PNT_Bus INNER JOIN PNT_BusStop ON PNT_Bus.BusID = PNT_BusStop.BusID " & _
-                         " WHERE    PNT_Bus.BusCode = '" & busCode & "' and PNT_BusStop.Station IS NOT NULL "
+                         " WHERE    PNT_Bus.BusID = '" & Lockid & "' and PNT_BusStop.Station IS NOT NULL "
 
 
         da_Table.GetDataset(ds, sqlStr, "StationID", False)
