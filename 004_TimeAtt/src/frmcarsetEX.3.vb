@@ -347,9 +347,11 @@ Partial Public Class frmcarsetEX
                                 n1 = ""
                             End If
                             Dim OT As Integer = 0
-                            OT = Val(n1) \ Shift1
-                            If (Val(n1) Mod Shift1) > 0 Then
-                                OT = OT + 1
+                            If Shift1 > 0 Then
+                                OT = Val(n1) \ Shift1
+                                If (Val(n1) Mod Shift1) > 0 Then
+                                    OT = OT + 1
+                                End If
                             End If
 
                             If OT = 0 Then
@@ -381,9 +383,11 @@ Partial Public Class frmcarsetEX
                                     n1 = ""
                                 End If
                                 OT = 0
-                                OT = Val(n1) \ Shift1
-                                If (Val(n1) Mod Shift1) > 0 Then
-                                    OT = OT + 1
+                                If Shift1 > 0 Then
+                                    OT = Val(n1) \ Shift1
+                                    If (Val(n1) Mod Shift1) > 0 Then
+                                        OT = OT + 1
+                                    End If
                                 End If
 
                                 If OT = 0 Then
@@ -416,9 +420,11 @@ Partial Public Class frmcarsetEX
                                     n1 = ""
                                 End If
                                 Dim OT As Integer = 0
-                                OT = Val(n1) \ Shift1
-                                If (Val(n1) Mod Shift1) > 0 Then
-                                    OT = OT + 1
+                                If Shift1 > 0 Then
+                                    OT = Val(n1) \ Shift1
+                                    If (Val(n1) Mod Shift1) > 0 Then
+                                        OT = OT + 1
+                                    End If
                                 End If
 
                                 If OT = 0 Then
