@@ -98,9 +98,10 @@ Public Class frmchemical
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
-                    ' On failure the delete is rolled back without a message, and the grid is
+                    ' On failure the delete is rolled back and the error is shown, and the grid is
                     ' still reloaded below.
                     cExecute.Rollback()
+                    MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 cExecute.Close()
                 LoadData()
