@@ -295,7 +295,7 @@ Partial Public Class frmckLeaveWEB
                         ' = 90. A value with no colon throws on HMin(1) and LeaveL4 is left as it
                         ' was.
                         Dim HMin() As String = Split(dr("Leave_TimeTotal"), ":")
-                        LeaveL4 = (Val(HMin(0) & "")) * 60 + Val(HMin(1) & "")
+                        LeaveL4 += (Val(HMin(0) & "")) * 60 + Val(HMin(1) & "")
                     Catch ex As Exception
 
                     End Try
