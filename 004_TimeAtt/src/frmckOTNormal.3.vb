@@ -104,11 +104,12 @@ Partial Public Class frmckOTNormal
     Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
         Dim Export As frmExportProcess = New frmExportProcess
         Export.ds_.Tables.Add(ds_Table.Tables("CKOTSP").Copy())
-        Export.gdxExport = GridEX5
+        Export.gdxExport = GridEX13
         ckTE()
         Export.Old_DaTA_ = "Export Excel"
         Export.New_DaTA_ = Me.Name
         Export.ShowDialog()
+        Export.Dispose()
         ckTh()
     End Sub
 
