@@ -100,7 +100,7 @@ Public Class FrmGsetEvaluation
 
         ' Forms already in the selected group come first, flagged pt = 1; unassigned forms are
         ' appended below.
-        sql = "select * , cast(1 as bit) as pt  from EVM_SetEvolution where GroupsetsusID = " & CInt(GridEX1.GetValue(0)) & ""
+        Dim sql As String = "select * , cast(1 as bit) as pt  from EVM_SetEvolution where GroupsetsusID = " & CInt(GridEX1.GetValue(0)) & ""
 
         Try
             ' Cleared first so reloading for another group does not add to the old rows.
@@ -109,7 +109,7 @@ Public Class FrmGsetEvaluation
 
         End Try
         dac.GetDataset(dscombo, sql, "Gsub", False)
-        sql = "select * , cast(0 as bit) from EVM_SetEvolution where GroupsetsusID is null  "
+        sql = "select * , cast(0 as bit) as pt from EVM_SetEvolution where GroupsetsusID is null  "
         Try
         Catch ex As Exception
 
@@ -129,6 +129,7 @@ Public Class FrmGsetEvaluation
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Commits any pending checkbox edit in GridEX5 so the loop reads the current ticks.
         GridEX5.UpdateData()
+        Dim saveFailed As Boolean = False
 
         For Each row As DataRow In dscombo.Tables("Gsub").Rows
             Try
@@ -144,6 +145,7 @@ Public Class FrmGsetEvaluation
                         cExecute.cmdConnection()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        saveFailed = True
                     End Try
                 Else
 
@@ -155,6 +157,7 @@ Public Class FrmGsetEvaluation
                         cExecute.cmdConnection()
                         cExecute.ExecuteNonQuery()
                     Catch ex As Exception
+                        saveFailed = True
                     End Try
                 End If
 
@@ -163,7 +166,7 @@ Public Class FrmGsetEvaluation
             End Try
 
         Next
-        MsgBox("บันทึกสำเร็จ")
+        If saveFailed Then MsgBox("msgSaveUnComplete") Else MsgBox("บันทึกสำเร็จ")
     End Sub
 
     Private Sub GridEX1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridEX1.SelectionChanged
