@@ -50,6 +50,7 @@ Public Class frmotSelectApp
         cExecute = New connExecute("")
         cExecute.BeginTransaction()
         For Each Dr As DataRow In DtSum
+            If Dr.Item("Ck", DataRowVersion.Original).Equals(Dr.Item("Ck")) Then Continue For
 
             If Dr.Item("Ck") = True Then
                 '  insert
@@ -65,7 +66,9 @@ Public Class frmotSelectApp
             Try
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
-
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
         Next
         ' All inserts and deletes are committed together.
