@@ -95,6 +95,8 @@ Public Class frmpoint
 
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
 
         End Try
         cExecute.Close()
