@@ -59,6 +59,8 @@ Public Class frmpointRoyal
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         cExecute.Close()
@@ -115,6 +117,7 @@ Public Class frmpointRoyal
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             L1.Text = "0"
             L3.Text = "0" : L2.Text = "0"
