@@ -4,6 +4,10 @@ Public Class frmsetBehave
     Dim da_Table As New Mydata(adoConn, "", "")
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If String.IsNullOrEmpty(Convert.ToString(Fu1.Value)) OrElse String.IsNullOrEmpty(Convert.ToString(Fu2.Value)) OrElse String.IsNullOrEmpty(Convert.ToString(Fu3.Value)) Then
+            MsgBox("Please choose a value in each list.")
+            Exit Sub
+        End If
         Try
             ds_Table.Tables("Tmp_reportCh_Behave").Clear()
         Catch ex As Exception
@@ -30,6 +34,8 @@ Public Class frmsetBehave
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         cExecute.Close()
 
