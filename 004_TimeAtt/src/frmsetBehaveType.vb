@@ -38,8 +38,10 @@ Public Class frmsetBehaveType
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
-            ' Any failure rolls back, and the dialog closes either way.
+            ' Any failure rolls back and is reported, and the dialog stays open.
             cExecute.Rollback()
+            MsgBox(ex.Message)
+            Exit Sub
 
         End Try
         cExecute.Close()
