@@ -67,7 +67,7 @@ Public Class frmsetCar
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 ' No row is inserted here; an empty table means the serial number is not stored.
-                cmdsqlStr = " Update  TAM_ConfigMachineNum  set Machine=? "
+                cmdsqlStr = " Update  TAM_ConfigMachineNum  set Machine=? Where ID=1 "
                 cExecute.sqlStr = cmdsqlStr
                 Call cExecute.cmdConnection()
                 Call cExecute.Transaction()
