@@ -262,6 +262,7 @@ Public Class frmsetCaseProcess
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim saveFailed As Boolean = False
         Try
 
             cExecute = New connExecute("")
@@ -277,6 +278,8 @@ Public Class frmsetCaseProcess
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            saveFailed = True
+            MsgBox(ex.Message)
         End Try
         cExecute.Close()
 
@@ -294,9 +297,13 @@ Public Class frmsetCaseProcess
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            saveFailed = True
+            MsgBox(ex.Message)
         End Try
         cExecute.Close()
 
-        MsgBox("ok")
+        If Not saveFailed Then
+            MsgBox("ok")
+        End If
     End Sub
 End Class
