@@ -40,9 +40,11 @@ Public Class frmsetElnozo
 
         Catch tx As Exception
             cExecute.Rollback()
+            MsgBox(tx.Message)
+            Exit Sub
         End Try
         cExecute.Close()
-        ' The form closes whether or not the save committed.
+        ' The form closes only after the save committed.
         Me.Close()
     End Sub
     Sub LoadFu()
