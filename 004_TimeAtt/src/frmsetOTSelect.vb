@@ -7,6 +7,7 @@ Public Class frmsetOTSelect
     ''' </summary>
     Dim da_Note As Mydata = New Mydata(adoConn, "", "")
     Dim ds_Note As New DataSet
+    Dim remarkLoaded As Boolean = False
     ''' <summary>
     ''' Set Case_ and ID_Leave before showing the form, because Load reads them. Case_ 0 edits
     ''' TAM_ConfigOT, 1 edits the leave time ranges and remark, 2 is turned into 0 in Load when
@@ -41,6 +42,7 @@ Public Class frmsetOTSelect
         gexStatus.SetDataBinding(ds_Note, "TAM_Leave_SetTime")
 
         Try
+            remarkLoaded = False
             Dim da = New Mydata(adoConn, "", "")
             Dim ds As New DataSet
             Try
@@ -68,9 +70,12 @@ Public Class frmsetOTSelect
                     cExecute.Commit()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    Throw
                 End Try
             End If
+            remarkLoaded = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     
     End Sub
@@ -83,6 +88,7 @@ Public Class frmsetOTSelect
             getNoteLeave()
         End If
         If Case_ = 1 Then
+            If remarkLoaded Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -97,7 +103,10 @@ Public Class frmsetOTSelect
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
+            End If
 
             gexStatus.UpdateData()
             ' New grid rows carry no ID_Leave or ID_Company; appending "" turns DBNull into "", so
