@@ -286,6 +286,7 @@ Partial Public Class frmsetShift
                 objfrm.M = IDMonth
                 objfrm.fMe = Me
                 objfrm.ShowDialog()
+                objfrm.Dispose()
 
             Case 11 '-----------------
 
