@@ -319,6 +319,7 @@ Partial Public Class frmsetShifttemplate
         AddHandler ckH33.CheckedChanged, AddressOf ckHCheckedChanged
         AddHandler ckH34.CheckedChanged, AddressOf ckHCheckedChanged
         AddHandler ckH35.CheckedChanged, AddressOf ckHCheckedChanged
+        AddHandler ckH36.CheckedChanged, AddressOf ckHCheckedChanged
         AddHandler ckH37.CheckedChanged, AddressOf ckHCheckedChanged
 
     End Sub
