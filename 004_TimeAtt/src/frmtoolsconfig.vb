@@ -85,8 +85,8 @@ Public Class frmtoolsconfig
     End Sub
 
     Private Sub frmtoolsconfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' LoadLang runs first, so the type-3 caption set below replaces the one LoadLang gave
-        ' Button5, in either language.
+        ' LoadLang runs first; the type-3 caption set below applies only when English is not
+        ' selected, so the English caption LoadLang gave Button5 stays.
         LoadLang()
         If LoginTime.Type_CaseProgram = 1 Then
             Button8.Visible = True
@@ -112,7 +112,7 @@ Public Class frmtoolsconfig
             Button8.Enabled = LoginTime.Ck_MENU_VADE("1567", "V")
         End If
         If Ck_TypeProgram_Telrovik_Hotel = 3 Then
-            Button5.Text = "ตั้งสิทธิ์การลา"
+            If Lang <> "E" Then Button5.Text = "ตั้งสิทธิ์การลา"
             ' Button9 is hidden only for program type 3 without web; other types keep the designer
             ' default.
             If LoginTime.Ck_CaseWeb = 1 Then
