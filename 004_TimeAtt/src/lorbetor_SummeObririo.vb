@@ -94,7 +94,7 @@ Public Class lorbetor_SummeObririo
                 MydataS.GetDataset(dsSum, sqlStr, "SummerClass", False)
             Catch ex As Exception
             End Try
-            If dsSum.Tables("SummerClass").Rows.Count > 0 Then
+            If dsSum.Tables("SummerClass") IsNot Nothing AndAlso dsSum.Tables("SummerClass").Rows.Count > 0 Then
                 'Nghi phep normar
                 For i = 1 To 12
                     Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i), ",")
@@ -167,7 +167,7 @@ Public Class lorbetor_SummeObririo
                 MydataS.GetDataset(dsSum, sqlStr, "SummerClass", False)
             Catch ex As Exception
             End Try
-            If dsSum.Tables("SummerClass").Rows.Count > 0 Then
+            If dsSum.Tables("SummerClass") IsNot Nothing AndAlso dsSum.Tables("SummerClass").Rows.Count > 0 Then
                 'Nghi phep normar
                 For i = 1 To 12
                     Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i), ",")
@@ -203,7 +203,7 @@ Public Class lorbetor_SummeObririo
             ' year's rate and the rest up to Dcut's month earn the current rate. Example: Tstart
             ' in June, Dcut in December, 12 then 13 days: 1.00*5 + 1.08*7 = 12.56, rounded to
             ' 12.5.
-            d = Tstart.Month - 1
+            d = Math.Min(Tstart.Month - 1, Dcut.Month)
             If d < 0 Then d = 0
             mSummerProvitional = Format(mSummer1 / 12, "0.00")
             mCur = mSummerProvitional * d
