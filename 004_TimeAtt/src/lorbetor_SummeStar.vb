@@ -104,11 +104,11 @@ Public Class lorbetor_SummeStar
 
             End Try
 
-            If Tsum.Tables("SummerClass").Rows.Count > 0 Then
+            If Tsum.Tables.Contains("SummerClass") AndAlso Tsum.Tables("SummerClass").Rows.Count > 0 Then
                 For i = 1 To 12
-                    tmpArr = Split(Tsum.Tables("SummerClass").Rows(0).Item("Sum" & i), ",")
+                    tmpArr = Split(Tsum.Tables("SummerClass").Rows(0).Item("Sum" & i) & "", ",")
 
-                    If ((dr.Item("Age_") >= Val(tmpArr(0))) And (dr.Item("Age_") < Val(tmpArr(1)))) Then
+                    If UBound(tmpArr) >= 2 AndAlso ((dr.Item("Age_") >= Val(tmpArr(0))) And (dr.Item("Age_") < Val(tmpArr(1)))) Then
                         sumperyear = Val(tmpArr(2))
                         Exit For
                     End If
@@ -123,10 +123,10 @@ Public Class lorbetor_SummeStar
         If (DateDiff(DateInterval.Month, Tstart, Dcut) + 1) / 12 <= 1 Then
 
             If Tstart.Year = Dcut.Year Then
-                summerVal = ((sumperyear / 12)) * (DateDiff(DateInterval.Month, Tstart, Dcut) + 1) ' ตารางเมื่อน 
+                summerVal = Math.Max(0, ((sumperyear / 12)) * (DateDiff(DateInterval.Month, Tstart, Dcut) + 1)) ' ตารางเมื่อน 
 
             Else
-                Lstart = New Date(Dcut.Year, Dcut.Month, 1)
+                Lstart = New Date(Dcut.Year, 1, 1)
                 summerVal = ((sumperyear / 12)) * (DateDiff(DateInterval.Month, Lstart, Dcut) + 1) ' ตารางเมื่อน 
             End If
 
