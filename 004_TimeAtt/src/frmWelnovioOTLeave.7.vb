@@ -130,7 +130,7 @@ Partial Public Class frmWelnovioOTLeave
                     ' With TypeProcess 133 the sixth line shows the request's manager in place of
                     ' group approver 6.
                     If LoginTime.TypeProcess = 133 Then
-                        TxtApp = TxtApp & คนอนุมัติที่6 & .Item("MNameT") & ""
+                        TxtApp = TxtApp & คนอนุมัติที่6 & .Item(If(Lang = "T", "MNameT", "MNameE")) & ""
                     Else
                         TxtApp = TxtApp & คนอนุมัติที่6 & .Item(If(Lang = "T", "P6NameT", "P6NameE"))
                     End If
