@@ -12,6 +12,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim dr As DataRow
         Dim dr1() As DataRow
         Dim NumRow As Double
+        Dim ErrMsg As String = ""
         XtraProgressBar1.BarValue = 0
         ' Commits pending grid edits into the bound rows, so the latest ticks are seen when
         ' ckHRApprove is read.
@@ -38,7 +39,7 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
-                    MessageBox.Show(ex.Message)
+                    ErrMsg = ex.Message
                 End Try
                 ' Only a committed approval (cExecute set back to Nothing) is logged.
                 If cExecute Is Nothing Then
@@ -68,6 +69,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg)
 
     End Sub
     ''' <summary>
@@ -77,6 +79,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim index As Long() = New Long(2) {0, 0, 0}
         Dim dr As DataRow
         Dim NumRow As Double
+        Dim ErrMsg As String = ""
         Dim Treason As String
         XtraProgressBar1.BarValue = 0
         GridEX1.UpdateData()
@@ -118,7 +121,7 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
-                    MessageBox.Show(ex.Message)
+                    ErrMsg = ex.Message
                 End Try
 
                 If cExecute Is Nothing Then
@@ -141,6 +144,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg)
 
     End Sub
 
@@ -152,6 +156,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim index As Long() = New Long(2) {0, 0, 0}
         Dim dr As DataRow
         Dim NumRow As Double
+        Dim ErrMsg As String = ""
         XtraProgressBar1.BarValue = 0
         gexLeaveForm.UpdateData()
         index(0) = CType(ds_Table.Tables("Person").Rows.Count, Long)
@@ -173,7 +178,7 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
-                    MessageBox.Show(ex.Message)
+                    ErrMsg = ex.Message
                 End Try
                 If cExecute Is Nothing Then
                     Old_DaTA = dr("Approve") & ""
@@ -196,6 +201,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg)
 
     End Sub
 
@@ -206,6 +212,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim index As Long() = New Long(2) {0, 0, 0}
         Dim dr As DataRow
         Dim NumRow As Double
+        Dim ErrMsg As String = ""
         XtraProgressBar1.BarValue = 0
         gexLeaveForm.UpdateData()
         index(0) = CType(ds_Table.Tables("PersonChangeHoliday").Rows.Count, Long)
@@ -237,11 +244,14 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute = Nothing
                 Catch ex As Exception
                     cExecute.Rollback()
+                    ErrMsg = ex.Message
                 End Try
-                Old_DaTA = dr("Approve") & ""
-                New_DaTA = Format(dr("DateObmevik"), "dd/MMM/yyyy") & " => " & Format(dr("DateToObmevik"), "dd/MMM/yyyy") & " "
+                If cExecute Is Nothing Then
+                    Old_DaTA = dr("Approve") & ""
+                    New_DaTA = Format(dr("DateObmevik"), "dd/MMM/yyyy") & " => " & Format(dr("DateToObmevik"), "dd/MMM/yyyy") & " "
 
-                UpdateLogfile("อนุมัติขอเปลี่ยนวันหยุด", Old_DaTA, New_DaTA, dr("PersonCode"))
+                    UpdateLogfile("อนุมัติขอเปลี่ยนวันหยุด", Old_DaTA, New_DaTA, dr("PersonCode"))
+                End If
             End If
 
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
@@ -257,6 +267,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg)
 
     End Sub
 
@@ -267,6 +278,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim index As Long() = New Long(2) {0, 0, 0}
         Dim dr As DataRow
         Dim NumRow As Double
+        Dim ErrMsg As String = ""
         XtraProgressBar1.BarValue = 0
         gexLeaveForm.UpdateData()
         index(0) = CType(ds_Table.Tables("TAP_ObmevikShift_Approve").Rows.Count, Long)
@@ -276,6 +288,7 @@ Partial Public Class frmWelnovioOTLeave
         NumRow = 1
         For Each dr In ds_Table.Tables("TAP_ObmevikShift_Approve").Rows
             If dr("ckHRApprove") = True Then
+                Dim saved As Boolean = False
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 Try
@@ -286,17 +299,20 @@ Partial Public Class frmWelnovioOTLeave
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                     cExecute = Nothing
+                    saved = True
 
                     Call Data_SaveAdd(dr)
 
                 Catch ex As Exception
                     If cExecute IsNot Nothing Then cExecute.Rollback()
-                    MessageBox.Show(ex.Message)
+                    ErrMsg = ex.Message
                 End Try
-                Old_DaTA = dr("Approve") & ""
-                New_DaTA = Format(dr("Date_ObmevikShift"), "dd/MMM/yyyy") & " = " & dr("Old_Shift") & " =>  " & dr("New_Shift")
+                If saved Then
+                    Old_DaTA = dr("Approve") & ""
+                    New_DaTA = Format(dr("Date_ObmevikShift"), "dd/MMM/yyyy") & " = " & dr("Old_Shift") & " =>  " & dr("New_Shift")
 
-                UpdateLogfile("อนุมัติขอเปลี่ยนวันหยุด", Old_DaTA, New_DaTA, dr("PersonCode"))
+                    UpdateLogfile("อนุมัติขอเปลี่ยนวันหยุด", Old_DaTA, New_DaTA, dr("PersonCode"))
+                End If
             End If
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
                 If NumRow Mod 50 = 0 Then
@@ -311,6 +327,7 @@ Partial Public Class frmWelnovioOTLeave
         Next
         xgp1.Visible = False
         xgp2.Visible = False
+        If ErrMsg <> "" Then MessageBox.Show(ErrMsg)
 
     End Sub
 
