@@ -14,6 +14,7 @@ Partial Public Class frm_Payroll
     ''' C1 to C2, C3 to C4 and C5 to C6.
     ''' </summary>
     Sub Cal_Direct()
+        payrollCalFailed = False
         XtraProgressBar1.BarValue = 0
 
         xgp1.Visible = True
@@ -70,6 +71,7 @@ Partial Public Class frm_Payroll
         Catch ex As Exception
             cExecute.Rollback()
             MsgBox("error:" & ex.Message)
+            payrollCalFailed = True
             xgp1.Visible = False
             xgp2.Visible = False
             Exit Sub

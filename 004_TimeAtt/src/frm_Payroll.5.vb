@@ -16,6 +16,9 @@ Partial Public Class frm_Payroll
         ' Cal_Payroll only picks up people who already have tmp_CostJob rows for the month, so it
         ' runs after these two steps.
         Cal_Direct()
+        If payrollCalFailed Then
+            Exit Sub
+        End If
         Cal_IDDirect()
 
 
