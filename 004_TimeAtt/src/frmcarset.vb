@@ -143,6 +143,14 @@ Public Class frmcarset
                 End If
 
             Next
+        Else
+            For i As Integer = 1 To 7
+                Try
+                    grdBus.Tables(0).Columns.Remove(grdBus.Tables(0).Columns("T" & i))
+                Catch ex As Exception
+
+                End Try
+            Next
         End If
 
         'ObmevikBus
@@ -864,7 +872,7 @@ Public Class frmcarset
             fExport.ShowDialog()
 
         Catch ex As Exception
-
+            MsgBox("error:" + ex.Message)
         End Try
 
     End Sub
