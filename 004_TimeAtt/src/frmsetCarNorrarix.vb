@@ -206,6 +206,7 @@ Public Class frmsetCarNorrarix
                 If Val(DT(I).Row("PID", DataRowVersion.Original) & "") = 0 Then
                     cmdsqlStr = "insert into Tmp_CarRATE (Car_1,Car_2,Car_3,Car_1Rate,Car_2Rate,Car_3Rate ,PersonID ) " _
                                 & "values('" & Replace(DT(I)("Car_1") & "", "'", "''") & "','" & Replace(DT(I)("Car_2") & "", "'", "''") & "','" & Replace(DT(I)("Car_3") & "", "'", "''") & "'," & Val((DT(I)("Car_1Rate") & "")) & " , " & Val((DT(I)("Car_2Rate") & "")) & " ," & Val((DT(I)("Car_3Rate") & "")) & " ,  " & DT(I)("Personid") & ")"
+                    DT(I).Row("PID") = DT(I)("Personid")
                 Else
                     cmdsqlStr = "Update Tmp_CarRATE set " _
                                 & "Car_1='" & Replace(DT(I)("Car_1") & "", "'", "''") & "',Car_2='" & Replace(DT(I)("Car_2") & "", "'", "''") & "',Car_3='" & Replace(DT(I)("Car_3") & "", "'", "''") & "',Car_1Rate = " & Val((DT(I)("Car_1Rate") & "")) & ",Car_2Rate = " & Val((DT(I)("Car_2Rate") & "")) & ",Car_3Rate = " & Val((DT(I)("Car_3Rate") & "")) & "    Where PersonID=" & DT(I)("Personid") & ""
@@ -216,6 +217,7 @@ Public Class frmsetCarNorrarix
                 cExecute.ExecuteNonQuery()
             Next
             cExecute.Commit()
+            ds_Table.Tables("Person").AcceptChanges()
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
