@@ -154,6 +154,8 @@ Partial Public Class frmcarsetEX
                     DView.RowFilter = "distance='" & BusNo & "'"
                     Dim Company As String
                     Company = ""
+                    NoC1 = 0
+                    NoC2 = 0
 
                     If DView.Count > 0 Then
                         Shift1 = Val(DView(0)("EmpCar") & "")
@@ -190,7 +192,7 @@ Partial Public Class frmcarsetEX
 
                     End Try
 
-                    sqlStr = " SELECT  *  FROM   tmp_ShuttleService   Where    Ptype ='ดึก'  and Bus_NO='" & BusNo & "' and  Date_ ='" & ConvertDate(ccbDate.Value.Date) & "' and  IDCompany= " & LoginTime.ID_Company
+                    sqlStr = " SELECT  *  FROM   tmp_ShuttleService   Where   Ckount ='1' and  Ptype ='ดึก'  and Bus_NO='" & BusNo & "' and  Date_ ='" & ConvertDate(ccbDate.Value.Date) & "' and  IDCompany= " & LoginTime.ID_Company
                     GetDataset(ds, sqlStr, "P1", False)
                     Dim cExecute1 As New connExecute
                     For Each dr1 In ds.Tables("P1").Rows
