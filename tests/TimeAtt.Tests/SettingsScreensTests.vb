@@ -261,6 +261,27 @@ Public Class SettingsScreensTests
     End Sub
 
     ' An employee of the company, working; sex "NULL" leaves it unknown.
+    <Fact>
+    Public Sub A_new_employees_car_rate_saved_twice_is_kept()
+        Dim id As Integer = NewPerson("SET-CAR")
+        Try
+            Ui.WhileShown(Of frmsetCarNorrarix)(Sub() Ui.Click(db.Main, "MenuCar"),
+                Sub(f)
+                    f.mccS_Emp.Text = "SET-CAR"
+                    f.mccE_Emp.Text = "SET-CAR"
+                    f.rdb_IDEmp.PerformClick()
+                    Assert.Equal(1, f.gexPerson.RowCount)
+                    f.gexPerson.SetValue("Car_1Rate", 50)
+                    Assert.Equal(Saved, Ui.Says(AddressOf f.Button1.PerformClick))
+                    f.gexPerson.SetValue("Car_1Rate", 60)
+                    Assert.Equal(Saved, Ui.Says(AddressOf f.Button1.PerformClick))
+                End Sub)
+            Assert.Equal(60.0, CDbl(SqlServerFixture.Scalar("select Car_1Rate from Tmp_CarRATE where PersonID = " & id)))
+        Finally
+            SqlServerFixture.Run("DELETE FROM Tmp_CarRATE WHERE PersonID = " & id)
+        End Try
+    End Sub
+
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
                              "VALUES ('" & code & "', '" & code & "', 'ทดสอบ', '" & code & "', 1, 1, 1, " & sex & ", '2020-01-01')")
