@@ -98,9 +98,9 @@ Partial Public Class frmcarsetEX
         ' The row with Bus_NO 'H' is not a bus. Its T1..T50 and BusCount1..BusCount50 values
         ' become captions of extra grdBus columns, which is why it is loaded into its own table
         ' and left out of tmp_ShuttleServiceTotal.
-        If ds.Tables("H").Rows.Count > 0 Then
+        If ds.Tables("H").Columns.Count > 0 Then
             Dim L As Int32
-            Dim hEnd As Boolean = False
+            Dim hEnd As Boolean = ds.Tables("H").Rows.Count = 0
             ' Each T/BusCount pair is removed and then built again, so its caption comes from the
             ' header row of the date now shown. There are at most 50 pairs.
             For L = 1 To 50
