@@ -113,9 +113,9 @@ Partial Public Class frmcarsetBeltalio
         ' The "H" row of tmp_ShuttleServiceTotal is a header row, not a bus. Its T1..T50 and
         ' BusCount1..BusCount50 values become the captions of extra grid columns. That is why the
         ' bus grid above excludes Bus_NO 'H'.
-        If ds.Tables("H").Rows.Count > 0 Then
+        If ds.Tables("H").Columns.Count > 0 Then
             Dim h2 As Object
-            Dim hEnd As Boolean = False
+            Dim hEnd As Boolean = ds.Tables("H").Rows.Count = 0
             ' Both columns for each index are dropped first and then rebuilt, so captions from a
             ' previously shown date are replaced. Rebuilding stops at the first index whose T value
             ' is empty or null, and columns from that index on are only dropped.
