@@ -14,8 +14,10 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 		Dim B_ID As Double = 0, B_New As Double = 0
 		Dim ck_RowS As DataRow
 		Dim ds_row() As DataRow
+		Dim ErrMsg As String = ""
 		For Each ck_RowS In ds.Tables("ckObmevikBus").Rows
 			If ck_RowS("Bus_New") & "" <> "" Then
+				B_ID = 0 : B_New = 0
 				ds_row = ds.Tables("PNT_Bus").Select("distance='" & ck_RowS("Bus_New") & "'")
 				Try
 					B_ID = ds_row(0).Item("BusID")
@@ -58,6 +60,7 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 						cExecute.ExecuteNonQuery()
 					Catch ex As Exception
 						cExecute.Rollback()
+						ErrMsg = ex.Message
 					End Try
 				Else
 					Try
@@ -77,10 +80,12 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 
 					Catch ex As Exception
 						cExecute.Rollback()
+						ErrMsg = ex.Message
 					End Try
 				End If
 			End If
 		Next
+		If ErrMsg <> "" Then MessageBox.Show(ErrMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 		ObmevikBus()
 	End Sub
 
@@ -139,13 +144,15 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 
 	Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 		Try
-			Dim frm As New frmExportProcess
-			frm.ds_.Tables.Add(ds.Tables("tmp_ShuttleService").Copy)
-			frm.gdxExport = gexTime
-			frm.Old_DaTA_ = "Export Excel"
-			frm.New_DaTA_ = Me.Name
-			frm.ShowDialog()
+			Using frm As New frmExportProcess
+				frm.ds_.Tables.Add(ds.Tables("tmp_ShuttleService").Copy)
+				frm.gdxExport = gexTime
+				frm.Old_DaTA_ = "Export Excel"
+				frm.New_DaTA_ = Me.Name
+				frm.ShowDialog()
+			End Using
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
 		End Try
 
