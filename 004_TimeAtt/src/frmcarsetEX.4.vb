@@ -160,13 +160,15 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 
 	Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
 		Try
-			Dim frm As New frmExportProcess
-			frm.ds_.Tables.Add(ds.Tables("ObmevikBus").Copy)
-			frm.gdxExport = grdObmevikBus
-			frm.Old_DaTA_ = "Export Excel"
-			frm.New_DaTA_ = Me.Name
-			frm.ShowDialog()
+			Using frm As New frmExportProcess
+				frm.ds_.Tables.Add(ds.Tables("ObmevikBus").Copy)
+				frm.gdxExport = grdObmevikBus
+				frm.Old_DaTA_ = "Export Excel"
+				frm.New_DaTA_ = Me.Name
+				frm.ShowDialog()
+			End Using
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
 		End Try
 
@@ -259,13 +261,15 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2
 	''' </summary>
 	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 		Try
-			Dim frm As New frmExportProcess
-			frm.ds_.Tables.Add(ds.Tables("tmp_ShuttleServiceTotal").Copy)
-			frm.gdxExport = grdBus
-			frm.Old_DaTA_ = "Export Excel"
-			frm.New_DaTA_ = Me.Name
-			frm.ShowDialog()
+			Using frm As New frmExportProcess
+				frm.ds_.Tables.Add(ds.Tables("tmp_ShuttleServiceTotal").Copy)
+				frm.gdxExport = grdBus
+				frm.Old_DaTA_ = "Export Excel"
+				frm.New_DaTA_ = Me.Name
+				frm.ShowDialog()
+			End Using
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 		End Try
 	End Sub
 
