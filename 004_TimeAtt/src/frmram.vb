@@ -554,7 +554,7 @@ Public Class frmram
             Else
                 ' For types other than M this value only goes into L3 and does not enter the
                 ' amount.
-                Value_Money(3) = Value_WorkTime(3)
+                Value_Money(3) = Value_WorkTime(3) \ LL_
                 If Value_WorkTime(3) Mod LL_ > 0 Then Value_Money(3) = Val(Value_Money(3)) + 1
             End If
 
