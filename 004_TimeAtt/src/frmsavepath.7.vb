@@ -278,6 +278,7 @@ Partial Public Class FrmSavepath
             GridEX1.DataSource = ds_table.Tables("Col4_5row")
             GridEX1.RetrieveStructure()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
