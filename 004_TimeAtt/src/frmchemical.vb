@@ -112,7 +112,7 @@ Public Class frmchemical
                 ' them along with the flag.
                 gexTimeCard.UpdateData()
                 ds_Table.Tables("TAP_Bio_Torvevex").Rows(Me.BindingContext(ds_Table, "TAP_Bio_Torvevex").Position).Item("statusdel") = True
-                da_Table.Update(ds_Table, "TAP_Bio_Torvevex")
+                If da_Table.Update(ds_Table, "TAP_Bio_Torvevex") Then MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Appending "" turns a null DateS into an empty string for the log.
                 Old_DaTA = ds_Table.Tables("TAP_Bio_Torvevex").Rows(Me.BindingContext(ds_Table, "TAP_Bio_Torvevex").Position).Item("DateS") & ""
                 New_DaTA = ""
