@@ -490,6 +490,65 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Bus_totals_are_saved_for_a_bus_missing_from_the_bus_table()
+        Dim id As Integer = AddPerson("LO53")
+        Dim today As String = Format(Now.Date, "yyyy-MM-dd")
+        takeOut.Add("DELETE FROM tmp_ShuttleServiceTotal WHERE Bus_NO IN ('LOB3', 'H') AND Date_ = '" & today & "'")
+        SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, OT_Time, Ckount, Ptype) VALUES (1, " & id & ", '" & today & "', 1, 'LO53', N'ชื่อLO53', 'LOB3', '08:00', '', '1', 'I')")
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = 302
+        Try
+            Dim f As frmcarsetEX = Ui.Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Try
+                f.Cal_Total()
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        ' no seats per car for this bus: its totals row is still written, the slot without a car count
+        Assert.Equal("1|", SqlServerFixture.Table("SELECT T1, BusCount1 FROM tmp_ShuttleServiceTotal WHERE Bus_NO = 'LOB3' AND Date_ = '" & today & "'").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "|" & r(1)).Single())
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Bus_change_of_a_bus_not_in_the_bus_table_keeps_no_earlier_row_bus()
+        Dim first As Integer = AddPerson("LO54")
+        Dim second As Integer = AddPerson("LO55")
+        SqlServerFixture.Run("INSERT INTO PNT_Bus (BusCode, distance) VALUES ('LOB5', 'LOD5')")
+        takeOut.Add("DELETE FROM PNT_Bus WHERE BusCode = 'LOB5'")
+        Dim bus As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(BusID) FROM PNT_Bus"))
+        Dim today As String = Format(Now.Date, "yyyy-MM-dd")
+        For Each p In {New Object() {first, "LO54"}, New Object() {second, "LO55"}}
+            SqlServerFixture.Run("INSERT INTO tmp_ShuttleService (IDCompany, PersonID, Date_, No_, PersonCode_, NName, Bus_NO, TimeIn_Out, Ptype) VALUES (1, " & p(0) & ", '" & today & "', 1, '" & p(1) & "', N'ชื่อ', 'LOD5', '08:00', 'I')")
+        Next
+        Dim keep As Integer = LoginTime.TypeProcess, known, unknown As Integer
+        LoginTime.TypeProcess = 302
+        Try
+            Dim f As frmcarsetEX = Ui.Open(Of frmcarsetEX)(db.Main, "ToolStripMenuItem48")
+            Try
+                f.TabControl1.SelectedTab = f.TabPage3
+                Application.DoEvents()
+                f.Button7.PerformClick()
+                ' the first of the two rows takes the known bus, the one after it a bus the table lacks
+                Dim data As DataSet = CType(GetType(frmcarsetEX).GetField("ds", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataSet)
+                Dim mine As DataRow() = data.Tables("ckObmevikBus").Select("PersonID IN (" & first & ", " & second & ")")
+                known = CInt(mine(0)("PersonID")) : mine(0)("Bus_New") = "LOD5"
+                unknown = CInt(mine(1)("PersonID")) : mine(1)("Bus_New") = "LOD-none"
+                f.Button4.PerformClick()
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Equal(bus.ToString(), SqlServerFixture.Scalar("SELECT BusIdNew FROM TAP_BusChange WHERE PersonID = " & known).ToString())
+        Assert.Equal("0", SqlServerFixture.Scalar("SELECT BusIdNew FROM TAP_BusChange WHERE PersonID = " & unknown).ToString())
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Bus_change_report_of_the_bus_screen_reads_its_rows()
         UseDataSource()
         Dim id As Integer = AddPerson("LO52")
