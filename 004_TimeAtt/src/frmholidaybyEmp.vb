@@ -98,6 +98,7 @@ Public Class frmholidaybyEmp
             Catch ex As Exception
                 cExecute.Rollback()
                 MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             cExecute.Close()
             ' The log gets the first space-separated word of Label1.
@@ -158,6 +159,7 @@ Public Class frmholidaybyEmp
             Catch ex As Exception
                 cExecute.Rollback()
                 MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             cExecute.Close()
             Old_DaTA = Format(ccb2.Value.Date, "dd/MMM/yyyy")
