@@ -165,6 +165,20 @@ Public Class DayWorkTests
     End Sub
 
     <Fact>
+    Public Sub D_an_hour_past_23_saves_no_entry()
+        Ui.WhileShown(Of frmWorkOutside)(Sub() Ui.Click(db.Main, "CommandBarButtonItem149"),
+            Sub(f)
+                f.txtEmp.Text = "DW02"
+                Ui.Raise(f.txtEmp, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                f.ccbDate.Value = New Date(2026, 12, 3)
+                f.mkeOT_TimeS.Text = "25:00"
+                f.mcc_StatusInout.Value = 3
+                f.Button1.PerformClick()
+            End Sub)
+        Assert.Equal(0, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInput i inner join PNT_Person p on p.PersonID = i.PersonID where p.PersonCode = 'DW02' and i.DateInput >= '2026-12-03'")))
+    End Sub
+
+    <Fact>
     Public Sub E_rounding_settings_are_saved_and_kept()
         Dim f As frmConfigCutTime = Ui.FromTools(Of frmConfigCutTime)(db.Main, "Button4")
         Ui.ToolbarClick(f.tlbMenubar, 2)
