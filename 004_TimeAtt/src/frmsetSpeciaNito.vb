@@ -290,7 +290,6 @@ Public Class frmsetSpeciaNito
         ' be marked modified and would be skipped.
         gexPerson.UpdateData()
         Call SaveEditData()
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
     Sub SaveEditData()
         Dim Dv As DataView
