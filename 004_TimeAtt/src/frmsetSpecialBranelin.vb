@@ -51,9 +51,6 @@ Public Class frmsetSpecialBranelin
         ' The employee range combos are bound lazily. SetEmp binds them on the first click and
         ' then sets this flag so later clicks skip the rebind.
         ckcomboEmp = False
-        If LoginTime.Type_OpenMenu = 1 Then
-            Call CkEditMoney()
-        End If
         ' Column 3 is rebound here, so its DataMember must match the column that the save routine
         ' for this TypeProcess reads.
         If LoginTime.TypeProcess = 122 Then
@@ -79,6 +76,9 @@ Public Class frmsetSpecialBranelin
             ' its bottom edge stays where it was.
             gexPerson.Top -= 30
             gexPerson.Height += 30
+        End If
+        If LoginTime.Type_OpenMenu = 1 Then
+            Call CkEditMoney()
         End If
     End Sub
 
@@ -304,18 +304,21 @@ Public Class frmsetSpecialBranelin
         ' Pushes the cell still being edited into the DataTable first, otherwise that last edit
         ' would not show as a modified row below.
         Call gexPerson.UpdateData()
+        saveFailed = False
         If LoginTime.TypeProcess = 122 Then
             Call SaveEditDatack3G2S()
-            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         ElseIf LoginTime.TypeProcess = 198 Then
             Call SaveEditData_DorraVel()
-            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Call SaveEditData()
-            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
     End Sub
+
+    Private saveFailed As Boolean
     ''' <summary>
     ''' Text values have their single quotes doubled before being written as a SQL literal.
     ''' </summary>
@@ -340,6 +343,7 @@ Public Class frmsetSpecialBranelin
             Next
             cExecute.Commit()
         Catch ex As Exception
+            saveFailed = True
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
@@ -372,6 +376,7 @@ Public Class frmsetSpecialBranelin
             Next
             cExecute.Commit()
         Catch ex As Exception
+            saveFailed = True
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
@@ -394,6 +399,7 @@ Public Class frmsetSpecialBranelin
             Next
             cExecute.Commit()
         Catch ex As Exception
+            saveFailed = True
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
