@@ -25,6 +25,14 @@ Public Class frmsetSpecial
     ''' </summary>
     Dim ckcomboEmp As Boolean
     ''' <summary>
+    ''' True when the last SaveEditData call did not complete.
+    ''' </summary>
+    Dim ckSaveError As Boolean
+    ''' <summary>
+    ''' True when CkEditMoney found no edit right, so column 3 must stay read-only.
+    ''' </summary>
+    Dim ckNoEdit As Boolean
+    ''' <summary>
     ''' Set by the caller before the form is shown. With the matching TypeProcess, 1 and 2 (256), 3
     ''' (231), 4 (176), 10 and 11 (341) stop the setting list early so one fixed setting is edited.
     ''' Any other value gives the full list.
@@ -940,6 +948,7 @@ Public Class frmsetSpecial
         If dsMenu.Tables("ADM_CkProgram").Rows.Count > 0 Then
         Else
             Button3.Enabled = False
+            ckNoEdit = True
             gexPerson.RootTable.Columns(3).EditType = Janus.Windows.GridEX.EditType.NoEdit
             Exit Sub
         End If
@@ -1184,7 +1193,9 @@ Public Class frmsetSpecial
         ' saving.
         gexPerson.UpdateData()
         SaveEditData()
-        MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If Not ckSaveError Then
+            MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
     ''' <summary>
     ''' Writes only rows in the Modified state, one UPDATE per row into the selected column, inside
@@ -1192,6 +1203,7 @@ Public Class frmsetSpecial
     ''' real TAP_DataTime column. Rows stay Modified afterwards until the grid is reloaded.
     ''' </summary>
     Sub SaveEditData()
+        ckSaveError = False
         Try
             Dim dv As New DataView
             dv = New DataView(ds_Table.Tables("Person"))
@@ -1230,6 +1242,7 @@ Public Class frmsetSpecial
             cExecute.Commit()
 
         Catch ex As Exception
+            ckSaveError = True
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -1307,6 +1320,9 @@ Public Class frmsetSpecial
             Else
                 gexPerson.Tables(0).Columns(3).ColumnType = Janus.Windows.GridEX.ColumnType.Text
                 gexPerson.Tables(0).Columns(3).EditType = Janus.Windows.GridEX.EditType.TextBox
+            End If
+            If ckNoEdit Then
+                gexPerson.Tables(0).Columns(3).EditType = Janus.Windows.GridEX.EditType.NoEdit
             End If
         Catch ex As Exception
 
