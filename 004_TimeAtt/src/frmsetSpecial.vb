@@ -884,10 +884,6 @@ Public Class frmsetSpecial
         MultiColumnCombo1.SetDataBinding(ds_Table, "TypeClolum")
         gexPerson.Tables(0).Columns(3).Caption = LoginTime.Name_Special1
         gexPerson.Tables(0).Columns(3).DataMember = "Special1"
-        ' The rights check runs after the default column is set, so NoEdit applies to that column.
-        If LoginTime.Type_OpenMenu = 1 Then
-            CkEditMoney()
-        End If
         ' These modes hide the combo, select the only list row, and call the close-up handler
         ' directly to point column 3 at it. That handler does not use sender or e.
         If LoginTime.TypeProcess = 256 And case_AddData = 1 Then
@@ -932,6 +928,10 @@ Public Class frmsetSpecial
                 gexPerson.Tables(0).Columns(3).EditType = Janus.Windows.GridEX.EditType.CheckBox
             End If
 
+        End If
+        ' The rights check runs after column 3 is set, so NoEdit applies to that column.
+        If LoginTime.Type_OpenMenu = 1 Then
+            CkEditMoney()
         End If
 
     End Sub
