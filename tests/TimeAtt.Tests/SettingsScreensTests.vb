@@ -362,4 +362,43 @@ Public Class SettingsScreensTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Day_36s_tick_colours_its_day_box_as_the_others_do()
+        Dim f As frmsetShift = Ui.Open(Of frmsetShift)(db.Main, "CommandBarButtonItem13")
+        Try
+            f.ckH36.Checked = True
+            Assert.Equal(Color.FromArgb(192, 192, 255).ToArgb(), f.tx36.BackColor.ToArgb())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_process_setup_saved_with_no_choice_does_not_say_ok()
+        Dim f As New frmsetCaseProcess
+        f.Show()
+        Try
+            f.mccTypeProcessOpenspace.Value = Nothing
+            Assert.DoesNotContain("ok", Ui.Says(AddressOf f.Button3.PerformClick).Split(CChar(vbLf)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_setting_picked_by_a_user_without_the_edit_right_stays_read_only()
+        Dim keep As Integer = LoginTime.Type_OpenMenu
+        LoginTime.Type_OpenMenu = 1
+        Dim f As New frmsetSpecial
+        Try
+            f.Show()
+            f.MultiColumnCombo1.SelectedIndex = 0
+            Ui.Raise(f.MultiColumnCombo1, "OnDropDownClosed", EventArgs.Empty)
+            Assert.Equal(Janus.Windows.GridEX.EditType.NoEdit, f.gexPerson.RootTable.Columns(3).EditType)
+        Finally
+            f.Close()
+            LoginTime.Type_OpenMenu = keep
+        End Try
+    End Sub
 End Class
