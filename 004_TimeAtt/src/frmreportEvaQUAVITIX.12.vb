@@ -35,6 +35,7 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         Dim fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
         Dim sr As New StreamReader(fs, Encoding.Default)
+        sr.Close()
 
         Dim dt As New DataTable
 
@@ -73,6 +74,7 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         Dim sumey1, totall As Double
         Dim sumey2 As Double
+        Dim saveError As String = ""
         sumey1 = 0.0
         totall = 0.0
         For Each row As DataRow In result.Tables(0).Rows
@@ -101,7 +103,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Exit Sub
             End Try
             sumey1 = parts(0)
-            If parts(1) <> "00" Then
+            If parts.Length > 1 AndAlso parts(1) <> "00" Then
 
                 If parts(1) = "04" Then
                     totall = 0.5
@@ -124,11 +126,12 @@ Partial Public Class FrmreportEvaQUAVITIX
                 cExecute.Commit()
 
             Catch ex As Exception
-
+                cExecute.Rollback()
+                saveError = ex.Message
             End Try
 
         Next
-        MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
+        If saveError <> "" Then MsgBox("Error : " & saveError, MsgBoxStyle.Exclamation) Else MessageBox.Show("บันทึกเรียบร้อย", "ผลการทำงาน")
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
