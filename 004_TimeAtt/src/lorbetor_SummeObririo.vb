@@ -97,8 +97,8 @@ Public Class lorbetor_SummeObririo
             If dsSum.Tables("SummerClass") IsNot Nothing AndAlso dsSum.Tables("SummerClass").Rows.Count > 0 Then
                 'Nghi phep normar
                 For i = 1 To 12
-                    Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i), ",")
-                    If (dr.Item("Age_") >= Val(Mtmpstr(0)) And dr.Item("Age_") < Val(Mtmpstr(1))) Then
+                    Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i) & "", ",")
+                    If UBound(Mtmpstr) >= 2 AndAlso (dr.Item("Age_") >= Val(Mtmpstr(0)) And dr.Item("Age_") < Val(Mtmpstr(1))) Then
                         'Nam Nghi Phep Getworkday 28042019
                         mSummer = Val(Mtmpstr(2))
                         Exit For
@@ -170,8 +170,8 @@ Public Class lorbetor_SummeObririo
             If dsSum.Tables("SummerClass") IsNot Nothing AndAlso dsSum.Tables("SummerClass").Rows.Count > 0 Then
                 'Nghi phep normar
                 For i = 1 To 12
-                    Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i), ",")
-                    If (dr.Item("Age_") - 1 >= Val(Mtmpstr(0)) And dr.Item("Age_") - 1 < Val(Mtmpstr(1))) Then
+                    Mtmpstr = Split(dsSum.Tables("SummerClass").Rows(0)("Sum" & i) & "", ",")
+                    If UBound(Mtmpstr) >= 2 AndAlso (dr.Item("Age_") - 1 >= Val(Mtmpstr(0)) And dr.Item("Age_") - 1 < Val(Mtmpstr(1))) Then
                         'Nam Nghi Phep Getworkday 28042019
                         mSummer1 = Val(Mtmpstr(2))
                         Exit For
