@@ -91,10 +91,10 @@ Public Class lorbetor_Summer
 				M_data.GetDataset(ds, sqlStr, "SummerClass", False)
 			Catch ex As Exception
 			End Try
-			If ds.Tables("SummerClass").Rows.Count > 0 Then
+			If ds.Tables("SummerClass") IsNot Nothing AndAlso ds.Tables("SummerClass").Rows.Count > 0 Then
 				For j = 1 To 12
-					str_lv1 = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & j), ",")
-					If M_Dif >= Val(str_lv1(0)) And M_Dif < Val(str_lv1(1)) Then
+					str_lv1 = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & j) & "", ",")
+					If UBound(str_lv1) >= 2 AndAlso (M_Dif >= Val(str_lv1(0)) And M_Dif < Val(str_lv1(1))) Then
 						DayValue = Val(str_lv1(2))
 						Exit For
 					End If
