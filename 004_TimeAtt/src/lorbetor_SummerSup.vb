@@ -91,11 +91,11 @@ Public Class lorbetor_SummerSup
             Catch ex As Exception
             End Try
 
-            If ds.Tables("SummerClass").Rows.Count > 0 Then
+            If ds.Tables("SummerClass") IsNot Nothing AndAlso ds.Tables("SummerClass").Rows.Count > 0 Then
                 'Cat chuoi cau hinh
                 For i = 1 To 12
-                    S = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & i), ",")
-                    If TotalMonths >= Val(S(0)) And TotalMonths < Val(S(1)) Then
+                    S = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & i) & "", ",")
+                    If UBound(S) >= 2 AndAlso (TotalMonths >= Val(S(0)) And TotalMonths < Val(S(1))) Then
                         EndofM = Val(S(2))
                         Exit For
                     End If
