@@ -630,4 +630,35 @@ Public Class LeaveOtTests
         Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAP_MicroTotalLeave WHERE TSMonth = '12' AND TSPeriod = '01' AND PersonID = " & id)))
         Assert.Empty(errors)
     End Sub
+
+    ''' <summary>What calc works out for an employee of seniority age whose group (Cmb1, summerClass 1) has the bands "from,to,days" given.</summary>
+    Private Function GroupBandDays(ByVal age As Integer, ByVal calc As Func(Of DataRow, Double), ByVal ParamArray bands() As String) As Double
+        Dim keep As Object = SqlServerFixture.Scalar("SELECT summerClass FROM TAM_SETUPCompany WHERE ID_Company = 1")
+        SqlServerFixture.Run("UPDATE TAM_SETUPCompany SET summerClass = 1 WHERE ID_Company = 1",
+                             "INSERT INTO TAM_ConfigSummerClass (ID_Company, ID_Class, ckTypeDay, Sum1, Sum2) VALUES (1, 990701, 0, '" & bands(0) & "', '" & bands(1) & "')")
+        Try
+            Dim t As New DataTable
+            t.Columns.Add("Cmb1ID", GetType(Integer)) : t.Columns.Add("Age_", GetType(Integer))
+            Return calc(t.Rows.Add(990701, age))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAM_ConfigSummerClass WHERE ID_Class = 990701",
+                                 "UPDATE TAM_SETUPCompany SET summerClass = " & If(IsDBNull(keep), "NULL", CStr(keep)) & " WHERE ID_Company = 1")
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub Star_leave_is_none_before_the_start_and_counts_from_January_in_the_next_year()
+        Dim star As New lorbetor_SummeStar
+        ' 12 days a year: a start in June after a cut-off at the end of March earns nothing.
+        Assert.Equal(0.0, GroupBandDays(0, Function(r) star.CalSummer_LORBETOR("", #6/1/2026#, #6/1/2026#, #3/31/2026#, r), "0,1,12", "1,99,12"))
+        ' Started October 2025, cut-off end of March 2026: January to March, 3 days.
+        Assert.Equal(3.0, GroupBandDays(0, Function(r) star.CalSummer_LORBETOR("", #10/1/2025#, #10/1/2025#, #3/31/2026#, r), "0,1,12", "1,99,12"))
+    End Sub
+
+    <Fact>
+    Public Sub Obririo_leave_before_the_anniversary_month_is_all_at_the_previous_rate()
+        ' Third year of service from October: 12 days a year before it, 24 from it. Cut-off end of
+        ' March: January to March at 1.00 a month.
+        Assert.Equal(3.0, GroupBandDays(2, Function(r) New lorbetor_SummeObririo().CalSummer_LORBETOR("", #10/1/2023#, #10/1/2023#, #3/31/2026#, r), "1,2,12", "2,99,24"))
+    End Sub
 End Class
