@@ -251,8 +251,6 @@ Public Class frm_ApproveOTSPWeb
         End If
     End Function
     Sub LoadR()
-        ' The grid is unbound before ds_Table is replaced with the freshly loaded set.
-        Me.gexTime.DataSource = Nothing
         Dim getdata As String
         getdata = getdate()
 
@@ -260,6 +258,8 @@ Public Class frm_ApproveOTSPWeb
         ' current list.
         If getdata <> "" Then
 
+            ' The grid is unbound before ds_Table is replaced with the freshly loaded set.
+            Me.gexTime.DataSource = Nothing
             CkAlert.CkWEBOTSP(False, getdata, 1, 0)
             ds_Table = CkAlert.ds_TabletmpOTSP
             gexTime.SetDataBinding(ds_Table, "OTwebsp")
