@@ -661,4 +661,47 @@ Public Class LeaveOtTests
         ' March: January to March at 1.00 a month.
         Assert.Equal(3.0, GroupBandDays(2, Function(r) New lorbetor_SummeObririo().CalSummer_LORBETOR("", #10/1/2023#, #10/1/2023#, #3/31/2026#, r), "1,2,12", "2,99,24"))
     End Sub
+
+    <Fact>
+    Public Sub Special_OT_approval_keeps_its_list_when_only_the_start_date_is_picked()
+        Dim f As New frm_ApproveOTSPWeb
+        f.ds_Table.Tables.Add("OTwebsp").Columns.Add("ID_OTSpecial")
+        f.ds_Table.Tables("OTwebsp").Rows.Add(1)
+        f.Show()
+        Try
+            f.ccbDateS.Value = Now.Date
+            Ui.Raise(f.ccbDateS, "OnCloseUp", EventArgs.Empty)
+            Assert.Equal(1, f.gexTime.RowCount)
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub Special_allowance_limit_saved_twice_is_kept_once()
+        SqlServerFixture.Run("INSERT INTO DRAVADEX_Cmb2 (Cmb2Code, Cmb2NameT) VALUES ('LOC1', N'LOC1')",
+                             "INSERT INTO TAM_ZalviTorName (Name) VALUES ('')",
+                             "UPDATE TAM_ZalviTorName SET Name = CAST(Code_ AS nvarchar(50))")
+        Dim cmb As Integer = CInt(SqlServerFixture.Scalar("SELECT MAX(Cmb2ID) FROM DRAVADEX_Cmb2"))
+        takeOut.Add("DELETE FROM TAM_ZalviTorConfig WHERE CMBID = " & cmb)
+        takeOut.Add("DELETE FROM DRAVADEX_Cmb2 WHERE Cmb2ID = " & cmb)
+        takeOut.Add("DELETE FROM TAM_ZalviTorName")
+        Dim keep As Integer = LoginTime.TypeProcess
+        LoginTime.TypeProcess = ModulBut.Company.Ralleria
+        Try
+            Dim f As frm_SetOTYA = Ui.Open(Of frm_SetOTYA)(db.Main, "CommandBarButtonItem471")
+            Try
+                CType(f.G1.DataSource, DataSet).Tables("TAM_ZalviTorConfig").Select("Cmb2ID = " & cmb)(0)("LimitRate") = 5
+                Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Says(AddressOf f.Button1.PerformClick))
+                Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Says(AddressOf f.Button1.PerformClick))
+            Finally
+                f.Dispose()
+            End Try
+        Finally
+            LoginTime.TypeProcess = keep
+        End Try
+        Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAM_ZalviTorConfig WHERE CMBID = " & cmb)))
+        Assert.Empty(errors)
+    End Sub
 End Class
