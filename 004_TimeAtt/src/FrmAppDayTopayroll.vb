@@ -77,6 +77,7 @@ Public Class FrmAppDayTopayroll
         FormExport.Old_DaTA_ = "Export Excel"
         FormExport.New_DaTA_ = Me.Name
         FormExport.ShowDialog()
+        FormExport.Dispose()
         M_Num.ckTh()
     End Sub
 End Class
