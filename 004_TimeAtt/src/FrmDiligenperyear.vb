@@ -466,6 +466,7 @@ Public Class FrmDiligenperyear
             frm.Old_DaTA_ = "Export Excel"
             frm.New_DaTA_ = Me.Name
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, 48)
         Finally
