@@ -135,6 +135,7 @@ Public Class FrmRead
         xpForm.Old_DaTA_ = "Export Excel"
         xpForm.New_DaTA_ = Me.Name
         xpForm.ShowDialog()
+        xpForm.Dispose()
         ckTh()
     End Sub
 
