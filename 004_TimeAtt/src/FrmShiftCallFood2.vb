@@ -466,6 +466,7 @@ Public Class FrmShiftCallFood2
             objForm.Old_DaTA_ = "Export Excel"
             objForm.New_DaTA_ = Me.Name
             objForm.ShowDialog()
+            objForm.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message, 48)
