@@ -607,6 +607,7 @@ Public Class FrmShowGraph
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_DataLoad.Tables("DataLoad") Is Nothing Then Exit Sub
 
         Dim F As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export form gets a copy.
@@ -622,6 +623,7 @@ Public Class FrmShowGraph
         ' Name here is the form's own name, FrmShowGraph.
         F.New_DaTA_ = Name
         F.ShowDialog()
+        F.Dispose()
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(cult)
     End Sub
 End Class
