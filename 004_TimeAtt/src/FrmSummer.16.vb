@@ -74,6 +74,7 @@ Partial Public Class FrmSummer
             ff.Old_DaTA_ = "Export Excel"
             ff.New_DaTA_ = Me.Name
             ff.ShowDialog()
+            ff.Dispose()
             ckTh()
         Catch ex As Exception
 
