@@ -164,6 +164,7 @@ Partial Public Class FrmSummer
             Export.Old_DaTA_ = "Export Excel"
             Export.New_DaTA_ = Me.Name
             Export.ShowDialog()
+            Export.Dispose()
             ckTh()
 
         Catch ex As Exception
