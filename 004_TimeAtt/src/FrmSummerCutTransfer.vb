@@ -782,6 +782,7 @@ Public Class FrmSummerCutTransfer
             ckTE()
             t.Old_DaTA_ = "Export Excel" : t.New_DaTA_ = Name
             t.ShowDialog()
+            t.Dispose()
             ckTh()
         Catch ex As Exception
 
@@ -838,6 +839,7 @@ Public Class FrmSummerCutTransfer
             ckTE()
             t.Old_DaTA_ = "Export Excel" : t.New_DaTA_ = Name
             t.ShowDialog()
+            t.Dispose()
             ckTh()
         Catch ex As Exception
 
