@@ -62,6 +62,7 @@ Public Class LogFile
         Child.Old_DaTA_ = "Export Excel"
         Child.New_DaTA_ = Me.Name
         Child.ShowDialog()
+        Child.Dispose()
         Call ckTh()
 
     End Sub
