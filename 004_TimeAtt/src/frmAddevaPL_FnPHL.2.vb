@@ -108,6 +108,7 @@ Partial Public Class frmAddevaPL_FnPHL
 #End Region
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         ' The export uses whichever grid the chkpl branch treats as active.
         If chkpl = "AKE" Then
 
