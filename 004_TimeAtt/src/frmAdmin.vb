@@ -433,6 +433,7 @@ select * from #TABLE_SPACE order by USED_MB desc
         frmX.Old_DaTA_ = "Export Excel"
         frmX.New_DaTA_ = Me.Name
         frmX.ShowDialog()
+        frmX.Dispose()
         ckTh()
     End Sub
 End Class
