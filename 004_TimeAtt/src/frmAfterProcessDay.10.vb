@@ -472,6 +472,7 @@ Partial Public Class frmAfterProcessDay
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 
