@@ -969,6 +969,7 @@ er:     Whsql_ = sqlSt
             dlg.ds_.Tables.Add(ds_Table.Tables("TAP_RefundAnnal").Copy)
             dlg.gdxExport = gexPerson
             dlg.ShowDialog()
+            dlg.Dispose()
         Catch ex As Exception
         End Try
     End Sub
