@@ -628,6 +628,7 @@ Public Class frmApexExcel
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If ds_Table.Tables("Person") Is Nothing Then Exit Sub
         Dim FE As New frmExportProcess
         ' The export gets a copy of the Person table, so the export form cannot change the rows
         ' behind the grid.
