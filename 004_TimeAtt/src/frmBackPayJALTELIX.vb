@@ -714,6 +714,7 @@ True, _
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 End Class
