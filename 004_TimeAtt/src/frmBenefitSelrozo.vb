@@ -757,6 +757,7 @@ Public Class frmBenefitSelrozo
     End Function
 
     Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
+        If ds_Table.Tables("TAP_BonusSelrozo") Is Nothing Then Exit Sub
         Dim frmE As frmExportProcess
         frmE = New frmExportProcess
         ' A copy is exported, so the export form cannot change the rows shown in the grid.
@@ -766,6 +767,7 @@ Public Class frmBenefitSelrozo
         frmE.Old_DaTA_ = "Export Excel"
         frmE.New_DaTA_ = Me.Name
         frmE.ShowDialog()
+        frmE.Dispose()
         ckTh()
     End Sub
 
