@@ -677,6 +677,7 @@ Public Class frmBenifitJALTELIX
         tfrmExportProcess.New_DaTA_ = Me.Name
 
         tfrmExportProcess.ShowDialog()
+        tfrmExportProcess.Dispose()
         ckTh()
 
     End Sub
