@@ -286,6 +286,7 @@ Partial Public Class frmBonusSelrozo
     End Sub
 
     Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("TAP_BonusSelrozo") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
         ' Copy is needed because a DataTable cannot belong to two DataSets at once.
         frm.ds_.Tables.Add(ds_Table.Tables("TAP_BonusSelrozo").Copy)
@@ -294,6 +295,7 @@ Partial Public Class frmBonusSelrozo
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 
