@@ -646,6 +646,7 @@ Public Class frmCKLeave_
         fex.Old_DaTA_ = "Export Excel"
         fex.New_DaTA_ = Me.Name
         fex.ShowDialog()
+        fex.Dispose()
         ckTh()
     End Sub
 
