@@ -203,6 +203,7 @@ Public Class frmCKincomgarvoria
         f.Old_DaTA_ = "Export Excel"
         f.New_DaTA_ = Me.Name
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub gexTime_FormattingRow(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowLoadEventArgs) Handles gexTime.FormattingRow
