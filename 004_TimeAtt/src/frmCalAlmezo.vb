@@ -851,6 +851,7 @@ Public Class frmCalAlmezo
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If ds_Table.Tables("TAP_DiligentEvtelor") Is Nothing Then Exit Sub
         Dim s As New frmExportProcess
         ' A copy goes to the export dialog, so the bound table is left unchanged.
         s.ds_.Tables.Add(ds_Table.Tables("TAP_DiligentEvtelor").Copy)
@@ -859,6 +860,7 @@ Public Class frmCalAlmezo
         s.Old_DaTA_ = "Export Excel"
         s.New_DaTA_ = Me.Name
         s.ShowDialog()
+        s.Dispose()
         ckTh()
     End Sub
 
