@@ -338,6 +338,7 @@ Public Class frmCalLana
             frm.Old_DaTA_ = "Export Excel"
             frm.New_DaTA_ = Me.Name
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
 
         End Try
