@@ -300,6 +300,7 @@ Partial Public Class frmCalService
             frmE.New_DaTA_ = Me.Name
 
             frmE.ShowDialog()
+            frmE.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, 48)
         Finally
