@@ -477,6 +477,7 @@ Partial Public Class frmCalService_3
     End Sub
 
     Private Sub T4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T4.Click
+        If ds_Table.Tables("Service") Is Nothing Then Exit Sub
 
         Dim fr As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so a copy is added. This also keeps edits in
@@ -484,21 +485,26 @@ Partial Public Class frmCalService_3
         fr.ds_.Tables.Add(ds_Table.Tables("Service").Copy)
         fr.gdxExport = grd_Detail
         fr.ShowDialog()
+        fr.Dispose()
 
     End Sub
 
     Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
+        If ds_Table.Tables("ServicePerson") Is Nothing Then Exit Sub
         Dim fr As New frmExportProcess
         fr.ds_.Tables.Add(ds_Table.Tables("ServicePerson").Copy)
         fr.gdxExport = grdEmp
         fr.ShowDialog()
+        fr.Dispose()
     End Sub
 
     Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+        If ds_Table.Tables("ServiceBranch") Is Nothing Then Exit Sub
         Dim fr As New frmExportProcess
         fr.ds_.Tables.Add(ds_Table.Tables("ServiceBranch").Copy)
         fr.gdxExport = grdBranch
         fr.ShowDialog()
+        fr.Dispose()
     End Sub
     Private Sub mccMonth_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mccMonth.CloseUp
         Load_person_Show()
