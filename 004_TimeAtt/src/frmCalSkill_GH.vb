@@ -378,12 +378,14 @@ NextRow:
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If ds_Table.Tables("tmpDiligenInterubble") Is Nothing Then Exit Sub
         Dim frm01 As New frmExportProcess
         frm01.ds_.Tables.Add(ds_Table.Tables("tmpDiligenInterubble").Copy)
         frm01.gdxExport = gexTime
         frm01.Old_DaTA_ = "Export Excel"
         frm01.New_DaTA_ = Me.Name
         frm01.ShowDialog()
+        frm01.Dispose()
     End Sub
 
     ''' <summary>
