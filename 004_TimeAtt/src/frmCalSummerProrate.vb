@@ -109,6 +109,7 @@ Public Class frmCalSummerProrate
         dr.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         dr.gdxExport = GridEX1
         dr.ShowDialog()
+        dr.Dispose()
     End Sub
     Public Sub CkTran()
         Try
