@@ -132,6 +132,7 @@ Public Class frmCalSummerProrateObririo
         f.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         f.gdxExport = Me.GridEX1
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     ''' <summary>
