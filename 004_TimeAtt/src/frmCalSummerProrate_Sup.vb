@@ -131,6 +131,7 @@ Public Class frmCalSummerProrate_Sup
         FrmEx.ds_.Tables.Add(ds_.Tables("tmp").Copy)
         FrmEx.gdxExport = GridEX1
         FrmEx.ShowDialog()
+        FrmEx.Dispose()
     End Sub
     Sub CkTran()
         Try
