@@ -1416,6 +1416,7 @@ Public Class frmCalSummerValleno
             Objfrm.Old_DaTA_ = "Export Excel"
             Objfrm.New_DaTA_ = Me.Name
             Objfrm.ShowDialog()
+            Objfrm.Dispose()
         Catch ex As Exception
         End Try
     End Sub
