@@ -153,6 +153,7 @@ Public Class frmCalSummerYer
         FC.Old_DaTA_ = "Export Excel"
         FC.New_DaTA_ = "พักร้อนครบอายุงานตามปีที่กำหนด"
         FC.ShowDialog()
+        FC.Dispose()
 
     End Sub
 
