@@ -206,6 +206,7 @@ Public Class frmCalSummerYerStar
         xExport.Old_DaTA_ = "Export Excel"
         xExport.New_DaTA_ = "พักร้อนครบอายุงานตามปีที่กำหนด"
         xExport.ShowDialog()
+        xExport.Dispose()
     End Sub
     Sub CkTran()
         Me.Text = "การคำนวณพักร้อนประจำเดือน  " & ccbDate.Value.ToString("MMMM", CITH)
