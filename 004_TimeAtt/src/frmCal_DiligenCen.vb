@@ -875,6 +875,7 @@ Public Class frmCal_DiligenCen
     ''' Load_DataOption, otherwise there is nothing to copy.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("tmp_WorkDiligentYear") Is Nothing Then Exit Sub
         Dim fr As frmExportProcess = New frmExportProcess
         fr.ds_.Tables.Add(ds_Table.Tables("tmp_WorkDiligentYear").Copy)
         fr.gdxExport = gexPerson
@@ -883,6 +884,7 @@ Public Class frmCal_DiligenCen
         fr.New_DaTA_ = Me.Name
 
         fr.ShowDialog()
+        fr.Dispose()
         Call ckTh()
     End Sub
 
