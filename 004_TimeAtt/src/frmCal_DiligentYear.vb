@@ -701,6 +701,7 @@ Public Class frmCal_DiligentYear
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("tmp_WorkDiligentYear") Is Nothing Then Exit Sub
         Dim Fr As New frmExportProcess
         ' A copy is handed over so the export form does not share the table bound to the grid.
         Fr.ds_.Tables.Add(ds_Table.Tables("tmp_WorkDiligentYear").Copy)
@@ -709,6 +710,7 @@ Public Class frmCal_DiligentYear
         Fr.Old_DaTA_ = "Export Excel"
         Fr.New_DaTA_ = Me.Name
         Fr.ShowDialog()
+        Fr.Dispose()
         M_Num.ckTh()
 
     End Sub
