@@ -1168,6 +1168,7 @@ Public Class frmCal_FoodBrilanix
             FrmEx.Old_DaTA_ = "Export Excel"
             FrmEx.New_DaTA_ = Me.Name
             FrmEx.ShowDialog()
+            FrmEx.Dispose()
         Catch ex As Exception
 
         End Try
@@ -1271,6 +1272,7 @@ Public Class frmCal_FoodBrilanix
             FrmEx.Old_DaTA_ = "Export Excel"
             FrmEx.New_DaTA_ = Me.Name
             FrmEx.ShowDialog()
+            FrmEx.Dispose()
         Catch ex As Exception
 
         End Try
