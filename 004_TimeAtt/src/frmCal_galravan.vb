@@ -711,6 +711,7 @@ Public Class frmCal_galravan
         ef.Old_DaTA_ = "Export Excel"
         ef.New_DaTA_ = Me.Name
         ef.ShowDialog()
+        ef.Dispose()
         ckTh()
     End Sub
 
