@@ -109,6 +109,7 @@ Public Class frmCheackDataSQL
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 End Class
