@@ -399,6 +399,7 @@ SS1:
         Objfrm.Old_DaTA_ = "Export Excel"
         Objfrm.New_DaTA_ = Me.Name
         Objfrm.ShowDialog()
+        Objfrm.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
