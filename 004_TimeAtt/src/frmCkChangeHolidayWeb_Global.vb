@@ -278,6 +278,7 @@ Public Class frmCkChangeHolidayWeb_Global
         f_.Old_DaTA_ = "Export Excel"
         f_.New_DaTA_ = Me.Name
         f_.ShowDialog()
+        f_.Dispose()
     End Sub
 
 #End Region
