@@ -405,5 +405,6 @@ Public Class frmCkChangeShift
         obj.New_DaTA_ = Me.Name
 
         obj.ShowDialog()
+        obj.Dispose()
     End Sub
 End Class
