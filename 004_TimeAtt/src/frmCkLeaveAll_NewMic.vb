@@ -551,6 +551,7 @@ Public Class frmCkLeaveAll_NewMic
 
 
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
+        If ds_Table.Tables("Leave") Is Nothing Then Exit Sub
         Dim f As New frmExportProcess
         ' The export gets a copy of the table, so anything done in the dialog does not touch the
         ' grid's data.
@@ -558,6 +559,7 @@ Public Class frmCkLeaveAll_NewMic
         f.gdxExport = gexPerson
         f.StrToHeadFile = " สรุปการลางาน   " & ccmYear.Value.Year & "  / " & mccMonth.Text & " / " & ccmPeriod.Text
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
