@@ -214,5 +214,6 @@ Public Class frmCkRequest_Special
         frmE.Old_DaTA_ = "Export Excel"
         frmE.New_DaTA_ = Me.Name
         frmE.ShowDialog()
+        frmE.Dispose()
     End Sub
 End Class
