@@ -162,5 +162,6 @@ Public Class frmCkRequest_SpecialAgility
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
