@@ -170,6 +170,7 @@ Public Class frmCkTimeInOutApprovel
         f.Old_DaTA_ = "Export Excel"
         f.New_DaTA_ = Me.Name
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
