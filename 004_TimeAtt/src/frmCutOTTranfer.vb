@@ -594,6 +594,7 @@ Public Class frmCutOTTranfer
             fm.Old_DaTA_ = "Export Excel"
             fm.New_DaTA_ = Me.Name
             fm.ShowDialog()
+            fm.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, 48)
         Finally
