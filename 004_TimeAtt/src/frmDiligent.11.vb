@@ -114,6 +114,7 @@ Partial Public Class frmDiligent
             frmexport.Old_DaTA_ = "Export Excel"
             frmexport.New_DaTA_ = Me.Name
             frmexport.ShowDialog()
+            frmexport.Dispose()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
             If langSwitched Then gexPerson.SetDataBinding(ds_Table, "Person")
@@ -140,6 +141,7 @@ Partial Public Class frmDiligent
             frmexport.Old_DaTA_ = "Export Excel"
             frmexport.New_DaTA_ = Me.Name
             frmexport.ShowDialog()
+            frmexport.Dispose()
             gexPerson.SetDataBinding(ds_Table, "Person")
         Catch ex As Exception
             If langSwitched Then gexPerson.SetDataBinding(ds_Table, "Person")
