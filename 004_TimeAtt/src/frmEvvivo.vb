@@ -586,6 +586,7 @@ Next_:
             exportForm.Old_DaTA_ = "Export Excel"
             exportForm.New_DaTA_ = Me.Name
             exportForm.ShowDialog()
+            exportForm.Dispose()
             gexPerson.SetDataBinding(ds_Table, "Tmp_Evvivo")
         Catch ex As Exception
             If ds_Table.Tables("Tmp_Evvivo") IsNot Nothing Then gexPerson.SetDataBinding(ds_Table, "Tmp_Evvivo")
