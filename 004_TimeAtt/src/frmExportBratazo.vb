@@ -731,6 +731,8 @@ Public Class frmExportBratazo
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If cmb_Export.SelectedIndex = 1 AndAlso ds_Table.Tables("Export2") Is Nothing Then Exit Sub
+        If cmb_Export.SelectedIndex = 2 AndAlso ds_Table.Tables("Export3") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
 
         ' The table copied follows the current cmb_Export selection, not the one last shown in the
@@ -754,6 +756,7 @@ Public Class frmExportBratazo
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub frmExportBratazo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
