@@ -250,6 +250,7 @@ Public Class frmExportExcel_Asia
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If Me.ds_Table.Tables("tmpExport") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess    '------------------ Add Form Manage  
         ' A copy is passed, so pressing Show again does not change the data the export form holds.
         frm.ds_.Tables.Add(Me.ds_Table.Tables("tmpExport").Copy)    ' ------------- Add DataSet
@@ -257,6 +258,7 @@ Public Class frmExportExcel_Asia
         frm.Old_DaTA_ = "Export Excel"    '  ระบบการเก็บ Data
         frm.New_DaTA_ = Me.Name  '  ระบบการเก็บ Data
         frm.ShowDialog()  '--------------------- เรียก 
+        frm.Dispose()
     End Sub
 
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
