@@ -302,6 +302,7 @@ Public Class frmExportFentavik
             frm_.ds_.Tables.Add(ds_Table.Tables("Export").Copy)
             frm_.gdxExport = gexTime
             frm_.ShowDialog()
+            frm_.Dispose()
 
         Catch ex As Exception
 
@@ -340,6 +341,7 @@ Public Class frmExportFentavik
             frm_.ds_.Tables.Add(ds_Table.Tables("OTR").Copy)
             frm_.gdxExport = GridEX1
             frm_.ShowDialog()
+            frm_.Dispose()
 
         Catch ex As Exception
 
