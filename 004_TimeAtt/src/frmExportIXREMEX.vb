@@ -233,6 +233,7 @@ Public Class frmExportIXREMEX
         frmExport.Old_DaTA_ = "Export Excel"
         frmExport.New_DaTA_ = Me.Name
         frmExport.ShowDialog()
+        frmExport.Dispose()
 
     End Sub
 #End Region
