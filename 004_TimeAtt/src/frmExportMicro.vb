@@ -470,6 +470,7 @@ Public Class frmExportMicro
             fExp.ds_.Tables.Add(ds_Export.Tables("Export").Copy())
             fExp.gdxExport = gexTime
             fExp.ShowDialog()
+            fExp.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Warning)
