@@ -277,5 +277,6 @@ Public Class frmExportNito
         f.Old_DaTA_ = "Export Excel"
         f.New_DaTA_ = Me.Name
         f.ShowDialog()
+        f.Dispose()
     End Sub
 End Class
