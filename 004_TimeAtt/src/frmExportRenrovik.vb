@@ -785,6 +785,7 @@ Public Class frmExportRenrovik
             FmEx.ds_.Tables.Add(ds_Export.Tables("Export").Copy())
             FmEx.gdxExport = gexTime
             FmEx.ShowDialog()
+            FmEx.Dispose()
         Catch ex As Exception
         End Try
 
