@@ -282,6 +282,7 @@ Public Class frmExportSain
             End If
             frm.gdxExport = gexPerson
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
 
         End Try
