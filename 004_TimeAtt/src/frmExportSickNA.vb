@@ -549,6 +549,7 @@ Public Class frmExportSickNA
             frm.ds_.Tables.Add(ds_Table.Tables("Export").Copy)
             frm.gdxExport = Me.gexTime
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
 
         End Try
