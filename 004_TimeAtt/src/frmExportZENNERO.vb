@@ -674,6 +674,7 @@ Public Class frmExportZENNERO
             so.Old_DaTA_ = "Export Excel"
             so.New_DaTA_ = Me.Name
             so.ShowDialog()
+            so.Dispose()
         Catch ex As Exception
 
         End Try
@@ -687,6 +688,7 @@ Public Class frmExportZENNERO
             so.Old_DaTA_ = "Export Excel"
             so.New_DaTA_ = Me.Name
             so.ShowDialog()
+            so.Dispose()
         Catch ex As Exception
 
         End Try
