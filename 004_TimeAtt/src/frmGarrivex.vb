@@ -788,6 +788,7 @@ Public Class frmGarrivex
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
 
     End Sub
