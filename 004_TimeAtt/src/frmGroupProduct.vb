@@ -357,6 +357,7 @@ Public Class frmGroupProduct
             objfrmBackUp.Old_DaTA_ = "Export Excel"
             objfrmBackUp.New_DaTA_ = Me.Name
             objfrmBackUp.ShowDialog()
+            objfrmBackUp.Dispose()
         Catch ex As Exception
 
         End Try
