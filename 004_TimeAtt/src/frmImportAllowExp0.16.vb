@@ -219,6 +219,7 @@ Partial Public Class frmImportAllowExp0
             ' is shown.
             frm.gdxExport.RetrieveStructure()
             frm.ShowDialog()
+            frm.Dispose()
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(langName)
 
         ElseIf TextBox6.Text = "QUAVITIX" Then
