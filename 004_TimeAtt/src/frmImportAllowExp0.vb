@@ -514,5 +514,6 @@ Partial Public Class frmImportAllowExp0
         frm.ds_.Tables.Add(ds.Tables("CPTimeEva").Copy)
         frm.gdxExport = GridEX1
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
