@@ -660,6 +660,7 @@ Public Class frmNito_OT
         fExport.Old_DaTA_ = "Export Excel"
         fExport.New_DaTA_ = Me.Name
         fExport.ShowDialog()
+        fExport.Dispose()
         ckTh()
     End Sub
 End Class
