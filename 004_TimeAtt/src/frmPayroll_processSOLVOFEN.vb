@@ -909,6 +909,7 @@ Public Class frmPayroll_processSOLVOFEN
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("tmpPayroll") Is Nothing Then Exit Sub
         Dim xx As New frmExportProcess
 
         ' A DataTable belongs to one DataSet at a time, so a copy is added. Changes made by the
