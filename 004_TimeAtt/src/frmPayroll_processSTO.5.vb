@@ -155,6 +155,7 @@ Partial Public Class frmPayroll_processSTO
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("tmpPayroll") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
         ' A DataTable can belong to only one DataSet, so the export form gets a copy rather than
         ' the bound table.
@@ -167,6 +168,7 @@ Partial Public Class frmPayroll_processSTO
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
