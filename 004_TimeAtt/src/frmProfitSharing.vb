@@ -93,6 +93,7 @@ Public Class frmProfitSharing
         frm_Export.Old_DaTA_ = "Export Excel"
         frm_Export.New_DaTA_ = Me.Name
         frm_Export.ShowDialog()
+        frm_Export.Dispose()
     End Sub
 
     Private Sub BtnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnShow.Click
@@ -514,11 +515,13 @@ Termi:
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If ds_Table.Tables("TAP_Profit_Sharing") Is Nothing Then Exit Sub
         Dim frm_Export As New frmExportProcess
         frm_Export.ds_.Tables.Add(ds_Table.Tables("TAP_Profit_Sharing").Copy)
         frm_Export.gdxExport = grdProfit_Sharing
         frm_Export.Old_DaTA_ = "Export Excel"
         frm_Export.New_DaTA_ = Me.Name
         frm_Export.ShowDialog()
+        frm_Export.Dispose()
     End Sub
 End Class
