@@ -148,6 +148,7 @@ Partial Public Class frmShift_LanleNex
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If ds_Table.Tables("TAP_DiligentEvtelor") Is Nothing Then Exit Sub
         Dim FrmE As New frmExportProcess
         ' A copy is added because a DataTable can belong to only one DataSet.
         FrmE.ds_.Tables.Add(ds_Table.Tables("TAP_DiligentEvtelor").Copy())
@@ -157,6 +158,7 @@ Partial Public Class frmShift_LanleNex
         FrmE.Old_DaTA_ = "Export Excel"
         FrmE.New_DaTA_ = Me.Name
         FrmE.ShowDialog()
+        FrmE.Dispose()
         M_Num.ckTh()
     End Sub
 End Class
