@@ -189,6 +189,7 @@ Partial Public Class frmShowDatabyday
         Frm_.Old_DaTA_ = "Export Excel"
         Frm_.New_DaTA_ = Me.Name
         Frm_.ShowDialog()
+        Frm_.Dispose()
         ckTh()
 
 
