@@ -116,6 +116,7 @@ Public Class frmShowExcelandSave
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = "Excel"
         frm.ShowDialog()
+        frm.Dispose()
         Call M_Num.ckTh()
 
     End Sub
@@ -130,6 +131,7 @@ Public Class frmShowExcelandSave
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = "OpenOffice"
         frm.ShowDialog()
+        frm.Dispose()
         Call M_Num.ckTh()
     End Sub
 
