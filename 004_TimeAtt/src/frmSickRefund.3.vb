@@ -435,6 +435,7 @@ Partial Public Class frmSickRefund
             fExportProcess.ds_.Tables.Add(ds_Table.Tables("TAP_ TAP_DataChie").Copy)
             fExportProcess.gdxExport = Me.gexPerson
             fExportProcess.ShowDialog()
+            fExportProcess.Dispose()
         Catch ex As Exception
 
         End Try
