@@ -221,6 +221,7 @@ Public Class frmSummerUniming
         f_export.Old_DaTA_ = "Export Excel"
         f_export.New_DaTA_ = Me.Name
         f_export.ShowDialog()
+        f_export.Dispose()
         ckTh()
     End Sub
 End Class
