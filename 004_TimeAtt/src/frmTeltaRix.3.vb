@@ -89,6 +89,7 @@ Partial Public Class frmTeltaRix
 
     End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        If ds_Table.Tables("TMP_SEECalToPayroll") Is Nothing Then Exit Sub
         Dim frm As New frmExportProcess
         ' The export form receives a copy of the result table, not the table this screen keeps
         ' using.
@@ -98,6 +99,7 @@ Partial Public Class frmTeltaRix
         frm.Old_DaTA_ = "Export Excel"
         frm.New_DaTA_ = Me.Name
         frm.ShowDialog()
+        frm.Dispose()
         ckTh()
     End Sub
 
