@@ -369,6 +369,7 @@ Public Class frmUnfinish
             F.Old_DaTA_ = "Export Excel"
             F.New_DaTA_ = Me.Name
             F.ShowDialog()
+            F.Dispose()
 
 
         Catch ex As Exception
