@@ -134,6 +134,7 @@ Partial Public Class frmWelnovioOTLeave
     ''' blocks below.
     ''' </summary>
     Private Sub Button3_Click(sender As Object, e As System.EventArgs) Handles Button3.Click
+        If TabControl1.SelectedIndex = 5 AndAlso ds_Table.Tables("PersonHolidayYear_Emp") Is Nothing Then Exit Sub
         Dim dt As DataTable
         Dim frm As New frmExportProcess
         frm.Old_DaTA_ = "Export Excel"
