@@ -194,6 +194,7 @@ Public Class frm_SetOTVi
         frmP.Old_DaTA_ = "Export Excel"
         frmP.New_DaTA_ = Me.Name
         frmP.ShowDialog()
+        frmP.Dispose()
 
 
     End Sub
