@@ -245,7 +245,7 @@ Public Class frmCkChangeShift
     Public Function Data_SaveAdd(ByVal drData As DataRow) As Boolean
 
         ' Val turns a blank or non-numeric Shiftorder into 0. In the insert path only 1 (DS) and 2
-        ' (DB) place the shift. In the update path any value other than 1 writes DB.
+        ' (DB) place the shift. The update path likewise writes DB only for 2.
         Dim DayProcess As Integer = CInt(Val(drData("Shiftorder") & ""))
         Dim yymmdd As Date = drData("Date_ObmevikShift")
         tmpID = drData("PersonID")
@@ -361,12 +361,14 @@ Public Class frmCkChangeShift
                 ' The column names come from the day number, so day 7 writes CKH7 and DS7. Only
                 ' that one day's columns change.
                 cmdsqlStr = " Update TAM_Work set CKH" & yymmdd.Day & "=" & CkH & ",  DS" & yymmdd.Day & "=? Where  Work_Year=" & yymmdd.Year & " and work_Month=" & yymmdd.Month & " and PersonID=?"
-            Else
+            ElseIf DayProcess = 2 Then
                 cmdsqlStr = " Update TAM_Work set  CKH" & yymmdd.Day & "=" & CkH & ",  DB" & yymmdd.Day & "=? Where  Work_Year=" & yymmdd.Year & " and work_Month=" & yymmdd.Month & " and PersonID=?"
+            Else
+                cmdsqlStr = " Update TAM_Work set  CKH" & yymmdd.Day & "=" & CkH & " Where  Work_Year=" & yymmdd.Year & " and work_Month=" & yymmdd.Month & " and PersonID=?"
             End If
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
-            cExecute.sqlParameter_Value("@p1", "NV", Trim(drData("New_Shift") & ""))
+            If DayProcess = 1 Or DayProcess = 2 Then cExecute.sqlParameter_Value("@p1", "NV", Trim(drData("New_Shift") & ""))
             cExecute.sqlParameter_Value("@p2", "NM", tmpID)
             cExecute.ExecuteNonQuery()
 
