@@ -103,9 +103,9 @@ Module cal_SummerBang
             If msData.Tables("SummerClass").Rows.Count > 0 Then
 
                 For i = 1 To 12
-                    St1 = Split(msData.Tables("SummerClass").Rows(0)("Sum" & i), ",")
+                    St1 = Split(msData.Tables("SummerClass").Rows(0)("Sum" & i) & "", ",")
 
-                    If Number_Year >= Val(St1(0)) And Number_Year < Val(St1(1)) Then
+                    If UBound(St1) >= 2 AndAlso (Number_Year >= Val(St1(0)) And Number_Year < Val(St1(1))) Then
                         If Number_Year = Val(St1(0)) Then
                             LbByte2 = Val(St1(1 + (countMonth)))
                             Exit For
