@@ -19,10 +19,10 @@ Public Class Micro_Annal
         Dim tmpA As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
             For i As Integer = 1 To 12
-                tmpItem = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & i), ",")
+                tmpItem = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & i) & "", ",")
                 ' Each SumN field holds "from,to,days"; from is inclusive, to exclusive, and the
                 ' first matching band of Sum1 to Sum12 wins.
-                If AgeY >= Val(tmpItem(0)) And AgeY < Val(tmpItem(1)) Then
+                If UBound(tmpItem) >= 2 AndAlso (AgeY >= Val(tmpItem(0)) And AgeY < Val(tmpItem(1))) Then
                     tmpA = Val(tmpItem(2))
                     Exit For
                 End If
