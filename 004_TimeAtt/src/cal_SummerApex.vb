@@ -41,14 +41,14 @@ Module cal_SummerApex
          For y As Integer = 1 To 12
             ' Each Sum1 to Sum12 column holds "from,to,days". A band matches when from <= years <
             ' to, and the first match wins.
-            myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y), ",")
+            myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y) & "", ",")
             If y > 1 Then
                Dim myarr2 As String()
-                myarr2 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y - 1), ",")
+                myarr2 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y - 1) & "", ",")
                 ' j keeps the previous band's days so a step up can wait for the anniversary.
-                j = Val(myarr2(2))
+                If UBound(myarr2) >= 2 Then j = Val(myarr2(2))
             End If
-            If Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1)) Then
+            If UBound(myarr1) >= 2 AndAlso (Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1))) Then
                If Year_Apex = Val(myarr1(0)) Then
                   i = CDbl(Val(myarr1(2)) / 12 * Month_Apex)
                   If y > 1 Then
@@ -107,8 +107,8 @@ Module cal_SummerApex
         Dim i As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
             For y As Integer = 1 To 12
-                myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y), ",")
-                If Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1)) Then
+                myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y) & "", ",")
+                If UBound(myarr1) >= 2 AndAlso (Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1))) Then
                     i = CDbl(Val(myarr1(2)))
                     Exit For
                 End If
@@ -170,13 +170,13 @@ Module cal_SummerApex
         Dim k As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
             For y As Integer = 1 To 12
-                myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y), ",")
+                myarr1 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y) & "", ",")
                 If y > 1 Then
                     Dim myarr2 As String()
-                    myarr2 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y - 1), ",")
-                    j = Val(myarr2(2))
+                    myarr2 = Split(ds.Tables("SummerClass").Rows(0)("Sum" & y - 1) & "", ",")
+                    If UBound(myarr2) >= 2 Then j = Val(myarr2(2))
                 End If
-                If Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1)) Then
+                If UBound(myarr1) >= 2 AndAlso (Year_Apex >= Val(myarr1(0)) And Year_Apex < Val(myarr1(1))) Then
                     If Year_Apex = Val(myarr1(0)) Then
                         i = CDbl(Val(myarr1(2)) / 12 * Month_Apex)
                         If y > 1 Then
