@@ -93,9 +93,9 @@ Module M_CalSummerRallaFen
                     obj.GetDataset(dsATTStatus, sqlStr, "SummerClass", False)
                     If dsATTStatus.Tables("SummerClass").Rows.Count > 0 Then
                         For i As Integer = 1 To 12
-                            a = Split(dsATTStatus.Tables("SummerClass").Rows(0)("Sum" & i), ",")
+                            a = Split(dsATTStatus.Tables("SummerClass").Rows(0)("Sum" & i) & "", ",")
                             ' The first row whose range holds countyear is used.
-                            If countyear >= Val(a(0)) Then
+                            If UBound(a) >= 2 AndAlso countyear >= Val(a(0)) Then
                                 If countyear < Val(a(1)) Then
                                     ' Items 0 and 1 are the year range, and the start month picks
                                     ' among the items after them.
