@@ -107,10 +107,10 @@ Module Cal_ValviNiaSummer
             Catch ex As Exception
 
             End Try
-            If ds.Tables("SummerClass").Rows.Count > 0 Then
+            If ds.Tables("SummerClass") IsNot Nothing AndAlso ds.Tables("SummerClass").Rows.Count > 0 Then
                 For k = 1 To 12
-                    Dim A() As String = Split(ds.Tables("SummerClass").Rows(0)("Sum" & k), ",")
-                    If Mnd >= Val(A(0)) And Mnd < Val(A(1)) Then
+                    Dim A() As String = Split(ds.Tables("SummerClass").Rows(0)("Sum" & k) & "", ",")
+                    If UBound(A) >= 2 AndAlso (Mnd >= Val(A(0)) And Mnd < Val(A(1))) Then
                         If Mnd = Val(A(0)) Then
                             Vsum = Val(A(1 + I_M))
                         Else
