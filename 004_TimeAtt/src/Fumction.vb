@@ -514,10 +514,10 @@ Module Fumction
                 For k As Integer = 1 To 9
 
                     ' Each Sum1..Sum9 column must hold "from,to,value". The first band where from
-                    ' <= service years < to wins, and a column with fewer than three parts throws
-                    ' here.
-                    CkSalary = Split(DV(0)("Sum" & k), ",")
-                    If Val(oldSummer(2)) >= Val(CkSalary(0)) And Val(oldSummer(2)) < Val(CkSalary(1)) Then
+                    ' <= service years < to wins, and a column with fewer than three parts is
+                    ' passed over.
+                    CkSalary = Split(DV(0)("Sum" & k) & "", ",")
+                    If UBound(CkSalary) >= 2 AndAlso (Val(oldSummer(2)) >= Val(CkSalary(0)) And Val(oldSummer(2)) < Val(CkSalary(1))) Then
                         oldSummer(3) = CkSalary(2)
                         Exit For
                     End If
@@ -565,8 +565,8 @@ Module Fumction
                 If DV.Count > 0 Then
                     For k As Integer = 1 To 9
 
-                        CkSalary = Split(DV(0)("Sum" & k), ",")
-                        If Val(oldSummer(2)) >= Val(CkSalary(0)) And Val(oldSummer(2)) < Val(CkSalary(1)) Then
+                        CkSalary = Split(DV(0)("Sum" & k) & "", ",")
+                        If UBound(CkSalary) >= 2 AndAlso (Val(oldSummer(2)) >= Val(CkSalary(0)) And Val(oldSummer(2)) < Val(CkSalary(1))) Then
                             oldSummer(3) = CkSalary(2)
                             Exit For
                         End If
