@@ -67,6 +67,7 @@ Public Class TranferShift
         I.Case_ = "frmT1"
         I.fMe = Me
         I.ShowDialog()
+        I.Dispose()
     End Sub
     ''' <summary>
     ''' Like Load_Emp, but keyed on PersonID and also fills the code box. It does not reload the
@@ -226,6 +227,7 @@ Public Class TranferShift
         I.Case_ = "frmT1"
         I.fMe = Me
         I.ShowDialog()
+        I.Dispose()
     End Sub
     Public Sub Load_shiftDay(ByVal Td As Date)
         Dim MyMarkSQL As String = ""
