@@ -412,6 +412,7 @@ Partial Public Class frmAfterProcessDay
                 fb.Case_ = "frmAfterProcessDay"
                 fb.fMe = Me
                 fb.ShowDialog()
+                fb.Dispose()
             Case 11  'พิมพ์
                 Exit Sub
             Case 12  'วัสดุอุปกรณ์
