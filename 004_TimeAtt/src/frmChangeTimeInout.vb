@@ -65,6 +65,7 @@ Public Class frmChangeTimeInout
         F.Case_ = "frmChangeTimeInout"
         F.fMe = Me
         F.ShowDialog()
+        F.Dispose()
         ' The time boxes are cleared only after the search dialog closes, so a newly picked
         ' employee starts with empty times.
         ccbTimeIn.Text = ""
