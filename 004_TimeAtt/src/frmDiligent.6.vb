@@ -253,6 +253,7 @@ Partial Public Class frmDiligent
                 ' "frmDiligent".
                 F.fMe = Me
                 F.ShowDialog()
+                F.Dispose()
 
             Case 11
 
