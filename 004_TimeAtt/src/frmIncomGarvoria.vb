@@ -308,6 +308,7 @@ Public Class frmIncomGarvoria
         FromSE.Case_ = "frmOTbyUser"
         FromSE.fMe = Me
         FromSE.ShowDialog()
+        FromSE.Dispose()
 
     End Sub
     Public Sub _Find(ByVal ID As String)
