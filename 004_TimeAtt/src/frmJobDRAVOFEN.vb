@@ -185,6 +185,7 @@ Public Class frmJobDRAVOFEN
         sf.Case_ = "frmJobDRAVOFEN"
         sf.fMe = Me
         sf.ShowDialog()
+        sf.Dispose()
         ' Only the OT masks are cleared here. The other entry fields are left as they were.
         txt_Job1OT.Text = ""
         txt_Job2OT.Text = ""
