@@ -1058,6 +1058,7 @@ Public Class frmOTbyUser
         frm.Case_ = "frmOTbyUser"
         frm.fMe = Me
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Public Sub _Find(ByVal ID As String)
 
