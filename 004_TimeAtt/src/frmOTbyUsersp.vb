@@ -343,6 +343,7 @@ Public Class frmOTbyUsersp
         FmOT.Case_ = "frmOTbyUser"
         FmOT.fMe = Me
         FmOT.ShowDialog()
+        FmOT.Dispose()
     End Sub
     Sub _Find(ByVal ID As String)
         Try
