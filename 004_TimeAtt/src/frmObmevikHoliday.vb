@@ -199,6 +199,7 @@ Public Class frmObmevikHoliday
         Me.personcode = ""
 
         BtS.ShowDialog()
+        BtS.Dispose()
         txtEmp.Text = Me.personcode
         Load_Emp()
         ' The old shift is refreshed here and when ccm1 closes up; looking up by Enter in txtEmp
