@@ -151,6 +151,7 @@ Public Class frmObmevikTimeOut
         ' Cleared first so a code from an earlier search is not reused.
         personcode = ""
         fPerson.ShowDialog()
+        fPerson.Dispose()
         txtEmp.Text = personcode
         Load_Emp()
     End Sub
