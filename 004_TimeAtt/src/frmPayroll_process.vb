@@ -1191,6 +1191,7 @@ Public Class frmPayroll_process
                 frmSerch.Case_ = "frmBeforeProcess"
                 frmSerch.fMe = Me
                 frmSerch.ShowDialog()
+                frmSerch.Dispose()
 
             Case 11 ' Copy
             Case 12 'Paste
