@@ -228,6 +228,7 @@ Public Class frmRaldaVanMachine
         f.Case_ = "frmRaldaVanMachine"
         f.fMe = Me
         f.ShowDialog()
+        f.Dispose()
     End Sub
     ''' <summary>
     ''' Same as Load_Emp, but matches on PersonID and also fills txtEmp with the code found.
