@@ -111,6 +111,7 @@ Partial Public Class frmShowDatabyday
                 ' The dialog is given this form instance and its name.
                 frmPopup.fMe = Me
                 frmPopup.ShowDialog()
+                frmPopup.Dispose()
             Case 11
 
             Case 12
