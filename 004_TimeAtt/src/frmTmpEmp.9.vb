@@ -424,6 +424,7 @@ Partial Public Class frmTmpEmp
                 ff.Case_ = "frmTmpEmp"
                 ff.fMe = Me
                 ff.ShowDialog()
+                ff.Dispose()
             Case 11 ' Change User
             Case 12 'print
             Case 13 'close
