@@ -260,7 +260,6 @@ Public Class SettingsScreensTests
         Assert.Equal("SET-JOB2", SqlServerFixture.Scalar("select Job_Name from TAM_JobOT where Job_Name like 'SET-JOB%'"))
     End Sub
 
-    ' An employee of the company, working; sex "NULL" leaves it unknown.
     <Fact>
     Public Sub A_new_employees_car_rate_saved_twice_is_kept()
         Dim id As Integer = NewPerson("SET-CAR")
@@ -282,6 +281,7 @@ Public Class SettingsScreensTests
         End Try
     End Sub
 
+    ' An employee of the company, working; sex "NULL" leaves it unknown.
     Private Shared Function NewPerson(ByVal code As String, Optional ByVal sex As String = "1") As Integer
         SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, PersonCardID, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, SexID, StartDate) " &
                              "VALUES ('" & code & "', '" & code & "', 'ทดสอบ', '" & code & "', 1, 1, 1, " & sex & ", '2020-01-01')")
