@@ -114,8 +114,8 @@ Public Class frmcarset
         End Try
         sqlStr = "select * from tmp_ShuttleServiceTotal  Where   Bus_NO = 'H' and   Date_ = '" & ConvertDate(ccbDate.Value.Date) & "'  and IDCompany =" & LoginTime.ID_Company
         da_Navigation.GetDataset(ds, sqlStr, "H", False)
-        If ds.Tables("H").Rows.Count > 0 Then
-            Dim hEnd As Boolean = False
+        If ds.Tables("H").Columns.Count > 0 Then
+            Dim hEnd As Boolean = ds.Tables("H").Rows.Count = 0
             For i As Integer = 1 To 7
                 Dim ck As Object
                 Try
@@ -142,14 +142,6 @@ Public Class frmcarset
                     hEnd = True
                 End If
 
-            Next
-        Else
-            For i As Integer = 1 To 7
-                Try
-                    grdBus.Tables(0).Columns.Remove(grdBus.Tables(0).Columns("T" & i))
-                Catch ex As Exception
-
-                End Try
             Next
         End If
 
