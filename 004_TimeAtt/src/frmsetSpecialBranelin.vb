@@ -307,14 +307,12 @@ Public Class frmsetSpecialBranelin
         saveFailed = False
         If LoginTime.TypeProcess = 122 Then
             Call SaveEditDatack3G2S()
-            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         ElseIf LoginTime.TypeProcess = 198 Then
             Call SaveEditData_DorraVel()
-            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Call SaveEditData()
-            If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        If Not saveFailed Then MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
