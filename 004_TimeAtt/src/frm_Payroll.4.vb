@@ -409,11 +409,11 @@ Partial Public Class frm_Payroll
                             ' This is the group's direct hours as a percentage of all the
                             ' employee's direct hours. For example, 30 of 40 gives 75. The
                             ' percentages are stored as 0 when the employee has no direct hours.
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J1"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J2"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J3"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             ' With no overtime pay left to allocate, the overtime percentages are
                             ' stored as 0.
@@ -476,11 +476,11 @@ Partial Public Class frm_Payroll
                             cExecute.sqlParameter_Value("@p27", "F", Job("TotalO1"))
                             cExecute.sqlParameter_Value("@p28", "F", Job("TotalO2"))
 
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J1"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J2"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J3"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             If TotalW2 = 0 Then
                                 jb1 = 0
@@ -539,11 +539,11 @@ Partial Public Class frm_Payroll
                             cExecute.sqlParameter_Value("@p27", "F", Job("TotalO1"))
                             cExecute.sqlParameter_Value("@p28", "F", Job("TotalO2"))
 
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J1") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J1"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p29", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J2") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J2"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p30", "F", jb1)
-                            jb1 = If(WEmp1 + WEmp2 + WEmp3 > 0, Val(Format(((Job("J3") / (WEmp1 + WEmp2 + WEmp3)) * 100), CkDigi)), 0)
+                            jb1 = DirectPct(Job("J3"), WEmp1 + WEmp2 + WEmp3)
                             cExecute.sqlParameter_Value("@p31", "F", jb1)
                             If TotalW2 = 0 Then
                                 jb1 = 0
@@ -573,5 +573,14 @@ Partial Public Class frm_Payroll
         xgp1.Visible = False
         xgp2.Visible = False
     End Sub
+
+    ''' <summary>
+    ''' A group's direct hours J as a percentage of the employee's direct hours WAll, formatted to
+    ''' CkDigi. It is 0 when the employee has no direct hours.
+    ''' </summary>
+    Private Function DirectPct(ByVal J As Object, ByVal WAll As Double) As Double
+        If WAll > 0 Then Return Val(Format(((J / WAll) * 100), CkDigi))
+        Return 0
+    End Function
 
 End Class
