@@ -70,7 +70,7 @@ Partial Public Class frmShowDatabyday
         ds_.Tables.Add(dt)
         '------------------------------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(1)
+        dr("P_ID") = 1
         dr("ColumnName") = TMsg.รหัสพนักงาน
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(1, 0) = " PNT_Person.PersonCode "
@@ -79,7 +79,7 @@ Partial Public Class frmShowDatabyday
         S_W(1, 3) = ""
         '------------------------------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(2)
+        dr("P_ID") = 2
         dr("ColumnName") = LoginTime.L_Cmb1
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(2, 0) = "  PNM_Cmb1.Cmb1Code  "
@@ -90,7 +90,7 @@ Partial Public Class frmShowDatabyday
 
 
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(3)
+        dr("P_ID") = 3
         dr("ColumnName") = LoginTime.L_Cmb2
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(3, 0) = "  PNM_Cmb2.Cmb2Code  "
@@ -99,7 +99,7 @@ Partial Public Class frmShowDatabyday
         S_W(3, 3) = ""
         ' ------------------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(4)
+        dr("P_ID") = 4
         dr("ColumnName") = LoginTime.L_Cmb3
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(4, 0) = "  PNM_Cmb3.Cmb3Code  "
@@ -109,7 +109,7 @@ Partial Public Class frmShowDatabyday
 
         '-----------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(5)
+        dr("P_ID") = 5
         dr("ColumnName") = LoginTime.L_Cmb4
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(5, 0) = "  PNM_Cmb4.Cmb4Code  "
@@ -118,7 +118,7 @@ Partial Public Class frmShowDatabyday
         S_W(5, 3) = ""
         '-----------------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(6)
+        dr("P_ID") = 6
         dr("ColumnName") = LoginTime.L_Cmb5
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(6, 0) = "  PNM_Cmb5.Cmb5Code  "
@@ -127,7 +127,7 @@ Partial Public Class frmShowDatabyday
         S_W(6, 3) = ""
         '---------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(7)
+        dr("P_ID") = 7
         dr("ColumnName") = LoginTime.L_Cmb6
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(7, 0) = "  PNM_Cmb6.Cmb6Code  "
@@ -136,7 +136,7 @@ Partial Public Class frmShowDatabyday
         S_W(7, 3) = ""
         '--------------------------------------------------------------------------------------------
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(8)
+        dr("P_ID") = 8
         dr("ColumnName") = "คนต่างชาติ"
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(8, 0) = "PNT_Person.ChkNation"
@@ -146,7 +146,7 @@ Partial Public Class frmShowDatabyday
 
         dr = ds_.Tables("Tcol").NewRow
         '------
-        dr("P_ID") = CInt(9)
+        dr("P_ID") = 9
         dr("ColumnName") = "ตำแหน่ง"
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(9, 0) = "PNM_Position.PositionCode"
@@ -156,7 +156,7 @@ Partial Public Class frmShowDatabyday
 
 
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(10)
+        dr("P_ID") = 10
         dr("ColumnName") = "ชื่อ "
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(10, 0) = "PNT_Person.FnameT  + '   ' + LnameT  "
@@ -165,7 +165,7 @@ Partial Public Class frmShowDatabyday
         S_W(10, 3) = ""
         '-EmpTypeCode
         dr = ds_.Tables("Tcol").NewRow
-        dr("P_ID") = CInt(11)
+        dr("P_ID") = 11
         dr("ColumnName") = "ประเภทพนักงาน"
         ds_.Tables("Tcol").Rows.Add(dr)
         S_W(11, 0) = "PNM_EmpType.EmpTypeCode"
