@@ -366,27 +366,27 @@ Ct_OT_Normal:
                     ' 1 before the shift, 2 before the break, 3 inside the break, and 4 after the
                     ' break or after the shift. Cw is set only in the N branch, so WorkH stays 0
                     ' on these days.
-                    If CType(Process_in_Day.TypeOT, String) <> "N" Then
+                    If Process_in_Day.TypeOT <> "N" Then
 
                         If dtIn1 < Shift_in_Day1.TimeIn Then
                             If dtOut1 <= Shift_in_Day1.TimeIn Then
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "1"
                                 GoTo CT_Row_OT
                             Else
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(Shift_in_Day1.TimeIn, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, Shift_in_Day1.TimeIn, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "1"
                                 dtIn1 = Shift_in_Day1.TimeIn
                             End If
                         End If
                         If (dtIn1 >= Shift_in_Day1.TimeIn And dtIn1 < Shift_in_Day1.TimebreakS) Then
                             If dtOut1 <= Shift_in_Day1.TimebreakS Then
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "2"
                                 dtIn1 = Nothing : dtOut1 = Nothing
                                 GoTo CT_Row_OT
                             Else
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(Shift_in_Day1.TimebreakS, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "2"
                                 dtIn1 = Shift_in_Day1.TimebreakE
                             End If
@@ -396,17 +396,17 @@ Ct_OT_Normal:
                             dtOut1 = cdtOut
                             If dtOut1 > Shift_in_Day1.TimebreakE Then dtOut1 = Shift_in_Day1.TimebreakE
                             If cdtIn <= dtOut1 Then
-                                Cal_OT_person.Cal_ROT_Plan(CType(cdtIn, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(cdtIn, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "3"
                             End If
                         End If
                         If (dtIn1 >= Shift_in_Day1.TimebreakS And dtIn1 <= Shift_in_Day1.TimeOut) Then
                             If dtOut1 <= Shift_in_Day1.TimeOut Then
                                 If dtIn1 <= Shift_in_Day1.TimebreakE Then
-                                    Cal_OT_person.Cal_ROT_Plan(CType(Shift_in_Day1.TimebreakE, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                    Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     dr("TypeOT") = "4"
                                 Else
-                                    Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                    Cal_OT_person.Cal_ROT_Plan(dtIn1, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     dr("TypeOT") = "4"
                                 End If
                                 dtIn1 = Nothing : dtOut1 = Nothing
@@ -414,10 +414,10 @@ Ct_OT_Normal:
                             End If
 
                             If dtIn1 <= Shift_in_Day1.TimebreakE Then
-                                Cal_OT_person.Cal_ROT_Plan(CType(Shift_in_Day1.TimebreakE, DateTime), CType(Shift_in_Day1.TimeOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, Shift_in_Day1.TimeOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "4"
                             Else
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(Shift_in_Day1.TimeOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, Shift_in_Day1.TimeOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 dr("TypeOT") = "4"
                             End If
                             dtIn1 = Shift_in_Day1.TimeOut
@@ -435,7 +435,7 @@ Ct_OT_Normal:
 
                                 If dtIn1.Date = cdtOut.Date Then
                                     If dtIn1.Date = Process_in_Day.WorkDay.Date Then
-                                        Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                        Cal_OT_person.Cal_ROT_Plan(dtIn1, cdtOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
 
                                         GoTo CT_Next_Ck_Holiday
                                     ElseIf dtIn1.Date = Shift_in_Day1.TimeOut.Date Then
@@ -443,7 +443,7 @@ Ct_OT_Normal:
                                             If PersonID_Time.Ck_Holiday_Next_Day = True Then sqlStr = "H"
                                             If PersonID_Time.Ck_CompanyHoliday_NextDay = True Then sqlStr = "HD"
                                         Else
-                                            Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                            Cal_OT_person.Cal_ROT_Plan(dtIn1, cdtOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                             GoTo CT_Next_Ck_Holiday
                                         End If
                                     End If
@@ -462,13 +462,13 @@ Ct_OT_Normal:
                                     dtNextDay = New DateTime(dtIn1.AddDays(1).Year, dtIn1.AddDays(1).Month, dtIn1.AddDays(1).Day, 0, 0, 0)
                                 End If
                                 If dtIn1 < cdtOut Then
-                                    Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtNextDay, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
-                                    Cal_OT_person.Cal_ROT_Plan(CType(dtNextDay, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, sqlStr)
+                                    Cal_OT_person.Cal_ROT_Plan(dtIn1, dtNextDay, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                    Cal_OT_person.Cal_ROT_Plan(dtNextDay, cdtOut, Process_in_Day, "", Companysetup, sqlStr)
                                 End If
 CT_Next_Ck_Holiday:
                             Else
 
-                                Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Cal_OT_person.Cal_ROT_Plan(dtIn1, cdtOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
 
                             End If
                             dr("TypeOT") = "4"
@@ -486,7 +486,7 @@ CT_Next_Ck_Holiday:
                                     If dtIn1 < Process_in_Day.RequiemOTS_In Then dtIn1 = Process_in_Day.RequiemOTS_In
                                     If dtOut1 > Process_in_Day.RequiemOTS_Out Then dtOut1 = Process_in_Day.RequiemOTS_Out
                                     If dtIn1 < dtOut1 Then
-                                        Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                        Cal_OT_person.Cal_ROT_Plan(dtIn1, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                         dr("TypeOT") = "1"
                                     End If
 
@@ -500,7 +500,7 @@ CT_Next_Ck_Holiday:
                                 If dtIn1 < dr("TimeReal_In") Then dtIn1 = dr("TimeReal_In")
                                 If dtOut1 > dr("TimeReal_Out") Then dtOut1 = dr("TimeReal_Out")
                                 If dtIn1 < dtOut1 Then
-                                    Cal_OT_person.Cal_ROT_Plan(CType(dtIn1, DateTime), CType(dtOut1, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                    Cal_OT_person.Cal_ROT_Plan(dtIn1, dtOut1, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     dr("TypeOT") = "1"
                                 End If
                             End If
@@ -524,7 +524,7 @@ CT_Next_Ck_Holiday:
                                     End If
                                     If dtOut1 <= Shift_in_Day1.TimebreakE Then dt2 = dtOut1 Else dt2 = Shift_in_Day1.TimebreakE
 
-                                    Cal_OT_person.Cal_ROT_Plan(CType(dt1, DateTime), CType(dt2, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                    Cal_OT_person.Cal_ROT_Plan(dt1, dt2, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                     dr("TypeOT") = "3"
                                 End If
                             End If
@@ -565,7 +565,7 @@ CT_Next_Ck_Holiday:
                         ' Work minutes are never negative.
                         If Cw < 0 Then Cw = 0
                         If cdtOut > Shift_in_Day1.TimeOut Then
-                            Cal_OT_person.Cal_ROT_Plan(CType(cdtIn, DateTime), CType(cdtOut, DateTime), Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            Cal_OT_person.Cal_ROT_Plan(cdtIn, cdtOut, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             dr("TypeOT") = "4"
                         End If
 
