@@ -16,7 +16,6 @@ Partial Public Class C_ProcessTimeDayNew
   ''' </summary>
   Function Cut_OT_H_one(ByVal OT As Double) As Double
     Dim a As Double
-    Dim NewOT As Double
     Dim s As Double
     s = OT Mod 60
     a = OT - s
@@ -35,8 +34,7 @@ Partial Public Class C_ProcessTimeDayNew
       Case Else
         ' ok
     End Select
-    NewOT = a + s
-    Return NewOT
+    Return a + s
   End Function
   ''' <summary>
   ''' Moves late and early-leave minutes out of the higher overtime buckets into OTH1, so total
