@@ -16,11 +16,11 @@ Partial Public Class C_ProcessTimeDayNew
           " WHERE (PersonID = " & Process_in_Day.PersonID & ")" & _
           " AND (WorkDay = '" & M_Num.ConvertDate(Process_in_Day.WorkDay.AddDays(-1)) & "') "
         da_ck.GetDataset(ds_ck, sqlStr, "Ark", False)
-        Dim T99 As Double
+        Dim prevDayOTMinutes As Double
         If ds_ck.Tables("Ark").Rows.Count > 0 Then
             ' The six OT buckets are summed as minutes, so 360, 540 and 720 mark 6, 9 and 12 hours
             ' of overtime on the previous day.
-            T99 = ds_ck.Tables("Ark").Rows(0)("OTHB1") + ds_ck.Tables("Ark").Rows(0)("OTHB2") + ds_ck.Tables("Ark").Rows(0)("OTHB3") + ds_ck.Tables("Ark").Rows(0)("OTHB4") + ds_ck.Tables("Ark").Rows(0)("OTHB5") + ds_ck.Tables("Ark").Rows(0)("OTHB6")
+            prevDayOTMinutes = ds_ck.Tables("Ark").Rows(0)("OTHB1") + ds_ck.Tables("Ark").Rows(0)("OTHB2") + ds_ck.Tables("Ark").Rows(0)("OTHB3") + ds_ck.Tables("Ark").Rows(0)("OTHB4") + ds_ck.Tables("Ark").Rows(0)("OTHB5") + ds_ck.Tables("Ark").Rows(0)("OTHB6")
             ' If the previous day's overtime type is H or HD, nothing is shifted, whatever the
             ' total.
             If ds_ck.Tables("Ark").Rows(0)("TypeOT") & "" = "H" Or ds_ck.Tables("Ark").Rows(0)("TypeOT") & "" = "HD" Then
@@ -29,7 +29,7 @@ Partial Public Class C_ProcessTimeDayNew
             ' The original clock-in and first in/out entry are saved in the Ark fields before
             ' being overwritten. The -100, -101 and -102 in Ark_OT2 are band codes that
             ' CkoldDay_OT branches on as C.
-            If T99 >= 360 And T99 < 540 Then
+            If prevDayOTMinutes >= 360 And prevDayOTMinutes < 540 Then
                 ' For example, a 400-minute total with a shift starting at 08:00 moves the late
                 ' threshold to 10:00.
                 Shift_in_Day1.Sine_Late = Shift_in_Day1.TimeIn.AddMinutes(120)
@@ -39,7 +39,7 @@ Partial Public Class C_ProcessTimeDayNew
                 Process_in_Day.STimeinout(1) = -100
                 Ark_OT2 = -100
             End If
-            If T99 >= 540 And T99 < 720 Then
+            If prevDayOTMinutes >= 540 And prevDayOTMinutes < 720 Then
                 Shift_in_Day1.Sine_Late = Shift_in_Day1.TimeIn.AddMinutes(240)
                 Ark_TimeIn = Process_in_Day.Time_in
                 Process_in_Day.Time_in = Shift_in_Day1.TimeIn
@@ -51,7 +51,7 @@ Partial Public Class C_ProcessTimeDayNew
 
             ' At 12 hours or more the late threshold becomes the shift end, so the whole shift can
             ' be absorbed.
-            If T99 >= 720 Then
+            If prevDayOTMinutes >= 720 Then
                 Shift_in_Day1.Sine_Late = Shift_in_Day1.TimeOut
                 Ark_TimeIn = Process_in_Day.Time_in
                 Process_in_Day.Time_in = Shift_in_Day1.TimeIn
