@@ -130,8 +130,8 @@ Partial Public Class C_ProcessTimeDayNew
 
             TimeIn = TimeSSS(0)
             Process_in_Day.TimebreakS = TimeIn
-            Dim ttt As Integer
-            ttt = 0
+            Dim breakMinutes As Integer
+            breakMinutes = 0
 
 
             ' Even positions open a break and odd positions close it; an unpaired last punch is
@@ -148,7 +148,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                     ' TotalMinutes is converted to Integer here, so fractional minutes are
                     ' rounded.
-                    ttt += et.TotalMinutes
+                    breakMinutes += et.TotalMinutes
 
                     If Process_in_Day.TimebreakE = Nothing Then
                         Process_in_Day.TimebreakE = TimeOut
@@ -158,9 +158,9 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
 
             Next
-            If ttt > Shift_in_Day1.Total_BreakMinute Then
+            If breakMinutes > Shift_in_Day1.Total_BreakMinute Then
                 ' Excess over the allowed break; 70 minutes taken against 60 allowed gives 10.
-                Process_in_Day.LateBreak_Total = (ttt - Shift_in_Day1.Total_BreakMinute).ToString("0")
+                Process_in_Day.LateBreak_Total = (breakMinutes - Shift_in_Day1.Total_BreakMinute).ToString("0")
                 Process_in_Day.M_Note += " [พักเกินที่กำหนด] "
                 Process_in_Day.M_Note2 += " [Break over breaktime] "
             End If
@@ -245,8 +245,8 @@ Partial Public Class C_ProcessTimeDayNew
 
             TimeIn = TimeSSS(0)
             Process_in_Day.TimebreakS = TimeIn
-            Dim ttt As Integer
-            ttt = 0
+            Dim breakMinutes As Integer
+            breakMinutes = 0
 
 
             For i = 0 To TimeSSS.Count - 1
@@ -259,7 +259,7 @@ Partial Public Class C_ProcessTimeDayNew
                     TimeOut = TimeSSS(i)
                     et = TimeOut.Subtract(TimeIn)
 
-                    ttt += et.TotalMinutes
+                    breakMinutes += et.TotalMinutes
 
                     If Process_in_Day.TimebreakE = Nothing Then
                         Process_in_Day.TimebreakE = TimeOut
@@ -269,8 +269,8 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
 
             Next
-            If ttt > Shift_in_Day1.Total_BreakMinute Then
-                Process_in_Day.LateBreak_Total = (ttt - Shift_in_Day1.Total_BreakMinute).ToString("0")
+            If breakMinutes > Shift_in_Day1.Total_BreakMinute Then
+                Process_in_Day.LateBreak_Total = (breakMinutes - Shift_in_Day1.Total_BreakMinute).ToString("0")
                 Process_in_Day.M_Note += " [พักเกินที่กำหนด] "
                 Process_in_Day.M_Note2 += " [Break over breaktime] "
             End If
