@@ -41,18 +41,18 @@ Partial Public Class C_ProcessTimeDayNew
                 ' empty string. A real midnight punch is blanked too.
                 Call insertIntoJob(TmpPersonID, 1729, Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTH1, Process_in_Day.OTH2, Process_in_Day.OTH3, Process_in_Day.OTH4, Process_in_Day.OTH5, Process_in_Day.OTH6, Format(Process_in_Day.Time_in, "HH:mm").Replace("00:00", ""), Format(Process_in_Day.Time_Out, "HH:mm").Replace("00:00", ""))
             Else
-                Dim test As DateTime
+                Dim countStart As DateTime
                 Dim t_Start As DateTime
                 Dim t_End As DateTime
                 Dim t_inc As Integer
                 ' Where counting starts: the clock-in if there is one. With only a clock-out it
                 ' starts at break end; with neither, at shift time-out.
                 If Process_in_Day.Time_in <> Nothing Then
-                    test = Process_in_Day.Time_in
+                    countStart = Process_in_Day.Time_in
                 ElseIf Process_in_Day.Time_Out <> Nothing Then
-                    test = Shift_in_Day1.TimebreakE
+                    countStart = Shift_in_Day1.TimebreakE
                 Else
-                    test = Shift_in_Day1.TimeOut
+                    countStart = Shift_in_Day1.TimeOut
                 End If
 
                 For Each dr In ds_SKI.Tables("TimeEmp").Rows
@@ -62,7 +62,7 @@ Partial Public Class C_ProcessTimeDayNew
                     ' An entry starting at or after the cursor leaves a gap from the cursor to its
                     ' start. That gap is worked out and written as its own row with code 1729,
                     ' then the cursor jumps to the entry start.
-                    If t_Start >= test Then
+                    If t_Start >= countStart Then
                         ' Cleared so the check and insert below see only what this gap's calls
                         ' set.
                         Process_in_Day.OTP1 = 0
@@ -73,36 +73,36 @@ Partial Public Class C_ProcessTimeDayNew
                         ' A gap that spans the whole break is split so the break is not counted.
                         ' Example: cursor 08:00, break 12:00–13:00, entry at 15:00 gives
                         ' 08:00–12:00 and 13:00–15:00, which is 6 hours, not 7.
-                        If test < Shift_in_Day1.TimebreakS And t_Start > Shift_in_Day1.TimebreakE Then
-                            Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                        If countStart < Shift_in_Day1.TimebreakS And t_Start > Shift_in_Day1.TimebreakE Then
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Call Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                         ElseIf t_Start >= Shift_in_Day1.TimebreakS And t_Start <= Shift_in_Day1.TimebreakE Then
-                            Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                         Else
-                            Call Cal_OT_person.Cal_ROT_Plan(test, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                         End If
                         ' A row is written only when some OT came out, so empty gaps leave no row.
                         If Process_in_Day.OTP1 > 0 Or Process_in_Day.OTP2 > 0 Or Process_in_Day.OTP3 > 0 Or Process_in_Day.OTP4 > 0 Or Process_in_Day.OTP5 > 0 Then
-                            Call insertIntoJob(Process_in_Day.PersonID, 1729, Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(test, "HH:mm").Replace("00:00", ""), Format(t_Start, "HH:mm").Replace("00:00", ""))
+                            Call insertIntoJob(Process_in_Day.PersonID, 1729, Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(countStart, "HH:mm").Replace("00:00", ""), Format(t_Start, "HH:mm").Replace("00:00", ""))
                         End If
-                        test = t_Start
+                        countStart = t_Start
                     End If
                     ' A cursor inside the break is moved to break end so break minutes never
                     ' count.
-                    If test >= Shift_in_Day1.TimebreakS And test <= Shift_in_Day1.TimebreakE Then
-                        test = Shift_in_Day1.TimebreakE
+                    If countStart >= Shift_in_Day1.TimebreakS And countStart <= Shift_in_Day1.TimebreakE Then
+                        countStart = Shift_in_Day1.TimebreakE
                     End If
                     ' An entry that ends at or before the cursor collapses to zero length, so
                     ' overlapping entries add nothing twice.
-                    If t_End <= test Then
-                        t_End = test
+                    If t_End <= countStart Then
+                        t_End = countStart
                     End If
 
                     ' An end inside the break is clipped to break start if the span began before
                     ' the break, else to break end. Example: cursor 10:00, end 12:30, break
                     ' 12:00–13:00 gives 10:00–12:00.
                     If t_End >= Shift_in_Day1.TimebreakS And t_End <= Shift_in_Day1.TimebreakE Then
-                        If test <= Shift_in_Day1.TimebreakS Then
+                        If countStart <= Shift_in_Day1.TimebreakS Then
                             t_End = Shift_in_Day1.TimebreakS
                         Else
                             t_End = Shift_in_Day1.TimebreakE
@@ -116,13 +116,13 @@ Partial Public Class C_ProcessTimeDayNew
                     ' A span reaching shift time-out goes to Cal_ROT_Plan in one call. The row
                     ' keeps the entry's own times, not the clipped ones.
                     If t_End >= Shift_in_Day1.TimeOut Then
-                        Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                        Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                         If Process_in_Day.OTP1 > 0 Or Process_in_Day.OTP2 > 0 Or Process_in_Day.OTP3 > 0 Or Process_in_Day.OTP4 > 0 Or Process_in_Day.OTP5 > 0 Then
                             Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("Time_Start"), dr("Time_End"))
                         End If
                     Else
-                        If test < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
-                            Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                        If countStart < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             ' The part after the break is counted only when there is a clock-out.
                             ' Without one, only the part before the break is kept.
                             If Process_in_Day.Time_Out <> Nothing Then
@@ -131,12 +131,12 @@ Partial Public Class C_ProcessTimeDayNew
 
                         Else
                             If Process_in_Day.Time_Out <> Nothing Then
-                                Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             End If
 
                         End If
                         If Process_in_Day.OTP1 > 0 Or Process_in_Day.OTP2 > 0 Or Process_in_Day.OTP3 > 0 Or Process_in_Day.OTP4 > 0 Or Process_in_Day.OTP5 > 0 Then
-                            Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(test, "HH:mm").Replace("00:00", ""), Format(t_End, "HH:mm").Replace("00:00", ""))
+                            Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(countStart, "HH:mm").Replace("00:00", ""), Format(t_End, "HH:mm").Replace("00:00", ""))
                         End If
                     End If
                 Next
@@ -147,16 +147,16 @@ Partial Public Class C_ProcessTimeDayNew
             ' walked.
             Select Case ck_case
                 Case 1
-                    Dim test As DateTime
+                    Dim countStart As DateTime
                     Dim t_Start As DateTime
                     Dim t_End As DateTime
                     Dim t_inc As Integer
                     If Process_in_Day.Time_in <> Nothing Then
-                        test = Process_in_Day.Time_in
+                        countStart = Process_in_Day.Time_in
                     ElseIf Process_in_Day.Time_Out <> Nothing Then
-                        test = Shift_in_Day1.TimebreakE
+                        countStart = Shift_in_Day1.TimebreakE
                     Else
-                        test = Shift_in_Day1.TimeOut
+                        countStart = Shift_in_Day1.TimeOut
                     End If
 
 
@@ -166,18 +166,18 @@ Partial Public Class C_ProcessTimeDayNew
                         ' Time_Start/Time_End.
                         t_Start = CDateTimeki(Process_in_Day.WorkDay.Date, (dr("TimeStart")))
                         t_End = CDateTimeki(Process_in_Day.WorkDay.Date, (dr("TimeEnd")))
-                        If t_Start >= test Then
-                            test = t_Start
+                        If t_Start >= countStart Then
+                            countStart = t_Start
                         End If
-                        If test >= Shift_in_Day1.TimebreakS And test <= Shift_in_Day1.TimebreakE Then
-                            test = Shift_in_Day1.TimebreakE
+                        If countStart >= Shift_in_Day1.TimebreakS And countStart <= Shift_in_Day1.TimebreakE Then
+                            countStart = Shift_in_Day1.TimebreakE
                         End If
-                        If t_End <= test Then
-                            t_End = test
+                        If t_End <= countStart Then
+                            t_End = countStart
                         End If
 
                         If t_End >= Shift_in_Day1.TimebreakS And t_End <= Shift_in_Day1.TimebreakE Then
-                            If test <= Shift_in_Day1.TimebreakS Then
+                            If countStart <= Shift_in_Day1.TimebreakS Then
                                 t_End = Shift_in_Day1.TimebreakS
                             Else
                                 t_End = Shift_in_Day1.TimebreakE
@@ -192,15 +192,15 @@ Partial Public Class C_ProcessTimeDayNew
                         Process_in_Day.OTP5 = 0
                         ' This case has no above-zero check, so every job gets a row.
                         If t_End >= Shift_in_Day1.TimeOut Then
-                            Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("TimeStart"), dr("TimeEnd"))
                         Else
-                            If test < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
-                                Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            If countStart < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 Call Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
 
                             Else
-                                Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
 
                             End If
                             Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("TimeStart"), dr("TimeEnd"))
@@ -238,16 +238,16 @@ Partial Public Class C_ProcessTimeDayNew
 
                 Case Else
 
-                    Dim test As DateTime
+                    Dim countStart As DateTime
                     Dim t_Start As DateTime
                     Dim t_End As DateTime
                     Dim t_inc As Integer
                     If Process_in_Day.Time_in <> Nothing Then
-                        test = Process_in_Day.Time_in
+                        countStart = Process_in_Day.Time_in
                     ElseIf Process_in_Day.Time_Out <> Nothing Then
-                        test = Shift_in_Day1.TimebreakE
+                        countStart = Shift_in_Day1.TimebreakE
                     Else
-                        test = Shift_in_Day1.TimeOut
+                        countStart = Shift_in_Day1.TimeOut
                     End If
 
 
@@ -255,38 +255,38 @@ Partial Public Class C_ProcessTimeDayNew
                         t_inc = 0
                         t_Start = CDateTimeki(Process_in_Day.WorkDay.Date, (dr("TimeStart")))
                         t_End = CDateTimeki(Process_in_Day.WorkDay.Date, (dr("TimeEnd")))
-                        If t_Start >= test Then
+                        If t_Start >= countStart Then
                             Process_in_Day.OTP1 = 0
                             Process_in_Day.OTP2 = 0
                             Process_in_Day.OTP3 = 0
                             Process_in_Day.OTP4 = 0
                             Process_in_Day.OTP5 = 0
-                            If test < Shift_in_Day1.TimebreakS And t_Start > Shift_in_Day1.TimebreakE Then
-                                Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            If countStart < Shift_in_Day1.TimebreakS And t_Start > Shift_in_Day1.TimebreakE Then
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 Call Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             ElseIf t_Start >= Shift_in_Day1.TimebreakS And t_Start <= Shift_in_Day1.TimebreakE Then
-                                Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Else
 
-                                Call Cal_OT_person.Cal_ROT_Plan(test, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, t_Start, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             End If
 
                             ' Unlike the own-entry walk, this gap row is written even when all OTP
                             ' values are zero.
-                            Call insertIntoJob(Process_in_Day.PersonID, 1729, Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(test, "HH:mm").Replace("00:00", ""), Format(t_Start, "HH:mm").Replace("00:00", ""))
+                            Call insertIntoJob(Process_in_Day.PersonID, 1729, Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, Format(countStart, "HH:mm").Replace("00:00", ""), Format(t_Start, "HH:mm").Replace("00:00", ""))
 
-                            test = t_Start
+                            countStart = t_Start
                         End If
-                        If test >= Shift_in_Day1.TimebreakS And test <= Shift_in_Day1.TimebreakE Then
-                            test = Shift_in_Day1.TimebreakE
+                        If countStart >= Shift_in_Day1.TimebreakS And countStart <= Shift_in_Day1.TimebreakE Then
+                            countStart = Shift_in_Day1.TimebreakE
                         End If
-                        If t_End <= test Then
-                            t_End = test
+                        If t_End <= countStart Then
+                            t_End = countStart
                         End If
 
 
                         If t_End >= Shift_in_Day1.TimebreakS And t_End <= Shift_in_Day1.TimebreakE Then
-                            If test <= Shift_in_Day1.TimebreakS Then
+                            If countStart <= Shift_in_Day1.TimebreakS Then
                                 t_End = Shift_in_Day1.TimebreakS
                             Else
                                 t_End = Shift_in_Day1.TimebreakE
@@ -310,14 +310,14 @@ Partial Public Class C_ProcessTimeDayNew
                         End If
 
                         If t_End >= Shift_in_Day1.TimeOut Then
-                            Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Call insertIntoJob(Process_in_Day.PersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("TimeStart"), dr("TimeEnd"))
                         Else
-                            If test < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
-                                Call Cal_OT_person.Cal_ROT_Plan(test, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                            If countStart < Shift_in_Day1.TimebreakS And t_End > Shift_in_Day1.TimebreakE Then
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, Shift_in_Day1.TimebreakS, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                                 Call Cal_OT_person.Cal_ROT_Plan(Shift_in_Day1.TimebreakE, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             Else
-                                Call Cal_OT_person.Cal_ROT_Plan(test, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
+                                Call Cal_OT_person.Cal_ROT_Plan(countStart, t_End, Process_in_Day, "", Companysetup, Process_in_Day.TypeOT)
                             End If
                             Call insertIntoJob(TmpPersonID, dr("BranchID"), Process_in_Day.WorkDay.Date, 0, Process_in_Day.OTP1, Process_in_Day.OTP2, Process_in_Day.OTP3, Process_in_Day.OTP4, Process_in_Day.OTP5, 0, dr("TimeStart"), dr("TimeEnd"))
                         End If
