@@ -10,19 +10,19 @@ Partial Public Class frmShowDatabyday
                     ' An empty cell saves nothing, so clearing a time does not remove a stored
                     ' record.
                     If Trim(gexTime.GetValue(gexTime.Col) & "") <> "" Then
-                        Dim tmp1 As Date
+                        Dim punchTime As Date
                         Dim vTime() As String
-                        tmp1 = gexTime.GetValue("WorkDay")
+                        punchTime = gexTime.GetValue("WorkDay")
                         vTime = (Split(gexTime.GetValue(gexTime.Col), ":"))
 
                         ' The typed "HH:mm" is combined with the row's WorkDay date, and seconds
                         ' are always 0. For example, "08:30" on a WorkDay of 2 March gives 2 March
                         ' 08:30:00. Input without a colon fails on vTime(1), and the outer Catch
                         ' then shows the save-failed message.
-                        tmp1 = New DateTime(tmp1.Year, tmp1.Month, tmp1.Day, Val(vTime(0)), Val(vTime(1)), 0)
+                        punchTime = New DateTime(punchTime.Year, punchTime.Month, punchTime.Day, Val(vTime(0)), Val(vTime(1)), 0)
                         ' Data_SaveTime returns True when the insert fails, so True here means the
                         ' save did not happen.
-                        If Data_SaveTime(tmp1, CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonCardID")) = True Then
+                        If Data_SaveTime(punchTime, CType(Me.BindingContext(ds_DataLoad, "DataLoad").Current, System.Data.DataRowView).Item("PersonCardID")) = True Then
                             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
                     End If
