@@ -236,7 +236,7 @@ Partial Public Class C_ProcessTimeDayNew
 
             End Try
 
-            'ticket 14938: tồn tại tt: c1, tăng ca. ko tồn tại: BreakS, BreakE.
+            'tồn tại tt: c1, tăng ca. ko tồn tại: BreakS, BreakE.
             If Process_in_Day.Time_in <> Nothing And Process_in_Day.Time_Out = Nothing And (Process_in_Day.TimebreakS = Nothing And Process_in_Day.TimebreakE = Nothing) And (Process_in_Day.TimeIn_BreakOT = Nothing And Process_in_Day.TimeOut_BreakOT = Nothing) Then
                 Try
                     If draTime.Length <= 0 Then
