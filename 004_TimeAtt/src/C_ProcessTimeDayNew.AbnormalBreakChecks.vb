@@ -353,7 +353,7 @@ Partial Public Class C_ProcessTimeDayNew
                     End If
                     ' For other process types the over-break is only written into M_NoteE, and
                     ' LateBreak_Total keeps its earlier value.
-                    If (LoginTime.TypeProcess = 124) Or (LoginTime.TypeProcess = 131) Or LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 9 Or LoginTime.TypeProcess = 204 Or LoginTime.TypeProcess = 264 Or LoginTime.EWH Then
+                    If (LoginTime.TypeProcess = 124) Or (LoginTime.TypeProcess = 131) Or LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 9 Or LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or LoginTime.TypeProcess = EmName_VB.P264_RENRAVEL Or LoginTime.EWH Then
                         Process_in_Day.LateBreak_Total = (ISeT - Shift_in_Day1.Total_BreakMinute).ToString("0")
                         Process_in_Day.M_Note += " [พักเกินที่กำหนด] "
                         Process_in_Day.M_Note2 += " [Break over breaktime] "
