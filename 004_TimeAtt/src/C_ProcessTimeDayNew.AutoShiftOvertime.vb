@@ -128,7 +128,7 @@ OT3:
                     Process_in_Day.Doc_Cm2_Dep_Manager = Val(draOTNormal(0)("DocId") & "")
 
                 End If
-                If LoginTime.TypeProcess = 85 Or LoginTime.TypeProcess = 38 Then
+                If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Or LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
                     Process_in_Day.CM2_User = Val(draOTNormal(0)("Cmb2id") & "")
                     Process_in_Day.TimeOT = draOTNormal(0)("OT_TimeS") & "-" & draOTNormal(0)("OT_TimeE")
                     Try
@@ -139,7 +139,7 @@ OT3:
                         Process_in_Day.MemoTimeOT = "0"
                     End Try
                 End If
-                If LoginTime.TypeProcess = 133 Then
+                If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                     Process_in_Day.CM2_User = drEmp("Cmb2ID")
                     Process_in_Day.TimeOT = draOTNormal(0)("OT_TimeS") & "-" & draOTNormal(0)("OT_TimeE")
 
