@@ -92,7 +92,7 @@ Partial Public Class C_ProcessTimeDayNew
             Process_in_Day.Doc_Cm2_Dep_Manager = Val(dr("DocId") & "")
         End If
         '*** เพิ่มรหัสพนักงาน CM2 เข้าไปในระบบ OT_Request
-        If LoginTime.TypeProcess = 85 Or LoginTime.TypeProcess = 38 Then
+        If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Or LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
             Process_in_Day.CM2_User = Val(dr("Cmb2id") & "")
             Process_in_Day.TimeOT = dr("OT_TimeS") & "-" & dr("OT_TimeE")
             Try
@@ -105,7 +105,7 @@ Partial Public Class C_ProcessTimeDayNew
             End Try
         End If
         '*** เพิ่มรหัส cm8 ระบบ OT_Request
-        If LoginTime.TypeProcess = 133 Then
+        If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
             Process_in_Day.CM2_User = drEmp("Cmb2ID")
             Process_in_Day.TimeOT = dr("OT_TimeS") & "-" & dr("OT_TimeE")
             Process_in_Day.MemoTimeOT = dr("OT_comment") & ""
