@@ -124,7 +124,7 @@ Partial Public Class C_ProcessTimeDayNew
         End Try
 
         ' Only these process types load TAM_ConfigBonusBrilanix rows for LeaveType '00', in Ord order.
-        If LoginTime.TypeProcess = 138 Or LoginTime.TypeProcess = 166 Or LoginTime.TypeProcess = 213 Then
+        If LoginTime.TypeProcess = 138 Or LoginTime.TypeProcess = EmName_VB.P166_Welbezo Or LoginTime.TypeProcess = 213 Then
             Try
                 ds_ck.Tables("TAM_ConfigBonusBrilanix").Clear()
             Catch ex As Exception
@@ -148,7 +148,7 @@ Partial Public Class C_ProcessTimeDayNew
             drCompanySetup("Ck_TimeIn_outNot_Show") = False
         End Try
 
-        If LoginTime.TypeProcess = 209 Then
+        If LoginTime.TypeProcess = EmName_VB.P209_FenviVik Then
             LoadTmp_ConfigGalveVex()
         End If
 
