@@ -41,7 +41,7 @@ Partial Public Class C_ProcessTimeDayNew
             sqlStr = "SELECT  TAM_Shift.* FROM TAM_Shift Where   CK_ViCountShift=1  and  Shift_Code not in ('VL','SL','PL','S','T','ML','MLWP','LWP' ) and  ID_Company=" & LoginTime.ID_Company & " Order by ID_Shift"
             da_Table.GetDataset(ds_Table, sqlStr, "TAM_Shift_CK_ViCountShift", False) 'shift
         End If
-        If LoginTime.TypeProcess = 21 Or LoginTime.TypeProcess = 204 Or LoginTime.TypeProcess = 209 Or LoginTime.CK_Count_Hour = 1 Or LoginTime.EWH Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or LoginTime.TypeProcess = EmName_VB.P209_FenviVik Or LoginTime.CK_Count_Hour = 1 Or LoginTime.EWH Then
             ' In the listed modes, or when CK_Count_Hour = 1 or EWH is set, a placeholder shift
             ' "!!" is added in memory after the loaded rows, so it comes after all shifts ordered
             ' by ID_Shift. Every column gets a zero value so nothing read from it is null.
@@ -94,7 +94,7 @@ Partial Public Class C_ProcessTimeDayNew
             ds_Table.Tables("TAM_Shift").Rows.Add(dr)
         End If
 
-        If LoginTime.Type_CaseProgram = 1 Or LoginTime.TypeProcess = 121 Or LoginTime.TypeProcess = 15 Or LoginTime.TypeProcess = 27 Or LoginTime.TypeProcess = 51 Then
+        If LoginTime.Type_CaseProgram = 1 Or LoginTime.TypeProcess = 121 Or LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or LoginTime.TypeProcess = 27 Or LoginTime.TypeProcess = 51 Then
             Load_Beltanix()
         End If
         If LoginTime.TypeProcess = 20 Then
@@ -137,7 +137,7 @@ Partial Public Class C_ProcessTimeDayNew
             sqlStr = " SELECT   TAP_OTAuto.*  FROM  TAP_OTAuto INNER JOIN  PNT_Person ON TAP_OTAuto.PersonID = PNT_Person.PersonID Where  PNT_Person.PersonID = " & tmp_PersonOnly
         End If
         da_Table.GetDataset(ds_Table, sqlStr, "TAP_OTAUTO", False)
-        If LoginTime.TypeProcess = 102 Then
+        If LoginTime.TypeProcess = EmName_VB.P102_Velranex Then
             Try
                 ds_Table.Tables("SKIM_Position_incom").Clear()
             Catch ex As Exception
@@ -161,7 +161,7 @@ Partial Public Class C_ProcessTimeDayNew
             sqlStr = "SELECT   *  FROM TAP_Position_Dalbeza Where ID_Company=" & LoginTime.ID_Company
             da_Table.GetDataset(ds_Table, sqlStr, "TAP_Position_Dalbeza", False)
         End If
-        If LoginTime.TypeProcess = 166 Then
+        If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
             Try
                 ds_Table.Tables("TAM_ConfigRoundInOut").Clear()
             Catch ex As Exception
@@ -184,10 +184,10 @@ Partial Public Class C_ProcessTimeDayNew
             If LoginTime.TypeProcess = 144 Then
                 sqlStr = "select  Cmb" & LoginTime.iCm_Cost & "ID as ID  , ManchineNoforWorkCenter   from PNM_Cmb" & LoginTime.iCm_Cost
             End If
-            If LoginTime.TypeProcess = 164 Then
+            If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 sqlStr = "select  Cmb" & LoginTime.iCm_Cost & "ID as ID  , ManchineNoforWorkCenter   from PNM_Cmb" & LoginTime.iCm_Cost
             End If
-            If LoginTime.TypeProcess = 281 Then
+            If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
                 ' TS.Date and TE.Date drop the time part, so the filter covers whole days from TS
                 ' through TE.
                 sqlStr = "select  ID_Project as ID  , SN as  ManchineNoforWorkCenter ,Date_  from  TAP_ConfigMachineToProject  Where ID_Company= " & LoginTime.ID_Company & "  and  Date_  Between '" & ConvertDate(TS.Date) & "' and '" & ConvertDate(TE.Date) & "'"
@@ -199,7 +199,7 @@ Partial Public Class C_ProcessTimeDayNew
                     dr("ManchineNoforWorkCenter") = "|" & Trim(dr("ManchineNoforWorkCenter") & "") & "|"
                 Next
             Else
-                If LoginTime.TypeProcess = 336 Then
+                If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
                     sqlStr = "select  Cmb" & LoginTime.iCm_Cost & "ID as ID  , ManchineNoforWorkCenter   from PNM_Cmb" & LoginTime.iCm_Cost
                 End If
                 da_Table.GetDataset(ds_Table, sqlStr, "ManchineNoforWorkCenter", False)
@@ -222,7 +222,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
 
         End If
-        If LoginTime.TypeProcess = 244 Then
+        If LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             Try
                 ds_Table.Tables("ManchineNoforWorkCenter").Clear()
             Catch ex As Exception
@@ -231,7 +231,7 @@ Partial Public Class C_ProcessTimeDayNew
             da_Table.GetDataset(ds_Table, sqlStr, "ManchineNoforWorkCenter", False)
         End If
 
-        If LoginTime.TypeProcess = 241 Then
+        If LoginTime.TypeProcess = EmName_VB.P241_Jobbyproject Then
             Try
                 ds_Table.Tables("ManchineNoforWorkCenter").Clear()
             Catch ex As Exception
@@ -255,7 +255,7 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
             Next
         End If
-        If LoginTime.TypeProcess = 252 Then
+        If LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Try
                 ds_Table.Tables("ManchineNoforWorkCenter").Clear()
             Catch ex As Exception
