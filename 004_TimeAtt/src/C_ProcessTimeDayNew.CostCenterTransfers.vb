@@ -6,7 +6,7 @@ Partial Public Class C_ProcessTimeDayNew
         ' row and every fallback below.
         Dim iCost As Double = drEmp("Cmb" & M_Declared.LoginTime.iCm_Cost & "ID")
         Dim drNew As DataRow
-        If M_Declared.LoginTime.TypeProcess = 252 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             sqlStr = " TranferDate >= '" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'  "
             Dim dra1() As DataRow = ds_Table.Tables("tmp_TranferFrom").Select(sqlStr, "TranferDate asc")
             If dra1.Length > 0 Then
@@ -126,7 +126,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         Next
         Dim ck_dong As String = ""
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             If ds_ck.Tables("TAM_WorkCenterNoCal").Rows.Count > 0 Then
                 If Trim(ds_ck.Tables("TAM_WorkCenterNoCal").Rows(0).Item("workCenterNoManchne") & "") <> "" Then
                     Dim str As String = ""
@@ -150,7 +150,7 @@ Partial Public Class C_ProcessTimeDayNew
         ' Punches exactly at the in or out time are kept even when excluded.
         sqlStr = " ( DateInOut >= '" & ConvertDateTimeF(TimeIn_D) & "' and    DateInOut <= '" & ConvertDateTimeF(TimeOut_D) & "' " & ck_dong & ")  or ( DateInOut = '" & ConvertDateTimeF(TimeIn_D) & "'  or DateInOut = '" & ConvertDateTimeF(TimeOut_D) & "'     ) "
         draTime = ds_.Tables("TAP_TimeInOut").Select(sqlStr, "DateInOut")
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             ' The copy from ToTable lets punches be deleted and added without touching ds_'s
             ' TAP_TimeInOut. Labels set in the loop below then land on the copy.
             Dim dvTime As New DataView(ds_.Tables("TAP_TimeInOut"))
@@ -237,7 +237,7 @@ Partial Public Class C_ProcessTimeDayNew
             For i As Integer = 0 To draTime.Length - 1
                 ' Blank labels are filled only for these process types. Elsewhere a blank punch
                 ' keeps an empty label.
-                If M_Declared.LoginTime.TypeProcess = 144 Or M_Declared.LoginTime.TypeProcess = 176 Or M_Declared.LoginTime.TypeProcess = 199 Then
+                If M_Declared.LoginTime.TypeProcess = 144 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Or M_Declared.LoginTime.TypeProcess = 199 Then
                     If draTime(i).Item("MachineNo") & "" = "" Then
                         If draTime(i).Item("AddMemo") & "" = "" Then
 
@@ -416,7 +416,7 @@ Partial Public Class C_ProcessTimeDayNew
         Else
             iRate = BaseOTperHour_Minute()
         End If
-        If M_Declared.LoginTime.TypeProcess = 252 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
         Else
             iRate += CKIncomFix() / Companysetup.Dayper_Month
         End If
@@ -582,7 +582,7 @@ Partial Public Class C_ProcessTimeDayNew
         ' Under TypeProcess 252, OT beyond the approved OTH is trimmed from the latest segments
         ' first. With OTH1 = 60 and segments of 40 and then 50, the excess of 30 cuts the later
         ' one to 20. Only rows with a positive value are touched.
-        If M_Declared.LoginTime.TypeProcess = 252 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             For Each dr In ds_Table.Tables("TAP_WorkPigeon").Rows
                 OT1 += Val(dr("OT1H") & "")
                 OT2 += Val(dr("OT2H") & "")
@@ -780,7 +780,7 @@ Partial Public Class C_ProcessTimeDayNew
             dv(Position_dr)("InCom2") = 0
             ' Under TypeProcess 176 the allowances are split across segments further down. They
             ' start at 0 here so the split is not added on top of a full-day amount.
-            If M_Declared.LoginTime.TypeProcess = 176 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 dv(Position_dr)("S1") = 0
                 dv(Position_dr)("S2") = 0
             Else
@@ -838,7 +838,7 @@ Partial Public Class C_ProcessTimeDayNew
             drNew("OT5H") = OT5
             drNew("InCom1") = 0
             drNew("InCom2") = 0
-            If M_Declared.LoginTime.TypeProcess = 176 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 drNew("S1") = 0
                 drNew("S2") = 0
             Else
@@ -868,7 +868,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             ' With no approved OT at all for the day, every segment's OT is cleared.
             If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 = 0 Then
                 For Each dr In ds_Table.Tables("TAP_WorkPigeon").Rows
@@ -1059,7 +1059,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         Dim CK_1 As Double = 0
         Dim ck2 As String = ""
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             ' The lookup only selects TypeCost 'F', so ck2 is 'F' whenever CK_1 is set, and every
             ' row of the day is then booked to CK_1. A CK_1 of 0 or a blank CMID keeps the
             ' computed cost centers.
@@ -1081,7 +1081,7 @@ Partial Public Class C_ProcessTimeDayNew
                 cExecute.sqlParameter_Value("@p1", "NM", Process_in_Day.PersonID)
                 cExecute.sqlParameter_Value("@p2", "D", dr("work_Date"))
                 cExecute.sqlParameter_Value("@p3", "NM", dr("TAM_GroupProduct1ID"))
-                If M_Declared.LoginTime.TypeProcess = 176 And CK_1 > 0 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex And CK_1 > 0 Then
                     If ck2 = "F" Then
                         cExecute.sqlParameter_Value("@p3", "NM", CK_1)
                     ElseIf dr("TAM_GroupProduct1ID") = iCost Then
