@@ -21,7 +21,7 @@ Partial Public Class C_ProcessTimeDayNew
                 Process_in_Day.Ck_JuratTranShift = 0
                 Process_in_Day.Note_JuratTranShift = ""
 
-            ElseIf M_Declared.LoginTime.TypeProcess = 176 Then
+            ElseIf M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
 
                 ' The three leave flags are cleared for every day of this company, not only
                 ' Sundays. The Sunday step runs before the shift is loaded.
@@ -160,7 +160,7 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
             End If
 
-            If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = 21 Or M_Declared.LoginTime.TypeProcess = 164 Then
+            If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 Leav_A = ""
                 Leav_B = ""
                 Leav_FullDay = ""
@@ -187,7 +187,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                     ' A "|" prefix is always dropped from the shift code. It becomes Leav_B only
                     ' when it is "EO" or "DO".
-                    If M_Declared.LoginTime.TypeProcess = 164 Then
+                    If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                         If InStr(PersonID_Time.Shift_in_Day_1, "|") > 0 Then
                             Process_in_Day.M_Note += "[" & PersonID_Time.Shift_in_Day_1 & "]"
                             Process_in_Day.M_Note2 += "[" & PersonID_Time.Shift_in_Day_1 & "]"
@@ -480,7 +480,7 @@ Loop_Next2:
 
 
                         ' Only the part after "|" is kept as the next-order shift code.
-                        If M_Declared.LoginTime.TypeProcess = 164 Then
+                        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                             Try
                                 If InStr(strWorkDayOrderNext, "|") > 0 Then
 
@@ -820,7 +820,7 @@ Exit_Cal1:
                         If M_Declared.LoginTime.TypeProcess = 115 Then
                             Process_in_Day.Special4 = Val(drEmp("Special3") & "")
                         End If
-                        If M_Declared.LoginTime.TypeProcess = 135 Then
+                        If M_Declared.LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
                             Process_in_Day.Special4 = Val(drEmp("Special3") & "")
                         End If
                         SaveData_inDataBase()
@@ -831,7 +831,7 @@ Exit_Cal1:
                     If M_Declared.LoginTime.TypeProcess = 115 Then
                         Process_in_Day.Special4 = Val(drEmp("Special3") & "")
                     End If
-                    If M_Declared.LoginTime.TypeProcess = 135 Then
+                    If M_Declared.LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
                         Process_in_Day.Special4 = Val(drEmp("Special3") & "")
                     End If
                     SaveData_inDataBase()
