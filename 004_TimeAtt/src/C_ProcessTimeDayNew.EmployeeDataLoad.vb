@@ -137,7 +137,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         ' For type 24 the whole query is replaced to add Job_typeName. The LEFT join keeps OT rows
         ' that have no job type, with Job_typeName left null.
-        If LoginTime.TypeProcess = 24 Then
+        If LoginTime.TypeProcess = EmName_VB.P24_Brilanix_Zenranix Then
             sqlStr = "select TAP_OTNormal.* ,TAM_JobTypeOT.Job_typeName " _
             & " FROM  TAP_OTNormal LEFT OUTER JOIN " _
             & " TAM_JobTypeOT ON TAP_OTNormal.ID_JotypeOT =  TAM_JobTypeOT.ID_JotypeOT  " _
@@ -166,7 +166,7 @@ Partial Public Class C_ProcessTimeDayNew
         & " AND (TAP_LeaveForm.Leave_DateE >= '" & M_Num.ConvertDate(TS.AddDays(-3)) & "')   "
         ' For type 176 at companyMakeTime, the look-back widens from 3 to 7 days before TS. The
         ' rest of the query is unchanged.
-        If LoginTime.TypeProcess = 176 And LoginTime.ID_Company = companyMakeTime Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex And LoginTime.ID_Company = companyMakeTime Then
             sqlStr = "SELECT  TAP_LeaveForm.*,TAM_Leave.ckLeaveAll" _
            & " FROM TAP_LeaveForm INNER JOIN  TAM_Leave ON  TAP_LeaveForm.ID_Leave = TAM_Leave.ID_Leave " _
            & " Where  TAP_LeaveForm.PersonID=" & TmpPersonID _
@@ -205,7 +205,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         da_ck.GetDataset(ds_ck, sqlStr, "TAP_TimeInOut", False)
 
-        If LoginTime.TypeProcess = 244 Then
+        If LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             LoadTimeinoutbyProject(TS, TE)
         End If
 
@@ -368,7 +368,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region "  102 "
 
-        If LoginTime.TypeProcess = 102 Then
+        If LoginTime.TypeProcess = EmName_VB.P102_Velranex Then
             ' This is fixed position income per day, divided again by HP_PersonID. For example,
             ' 9000 / 30 / 3 gives 100.
             iPoition = CKIncomFixPositionSkito() / Companysetup.Dayper_Month
@@ -410,7 +410,7 @@ Partial Public Class C_ProcessTimeDayNew
         End If
 #End Region
 
-        If LoginTime.TypeProcess = 113 Then
+        If LoginTime.TypeProcess = EmName_VB.P113_Food_51 Then
 
             Try
                 ds_ck.Tables("V_LUNCH_SCHEDULE").Clear()
@@ -430,7 +430,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 
 #Region "   Group Shift template"
-        If LoginTime.TypeProcess = 120 Then
+        If LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
             Try
                 ds_ck.Tables("TAM_SetSPCI_Group").Clear()
             Catch ex As Exception
@@ -445,7 +445,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         End If
 
-        If LoginTime.TypeProcess = 153 Then
+        If LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
             Try
                 ds_ck.Tables("TAP_Position_Cyretix").Clear()
             Catch ex As Exception
@@ -462,7 +462,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region " Im Day change Time oT "
 
-        If LoginTime.TypeProcess = 166 Then
+        If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
             Try
                 ds_ck.Tables("TAP_ObmevikTime").Clear()
             Catch ex As Exception
@@ -514,7 +514,7 @@ Partial Public Class C_ProcessTimeDayNew
         End If
 #End Region
 
-        If LoginTime.TypeProcess = 202 Then
+        If LoginTime.TypeProcess = EmName_VB.P202_DRAVIVIO Then
             Try
                 ds_ck.Tables("TAP_WorkProject").Clear()
             Catch ex As Exception
@@ -529,7 +529,7 @@ Partial Public Class C_ProcessTimeDayNew
             da_ck.GetDataset(ds_ck, sqlStr, "TAP_WorkProject", False)
 
         End If
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Try
                 ds_ck.Tables("TAP_TranferCost").Clear()
             Catch ex As Exception
@@ -660,7 +660,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region "  Food Scan 20151204"
 
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Try
                 ds_ck.Tables("tmp_FoodBeltalioGo").Clear()
             Catch ex As Exception
@@ -685,7 +685,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region "  tmp_ChangeSalaly 268 "
 
-        If LoginTime.TypeProcess = 268 Or LoginTime.TypeProcess = 279 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Or LoginTime.TypeProcess = 279 Then
             Try
                 ds_Table.Tables("tmp_ChangeSalaly").Clear()
             Catch ex As Exception
@@ -708,7 +708,7 @@ Partial Public Class C_ProcessTimeDayNew
             da_Table.GetDataset(ds_Table, sqlStr, "tmp_ChangeSalaly", False)
         End If
 
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             Try
                 ds_Table.Tables("TAP_SETFood").Clear()
             Catch ex As Exception
@@ -724,7 +724,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #Region "  Tranfer From 252"
 
-        If LoginTime.TypeProcess = 252 Then
+        If LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Try
                 ds_Table.Tables("tmp_TranferFrom").Clear()
             Catch ex As Exception
@@ -751,7 +751,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 
 #Region "  280 "
-        If LoginTime.TypeProcess = 280 Or LoginTime.TypeProcess = 37 Then
+        If LoginTime.TypeProcess = EmName_VB.P280_Bus Or LoginTime.TypeProcess = EmName_VB.P37_Galmeno_Over_Night Then
             Try
                 ds_ck.Tables("TAP_TimeInOut_Food").Clear()
             Catch ex As Exception
@@ -770,7 +770,7 @@ Partial Public Class C_ProcessTimeDayNew
 #End Region
 
 #Region " 281 คนขับรถแทรกเตอร์ต้นน้ำ=บัตรตอก เลือกป้อมเอง"
-        If LoginTime.TypeProcess = 281 Then
+        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
             LoadTimeinoutbyProject_สหสถาพรขนส่ง(TS, TE)
 
         End If
@@ -778,7 +778,7 @@ Partial Public Class C_ProcessTimeDayNew
 
 #End Region
 #Region " 275 "
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Try
                 ds_Table.Tables("ManchineNoforWorkCenter").Clear()
             Catch ex As Exception
