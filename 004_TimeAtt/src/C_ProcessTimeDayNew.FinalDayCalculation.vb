@@ -33,7 +33,7 @@ Partial Public Class C_ProcessTimeDayNew
         End If
         ' Clearing leave slot 8 or 9 here, before the totals are summed, keeps that leave out of
         ' TLeaveI for EO and DO days.
-        If M_Declared.LoginTime.TypeProcess = 164 And drEmp("TypeProcessSalary") = "M" Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan And drEmp("TypeProcessSalary") = "M" Then
             If Process_in_Day.ShiftDay = "EO" Then
                 Process_in_Day.TLeaveS(2) = ""
                 Process_in_Day.LeaveI(8) = 0
@@ -57,7 +57,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         CK_specialOVEROT()
 
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Cut_Leave_Dec_Auto()
         End If
 
@@ -153,7 +153,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                 End If
             End If
-            If M_Declared.LoginTime.TypeProcess = 275 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
                 If Shift_in_Day1.Total_TimeShift = Companysetup.HP_PersonID = False Then
                     ' A full-day absence with neither stamp stays a full day of C_Dec instead of
                     ' being rebalanced against the shift total.
@@ -285,7 +285,7 @@ L_Jump1:
                     Process_in_Day.Beforce_TimeOut_Cut = 0
                     Process_in_Day.Late_TimeIn_Cut = 0
                 Else
-                    If M_Declared.LoginTime.TypeProcess = 231 Then
+                    If M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
                         ' The late and early totals are saved to tmp_1 and tmp_2 before they are
                         ' cleared.
                         Process_in_Day.tmp_1 = Process_in_Day.Late_Total
@@ -611,7 +611,7 @@ L_Jump1:
 
         End If
         Special1_()
-        If M_Declared.LoginTime.TypeProcess = 82 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
             CalSp3_landalin()
         End If
         CalF_Nfood()
@@ -649,7 +649,7 @@ L_Jump1:
             CalSP()
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 120 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
             If Process_in_Day.TypeOT = "N" Then
                 ' On normal days, worked minutes less leave below ckCase("02") give no Special1.
                 ' Exactly the threshold adds every SP_Money row on top of Special1, but only when
@@ -912,7 +912,7 @@ L_Jump1:
             End If
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 65 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             If Process_in_Day.TypeOT = "N" Then
                 ' Special2-4 are dropped when worked minutes less TLeaveI and C_Dec, or the OT
                 ' total on other days, fall below ckCase("02").
