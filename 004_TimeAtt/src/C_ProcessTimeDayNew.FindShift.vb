@@ -84,7 +84,7 @@ NewSearch:
         ' And binds tighter than Or. With EWH set, this block runs even when the code was found,
         ' and then oResult is replaced by the "!!" row.
         If oResult < 0 And
-                (M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = 21 Or M_Declared.LoginTime.TypeProcess = 204 Or M_Declared.LoginTime.TypeProcess = 209 Or M_Declared.LoginTime.CK_Count_Hour = 1) _
+                (M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or M_Declared.LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or M_Declared.LoginTime.TypeProcess = EmName_VB.P209_FenviVik Or M_Declared.LoginTime.CK_Count_Hour = 1) _
                 Or M_Declared.LoginTime.EWH Then
             If InStr(sFind, "-") > 0 Then
                 ShiftF.WorkDay = TDate
@@ -174,7 +174,7 @@ NewSearch:
                 ' starts one minute after. Otherwise the window opens 60 minutes before and
                 ' lateness starts at the start time. For example, a start of 08:00 gives 06:00 and
                 ' 08:01 here, or 07:00 and 08:00 otherwise.
-                If M_Declared.LoginTime.TypeProcess = 21 Or M_Declared.LoginTime.TypeProcess = 204 Or M_Declared.LoginTime.TypeProcess = 209 Or M_Declared.LoginTime.CK_Count_Hour = 1 Or M_Declared.LoginTime.EWH Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or M_Declared.LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or M_Declared.LoginTime.TypeProcess = EmName_VB.P209_FenviVik Or M_Declared.LoginTime.CK_Count_Hour = 1 Or M_Declared.LoginTime.EWH Then
                     ' These writes go to the shared "!!" DataRow in ds_Table. The values stay in
                     ' the table until the next range overwrites them.
                     oView(oResult)("SinceIn") = Format(ShiftF.TimeIn.AddMinutes(-120), "HH:mm")
@@ -332,7 +332,7 @@ NewSearch:
                 End If
 
                 ' An end equal to the start is taken as a 24-hour shift.
-                If M_Declared.LoginTime.TypeProcess = 164 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                     If ShiftF.TimeOut = ShiftF.TimeIn Then
                         ShiftF.TimeOut = ShiftF.TimeOut.AddDays(1)
                     End If
@@ -352,13 +352,13 @@ NewSearch:
 
                 ' Fields used only by specific modes are cleared in every other mode. This stops
                 ' values left from an earlier call from carrying over.
-                If M_Declared.LoginTime.TypeProcess = 109 Or M_Declared.LoginTime.TypeProcess = 268 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Or M_Declared.LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
                     ShiftF.LamptanOT = oView(oResult)("LamtanOT") & ""
                 Else
                     ShiftF.LamptanOT = ""
                 End If
 
-                If M_Declared.LoginTime.TypeProcess = 176 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                     ShiftF.Nchow_Break1 = oView(oResult)("Nchow1") & ""
                     ShiftF.Nchow_Break2 = oView(oResult)("Nchow2") & ""
                 Else
@@ -366,7 +366,7 @@ NewSearch:
                     ShiftF.Nchow_Break2 = ""
                 End If
 
-                If M_Declared.LoginTime.TypeProcess = 113 Or M_Declared.LoginTime.TypeProcess = 233 Or M_Declared.LoginTime.TypeProcess = 319 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P113_Food_51 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Or M_Declared.LoginTime.TypeProcess = 319 Then
                     ShiftF.FoodMMthD = Val(oView(oResult)("FoodMMthD") & "")
                     ShiftF.FoodMMthM = Val(oView(oResult)("FoodMMthM") & "")
                 Else
@@ -382,7 +382,7 @@ NewSearch:
                     ShiftF.DB(1) = Val(oView(oResult)("LateDelinewBD1") & "")
                     ShiftF.DB(2) = Val(oView(oResult)("LateDelinewBD2") & "")
                 End If
-                If M_Declared.LoginTime.TypeProcess = 153 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
                     ShiftF.L(1) = Val(oView(oResult)("LateDelinew1") & "")
                     ShiftF.L(2) = Val(oView(oResult)("LateDelinew2") & "")
 
@@ -401,7 +401,7 @@ NewSearch:
                 End If
 
 
-                If M_Declared.LoginTime.TypeProcess = 313 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P313_ALDELIA Then
                     ShiftF.Nchow_Break1 = oView(oResult)("Nchow1") & ""
                 End If
                 ' The OT-break fields are reset on each call. Time_BreakOT is the end time plus
@@ -438,9 +438,9 @@ NewSearch:
                 ' In the modes below, the raw column text replaces this numeric value.
                 ShiftF.TShiftRam = Val(oView(oResult)("TShiftRam") & "")
                 If M_Declared.LoginTime.TypeProcess = 251 Then ShiftF.TShiftRam = oView(oResult)("TShiftRam") & ""
-                If M_Declared.LoginTime.TypeProcess = 264 Then ShiftF.TShiftRam = oView(oResult)("TShiftRam") & ""
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P264_RENRAVEL Then ShiftF.TShiftRam = oView(oResult)("TShiftRam") & ""
 
-                If M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = 311 Then
+                If M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P311_TorneRel Then
                     ShiftF.TShiftRam = oView(oResult)("TShiftRam") & ""
                 End If
 
@@ -474,7 +474,7 @@ NewSearch:
                 ' indexing, and the Catch then resets all six fields, including any already
                 ' assigned.
                 If M_Declared.LoginTime.TypeProcess = 26 Or M_Declared.LoginTime.TypeProcess = 219 _
-                Or M_Declared.LoginTime.TypeProcess = 231 Or M_Declared.LoginTime.TypeProcess = 322 Then
+                Or M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Or M_Declared.LoginTime.TypeProcess = 322 Then
                     Try
                         sCompart = Split(oView(oResult)("CompatrOTBreakToMoney"), ",", , CompareMethod.Text)
                         ShiftF.Compart1 = sCompart(0)
@@ -883,7 +883,7 @@ NewSearch:
                     End If
                 End If
 
-                If M_Declared.LoginTime.TypeProcess = 176 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                     If oView(oResult)("CkMoveLate") & "" <> "" Then
                         ShiftF.Sine_Late = CDateTime(ShiftF.SinceIn, oView(oResult)("CkMoveLate"))
                     End If
@@ -1014,7 +1014,7 @@ NewSearch:
                 ShiftF.OverTimeSpecialD = oView(oResult)("OverTimeSpecialD")
                 ShiftF.OverTimeSpecialM = oView(oResult)("OverTimeSpecialM")
 
-                If M_Declared.LoginTime.TypeProcess = 36 Or M_Declared.LoginTime.TypeProcess = 38 Or M_Declared.LoginTime.TypeProcess = 51 Or M_Declared.LoginTime.TypeProcess = 326 Then
+                If M_Declared.LoginTime.TypeProcess = 36 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Or M_Declared.LoginTime.TypeProcess = 51 Or M_Declared.LoginTime.TypeProcess = 326 Then
                     ' The seven trailing commas make sure a later split yields at least eight
                     ' fields, even when the column is empty.
                     ShiftF.Crotron_Shift = oView(oResult)("Crotron_Shift") & ",,,,,,,"
@@ -1029,7 +1029,7 @@ NewSearch:
                     Catch ex As Exception
                     End Try
                 End If
-                If M_Declared.LoginTime.TypeProcess = 33 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
                     ' In mode 33 the late bands are read only when the first band is above 0.
                     If Val(oView(oResult)("LateDelinew1") & "") > 0 Then
                         Try
@@ -1121,7 +1121,7 @@ NewSearch:
             ' Not found. Leave and absence results apply only to the day being processed and only
             ' in the listed modes.
             If ckshiftold = False Then
-                If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = 21 Or M_Declared.LoginTime.TypeProcess = 107 Or M_Declared.LoginTime.TypeProcess = 164 Or M_Declared.LoginTime.TypeProcess = 191 Or M_Declared.LoginTime.CK_TypeLeaveCode = 1 Then
+                If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or M_Declared.LoginTime.TypeProcess = 107 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Or M_Declared.LoginTime.TypeProcess = 191 Or M_Declared.LoginTime.CK_TypeLeaveCode = 1 Then
                     If Process_in_Day.WorkDay.Date = TDate.Date Then
                         ' The order, ShiftDay, TypeOT and M_Note are captured before Nostart_Out
                         ' so they can be put back afterwards. The order is restored at once.
