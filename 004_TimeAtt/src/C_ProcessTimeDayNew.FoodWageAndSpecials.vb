@@ -315,7 +315,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
             ' These types count from the punches with no TypeOT check. Type 177 is not in this
             ' list, so its value above is kept.
-            If M_Declared.LoginTime.TypeProcess = 106 Or M_Declared.LoginTime.TypeProcess = 41 Or M_Declared.LoginTime.TypeProcess = 121 Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.TypeProcess = 57 Then
+            If M_Declared.LoginTime.TypeProcess = 106 Or M_Declared.LoginTime.TypeProcess = 41 Or M_Declared.LoginTime.TypeProcess = 121 Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.TypeProcess = 57 Then
                 If Not Shift_in_Day1 Is Nothing Then
                     If Not Process_in_Day.Time_in = Nothing And Not Shift_in_Day1.TimebreakS = Nothing Then
                         If Process_in_Day.Time_in <= Shift_in_Day1.TimebreakS Then
