@@ -128,7 +128,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         ' Minutes held in tmp_8 are added once and then cleared, so another pass over the same day
         ' does not add them again.
-        If M_Declared.LoginTime.TypeProcess = 231 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             If drEmp("ck_PerHour") = True Then
                 If Val(Process_in_Day.tmp_8 & "") > 0 Then
                     TotalLate += Val(Process_in_Day.tmp_8 & "")
