@@ -51,7 +51,7 @@ Partial Public Class C_ProcessTimeDayNew
                         ' swipe at 08:10, this is 9 + 1 = 10. With it off, Sine_Late 08:05 gives 5
                         ' + 1 = 6.
                         Process_in_Day.Late_Total = CInt(DateDiff(DateInterval.Minute, APay(1), DPay(2)) + 1)
-                        If LoginTime.TypeProcess = 204 Or LoginTime.CK_Count_Hour = 1 Or LoginTime.EWH = True Then
+                        If LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or LoginTime.CK_Count_Hour = 1 Or LoginTime.EWH = True Then
                             'ถ้าเป็น กะ 2 และ สายตอนเย็น ให้เท่ากั บแรกเข้า แม้ว่าจะมาสาย
                             If Process_in_Day.OrderShift_in_day = "2" And Process_in_Day.Late_Total > 0 Then
                                 If tmpShift_1_old.T_TimeOut = Shift_in_Day1.TimeIn Then
@@ -71,7 +71,7 @@ Partial Public Class C_ProcessTimeDayNew
                             End If
                         End If
 
-                    ElseIf LoginTime.TypeProcess = 109 Then
+                    ElseIf LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Then
                         If Shift_in_Day1.Sine_Late > Shift_in_Day1.TimebreakS Then
                             ' This moves Sine_Late back one day in the Shift_in_Day1 field itself,
                             ' so the change carries into any later use of Sine_Late.
@@ -306,7 +306,7 @@ ckAgain:
                             Process_in_Day.Late_Total = CInt(DateDiff(DateInterval.Minute, Shift_in_Day1.TimeIn, Process_in_Day.Time_in))
 
                             ' This counts from TimeIn, but only once Sine_Late is reached.
-                            If LoginTime.TypeProcess = 176 Then     'มาสาย ublate_rule = 4
+                            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then     'มาสาย ublate_rule = 4
                                 Process_in_Day.Late_Total = 0
                                 If Shift_in_Day1.Sine_Late <> #12:00:00 AM# Then
                                     If Process_in_Day.Time_in >= Shift_in_Day1.Sine_Late Then
