@@ -150,7 +150,7 @@ Partial Public Class C_ProcessTimeDayNew
             If Process_in_Day.LeaveD(i) + Process_in_Day.LeaveI(i) > 0 Then
                 ' With TypeProcess 21, leave type 7 counts usage over the 120 days before WorkDay
                 ' instead of from Date_Leave2_21.
-                If LoginTime.TypeProcess = 21 And i = 7 Then
+                If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product And i = 7 Then
                     Try
                         ds_ck.Tables("L").Clear()
                     Catch ex As Exception
