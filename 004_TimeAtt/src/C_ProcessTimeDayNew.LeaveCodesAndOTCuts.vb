@@ -61,7 +61,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         ' Leave is recorded only for the current day. Next-day calls only return the index.
         If Ck_NextDay = False Then 'Trong phan ngay chi dung
-            If M_Declared.LoginTime.TypeProcess = 164 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 If t > 0 Then
                     If M_Declared.LoginTime.CkNopayLeave(t) Then
                         Process_in_Day.LeaveD(t) = Companysetup.HP_PersonID
@@ -141,7 +141,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         Ck_CodeLeaveAB = t
 
-        If M_Declared.LoginTime.TypeProcess = 164 Then '' Truong hop rieng
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then '' Truong hop rieng
             If t > 0 Then
                 If M_Declared.LoginTime.CkNopayLeave(t) Then
                     ' Half-day leave adds half of HP_PersonID with +=. Two half-day codes on the
