@@ -217,7 +217,7 @@ Partial Public Class C_ProcessTimeDayNew
                 ' HP_PersonID is kept here and restored after the FindShift calls, so later steps
                 ' see the value it had before.
                 Dim TmpOrgPerson As Double = Companysetup.HP_PersonID
-                If shiftDNew <> "" And LoginTime.TypeProcess = 33 Then
+                If shiftDNew <> "" And LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
                     FindShift("1", shiftDNew, Process_in_Day.WorkDay.AddDays(-1), Shift_OLd_Day1, True)
                     ' For type 33 with a new shift code, this second lookup starts at the TimeOut
                     ' of the first one. That places shiftDP after shiftDNew.
