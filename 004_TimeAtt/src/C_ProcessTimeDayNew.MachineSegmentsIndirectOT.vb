@@ -110,7 +110,7 @@ Partial Public Class C_ProcessTimeDayNew
                         drw("TimeReal_In") = DateInOut_In
                         drw("TimeReal_Out") = DateInOutE_In
                         tbManchineNoforWorkCenter.Sort = "ManchineNoforWorkCenter"
-                        If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & Trim(strMachineNo & "") & "|%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
+                        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & Trim(strMachineNo & "") & "|%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%' and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
                         If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = Val(strMachineNo & "") Else drw("TAM_GroupProduct1ID") = CMID
                         drw("TAM_GroupProduct2ID") = ii
                         ii += 1
@@ -135,7 +135,7 @@ Partial Public Class C_ProcessTimeDayNew
                         drw("TimeReal_In") = DateInOut_In
                         drw("TimeReal_Out") = DateInOutE_In
                         tbManchineNoforWorkCenter.Sort = "ManchineNoforWorkCenter"
-                        If LoginTime.TypeProcess = 281 Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & strMachineNo & "|%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
+                        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%|" & strMachineNo & "|%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   " Else tbManchineNoforWorkCenter.RowFilter = "ManchineNoforWorkCenter like '%" & strMachineNo & "%'" & "  and  date_='" & ConvertDateF(Process_in_Day.WorkDay.Date) & "'   "
                         If tbManchineNoforWorkCenter.Count > 0 And strMachineNo <> "" Then drw("TAM_GroupProduct1ID") = tbManchineNoforWorkCenter.Item(0)("ID") Else If Val(strMachineNo & "") > 0 Then drw("TAM_GroupProduct1ID") = Val(strMachineNo & "") Else drw("TAM_GroupProduct1ID") = CMID
                         drw("TAM_GroupProduct2ID") = ii
                         ii += 1
@@ -276,7 +276,7 @@ Partial Public Class C_ProcessTimeDayNew
                                 End If
                             End If
                         End If
-                        If LoginTime.TypeProcess = 281 Then
+                        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
 
                             TimeReal_In = drTmp("TimeReal_In")
                             TimeReal_Out = drTmp("TimeReal_Out")
@@ -632,7 +632,7 @@ Partial Public Class C_ProcessTimeDayNew
                 cExecute.sqlParameter_Value("@p1", "NM", Process_in_Day.PersonID) '1
                 cExecute.sqlParameter_Value("@p2", "D", dr("work_Date")) '3
                 cExecute.sqlParameter_Value("@p3", "NM", dr("TAM_GroupProduct1ID")) '3
-                If LoginTime.TypeProcess = 176 And CMRate_N > 0 Then
+                If LoginTime.TypeProcess = EmName_VB.P176_dranobex And CMRate_N > 0 Then
                     If CMTypeCost = "F" Then cExecute.sqlParameter_Value("@p3", "NM", CMRate_N) Else If dr("TAM_GroupProduct1ID") = CMID Then cExecute.sqlParameter_Value("@p3", "NM", CMRate_N)
                 End If
                 cExecute.sqlParameter_Value("@p4", "NM", dr("TAM_GroupProduct2ID")) '3
