@@ -57,10 +57,10 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.OTP5 = 0
         Process_in_Day.OTP6 = 0
 
-        If LoginTime.TypeProcess = 133 And drEmp("CkTimeIn") = False And drEmp("CkTimeOut") = False Then
+        If LoginTime.TypeProcess = EmName_VB.P133_TorroNex And drEmp("CkTimeIn") = False And drEmp("CkTimeOut") = False Then
             Call Ck_OTNormal_TorroNex(1)
         End If
-        If (LoginTime.TypeProcess = 150 Or LoginTime.TypeProcess = 181 Or LoginTime.TypeProcess = 91 Or LoginTime.TypeProcess = 245) Then
+        If (LoginTime.TypeProcess = EmName_VB.P150_DorviTra Or LoginTime.TypeProcess = 181 Or LoginTime.TypeProcess = 91 Or LoginTime.TypeProcess = 245) Then
             ' For these process types, a missing clock-in or clock-out stops the calculation with
             ' all buckets at zero.
             If Process_in_Day.Time_in = (Nothing) Or Process_in_Day.Time_Out = (Nothing) Then Exit Sub
@@ -75,7 +75,7 @@ Partial Public Class C_ProcessTimeDayNew
         Catch ex As Exception
         End Try
 
-        If LoginTime.TypeProcess = 18 Then
+        If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
             If Process_in_Day.CkNO_TimeIn = True Then Exit Sub
             If Process_in_Day.CkNO_TimeOut = True Then Exit Sub
 
@@ -92,7 +92,7 @@ Partial Public Class C_ProcessTimeDayNew
         Else
             ckOTPerson = PersonID_Time.CK_OT2
         End If
-        If LoginTime.TypeProcess = 38 And Process_in_Day.TypeOT = "H" Then ckOTPerson = 0
+        If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX And Process_in_Day.TypeOT = "H" Then ckOTPerson = 0
         Cal_OT_person = New C_OT(Companysetup)
 
         If LoginTime.TypeProcess = 4 And Process_in_Day.TypeOT <> "N" Then
@@ -204,7 +204,7 @@ Partial Public Class C_ProcessTimeDayNew
 
         End If
 
-        If LoginTime.TypeProcess = 209 Then
+        If LoginTime.TypeProcess = EmName_VB.P209_FenviVik Then
             Call CkOT_GalveVex_Clinic()
         End If
 
