@@ -224,7 +224,7 @@ B0:
             ' Below the over-OT threshold, only mode 38 pays, and only a meal amount.
             ' Crotron_Shift holds six entries: three for "M" (N, H, HD), then three for other
             ' pay types.
-            If LoginTime.TypeProcess = 38 And Sum_ > 0 Then
+            If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX And Sum_ > 0 Then
                 Dim ListST() As String
                 ListST = Split(shift_in_Day1.Crotron_Shift, ",")
                 Select Case Process_in_Day.TypeOT
@@ -352,7 +352,7 @@ B0:
         Day_Wages(0) = 0
         Dim Sum_ As Double
         ' Mode 38 measures against OTH minutes, while all other modes use OTB minutes.
-        If LoginTime.TypeProcess = 38 Then
+        If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
 
             Sum_ = Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6
         Else
@@ -413,7 +413,7 @@ B0:
         End If
         ' Mode 65 needs just one punch. It then sets Special1 to S_Money, overriding the
         ' amount added above.
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             If Process_in_Day.Time_in <> #12:00:00 AM# Or Process_in_Day.Time_Out <> #12:00:00 AM# Then
                 Process_in_Day.Special1 = Val(drEmp("S_Money") & "")
             End If
