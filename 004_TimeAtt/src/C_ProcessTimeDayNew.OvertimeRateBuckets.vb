@@ -22,7 +22,7 @@ Partial Public Class C_ProcessTimeDayNew
             PRIROVEXCutOT()
         End If
 
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             If Shift_in_Day1.FoodMMthD > 0 And Shift_in_Day1.FoodMMthM > 0 Then
                 CutOT_BreakBeltalio()
             End If
@@ -76,7 +76,7 @@ Partial Public Class C_ProcessTimeDayNew
         If LoginTime.TypeProcess = 28 And Process_in_Day.TypeOT = "N" Then
             CutOTAB() '//ตัดOTH6
         End If
-        If LoginTime.TypeProcess = 128 And Process_in_Day.TypeOT = "N" Then
+        If LoginTime.TypeProcess = EmName_VB.P128_Apex And Process_in_Day.TypeOT = "N" Then
             CutOTAB() '//ตัดOTH6
         End If
         If LoginTime.TypeProcess = 286 And Process_in_Day.TypeOT = "N" Then
@@ -438,7 +438,7 @@ JumpHere:
             End If
             ' 18 on days other than "N" adds OTH6 into the first positive bucket among 1 to 4.
             ' When none is positive, nothing moves.
-            If LoginTime.TypeProcess = 18 And Process_in_Day.OTH6 > 0 And Process_in_Day.TypeOT <> "N" Then
+            If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC And Process_in_Day.OTH6 > 0 And Process_in_Day.TypeOT <> "N" Then
                 If Process_in_Day.OTH1 > 0 Then '//บุคคลประจำ
                     Process_in_Day.OTH1 += Process_in_Day.OTH6
                 ElseIf Process_in_Day.OTH2 > 0 Then
@@ -479,7 +479,7 @@ JumpHere:
 
             ' These companies already ran CutOTAB on "N" days above, so rounding is skipped for
             ' them.
-            If LoginTime.TypeProcess = 128 And Process_in_Day.TypeOT = "N" Then
+            If LoginTime.TypeProcess = EmName_VB.P128_Apex And Process_in_Day.TypeOT = "N" Then
                 GoTo JumpHere1
             End If
             If LoginTime.TypeProcess = 51 And Process_in_Day.TypeOT = "N" Then
@@ -531,7 +531,7 @@ JumpHere:
                 Process_in_Day.OTH3 = Process_in_Day.OTH3 - Process_in_Day.OTH3 Mod 60 + Cut_OT(Process_in_Day.OTH3 Mod 60)
                 Process_in_Day.OTH4 = Process_in_Day.OTH4 - Process_in_Day.OTH4 Mod 60 + Cut_OT(Process_in_Day.OTH4 Mod 60)
                 Process_in_Day.OTH5 = Process_in_Day.OTH5 - Process_in_Day.OTH5 Mod 60 + Cut_OT(Process_in_Day.OTH5 Mod 60)
-                If LoginTime.TypeProcess = 18 Then
+                If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                 Else
                     Process_in_Day.OTH6 = Process_in_Day.OTH6 - Process_in_Day.OTH6 Mod 60 + Cut_OT(Process_in_Day.OTH6 Mod 60)
                 End If
@@ -541,14 +541,14 @@ JumpHere:
                 Process_in_Day.OTH3 = Cut_OT(Process_in_Day.OTH3)
                 Process_in_Day.OTH4 = Cut_OT(Process_in_Day.OTH4)
                 Process_in_Day.OTH5 = Cut_OT(Process_in_Day.OTH5)
-                If LoginTime.TypeProcess = 18 Then
+                If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                 Else
                     Process_in_Day.OTH6 = Cut_OT(Process_in_Day.OTH6)
                 End If
             End If
         End If
 JumpHere1:
-        If LoginTime.TypeProcess = 373 And Process_in_Day.TypeOT <> "N" Then
+        If LoginTime.TypeProcess = EmName_VB.P373_CYNENOR And Process_in_Day.TypeOT <> "N" Then
             OT_Holiday_Ark()
         End If
 
@@ -833,7 +833,7 @@ JumpHere1:
         End If
         ' For 231 the allowance applies only when the hospital flag for this shift order is "+".
         ' Otherwise the method ends here.
-        If LoginTime.TypeProcess = 231 Then
+        If LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             If Shift1_Hospital <> "+" And Process_in_Day.OrderShift_in_day = "1" Then
                 Exit Sub
             End If
