@@ -130,7 +130,7 @@ Partial Public Class C_ProcessTimeDayNew
             End Try
         End If
 
-        If LoginTime.TypeProcess = 120 Then
+        If LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
 
             ' This filter takes only positive punch IDs, and the break-start ID is set with its time.
             If Process_in_Day.Time_in <> Nothing And Process_in_Day.TimebreakS = Nothing And Process_in_Day.TimebreakE <> Nothing Then
