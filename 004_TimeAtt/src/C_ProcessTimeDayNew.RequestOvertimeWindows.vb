@@ -192,7 +192,7 @@ AA:
         Dim ckNextDay As Date
         Dim sqlStr As String
 
-        If Not M_Declared.LoginTime.TypeProcess = 109 Then GoTo OT_XX
+        If Not M_Declared.LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Then GoTo OT_XX
         ' A True result means this day was fully handled by CalOTPritara.
         If CalOTPritara() = True Then Exit Sub
 OT_XX:
@@ -259,7 +259,7 @@ OT_XX:
         drOt = draOTNormal(0)
         'correct per shift
 
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
 
             ' A request of 00:00-00:00 is rebuilt to end at shift start and last OT_TotalTime.
             ' Example: TimeIn 08:00 and 02:30 give 05:30-08:00. The DataRow itself is changed, so
@@ -286,7 +286,7 @@ OT_XX:
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 85 Or M_Declared.LoginTime.TypeProcess = 38 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P85_Galmeno Or M_Declared.LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
             Process_in_Day.CM2_User = Val(draOTNormal(0)("Cmb2id") & "")
 
             Process_in_Day.TimeOT = draOTNormal(0)("OT_TimeS") & "-" & draOTNormal(0)("OT_TimeE")
@@ -302,7 +302,7 @@ OT_XX:
 
 
         End If
-        If (M_Declared.LoginTime.TypeProcess = 133) Then
+        If (M_Declared.LoginTime.TypeProcess = EmName_VB.P133_TorroNex) Then
             Process_in_Day.CM2_User = drEmp("Cmb2ID")
             Process_in_Day.TimeOT = draOTNormal(0)("OT_TimeS") & "-" & draOTNormal(0)("OT_TimeE")
             Process_in_Day.MemoTimeOT = draOTNormal(0)("OT_comment") & ""
@@ -381,7 +381,7 @@ OT_CheckHourMornin:
 
 
         End If
-        If (M_Declared.LoginTime.TypeProcess = 373) Then
+        If (M_Declared.LoginTime.TypeProcess = EmName_VB.P373_CYNENOR) Then
             Process_in_Day.Requiem_OTS_In_WorkDay = OTSI
             Process_in_Day.Requiem_OTS_Out_WorkDay = OTEI
         End If
@@ -427,7 +427,7 @@ OT_CheckHourMornin:
         'end Time in 2
 
         If OTSI >= OTEI Then Exit Sub
-        If M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.TypeProcess = 121 Or M_Declared.LoginTime.TypeProcess = 27 Then OTSI = CkCutOT_BeltanixS(OTSI, OTSI.Date)
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.TypeProcess = 121 Or M_Declared.LoginTime.TypeProcess = 27 Then OTSI = CkCutOT_BeltanixS(OTSI, OTSI.Date)
         If M_Declared.LoginTime.TypeProcess = 69 Then
             If Not Process_in_Day.Time_Out = #12:00:00 AM# Then
                 If Process_in_Day.Time_Out <= Shift_in_Day1.TimeIn Then
@@ -450,7 +450,7 @@ OT_CheckHourMornin:
         ' The pre-shift span is recorded as A1.
         Cal_OT_person.Cal_ROT(OTSI, OTEI, Process_in_Day, "A1", Companysetup, Process_in_Day.TypeOT, drEmp)
 
-        If (M_Declared.LoginTime.TypeProcess = 373) Then 'OTOn Off shift change 
+        If (M_Declared.LoginTime.TypeProcess = EmName_VB.P373_CYNENOR) Then 'OTOn Off shift change 
             Process_in_Day.Requiem_OTS_In_only = OTSI
             Process_in_Day.Requiem_OTS_Out_only = OTEI
         End If
