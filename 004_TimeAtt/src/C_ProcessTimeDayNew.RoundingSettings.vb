@@ -148,7 +148,7 @@ Partial Public Class C_ProcessTimeDayNew
             End Try
             ' CutOT_A and CutOT_B are loaded only for these process types and are not touched here
             ' for any other. Both use the same all-or-nothing zero fallback.
-            If LoginTime.TypeProcess = 121 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 128 Or LoginTime.TypeProcess = 51 Or LoginTime.TypeProcess = 286 Then
+            If LoginTime.TypeProcess = 121 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = EmName_VB.P128_Apex Or LoginTime.TypeProcess = 51 Or LoginTime.TypeProcess = 286 Then
                 Try
                     CutOT_A(1) = Split(drCutTime("CutOT_A1"), ",")
                     CutOT_A(2) = Split(drCutTime("CutOT_A2"), ",")
