@@ -73,7 +73,7 @@ Partial Public Class C_ProcessTimeDayNew
     Sub CkMoneyperDay(ByVal tmp_shiftDay As String)
         '  ShiftperDayRalmerex
         'B_MoneyShiftFix
-        If M_Declared.LoginTime.TypeProcess = 231 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             ' Under type 231, any leave, late or early minutes cancel the allowance.
             If Process_in_Day.TLeaveD + Process_in_Day.TLeaveI + Process_in_Day.Late_Total + Process_in_Day.Beforce_Total > 0 Then Exit Sub
         End If
