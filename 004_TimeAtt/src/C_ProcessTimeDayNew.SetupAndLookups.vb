@@ -87,7 +87,7 @@ Partial Public Class C_ProcessTimeDayNew
         TMsgE.C_TorE()
         If M_web.IsWorkplaze = True Then
         Else
-            If (LoginTime.TypeProcess = 113 Or LoginTime.Lang = "E") Then
+            If (LoginTime.TypeProcess = EmName_VB.P113_Food_51 Or LoginTime.Lang = "E") Then
                 TMsg.C_TorE()
             End If
         End If
@@ -296,7 +296,7 @@ Partial Public Class C_ProcessTimeDayNew
         End If
 
         ' Type 113 gets a fresh Msg, dropping the C_TorE call made in the constructor.
-        If LoginTime.TypeProcess = 113 Then
+        If LoginTime.TypeProcess = EmName_VB.P113_Food_51 Then
             TMsg = New Msg
         End If
 
