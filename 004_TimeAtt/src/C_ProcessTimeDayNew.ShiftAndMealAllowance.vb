@@ -260,7 +260,7 @@ Pay_Day:
 
         ' Tiers are based on lateness plus early leave, and the thresholds must rise, L(1) < L(2)
         ' < L(3). Totals below L(1) keep the computed amount. Only Day_Wages changes.
-        If M_Declared.LoginTime.TypeProcess = 33 And Shift_in_Day1.L(1) > 0 And Process_in_Day.Late_Total + Process_in_Day.Beforce_Total > 0 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P33_Pigeon And Shift_in_Day1.L(1) > 0 And Process_in_Day.Late_Total + Process_in_Day.Beforce_Total > 0 Then
             If Process_in_Day.Type_Emp = "M" Then
                 If Process_in_Day.Late_Total + Process_in_Day.Beforce_Total >= Shift_in_Day1.L(1) And Process_in_Day.Late_Total + Process_in_Day.Beforce_Total < Shift_in_Day1.L(2) Then Process_in_Day.Day_Wages = Shift_in_Day1.MB(1)
                 If Process_in_Day.Late_Total + Process_in_Day.Beforce_Total >= Shift_in_Day1.L(2) And Process_in_Day.Late_Total + Process_in_Day.Beforce_Total < Shift_in_Day1.L(3) Then Process_in_Day.Day_Wages = Shift_in_Day1.MB(2)
