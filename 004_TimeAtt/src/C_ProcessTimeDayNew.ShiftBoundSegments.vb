@@ -600,7 +600,7 @@ Partial Public Class C_ProcessTimeDayNew
             dVi(Idx)("InCom1") = 0
             dVi(Idx)("InCom2") = 0
 
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 dVi(Idx)("S1") = 0
                 dVi(Idx)("S2") = 0
             Else
