@@ -3,7 +3,7 @@ Partial Public Class C_ProcessTimeDayNew
     Sub TAP_TmpSpecial()
         ' Copies the calculated OT hours into OTP before any edit below overwrites OTH, so OTP
         ' keeps the calculated figures for this process type.
-        If LoginTime.TypeProcess = 164 And Process_in_Day.Type_Emp = "M" Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan And Process_in_Day.Type_Emp = "M" Then
             Process_in_Day.OTP1 = Process_in_Day.OTH1
             Process_in_Day.OTP2 = Process_in_Day.OTH2
             Process_in_Day.OTP3 = Process_in_Day.OTH3
@@ -51,7 +51,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
             ' For this process type only OT hours are taken from the edit. Specials, allowances
             ' and lateness keep their calculated values.
-            If LoginTime.TypeProcess = 164 Then
+            If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 Exit Sub
             End If
             If LoginTime.TypeProcess = 245 Then
@@ -152,7 +152,7 @@ Partial Public Class C_ProcessTimeDayNew
             ' For this process type, a WorkHour value in h:mm form replaces the worked time. For
             ' example, "7:30" gives 450 minutes. It also clears early leave and the missing-swipe
             ' flags, and removes the matching note text in both message sets.
-            If LoginTime.TypeProcess = 126 Then
+            If LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
                 Try
                     If dr("WorkHour") & "" <> "" Then
                         Dim aTimeT() As String
