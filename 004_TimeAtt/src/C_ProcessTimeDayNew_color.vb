@@ -19,14 +19,14 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.CkLate = drEmp("CkLate") & "" = "True"
         Process_in_Day.CkBeforce = drEmp("CkBeforce") & "" = "True"
         LeavestrP = ""
-        If M_Declared.LoginTime.TypeProcess = 15 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
             TmpTimeCytatraFood(1) = Nothing
             TmpTimeCytatraFood(2) = Nothing
         End If
 
         ' Filters OT rows by shift order: the second pass uses only CK_ShiftOrder2 = '2', the
         ' first pass uses every other value, including null.
-        If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = 33 _
+        If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P33_Pigeon _
                                  Or Ck_TypeProgram_Telrovik_Hotel = 1 Then
             If OrderinDay = "1" Then
                 CkOTNormal_Hospital = " and ( CK_ShiftOrder2 <> '2' or   CK_ShiftOrder2 is null )"
@@ -49,7 +49,7 @@ Partial Public Class C_ProcessTimeDayNew
         End If
         ' TypeProcess 164: codes EO and DO also set the holiday flags on PersonID_Time, so later
         ' steps see the day as a holiday.
-        If M_Declared.LoginTime.TypeProcess = 164 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             If Process_in_Day.ShiftDay = "EO" Then 'daily
                 Process_in_Day.TypeOT = "HD"
                 PersonID_Time.Ck_CompanyHoliday_Day = True
@@ -244,7 +244,7 @@ Partial Public Class C_ProcessTimeDayNew
             ' Both shifts "!!" on the same date in hour-counting modes: punches are read up to the
             ' second shift's TimeIn. The second shift's SinceIn then moves to that TimeIn so its
             ' window starts where the first one ended.
-            If (M_Declared.LoginTime.TypeProcess = 21 Or M_Declared.LoginTime.TypeProcess = 204 _
+            If (M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Or M_Declared.LoginTime.TypeProcess = EmName_VB.P204_Soltazo _
                         Or M_Declared.LoginTime.EWH Or M_Declared.LoginTime.CK_Count_Hour = 1) _
                         And Shift_in_Day1.Shift_Code = "!!" And Shift_in_Day2.Shift_Code = "!!" And Shift_in_Day1.SinceIn.Date = Shift_in_Day2.SinceIn.Date Then
                 'หลัง4ทุ่ม และ ก่อน3ทุ่ม ถ้าเกินหลัง3ทุ่ม ไม่ถือเป็น ot
@@ -441,11 +441,11 @@ Partial Public Class C_ProcessTimeDayNew
                 If Not Cal_LeaveTime_2(Tdate) Then 'ลา 2
                     If Process_in_Day.TypeOT = "N" Then
                         If Shift_in_Day1.Shift_Type Then
-                            If M_Declared.LoginTime.TypeProcess = 18 Then
+                            If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                                 Shift_in_Day1.Sine_Late = Shift_in_Day1.Sine_Late.AddMinutes(-Shift_in_Day1.ckMoveLate)
                             End If
                             Call CalLate_Case1()
-                            If M_Declared.LoginTime.TypeProcess = 18 Then
+                            If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                                 Shift_in_Day1.Sine_Late = Shift_in_Day1.Sine_Late.AddMinutes(Shift_in_Day1.ckMoveLate)
                             End If
                             Call CalBeforceBreak_Case1()
@@ -468,11 +468,11 @@ Partial Public Class C_ProcessTimeDayNew
                             Call CalLateBreak_Case1()
                             ' Same pairing for early leave: TimeOut moves by ckMoveBeforce only
                             ' for CalBeforce_Case1 and is restored right after.
-                            If M_Declared.LoginTime.TypeProcess = 18 Then
+                            If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                                 Shift_in_Day1.TimeOut = Shift_in_Day1.TimeOut.AddMinutes(Shift_in_Day1.ckMoveBeforce)
                             End If
                             Call CalBeforce_Case1()
-                            If M_Declared.LoginTime.TypeProcess = 18 Then
+                            If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                                 Shift_in_Day1.TimeOut = Shift_in_Day1.TimeOut.AddMinutes(-Shift_in_Day1.ckMoveBeforce)
                             End If
                         Else
@@ -520,7 +520,7 @@ Partial Public Class C_ProcessTimeDayNew
                 End If
                 Process_in_Day.CkTypeLeave_Full = True
 
-                If M_Declared.LoginTime.TypeProcess = 33 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
                     Try
                         ' On full leave, the second shift code is cleared when tomorrow is a
                         ' holiday and the employee's flag allows it. Errors are ignored.
