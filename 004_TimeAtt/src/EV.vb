@@ -835,7 +835,7 @@ Public Class EV
             If LoginTime.TypeProcess = 125 Then 'ประพฤติ
                 Dim frmimport = New frmImportAllowExp()
                 frmimport.ShowDialog()
-            ElseIf LoginTime.TypeProcess = 65 Then 'ขาด
+            ElseIf LoginTime.TypeProcess = EmName_VB.P65_Nortera Then 'ขาด
                 If LoginTime.ID_Company = 1 Or LoginTime.ID_Company = 3 Or LoginTime.ID_Company = 4 Or LoginTime.ID_Company = 9 Or LoginTime.ID_Company = 10 Or LoginTime.ID_Company = 27 Then
                     Dim frmimport = New frmImportAllowExpBELLAVIK()
                     frmimport.ShowDialog()
