@@ -30,7 +30,7 @@ Public Class frmConfigCaseCal
 
         ' Every value that shows Button2 here has a matching Case in Button2_Click. A new value
         ' needs both places, or the button will show and change nothing.
-        If LoginTime.TypeProcess = 63 Or LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = 63 Or LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 71 Then
@@ -40,7 +40,7 @@ Public Class frmConfigCaseCal
         If LoginTime.TypeProcess = 28 Then
             Button2.Visible = True
         End If
-        If LoginTime.TypeProcess = 82 Then
+        If LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 93 Then
@@ -65,13 +65,13 @@ Public Class frmConfigCaseCal
             F_F_C1.FormatStyle.ForeColor = Color.Red
             GridEX1.RootTable.FormatConditions.Add(F_F_C1)
         End If
-        If LoginTime.TypeProcess = 120 Then
+        If LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 115 Then
             Button2.Visible = True
         End If
-        If LoginTime.TypeProcess = 135 Then
+        If LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 141 Then
@@ -81,7 +81,7 @@ Public Class frmConfigCaseCal
         If LoginTime.TypeProcess = 98 Then
             Button2.Visible = True
         End If
-        If LoginTime.TypeProcess = 153 Then
+        If LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 7 Then
@@ -98,7 +98,7 @@ Public Class frmConfigCaseCal
         If LoginTime.TypeProcess = 51 Then
             Button2.Visible = True
         End If
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Button2.Visible = True
         End If
         If LoginTime.TypeProcess = 245 Then
