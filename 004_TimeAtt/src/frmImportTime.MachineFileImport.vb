@@ -8,7 +8,7 @@ Partial Public Class frmImportTime
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' This client's "FM" machine uses its own loader and skips the position check.
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             If txt_Name_Machine.Text = "FM" Then
                 LoadFimeRaldavan()
                 Exit Sub
