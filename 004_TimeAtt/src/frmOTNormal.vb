@@ -192,7 +192,7 @@ Partial Class frmOTNormal
         SetToolsBar(tlbMenubar, True, True, False, False, False, False, False, False, False, True, False, False, True, Ck_codeMenu)
         StatusBarPanel2.Text = TMsg.สถานะปกติ
 
-        If LoginTime.TypeProcess = 33 Then
+        If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             GroupBox4.Visible = True
             gexTime.RootTable.Columns("CK_ShiftOrder2").Visible = True
         End If
