@@ -171,7 +171,7 @@ Public Class frmOTbyUser
         DirectCast(gexTime.DropDowns(0), GridEX).SetDataBinding(ds_Table, "TAM_TypeOTExIN")
 
         LoadTableMaster.TAM_JobOT(ds_Table, da_Table)
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Try
                 ' Clear throws only when the table is not loaded yet, and the empty Catch ignores
                 ' that. The same pattern is used before each reload in this form.
@@ -192,7 +192,7 @@ Public Class frmOTbyUser
         LoadTableMaster.AN123_OT(ds_Table)
         DirectCast(gexTime.DropDowns(3), GridEX).SetDataBinding(ds_Table, "AN123_OT")
 
-        If LoginTime.TypeProcess <> 38 Then
+        If LoginTime.TypeProcess <> EmName_VB.P38_TORRONEX Then
             Label3.Visible = False
             TextBox3.Visible = False
             CheckBox1.Visible = False
@@ -203,7 +203,7 @@ Public Class frmOTbyUser
                 Load_shiftDay(ccbDate.Value, IDEmp)
             End If
         End If
-        If LoginTime.TypeProcess = 33 Then
+        If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             GroupBox4.Visible = True
             gexTime.RootTable.Columns("CK_ShiftOrder2").Visible = True
         End If
@@ -222,7 +222,7 @@ Public Class frmOTbyUser
             gexTime.RootTable.Columns("Travel_Rentador").Visible = False
         End If
 
-        If LoginTime.TypeProcess = 85 Then
+        If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Then
             MultiColumnCombo2.Visible = True
             MultiColumnCombo2.Width = 227
             MultiColumnCombo2.Left = mkeOT_TimeE.Left
@@ -257,7 +257,7 @@ Public Class frmOTbyUser
         If LoginTime.TypeProcess = 182 Then
             MccTAM_TypeOTExIN.Value = False
         End If
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             gexTime.Tables(0).Columns("Food").Visible = True
             gexTime.Tables(0).Columns("dessert").Visible = True
             gexTime.Tables(0).Columns("BusID").Visible = True
@@ -578,7 +578,7 @@ Public Class frmOTbyUser
     Private Sub txtEmp_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEmp.KeyPress
         If Asc(e.KeyChar) = 13 Then
             Load_Emp(txtEmp.Text)
-            If LoginTime.TypeProcess = 38 Then
+            If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
                 Load_shiftDay(ccbDate.Value, IDEmp)
             End If
         End If
@@ -745,7 +745,7 @@ Public Class frmOTbyUser
         Dim OTType As String = " "
 
 
-        If LoginTime.Type_CaseProgram = 1 Or LoginTime.TypeProcess = 33 Or Ck_TypeProgram_Telrovik_Hotel = 1 Then
+        If LoginTime.Type_CaseProgram = 1 Or LoginTime.TypeProcess = EmName_VB.P33_Pigeon Or Ck_TypeProgram_Telrovik_Hotel = 1 Then
             If RadioButton1.Checked = True Then
                 ' Shift 1 also matches rows whose CK_ShiftOrder2 is null, so rows with no shift
                 ' order count as shift 1.
@@ -858,14 +858,14 @@ Public Class frmOTbyUser
                     Else
                         cExecute.sqlParameter_Value("@p17", "I", "0")
                     End If
-                    If LoginTime.TypeProcess = 85 Then
+                    If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Then
                         cExecute.sqlParameter_Value("@p18", "I", Val(MultiColumnCombo2.Value & ""))
                     Else
                         cExecute.sqlParameter_Value("@p18", "I", DBNull.Value)
 
                     End If
 
-                    If LoginTime.TypeProcess = 24 Then
+                    If LoginTime.TypeProcess = EmName_VB.P24_Brilanix_Zenranix Then
                         If mcc_JobType.Text = "" Then
                             cExecute.sqlParameter_Value("@p19", "NM", DBNull.Value)
                         Else
@@ -972,14 +972,14 @@ Public Class frmOTbyUser
                         cExecute.sqlParameter_Value("@p16", "NV", "0")
                     End If
 
-                    If LoginTime.TypeProcess = 85 Then
+                    If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Then
                         cExecute.sqlParameter_Value("@p17", "I", Val(MultiColumnCombo2.Value & ""))
                     Else
                         cExecute.sqlParameter_Value("@p17", "I", DBNull.Value)
 
                     End If
 
-                    If LoginTime.TypeProcess = 24 Then
+                    If LoginTime.TypeProcess = EmName_VB.P24_Brilanix_Zenranix Then
                         If mcc_JobType.Text = "" Then
                             cExecute.sqlParameter_Value("@p18", "NM", DBNull.Value)
                         Else
@@ -1002,7 +1002,7 @@ Public Class frmOTbyUser
 
         ' The shift is set for ccbDate only, not for each saved day, and only when TextBox3 has
         ' text. CheckBox1 stores CKH = 1 for that day.
-        If LoginTime.TypeProcess = 38 Then
+        If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
 
             If TextBox3.Text.Trim <> "" Then
                 If CheckBox1.Checked = True Then
@@ -1198,7 +1198,7 @@ Public Class frmOTbyUser
         ' day.
         ccbEDate.Value = ccbDate.Value
         LoadOT()
-        If LoginTime.TypeProcess = 38 Then
+        If LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
             Load_shiftDay(ccbDate.Value, IDEmp)
         End If
     End Sub
