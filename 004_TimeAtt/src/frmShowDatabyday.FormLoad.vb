@@ -35,7 +35,7 @@ Partial Public Class frmShowDatabyday
 
         ' The two calls differ only in the second and tenth flags. Types 17 and 15, and
         ' Type_PayselectOT 1, take the first call.
-        If LoginTime.TypeProcess = 17 Or LoginTime.TypeProcess = 15 Or LoginTime.Type_PayselectOT = 1 Then
+        If LoginTime.TypeProcess = 17 Or LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or LoginTime.Type_PayselectOT = 1 Then
             SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
         Else
             SetToolsBar(tlbMenubar, False, False, False, False, False, False, False, False, False, True, False, False, True, "")
@@ -87,7 +87,7 @@ Partial Public Class frmShowDatabyday
             gexTime.RootTable.Columns(36).Visible = True
             gexTime.RootTable.Columns("Type_OT").Visible = True
         End If
-        If LoginTime.TypeProcess = 15 Or LoginTime.Type_PayselectOT = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or LoginTime.Type_PayselectOT = 1 Then
             gexTime.RootTable.Columns("CkpayOT").Visible = True
             gexTime.RootTable.Columns("CkpayOT").Caption = "ไม่จ่ายโอที"
         End If
@@ -111,12 +111,12 @@ Partial Public Class frmShowDatabyday
 
         ' Machine_In and Machine_Out appear only for type 166. MenuItem4 follows the same rule
         ' below.
-        If LoginTime.TypeProcess <> 166 Then
+        If LoginTime.TypeProcess <> EmName_VB.P166_Welbezo Then
             gexTime.Tables(0).Columns("Machine_Out").Visible = False
             gexTime.Tables(0).Columns("Machine_In").Visible = False
         End If
 
-        If LoginTime.TypeProcess <> 166 Then
+        If LoginTime.TypeProcess <> EmName_VB.P166_Welbezo Then
             MenuItem4.Visible = False
         End If
 
@@ -278,7 +278,7 @@ Partial Public Class frmShowDatabyday
 
         ' Type 176 adds the shuttle-bus columns and shows GroupBox2. Each column is created only
         ' if the lookup fails.
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Try
                 ' The lookup itself is the existence test: if reading Columns("Unfinish_Work").Key
                 ' throws, the Catch adds and sets up the column. If the column is already there,
