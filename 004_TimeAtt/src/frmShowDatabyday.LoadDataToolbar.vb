@@ -38,12 +38,12 @@ Partial Public Class frmShowDatabyday
 
         End If
         ' For process types 166 and 51, only rows with Ck_Day_Dec = 0 are listed.
-        If LoginTime.TypeProcess = 166 Or LoginTime.TypeProcess = 51 Then
+        If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Or LoginTime.TypeProcess = 51 Then
             sqlStr = sqlStr & " and TAM_TimeDay.Ck_Day_Dec=0  "
         End If
 
 
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             If Rbus2.Checked Then
                 ' The person has a clock-in but neither a shift clock-out nor an OT-break
                 ' clock-out.
@@ -91,7 +91,7 @@ Partial Public Class frmShowDatabyday
 
                 ' Process types 17 and 15, and OT pay selection type 1, keep the second toolbar
                 ' button enabled after this action.
-                If LoginTime.TypeProcess = 17 Or LoginTime.TypeProcess = 15 Or LoginTime.Type_PayselectOT = 1 Then
+                If LoginTime.TypeProcess = 17 Or LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or LoginTime.Type_PayselectOT = 1 Then
                     SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
                 Else
                     SetToolsBar(tlbMenubar, False, False, False, False, False, False, False, False, False, False, False, False, True, "")
