@@ -348,7 +348,7 @@ Partial Public Class C_ProcessTimeDayNew
                 End Try
                 sqlStr = "SELECT * FROM PNM_Cmb4  "
                 da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb4", False)
-            Case 176
+            Case EmName_VB.P176_dranobex
                 Try
                     ds_Table.Tables("PNT_Bus").Clear()
                 Catch ex As Exception
