@@ -832,7 +832,7 @@ Partial Public Class C_ProcessTimeDayNew
 #Region " Scan pang no"
 
         Select Case LoginTime.TypeProcess
-            Case 290
+            Case EmName_VB.P290_Food_ZendeZa
                 Try
                     ds_Table.Tables("ManchineNoforWorkCenter").Clear()
                 Catch ex As Exception
@@ -872,7 +872,7 @@ Partial Public Class C_ProcessTimeDayNew
 
                 da_Table.GetDataset(ds_Table, sqlStr, "tmp_ChangeSalaly", False)
 
-            Case 313
+            Case EmName_VB.P313_ALDELIA
                 Try
                     ds_Table.Tables("SpecialYamatoUnyu").Clear()
                 Catch ex As Exception
@@ -883,7 +883,7 @@ Partial Public Class C_ProcessTimeDayNew
                    & " and  StatusDel=0 and Approve='A' and   PersonID = " & TmpPersonID
                 da_Table.GetDataset(ds_Table, sqlStr, "SpecialYamatoUnyu", False)
 
-            Case 176
+            Case EmName_VB.P176_dranobex
                 Try
                     ds_Table.Tables("BusEmp").Clear()
                 Catch ex As Exception
