@@ -588,7 +588,7 @@ NewSearch:
                             ShiftF.Compart1 = "0"
                             ShiftF.Compart2 = "0"
                         End Try
-                    Case 321
+                    Case EmName_VB.P321_Nortalor
                         Try
                             Dim s() As String
 
@@ -617,7 +617,7 @@ NewSearch:
                             ShiftF.Compart1 = ""
 
                         End Try
-                    Case 176
+                    Case EmName_VB.P176_dranobex
                         Try
                             Dim s() As String
 
