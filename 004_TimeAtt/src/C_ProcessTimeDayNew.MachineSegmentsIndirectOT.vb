@@ -592,10 +592,10 @@ Partial Public Class C_ProcessTimeDayNew
         '-----------
         Select Case LoginTime.TypeProcess
 
-            Case 176
+            Case EmName_VB.P176_dranobex
                 dra = ds_ck.Tables("TAP_TranferCost").Select("DateS = '" & ConvertDateF(Process_in_Day.WorkDay) & "'   and  TypeCost ='" & "F" & "' ")
                 If dra.Length > 0 Then CMRate_N = Val(dra(0)("CMID") & ""): CMTypeCost = dra(0)("TypeCost") & ""
-            Case 281
+            Case EmName_VB.P281_NORLETOR
                 If Process_in_Day.Day_Food > 0 Then
 
                     If Process_in_Day.TypeOT = "N" Then
