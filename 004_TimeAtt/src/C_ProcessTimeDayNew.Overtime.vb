@@ -191,7 +191,7 @@ Partial Public Class C_ProcessTimeDayNew
             End If
             Select Case LoginTime.TypeProcess
 
-                Case 275
+                Case EmName_VB.P275_LANLENEX_OTON
                     Call OT_Other(Tdate)
                 Case 375
                     Call OT_Other(Tdate)
