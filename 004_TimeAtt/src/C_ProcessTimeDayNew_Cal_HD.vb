@@ -61,7 +61,7 @@ Partial Public Class C_ProcessTimeDayNew
                         Process_in_Day.Day_Wages = 0
                     End If
                 End If
-            Case 24
+            Case EmName_VB.P24_Brilanix_Zenranix
                 ' The OT totals are in minutes here, so 8 * 60 is a 480-minute day.
                 If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6 < (8 * 60) Then
                     Process_in_Day.Day_Wages = 0
@@ -132,7 +132,7 @@ Partial Public Class C_ProcessTimeDayNew
                     Process_in_Day.Day_Food = 0
                 End If
 
-            Case 65
+            Case EmName_VB.P65_Nortera
                 If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6 < CInt(ckCase("01")) Then
                     Process_in_Day.Day_Wages = 0
                 End If
@@ -146,7 +146,7 @@ Partial Public Class C_ProcessTimeDayNew
                     Process_in_Day.Day_Food = Process_in_Day.Day_Food / 2
                 End If
                 Process_in_Day.Day_Food = Cut_SBVelvevex(Process_in_Day.Day_Food)
-            Case 82
+            Case EmName_VB.P82_Telnenex
                 ' At or above ckCase("11") both amounts stay unchanged. Below it, the two tests
                 ' are complementary, so exactly one applies: half from ckCase("12") up, 0 under
                 ' it.
@@ -160,7 +160,7 @@ Partial Public Class C_ProcessTimeDayNew
                         Process_in_Day.Day_Wages = 0
                     End If
                 End If
-            Case 120
+            Case EmName_VB.P120_DRABEMEX
 
                 ' The wage is replaced by Ck_ShiftClass() rather than scaled from the current
                 ' amount.
@@ -169,7 +169,7 @@ Partial Public Class C_ProcessTimeDayNew
                 Else
                     Process_in_Day.Day_Wages = 0
                 End If
-            Case 135
+            Case EmName_VB.P135_Selnovia
                 If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6 >= CInt(ckCase("04")) Then
                     Process_in_Day.Day_Wages = Ck_ShiftClass()
                 Else
@@ -377,7 +377,7 @@ Partial Public Class C_ProcessTimeDayNew
                     End If
                 End If
 
-            Case 233
+            Case EmName_VB.P233_New_work_Out
                 If Process_in_Day.OTH1 + Process_in_Day.OTH2 + Process_in_Day.OTH3 + Process_in_Day.OTH4 + Process_in_Day.OTH5 + Process_in_Day.OTH6 < CInt(ckCase("02")) Then
                     Process_in_Day.Day_Food = 0
                 End If
