@@ -312,7 +312,7 @@ Partial Public Class C_ProcessTimeDayNew
 
             End If
             Select Case M_Declared.LoginTime.TypeProcess
-                Case 176
+                Case EmName_VB.P176_dranobex
                     ' A holiday shift here saves an "Off" record and then throws. Callers must
                     ' treat the exception as the end of this shift.
                     If M_Declared.LoginTime.ID_Company = companyMakeTime Then
