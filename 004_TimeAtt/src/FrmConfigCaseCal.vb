@@ -266,7 +266,7 @@ Public Class frmConfigCaseCal
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะวันหยุด','ไม่จ่ายเงินถ้าทำงานน้อยกว่า',240,63,'02')"
                 g = 2
                 CustomerCase = 63
-            Case 65
+            Case EmName_VB.P65_Nortera
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -331,7 +331,7 @@ Public Class frmConfigCaseCal
                 strSql(9) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหารวันหยุด','ไม่จ่ายเงินถ้าทำงานน้อยกว่า',240,28,'09')"
                 g = 9
                 CustomerCase = 28
-            Case 82
+            Case EmName_VB.P82_Telnenex
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -441,7 +441,7 @@ Public Class frmConfigCaseCal
                 ' Leaves before the shared loop and its closing steps, which this case has
                 ' already done.
                 Exit Sub
-            Case 120
+            Case EmName_VB.P120_DRABEMEX
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -480,7 +480,7 @@ Public Class frmConfigCaseCal
                 strSql(3) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('เงินพิเศษ3 วันหยุด','หักเงินเมื่อไม่มีเวลาเข้า-ออก หรือมีเข้า-ออกน้อยกว่า (วันหยุดไม่หัก)',60,115 ,'03')"
                 g = 3
                 CustomerCase = 115
-            Case 135
+            Case EmName_VB.P135_Selnovia
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -539,7 +539,7 @@ Public Class frmConfigCaseCal
                 strSql(2) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่าอาหาร(วันปกติ)','ทำงานครบตามกะ(ไม่ขาด ไม่ลา) และสาย+ออกก่อนเกิน > (นาที) จะไม่ได้รับเงิน',30,98 ,'02')"
                 g = 2
                 CustomerCase = 98
-            Case 153
+            Case EmName_VB.P153_SelriZa
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -624,7 +624,7 @@ Public Class frmConfigCaseCal
                 strSql(4) = " insert into TAM_FoodShiftCase(FoodShiftType, CaseDetail, nMinute, CustomerCase, FunctionCase) values('ค่ากะ (วันปกติ)','ทำงานครบตามกะ  >= (นาที)',240,229,'04')"
                 g = 4
                 CustomerCase = 229
-            Case 233
+            Case EmName_VB.P233_New_work_Out
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
