@@ -255,7 +255,7 @@ Partial Class frmOTNormal
                 drt("P_Name") = "ขอโอทีหลังเลิกงาน  ช่วง  2"
                 drt("P_Type") = "2"
                 ds_Table.Tables("TAM_TypeOT").Rows.Add(drt)
-            Case 24
+            Case EmName_VB.P24_Brilanix_Zenranix
                 Label11.Visible = True
                 mcc_JobType.Visible = True
                 Button7.Visible = True
