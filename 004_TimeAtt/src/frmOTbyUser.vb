@@ -322,7 +322,7 @@ Public Class frmOTbyUser
                     gexTime.Tables(0).Columns("ckOncar").EditType = EditType.CheckBox
                 End Try
 
-            Case 24
+            Case EmName_VB.P24_Brilanix_Zenranix
                 Label10.Visible = True
                 mcc_JobType.Visible = True
                 Button7.Visible = True
@@ -353,7 +353,7 @@ Public Class frmOTbyUser
     End Sub
     Sub LoadSelect()
         Select Case LoginTime.TypeProcess
-            Case 233
+            Case EmName_VB.P233_New_work_Out
                 'กำหนด  อาหาร 1  และ  อาหาร 2
                 Load_Bus()
                 Try
