@@ -21,10 +21,9 @@ Partial Public Class C_ProcessTimeDayNew
                 I = 0 : M_MinTime = 0
                 DT1 = CDate(M_Tableinout.Rows(I)("DateInOuT"))
                 DT2 = CDate(M_Tableinout.Rows(I + 1)("DateInOuT"))
-                Dim ts As TimeSpan = DT2.Subtract(DT1)
                 ' Minutes are rounded to whole numbers. Example: 08:00–12:00 and 13:00–17:00 give
                 ' 240 + 240 = 480.
-                M_MinTime = ts.TotalMinutes
+                M_MinTime = DT2.Subtract(DT1).TotalMinutes
                 ' The higher index is deleted first so the lower index still finds its row.
                 M_Tableinout.Rows(I + 1).Delete()
                 M_Tableinout.Rows(I).Delete()
@@ -34,9 +33,8 @@ Partial Public Class C_ProcessTimeDayNew
                 I = M_Tableinout.Rows.Count - 1
                 DT1 = CDate(M_Tableinout.Rows(I - 1)("DateInOuT"))
                 DT2 = CDate(M_Tableinout.Rows(I)("DateInOuT"))
-                Dim ts1 As TimeSpan = DT2.Subtract(DT1)
 
-                M_MinTime = ts1.TotalMinutes
+                M_MinTime = DT2.Subtract(DT1).TotalMinutes
                 M_Inincrease += M_MinTime
                 M_Tableinout.Rows(I).Delete()
                 M_Tableinout.Rows(I - 1).Delete()
