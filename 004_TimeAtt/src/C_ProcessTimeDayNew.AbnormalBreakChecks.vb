@@ -472,8 +472,7 @@ Partial Public Class C_ProcessTimeDayNew
                         Process_in_Day.TimebreakE = dv_Detail(0)("DateInOuT")
                         Process_in_Day.STimeinout(4) = dv_Detail(0)("ID_SInOut") & ""
 
-                        Dim ts As TimeSpan = Process_in_Day.TimebreakE.Subtract(Process_in_Day.TimebreakS)
-                        Dim It As Integer = ts.TotalMinutes
+                        Dim It As Integer = Process_in_Day.TimebreakE.Subtract(Process_in_Day.TimebreakS).TotalMinutes
                         If It > Shift_in_Day1.Total_BreakMinute Then
                             Process_in_Day.LateBreak_Total = (It - Shift_in_Day1.Total_BreakMinute).ToString("0")
 
