@@ -271,8 +271,7 @@ Partial Public Class C_ProcessTimeDayNew
         If ds_Table.Tables("TAP_WorkPigeon").Rows.Count > 0 Then
             Dim T1, T2 As DateTime
             Dim UnBreakH As Integer
-            Dim span As TimeSpan = Shift_in_Day1.TimebreakE.Subtract(Shift_in_Day1.TimebreakS)
-            UnBreakH = span.TotalMinutes
+            UnBreakH = Shift_in_Day1.TimebreakE.Subtract(Shift_in_Day1.TimebreakS).TotalMinutes
             Dim Total_InOut As Integer = 0
             For Each drNew In ds_Table.Tables("TAP_WorkPigeon").Rows
 
@@ -431,8 +430,7 @@ Partial Public Class C_ProcessTimeDayNew
                             '19/9/2023 update code nghi trua
                             Total_InOut -= UnBreakH
                         ElseIf T1 <= Shift_in_Day1.TimebreakS AndAlso T2O > Shift_in_Day1.TimebreakS Then
-                            Dim Ship_OutO As TimeSpan = T2O - Shift_in_Day1.TimebreakS
-                            Total_InOut -= Ship_OutO.TotalMinutes
+                            Total_InOut -= (T2O - Shift_in_Day1.TimebreakS).TotalMinutes
                         End If
 
 
