@@ -1152,8 +1152,7 @@ Public Class FrmShiftReportHospital
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Picking from a range combo also checks the matching radio button.
         Dim cb As Janus.Windows.GridEX.EditControls.MultiColumnCombo = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Dim cbName As String = cb.Name
-        Select Case cbName
+        Select Case cb.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
