@@ -106,10 +106,9 @@ Partial Public Class frmAddevaPL
             If CheckBox1.Checked = True Then
 
                 Dim Dv As DataTable
-                Dim Dv2 As DataView = New DataView(ds_Table.Tables("Person"))
                 ' Distinct on these three columns, so duplicate Person rows for one employee give
                 ' a single update.
-                Dv = Dv2.ToTable(True, "Cmb2NameT", "pev_id", "personid")
+                Dv = New DataView(ds_Table.Tables("Person")).ToTable(True, "Cmb2NameT", "pev_id", "personid")
                 For Each dr As DataRow In Dv.Rows
                     If dr("Cmb2NameT") = CkCmb2NameT Then
                         If TextBox1.Text = "" Then
