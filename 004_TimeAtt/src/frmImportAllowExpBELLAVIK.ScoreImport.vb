@@ -69,8 +69,7 @@ Partial Public Class frmImportAllowExpBELLAVIK
                     ' column.
                     While sr.Peek > -1
 
-                        Dim i As String = sr.ReadLine()
-                        data = i.Split(",".ToCharArray)
+                        data = sr.ReadLine().Split(",".ToCharArray)
 
                         sql = "select PersonID,PersonCode from PNT_Person where PersonCode='" & Replace(data(0), "'", "''") & "' and CompanyID='" & LoginTime.ID_Company & "'"
                         ' On the first row the table does not exist yet, so Clear throws and the
