@@ -42,7 +42,7 @@ Public Class frmAddListFood
 
     End Sub
 
-    Private Sub frmAddStatusInOut_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAddListFood_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
         LoadData()
         
