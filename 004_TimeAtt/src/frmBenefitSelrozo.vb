@@ -312,7 +312,7 @@ Public Class frmBenefitSelrozo
         SetEmp()
 
     End Sub
-    Private Sub frmDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBenefitSelrozo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
 
         LoadNavigation()
