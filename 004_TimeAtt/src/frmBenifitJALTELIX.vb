@@ -51,7 +51,7 @@ Public Class frmBenifitJALTELIX
 
         Load_DataOption()
     End Sub
-    Private Sub FrmCalServiceBrilanix_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBenifitJALTELIX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ccmYear.Value = Now
         C1.Value = Now : C2.Value = Now
         ckcomboEmp = False
