@@ -237,7 +237,7 @@ Public Class frmCal_expenses
     ''' Load_DataSelect must load Rdb_IDEmp before SetEmp binds the employee combos to it. The grid
     ''' layout must contain the Cmb1NameT to Cmb3NameT columns captioned here.
     ''' </summary>
-    Private Sub frmDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCal_expenses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
         CkloadData()
         ccb2.Value = Now()
