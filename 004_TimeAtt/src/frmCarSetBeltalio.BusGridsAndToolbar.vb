@@ -23,7 +23,7 @@ Partial Public Class frmcarsetBeltalio
 
     End Sub
 
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmcarsetBeltalio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' ccbDate must be set before LoadNavigation, because every query filters on its date.
         LoadLang()
@@ -338,7 +338,7 @@ Partial Public Class frmcarsetBeltalio
 
         Next
     End Function
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmcarsetBeltalio_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Closing the form restores the main window title.
         FMain.Text = TMsg.ระบบเวลา
 
