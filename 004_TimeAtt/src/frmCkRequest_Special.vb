@@ -29,7 +29,7 @@ Public Class frmCkRequest_Special
         Next
     End Sub
 
-    Private Sub frm_ApproveOTSPWeb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCkRequest_Special_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MenuItem1.Text = LoginTime.L_Cmb1
         MenuItem2.Text = LoginTime.L_Cmb2
         MenuItem3.Text = LoginTime.L_Cmb3
