@@ -62,7 +62,7 @@ Public Class frmDBF_Royal
         End If
     End Sub
 
-    Private Sub frmDBF_LUW_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmDBF_Royal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call LoadLang()
         'ตรวจสอบสิทธิการแก้ไขข้อมูล
         Call CkEditMoney()
@@ -533,7 +533,7 @@ Public Class frmDBF_Royal
         Next
     End Sub
 
-    Private Sub frmDBF_Word_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmDBF_Royal_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Delete throws while the document is still open in another program; that case is ignored
         ' and the file stays.
         Try
