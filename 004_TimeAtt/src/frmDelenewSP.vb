@@ -7,7 +7,7 @@ Public Class frmDelenewSP
     Private CkAED As String
     Public IDEmp As Integer
     Dim LoadTableMaster As New ConnLoadTableMaster
-    Private Sub frmOT_old_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDelenewSP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CmdoldY.Value = Now
 
