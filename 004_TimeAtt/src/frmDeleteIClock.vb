@@ -8,7 +8,7 @@ Public Class frmDeleteIClock
 
     Dim daCheckInOut As System.Data.Common.DbDataAdapter
     Dim cmd As System.Data.Common.DbCommand
-    Private Sub frmImportTimePagass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeleteIClock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' GetIClockConnection must return an OdbcConnection for "iclock(mysql)" and a
         ' SqlConnection otherwise, because each adapter and command below takes that concrete
         ' connection type.
