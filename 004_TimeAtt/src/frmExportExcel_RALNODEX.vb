@@ -192,7 +192,7 @@ Public Class frmExportExcel_RALNODEX
     End Sub
 
 
-    Private Sub frmExportExcel_SolleVik_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportExcel_RALNODEX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The condition compares against the exact text that Cal writes for not paid. Both strings
         ' must change together, or the red highlight stops matching.
         Dim Format_Add As New Janus.Windows.GridEX.GridEXFormatCondition(grd_Detail.RootTable.Columns("Note_"), Janus.Windows.GridEX.ConditionOperator.Equal, "ไม่ได้รับ")
