@@ -176,7 +176,7 @@ Public Class frmExportMicro
 
     End Sub
 
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportMicro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
 
         LoadLang()
@@ -216,7 +216,7 @@ Public Class frmExportMicro
 
         End Select
     End Sub
-    Private Sub frmBeforeProcess_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmExportMicro_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         FMain.Text = TMsg.ระบบเวลา
     End Sub
 
