@@ -183,7 +183,7 @@ Public Class frmExportRoyal
 
     End Sub
 
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportRoyal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
         Call LoadLang()
         Call SetToolsBar(tlbMenubar, False, False, False, False, False, False, False, False, False, False, False, False, True, "")
@@ -243,11 +243,11 @@ Public Class frmExportRoyal
 
     End Sub
 
-    Private Sub frmBeforeProcess_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmExportRoyal_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If Processing Then e.Cancel = True
     End Sub
 
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmExportRoyal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Puts the main window title back when this form closes.
         FMain.Text = TMsg.ระบบเวลา
     End Sub
