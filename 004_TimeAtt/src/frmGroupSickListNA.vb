@@ -5,7 +5,7 @@ Public Class frmGroupSickListNA
     Dim da_G3 As New Mydata(adoConn, "", "")
     Dim da_GExport As New Mydata(adoConn, "", "")
     Dim tmpID As Double
-    Private Sub frmGroupProduct_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmGroupSickListNA_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' A pending grid edit that cannot be committed cancels the close, so the form stays open
         ' instead of dropping the change.
         If G1.UpdateData = False Then
@@ -13,7 +13,7 @@ Public Class frmGroupSickListNA
             Return
         End If
     End Sub
-    Private Sub frmGroupProduct_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGroupSickListNA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim fc As GridEXFormatCondition
         ' Rows whose Status is True get a red background.
         fc = New GridEXFormatCondition(G1.RootTable.Columns("Status"), ConditionOperator.Equal, True)
