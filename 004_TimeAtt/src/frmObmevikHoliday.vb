@@ -134,7 +134,7 @@ Public Class frmObmevikHoliday
         da_OT.GetDataset(ds_Table, sqlStr, "TAP_ObmevikHoliday")
         grd_Detail.SetDataBinding(ds_Table, "TAP_ObmevikHoliday")
     End Sub
-    Private Sub frmMoveHoliday_OT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmObmevikHoliday_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
         If LoginTime.Type_OpenMenu = 1 Then
             Button1.Enabled = LoginTime.Ck_MENU_VADE("119", "A")  'button
