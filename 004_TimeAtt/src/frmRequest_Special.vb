@@ -28,7 +28,7 @@ Public Class frmRequest_Special
         MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK)
     End Sub
 
-    Private Sub frmSetOTbyShift_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRequest_Special_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         getNoteLeave()
     End Sub
 
