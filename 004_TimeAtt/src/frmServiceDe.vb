@@ -8,7 +8,7 @@ Public Class frmServiceDe
     Dim LoadTableMaster As New ConnLoadTableMaster
 #End Region 'Declare
 #Region "Load  "
-    Private Sub frmOT_old_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmServiceDe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CmdoldY.Value = Now
         LoadTableMaster.TAM_Month(ds_Table)
 
