@@ -13,7 +13,7 @@ Partial Public Class frm_Payroll
 
 
     End Sub
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Payroll_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim gdv As Janus.Windows.GridEX.GridEXFormatCondition
         gdv = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("TypeID"), Janus.Windows.GridEX.ConditionOperator.Equal, "Direct")
         gdv.FormatStyle.BackColor = System.Drawing.Color.LavenderBlush
@@ -92,7 +92,7 @@ Partial Public Class frm_Payroll
         End Select
     End Sub
 
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frm_Payroll_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         FMain.Text = TMsg.ระบบเวลา
     End Sub
 
