@@ -66,7 +66,7 @@ Public Class frm_SetOTSETCom
 
     End Sub
 
-    Private Sub frmGroupProduct_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_SetOTSETCom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Any TypeProcess other than 251 or 256 leaves the grid unbound, and Save does nothing.
         If LoginTime.TypeProcess = 251 Then
