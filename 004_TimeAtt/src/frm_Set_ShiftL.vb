@@ -10,7 +10,7 @@ Public Class frm_Set_ShiftL
     Dim da_Table As New Mydata(adoConn, "", "")
     Dim tmpID As Double
     Dim LoadTableMaster As New ConnLoadTableMaster
-    Private Sub frmGroupProduct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Set_ShiftL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tmpID = 0
         gexposition.Tables(0).Columns("CM2").Caption = LoginTime.L_Cmb2
         gexposition.Tables(0).Columns("PositionID").Caption = "ตำแหน่ง"
