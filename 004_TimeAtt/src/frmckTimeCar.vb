@@ -66,7 +66,7 @@ Public Class frmckTimeCar
         End If
     End Sub
 
-    Private Sub frmAddTimePerson_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmckTimeCar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ccbDateTime.Value = Now
         LoadLang()
