@@ -7,7 +7,7 @@ Partial Public Class C_ProcessTimeDayNew
     ''' </summary>
     Public Sub CalOTH(ByVal Tdate As Date)
         Dim tempTypeOT, Typecompare As String
-        Dim temp1, temp As Integer
+        Dim workedMinutes, temp As Integer
         Dim arrTemp() As String
         Dim arr(4) As Integer
         tempTypeOT = ""
@@ -251,21 +251,21 @@ OT2:
         If draOTNormal.Length > 0 And Process_in_Day.TypeOT = "N" Then
             arr(1) = arr(1) - (arr(2) + arr(3))       '200824             8h break
         Else
-            ' temp1 is the worked value sent as "H". It becomes the full required minutes once the
+            ' workedMinutes is the worked value sent as "H". It becomes the full required minutes once the
             ' span exceeds required plus break.
             If arr(1) > arr(2) + arr(3) Then              '200824             8h break
-                temp1 = arr(2)                            'OT
+                workedMinutes = arr(2)                            'OT
             ElseIf LoginTime.TypeProcess = 5 Then
                 If arr(1) > arr(2) Then       'OT
-                    temp1 = arr(2)                        'OT
+                    workedMinutes = arr(2)                        'OT
                 Else
-                    temp1 = arr(1)
+                    workedMinutes = arr(1)
                 End If
             ElseIf LoginTime.TypeProcess = 36 Then
                 If arr(1) > arr(2) Then       'OT
-                    temp1 = arr(2)                        'OT
+                    workedMinutes = arr(2)                        'OT
                 Else
-                    temp1 = arr(1)
+                    workedMinutes = arr(1)
                 End If
             ElseIf LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 5 Then
                 arr(4) = 0
@@ -279,12 +279,12 @@ OT2:
                 If arr(4) > 0 Then
                     If arr(1) > arr(4) Then
                         If arr(1) > arr(4) + arr(3) Then    '200824             8h break
-                            temp1 = arr(1) - arr(3)         '200824             8h break
+                            workedMinutes = arr(1) - arr(3)         '200824             8h break
                         Else
-                            temp1 = arr(4)
+                            workedMinutes = arr(4)
                         End If
                     Else
-                        temp1 = arr(1)
+                        workedMinutes = arr(1)
                     End If
                 Else
                     ' Half-day rule with 480 required and 60 break: span 200 gives 200, span 300
@@ -293,24 +293,24 @@ OT2:
                     If arr(1) > arr(2) / 2 Then           'OT
                         '200824             8h break
                         If arr(1) > (arr(2) / 2) + arr(3) Then
-                            temp1 = arr(1) - arr(3)       '200824             8h break
+                            workedMinutes = arr(1) - arr(3)       '200824             8h break
                         Else
-                            temp1 = (arr(2) / 2)          'OT
+                            workedMinutes = (arr(2) / 2)          'OT
                         End If
                     Else
-                        temp1 = arr(1)
+                        workedMinutes = arr(1)
                     End If
                 End If
             Else
                 If arr(1) > arr(2) / 2 Then           'OT
                     '200824             8h break
                     If arr(1) > (arr(2) / 2) + arr(3) Then
-                        temp1 = arr(1) - arr(3)       '200824             8h break
+                        workedMinutes = arr(1) - arr(3)       '200824             8h break
                     Else
-                        temp1 = (arr(2) / 2)          'OT
+                        workedMinutes = (arr(2) / 2)          'OT
                     End If
                 Else
-                    temp1 = arr(1)
+                    workedMinutes = arr(1)
                 End If
             End If
             ' On the automatic path the cap grows by required plus break minutes before the
@@ -328,7 +328,7 @@ OT2:
             arr(1) = arr(1) + CalOTHBeforceTimeIn(tempTypeOT)
         End If
         Cal_OT_person.Cal_ROT_Hour(arr(1), Process_in_Day, "B1", Companysetup)
-        Cal_OT_person.Cal_ROT_HourA(temp1, Process_in_Day, "H", Companysetup)
+        Cal_OT_person.Cal_ROT_HourA(workedMinutes, Process_in_Day, "H", Companysetup)
 
     End Sub
     ''' <summary>
