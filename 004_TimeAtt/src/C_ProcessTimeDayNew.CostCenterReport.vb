@@ -340,9 +340,9 @@ Ct_OT_Normal:
         Dim M1 As Double = 0
         If ds_Table.Tables("TAP_WorkPigeon").Rows.Count > 0 Then
 
-            ' This is the break length in minutes; for example, 12:00–13:00 gives tt 60.
+            ' This is the break length in minutes; for example, 12:00–13:00 gives breakMinutes 60.
             Dim breaktime As TimeSpan = Shift_in_Day1.TimebreakE.Subtract(Shift_in_Day1.TimebreakS)
-            Dim tt As Integer = breaktime.TotalMinutes
+            Dim breakMinutes As Integer = breaktime.TotalMinutes
             Dim Cw As Integer = 0
             For Each dr In ds_Table.Tables("TAP_WorkPigeon").Rows
 
@@ -550,11 +550,11 @@ CT_Next_Ck_Holiday:
                             Cw = breaktime.TotalMinutes
                         End If
 
-                        ' A span that covers the whole break loses tt, and one that ends inside
+                        ' A span that covers the whole break loses breakMinutes, and one that ends inside
                         ' the break loses the part inside it. Example with a 12:00–13:00 break:
                         ' 08:00–17:00 gives 540 − 60 = 480, and 08:00–12:30 gives 270 − 30 = 240.
                         If cdtIn <= Shift_in_Day1.TimebreakS AndAlso cdtOut > Shift_in_Day1.TimebreakE Then
-                            Cw -= tt
+                            Cw -= breakMinutes
                         Else
                             If cdtIn <= Shift_in_Day1.TimebreakS AndAlso cdtOut > Shift_in_Day1.TimebreakS Then
                                 Cw = Cw - (cdtOut - Shift_in_Day1.TimebreakS).TotalMinutes
@@ -761,11 +761,11 @@ CT_Row_OT:
                                     ckA1 = chkin \ dvTemp.Count
                                     ckA2 = chkin Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT1H") += (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT1H") += ckA1
                                         End If
@@ -791,11 +791,11 @@ CT_Row_OT:
                                     ckA1 = chkOT \ dvTemp.Count
                                     ckA2 = chkOT Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT2H") += (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT2H") += ckA1
                                         End If
@@ -820,11 +820,11 @@ CT_Row_OT:
                                     ckA1 = chkOut \ dvTemp.Count
                                     ckA2 = chkOut Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT3H") += (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT3H") += ckA1
                                         End If
@@ -849,11 +849,11 @@ CT_Row_OT:
                                     ckA1 = chkMach \ dvTemp.Count
                                     ckA2 = chkMach Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT4H") += (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT4H") += ckA1
                                         End If
@@ -879,11 +879,11 @@ CT_Row_OT:
                                     ckA1 = chkOT5 \ dvTemp.Count
                                     ckA2 = chkOT5 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT5H") += (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT5H") += ckA1
                                         End If
@@ -943,11 +943,11 @@ CT_Row_OT:
                                     ckA1 = Cwrk1 \ dvTemp.Count
                                     ckA2 = Cwrk1 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT1H") -= (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT1H") -= ckA1
                                         End If
@@ -973,11 +973,11 @@ CT_Row_OT:
                                     ckA1 = Cwrk2 \ dvTemp.Count
                                     ckA2 = Cwrk2 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT2H") -= (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT2H") -= ckA1
                                         End If
@@ -1002,11 +1002,11 @@ CT_Row_OT:
                                     ckA1 = Cwrk3 \ dvTemp.Count
                                     ckA2 = Cwrk3 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT3H") -= (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT3H") -= ckA1
                                         End If
@@ -1031,11 +1031,11 @@ CT_Row_OT:
                                     ckA1 = Cwrk4 \ dvTemp.Count
                                     ckA2 = Cwrk4 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT4H") -= (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT4H") -= ckA1
                                         End If
@@ -1061,11 +1061,11 @@ CT_Row_OT:
                                     ckA1 = Cwrk5 \ dvTemp.Count
                                     ckA2 = Cwrk5 Mod dvTemp.Count
 
-                                    Dim ck1 As Boolean = True
+                                    Dim isFirstRow As Boolean = True
                                     For Each drv As Object In dvTemp
-                                        If ck1 = True Then
+                                        If isFirstRow = True Then
                                             drv("OT5H") -= (ckA1 + ckA2)
-                                            ck1 = False
+                                            isFirstRow = False
                                         Else
                                             drv("OT5H") -= ckA1
                                         End If
