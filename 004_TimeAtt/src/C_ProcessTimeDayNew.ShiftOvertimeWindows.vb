@@ -15,7 +15,7 @@ Partial Public Class C_ProcessTimeDayNew
     ''' </summary>
     Public Sub OT_2(ByVal TDate As Date, ByVal ckOTAUTO As Boolean)
         Dim drOT As DataRow
-        Dim tmp As String
+        Dim shiftInText As String
         Dim T_Break_time(2) As DateTime
         Dim TmpTimeIn, TmpTimeOut As Date
         ' Needs a clock-in, and no leave-without-clock-in flag.
@@ -62,10 +62,10 @@ Partial Public Class C_ProcessTimeDayNew
                 Exit Sub
             End If
             drOT = draOTNormal(0)
-            tmp = Format(Shift_in_Day1.TimeIn, "HH:mm")
+            shiftInText = Format(Shift_in_Day1.TimeIn, "HH:mm")
             ' Times are compared as "HH:mm" text. This only orders correctly for zero-padded
             ' 24-hour values. Both branches put the start on TDate.
-            If drOT("OT_TimeS") > tmp Then
+            If drOT("OT_TimeS") > shiftInText Then
                 TmpTimeIn = CDateTime(TDate.AddDays(1).AddDays(-1), drOT("OT_TimeS"))
             Else
                 TmpTimeIn = CDateTime(TDate, drOT("OT_TimeS"))
@@ -95,8 +95,8 @@ Partial Public Class C_ProcessTimeDayNew
             Else
 
                 drOT = draOTNormal(0)
-                tmp = Format(Shift_in_Day1.TimeIn, "HH:mm")
-                If drOT("OT_TimeS") > tmp Then
+                shiftInText = Format(Shift_in_Day1.TimeIn, "HH:mm")
+                If drOT("OT_TimeS") > shiftInText Then
                     TmpTimeIn = CDateTime(TDate.AddDays(1).AddDays(-1), drOT("OT_TimeS"))
                 Else
                     TmpTimeIn = CDateTime(TDate, drOT("OT_TimeS"))
@@ -227,7 +227,7 @@ L10:
     ''' </summary>
     Public Sub OT_3(ByVal TDate As Date, ByVal ckOTAUTO As Boolean)
         Dim drOT As DataRow
-        Dim tmp As String
+        Dim shiftInText As String
         Dim T_Break_time(2) As DateTime
         Dim TmpTimeIn, TmpTimeOut As DateTime
         ' Needs a clock-out, and no missing-clock-out flag.
@@ -258,8 +258,8 @@ L10:
                 Exit Sub
             End If
             drOT = draOTNormal(0)
-            tmp = Format(Shift_in_Day1.TimeIn, "HH:mm")
-            If drOT("OT_TimeS") > tmp Then
+            shiftInText = Format(Shift_in_Day1.TimeIn, "HH:mm")
+            If drOT("OT_TimeS") > shiftInText Then
                 TmpTimeIn = CDateTime(TDate.AddDays(1).AddDays(-1), drOT("OT_TimeS"))
             Else
                 TmpTimeIn = CDateTime(TDate, drOT("OT_TimeS"))
@@ -283,8 +283,8 @@ L10:
                 End If
             Else
                 drOT = draOTNormal(0)
-                tmp = Format(Shift_in_Day1.TimeIn, "HH:mm")
-                If drOT("OT_TimeS") > tmp Then
+                shiftInText = Format(Shift_in_Day1.TimeIn, "HH:mm")
+                If drOT("OT_TimeS") > shiftInText Then
                     TmpTimeIn = CDateTime(TDate.AddDays(1).AddDays(-1), drOT("OT_TimeS"))
                 Else
                     TmpTimeIn = CDateTime(TDate, drOT("OT_TimeS"))
@@ -452,17 +452,17 @@ L10:
     ''' </summary>
     Public Sub CalPMPO(ByVal TDate As DateTime)
         Dim TmpTimeIn, TmpTimeOut As DateTime
-        Dim tmp As String
+        Dim shiftOutText As String
 
         ' CkOTNormal_Hospital is appended straight to the filter, so it must continue the
         ' expression. This replaces the rows OT_2 and OT_3 read.
         draOTNormal = ds_Table.Tables("TAP_OTNormal").Select("TypeOT='E' and  (OT_Date  >= '" & ConvertDateF(TDate) & "' AND OT_Date  <= '" & ConvertDateF(TDate) & "')" & CkOTNormal_Hospital)
         If draOTNormal.Length > 0 Then
             dr = draOTNormal(0)
-            tmp = Format(Shift_in_Day1.TimeOut, "HH:mm")
+            shiftOutText = Format(Shift_in_Day1.TimeOut, "HH:mm")
             ' For a shift of 08:00-17:00, a 16:00 start stays on TDate and is raised to 17:00
             ' below. A 01:00 start falls outside break end..shift end and moves to TDate+1.
-            If dr("OT_TimeS") < tmp Then ' ถ้าทำ OT คร่อมวัน
+            If dr("OT_TimeS") < shiftOutText Then ' ถ้าทำ OT คร่อมวัน
                 TmpTimeIn = CDateTime(TDate, dr("OT_TimeS"))
 
                 If TmpTimeIn > Shift_in_Day1.TimebreakE And TmpTimeIn < Shift_in_Day1.TimeOut Then
