@@ -56,10 +56,10 @@ Partial Public Class C_ProcessTimeDayNew
                     ' The row in the cached LeaveOtherTime table is rewritten, so any later read
                     ' of this row sees "h:mm" instead of "h.mm".
                     draLeave(0)("Leave_TimeTotal") = draLeave(0)("Leave_TimeTotal").Replace(".", ":")
-                    Dim temp1() As String = Split(draLeave(0)("Leave_TimeTotal"), ":")
+                    Dim timeParts() As String = Split(draLeave(0)("Leave_TimeTotal"), ":")
                     ' The total is expected as hours and minutes. For example, "7.30" becomes
                     ' "7:30", which is 7 * 60 + 30 = 450 minutes.
-                    Dim Cal_MinutesI As Integer = (Val(temp1(0)) * 60) + If(temp1.Length > 1, Val(temp1(1)), 0)
+                    Dim Cal_MinutesI As Integer = (Val(timeParts(0)) * 60) + If(timeParts.Length > 1, Val(timeParts(1)), 0)
 
                     Process_in_Day.M_Note += "-มีการยื่นใบลาพักร้อน-"
                     Process_in_Day.M_Note2 += "- vacation leave request has been submitted.-"
@@ -182,14 +182,14 @@ Partial Public Class C_ProcessTimeDayNew
 
                         Process_in_Day.M_Note += "-มีการยื่นใบลาพักร้อน-"
                         Process_in_Day.M_Note2 += "- vacation leave request has been submitted.-"
-                        Dim temp() As String
+                        Dim timeParts() As String
                         Dim Cal_MinutesI As Integer
                         ' A badly formed time total counts as 0 minutes instead of stopping the
                         ' day's processing.
                         Try
 
-                            temp = Split((draLeave(0)("Leave_TimeTotal") & "").Replace(".", ":"), ":")
-                            Cal_MinutesI = Val(temp(0)) * 60 + If(temp.Length > 1, Val(temp(1)), 0)
+                            timeParts = Split((draLeave(0)("Leave_TimeTotal") & "").Replace(".", ":"), ":")
+                            Cal_MinutesI = Val(timeParts(0)) * 60 + If(timeParts.Length > 1, Val(timeParts(1)), 0)
 
                         Catch ex As Exception
                             Cal_MinutesI = 0
