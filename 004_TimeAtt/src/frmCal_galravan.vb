@@ -540,11 +540,11 @@ Public Class frmCal_galravan
                 dblTmp(2) = dblTmp(2) - Val(ds_Table.Tables("T").Rows(0).Item("LT") & "")
                 dblTmp(2) = dblTmp(2) - Val(ds_Table.Tables("T").Rows(0).Item("LB") & "")
                 dblTmp(2) = dblTmp(2) - Val(ds_Table.Tables("T").Rows(0).Item("TLI") & "")
-                dblTmp(2) = Format(Val(dblTmp(2) & "") / CDbl(60), CkDigi)
+                dblTmp(2) = Format(Val(dblTmp(2) & "") / 60, CkDigi)
 
                 ' OT is the sum of the six OTH columns, converted from minutes to hours the same
                 ' way. For example, 600 minutes is 10 hours.
-                dblTmp(3) = Format(Val(ds_Table.Tables("T").Rows(0).Item("OT") & "") / CDbl(60), CkDigi)
+                dblTmp(3) = Format(Val(ds_Table.Tables("T").Rows(0).Item("OT") & "") / 60, CkDigi)
                 dblTmp(4) = dblTmp(2) + dblTmp(3)
 
             End If
