@@ -489,7 +489,7 @@ Public Class frmExportSymelin
                 TS = TE.AddDays(1).AddMonths(-3)
                 FileName = "PP1410_" + Now.ToString("yyyyMMddHHmmss") + "_THPECI_HRMDOO_DUT8G2I.SAP"
                 ' The automatic run always exports period 1 of the current month.
-                ExportData_Diligent(TS, TE, Now.Year, Now.Month, CInt("1"))
+                ExportData_Diligent(TS, TE, Now.Year, Now.Month, 1)
                 saveFimeOT(FileName, "ExportDiligent", "tmpExportDiligent", PathFile2)
             End If
         End If
