@@ -87,7 +87,7 @@ Public Class frmDiliGALRAVIO
 
         End Try
         sqlStr = M_Declared.LoginTime.sqlPersonName & ",PNT_Person.StartDate, PNT_Person.PassDate,TAP_DataChie.* " & M_Declared.LoginTime.sqlForm & _
-            "  INNER JOIN  TAP_DataChie ON (PNT_Person.PersonID =  TAP_DataChie.PersonID and   TAP_DataChie.Period_ =" & CDbl(Val("" & ccmPeriod.Text & "")) & _
+            "  INNER JOIN  TAP_DataChie ON (PNT_Person.PersonID =  TAP_DataChie.PersonID and   TAP_DataChie.Period_ =" & Val("" & ccmPeriod.Text & "") & _
             " and   TAP_DataChie.Year_=" & ccmYear.Value.Year & " and TAP_DataChie.Month_ =" & Val("" & mccMonth.Value & "") & ")   " & M_Declared.LoginTime.L_Wh & "  " & Wh & "   Order by PNT_Person.PersonCode "
         Call da_.GetDataset(ds_Table, sqlStr, "TAP_ TAP_DataChie", False)
 
@@ -405,7 +405,7 @@ Public Class frmDiliGALRAVIO
             ' Earlier results for this year, month and period are removed first, so running again
             ' replaces them. This delete commits on its own, before any insert starts.
             cmdsqlStr = "Delete TAP_DataChie " & " Where " & _
-            " Period_ =" & CDbl(Val("" & ccmPeriod.Text & "")) & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & "  "
+            " Period_ =" & Val("" & ccmPeriod.Text & "") & " and   Year_=" & ccmYear.Value.Year & " and Month_ =" & mccMonth.Value & "  "
 
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
@@ -458,7 +458,7 @@ Public Class frmDiliGALRAVIO
 
                 ' Si is Integer, so a fractional Money_Service is rounded to a whole number before any
                 ' deduction is worked out.
-                Dim Si As Integer = CDbl(Val("" & dr.Item("Money_Service") & ""))
+                Dim Si As Integer = Val("" & dr.Item("Money_Service") & "")
 
                 If Si <= 0 Then Continue For
 
