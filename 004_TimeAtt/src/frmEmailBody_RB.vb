@@ -110,7 +110,7 @@ Public Class frmEmailBody_RB
             s = s.Replace("{พนักงาน}", "<table style='border-collapse: collapse;width:600px;'><tr width='60%' align='left'><th>ชื่อสกุลพนักงาน</th><th width='40%' align='center'>ไม่บันทึกเวลา</th></tr><tr><td>TEST TEST</td><td align='center'>5</td></tr></table>")
             ' Encoding.Default is the machine's ANSI code page, not UTF-8. The template declares
             ' no charset.
-            File.WriteAllText(CStr(t), s, Encoding.Default)
+            File.WriteAllText(t, s, Encoding.Default)
             ' The .html extension makes the shell open the file with the default browser.
             System.Diagnostics.Process.Start(t)
         Catch ex As Exception
@@ -152,7 +152,7 @@ Public Class frmEmailBody_RB
         Try
             Dim s As String = txtIn.Text
             s = s.Replace("{พนักงาน}", "<table style='border-collapse: collapse;width:600px;'><tr width='60%' align='left'><th>ชื่อสกุลพนักงาน</th><th width='40%' align='center'>ไม่บันทึกเวลา</th></tr><tr><td>TEST TEST</td><td align='center'>5</td></tr></table>")
-            File.WriteAllText(CStr(t), s, Encoding.Default)
+            File.WriteAllText(t, s, Encoding.Default)
             System.Diagnostics.Process.Start(t)
         Catch ex As Exception
             MessageBox.Show("Can not preview : " & ex.Message)
@@ -188,7 +188,7 @@ Public Class frmEmailBody_RB
             ' The late preview uses a different count column header from the clock-in and
             ' clock-out previews.
             s = s.Replace("{พนักงาน}", "<table style='border-collapse: collapse;width:600px;'><tr width='60%' align='left'><th>ชื่อสกุลพนักงาน</th><th width='40%' align='center'>จำนวนวันที่สาย / ไม่บันทึกเวลา</th></tr><tr><td>TEST TEST</td><td align='center'>5</td></tr></table>")
-            File.WriteAllText(CStr(t), s, Encoding.Default)
+            File.WriteAllText(t, s, Encoding.Default)
             System.Diagnostics.Process.Start(t)
         Catch ex As Exception
             MessageBox.Show("Can not preview : " & ex.Message)
@@ -226,7 +226,7 @@ Public Class frmEmailBody_RB
             Dim s As String = txtAbsence.Text
             ' The sample count of 5 here stands for days absent.
             s = s.Replace("{พนักงาน}", "<table style='border-collapse: collapse;width:600px;'><tr width='60%' align='left'><th>ชื่อสกุลพนักงาน</th><th width='40%' align='center'>จำนวนวันที่ขาดงาน</th></tr><tr><td>TEST TEST</td><td align='center'>5</td></tr></table>")
-            File.WriteAllText(CStr(t), s, Encoding.Default)
+            File.WriteAllText(t, s, Encoding.Default)
             System.Diagnostics.Process.Start(t)
         Catch ex As Exception
             MessageBox.Show("Can not preview : " & ex.Message)
