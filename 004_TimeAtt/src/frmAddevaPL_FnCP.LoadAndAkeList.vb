@@ -142,9 +142,7 @@ Partial Public Class frmAddevaPL_FnCP
         Dim mccName As MultiColumnCombo = sender
         ' Setting Checked below raises CheckedChanged, not Click, so rdb_Click does not run a
         ' second refresh. The data is reloaded after the option changes.
-        Dim ctlName As String = mccName.Name
-
-        Select Case ctlName
+        Select Case mccName.Name
 
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
