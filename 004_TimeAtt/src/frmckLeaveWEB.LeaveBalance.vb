@@ -77,9 +77,8 @@ Partial Public Class frmckLeaveWEB
                         If rowT("Year_Leave4") & "" <> "" Then
                             Dim T As String = CStr(rowT("Year_Leave4") & "").Trim
                             T_Leave = T.Split("-")
-                            Dim T1 As String = T_Leave(1).Trim
                             Dim T_Leave1() As String
-                            T_Leave1 = T1.Split(":")
+                            T_Leave1 = T_Leave(1).Trim.Split(":")
                             If rowT("TypeProcessSalary") & "" = "M" Then
                                 kk += Val(T_Leave(0)) * LoginTime.HP_M + Val(T_Leave1(0)) * 60 + T_Leave1(1)
                             Else
