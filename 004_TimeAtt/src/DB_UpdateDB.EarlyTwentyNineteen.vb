@@ -6,8 +6,7 @@ Partial Public Class DB_UpdateDB
     Sub InsertLabel(ByVal y As Integer)
         Dim data As New DataSet
         Dim dts As New Mydata(adoConn, "", "")
-        Dim ncln As Integer = 1
-        For i As Integer = ncln To y
+        For i As Integer = 1 To y
             ' Each entry is split on commas into form, code, Thai text and English text. A label
             ' text containing a comma shifts the fields, and fields past the fourth are ignored.
             ' An entry with fewer than two fields throws outside the Try and ends the loop.
