@@ -17,7 +17,7 @@ Partial Public Class FrmreportEva
 
         End If
 
-        Dim aa(2) As Long
+        Dim rowProgress(2) As Long
         If strmal = "F&N" Then
             processAckVSTFN()
         ElseIf strmal = "CPL" Or strmal = "VST" Then
@@ -61,11 +61,11 @@ Partial Public Class FrmreportEva
             Dim a, b As Double
             b = 0
 
-            aa(0) = 0
-            aa(1) = 0
-            aa(2) = 0
+            rowProgress(0) = 0
+            rowProgress(1) = 0
+            rowProgress(2) = 0
 
-            aa(0) = ds1.Tables("Cploop1").Rows.Count
+            rowProgress(0) = ds1.Tables("Cploop1").Rows.Count
             XtraProgressBar1.Visible = True
             XtraProgressBar1.BarValue = 0
             For Each Rowcate As DataRow In ds1.Tables("Cploop1").Rows
@@ -81,9 +81,9 @@ Partial Public Class FrmreportEva
 
 
                 Application.DoEvents()
-                aa(1) = aa(1) + 1
+                rowProgress(1) = rowProgress(1) + 1
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                    XtraProgressBar1.BarValue = Int((aa(1) / aa(0)) * 100)
+                    XtraProgressBar1.BarValue = Int((rowProgress(1) / rowProgress(0)) * 100)
                     XtraProgressBar1.TextBegin = "คำนวนการประเมินทั้งปีและส่วนโบนัส...   "
                     XtraProgressBar1.BarPerformStep(False)
 
@@ -176,11 +176,11 @@ Partial Public Class FrmreportEva
             Dim b As Double
             b = 0
 
-            aa(0) = 0
-            aa(1) = 0
-            aa(2) = 0
+            rowProgress(0) = 0
+            rowProgress(1) = 0
+            rowProgress(2) = 0
 
-            aa(0) = ds1.Tables("Cploop1").Rows.Count
+            rowProgress(0) = ds1.Tables("Cploop1").Rows.Count
             XtraProgressBar1.Visible = True
             XtraProgressBar1.BarValue = 0
             For Each Rowcate As DataRow In ds1.Tables("Cploop1").Rows
@@ -195,9 +195,9 @@ Partial Public Class FrmreportEva
 
 
                 Application.DoEvents()
-                aa(1) = aa(1) + 1
+                rowProgress(1) = rowProgress(1) + 1
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                    XtraProgressBar1.BarValue = Int((aa(1) / aa(0)) * 100)
+                    XtraProgressBar1.BarValue = Int((rowProgress(1) / rowProgress(0)) * 100)
                     XtraProgressBar1.TextBegin = "คำนวนการประเมินApprisal...   "
                     XtraProgressBar1.BarPerformStep(False)
 
@@ -263,11 +263,11 @@ Partial Public Class FrmreportEva
             Dac.GetDataset(ds1, sqlA360, "Cploop1", False)
             b = 0
 
-            aa(0) = 0
-            aa(1) = 0
-            aa(2) = 0
+            rowProgress(0) = 0
+            rowProgress(1) = 0
+            rowProgress(2) = 0
 
-            aa(0) = ds1.Tables("Cploop1").Rows.Count
+            rowProgress(0) = ds1.Tables("Cploop1").Rows.Count
             XtraProgressBar1.Visible = True
             XtraProgressBar1.BarValue = 0
             For Each Rowcate As DataRow In ds1.Tables("Cploop1").Rows
@@ -282,9 +282,9 @@ Partial Public Class FrmreportEva
 
 
                 Application.DoEvents()
-                aa(1) = aa(1) + 1
+                rowProgress(1) = rowProgress(1) + 1
                 If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                    XtraProgressBar1.BarValue = Int((aa(1) / aa(0)) * 100)
+                    XtraProgressBar1.BarValue = Int((rowProgress(1) / rowProgress(0)) * 100)
                     XtraProgressBar1.TextBegin = "คำนวนการประเมิน360...   "
                     XtraProgressBar1.BarPerformStep(False)
 
