@@ -70,7 +70,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim comp As Long() = New Long() {0, 0, 0}
         ' Extra group columns Cm3 to Cm6: index 1 uses the Thai name fields (NameT) and index 2
         ' the English ones (NameE). Index 0 is empty and unused here.
-        Dim test1 As String() = {"", " ,PNM_Cmb3.Cmb3Code + ' ' + PNM_Cmb3.Cmb3NameT as Cm3 ,PNM_Cmb4.Cmb4Code + ' ' + PNM_Cmb4.Cmb4NameT as Cm4 ,PNM_Cmb5.Cmb5Code + ' ' + PNM_Cmb5.Cmb5NameT as Cm5 ,PNM_Cmb6.Cmb6Code + ' ' + PNM_Cmb6.Cmb6NameT as Cm6 ", " ,PNM_Cmb3.Cmb3Code + ' ' + PNM_Cmb3.Cmb3NameE as Cm3 ,PNM_Cmb4.Cmb4Code + ' ' + PNM_Cmb4.Cmb4NameE as Cm4 ,PNM_Cmb5.Cmb5Code + ' ' + PNM_Cmb5.Cmb5NameE as Cm5 ,PNM_Cmb6.Cmb6Code + ' ' + PNM_Cmb6.Cmb6NameE as Cm6 "}
+        Dim groupColumns As String() = {"", " ,PNM_Cmb3.Cmb3Code + ' ' + PNM_Cmb3.Cmb3NameT as Cm3 ,PNM_Cmb4.Cmb4Code + ' ' + PNM_Cmb4.Cmb4NameT as Cm4 ,PNM_Cmb5.Cmb5Code + ' ' + PNM_Cmb5.Cmb5NameT as Cm5 ,PNM_Cmb6.Cmb6Code + ' ' + PNM_Cmb6.Cmb6NameT as Cm6 ", " ,PNM_Cmb3.Cmb3Code + ' ' + PNM_Cmb3.Cmb3NameE as Cm3 ,PNM_Cmb4.Cmb4Code + ' ' + PNM_Cmb4.Cmb4NameE as Cm4 ,PNM_Cmb5.Cmb5Code + ' ' + PNM_Cmb5.Cmb5NameE as Cm5 ,PNM_Cmb6.Cmb6Code + ' ' + PNM_Cmb6.Cmb6NameE as Cm6 "}
         ''General
         If CheckBox1.Checked = True Then
             comp(0) = 0
@@ -108,13 +108,13 @@ Partial Public Class frmWelnovioOTLeave
                 ' clause both begin with " and", so L_Wh must open the WHERE clause. sqlStr is
                 ' read here before it is overwritten, so the status clause has to be assigned
                 ' first.
-                sqlStr = "Select  0 as ckHRApprove , '' as TypeL, ' ' as UserAPP " & test1(1) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_LeaveForm.*, TAM_Leave.Leave_NameT as Leave_Name ,  " & _
+                sqlStr = "Select  0 as ckHRApprove , '' as TypeL, ' ' as UserAPP " & groupColumns(1) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_LeaveForm.*, TAM_Leave.Leave_NameT as Leave_Name ,  " & _
                         " PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                          " TAP_LeaveForm ON  PNT_Person.PersonID = TAP_LeaveForm.PersonID INNER JOIN " & _
                         " TAM_Leave ON  TAP_LeaveForm.ID_Leave = TAM_Leave.ID_Leave " & _
                         " " & LoginTime.L_Wh & " " & stt & sqlStr & ""
             Else
-                sqlStr = "Select  0 as ckHRApprove , '' as TypeL, ' ' as UserAPP " & test1(2) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_LeaveForm.*, TAM_Leave.Leave_NameE  as Leave_Name  ,  " & _
+                sqlStr = "Select  0 as ckHRApprove , '' as TypeL, ' ' as UserAPP " & groupColumns(2) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_LeaveForm.*, TAM_Leave.Leave_NameE  as Leave_Name  ,  " & _
                        " PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                          " TAP_LeaveForm ON  PNT_Person.PersonID = TAP_LeaveForm.PersonID INNER JOIN " & _
                         " TAM_Leave ON  TAP_LeaveForm.ID_Leave = TAM_Leave.ID_Leave " & _
@@ -245,14 +245,14 @@ Partial Public Class frmWelnovioOTLeave
             If Lang = "T" Then
                 ' The job and the creator are LEFT joined, so OT rows without a job or creator
                 ' still appear with those columns empty.
-                sqlStr = "Select  0 as ckHRApprove , TAM_JobOT.Job_Name , '' as  Type_OT,  ' ' as UserAPP  " & test1(1) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_OTNormal.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName" & _
+                sqlStr = "Select  0 as ckHRApprove , TAM_JobOT.Job_Name , '' as  Type_OT,  ' ' as UserAPP  " & groupColumns(1) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_OTNormal.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName" & _
                       " , PNT_Person_1.FnameT + ' ' +  PNT_Person_1.LnameT AS   Createby  ,TAP_OTNormal.OT_comment  ,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                          " TAP_OTNormal ON  PNT_Person.PersonID = TAP_OTNormal.PersonID  " & _
                          " LEFT OUTER JOIN  TAM_JobOT ON TAP_OTNormal.ID_JobOT = TAM_JobOT.ID_JobOT  " & _
                         " LEFT OUTER JOIN  PNT_Person AS PNT_Person_1 ON TAP_OTNormal.CreatePersonID = PNT_Person_1.PersonID " & _
                         LoginTime.L_Wh & " " & stt & sqlStr & ""
             Else
-                sqlStr = "Select  0 as ckHRApprove , TAM_JobOT.Job_Name , '' as  Type_OT,  ' ' as UserAPP  " & test1(2) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_OTNormal.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName" & _
+                sqlStr = "Select  0 as ckHRApprove , TAM_JobOT.Job_Name , '' as  Type_OT,  ' ' as UserAPP  " & groupColumns(2) & " ,  PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_OTNormal.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName" & _
                      " , PNT_Person_1.FnameE + ' ' +  PNT_Person_1.LnameE AS    Createby , TAP_OTNormal.OT_comment  ,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                          " TAP_OTNormal ON  PNT_Person.PersonID = TAP_OTNormal.PersonID  " & _
                          " LEFT OUTER JOIN  TAM_JobOT ON TAP_OTNormal.ID_JobOT = TAM_JobOT.ID_JobOT " & _
@@ -357,12 +357,12 @@ Partial Public Class frmWelnovioOTLeave
                      " and (TAP_TimeInOut_Approve.Approve <> 'A' and TAP_TimeInOut_Approve.Approve <> 'N' ) and  (TAP_TimeInOut_Approve.DateI Between '" & ConvertDate(ccb_S1.Value) & "'  AND  '" & ConvertDate(ccb_S2.Value) & "') "
 
             If Lang = "T" Then
-                sqlStr = "Select 0 as ckHRApprove , ' ' as UserAPP ,TAM_StatusInout.DetailT as Detail " & test1(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_TimeInOut_Approve.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
+                sqlStr = "Select 0 as ckHRApprove , ' ' as UserAPP ,TAM_StatusInout.DetailT as Detail " & groupColumns(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_TimeInOut_Approve.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                             " TAP_TimeInOut_Approve ON  PNT_Person.PersonCardID = TAP_TimeInOut_Approve.ID_Card " & _
                             "INNER JOIN TAM_StatusInout ON  TAP_TimeInOut_Approve.ID_SInOut = TAM_StatusInout.ID_SInout  " & _
                             LoginTime.L_Wh & " " & stt & sqlStr & ""
             Else
-                sqlStr = "Select 0 as ckHRApprove , ' ' as UserAPP ,TAM_StatusInout.DetailE as Detail " & test1(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_TimeInOut_Approve.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
+                sqlStr = "Select 0 as ckHRApprove , ' ' as UserAPP ,TAM_StatusInout.DetailE as Detail " & groupColumns(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_TimeInOut_Approve.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                             " TAP_TimeInOut_Approve ON  PNT_Person.PersonCardID = TAP_TimeInOut_Approve.ID_Card " & _
                             "INNER JOIN TAM_StatusInout ON  TAP_TimeInOut_Approve.ID_SInOut = TAM_StatusInout.ID_SInout  " & _
                             LoginTime.L_Wh & " " & stt & sqlStr & ""
@@ -434,11 +434,11 @@ Partial Public Class frmWelnovioOTLeave
                     " and (TAP_OTSpecial.Approve <> 'A' and TAP_OTSpecial.Approve <> 'N' ) and  (TAP_OTSpecial.Date_OTSpecial Between '" & ConvertDate(ccb_S1.Value) & "'  AND  '" & ConvertDate(ccb_S2.Value) & "') "
 
             If Lang = "T" Then
-                sqlStr = "Select    ' ' as UserAPP " & test1(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_OTSpecial.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
+                sqlStr = "Select    ' ' as UserAPP " & groupColumns(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ,TAP_OTSpecial.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                    " TAP_OTSpecial ON  PNT_Person.PersonID = TAP_OTSpecial.PersonID  " & _
                    " " & LoginTime.L_Wh & " " & stt & sqlStr & ""
             Else
-                sqlStr = "Select    ' ' as UserAPP  " & test1(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_OTSpecial.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
+                sqlStr = "Select    ' ' as UserAPP  " & groupColumns(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ,TAP_OTSpecial.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                    " TAP_OTSpecial ON  PNT_Person.PersonID = TAP_OTSpecial.PersonID  " & _
                    " " & LoginTime.L_Wh & " " & stt & sqlStr & ""
             End If
@@ -772,13 +772,13 @@ Partial Public Class frmWelnovioOTLeave
                 If Lang = "T" Then
                     ' Both the section and the job columns come from PNM_Cmb5, under the aliases
                     ' PNM_Cmb5_1 and TAM_JobOT.
-                    sqlStr = "Select   0 as ckHRApprove ,' ' as UserAPP  " & test1(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ," & _
+                    sqlStr = "Select   0 as ckHRApprove ,' ' as UserAPP  " & groupColumns(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ," & _
                                 "TAP_GarvoRiaIncom.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID ,PNM_Cmb5_1.Cmb5NameT as Cm_5 ,TAM_JobOT.Cmb5NameT as Job_Name " & LoginTime.sqlForm & "  " & _
                                 " INNER JOIN  TAP_GarvoRiaIncom AS TAP_GarvoRiaIncom ON PNT_Person.PersonID = TAP_GarvoRiaIncom.PersonID" & _
                                 " LEFT OUTER JOIN  PNM_Cmb5 AS PNM_Cmb5_1 ON TAP_GarvoRiaIncom.Cmb5ID = PNM_Cmb5_1.Cmb5ID" & _
                                 " LEFT OUTER JOIN   PNM_Cmb5 as TAM_JobOT ON TAP_GarvoRiaIncom.ID_JobOT = TAM_JobOT.cmb5id "
                 Else
-                    sqlStr = "Select   0 as ckHRApprove , ' ' as UserAPP " & test1(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ," & _
+                    sqlStr = "Select   0 as ckHRApprove , ' ' as UserAPP " & groupColumns(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ," & _
                            "TAP_GarvoRiaIncom.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID ,PNM_Cmb5_1.Cmb5NameE as Cm_5 ,TAM_JobOT.Cmb5NameE as Job_Name " & LoginTime.sqlForm & "  " & _
                                 " INNER JOIN  TAP_GarvoRiaIncom AS TAP_GarvoRiaIncom ON PNT_Person.PersonID = TAP_GarvoRiaIncom.PersonID" & _
                                 " LEFT OUTER JOIN  PNM_Cmb5 AS PNM_Cmb5_1 ON TAP_GarvoRiaIncom.Cmb5ID = PNM_Cmb5_1.Cmb5ID" & _
@@ -941,12 +941,12 @@ Partial Public Class frmWelnovioOTLeave
                     " and (TAP_IncomeSpecial_YMT.Approve <> 'A' and TAP_IncomeSpecial_YMT.Approve <> 'N' ) and  (TAP_IncomeSpecial_YMT.DateS Between '" & ConvertDate(ccb_S1.Value) & "'  AND  '" & ConvertDate(ccb_S2.Value) & "') "
 
             If Lang = "T" Then
-                sqlStr = "Select   0 as ckHRApprove ,' ' as UserAPP  " & test1(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ," & _
+                sqlStr = "Select   0 as ckHRApprove ,' ' as UserAPP  " & groupColumns(1) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameT as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameT as Cm1 ," & _
                             "TAP_IncomeSpecial_YMT.*, PNT_Person.PersonCode  , PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  PNT_Person.LnameT AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                              " TAP_IncomeSpecial_YMT ON  PNT_Person.PersonID = TAP_IncomeSpecial_YMT.PersonID  " & _
                              " " & LoginTime.L_Wh & " " & stt & sqlStr & ""
             Else
-                sqlStr = "Select    0 as ckHRApprove ,' ' as UserAPP " & test1(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ," & _
+                sqlStr = "Select    0 as ckHRApprove ,' ' as UserAPP " & groupColumns(2) & " , PNM_Cmb2.Cmb2Code + ' '+ PNM_Cmb2.Cmb2NameE as Cm2 , PNM_Cmb1.Cmb1Code + ' '+ PNM_Cmb1.Cmb1NameE as Cm1 ," & _
                            "TAP_IncomeSpecial_YMT.*, PNT_Person.PersonCode  , PNM_Initial.InitialE + ' ' +  PNT_Person.FnameE + ' ' +  PNT_Person.LnameE AS NName,PNT_Person.PersonID " & LoginTime.sqlForm & " INNER JOIN " & _
                             " TAP_IncomeSpecial_YMT ON  PNT_Person.PersonID = TAP_IncomeSpecial_YMT.PersonID  " & _
                              " " & LoginTime.L_Wh & " " & stt & sqlStr & ""
