@@ -123,7 +123,7 @@ Partial Public Class DB_UpdateDB
                 ' or "&" in the statement would not compile and has to be written as &lt; or
                 ' &amp;. The leading newlines and tabs become part of the text, which SQL Server
                 ' ignores.
-                Dim xx As XElement = <x>
+                Dim sqlElement As XElement = <x>
                                 CREATE TABLE [TAM_ApproveLeaveLevel_Pelraren](
 	                                [ID] [int] NOT NULL PRIMARY KEY,
 	                                [BeforeVocation_DayFrom1] [int] NOT NULL,
@@ -165,7 +165,7 @@ Partial Public Class DB_UpdateDB
                                  ) ON [PRIMARY]
                             </x>
                 ' Value is the element's text content, which is the SQL without the x tags.
-                cmdsqlStr = xx.Value.ToString
+                cmdsqlStr = sqlElement.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
 
@@ -187,7 +187,7 @@ Partial Public Class DB_UpdateDB
                 ' 15, and BeforeBusiness repeats the same values. Vocation, Business and Sick each
                 ' get the bands 1–2, 3–7 and 8–999. The 37 values match the 37 columns by
                 ' position, so a new column needs a value in the same position.
-                Dim xx As XElement = <x>
+                Dim sqlElement As XElement = <x>
 INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
            ([ID]
            ,[BeforeVocation_DayFrom1]
@@ -232,7 +232,7 @@ INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
                 ' If row 1 already exists, the primary key rejects this insert. The rollback then
                 ' leaves the existing rules untouched, so seeding never duplicates or overwrites
                 ' them.
-                cmdsqlStr = xx.Value
+                cmdsqlStr = sqlElement.Value
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
 
@@ -292,7 +292,7 @@ INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
                 cExecute.BeginTransaction()
                 ' Constraint names share one namespace per schema, so no other object can reuse
                 ' the key name [PK_TAM_].
-                Dim xx As XElement = <x>
+                Dim sqlElement As XElement = <x>
                                     CREATE TABLE [dbo].[TAM_GroupProduct1](
 	                                    [TAM_GroupProduct1ID] [numeric](18, 0) IDENTITY(1,1) NOT NULL,
 	                                    [Code_] [nvarchar](10) NULL,
@@ -305,7 +305,7 @@ INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
                             </x>
                 ' CStr on an XElement uses its string conversion, which gives the same text as
                 ' Value.
-                cmdsqlStr = CStr(xx)
+                cmdsqlStr = CStr(sqlElement)
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
 
@@ -321,7 +321,7 @@ INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
                 cExecute.BeginTransaction()
                 ' TAM_GroupProduct1ID is nullable and has no foreign key. A group-2 row may
                 ' therefore point at no group-1 row, or at one that does not exist.
-                Dim xx As XElement = <x>
+                Dim sqlElement As XElement = <x>
                                 CREATE TABLE [dbo].[TAM_GroupProduct2](
 	                                [TAM_GroupProduct2ID] [numeric](18, 0) IDENTITY(1,1) NOT NULL,
 	                                [TAM_GroupProduct1ID] [numeric](18, 0) NULL,
@@ -333,7 +333,7 @@ INSERT INTO [TAM_ApproveLeaveLevel_Pelraren]
                                 )WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]
                                 ) ON [PRIMARY]
                             </x>
-                cmdsqlStr = CStr(xx)
+                cmdsqlStr = CStr(sqlElement)
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
 
