@@ -264,11 +264,11 @@ Partial Public Class DB_UpdateDB
                 cExecute.BeginTransaction()
                 ' The XML element only holds text here. The SQL string is added as its content and
                 ' read back through Value.
-                Dim xx = <x></x>
+                Dim sqlElement = <x></x>
                 ' The key is (Y_, M_, P_, personID, CMDID). That allows one row per person per
                 ' CMDID for each Y_/M_/P_ combination. If the table already exists, CREATE fails
                 ' and the step is skipped.
-                xx.Add(" CREATE TABLE [TAP_TotalCost] ( [Y_] [int] NOT NULL ," & _
+                sqlElement.Add(" CREATE TABLE [TAP_TotalCost] ( [Y_] [int] NOT NULL ," & _
                        "[M_] [int] NOT NULL ,[P_] [int] NOT NULL ,[personID] [numeric](18, 0) NOT NULL ," & _
                        "[CMDID] [numeric](18, 0) NOT NULL , " & vbTab & _
                        "[TimeTotal] [float] NULL ," & _
@@ -276,7 +276,7 @@ Partial Public Class DB_UpdateDB
                        "([Y_],[M_],[P_],[personID],[CMDID])  ON [PRIMARY] ) ON [PRIMARY] ")
                 ' Value returns the text content as it was added. The result is the same as
                 ' assigning the string to cmdsqlStr directly.
-                cmdsqlStr = xx.Value
+                cmdsqlStr = sqlElement.Value
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -289,17 +289,17 @@ Partial Public Class DB_UpdateDB
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
-                Dim xx = <x></x>
+                Dim sqlElement = <x></x>
                 ' ID_ is an IDENTITY starting at 1 with step 1, so inserts must not supply it.
                 ' ID_Company is nullable and is not part of the key.
-                xx.Add("  CREATE TABLE [TAM_ConFigProcessTime] ( " & _
+                sqlElement.Add("  CREATE TABLE [TAM_ConFigProcessTime] ( " & _
                            "[ID_]  [numeric](10, 0) IDENTITY (1, 1) NOT NULL ," & vbTab & _
                            "[Date_LockProcess] [datetime] NULL ," & vbTab & _
                            "[UserSave] [varchar] (50) COLLATE Thai_CI_AS NULL," & _
                            "[ID_Company] [numeric](18, 0) NULL ," & _
                            "CONSTRAINT [PK_TAM_ConFigProcessTime] PRIMARY KEY  CLUSTERED  " & _
                            "([ID_])  ON [PRIMARY]  ) ON [PRIMARY] ")
-                cmdsqlStr = xx.Value
+                cmdsqlStr = sqlElement.Value
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
