@@ -32,75 +32,75 @@ Public Class frmExportSymelin
         sqlStr = " SELECT * FROM TAM_ConfigKIM  Where IDcompany=1"
         DataSet2.GetDataset(DataSet1, sqlStr, "TAM_ConfigKIM", False)
         Dim i As Integer
-        Dim a As String = ""
-        Dim b As String = ""
+        Dim quotedList As String = ""
+        Dim configText As String = ""
         If DataSet1.Tables("TAM_ConfigKIM").Rows.Count > 0 Then
             Dim ArrayString() As String
-            a = "" : b = ""
-            b = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Shift1") & ""
+            quotedList = "" : configText = ""
+            configText = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Shift1") & ""
             ' Items are taken as written, so spaces around commas become part of each code. An
             ' empty column gives "('')", which matches only an empty shift code.
-            ArrayString = b.Split(",")
+            ArrayString = configText.Split(",")
             For i = 0 To ArrayString.Length - 1 Step 1
-                If a = "" Then
-                    a = "'" & ArrayString(i) & "'"
+                If quotedList = "" Then
+                    quotedList = "'" & ArrayString(i) & "'"
                 Else
-                    a = a & ",'" & ArrayString(i) & "'"
+                    quotedList = quotedList & ",'" & ArrayString(i) & "'"
                 End If
             Next
             ' The shift lists are wrapped in parentheses because they follow "in" in the OT
             ' queries. For example, "D,N" becomes "('D','N')".
-            Shift1 = "(" & a & ")"
+            Shift1 = "(" & quotedList & ")"
 
-            a = "" : b = ""
-            b = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Shift2") & ""
-            ArrayString = b.Split(",")
+            quotedList = "" : configText = ""
+            configText = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Shift2") & ""
+            ArrayString = configText.Split(",")
             For i = 0 To ArrayString.Length - 1 Step 1
-                If a = "" Then
-                    a = "'" & ArrayString(i) & "'"
+                If quotedList = "" Then
+                    quotedList = "'" & ArrayString(i) & "'"
                 Else
-                    a = a & ",'" & ArrayString(i) & "'"
+                    quotedList = quotedList & ",'" & ArrayString(i) & "'"
                 End If
             Next
-            Shift2 = "(" & a & ")"
+            Shift2 = "(" & quotedList & ")"
 
-            a = "" : b = ""
-            b = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level1") & ""
-            ArrayString = b.Split(",")
+            quotedList = "" : configText = ""
+            configText = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level1") & ""
+            ArrayString = configText.Split(",")
             For i = 0 To ArrayString.Length - 1 Step 1
-                If a = "" Then
-                    a = "'" & ArrayString(i) & "'"
+                If quotedList = "" Then
+                    quotedList = "'" & ArrayString(i) & "'"
                 Else
-                    a = a & ",'" & ArrayString(i) & "'"
+                    quotedList = quotedList & ",'" & ArrayString(i) & "'"
                 End If
             Next
             ' The level lists have no parentheses because they are only searched with InStr. The
             ' quotes around each code stop "L1" from matching inside "L10".
-            Level1 = "" & a & ""
+            Level1 = "" & quotedList & ""
 
-            a = "" : b = ""
-            b = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level2") & ""
-            ArrayString = b.Split(",")
+            quotedList = "" : configText = ""
+            configText = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level2") & ""
+            ArrayString = configText.Split(",")
             For i = 0 To ArrayString.Length - 1 Step 1
-                If a = "" Then
-                    a = "'" & ArrayString(i) & "'"
+                If quotedList = "" Then
+                    quotedList = "'" & ArrayString(i) & "'"
                 Else
-                    a = a & ",'" & ArrayString(i) & "'"
+                    quotedList = quotedList & ",'" & ArrayString(i) & "'"
                 End If
             Next
-            Level2 = "" & a & ""
+            Level2 = "" & quotedList & ""
 
-            a = "" : b = ""
-            b = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level3") & ""
-            ArrayString = b.Split(",")
+            quotedList = "" : configText = ""
+            configText = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("Level3") & ""
+            ArrayString = configText.Split(",")
             For i = 0 To ArrayString.Length - 1 Step 1
-                If a = "" Then
-                    a = "'" & ArrayString(i) & "'"
+                If quotedList = "" Then
+                    quotedList = "'" & ArrayString(i) & "'"
                 Else
-                    a = a & ",'" & ArrayString(i) & "'"
+                    quotedList = quotedList & ",'" & ArrayString(i) & "'"
                 End If
             Next
-            Level3 = "" & a & ""
+            Level3 = "" & quotedList & ""
 
             PathFile1 = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("PathFile1") & ""
             PathFile2 = DataSet1.Tables("TAM_ConfigKIM").Rows(0).Item("PathFile2") & ""
