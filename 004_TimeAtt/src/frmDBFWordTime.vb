@@ -514,7 +514,7 @@ Public Class frmDBFWordTime
         Dim Tmp As Double
 
         Dim d As Date
-        Dim pp As Double
+        Dim minutesPerDay As Double
         Try
             ds_conFig.Tables("P").Clear()
         Catch ex As Exception
@@ -698,27 +698,27 @@ Public Class frmDBFWordTime
                     val_(20) = Val(drD("CL") & "") & "(" & Format(Val(drD("BL") & "") \ 60, "0") & ":" & Format(Val(drD("BL") & "") Mod 60, "00") & ")"
                     val_(20) &= "/" & Val(drD("CF") & "") & "(" & Format(Val(drD("BF") & "") \ 60, "0") & ":" & Format(Val(drD("BF") & "") Mod 60, "00") & ")"
 
-                    ' pp is minutes per working day, taken from HP_M for monthly-paid staff ("M")
+                    ' minutesPerDay is the minutes of one working day, taken from HP_M for monthly-paid staff ("M")
                     ' and from HP_D otherwise. It must be nonzero, or the day split throws.
                     If dr("TypeProcessSalary") = "M" Then
-                        pp = LoginTime.HP_M
+                        minutesPerDay = LoginTime.HP_M
                     Else
-                        pp = LoginTime.HP_D
+                        minutesPerDay = LoginTime.HP_D
                     End If
 
                     Tmp = Val(drD("L2") & "")
-                    ' Leave minutes become "days-h:mm": with pp 480, 1000 minutes gives "2-0:40".
-                    val_(21) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    ' Leave minutes become "days-h:mm": with minutesPerDay 480, 1000 minutes gives "2-0:40".
+                    val_(21) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
                     Tmp = Val(drD("L3") & "")
-                    val_(22) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(22) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
 
                     Tmp = Val(drD("L4") & "")
-                    val_(23) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(23) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
                     Tmp = Val(drD("ABS") & "")
-                    val_(24) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(24) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
                 End If
                 val_(25) = ""
@@ -750,23 +750,23 @@ Public Class frmDBFWordTime
                     val_(30) &= "/" & Val(drD("CF") & "") & "(" & Format(Val(drD("BF") & "") \ 60, "0") & ":" & Format(Val(drD("BF") & "") Mod 60, "00") & ")"
 
                     If dr("TypeProcessSalary") = "M" Then
-                        pp = LoginTime.HP_M
+                        minutesPerDay = LoginTime.HP_M
                     Else
-                        pp = LoginTime.HP_D
+                        minutesPerDay = LoginTime.HP_D
                     End If
 
                     Tmp = Val(drD("L2") & "")
-                    val_(31) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(31) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
                     Tmp = Val(drD("L3") & "")
-                    val_(32) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(32) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
 
                     Tmp = Val(drD("L4") & "")
-                    val_(33) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(33) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
 
                     Tmp = Val(drD("ABS") & "")
-                    val_(34) = Tmp \ pp & "-" & (Tmp Mod pp) \ 60 & ":" & Format(Tmp Mod pp Mod 60, "00")
+                    val_(34) = Tmp \ minutesPerDay & "-" & (Tmp Mod minutesPerDay) \ 60 & ":" & Format(Tmp Mod minutesPerDay Mod 60, "00")
                 End If
                 val_(35) = ""
                 val_(36) = ""
