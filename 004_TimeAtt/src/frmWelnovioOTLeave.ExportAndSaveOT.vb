@@ -16,7 +16,7 @@ Partial Public Class frmWelnovioOTLeave
         Dim sql, sqlwhere, xxx, xcmb As String
         Dim dr As DataRow
         Dim ApproveGrop As Int32
-        Dim temp As String
+        Dim approverName As String
         sql = "SELECT " & T_ & ".* " _
             & ",p1.FnameT + '  ' + p1.LnameT as P1NameT , isnull(p1.FnameE,'') + '  ' + isnull(p1.LnameE,'') as P1NameE " _
             & ",p2.FnameT + '  ' + p2.LnameT as P2NameT , isnull(p2.FnameE,'') + '  ' + isnull(p2.LnameE,'') as P2NameE " _
@@ -93,39 +93,39 @@ Partial Public Class frmWelnovioOTLeave
                 If Lang = "T" Then
                     Select Case I
                         Case 1
-                            temp = dr.Item("P1NameT") & ""
+                            approverName = dr.Item("P1NameT") & ""
                         Case 2
-                            temp = dr.Item("P2NameT") & ""
+                            approverName = dr.Item("P2NameT") & ""
                         Case 3
-                            temp = dr.Item("P3NameT") & ""
+                            approverName = dr.Item("P3NameT") & ""
                         Case 4
-                            temp = dr.Item("P4NameT") & ""
+                            approverName = dr.Item("P4NameT") & ""
                         Case 5
-                            temp = dr.Item("P5NameT") & ""
+                            approverName = dr.Item("P5NameT") & ""
                         Case 6
-                            temp = dr.Item("P6NameT") & ""
+                            approverName = dr.Item("P6NameT") & ""
                     End Select
                 Else
                     Select Case I
                         Case 1
-                            temp = dr.Item("P1NameE") & ""
+                            approverName = dr.Item("P1NameE") & ""
                         Case 2
-                            temp = dr.Item("P2NameE") & ""
+                            approverName = dr.Item("P2NameE") & ""
                         Case 3
-                            temp = dr.Item("P3NameE") & ""
+                            approverName = dr.Item("P3NameE") & ""
                         Case 4
-                            temp = dr.Item("P4NameE") & ""
+                            approverName = dr.Item("P4NameE") & ""
                         Case 5
-                            temp = dr.Item("P5NameE") & ""
+                            approverName = dr.Item("P5NameE") & ""
                         Case 6
-                            temp = dr.Item("P6NameE") & ""
+                            approverName = dr.Item("P6NameE") & ""
                     End Select
                 End If
 
             End If
         End If
 
-        Return temp
+        Return approverName
     End Function
 
 
