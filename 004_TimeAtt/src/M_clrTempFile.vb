@@ -1,17 +1,17 @@
 Module M_clrTempFile
 
     Public Function clr_TmpFileTmpFileDiligent() As String
-        Dim TmpFileTmpFile As String = ""
-        TmpFileTmpFile = Application.StartupPath
+        Dim startupPath As String = ""
+        startupPath = Application.StartupPath
         Try
             ' MkDir throws when the folder already exists; that error is swallowed so an existing
             ' folder is reused.
-            MkDir(TmpFileTmpFile & "\TmpFileDiligent")
+            MkDir(startupPath & "\TmpFileDiligent")
         Catch ex As Exception
 
         End Try
         ' If the folder could not be created for another reason, GetFiles throws here uncaught.
-        For Each foundFile As String In IO.Directory.GetFiles(TmpFileTmpFile & "\TmpFileDiligent", "*.txt")
+        For Each foundFile As String In IO.Directory.GetFiles(startupPath & "\TmpFileDiligent", "*.txt")
             Try
                 ' Files that cannot be deleted, such as locked ones, are skipped and left in
                 ' place.
@@ -21,18 +21,18 @@ Module M_clrTempFile
             End Try
 
         Next
-        Return TmpFileTmpFile & "\TmpFileDiligent"
+        Return startupPath & "\TmpFileDiligent"
     End Function
 
     Public Function clr_TmpFileTmpFile_Process() As String
-        Dim TmpFileTmpFile As String = ""
-        TmpFileTmpFile = Application.StartupPath
+        Dim startupPath As String = ""
+        startupPath = Application.StartupPath
         Try
-            MkDir(TmpFileTmpFile & "\TmpFileProcess")
+            MkDir(startupPath & "\TmpFileProcess")
         Catch ex As Exception
 
         End Try
-        For Each foundFile As String In IO.Directory.GetFiles(TmpFileTmpFile & "\TmpFileProcess", "*.txt")
+        For Each foundFile As String In IO.Directory.GetFiles(startupPath & "\TmpFileProcess", "*.txt")
             Try
                 IO.File.Delete(foundFile)
             Catch ex As Exception
@@ -40,7 +40,7 @@ Module M_clrTempFile
             End Try
 
         Next
-        Return TmpFileTmpFile & "\TmpFileProcess"
+        Return startupPath & "\TmpFileProcess"
     End Function
 
 
