@@ -10,7 +10,6 @@ Partial Public Class frmAddevaPL_FnCP
     Public Function GetTimeLeave(ByVal startdate As String, ByVal enddate As String, ByVal PersonID As Double) As Object
         Dim obj As Object
         Dim sSQl As String
-        Dim dt As DataTable
         Dim ex As Exception
 
         sSQl = "select sum(LeaveI1 + LeaveD1)as LeaveI1," & _
@@ -36,8 +35,7 @@ Partial Public Class frmAddevaPL_FnCP
         End Try
         da.GetDataset(ds_Table, sSQl, "GetTimeLeave", False)
         ' The returned table is the shared one in ds_Table, so the next call clears it.
-        dt = ds_Table.Tables("GetTimeLeave")
-        Return dt
+        Return ds_Table.Tables("GetTimeLeave")
     End Function
     ''' <summary>Late count (Late1) and late minutes (late) of one person over the range, as EV reads them.</summary>
     Public Function GetTimeLate(ByVal startdate As String, ByVal enddate As String, ByVal PersonID As Double) As DataTable
