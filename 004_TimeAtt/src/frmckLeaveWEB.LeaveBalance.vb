@@ -3,7 +3,7 @@ Partial Public Class frmckLeaveWEB
 
     Sub Load_Leav(ByVal ID_Leave, ByVal Lavel_Leave, ByVal typeEmp)
 
-        Dim dt As New DataSet, kk As Integer
+        Dim dt As New DataSet, entitledMinutes As Integer
         Dim T_Leave() As String
         Dim Mydata As Mydata = New Mydata(adoConn)
         Dim rowT As DataRow
@@ -69,7 +69,7 @@ Partial Public Class frmckLeaveWEB
                 If (LoginTime.Type_Leave4_20TR = 1 And ID_Leave = 4) Then
                     ' Converts days, hours and minutes to minutes. For example, with HP=480, 2
                     ' days 3 hours 15 minutes gives 960+180+15 = 1155.
-                    kk = Val(dt.Tables("LoadLeave").Rows(0)("LeaveD") & "") * HP + Val(dt.Tables("LoadLeave").Rows(0)("LeaveH") & "") * 60 + Val(dt.Tables("LoadLeave").Rows(0)("LeaveM") & "")
+                    entitledMinutes = Val(dt.Tables("LoadLeave").Rows(0)("LeaveD") & "") * HP + Val(dt.Tables("LoadLeave").Rows(0)("LeaveH") & "") * 60 + Val(dt.Tables("LoadLeave").Rows(0)("LeaveM") & "")
 
                     Try
                         ' Year_Leave4 is read as "d - h:mm". It is converted with the salary-type
@@ -80,23 +80,23 @@ Partial Public Class frmckLeaveWEB
                             Dim T_Leave1() As String
                             T_Leave1 = T_Leave(1).Trim.Split(":")
                             If rowT("TypeProcessSalary") & "" = "M" Then
-                                kk += Val(T_Leave(0)) * LoginTime.HP_M + Val(T_Leave1(0)) * 60 + T_Leave1(1)
+                                entitledMinutes += Val(T_Leave(0)) * LoginTime.HP_M + Val(T_Leave1(0)) * 60 + T_Leave1(1)
                             Else
-                                kk += Val(T_Leave(0)) * LoginTime.HP_D + Val(T_Leave1(0)) * 60 + T_Leave1(1)
+                                entitledMinutes += Val(T_Leave(0)) * LoginTime.HP_D + Val(T_Leave1(0)) * 60 + T_Leave1(1)
                             End If
                         End If
                     Catch ex As Exception
                     End Try
-                    LeaveL1 = kk
+                    LeaveL1 = entitledMinutes
                     ' VB's \ and Mod truncate toward zero, so the value is made positive before
                     ' formatting. This shows "-2 day 3:15" instead of mixed signs.
-                    If kk < 0 Then
-                        kk = kk * (-1)
-                        Leave_N(1) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    If entitledMinutes < 0 Then
+                        entitledMinutes = entitledMinutes * (-1)
+                        Leave_N(1) = "-" & (entitledMinutes \ HP) & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
                     Else
                         ' With 1155 minutes and HP=480, this gives 1155\480 = 2 days and 195
                         ' minutes left over, shown as 3:15.
-                        Leave_N(1) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                        Leave_N(1) = (entitledMinutes \ HP) & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
                     End If
 
 
@@ -111,66 +111,66 @@ Partial Public Class frmckLeaveWEB
 
             Select Case LoginTime.TypeProcess
                 Case E_TypeProcess.SummerGarvator  'สูตรซัมเมอร์ญี่ปุ่น
-                    kk = CalSummerGarvator(Val(rowT("New_Annal_D")), HP, Val(tmpID), rowT("StartDate"))   'มา  + ค่า  
-                    kk += Val(rowT("Move_Annal_D")) * HP + Val(rowT("Move_Annal_H")) * 60 + Val(rowT("Move_Annal_M"))
-                    kk += CInt(60 * Val(rowT("User_Annal_H") & "")) + Val(rowT("User_Annal_M") & "")
+                    entitledMinutes = CalSummerGarvator(Val(rowT("New_Annal_D")), HP, Val(tmpID), rowT("StartDate"))   'มา  + ค่า  
+                    entitledMinutes += Val(rowT("Move_Annal_D")) * HP + Val(rowT("Move_Annal_H")) * 60 + Val(rowT("Move_Annal_M"))
+                    entitledMinutes += CInt(60 * Val(rowT("User_Annal_H") & "")) + Val(rowT("User_Annal_M") & "")
 
-                    LeaveL1 = kk
-                    If kk < 0 Then
-                        kk = kk * (-1)
-                        Leave_N(1) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
+                    If entitledMinutes < 0 Then
+                        entitledMinutes = entitledMinutes * (-1)
+                        Leave_N(1) = "-" & (entitledMinutes \ HP) & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
                     Else
-                        Leave_N(1) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+                        Leave_N(1) = (entitledMinutes \ HP) & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
                     End If
 
                 Case E_TypeProcess.SummerTH_TY
                     ' Staff hired in the current year go through the first-year path (flag 0, no
                     ' average). Everyone else passes flag 1 with New_Annal_AVG.
                     If CDate(rowT("StartDate")).Year = Now.Year Then
-                        kk = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
+                        entitledMinutes = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
 
                     Else
-                        kk = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, Val(rowT("New_Annal_AVG") & ""))
+                        entitledMinutes = CalSummer_TorteRix(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, Val(rowT("New_Annal_AVG") & ""))
                     End If
 
-                    kk = kk + (Val(rowT("Move_Annal_D") & "") * HP) + (Val(rowT("Move_Annal_H") & "") * 60) + Val(rowT("Move_Annal_M") & "")
-                    kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                    entitledMinutes = entitledMinutes + (Val(rowT("Move_Annal_D") & "") * HP) + (Val(rowT("Move_Annal_H") & "") * 60) + Val(rowT("Move_Annal_M") & "")
+                    entitledMinutes = entitledMinutes + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
 
-                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
-                    LeaveL1 = kk
+                    Leave_N(1) = entitledMinutes \ HP & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
                 Case E_TypeProcess.SummerCyrirel, E_TypeProcess.SummerJapanese
                     If CDate(rowT("StartDate")).Year = Now.Year Then
-                        kk = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
+                        entitledMinutes = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT, 0)
 
                     Else
-                        kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
-                        kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
-                        kk = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, kk)
+                        entitledMinutes = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                        entitledMinutes = entitledMinutes + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                        entitledMinutes = CalSummer_RallaFen(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 1, rowT, entitledMinutes)
                     End If
-                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
-                    LeaveL1 = kk
+                    Leave_N(1) = entitledMinutes \ HP & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
                 Case E_TypeProcess.BELNOTO_Summer
                     If CDate(rowT("StartDate")).Year = Now.Year Then
-                        kk = CalSummer_Bang(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT)
+                        entitledMinutes = CalSummer_Bang(Val(tmpID), rowT("StartDate"), rowT("PassDate"), HP, Now.Date, 0, rowT)
 
                     Else
-                        kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
-                        kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                        entitledMinutes = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                        entitledMinutes = entitledMinutes + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
 
                     End If
-                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
-                    LeaveL1 = kk
+                    Leave_N(1) = entitledMinutes \ HP & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
                 Case E_TypeProcess.SummerVN1
                     ' This formula counts only the carried-over balance, not New_Annal.
-                    kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
-                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
-                    LeaveL1 = kk
+                    entitledMinutes = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                    Leave_N(1) = entitledMinutes \ HP & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
                 Case Else
 
-                    kk = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
-                    kk = kk + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
-                    Leave_N(1) = kk \ HP & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
-                    LeaveL1 = kk
+                    entitledMinutes = Val(rowT("Move_Annal_D") & "") * HP + Val(rowT("Move_Annal_H") & "") * 60 + Val(rowT("Move_Annal_M") & "")
+                    entitledMinutes = entitledMinutes + (Val(rowT("New_Annal_D") & "") * HP) + (Val(rowT("New_Annal_H") & "") * 60) + Val(rowT("New_Annal_M") & "")
+                    Leave_N(1) = entitledMinutes \ HP & " " & TMsg.วัน & " " & ((entitledMinutes Mod HP) \ 60) & ":" & ((entitledMinutes Mod HP) Mod 60)
+                    LeaveL1 = entitledMinutes
 
             End Select
         End If
@@ -279,12 +279,12 @@ Partial Public Class frmckLeaveWEB
         If ds.Tables("U").Rows.Count > 0 Then Used += Val(ds.Tables("U").Rows(0)("I") & "") + Val(ds.Tables("U").Rows(0)("D") & "")
         LeaveL4 = Used
         Leave_N(2) = (CLng(Used) \ HP) & " " & TMsg.วัน & " " & ((CLng(Used) Mod HP) \ 60) & ":" & ((CLng(Used) Mod HP) Mod 60)
-        Dim kk As Long = CLng(LeaveL1 - Used)
-        If kk < 0 Then
-            kk = -kk
-            Leave_N(3) = "-" & (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+        Dim leftMinutes As Long = CLng(LeaveL1 - Used)
+        If leftMinutes < 0 Then
+            leftMinutes = -leftMinutes
+            Leave_N(3) = "-" & (leftMinutes \ HP) & " " & TMsg.วัน & " " & ((leftMinutes Mod HP) \ 60) & ":" & ((leftMinutes Mod HP) Mod 60)
         Else
-            Leave_N(3) = (kk \ HP) & " " & TMsg.วัน & " " & ((kk Mod HP) \ 60) & ":" & ((kk Mod HP) Mod 60)
+            Leave_N(3) = (leftMinutes \ HP) & " " & TMsg.วัน & " " & ((leftMinutes Mod HP) \ 60) & ":" & ((leftMinutes Mod HP) Mod 60)
         End If
     End Sub
 
