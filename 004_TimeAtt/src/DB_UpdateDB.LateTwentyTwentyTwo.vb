@@ -84,10 +84,10 @@ Partial Public Class DB_UpdateDB
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
 
-                    Dim xt As New XElement("x")
+                    Dim sqlElement As New XElement("x")
                     ' One row per IDcompany, Section and Date. Date is nvarchar(15), so comparing
                     ' and sorting on it is done as text, not as dates.
-                    xt.Add("
+                    sqlElement.Add("
                                     CREATE TABLE  [tmpManpower](
 	                                [IDcompany] [nvarchar](50) NOT NULL,
 	                                [Section] [nvarchar](250) NOT NULL,
@@ -163,7 +163,7 @@ Partial Public Class DB_UpdateDB
 
                     ' XElement.Value returns the element's text content, so the multi-line literal
                     ' added above comes back as one SQL string with its line breaks kept.
-                    cmdsqlStr = xt.Value.ToString
+                    cmdsqlStr = sqlElement.Value.ToString
 
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
