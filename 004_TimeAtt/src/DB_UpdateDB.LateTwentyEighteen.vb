@@ -351,10 +351,10 @@ Partial Public Class DB_UpdateDB
                 ' total times may stay null.
                 cExecute = New connExecute
                 cExecute.BeginTransaction()
-                ' The XML literal only serves as a multi-line string, and sb.Value returns its
+                ' The XML literal only serves as a multi-line string, and sqlElement.Value returns its
                 ' text. A bare < or & in the SQL would be read as XML markup and break the
                 ' literal. The same holds for the <%= embedded-expression syntax.
-                Dim sb As XElement = <x>
+                Dim sqlElement As XElement = <x>
                                          CREATE TABLE [dbo].[TAP_WorkTeltezo](
 	                                         [PersonID] [numeric](18, 0) NOT NULL,
 	                                         [work_Date] [datetime] NOT NULL,
@@ -378,7 +378,7 @@ Partial Public Class DB_UpdateDB
                                          ) ON [PRIMARY]
                                          </x>
 
-                cmdsqlStr = sb.Value.ToString
+                cmdsqlStr = sqlElement.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
