@@ -257,7 +257,7 @@ Partial Public Class DB_UpdateDB
 
             ' The XML literal keeps the multi-line T-SQL readable without string concatenation. A
             ' '<' or '&' added to the SQL would have to be escaped to keep the literal valid XML.
-            Dim str = <x>
+            Dim sqlElement = <x>
                             CREATE TRIGGER [dbo].[TAM_SetDiligent_Del] ON [dbo].[TAM_SetDiligent] FOR DELETE  AS 
                             DECLARE     @check   numeric(9,0) 
                             SELECT @check=deleted.ID_Diligent 	FROM deleted 
@@ -271,7 +271,7 @@ Partial Public Class DB_UpdateDB
 
             ' Value returns only the text inside <x>, which is the T-SQL with its line breaks and
             ' indentation.
-            cmdsqlStr = str.Value.ToString
+            cmdsqlStr = sqlElement.Value.ToString
 
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
