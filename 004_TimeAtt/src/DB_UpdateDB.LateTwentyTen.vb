@@ -479,12 +479,12 @@ Partial Public Class DB_UpdateDB
 
                 ' The statement passes through an XElement text node, and Value returns that text,
                 ' so cmdsqlStr ends up equal to the concatenated string.
-                Dim exd As XElement = <x></x>
+                Dim sqlElement As XElement = <x></x>
                 ' ID_ is an identity column starting at 1 and stepping by 1. ID_Company is
                 ' nullable and not part of the key, so several rows may share a company. UserSave
                 ' is pinned to Thai_CI_AS, while other text columns follow the database default
                 ' collation.
-                exd.Add("  CREATE TABLE [TAM_ConFigEditTimeWeb] ( [ID_]  [numeric](10, 0) IDENTITY (1, 1) NOT NULL " & _
+                sqlElement.Add("  CREATE TABLE [TAM_ConFigEditTimeWeb] ( [ID_]  [numeric](10, 0) IDENTITY (1, 1) NOT NULL " & _
                         "," & vbTab & "[Date_LockProcess] [datetime] NULL " & _
                         "," & vbTab & "[UserSave] [varchar] (50) COLLATE Thai_CI_AS NULL,[ID_Company] [numeric](18, 0) NULL " & _
                         ",CONSTRAINT [PK_TAM_ConFigEditTimeWeb] PRIMARY KEY  CLUSTERED " & _
@@ -492,7 +492,7 @@ Partial Public Class DB_UpdateDB
                         "[ID_]" & _
                         ")  ON [PRIMARY]  " & _
                         ") ON [PRIMARY] ")
-                cmdsqlStr = exd.Value
+                cmdsqlStr = sqlElement.Value
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
