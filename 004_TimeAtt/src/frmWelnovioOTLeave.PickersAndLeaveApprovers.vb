@@ -109,10 +109,9 @@ Partial Public Class frmWelnovioOTLeave
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim x As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Dim xSs = x.Name
         ' Matching is done on the control name, so renaming a combo stops its radio button from
         ' being selected.
-        Select Case xSs
+        Select Case x.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
