@@ -139,15 +139,15 @@ Partial Public Class frmckLeaveWEB
 
         sqltable = " FROM TAP_LeaveForm left outer join pnt_person on tap_leaveform.personid = pnt_person.personid "
 
-        Dim x = LoginTime.ApproveGrop
+        Dim ApproveGroup = LoginTime.ApproveGrop
         ' Group 7 links approval groups straight to the person id. Other values pick an org level,
         ' so 3 joins pnm_cmb3 on pnt_person.cmb3id.
-        If x = 7 Then
+        If ApproveGroup = 7 Then
             sqltable &= " left outer join TAM_ApproveLeaveCmb on pnt_person.personid = TAM_ApproveLeaveCmb.cmbid "
         Else
             sqltable &= " left outer join pnm_cmb{0} on pnt_person.cmb{0}id = pnm_cmb{0}.cmb{0}id " _
                 & " left outer join TAM_ApproveLeaveCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveLeaveCmb.cmbid "
-            sqltable = String.Format(sqltable, x)
+            sqltable = String.Format(sqltable, ApproveGroup)
         End If
 
         ' Quotes are doubled to keep the id inside the literal. The companyid test sits in WHERE,
