@@ -64,18 +64,18 @@ Partial Public Class DB_UpdateDB
                 cExecute.BeginTransaction()
                 ' XElement.Add with a string stores it as text content, and Value returns that
                 ' text, so cmdsqlStr ends up holding the concatenated SQL unchanged.
-                Dim x = New XElement("x")
+                Dim sqlElement = New XElement("x")
                 ' Both key columns are NOT NULL because SQL Server requires that for a primary
                 ' key. The key allows one row per PersonID and Com pair, and Com is compared
                 ' case-insensitively under Thai_CI_AS.
-                x.Add(" CREATE TABLE [TMP_ReportAgility] (  " & _
+                sqlElement.Add(" CREATE TABLE [TMP_ReportAgility] (  " & _
                       "[Com] [varchar] (50) COLLATE Thai_CI_AS not NULL," & _
                       vbTab & "[S] [int] NULL  ," & _
                       vbTab & "[B] [int] NULL ," & _
                       "[PersonID] [numeric](18, 0) not NULL ," & _
                       "CONSTRAINT [PK_TMP_ReportAgility] PRIMARY KEY  CLUSTERED  " & _
                       "( [PersonID],[Com])  ON [PRIMARY]  ) ON [PRIMARY] ")
-                cmdsqlStr = x.Value
+                cmdsqlStr = sqlElement.Value
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
