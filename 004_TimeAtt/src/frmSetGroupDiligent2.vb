@@ -297,11 +297,9 @@ Public Class frmSetGroupDiligent2
     ''' reload.
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim M_Name As String
         Dim mccTemp As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mccTemp = sender
-        M_Name = mccTemp.Name
-        Select Case M_Name
+        Select Case mccTemp.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
