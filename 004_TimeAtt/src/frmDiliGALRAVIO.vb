@@ -206,21 +206,21 @@ Public Class frmDiliGALRAVIO
     Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         ' Cases match the Tag of each toolbar button. Tags 10 to 12 do nothing.
         Select Case Val(e.Button.Tag & "")
-            Case 1
+            Case TButton.ButtonAdd
                 Call ToolsBarADE(tlbMenubar, mDBType.Add, "")
                 CkAED = "A"
                 ckAdd = False
 
                 StatusBarPanel2.Text = TMsg.สถานะเพิ่ม
 
-            Case 2
+            Case TButton.ButtonEdit
                 Call SetToolsBar(tlbMenubar, vbFalse, vbFalse, vbFalse, _
                 vbTrue, vbTrue, vbTrue, vbTrue, vbTrue, vbTrue, _
                  vbFalse, vbFalse, vbFalse, vbTrue, "")
                 CkAED = "E"
                 ckEdit = False
                 StatusBarPanel2.Text = TMsg.สถานะแก้ไข
-            Case 3
+            Case TButton.ButtonDelete
                 If ds_Navigation.Tables("Navigation").Rows.Count > 0 Then
 
                     ' Default button is No, so pressing Enter does not delete.
@@ -233,11 +233,11 @@ Public Class frmDiliGALRAVIO
                         Call CkloadData()
                     End If
                 End If
-            Case 4
+            Case TButton.ButtonUpdate
                 If CkAED = "A" Then ckAdd = True
                 If CkAED = "E" Then ckEdit = False
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Case 5
+            Case TButton.ButtonCancel
                 Call SetToolsBar(tlbMenubar, vbTrue, vbTrue, vbTrue, vbFalse, _
                  vbFalse, vbTrue, vbTrue, vbTrue, vbTrue, _
                  vbFalse, vbFalse, vbFalse, vbTrue, "")
@@ -246,24 +246,24 @@ Public Class frmDiliGALRAVIO
                 ckAdd = False
                 Call LoadNavigation()
                 StatusBarPanel2.Text = TMsg.สถานะปกติ
-            Case 6
+            Case TButton.Trans_First
                 Call da_Navigation.DS_MoveFirst(Me, ds_Navigation, "Navigation")
                 Call CkloadData()
 
-            Case 7
+            Case TButton.Trans_Back
                 da_Navigation.DS_MovePervious(Me, ds_Navigation, "Navigation")
                 CkloadData()
-            Case 8
+            Case TButton.Trans_Next
                 Call da_Navigation.DS_MoveNext(Me, ds_Navigation, "Navigation")
                 CkloadData()
 
-            Case 9
+            Case TButton.Trans_Last
                 da_Navigation.DS_MoveLast(Me, ds_Navigation, "Navigation")
                 CkloadData()
-            Case 10
-            Case 11
+            Case TButton.ButtonFind
+            Case TButton.ButtonPrint
             Case 12
-            Case 13
+            Case TButton.ButtonExit
                 Me.Close()
 
 
