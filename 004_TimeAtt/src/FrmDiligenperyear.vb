@@ -166,7 +166,7 @@ Public Class FrmDiligenperyear
     ''' </summary>
     Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         Select Case Val(e.Button.Tag & "")
-            Case 13
+            Case TButton.ButtonExit
                 Me.Close()
         End Select
     End Sub
