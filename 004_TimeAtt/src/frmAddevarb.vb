@@ -299,8 +299,7 @@ Public Class frmAddevarb
 
     Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
         ' IndexOf is zero-based, so one is added to match the button Tag numbers 1..13.
-        Dim btnIndex As Integer = tlbMenubar.Buttons.IndexOf(e.Button) + 1
-        Select Case btnIndex
+        Select Case tlbMenubar.Buttons.IndexOf(e.Button) + 1
             Case 2  '"แก้ไข"
                 Call SetToolsBar(tlbMenubar, False, False, False, True, True, False, False, False, False, False, False, False, True, "")
             Case 5  '"ยกเลิก"
