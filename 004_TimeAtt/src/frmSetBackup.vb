@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Public Class frmSetBackup
-    Dim da As New SqlClient.SqlConnection(sqlcon)
+    Dim connection As New SqlClient.SqlConnection(sqlcon)
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
@@ -43,8 +43,8 @@ Public Class frmSetBackup
         Try
             ' This only checks that the server can be reached. On failure the message shows, but
             ' the dialog still opens.
-            da.Open()
-            da.Close()
+            connection.Open()
+            connection.Close()
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถ Backup ข้อมูลได้ เนื่องจาก " & ex.Message, "คำเตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
