@@ -38,7 +38,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute.BeginTransaction()
                 ' The XML literal lets the SQL span many lines, and .Value returns only its text.
                 ' A < or & written inside it would have to be escaped as XML.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                     CREATE TABLE  [TMP_DocEV](
 	                                    [PersonID] [numeric](18, 0) NOT NULL,
 	                                    [N1] [varchar](250) NULL,
@@ -62,7 +62,7 @@ Partial Public Class frmUpdateDataBase
                             </x>
                 ' The primary key allows one row per PersonID, with up to 14 text values of 250
                 ' characters each.
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -78,7 +78,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute = New connExecute(adoConnSysAdmin)
                 cExecute.BeginTransaction()
                 ' The composite key allows one note per person per work date.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                 CREATE TABLE  [Tmp_NoteSPS](
 	                                [PersonID] [numeric](18, 0) NOT NULL,
 	                                [WorkDate_] [date] NOT NULL,
@@ -91,7 +91,7 @@ Partial Public Class frmUpdateDataBase
                                 ) ON [PRIMARY]
 
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -159,7 +159,7 @@ Partial Public Class frmUpdateDataBase
 
                 ' With the composite key (Com, PersonID), a person can appear once for each Com
                 ' value.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                  CREATE TABLE  [Tmp_Report](
 	                                [Com] [nvarchar](50) NOT NULL,
 	                                [PersonID] [numeric](18, 0) NOT NULL,
@@ -179,7 +179,7 @@ Partial Public Class frmUpdateDataBase
                                 ) ON [PRIMARY]
                           
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -192,7 +192,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute = New connExecute(adoConnSysAdmin)
                 cExecute.BeginTransaction()
 
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                 CREATE TABLE [Tmp_reportCh_Behave](
 	                                [IDCompany] [numeric](18, 0) NOT NULL,
 	                                [V1] [numeric](18, 0) NULL,
@@ -204,7 +204,7 @@ Partial Public Class frmUpdateDataBase
                                 ) ) ON [PRIMARY]
 
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -222,7 +222,7 @@ Partial Public Class frmUpdateDataBase
 
                 ' This adds four From/To day pairs as nullable ints. The UPDATE that follows fills
                 ' them.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                  ALTER TABLE TAM_ApproveLeaveLevel_Pelraren 
 Add  [LeaveOT_DayFrom1] [int] NULL,
 [LeaveOT_DayTo1] [int] NULL,
@@ -233,7 +233,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 [LeaveOT_DayFrom4] [int] NULL,
 [LeaveOT_DayTo4] [int] NULL
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -274,7 +274,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
                 cExecute.BeginTransaction()
                 ' The identity key lets the same person and dates be stored more than once. The HR
                 ' approver and six approval levels each get a user column and a memo column.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                               CREATE TABLE [TAP_HolidayYear_Emp_Approve](
 	                            [ID_HolidayYear] [numeric](18, 0) IDENTITY(1,1) NOT NULL Primary key,
 
@@ -309,7 +309,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 	                            [User_Approve6Memo] [varchar](250) NULL
                             ) 
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -325,7 +325,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
             Try
                 cExecute = New connExecute(adoConnSysAdmin)
                 cExecute.BeginTransaction()
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                     CREATE TABLE [TAP_ObmevikHoliday_Approve](
 	                    [ID_ObmevikHoliday] [numeric](18, 0) IDENTITY(1,1) NOT NULL Primary key,
 
@@ -366,7 +366,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 	                    [User_Approve6Memo] [varchar](250) NULL
                     ) 
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -391,7 +391,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 
                 ' All three columns form the key, so one person can hold several date ranges as
                 ' long as no two match exactly.
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                     CREATE TABLE  [Tmp_SkillMelveNia](
 	                                    [PersonID] [numeric](18, 0) NOT NULL,
 	                                    [DateS] [dateTime] NOT NULL,
@@ -403,7 +403,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 	                                    [DateE] ASC
                                     ) )
                             </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -476,7 +476,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 
                     ' DateProcess is part of the key, so processing the same company, year, month
                     ' and period again adds a new log row.
-                    Dim xxx As XElement = <x>
+                    Dim sqlXml As XElement = <x>
                                     CREATE TABLE [dbo].[TAP_LogProcessSentTopayroll](
 	                                    [IDCompany] [numeric](18, 0) NOT NULL,
 	                                    [DateProcess] [datetime] NOT NULL,
@@ -495,7 +495,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
 	                                    [Period] ASC
                                     ) )
                             </x>
-                    cmdsqlStr = xxx.Value.ToString
+                    cmdsqlStr = sqlXml.Value.ToString
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
@@ -512,7 +512,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
                 cExecute = New connExecute(adoConnSysAdmin)
                 cExecute.BeginTransaction()
 
-                Dim xxx As XElement = <x>
+                Dim sqlXml As XElement = <x>
                                                                 CREATE TABLE [dbo].[TAM_SetSPCI_Group](
 	                                                                [Cm] [numeric](18, 0) NOT NULL,
 	                                                                [ID_Company] [nchar](10) NOT NULL,
@@ -526,7 +526,7 @@ Add  [LeaveOT_DayFrom1] [int] NULL,
                                                                 ))
 
                                 </x>
-                cmdsqlStr = xxx.Value.ToString
+                cmdsqlStr = sqlXml.Value.ToString
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
