@@ -84,10 +84,10 @@ Public Class frmCkRequest_SpecialAgility
         gexTime.UpdateData()
 
         Try
-            Dim aa As New DataView
-            aa = New DataView(ds_Table.Tables("TAP_IncomeSpecial_YMT"))
-            aa.RowStateFilter = DataViewRowState.ModifiedCurrent
-            If aa.Count > 0 Then
+            Dim modifiedRows As New DataView
+            modifiedRows = New DataView(ds_Table.Tables("TAP_IncomeSpecial_YMT"))
+            modifiedRows.RowStateFilter = DataViewRowState.ModifiedCurrent
+            If modifiedRows.Count > 0 Then
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
                 cExecute.sqlStr = ""
@@ -98,9 +98,9 @@ Public Class frmCkRequest_SpecialAgility
 
                 Dim sAllID As String = ""
                 Dim tDate, tHour As String
-                For i As Integer = 0 To aa.Count - 1
-                    If aa(i)("CkApp") = True Or aa(i)("CkNOApp") = True Then
-                        tDate = aa(i)("User_ApproveHRMemo") & ""
+                For i As Integer = 0 To modifiedRows.Count - 1
+                    If modifiedRows(i)("CkApp") = True Or modifiedRows(i)("CkNOApp") = True Then
+                        tDate = modifiedRows(i)("User_ApproveHRMemo") & ""
                         tDate = tDate.Replace("'", "")
                         If tDate.Length > 250 Then tDate = tDate.Substring(0, 250)
 
@@ -117,12 +117,12 @@ Public Class frmCkRequest_SpecialAgility
                         End If
 
                         tHour = ""
-                        If aa(i)("CkApp") = True Then
+                        If modifiedRows(i)("CkApp") = True Then
                             tHour = String.Format(sAllID, "A")
-                            cmdsqlStr = "Update TAP_IncomeSpecial_YMT set Approve='A',User_ApproveHRMemo='" & tDate & "',User_ApproveHR='" & tHour & "'  Where ID_Income=" & aa(i)("ID_Income") & " "
+                            cmdsqlStr = "Update TAP_IncomeSpecial_YMT set Approve='A',User_ApproveHRMemo='" & tDate & "',User_ApproveHR='" & tHour & "'  Where ID_Income=" & modifiedRows(i)("ID_Income") & " "
                         Else
                             tHour = String.Format(sAllID, "N")
-                            cmdsqlStr = "Update TAP_IncomeSpecial_YMT set Approve='N',User_ApproveHRMemo='" & tDate & "',User_ApproveHR='" & tHour & "'  Where ID_Income=" & aa(i)("ID_Income") & " "
+                            cmdsqlStr = "Update TAP_IncomeSpecial_YMT set Approve='N',User_ApproveHRMemo='" & tDate & "',User_ApproveHR='" & tHour & "'  Where ID_Income=" & modifiedRows(i)("ID_Income") & " "
                         End If
                         cExecute.sqlStr = cmdsqlStr
                         cExecute.cmdTxt()
