@@ -125,11 +125,11 @@ Partial Public Class frmImportWingSpan_New
                                 Continue For
                             End If
                         End If
-                        Dim X As String = tmpData(1) & ""
-                        dvperson.RowFilter = "PersonCode='" & X & "'"
+                        Dim personCode As String = tmpData(1) & ""
+                        dvperson.RowFilter = "PersonCode='" & personCode & "'"
                         If dvperson.Count = 0 Then
                             num3 = num3 + 1
-                            sw.WriteLine("ERROR Line : " & num & "," & txtLine & " ,-- ไม่พบรหัสพนักงาน " & X)
+                            sw.WriteLine("ERROR Line : " & num & "," & txtLine & " ,-- ไม่พบรหัสพนักงาน " & personCode)
                             Continue For
                         End If
                         Dim newNameE As String = ""
