@@ -15,8 +15,8 @@ Public Class frmImportShift_Holiday
     Dim erorrShift As New ArrayList
     Dim erorrHoliday As New ArrayList
     Dim tmp1 As String = ""
-    Dim tmp2 As String = ""
-    Dim tmp3 As String = ""
+    Dim plateHolidayId As String = ""
+    Dim personId As String = ""
     Dim OldShift As String = ""
     Dim OldHoliday As String = ""
     Dim fc As Janus.Windows.GridEX.GridEXFormatCondition
@@ -179,15 +179,15 @@ Public Class frmImportShift_Holiday
                 tmp1 = ""
             End If
             If ds.Tables("ckPlateHoliday").Rows.Count > 0 Then
-                tmp2 = Val(ds.Tables("ckPlateHoliday").Rows(0).Item("ID_PlateHoliday") & "")
+                plateHolidayId = Val(ds.Tables("ckPlateHoliday").Rows(0).Item("ID_PlateHoliday") & "")
             Else
-                tmp2 = ""
+                plateHolidayId = ""
             End If
 
             If tmp1 = "" Then
                 erorrShift.Add(dr(1))
             End If
-            If tmp2 = "" Then
+            If plateHolidayId = "" Then
                 erorrHoliday.Add(dr(1))
             End If
             Application.DoEvents()
@@ -226,11 +226,11 @@ Public Class frmImportShift_Holiday
                     If ds.Tables("PID").Rows.Count = 0 Then
                         erorrID.Add(dr(1))
                     Else
-                        tmp3 = Val(ds.Tables("PID").Rows(0).Item("Pid") & "")
+                        personId = Val(ds.Tables("PID").Rows(0).Item("Pid") & "")
                         OldShift = Trim(ds.Tables("PID").Rows(0).Item("Shifttemplate_Name") & "")
                         OldHoliday = Trim(ds.Tables("PID").Rows(0).Item("NamePlateHoliday") & "")
                         ' With neither ID found, nothing is updated.
-                        If tmp1 = "" And tmp2 = "" Then
+                        If tmp1 = "" And plateHolidayId = "" Then
                             erorrID.Add(dr(1))
                         Else
                             ' Sets only the IDs that were found, e.g.
@@ -238,18 +238,18 @@ Public Class frmImportShift_Holiday
                             If tmp1 <> "" Then
                                 tmp1 = "ID_Shifttemplate=" & tmp1
                             End If
-                            If tmp2 <> "" Then
+                            If plateHolidayId <> "" Then
                                 If tmp1 <> "" Then
-                                    tmp1 = tmp1 & ",ID_PlateHoliday=" & tmp2
+                                    tmp1 = tmp1 & ",ID_PlateHoliday=" & plateHolidayId
                                 Else
-                                    tmp1 = "ID_PlateHoliday=" & tmp2
+                                    tmp1 = "ID_PlateHoliday=" & plateHolidayId
                                 End If
                             End If
                             Try
                                 cExecute = New connExecute("") 'ประกาศฟังก์ชั่น
                                 cExecute.BeginTransaction() '  1.  เปิดการ transaction ไม่ให้บันทึกข้อมูลอัตโนมัติ
 
-                                cmdsqlStr = "Update TAP_DataTime Set " & tmp1 & " where PersonID=" & tmp3
+                                cmdsqlStr = "Update TAP_DataTime Set " & tmp1 & " where PersonID=" & personId
                                 cExecute.sqlStr = cmdsqlStr '  2.  บันทึกข้อมูลลง Database
                                 cExecute.cmdConnection()
                                 cExecute.Transaction() '  3.  Exe_Transection
@@ -259,7 +259,7 @@ Public Class frmImportShift_Holiday
                                 ' Each entry is logged with the file value only when its ID was
                                 ' found.
                                 If tmp1.StartsWith("ID_Shifttemplate=") Then Call UpdateLogfile("Import กะแม่แบบ", OldShift, dr("A2"), dr(1))
-                                If tmp2 <> "" Then Call UpdateLogfile("Import รูปแบบวันหยุดประจำปี", OldHoliday, dr("A3"), dr(1))
+                                If plateHolidayId <> "" Then Call UpdateLogfile("Import รูปแบบวันหยุดประจำปี", OldHoliday, dr("A3"), dr(1))
 
 
                             Catch ex As Exception
