@@ -168,7 +168,7 @@ Partial Public Class frmImportWingSpan_New
 
                     ' The date field is read as yyyyMMdd. Val gives 0 for text that is not a
                     ' number, and New Date throws on a zero month or day.
-                    dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                    dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                     ds.Tables("Error").Rows.Add(dr1)
                     GoTo skip
                 End If
@@ -242,7 +242,7 @@ Partial Public Class frmImportWingSpan_New
                             dr1("Data_Error") = 1
                             dr1("Tel_") = viewPerson(0).Item("tel") & ""
                             dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
-                            dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                            dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                             ds.Tables("Error").Rows.Add(dr1)
 
 
@@ -258,7 +258,7 @@ Partial Public Class frmImportWingSpan_New
                             dr1("Tel_") = viewPerson(0).Item("tel") & ""
                             dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
 
-                            dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                            dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                             ds.Tables("Error").Rows.Add(dr1)
                         End If
 
@@ -377,7 +377,7 @@ Partial Public Class frmImportWingSpan_New
                                                         dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                                         dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
                                                         dr1("MeMo_") = "[" & ds.Tables("Shift").Rows(0).Item("Shift") & "  " & viewShift(0).Item("TimeIn") & "-" & viewShift(0).Item("TimeOUT") & Wage_Type & "] โอทีหลัง  " & t_in & "-" & t_out
-                                                        dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                                        dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                                         ds.Tables("Error").Rows.Add(dr1)
 
                                                     End If
@@ -419,7 +419,7 @@ Partial Public Class frmImportWingSpan_New
                                     dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
                                     dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                     dr1("MeMo_") = "[" & ds.Tables("Shift").Rows(0).Item("Shift") & "  " & viewShift(0).Item("TimeIn") & "-" & viewShift(0).Item("TimeOUT") & Wage_Type & "] โอทีหลัง  " & t_in & "-" & t_out
-                                    dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                    dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                     ds.Tables("Error").Rows.Add(dr1)
                                     GoTo ProcessSave
                                 End If
@@ -437,7 +437,7 @@ Partial Public Class frmImportWingSpan_New
                                 dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
                                 dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                 dr1("MeMo_") = " โอทีหลัง  " & t_in & "-" & t_out
-                                dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                 ds.Tables("Error").Rows.Add(dr1)
                                 GoTo skip
 
@@ -455,7 +455,7 @@ Partial Public Class frmImportWingSpan_New
                                 dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
                                 dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                 dr1("MeMo_") = "[" & ds.Tables("Shift").Rows(0).Item("Shift") & "  " & viewShift(0).Item("TimeIn") & "-" & viewShift(0).Item("TimeOUT") & Wage_Type & "] โอทีหลัง  " & t_in & "-" & t_out
-                                dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                 ds.Tables("Error").Rows.Add(dr1)
                                 GoTo skip
                             End If
@@ -518,7 +518,7 @@ Partial Public Class frmImportWingSpan_New
                                                     dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                                     dr1("Shift_") = ds.Tables("Shift").Rows(0).Item("Shift") & ""
                                                     dr1("MeMo_") = "[" & ds.Tables("Shift").Rows(0).Item("Shift") & "  " & viewShift(0).Item("TimeIn") & "-" & viewShift(0).Item("TimeOUT") & Wage_Type & "] โอทีหลัง  " & t_in & "-" & t_out
-                                                    dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                                    dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                                     ds.Tables("Error").Rows.Add(dr1)
                                                     GoTo ProcessSave
                                                 End If
@@ -544,7 +544,7 @@ Partial Public Class frmImportWingSpan_New
                                 dr1("Tel_") = viewPerson(0).Item("tel") & ""
                                 dr1("Shift_") = ""
                                 dr1("MeMo_") = Wage_Type & " โอทีก่อนเริ่มงาน  " & t_in & "-" & t_out
-                                dr1("WorkDate") = CDate(New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2)))).ToString("dd/MMM/yyyy")
+                                dr1("WorkDate") = New Date(Val(tmpData(3).Substring(0, 4)), Val(tmpData(3).Substring(4, 2)), Val(tmpData(3).Substring(6, 2))).ToString("dd/MMM/yyyy")
                                 ds.Tables("Error").Rows.Add(dr1)
                                 GoTo skip
                             End If
