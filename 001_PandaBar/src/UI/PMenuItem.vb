@@ -78,8 +78,8 @@ Public Class PMenuItem
 
         ' Separators get a fixed 8 by 4 size and return before any text is measured.
         If Me.Text = "-" Then
-            e.ItemHeight = CType(8, Integer)
-            e.ItemWidth = CType(4, Integer)
+            e.ItemHeight = 8
+            e.ItemWidth = 4
             Return
         End If
 
@@ -163,7 +163,7 @@ Public Class PMenuItem
                     Dim bitmap1 As System.Drawing.Bitmap
                     bitmap1 = CType(bmp, Drawing.Bitmap)
                     bitmap1.MakeTransparent(bitmap1.GetPixel(0, 0))
-                    bmp = CType(bitmap1, Image)
+                    bmp = bitmap1
                 End If
                 icon = bmp
             End If
