@@ -82,7 +82,7 @@ Partial Public Class FrmSendmailGARDEDEX
     Private Sub emailAddresses_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' This clears an earlier error once the address passes validation.
-        erpEmailAddresses.SetError(CType(CType(sender, TextBox), Control), "")
+        erpEmailAddresses.SetError(CType(sender, TextBox), "")
 
     End Sub
 
@@ -101,7 +101,7 @@ Partial Public Class FrmSendmailGARDEDEX
             ' Cancelling keeps focus in the text box until the address passes.
             e.Cancel = True
             txtEmail.Select(0, txtEmail.Text.Length)
-            erpEmailAddresses.SetError(CType(txtEmail, Control), ex.Message)
+            erpEmailAddresses.SetError(txtEmail, ex.Message)
 
         End Try
 
@@ -436,7 +436,7 @@ Partial Public Class FrmSendmailGARDEDEX
 
         Catch ex
             txtFrom.Select(0, txtFrom.Text.Length)
-            erpEmailAddresses.SetError(CType(txtFrom, Control), ex.Message)
+            erpEmailAddresses.SetError(txtFrom, ex.Message)
             ' Leaving here returns the default False, so Button1 shows the send error and stops
             ' the whole batch.
             Exit Function
