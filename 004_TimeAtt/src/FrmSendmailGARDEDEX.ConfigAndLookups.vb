@@ -89,7 +89,7 @@ Partial Public Class FrmSendmailGARDEDEX
             txtSubject.Text = "แจ้งเตือนท่านยังไม่ประเมินตัวเอง"
 
         Else
-            If LoginTime.TypeProcess = 65 Then
+            If LoginTime.TypeProcess = TypeN.GARDEDEX Then
 
                 sqlSTR = "SELECT DISTINCT   PNT_PersonDetail.Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode  as PersonCodeEMP , PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name, " & _
                 " PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNM_Cmb2.Cmb2NameT, " & _
