@@ -506,8 +506,7 @@ Partial Public Class frmImportWingSpan_New
                                         DtimeE2 = Tmpdate3.AddHours(sTimeE2(0)).AddMinutes(sTimeE2(1))
 
                                         If DtimeS >= DtimeE2 Then
-                                            Dim tsData As TimeSpan = DtimeS.Subtract(DtimeE2)
-                                            If tsData.Hours < 4 Then
+                                            If DtimeS.Subtract(DtimeE2).Hours < 4 Then
                                                 tmpData(4) = "E"
                                                 Tmpdate = Tmpdate3
                                                 swFile.WriteLine("Pass Line=" & nCount & " ," & lnTime & " -------------------------------------------------------" & "-[" & ds.Tables("Shift").Rows(0)("Shift") & "  " & ds_Shift(0)("TimeIn") & "-" & ds_Shift(0)("TimeOUT") & TextHoliday & "] โอทีหลัง  " & strTimeS & "-" & strTimeE)
