@@ -502,8 +502,7 @@ Partial Public Class frmImportWingSpan_New
                                             w = t_d.AddHours(a(0)).AddMinutes(a(1))
 
                                             If c_date_in >= w Then
-                                                Dim diff As TimeSpan = c_date_in.Subtract(w)
-                                                If diff.Hours < 4 Then
+                                                If c_date_in.Subtract(w).Hours < 4 Then
                                                     Strshift = "E"
                                                     c_date_table = t_d
 
