@@ -62,8 +62,7 @@ Partial Public Class frmImportWingSpan_New
         sqlStr = "SELECT PersonID,PersonCode,FnameE FROM PNT_Person Where ResignStatus=1"
         objData.GetDataset(ds, sqlStr, "Person", False)
         Dim dvperson As New DataView(ds.Tables("Person"))
-        Dim pathFile As String = OpenFileDialog1.FileName
-        Dim Lines As String() = File.ReadAllLines(pathFile)
+        Dim Lines As String() = File.ReadAllLines(OpenFileDialog1.FileName)
         ' The error log is recreated on every run and is opened in Notepad after the import.
         streamVar = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         Dim sw As StreamWriter = New StreamWriter(streamVar)
