@@ -85,8 +85,7 @@ Partial Public Class frmUpdateDataBase
             ' Each CSV line is "item number,menu code"; for 12,M01 it prints
             ' CommandBarButtonItem12.Visible = LoginTime.Ck_MENU_VADE("M01", "V").
             While stl.Peek > -1
-                Dim line As String = stl.ReadLine
-                Dim code_() As String = Split(line, ",")
+                Dim code_() As String = Split(stl.ReadLine, ",")
                 Debug.WriteLine("CommandBarButtonItem" & code_(0) & ".Visible = LoginTime.Ck_MENU_VADE(""" & code_(1) & """, ""V"") ")
 
                 j = j + 1
