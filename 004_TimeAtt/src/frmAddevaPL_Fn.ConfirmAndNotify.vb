@@ -66,8 +66,7 @@ Partial Public Class frmAddevaPL_Fn
                     Net.ServicePointManager.SecurityProtocol = (Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls12 Or Net.SecurityProtocolType.Tls)
                 End If
             Else
-                Dim val As Boolean = Net.ServicePointManager.SecurityProtocol = (Net.SecurityProtocolType.Tls Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls12)
-                If val Then
+                If Net.ServicePointManager.SecurityProtocol = (Net.SecurityProtocolType.Tls Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls12) Then
 
                 Else
                     Net.ServicePointManager.SecurityProtocol = (Net.SecurityProtocolType.Tls Or Net.SecurityProtocolType.Tls11 Or Net.SecurityProtocolType.Tls12)
