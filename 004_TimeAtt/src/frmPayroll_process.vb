@@ -1001,8 +1001,7 @@ Public Class frmPayroll_process
     End Sub
 
     Private Sub grd_Detail_EndCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.EndCustomEditEventArgs) Handles grd_Detail.EndCustomEdit
-        Dim key As String = e.Column.Key
-        If key = "Time_Data_N" Then
+        If e.Column.Key = "Time_Data_N" Then
             Dim EventType As Object = grd_Detail.GetValue("LineDATA")
             If EventType = 1 Then
 
@@ -1027,8 +1026,7 @@ Public Class frmPayroll_process
     ''' plain text box. Rows 9 to 16 use mskOT in H:MM form. Other rows keep the grid's own editor.
     ''' </summary>
     Private Sub grd_Detail_InitCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.InitCustomEditEventArgs) Handles grd_Detail.InitCustomEdit
-        Dim key As String = e.Column.Key
-        If key = "Time_Data_N" Then
+        If e.Column.Key = "Time_Data_N" Then
             Dim EventType As Object = grd_Detail.GetValue("LineDATA")
             If (EventType = 1 Or EventType = 6 Or EventType = 7 Or EventType = 8) = False Then
 
