@@ -122,7 +122,7 @@ Partial Public Class frmUpdateDataBase
             ' form the seed rows store. A rule counts as present when its CustomerCase and
             ' FunctionCase pair exists, so a rerun inserts only the rules that are missing and
             ' leaves any edited rule as it is.
-            sqlStr = "SELECT TAM_FoodShiftCase.FunctionCase FROM  TAM_FoodShiftCase WHERE  CustomerCase ='" & NP & "'  and FunctionCase='" & Format(CInt(ck), "00") & "'"
+            sqlStr = "SELECT TAM_FoodShiftCase.FunctionCase FROM  TAM_FoodShiftCase WHERE  CustomerCase ='" & NP & "'  and FunctionCase='" & Format(ck, "00") & "'"
             nDB.GetDataset(ds, sqlStr, "ck", False)
             If ds.Tables("ck").Rows.Count > 0 Then
             Else
