@@ -153,8 +153,8 @@ Public Class frmWorkOutside
         If LoginTime.TypeProcess = 233 Then
             ' The date comes from the calendar and the time from the clock at saving. For example,
             ' 09/04/2004 saved at 14:05:33 gives 09/04/2004 14:05:33.
-            Dim Tmp As DateTime = New DateTime(ccbDate.Value.Year, ccbDate.Value.Month, ccbDate.Value.Day, Now.Hour, Now.Minute, Now.Second)
-            If Data_timeinput(IDEmp, Tmp, Me.TextBox2.Text, mcc_StatusInout.Value) Then Exit Sub
+            Dim inputTime As DateTime = New DateTime(ccbDate.Value.Year, ccbDate.Value.Month, ccbDate.Value.Day, Now.Hour, Now.Minute, Now.Second)
+            If Data_timeinput(IDEmp, inputTime, Me.TextBox2.Text, mcc_StatusInout.Value) Then Exit Sub
         Else
             If Data_timeinput(IDEmp, ccbDate.Value.Date, Me.TextBox2.Text, mcc_StatusInout.Value) Then Exit Sub
         End If
@@ -279,14 +279,14 @@ Public Class frmWorkOutside
                 ' The clock rows are rebuilt from the stored time text on the entry's date with
                 ' seconds 0, the same way Button1_Click wrote them. So "08:30" on 09/04/2004
                 ' matches 09/04/2004 08:30:00.
-                Dim Tmp As Date = da_Table.DS_GetColum(Me, ds_Table, "DateInput", "TAP_TimeInput")
+                Dim inputDate As Date = da_Table.DS_GetColum(Me, ds_Table, "DateInput", "TAP_TimeInput")
                 Dim Tm As DateTime
                 Try
                     Dim List() As String = Split(da_Table.DS_GetColum(Me, ds_Table, "TimeIn", "TAP_TimeInput"), ":")
                     ' A blank time splits into spaces and is skipped. Any parse failure is
                     ' swallowed, so the entry row is still deleted.
                     If List(0).Trim <> "" And List(1).Trim <> "" Then
-                        Tm = New DateTime(Tmp.Year, Tmp.Month, Tmp.Day, List(0), List(1), 0)
+                        Tm = New DateTime(inputDate.Year, inputDate.Month, inputDate.Day, List(0), List(1), 0)
                         DeleteInOut(IDCard, Tm)
                     End If
                 Catch ex As Exception
@@ -295,7 +295,7 @@ Public Class frmWorkOutside
                 Try
                     Dim List() As String = Split(da_Table.DS_GetColum(Me, ds_Table, "TimeOut", "TAP_TimeInput"), ":")
                     If List(0).Trim <> "" And List(1).Trim <> "" Then
-                        Tm = New DateTime(Tmp.Year, Tmp.Month, Tmp.Day, List(0), List(1), 0)
+                        Tm = New DateTime(inputDate.Year, inputDate.Month, inputDate.Day, List(0), List(1), 0)
                         DeleteInOut(IDCard, Tm)
                     End If
                 Catch ex As Exception
