@@ -5,7 +5,7 @@ Public Class frmTextfile_Q
     Dim da_Table As New Mydata(ADOConn, "", "")
     Dim da_TableTmp As New Mydata(ADOConn, "", "")
     Public PathFile_ As String
-    Dim Tmp(10) As String
+    Dim recordFields(10) As String
 
     Public Sub New()
         MyBase.New()
@@ -285,41 +285,41 @@ Public Class frmTextfile_Q
 
         End If
 
-        Tmp(1) = ComCode & ""
-        Tmp(2) = Format(CalEnddate.Value, "ddMMyyyy")
+        recordFields(1) = ComCode & ""
+        recordFields(2) = Format(CalEnddate.Value, "ddMMyyyy")
         ' Left-padding to 11 and then taking the last 6 characters keeps the right-hand six
         ' characters of the person code. For example, "AB1234567" becomes "234567" and "42"
         ' becomes "42" once trimmed.
         PersonCode = PersonCode.PadLeft(11, " ")
         PersonCode = PersonCode.Substring(PersonCode.Length - 6, 6)
-        Tmp(3) = Tmp(1) & "-" & PersonCode.Trim
-        Tmp(4) = TCode
+        recordFields(3) = recordFields(1) & "-" & PersonCode.Trim
+        recordFields(4) = TCode
         ' Code 9T64 already carries days, so it is written as is. Every other code carries
         ' minutes, which are shown as hours. For example, 90 becomes "1.50".
         If TCode = "9T64" Then
-            Tmp(5) = Format(OT, "#0.00") & ""
+            recordFields(5) = Format(OT, "#0.00") & ""
 
         Else
-            Tmp(5) = Format(OT / 60, "#0.00") & ""
+            recordFields(5) = Format(OT / 60, "#0.00") & ""
         End If
-        Tmp(6) = Tmp(2)
-        Tmp(7) = ""
-        Tmp(8) = ""
-        Tmp(9) = Money & ""
+        recordFields(6) = recordFields(2)
+        recordFields(7) = ""
+        recordFields(8) = ""
+        recordFields(9) = Money & ""
 
 
-        Tmp(1) = Tmp(1).PadRight(4, " ").Substring(0, 4)
-        Tmp(2) = Tmp(2).PadRight(8, " ").Substring(0, 8)
-        Tmp(3) = Tmp(3).PadRight(11, " ").Substring(0, 11)
-        Tmp(4) = Tmp(4).PadRight(4, " ").Substring(0, 4)
+        recordFields(1) = recordFields(1).PadRight(4, " ").Substring(0, 4)
+        recordFields(2) = recordFields(2).PadRight(8, " ").Substring(0, 8)
+        recordFields(3) = recordFields(3).PadRight(11, " ").Substring(0, 11)
+        recordFields(4) = recordFields(4).PadRight(4, " ").Substring(0, 4)
         ' Values of 1000.00 or more are seven characters long, so the last digit is cut. For
         ' example, "1234.56" is written as "1234.5".
-        Tmp(5) = Tmp(5).PadRight(6, " ").Substring(0, 6)
-        Tmp(6) = Tmp(2)
-        Tmp(7) = Tmp(7).PadRight(10, " ").Substring(0, 10)
-        Tmp(8) = Tmp(8).PadRight(12, " ").Substring(0, 12)
-        Tmp(9) = Tmp(9).PadRight(16, " ").Substring(0, 16)
-        CstrW = Tmp(1) & Tmp(2) & Tmp(3) & Tmp(4) & Tmp(5) & Tmp(6) & Tmp(7) & Tmp(8) & Tmp(9)
+        recordFields(5) = recordFields(5).PadRight(6, " ").Substring(0, 6)
+        recordFields(6) = recordFields(2)
+        recordFields(7) = recordFields(7).PadRight(10, " ").Substring(0, 10)
+        recordFields(8) = recordFields(8).PadRight(12, " ").Substring(0, 12)
+        recordFields(9) = recordFields(9).PadRight(16, " ").Substring(0, 16)
+        CstrW = recordFields(1) & recordFields(2) & recordFields(3) & recordFields(4) & recordFields(5) & recordFields(6) & recordFields(7) & recordFields(8) & recordFields(9)
     End Function
 
     Private Sub Btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnclose.Click
