@@ -7,7 +7,7 @@ Public Class frmImport_Shift
 
     Public Sub Import()
         Dim sfile As String = ""
-        Dim tmp As FileStream
+        Dim logStream As FileStream
         Dim nPos(2) As Long
         OpenFileDialog1.Filter = "Text File|*.xlsx|All File|*.*"
 
@@ -35,8 +35,8 @@ Public Class frmImport_Shift
                 Next
             End Using
             ' FileMode.Create empties the previous log on every import.
-            tmp = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
-            Dim sw As New StreamWriter(tmp)
+            logStream = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Read)
+            Dim sw As New StreamWriter(logStream)
             Try
                 nPos(0) = 0
                 nPos(1) = 0
@@ -192,12 +192,12 @@ Public Class frmImport_Shift
             Catch ex As Exception
                 sw.WriteLine(ex.Message)
                 sw.Close()
-                tmp.Close()
+                logStream.Close()
                 MessageBox.Show(ex.Message, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End Try
             sw.Close()
-            tmp.Close()
+            logStream.Close()
             MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Dim info As New FileInfo(Application.StartupPath & "\TmpFileTime\importError.txt")
             ' Every processed data row writes a log line, so Notepad opens whenever the sheet had
