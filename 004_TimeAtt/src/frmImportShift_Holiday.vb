@@ -72,12 +72,12 @@ Public Class frmImportShift_Holiday
 
         While moveFile.Peek() > -1
 
-            Dim StrTemp As String = moveFile.ReadLine
+            Dim line As String = moveFile.ReadLine
             ' All quotes are dropped, so a quoted comma still splits: "E01,""A,B"",C" gives four
             ' fields and the row is skipped.
-            StrTemp = StrTemp.Replace("""", "")
+            line = line.Replace("""", "")
 
-            Dim item() As String = Split(StrTemp, ",")
+            Dim item() As String = Split(line, ",")
 
             ' VB Split of an empty line returns one empty element, so item(0) always exists; blank
             ' lines are skipped here.
