@@ -46,24 +46,24 @@ Public Class FrmPositionDiligentHoliday
         ' Pushes the cell still being edited into the DataSet; without it that change would not
         ' show as modified.
         gexPerson.UpdateData()
-        Dim FstrmTmp As New DataView(ds_Table.Tables("Person"))
+        Dim modifiedRows As New DataView(ds_Table.Tables("Person"))
         ' Only edited rows are written, so unchanged amounts are never sent.
-        FstrmTmp.RowStateFilter = DataViewRowState.ModifiedCurrent
-        If FstrmTmp.Count = 0 Then Exit Sub
+        modifiedRows.RowStateFilter = DataViewRowState.ModifiedCurrent
+        If modifiedRows.Count = 0 Then Exit Sub
         If MessageBox.Show(TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
         Dim I As Integer
-        For I = 0 To FstrmTmp.Count - 1
+        For I = 0 To modifiedRows.Count - 1
             ' Each row commits in its own transaction, so rows saved before a failure stay saved.
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
-            cmdsqlStr = " Update Tmp_PositionHolidayEvvivo  set    PositionMoney=?   Where PositionID =" & FstrmTmp(I)("PositionID") & " and  ID_Company=" & LoginTime.ID_Company & " "
+            cmdsqlStr = " Update Tmp_PositionHolidayEvvivo  set    PositionMoney=?   Where PositionID =" & modifiedRows(I)("PositionID") & " and  ID_Company=" & LoginTime.ID_Company & " "
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             ' Appending "" turns DBNull into an empty string, which Val reads as 0; "12abc"
             ' becomes 12.
-            cExecute.sqlParameter_Value("@p1", "I", Val(FstrmTmp(I)("PositionMoney") & ""))
+            cExecute.sqlParameter_Value("@p1", "I", Val(modifiedRows(I)("PositionMoney") & ""))
             cExecute.Transaction()
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
