@@ -27,7 +27,7 @@ Public Class TAM_Work
         Dim DV As DataTable, dr As DataRow
         TEmpSt = ""
         Dim b() As String = Split(txtStr1, ",")
-        Dim SomeString As String
+        Dim dayShift As String
         If LoginTime.TypeProcess = 114 Then
             For i As Integer = 0 To b.Length - 1
                 ' In mode 114, any field that is a single character after trimming rejects the
@@ -99,25 +99,25 @@ Public Class TAM_Work
             For i As Integer = 1 To 31
                 xCK = False
 
-                SomeString = b(i).Trim
+                dayShift = b(i).Trim
 
                 If LoginTime.TypeProcess = 137 Then  '<<<<< KIEM TRA IMPORT EXCEL HEAD OFF >>>>'
 
                     ' A "*" flags the day (ckh) and is stripped. Such a day never inherits a
                     ' shift.
-                    If SomeString.IndexOf("*") >= 0 Then
-                        SomeString = SomeString.Replace("*", "").Trim
+                    If dayShift.IndexOf("*") >= 0 Then
+                        dayShift = dayShift.Replace("*", "").Trim
                         xCK = True
                     Else
-                        If SomeString = "" Then
+                        If dayShift = "" Then
                             If TForm <> "frmimportwingspan" Then xCK = True
-                        ElseIf SomeString.ToUpper = "OFF" Then
+                        ElseIf dayShift.ToUpper = "OFF" Then
                             xCK = True
-                        ElseIf SomeString.ToUpper = "F" Then
+                        ElseIf dayShift.ToUpper = "F" Then
                             xCK = True
-                        ElseIf SomeString.ToUpper = "O" Then
+                        ElseIf dayShift.ToUpper = "O" Then
                             xCK = True
-                        ElseIf SomeString.ToUpper = "/" Then
+                        ElseIf dayShift.ToUpper = "/" Then
                             xCK = True
                         End If
 
@@ -136,29 +136,29 @@ Public Class TAM_Work
                                 sqlStr = " SELECT * FROM  TAM_Work Where  PersonID=" & Val(PerID) & " and  work_Month= " & dateValue.Month & "  and  Work_Year=" & dateValue.Year
                                 da_Tmp.GetDataset(ds_Tmp, sqlStr, "CheckLastShift", False)
                                 If ds_Tmp.Tables("CheckLastShift").Rows.Count > 0 Then
-                                    SomeString = ds_Tmp.Tables("CheckLastShift").Rows(0).Item("DS" & dateValue.Day) & ""
-                                    SomeString = SomeString.Trim
+                                    dayShift = ds_Tmp.Tables("CheckLastShift").Rows(0).Item("DS" & dateValue.Day) & ""
+                                    dayShift = dayShift.Trim
                                 End If
                             Else
                                 ' & binds looser than -, so this reads DS(i-1), which was already
                                 ' written earlier in this loop.
-                                SomeString = dr("DS" & i - 1)
+                                dayShift = dr("DS" & i - 1)
                             End If
                         End If
                     End If
 
                     ' In import mode every day is written, blank ones included.
-                    dr("DS" & i) = SomeString
+                    dr("DS" & i) = dayShift
                     dr("DB" & i) = c(i)
                     dr("ckh" & i) = xCK
                 Else
                     ' Outside import mode a blank day leaves the row's current value untouched.
-                    If SomeString <> "" Then
-                        If SomeString.IndexOf("*") >= 0 Then
-                            SomeString = SomeString.Replace("*", "").Trim
+                    If dayShift <> "" Then
+                        If dayShift.IndexOf("*") >= 0 Then
+                            dayShift = dayShift.Replace("*", "").Trim
                             xCK = True
                         End If
-                        dr("DS" & i) = SomeString
+                        dr("DS" & i) = dayShift
                         dr("DB" & i) = c(i)
                         dr("ckh" & i) = xCK
                     End If
