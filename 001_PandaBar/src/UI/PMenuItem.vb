@@ -469,7 +469,7 @@ Public Class PMenuItem
             ' Draw the shortcut right aligned on the stripe
             sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionRightToLeft
             g.DrawString(shortcut, Me.Font, brush, _
-                CType(bounds.Width - 10, Integer), bounds.Top + padding, sf)
+                bounds.Width - 10, bounds.Top + padding, sf)
         End If
 
         brush.Dispose()
