@@ -46,13 +46,13 @@ Public Class PMenuItem
             ' The low byte is the key code. The bits tested below are the Ctrl, Shift and Alt
             ' modifier flags of Keys.
             key = shrt And 255
-            If (131072 And shrt) > 0 Then
+            If (Keys.Control And shrt) > 0 Then
                 sb.Append("Ctrl+")
             End If
-            If (65536 And shrt) > 0 Then
+            If (Keys.Shift And shrt) > 0 Then
                 sb.Append("Shift+")
             End If
-            If (262144 And shrt) > 0 Then
+            If (Keys.Alt And shrt) > 0 Then
                 sb.Append("Alt+")
             End If
             ' F1 to F12 have consecutive codes, so code 114 gives 114 - 112 + 1 = 3, which is
