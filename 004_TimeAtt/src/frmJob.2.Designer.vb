@@ -1,4 +1,0 @@
-Partial Class frmJob
-    Inherits System.Windows.Forms.Form
-
-End Class
