@@ -230,7 +230,7 @@ Partial Public Class frmPayroll_processSTO
                         & "  ,sum(amount)  as Amount " _
                         & "from ( " _
                         & "SELECT  PRT_Payment.Amount,  PR_ConfigIncome.IncomeCode,  PR_ConfigIncome.IncomeType, " _
-                        & " PR_ConfigIncome.IncomeID,   '" & CStr("Col_In") & dr_Group("No") & "' as  IncomeAuto, PR_ConfigIncome.IncomeNameT   " _
+                        & " PR_ConfigIncome.IncomeID,   '" & "Col_In" & dr_Group("No") & "' as  IncomeAuto, PR_ConfigIncome.IncomeNameT   " _
                         & "FROM    PRT_Payment INNER JOIN  PR_ConfigIncome ON  PRT_Payment.IncomeAuto =  PR_ConfigIncome.IncomeAuto " _
                         & "   Where   PRT_Payment.IncomeAuto in (" & dr_Group("Code_") & ")  and    PRT_Payment.Amount > 0   " _
                            & " and (PR_ConfigIncome.ID_Company = " & LoginTime.ID_Company & " ) " _
@@ -267,7 +267,7 @@ Partial Public Class frmPayroll_processSTO
                         & "  ,sum(amount)  as Amount " _
                         & "from ( " _
                         & "SELECT  PRT_Payment.Amount,  PR_ConfigIncome.IncomeCode,  PR_ConfigIncome.IncomeType, " _
-                        & " PR_ConfigIncome.IncomeID,  '" & CStr("Col_De") & dr_Group("No") & "' as  IncomeAuto, PR_ConfigIncome.IncomeNameT   " _
+                        & " PR_ConfigIncome.IncomeID,  '" & "Col_De" & dr_Group("No") & "' as  IncomeAuto, PR_ConfigIncome.IncomeNameT   " _
                         & "FROM    PRT_Payment INNER JOIN  PR_ConfigIncome ON  PRT_Payment.IncomeAuto =  PR_ConfigIncome.IncomeAuto " _
                         & "   Where  PRT_Payment.IncomeAuto in (" & dr_Group("Code_") & ")  and   " _
                         & "PRT_Payment.Amount > 0   and PR_ConfigIncome.IncomeType = 'E'  and (PR_ConfigIncome.ID_Company = " & LoginTime.ID_Company & " ) " _
