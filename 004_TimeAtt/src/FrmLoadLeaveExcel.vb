@@ -218,7 +218,7 @@ Public Class FrmLoadLeaveExcel
                                                 ' first-half leave. A new second-half leave on the
                                                 ' same day still passes.
                                                 If tmp = 3 Then
-                                                    If type = CDbl("3") Then
+                                                    If type = 3 Then
                                                         Dim t1 As String = "" & dr("Leave_Type")
                                                         If t1 = "3" OrElse t1 = "2" Then
                                                             ck = True
@@ -229,7 +229,7 @@ Public Class FrmLoadLeaveExcel
 
                                                 If tmp = 4 Then
                                                     Dim t1 As String = "" & dr("Leave_Type")
-                                                    If type = CDbl("4") Then
+                                                    If type = 4 Then
                                                         If t1 = "4" OrElse t1 = "2" Then
                                                             ck = True
                                                             Exit For
