@@ -5,7 +5,7 @@ Partial Public Class frmsetShift
         cExecute = New connExecute("")
         Dim i As Integer, j As Integer
         Dim tmp As String()
-        If CType(mccYear.Text.Trim, String) <> "" Then
+        If mccYear.Text.Trim <> "" Then
             For i = 1 To 12
                 ' Pushes any pending grid edit into the DataSet. Without it, a cell still being
                 ' edited would not be saved.
@@ -21,7 +21,7 @@ Partial Public Class frmsetShift
                     ' month and person go into the text inline. The 155 placeholders are 31 days
                     ' times five column groups.
                     tmp(0) = " INSERT INTO TAM_Work( Work_Year, work_Month, PersonID, DS1, DS2, DS3, DS4, DS5, DS6, DS7, DS8, DS9, DS10, DS11, DS12, DS13, DS14, DS15, DS16, DS17, DS18, DS19, DS20, DS21, DS22, DS23, DS24,DS25, DS26, DS27, DS28, DS29, DS30, DS31 " & " ,DB1, DB2,DB3,DB4, DB5, DB6, DB7, DB8, DB9, DB10, DB11, DB12, DB13, DB14, DB15, DB16, DB17, DB18, DB19, DB20, DB21, DB22, DB23, DB24, DB25, DB26, DB27, DB28, DB29, DB30, DB31 " & " ,  CKH1, CKH2, CKH3, CKH4, CKH5, CKH6, CKH7, CKH8, CKH9, CKH10, CKH11, CKH12, CKH13, CKH14, CKH15, CKH16, CKH17, CKH18, CKH19, CKH20, " & " CKH21, CKH22, CKH23, CKH24, CKH25, CKH26, CKH27, CKH28, CKH29, CKH30, CKH31  " & " , CKOTDS1, CKOTDS2, CKOTDS3, CKOTDS4, CKOTDS5, CKOTDS6, CKOTDS7, CKOTDS8, CKOTDS9, CKOTDS10, CKOTDS11, CKOTDS12, CKOTDS13, CKOTDS14, CKOTDS15, CKOTDS16, CKOTDS17, CKOTDS18, CKOTDS19, CKOTDS20, CKOTDS21, CKOTDS22, CKOTDS23, CKOTDS24, CKOTDS25, CKOTDS26, CKOTDS27, CKOTDS28, CKOTDS29, CKOTDS30, CKOTDS31 " & ", CKOTDB1, CKOTDB2, CKOTDB3, CKOTDB4, CKOTDB5, CKOTDB6, CKOTDB7, CKOTDB8, CKOTDB9, CKOTDB10, CKOTDB11, CKOTDB12, CKOTDB13, CKOTDB14, CKOTDB15, CKOTDB16, CKOTDB17, CKOTDB18, CKOTDB19, CKOTDB20, CKOTDB21, CKOTDB22, CKOTDB23, CKOTDB24, CKOTDB25, CKOTDB26, CKOTDB27, CKOTDB28, CKOTDB29, CKOTDB30, CKOTDB31" & ") VALUES("
-                    tmp(1) = Val(CType(mccYear.Text.Trim, String))
+                    tmp(1) = Val(mccYear.Text.Trim)
                     tmp(2) = ","
                     tmp(3) = i
                     tmp(4) = ","
@@ -70,7 +70,7 @@ Partial Public Class frmsetShift
         End If
         ' This runs even when no year is chosen. A blank template is saved as 0, which CkloadData
         ' reads as no template.
-        If CType(mcc_Shifttemplate.Text.Trim, String) <> "" Then
+        If mcc_Shifttemplate.Text.Trim <> "" Then
             cmdsqlStr = " Update TAP_DataTime set ID_Shifttemplate=" & mcc_Shifttemplate.Value & "  Where PersonID=" & tmpID
         Else
             cmdsqlStr = " Update TAP_DataTime set ID_Shifttemplate=0  Where PersonID=" & tmpID
