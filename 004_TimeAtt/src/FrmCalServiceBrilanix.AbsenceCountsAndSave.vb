@@ -159,7 +159,7 @@ Partial Public Class FrmCalServiceBrilanix
 
     Public Function Whsql_() As String
 
-        Dim _all, Wh As String
+        Dim _all As String
 
         If rdb_All.Checked = True Then
             _all = ""
@@ -194,8 +194,7 @@ Partial Public Class FrmCalServiceBrilanix
             End If
 
         End If
-        Wh = _all
-        Return Wh
+        Return _all
     End Function
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
