@@ -1148,7 +1148,7 @@ Public Class ConnLoadTableMaster
         Dim MyRow As DataRow
         Dim MyTable1 As New DataTable
         Dim j As Integer
-        Dim temp1 As String
+        Dim Group2Text As String
         Dim Group_() As String
         Try
             MyTable1.TableName = "TAM_GroupReport"
@@ -1167,7 +1167,7 @@ Public Class ConnLoadTableMaster
         sqlStr = "Select TAM_GroupReport.* From TAM_GroupReport Where ID_Company=" & LoginTime.ID_Company
         da_Table.GetDataset(ds_Table, sqlStr, "TAM_GroupReport")
 
-        Dim temp0 As String
+        Dim Group1Text As String
 
         Dim Group_All(3) As String
         ' Each Group column holds comma-separated items. Every item is passed through Getstr and
@@ -1176,8 +1176,8 @@ Public Class ConnLoadTableMaster
         For Each MyRow In ds_Table.Tables("TAM_GroupReport").Rows
             ' Group1, Group2 and Group3 must not be DBNull, because assigning DBNull to a String
             ' throws and ends the call.
-            temp0 = MyRow("Group1")
-            Group_ = Split(temp0, ",")
+            Group1Text = MyRow("Group1")
+            Group_ = Split(Group1Text, ",")
             Group_All(1) = ""
             For j = 0 To Group_.Length - 1
 
@@ -1193,8 +1193,8 @@ Public Class ConnLoadTableMaster
             End If
             '______________________2______________________________________
 
-            temp1 = MyRow("Group2")
-            Group_ = Split(temp1, ",")
+            Group2Text = MyRow("Group2")
+            Group_ = Split(Group2Text, ",")
             Group_All(2) = ""
             For j = 0 To Group_.Length - 1
 
@@ -1211,8 +1211,8 @@ Public Class ConnLoadTableMaster
             End If
 
             '______________________3______________________________________
-            Dim Temp3 As String = MyRow("Group3")
-            Group_ = Split(Temp3, ",")
+            Dim Group3Text As String = MyRow("Group3")
+            Group_ = Split(Group3Text, ",")
             Group_All(3) = ""
             For j = 0 To Group_.Length - 1
 
