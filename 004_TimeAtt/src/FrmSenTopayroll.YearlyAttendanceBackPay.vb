@@ -27,19 +27,19 @@ Partial Public Class FrmSenTopayroll
         End Try
 
 
-        Dim A1 As Double
-        A1 = Val(ccmPeriod1.Text & "")
+        Dim PeriodNo As Double
+        PeriodNo = Val(ccmPeriod1.Text & "")
         ' Periods 1 to 5 filter on the matching PRT_DataPay.PeriodN flag. Any other text,
         ' including an empty box where Val gives 0, falls through to PeriodSP.
-        If A1 = 1 Then
+        If PeriodNo = 1 Then
             wh = wh & " and PRT_DataPay.Period1=1 "
-        ElseIf A1 = 2 Then
+        ElseIf PeriodNo = 2 Then
             wh = wh & " and PRT_DataPay.Period2=1 "
-        ElseIf A1 = 3 Then
+        ElseIf PeriodNo = 3 Then
             wh = wh & " and PRT_DataPay.Period3=1 "
-        ElseIf A1 = 4 Then
+        ElseIf PeriodNo = 4 Then
             wh = wh & " and PRT_DataPay.Period4=1 "
-        ElseIf A1 = 5 Then
+        ElseIf PeriodNo = 5 Then
             wh = wh & " and PRT_DataPay.Period5=1 "
         Else
             wh = wh & " and PRT_DataPay.PeriodSP=1 "
