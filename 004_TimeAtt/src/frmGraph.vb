@@ -93,40 +93,40 @@ Public Class frmGraph
             Next
             xMember = e.Node.Tag
         Else
-            Dim yy As String = ""
-            Dim yt As String = ""
-            Dim yyy() As String
-            Dim ytt As Object
+            Dim yColumnList As String = ""
+            Dim yCaptionList As String = ""
+            Dim yColumns() As String
+            Dim yCaptions As Object
             ' Checked column names and captions are joined in the same order, so index i pairs
             ' a series with its legend text. For example, A ("In") and C ("Out") give "A,C"
             ' and "In,Out".
             For Each node As TreeNode In e.Node.Parent.Nodes
                 If node.Checked = True Then
-                    If yy <> "" Then
-                        yy &= ","
-                        yt &= ","
+                    If yColumnList <> "" Then
+                        yColumnList &= ","
+                        yCaptionList &= ","
                     End If
-                    yy &= node.Tag
-                    yt &= node.Text
+                    yColumnList &= node.Tag
+                    yCaptionList &= node.Text
                 End If
             Next
             ' Column names and captions must not contain commas, or the two arrays fall out of
             ' step.
-            yyy = yy.Split(",")
-            ytt = yt.Split(",")
+            yColumns = yColumnList.Split(",")
+            yCaptions = yCaptionList.Split(",")
             ' If nothing is left checked, the clicked node is re-checked so at least one Y
             ' series remains.
-            If yy = "" Then
+            If yColumnList = "" Then
                 e.Node.Checked = True
-                yyy = New String() {CStr(e.Node.Tag)}
-                ytt = New String() {e.Node.Text}
+                yColumns = New String() {CStr(e.Node.Tag)}
+                yCaptions = New String() {e.Node.Text}
             End If
             ' Series are rebuilt as Column, not from the combo's current choice.
             Chart1.Series.Clear()
             Dim i As Integer = 0
-            For Each member As String In yyy
+            For Each member As String In yColumns
                 Dim Series As New DataVisualization.Charting.Series
-                Series.LegendText = ytt(i)
+                Series.LegendText = yCaptions(i)
                 Series.ChartType = DataVisualization.Charting.SeriesChartType.Column
                 Series.XValueMember = xMember
                 Series.YValueMembers = member
