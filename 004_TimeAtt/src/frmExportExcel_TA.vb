@@ -48,19 +48,19 @@ Public Class frmExportExcel_TA
         If rdb_IDEmp.Checked Then
 
             If txtEmp.Text <> "" Then
-                Dim Temp As String = ""
+                Dim CodeList As String = ""
                 ' Codes are split on commas and trimmed, so "1234, 456" yields '1234' and
                 ' '456'. Embedded quotes are doubled before going into the IN list.
                 Dim P_Emp() As String = txtEmp.Text.Split(",")
                 Dim I As Integer
                 For I = 0 To P_Emp.Length - 1
-                    If Temp = "" Then
-                        Temp = "'" & P_Emp(I).Trim().Replace("'", "''") & "'"
+                    If CodeList = "" Then
+                        CodeList = "'" & P_Emp(I).Trim().Replace("'", "''") & "'"
                     Else
-                        Temp &= ",'" & P_Emp(I).Trim().Replace("'", "''") & "'"
+                        CodeList &= ",'" & P_Emp(I).Trim().Replace("'", "''") & "'"
                     End If
                 Next
-                Where = " and (PNT_Person.PersonCode in (" & Temp & "))"
+                Where = " and (PNT_Person.PersonCode in (" & CodeList & "))"
             Else
                 ' With no end code, only an exact match on the start code is used.
                 If Trim(mccE_Emp.Text & "") <> "" Then
