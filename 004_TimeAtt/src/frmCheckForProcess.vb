@@ -86,13 +86,13 @@ Public Class frmCheckForProcess
                     End If
                 End If
 
-                Dim tmpAbs As String
+                Dim AbsentDays As String
                 Try
                     ds_Table.Tables("CkDateAbsent").Clear()
                 Catch ex As Exception
 
                 End Try
-                tmpAbs = ""
+                AbsentDays = ""
                 If drEmp("TypeProcessSalary") & "" = "M" Then
                     ' An absent day is one with no TimeIN and no TimeOut, C_DayAbs_D above 0 and
                     ' C_DayInc_D equal to 0. Distinct lists each day once even when it has several
@@ -114,13 +114,13 @@ Public Class frmCheckForProcess
                     For Each dr_ In ds_Table.Tables("CkDateAbsent").Rows()
                         ' Every date gets a leading comma, so the list reads
                         ' ",dd-MMM-yy,dd-MMM-yy".
-                        tmpAbs &= "," & Format(dr_("WorkDay"), "dd-MMM-yy")
+                        AbsentDays &= "," & Format(dr_("WorkDay"), "dd-MMM-yy")
                     Next
                 Catch ex As Exception
                     tmp &= " ไม่สามารถตรวจสอบ การขาดงานได้ " & sqlStr
                 End Try
-                If tmpAbs <> "" Then
-                    tmp &= " // ตรวจสอบ การขาดงาน  " & tmpAbs
+                If AbsentDays <> "" Then
+                    tmp &= " // ตรวจสอบ การขาดงาน  " & AbsentDays
                 End If
 
                 If tmp <> "" Then
@@ -274,7 +274,7 @@ SS1:
                     Dim tmp As String = ""
                     Dim NewTr, dr_ As DataRow
                     Dim NName1() As String
-                    Dim tmpx As String
+                    Dim DuplicateDays As String
 
                     If drEmp("TypeProcessSalary") & "" = "M" Then
                         ' The grouping includes no_ofshift, so the same day under two different
@@ -293,8 +293,8 @@ SS1:
                                   "  and WorkDay <= '" & M_Num.ConvertDate(DateD(2)) & "'  group by personid,workday,no_ofshift   having count(*) > 1 "
                     End If
                     ' This list has commas only between dates, with no leading comma, unlike
-                    ' tmpAbs.
-                    tmpx = ""
+                    ' AbsentDays.
+                    DuplicateDays = ""
                     Try
                         ds_Table.Tables("CkDateAbsent").Clear()
                     Catch ex As Exception
@@ -302,10 +302,10 @@ SS1:
                     Try
                         da_Table.GetDataset(ds_Table, sqlStr, "CkDateAbsent", False)
                         For Each dr_ In ds_Table.Tables("CkDateAbsent").Rows()
-                            If tmpx <> "" Then
-                                tmpx &= ","
+                            If DuplicateDays <> "" Then
+                                DuplicateDays &= ","
                             End If
-                            tmpx &= Format(dr_("WorkDay"), "dd-MMM-yy")
+                            DuplicateDays &= Format(dr_("WorkDay"), "dd-MMM-yy")
                         Next
                     Catch ex As Exception
                         tmp &= " ไม่สามารถตรวจสอบ การซ้ำของข้อมูลได้ " & sqlStr
@@ -332,20 +332,20 @@ SS1:
                         da_Table.GetDataset(ds_Table, sqlStr, "CkDateAbsent", False)
                         For Each dr_ In ds_Table.Tables("CkDateAbsent").Rows()
                             ' A date from the second range is appended only if its formatted text
-                            ' is not already in tmpx, so a day found in both ranges is listed
+                            ' is not already in DuplicateDays, so a day found in both ranges is listed
                             ' once.
-                            If InStr(tmpx, Format(dr_("WorkDay"), "dd-MMM-yy")) <= 0 Then
-                                If tmpx <> "" Then
-                                    tmpx &= ","
+                            If InStr(DuplicateDays, Format(dr_("WorkDay"), "dd-MMM-yy")) <= 0 Then
+                                If DuplicateDays <> "" Then
+                                    DuplicateDays &= ","
                                 End If
-                                tmpx &= Format(dr_("WorkDay"), "dd-MMM-yy")
+                                DuplicateDays &= Format(dr_("WorkDay"), "dd-MMM-yy")
                             End If
                         Next
                     Catch ex As Exception
                         tmp &= " ไม่สามารถตรวจสอบ การซ้ำของข้อมูลได้ " & sqlStr
                     End Try
-                    If tmpx <> "" Then
-                        tmp &= " มีการซ้ำของข้อมูล ให้ทำการตรวจสอบข้อมูล ของพนักงานดั้งกล่าวก่อนประมวผลวันทำงาน ในวันที่ ( " & tmpx & ")"
+                    If DuplicateDays <> "" Then
+                        tmp &= " มีการซ้ำของข้อมูล ให้ทำการตรวจสอบข้อมูล ของพนักงานดั้งกล่าวก่อนประมวผลวันทำงาน ในวันที่ ( " & DuplicateDays & ")"
                     End If
                     If tmp <> "" Then
 
@@ -358,7 +358,7 @@ SS1:
                         ds_Table.Tables("Check").Rows.Add(NewTr)
 
                         Old_DaTA = drEmp("Nname") & "  "
-                        New_DaTA = " มีการซ้ำของข้อมูล " & tmpx
+                        New_DaTA = " มีการซ้ำของข้อมูล " & DuplicateDays
                         ' Messages longer than 199 characters are cut to their first 198. A
                         ' 250-character message logs 198 characters, and a 199-character one is
                         ' logged whole.
