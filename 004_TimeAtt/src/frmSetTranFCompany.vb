@@ -25,13 +25,13 @@ Public Class frmSetTranFCompany
             ' Appending "" turns DBNull into "", so a null value skips parsing.
             If ds_conFig.Tables("TAM_ConfigProgramTime").Rows(0).Item("transferCompany") & "" <> "" Then
                 Try
-                    Dim temp() As String
+                    Dim CompanyIds() As String
                     ' transferCompany holds "source,target" IDs, as Button1_Click writes them,
                     ' e.g. "3,7".
-                    temp = Split(ds_conFig.Tables("TAM_ConfigProgramTime").Rows(0).Item("transferCompany") & "", ",")
-                    mcc_Company.Value = CDec(Val(temp(0) & ""))
-                    ' Without a comma, temp(1) throws and the target stays unset.
-                    MultiColumnCombo1.Value = CDec(temp(1) & "")
+                    CompanyIds = Split(ds_conFig.Tables("TAM_ConfigProgramTime").Rows(0).Item("transferCompany") & "", ",")
+                    mcc_Company.Value = CDec(Val(CompanyIds(0) & ""))
+                    ' Without a comma, CompanyIds(1) throws and the target stays unset.
+                    MultiColumnCombo1.Value = CDec(CompanyIds(1) & "")
                 Catch ex As Exception
 
                 End Try
