@@ -104,10 +104,10 @@ Public Class frmCalSummerYerStar
                 ' DateDiff counts month boundaries crossed, and the +1 also counts the starting month.
                 ' For example, a start in March and an end in July three years later gives 40 + 1 = 41
                 ' months, so Age_ is 3 and MONTH_ is 5.
-                Dim temp As Double = DateDiff(DateInterval.Month, Start_, endLastDay) + 1
+                Dim ServiceMonths As Double = DateDiff(DateInterval.Month, Start_, endLastDay) + 1
 
-                row("Age_") = temp \ 12
-                row("MONTH_") = temp Mod 12
+                row("Age_") = ServiceMonths \ 12
+                row("MONTH_") = ServiceMonths Mod 12
                 row("New_") = xValue.CalSummer_LORBETOR(row("PersonID"), Start_, Pass_, endLastDay, row)
                 'เพิ่มีป 2555 กับ 4 เดือน 
                 If row("Age_") > 1 And row("MONTH_") <> 0 Then
