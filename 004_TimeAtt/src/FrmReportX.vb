@@ -373,20 +373,20 @@ Partial Public Class FrmReport
     Function RShift(ByVal T As String) As String
         RShift = ""
 
-        Dim TmpN As String = ""
+        Dim QuotedList As String = ""
 
         Dim txtArray() As String
         txtArray = T.Split(",")
 
         For i As Integer = 0 To txtArray.Length - 1
-            If TmpN = "" Then
-                TmpN = "'" & txtArray(i) & "'"
+            If QuotedList = "" Then
+                QuotedList = "'" & txtArray(i) & "'"
             Else
-                TmpN &= ",'" & txtArray(i) & "'"
+                QuotedList &= ",'" & txtArray(i) & "'"
             End If
 
         Next
-        RShift = TmpN
+        RShift = QuotedList
 
     End Function
 
