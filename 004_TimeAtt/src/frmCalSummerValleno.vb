@@ -770,7 +770,7 @@ Public Class frmCalSummerValleno
 
         sqlStr = LoginTime.sqlPersonName & ", PNT_Person.StartDate,PNT_Person.salary ,PNT_Person.TypeProcessSalary , PNT_Person.IdentityID ,TAP_DataTime.*, dbo.date1(PNT_Person.StartDate,'" & ConvertDate(stopAge.Value.Date) & "') as PWorkOLD  ,   PRT_DataPay.MonthProcessOT,  PRT_DataPay.HourMProcess    " & LoginTime.sqlForm & " INNER JOIN  TAP_DataTime ON  PNT_Person.PersonID = TAP_DataTime.PersonID  INNER JOIN PRT_DataPay ON  PNT_Person.PersonID =  PRT_DataPay.PersonID  " & LoginTime.L_Wh & strSQL & "  Order by PNT_Person.PersonCode"
         da_Table.GetDataset(ds_Table, sqlStr, "PNT_Person", False)
-        Dim iii As Double
+        Dim ColumnNo As Double
         ReDim PgBar(2)
         strSQL = ""
 
@@ -844,12 +844,12 @@ Public Class frmCalSummerValleno
             LoTable.Columns.Add(New DataColumn("AgeWork", Type.GetType("System.Double")))
             LoTable.Columns.Add(New DataColumn("Summer", Type.GetType("System.Double")))
 
-            iii = 1
+            ColumnNo = 1
             Do
-                LoTable.Columns.Add(New DataColumn("M" & iii, Type.GetType("System.Double")))
-                LoTable.Columns.Add(New DataColumn("B" & iii, Type.GetType("System.Double")))
-                iii += 1
-            Loop Until iii = 17
+                LoTable.Columns.Add(New DataColumn("M" & ColumnNo, Type.GetType("System.Double")))
+                LoTable.Columns.Add(New DataColumn("B" & ColumnNo, Type.GetType("System.Double")))
+                ColumnNo += 1
+            Loop Until ColumnNo = 17
             LoTable.Columns.Add(New DataColumn("TotalDay", Type.GetType("System.Double")))
             LoTable.Columns.Add(New DataColumn("TotalMoney", Type.GetType("System.Double")))
             LoTable.Columns.Add(New DataColumn("Total_balance", Type.GetType("System.Double")))
@@ -1006,23 +1006,23 @@ Public Class frmCalSummerValleno
                 ' The 16 columns cover one year. Columns 1, 2, 5, 6, 9, 10, 13 and 14 are
                 ' half-month periods and get half a share; the others are full months. At 0.5 days
                 ' a month this gives 8 × 0.25 + 8 × 0.5 = 6 days, the whole entitlement.
-                iii = 1
+                ColumnNo = 1
                 Do
 
-                    Select Case iii
+                    Select Case ColumnNo
                         Case 1, 2, 5, 6, 9, 10, 13, 14
-                            dr("M" & iii) = Format((TmoneyDay / 2), CkDigi)
-                            dr("B" & iii) = Format((moneyDay / 2), CkDigi)
+                            dr("M" & ColumnNo) = Format((TmoneyDay / 2), CkDigi)
+                            dr("B" & ColumnNo) = Format((moneyDay / 2), CkDigi)
                         Case Else
-                            dr("M" & iii) = Format(TmoneyDay, CkDigi)
-                            dr("B" & iii) = Format(moneyDay, CkDigi)
+                            dr("M" & ColumnNo) = Format(TmoneyDay, CkDigi)
+                            dr("B" & ColumnNo) = Format(moneyDay, CkDigi)
                     End Select
 
-                    dr("TotalDay") += Val(dr("M" & iii) & "")
-                    dr("TotalMoney") += Val(dr("B" & iii) & "")
+                    dr("TotalDay") += Val(dr("M" & ColumnNo) & "")
+                    dr("TotalMoney") += Val(dr("B" & ColumnNo) & "")
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
 
             End If
 
@@ -1060,29 +1060,29 @@ Public Class frmCalSummerValleno
                         vacMonth_ = 16
                 End Select
 
-                iii = 1
+                ColumnNo = 1
                 Do
 
-                    If iii <= vacMonth_ Then
-                        Select Case iii
+                    If ColumnNo <= vacMonth_ Then
+                        Select Case ColumnNo
                             Case 1, 2, 5, 6, 9, 10, 13, 14
-                                dr("M" & iii) = Format((TmoneyDay / 2), CkDigi)
-                                dr("B" & iii) = Format((moneyDay / 2), CkDigi)
+                                dr("M" & ColumnNo) = Format((TmoneyDay / 2), CkDigi)
+                                dr("B" & ColumnNo) = Format((moneyDay / 2), CkDigi)
                             Case Else
-                                dr("M" & iii) = Format(TmoneyDay, CkDigi)
-                                dr("B" & iii) = Format(moneyDay, CkDigi)
+                                dr("M" & ColumnNo) = Format(TmoneyDay, CkDigi)
+                                dr("B" & ColumnNo) = Format(moneyDay, CkDigi)
                         End Select
                     Else
-                        dr("M" & iii) = DBNull.Value
-                        dr("B" & iii) = DBNull.Value
+                        dr("M" & ColumnNo) = DBNull.Value
+                        dr("B" & ColumnNo) = DBNull.Value
                     End If
 
 
-                    dr("TotalDay") += Val(dr("M" & iii) & "")
-                    dr("TotalMoney") += Val(dr("B" & iii) & "")
+                    dr("TotalDay") += Val(dr("M" & ColumnNo) & "")
+                    dr("TotalMoney") += Val(dr("B" & ColumnNo) & "")
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
 
             End If
 
@@ -1092,12 +1092,12 @@ Public Class frmCalSummerValleno
                 ' For a first-year employee, each date below is the last day of that column's
                 ' period. A column whose period ends before the start date is cleared, and the
                 ' entitlement is then shared over the columns left.
-                iii = 1
+                ColumnNo = 1
                 Dim dfiStr As Date
                 Do
                     dfiStr = New DateTime(stopAge.Value.Year, 1, 1)
 
-                    Select Case iii
+                    Select Case ColumnNo
                         Case 1
                             dfiStr = dfiStr.AddDays(-1)
                         Case 2
@@ -1149,23 +1149,23 @@ Public Class frmCalSummerValleno
 
                     If dfiStr < drr("StartDate") Then
 
-                        dr("M" & iii) = DBNull.Value
-                        dr("B" & iii) = DBNull.Value
+                        dr("M" & ColumnNo) = DBNull.Value
+                        dr("B" & ColumnNo) = DBNull.Value
 
                     End If
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
 
                 Dim SD As Double = 0
-                iii = 1
+                ColumnNo = 1
                 Do
                     ' SD counts the months still open, half a month for each half-month column.
                     ' With a start on 20 Mar, columns 1 to 4 are cleared and SD is 9.
-                    If Val(dr("M" & iii) & "") > 0 Then
+                    If Val(dr("M" & ColumnNo) & "") > 0 Then
 
 
-                        Select Case iii
+                        Select Case ColumnNo
                             Case 1, 2, 5, 6, 9, 10, 13, 14
                                 SD += 0.5
                             Case Else
@@ -1173,8 +1173,8 @@ Public Class frmCalSummerValleno
                         End Select
                     End If
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
 
                 TmoneyDay = Format(Sum_Money / SD, "#.00000")
 
@@ -1188,42 +1188,42 @@ Public Class frmCalSummerValleno
                 dr("TotalDay") = 0
                 dr("TotalMoney") = 0
 
-                iii = 1
+                ColumnNo = 1
                 Do
 
                     ' Only columns that still hold a value are refilled, so columns cleared by the
                     ' start date or by the month choice stay empty. The totals are rebuilt from
                     ' zero.
-                    If Val(dr("M" & iii) & "") > 0 Then
+                    If Val(dr("M" & ColumnNo) & "") > 0 Then
 
 
-                        Select Case iii
+                        Select Case ColumnNo
                             Case 1, 2, 5, 6, 9, 10, 13, 14
-                                dr("M" & iii) = Format((TmoneyDay / 2), CkDigi)
-                                dr("B" & iii) = Format((moneyDay / 2), CkDigi)
+                                dr("M" & ColumnNo) = Format((TmoneyDay / 2), CkDigi)
+                                dr("B" & ColumnNo) = Format((moneyDay / 2), CkDigi)
                             Case Else
-                                dr("M" & iii) = Format(TmoneyDay, CkDigi)
-                                dr("B" & iii) = Format(moneyDay, CkDigi)
+                                dr("M" & ColumnNo) = Format(TmoneyDay, CkDigi)
+                                dr("B" & ColumnNo) = Format(moneyDay, CkDigi)
                         End Select
                     End If
-                    dr("TotalDay") += Val(dr("M" & iii) & "")
-                    dr("TotalMoney") += Val(dr("B" & iii) & "")
+                    dr("TotalDay") += Val(dr("M" & ColumnNo) & "")
+                    dr("TotalMoney") += Val(dr("B" & ColumnNo) & "")
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
             End If
 
             '************************************************
             If Arr(0) <= -1 Then
                 ' A start after the cut-off in the stopAge year gives -1 service years, and such
                 ' staff get no instalment columns.
-                iii = 1
+                ColumnNo = 1
                 Do
-                    dr("M" & iii) = DBNull.Value
-                    dr("B" & iii) = DBNull.Value
+                    dr("M" & ColumnNo) = DBNull.Value
+                    dr("B" & ColumnNo) = DBNull.Value
 
-                    iii += 1
-                Loop Until iii = 17
+                    ColumnNo += 1
+                Loop Until ColumnNo = 17
             End If
 
             ' The grid shows the service year being paid for, one more than the value used for the
@@ -1310,11 +1310,11 @@ Public Class frmCalSummerValleno
 
                 Dim Tmp_Value() As String
 
-                Dim jjj As Integer = 1
+                Dim BandNo As Integer = 1
                 ' Only Sum1 to Sum12 are scanned and the first matching band wins. When none
                 ' matches, Value_Sum stays empty and the function returns 0.
                 Do
-                    Tmp_Value = Split(ds.Tables("TAM_ConfigSummerClass").Rows(0)("Sum" & jjj), ",")
+                    Tmp_Value = Split(ds.Tables("TAM_ConfigSummerClass").Rows(0)("Sum" & BandNo), ",")
 
                     ' Each SumN value is a comma list. Element 0 is the lowest service year of the
                     ' band and element 1 is the first year past it, so "1,3,..." matches AgeY 1
@@ -1331,8 +1331,8 @@ Public Class frmCalSummerValleno
 
                         Exit Do
                     End If
-                    jjj = jjj + 1
-                Loop Until jjj = 13
+                    BandNo = BandNo + 1
+                Loop Until BandNo = 13
 
             Catch ex As Exception
             End Try
@@ -1357,9 +1357,9 @@ Public Class frmCalSummerValleno
             Try
             If ds.Tables("SummerClass").Rows.Count > 0 Then
 
-                Dim jjj As Integer = 1
+                Dim BandNo As Integer = 1
                 Do
-                    Tmp_Value = Split(ds.Tables("SummerClass").Rows(0)("Sum" & jjj), ",")
+                    Tmp_Value = Split(ds.Tables("SummerClass").Rows(0)("Sum" & BandNo), ",")
 
 
                     If AgeY >= Val(Tmp_Value(0)) And AgeY < Val(Tmp_Value(1)) Then
@@ -1372,8 +1372,8 @@ Public Class frmCalSummerValleno
 
                         Exit Do
                     End If
-                    jjj = jjj + 1
-                Loop Until jjj = 13
+                    BandNo = BandNo + 1
+                Loop Until BandNo = 13
 
             End If
             Catch ex As Exception
