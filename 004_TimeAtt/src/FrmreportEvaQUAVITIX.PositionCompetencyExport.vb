@@ -26,7 +26,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         XtraProgressBar1.Visible = True
 
         Dim strSQL As String
-        Dim t, xx As Integer
+        Dim t, EmpIndex As Integer
         Dim INTColMaxrow As Integer
         Dim h As Integer
         strSQL = ("SELECT DISTINCT     EVM_EvolutionHeader.hev_code,EVM_EvolutionHeader.hev_name,EVP_Header_SetEvolution.hes_weigth,EVP_Header_SetEvolution.hes_point,EVP_Header_SetEvolution.hev_target, " & _
@@ -135,7 +135,7 @@ Partial Public Class FrmreportEvaQUAVITIX
             IntColMax = INTColMaxrow
             ExportCheck(0) = IntColMax
             ExportCheck(0) = ds_table.Tables("Export").Rows.Count
-            xx = 0
+            EmpIndex = 0
             h = 0
             '--- Pattern name
             oRng.Cells(1, 1).value = StrToHeadFile
@@ -154,32 +154,32 @@ Partial Public Class FrmreportEvaQUAVITIX
                 End If
                 If t > 3 Then
                     ' True only on the first employee column, where both arrays are filled once.
-                    If xx <> 1 And xx < 1 Then
+                    If EmpIndex <> 1 And EmpIndex < 1 Then
                         Try
                             For Each drMain As DataRow In Ds_table.Tables("col").Rows
-                                arrayPositionh(xx) = drMain("fl")
-                                arrayLevelh(xx) = drMain("personid")
-                                xx = xx + 1
+                                arrayPositionh(EmpIndex) = drMain("fl")
+                                arrayLevelh(EmpIndex) = drMain("personid")
+                                EmpIndex = EmpIndex + 1
                             Next
-                            arrayPositionh(xx) = "Total"
+                            arrayPositionh(EmpIndex) = "Total"
 
-                            xx = xx + 1
+                            EmpIndex = EmpIndex + 1
                         Catch ex As Exception
 
                         End Try
 
                         oRng.Cells(2, t + 1).value = arrayPositionh(0)
-                        xx = 1
+                        EmpIndex = 1
                         OK1 = False
                     Else
                         Try
-                            oRng.Cells(2, t + 1).value = arrayPositionh(xx)
+                            oRng.Cells(2, t + 1).value = arrayPositionh(EmpIndex)
 
                         Catch ex As Exception
 
                         End Try
 
-                        xx = xx + 1
+                        EmpIndex = EmpIndex + 1
 
                         OK1 = False
 
@@ -187,10 +187,10 @@ Partial Public Class FrmreportEvaQUAVITIX
                 End If
 
             Next
-            ' After the For loop t equals IntColMax and xx equals the employee count, so this
+            ' After the For loop t equals IntColMax and EmpIndex equals the employee count, so this
             ' writes "Total" one column past the last employee; with 3 employees IntColMax is 7
             ' and Total lands in column 8.
-            oRng.Cells(2, t + 1).value = arrayPositionh(xx)
+            oRng.Cells(2, t + 1).value = arrayPositionh(EmpIndex)
         Catch ex As Exception
 
         End Try
@@ -211,7 +211,7 @@ Partial Public Class FrmreportEvaQUAVITIX
         End Try
         da.GetDataset(Ds_table, strSQL, "row", False)
         rowIndex = 0
-        xx = 0
+        EmpIndex = 0
         lngRowIndex = 1
         ' Competency rows start at sheet row 3, under the title in row 1 and the headers in row 2.
         ColIndex = ColIndex + 1
@@ -255,8 +255,8 @@ Partial Public Class FrmreportEvaQUAVITIX
 
 
             If rowIndex >= 4 Then
-                ' xx indexes arrayPositionh and marks the employee expected at the next column.
-                xx = 0
+                ' EmpIndex indexes arrayPositionh and marks the employee expected at the next column.
+                EmpIndex = 0
 
                 ' gap is achieved minus expected level, e.g. dev_point 2 against hev_target 3
                 ' gives -1; ordering by FnameT matches the header column order taken from the
@@ -287,19 +287,19 @@ Partial Public Class FrmreportEvaQUAVITIX
                     Try
                         ' hdloop holds this competency's rows for the employee expected at the
                         ' current column; an empty result means that employee has no score row.
-                        hdloop = ds_table.Tables("Col4_5row").Select("fl ='" & Replace(arrayPositionh(xx), "'", "''") & "'")
+                        hdloop = ds_table.Tables("Col4_5row").Select("fl ='" & Replace(arrayPositionh(EmpIndex), "'", "''") & "'")
                     Catch ex As Exception
 
                     End Try
 
 
                     If hdloop.Length > 0 Then
-                        If drProgram.Item("fl") = arrayPositionh(xx) Then
+                        If drProgram.Item("fl") = arrayPositionh(EmpIndex) Then
                             Try
                                 oRng.Cells(ColIndex, rowIndex + 1).value = (drProgram("gap"))
 
                                 rowIndex = rowIndex + 1
-                                xx = xx + 1
+                                EmpIndex = EmpIndex + 1
 
                             Catch ex As Exception
 
@@ -311,14 +311,14 @@ Partial Public Class FrmreportEvaQUAVITIX
                         oRng.Cells(ColIndex, rowIndex + 1).value = "ไม่มีข้อมูล"
 
                         rowIndex = rowIndex + 1
-                        xx = xx + 1
+                        EmpIndex = EmpIndex + 1
 
-                        If drProgram.Item("fl") = arrayPositionh(xx) Then
+                        If drProgram.Item("fl") = arrayPositionh(EmpIndex) Then
                             Try
                                 oRng.Cells(ColIndex, rowIndex + 1).value = (drProgram("gap"))
 
                                 rowIndex = rowIndex + 1
-                                xx = xx + 1
+                                EmpIndex = EmpIndex + 1
 
                             Catch ex As Exception
 
@@ -328,16 +328,16 @@ Partial Public Class FrmreportEvaQUAVITIX
                 Next
 
                 Diff1 = 0
-                ' arrayPositionh.Length is employees plus one, so Diff1 = employees - xx - 1 and
+                ' arrayPositionh.Length is employees plus one, so Diff1 = employees - EmpIndex - 1 and
                 ' the loop writes a marker for each employee column not yet filled; when every
                 ' employee column is filled nothing is written.
-                If xx < arrayPositionh.Length() - 1 Then
-                    Diff1 = arrayPositionh.Length() - 2 - xx
+                If EmpIndex < arrayPositionh.Length() - 1 Then
+                    Diff1 = arrayPositionh.Length() - 2 - EmpIndex
 
                     For MaxcolEx As Integer = 0 To Diff1
                         oRng.Cells(ColIndex, rowIndex + 1).value = "ไม่มีข้อมูล"
                         rowIndex = rowIndex + 1
-                        xx = xx + 1
+                        EmpIndex = EmpIndex + 1
                     Next
                 End If
 
