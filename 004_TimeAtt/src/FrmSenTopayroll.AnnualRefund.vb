@@ -3,7 +3,7 @@ Partial Public Class FrmSenTopayroll
 
     Private Sub SaveRefund()
         ' Answering No leaves before any table is cleared, read or written.
-        If MessageBox.Show(TMsg.คุณต้องการที่จะโอน & New_DaTA & " " & TMsg.ปี & " " & CInt(ccmYear1.Value.Year) & " " & TMsg.ส่งระบบเงินเดือนใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+        If MessageBox.Show(TMsg.คุณต้องการที่จะโอน & New_DaTA & " " & TMsg.ปี & " " & ccmYear1.Value.Year & " " & TMsg.ส่งระบบเงินเดือนใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         Try
             ' Drops employees from an earlier run so they are not transferred twice. On the first
             ' run the table may not exist yet, and the error is ignored.
@@ -36,7 +36,7 @@ Partial Public Class FrmSenTopayroll
         ' The inner join keeps only employees whose refund for the chosen year and month, in
         ' refund period 1, is above zero. Everyone else is skipped.
         sqlStr += " INNER JOIN  TAP_RefundAnnal " & _
-               " ON (PNT_Person.PersonID =  TAP_RefundAnnal.PersonID and  TAP_RefundAnnal.Year_ ='" & CInt(ccmYear.Value.Year) & "' and  TAP_RefundAnnal.Month_='" & SqlText(mccMonth.Value) & "'   and  TAP_RefundAnnal.Period_=1 and TAP_RefundAnnal.Money_Refund >0 )" & _
+               " ON (PNT_Person.PersonID =  TAP_RefundAnnal.PersonID and  TAP_RefundAnnal.Year_ ='" & ccmYear.Value.Year & "' and  TAP_RefundAnnal.Month_='" & SqlText(mccMonth.Value) & "'   and  TAP_RefundAnnal.Period_=1 and TAP_RefundAnnal.Money_Refund >0 )" & _
               LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
 
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
@@ -63,7 +63,7 @@ Partial Public Class FrmSenTopayroll
                         Reset()
                     Catch ex As System.Exception
                     End Try
-                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & SqlText(Stmonth) & "'  and AmountMonth='" & SqlText(Stmonth1) & "' and AmountYear='" & CInt(ccmYear1.Value.Year) & "' and IncomeAuto='" & SqlText(Rowclr("IncomeAuto")) & "' and personID=" & row("PersonID")
+                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & SqlText(Stmonth) & "'  and AmountMonth='" & SqlText(Stmonth1) & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto='" & SqlText(Rowclr("IncomeAuto")) & "' and personID=" & row("PersonID")
                     da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
                     ' An existing row for this period, month, year, item and employee is updated.
                     ' Otherwise a new row is inserted.
@@ -87,7 +87,7 @@ Partial Public Class FrmSenTopayroll
                         cExecute.sqlParameter_Value("@p1", "DO", Format(row("BackPay"), CkDigi))
                         cExecute.sqlParameter_Value("@p2", "NV", Stmonth)
                         cExecute.sqlParameter_Value("@p3", "NV", Stmonth1)
-                        cExecute.sqlParameter_Value("@p4", "NV", CInt(ccmYear1.Value.Year))
+                        cExecute.sqlParameter_Value("@p4", "NV", ccmYear1.Value.Year)
                         cExecute.sqlParameter_Value("@p5", "NV", Rowclr("IncomeAuto"))
                         cExecute.sqlParameter_Value("@p6", "NM", row("PersonID"))
                         cExecute.Transaction()
@@ -105,7 +105,7 @@ Partial Public Class FrmSenTopayroll
                         cExecute.sqlParameter_Value("@p1", "NM", row("Personid"))
                         cExecute.sqlParameter_Value("@p2", "NV", Stmonth)
                         cExecute.sqlParameter_Value("@p3", "NV", Stmonth1)
-                        cExecute.sqlParameter_Value("@p4", "NV", CInt(ccmYear1.Value.Year))
+                        cExecute.sqlParameter_Value("@p4", "NV", ccmYear1.Value.Year)
                         cExecute.sqlParameter_Value("@p5", "NV", Rowclr("IncomeAuto"))
                         cExecute.sqlParameter_Value("@p6", "DO", Format(row("BackPay"), CkDigi))
                         cExecute.Transaction()
@@ -128,7 +128,7 @@ Partial Public Class FrmSenTopayroll
                         Reset()
                     Catch ex As System.Exception
                     End Try
-                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & SqlText(Stmonth) & "'  and AmountMonth='" & SqlText(Stmonth1) & "' and AmountYear='" & CInt(ccmYear1.Value.Year) & "' and IncomeAuto='" & SqlText(Rowdec("IncomeAuto")) & "' and personID=" & row("PersonID")
+                    sqlStr = "select PersonID From PRT_Amount Where AmountPeriod='" & SqlText(Stmonth) & "'  and AmountMonth='" & SqlText(Stmonth1) & "' and AmountYear='" & ccmYear1.Value.Year & "' and IncomeAuto='" & SqlText(Rowdec("IncomeAuto")) & "' and personID=" & row("PersonID")
                     da_Table.GetDataset(ds_Table, sqlStr, "ck", False)
                     If ds_Table.Tables("ck").Rows.Count > 0 Then
                         cExecute = New connExecute("")
@@ -144,7 +144,7 @@ Partial Public Class FrmSenTopayroll
                         cExecute.sqlParameter_Value("@p1", "DO", Format(row("BackPay"), CkDigi))
                         cExecute.sqlParameter_Value("@p2", "NV", Stmonth)
                         cExecute.sqlParameter_Value("@p3", "NV", Stmonth1)
-                        cExecute.sqlParameter_Value("@p4", "NV", CInt(ccmYear1.Value.Year))
+                        cExecute.sqlParameter_Value("@p4", "NV", ccmYear1.Value.Year)
                         cExecute.sqlParameter_Value("@p5", "NV", Rowdec("IncomeAuto"))
                         cExecute.sqlParameter_Value("@p6", "NM", row("PersonID"))
                         cExecute.Transaction()
@@ -162,7 +162,7 @@ Partial Public Class FrmSenTopayroll
                         cExecute.sqlParameter_Value("@p1", "NM", row("Personid"))
                         cExecute.sqlParameter_Value("@p2", "NV", Stmonth)
                         cExecute.sqlParameter_Value("@p3", "NV", Stmonth1)
-                        cExecute.sqlParameter_Value("@p4", "NV", CInt(ccmYear1.Value.Year))
+                        cExecute.sqlParameter_Value("@p4", "NV", ccmYear1.Value.Year)
                         cExecute.sqlParameter_Value("@p5", "NV", Rowdec("IncomeAuto"))
                         cExecute.sqlParameter_Value("@p6", "DO", Format(row("BackPay"), CkDigi))
                         cExecute.Transaction()
