@@ -193,9 +193,8 @@ Public Class frmCalSummerValleno
 
         Dim mcc_Name As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc_Name = sender
-        Dim str_Name = mcc_Name.Name
 
-        Select Case str_Name
+        Select Case mcc_Name.Name
             ' Picking from a range combo also selects its scope option, so the filter follows the
             ' last list used.
             Case "mccE_Cm1", "mccS_Cm1"
