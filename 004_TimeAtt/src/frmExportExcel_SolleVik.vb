@@ -340,8 +340,7 @@ Public Class frmExportExcel_SolleVik
     ''' </summary>
     Private Sub mcc_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myMcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = sender
-        Dim myName As String = myMcc.Name
-        Select Case myName
+        Select Case myMcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
