@@ -255,8 +255,7 @@ Public Class frmDBF_Word
     End Sub
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim da As Janus.Windows.GridEX.EditControls.MultiColumnCombo = DirectCast(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Dim str As String = da.Name
-        Select Case str
+        Select Case da.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
