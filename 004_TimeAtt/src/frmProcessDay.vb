@@ -461,9 +461,8 @@ Public Class frmProcessDay
 
         Dim servicePoint1 As System.Net.WebClient = New System.Net.WebClient()
 
-        Dim s As String = HttpProcess_Onweb & "?x=" & GUID
 
-        Dim result As Object = servicePoint1.DownloadString(New Uri(s))
+        Dim result As Object = servicePoint1.DownloadString(New Uri(HttpProcess_Onweb & "?x=" & GUID))
         Dim ConFigTime(2) As Long
         Dim ckclose As Boolean = False
 
