@@ -38,8 +38,7 @@ Public Class frmCT
     End Sub
 
     Private Sub frmCT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim dt As DataTable = da.GetDataTable("select * from ct_group order by Group_ID", "ct_group")
-        cboGroup.DataSource = dt
+        cboGroup.DataSource = da.GetDataTable("select * from ct_group order by Group_ID", "ct_group")
         cboGroup.DisplayMember = "Group_ID"
         cboGroup.ValueMember = "Group_ID"
     End Sub
