@@ -361,9 +361,9 @@ Public Class frmAddTimePerson
         ' Only mobile punches that have a Coordinate open a link. The URL carries the record ID
         ' and the company ID, and Process.Start opens it in the default browser.
         If Trim(gexTimeCard.GetValue("Coordinate") & "") <> "" Then
-            Dim fff As String = LoginTime.Url_Mobile & "?id=" & gexTimeCard.GetValue("ID_TimeInOut") & "&cid=" & LoginTime.ID_Company
+            Dim MobileUrl As String = LoginTime.Url_Mobile & "?id=" & gexTimeCard.GetValue("ID_TimeInOut") & "&cid=" & LoginTime.ID_Company
 
-            Process.Start(fff)
+            Process.Start(MobileUrl)
         End If
 
 
