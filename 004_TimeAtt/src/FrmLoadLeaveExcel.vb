@@ -18,7 +18,7 @@ Public Class FrmLoadLeaveExcel
    End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim ttt() As String
+        Dim DateParts() As String
         Dim iDLeave, intPerson As Integer
         Dim dDateS, dDateE As DateTime
             Dim ch(2) As String
@@ -88,18 +88,18 @@ Public Class FrmLoadLeaveExcel
                             GoTo skiprow
                         End If
                         ch(2) = sarr(5)
-                        ttt = Split(sarr(6), "-")
+                        DateParts = Split(sarr(6), "-")
                         ' Dates must be yyyy-mm-dd. A bad date or a short line throws and ends up
                         ' at the bare WriteLine with no reason.
-                        dDateS = New DateTime(ttt(0), ttt(1), ttt(2))
-                        ttt = Split(sarr(7), "-")
-                        dDateE = New DateTime(ttt(0), ttt(1), ttt(2))
+                        dDateS = New DateTime(DateParts(0), DateParts(1), DateParts(2))
+                        DateParts = Split(sarr(7), "-")
+                        dDateE = New DateTime(DateParts(0), DateParts(1), DateParts(2))
                         ch(0) = sarr(8)
                         DTime(1) = sarr(9)
                         DTime(2) = sarr(10)
                         ch(1) = sarr(11)
-                        ' ttt now holds the save date, used for @p11.
-                        ttt = Split(sarr(3), "-")
+                        ' DateParts now holds the save date, used for @p11.
+                        DateParts = Split(sarr(3), "-")
 
                         ' When checked, only rows with StatusDel=0 count as duplicates, so a
                         ' deleted leave can be imported again. When unchecked, deleted rows also
@@ -274,7 +274,7 @@ Public Class FrmLoadLeaveExcel
                             cExecute.sqlParameter_Value("@p8", "NV", DTime(2))
                             cExecute.sqlParameter_Value("@p9", "NV", ch(1))
                             cExecute.sqlParameter_Value("@p10", "NV", sarr(1))
-                            cExecute.sqlParameter_Value("@p11", "D", New DateTime(ttt(0), ttt(1), ttt(2)))
+                            cExecute.sqlParameter_Value("@p11", "D", New DateTime(DateParts(0), DateParts(1), DateParts(2)))
                             cExecute.sqlParameter_Value("@p12", "NV", sarr(4))
                             ' Stored as 'A'. The overlap query excludes only 'N', so imported rows
                             ' block later overlapping lines, even within the same file.
