@@ -58,11 +58,11 @@ Public Class frmCheckNoTimeInTimeout
                 "     and   StatusDel = 0 group by id_card"
         da_Table.GetDataset(ds_Table, sqlStr, "CkTime", False)
         For Each dr As DataRow In ds_Table.Tables("Person").Rows
-            Dim rr() As DataRow
-            ' The GROUP BY gives at most one row per card, so rr(0) is that card's latest punch.
-            rr = ds_Table.Tables("CkTime").Select("id_card='" & dr("personcardid") & "'")
-            If rr.Length > 0 Then
-                dr("LastTime") = rr(0)("DateInOut")
+            Dim CardRows() As DataRow
+            ' The GROUP BY gives at most one row per card, so CardRows(0) is that card's latest punch.
+            CardRows = ds_Table.Tables("CkTime").Select("id_card='" & dr("personcardid") & "'")
+            If CardRows.Length > 0 Then
+                dr("LastTime") = CardRows(0)("DateInOut")
                 ' Days since the last punch, counting today: a last punch yesterday gives 1 + 1 =
                 ' 2.
                 dr("C_Count") = DateDiff(DateInterval.Day, dr("LastTime"), (Now.Date)) + 1
