@@ -195,12 +195,12 @@ Public Class frmIncomGarvoria
         cExecute.sqlStr = cmdsqlStr
         cExecute.cmdConnection()
         cExecute.sqlParameter_Value("@p1", "NM", IDEmp)
-        cExecute.sqlParameter_Value("@p2", "D", CDate(DateStart.Date))
+        cExecute.sqlParameter_Value("@p2", "D", DateStart.Date)
         cExecute.sqlParameter_Value("@p3", "B", 0)
         ' UserObmevik stores "user,timestamp". Date.Today carries no time, so the HH:mm:ss part is
         ' always 00:00:00.
         cExecute.sqlParameter_Value("@p4", "NV", LoginTime.L_User & "," & Date.Today.ToString("dd/MMM/yyyy HH:mm:ss", CIEn))
-        cExecute.sqlParameter_Value("@p5", "NV", CStr(txtNmemo.Text & ""))
+        cExecute.sqlParameter_Value("@p5", "NV", txtNmemo.Text & "")
 
         Try
             ' An empty combo, or any error reading its value, stores NULL in ID_JobOT.
@@ -235,7 +235,7 @@ Public Class frmIncomGarvoria
 
         ' Only the bare file name is stored. The full path is rebuilt as Path_incom\IDEmp\name
         ' when copying and when opening from the grid.
-        cExecute.sqlParameter_Value("@p10", "NV", CStr(txtFile_.Text & ""))
+        cExecute.sqlParameter_Value("@p10", "NV", txtFile_.Text & "")
 
         Try
 
