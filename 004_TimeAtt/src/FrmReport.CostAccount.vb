@@ -28,7 +28,7 @@ Partial Public Class FrmReport
         Try
             ' The table is emptied before reloading. On the first call it does not exist yet, and
             ' the empty Catch absorbs the resulting null reference.
-            CType(ds_Table, DataSet).Tables("Navigation").Clear()
+            ds_Table.Tables("Navigation").Clear()
         Catch ex As Exception
         End Try
         ' Cmb4ID is used below as the employee's home group.
@@ -36,7 +36,7 @@ Partial Public Class FrmReport
         da_Table.GetDataset(ds_Table, sqlStr, "Navigation", False)
         ' J(0) is the employee count and J(1) the number processed. With no employees the loop
         ' never runs, so the division further down is never reached.
-        J(1) = 0 : J(2) = 0 : J(0) = CType(ds_Table, DataSet).Tables("Navigation").Rows.Count
+        J(1) = 0 : J(2) = 0 : J(0) = ds_Table.Tables("Navigation").Rows.Count
 
         ' The progress panels stay visible until the bulk load finishes.
         XtraProgressBar1.BarValue = 0
@@ -88,12 +88,12 @@ Partial Public Class FrmReport
         dtTas.Columns.Add("ACC_Pay", GetType(Double))
         dtTas.Columns.Add("ACC_TotalTime", GetType(Double))
 
-        For Each row As DataRow In CType(ds_Table, DataSet).Tables("Navigation").Rows
+        For Each row As DataRow In ds_Table.Tables("Navigation").Rows
             Dim rowTas As DataRow
             Try
                 ' Emptied for each employee so that only this employee's day rows are turned into
                 ' cost rows.
-                CType(ds_Table, DataSet).Tables("N1").Clear()
+                ds_Table.Tables("N1").Clear()
             Catch ex As Exception
             End Try
 
@@ -104,7 +104,7 @@ Partial Public Class FrmReport
             da_Table.GetDataset(ds_Table, sqlStr, "N1", False)
 
 
-            For Each row2 As DataRow In CType(ds_Table, DataSet).Tables("N1").Rows
+            For Each row2 As DataRow In ds_Table.Tables("N1").Rows
                 rowTas = dtTas.NewRow
 
                 rowTas("PersonID") = row("PersonID")
