@@ -5,7 +5,6 @@ Public Class Micro_Annal
         Dim da As New Mydata(adoConn)
         Dim tmpItem() As String
         AgeY = 0
-        Dim tmpData As Integer = 0
         Dim Cal_m As Integer = 0
         ' Counts month boundaries crossed, not full months; 30 gives AgeY 2.
         Cal_m = DateDiff(DateInterval.Month, Tstart.Date, Dcut.Date)
@@ -28,8 +27,7 @@ Public Class Micro_Annal
                 End If
             Next
         End If
-        tmpData = tmpA
-        Return tmpData
+        Return tmpA
     End Function
     ''' <summary>
     ''' Keeps the whole part and turns fractions of .50 and up into .5, lower ones into .0: 7.75
