@@ -439,8 +439,7 @@ Partial Public Class frmMainE_Plus
     ''' String parameter, so a null setting fails here as well.
     ''' </summary>
     Function CA_(ByVal a As String) As String
-        Dim c As String = Split(a, ",")(0) & "" & vbTab & "-" & vbTab & "" & Split(a, ",")(1) & "" & Vbtab & "=" & Vbtab & "" & Split(a, ",")(2)
-        Return c
+        Return Split(a, ",")(0) & "" & vbTab & "-" & vbTab & "" & Split(a, ",")(1) & "" & Vbtab & "=" & Vbtab & "" & Split(a, ",")(2)
     End Function
     Private Sub TAR15_5_Click(sender As Object, e As EventArgs) Handles TAR15_5.Click
         Dim FRP As New frmReportC
