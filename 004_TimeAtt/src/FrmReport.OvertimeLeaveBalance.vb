@@ -140,12 +140,10 @@ Partial Public Class FrmReport
             If Ck_TypeProgram_Telrovik_Hotel = 1 Then
                 Try
                     If Trim(dr("Year_Leave4") & "") <> "" Then
-                        Dim strLeave4 As String = Trim(dr("Year_Leave4") & "").Trim()
-                        arrDay = strLeave4.Split("-"c)
+                        arrDay = Trim(dr("Year_Leave4") & "").Trim().Split("-"c)
                         ' A value without "-" or ":" throws here, and the Catch below sets leave4
                         ' to 0.
-                        Dim strTime As String = arrDay(1).Trim()
-                        arrTime = strTime.Split(":"c)
+                        arrTime = arrDay(1).Trim().Split(":"c)
                         If dr("TypeProcessSalary") = "M" Then
                             hoursPerDayLeave = LoginTime.HP_M
                         Else
