@@ -260,8 +260,7 @@ Partial Public Class frmApproveToPerson
             AddHandler CheckBox2.CheckedChanged, AddressOf CheckBox2_CheckedChanged
 
             Try
-                Dim strSQLCompany As String = "select * from TAM_SETUPCompany where id_company = " & m_CompanyID
-                da_Table.GetDataset(ds_Table, strSQLCompany, "tam_setupcompany")
+                da_Table.GetDataset(ds_Table, "select * from TAM_SETUPCompany where id_company = " & m_CompanyID, "tam_setupcompany")
             Catch ex As Exception
             End Try
 
