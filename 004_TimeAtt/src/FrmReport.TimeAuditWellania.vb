@@ -17,8 +17,8 @@ Partial Public Class FrmReport
         Dim sChkData(3) As Integer
         Dim sCountWork(2) As Long
 
-        Dim aaa As String = _Wh()
-        aaa &= empType()
+        Dim empWhere As String = _Wh()
+        empWhere &= empType()
         Try
             ds_Table.Tables("Navigation").Clear()
         Catch ex As Exception
@@ -29,7 +29,7 @@ Partial Public Class FrmReport
         strSql(1) = LoginTime.sqlForm
         strSql(2) = L_Wh
         strSql(3) = "  "
-        strSql(4) = aaa
+        strSql(4) = empWhere
         sqlStr = String.Concat(strSql)
         da_Table.GetDataset(ds_Table, sqlStr, "Navigation", False)
 
