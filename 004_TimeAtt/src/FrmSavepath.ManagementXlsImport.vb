@@ -96,10 +96,10 @@ Partial Public Class FrmSavepath
             ' Fill opens and closes the connection itself, so the Close above does not stop the
             ' read.
             Dim cmd = New OleDbDataAdapter("select * from [" & p & "]", _cnServ)
-            Dim xxx As New DataTable
+            Dim sheetTable As New DataTable
             Try
-                cmd.Fill(xxx)
-                result.Tables.Add(xxx)
+                cmd.Fill(sheetTable)
+                result.Tables.Add(sheetTable)
             Catch ex As Exception
                 MsgBox("Error open excel : " & ex.Message, MsgBoxStyle.Exclamation)
                 Return
