@@ -131,26 +131,26 @@ Public Class TAM_Work2
             Try
                 For idx = 1 To 31
                     Dim ckh1 As Boolean = False
-                    Dim aa As String = arrInstr1(idx).Trim
-                    If aa <> "" Then
-                        Select Case aa.ToUpper
+                    Dim dayCode As String = arrInstr1(idx).Trim
+                    If dayCode <> "" Then
+                        Select Case dayCode.ToUpper
                             Case "OFF"
-                                aa = "H"
+                                dayCode = "H"
                             Case "VL8", "VL12"
-                                aa = "VL"
+                                dayCode = "VL"
                             Case "PL8", "PL12"
-                                aa = "PL"
+                                dayCode = "PL"
                             Case "SL8", "SL12"
-                                aa = "SL"
+                                dayCode = "SL"
 
                             Case "ML8", "ML12"
-                                aa = "ML"
+                                dayCode = "ML"
 
                             Case "S8"
-                                aa = "S"
+                                dayCode = "S"
 
                         End Select
-                        dr("DS" & idx) = aa
+                        dr("DS" & idx) = dayCode
                         dr("DB" & idx) = arrInstr2(idx)
                         dr("ckh" & idx) = ckh1
                     End If
@@ -268,26 +268,26 @@ Public Class TAM_Work2
             Try
                 For idx = 1 To 31
                     Dim ckh1 As Boolean = False
-                    Dim aa As String = arrInstr1(idx).Trim
-                    If aa <> "" Then
-                        Select Case aa.ToUpper
+                    Dim dayCode As String = arrInstr1(idx).Trim
+                    If dayCode <> "" Then
+                        Select Case dayCode.ToUpper
                             Case "OFF"
-                                aa = "H"
+                                dayCode = "H"
                             Case "VL8", "VL12"
-                                aa = "VL"
+                                dayCode = "VL"
                             Case "PL8", "PL12"
-                                aa = "PL"
+                                dayCode = "PL"
                             Case "SL8", "SL12"
-                                aa = "SL"
+                                dayCode = "SL"
 
                             Case "ML8", "ML12"
-                                aa = "ML"
+                                dayCode = "ML"
 
                             Case "S8"
-                                aa = "S"
+                                dayCode = "S"
 
                         End Select
-                        dr("DS" & idx) = aa
+                        dr("DS" & idx) = dayCode
                         dr("DB" & idx) = arrInstr2(idx)
                         dr("ckh" & idx) = ckh1
                     End If
