@@ -144,11 +144,11 @@ Public Class frmAdmin
 
         End Try
 
-        Dim ttt As New XElement("ttt")
+        Dim sqlScript As New XElement("ttt")
         ' sp_spaceused returns sizes as text ending in KB, which is stripped before the int
         ' conversion. USED_MB is RESERVED/1024, so 2048 KB gives 2.0000. The per-row averages are
         ' null for tables with no rows.
-        ttt.Add("
+        sqlScript.Add("
 
 create table #TABLE_SPACE_WORK
 (
@@ -358,7 +358,7 @@ select * from #TABLE_SPACE order by USED_MB desc
 
                  ")
 
-        sqlStr = ttt.Value
+        sqlStr = sqlScript.Value
         da_Table.GetDataset(ds_Table, sqlStr, "SQL", False)
         DataGrid3.SetDataBinding(ds_Table, "SQL")
         MessageBox.Show("ok")
@@ -370,11 +370,11 @@ select * from #TABLE_SPACE order by USED_MB desc
         Catch ex As Exception
 
         End Try
-        Dim ttt As New XElement("ttt")
+        Dim sqlScript As New XElement("ttt")
         ' sysfiles sizes are counted in 8 KB pages, so dividing by 128 gives MB; 1280 pages gives
         ' 10.00. The rollup adds a total row, the having clause drops the per-group subtotals, and
         ' the order puts the log first, data next and the total last.
-        ttt.Add("
+        sqlScript.Add("
                      select
 	                [FileSizeMB]	=
 		                convert(numeric(10,2),sum(round(a.size/128.,2))),
@@ -401,7 +401,7 @@ select * from #TABLE_SPACE order by USED_MB desc
 	                a.name
                  ")
 
-        sqlStr = ttt.Value
+        sqlStr = sqlScript.Value
         da_Table.GetDataset(ds_Table, sqlStr, "SQL", False)
         DataGrid3.SetDataBinding(ds_Table, "SQL")
         MessageBox.Show("ok")
