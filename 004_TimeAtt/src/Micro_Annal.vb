@@ -15,40 +15,40 @@ Public Class Micro_Annal
         End Try
         sqlStr = "Select * FROM TAM_ConfigSummer  Where  ID_Company = " & LoginTime.ID_Company
         da.GetDataset(ds, sqlStr, "SummerClass")
-        Dim tmpA As Double = 0
+        Dim vacationDays As Double = 0
         If ds.Tables("SummerClass").Rows.Count > 0 Then
             For i As Integer = 1 To 12
                 tmpItem = Split(ds.Tables("SummerClass").Rows(0).Item("Sum" & i) & "", ",")
                 ' Each SumN field holds "from,to,days"; from is inclusive, to exclusive, and the
                 ' first matching band of Sum1 to Sum12 wins.
                 If UBound(tmpItem) >= 2 AndAlso (AgeY >= Val(tmpItem(0)) And AgeY < Val(tmpItem(1))) Then
-                    tmpA = Val(tmpItem(2))
+                    vacationDays = Val(tmpItem(2))
                     Exit For
                 End If
             Next
         End If
-        Return tmpA
+        Return vacationDays
     End Function
     ''' <summary>
     ''' Keeps the whole part and turns fractions of .50 and up into .5, lower ones into .0: 7.75
     ''' gives 7.5, 7.3 gives 7.
     ''' </summary>
     Public Function Cut_0_49_0_50(ByVal caseB As Double) As Double
-        Dim vS, tmpA As Double
-        Dim tmpB As Double
+        Dim wholePart, hundredths As Double
+        Dim rounded As Double
         Cut_0_49_0_50 = 0
         Try
-            vS = Fix(caseB * 100) \ 100
-            tmpA = (caseB * 100) Mod 100
+            wholePart = Fix(caseB * 100) \ 100
+            hundredths = (caseB * 100) Mod 100
 
-            If tmpA >= 0 And tmpA < 50 Then
-                tmpB = vS
+            If hundredths >= 0 And hundredths < 50 Then
+                rounded = wholePart
             Else
-                tmpB = vS + 0.5
+                rounded = wholePart + 0.5
             End If
-            Cut_0_49_0_50 = tmpB
+            Cut_0_49_0_50 = rounded
         Catch ex As Exception
-            Cut_0_49_0_50 = tmpB
+            Cut_0_49_0_50 = rounded
         End Try
 
     End Function
