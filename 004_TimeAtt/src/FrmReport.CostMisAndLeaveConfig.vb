@@ -68,9 +68,9 @@ Partial Public Class FrmReport
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         ' Position is -1 when TmpSelect has no current row. In that case nothing is deleted.
-        Dim a As Integer = BindingContext.Item(ds_, "TmpSelect").Position
-        If a > -1 Then
-            ds_.Tables("TmpSelect").Rows(a).Delete()
+        Dim currentRow As Integer = BindingContext.Item(ds_, "TmpSelect").Position
+        If currentRow > -1 Then
+            ds_.Tables("TmpSelect").Rows(currentRow).Delete()
         End If
 
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class FrmReport
         cExecute.Commit()
 
         Dim Mydata As Mydata
-        Dim a As DataSet = New DataSet
+        Dim leaveSet As DataSet = New DataSet
         Dim i, j, leaveType, k As Integer
         Dim LM(21), LD(21) As Integer
         Mydata = New Mydata(adoConn)
@@ -258,7 +258,7 @@ Partial Public Class FrmReport
                     ' Empties the previous query's rows before the next fill, so Rows(0) belongs
                     ' to this leave type and level. On the first pass the table does not exist
                     ' yet, and the error is ignored.
-                    a.Tables("TAM_Leave").Clear()
+                    leaveSet.Tables("TAM_Leave").Clear()
                     Reset()
                 Catch ex As Exception
                 End Try
@@ -267,19 +267,19 @@ Partial Public Class FrmReport
                        " FROM TAM_ConfigLeave" & _
                        " Where ID_company= " & M_Declared.LoginTime.ID_Company & " and ID_Leave=" & leaveType & " and  Leave_Level = " & j
 
-                    Mydata.GetDataset(a, sqlStr, "TAM_Leave")
+                    Mydata.GetDataset(leaveSet, sqlStr, "TAM_Leave")
                     ' Only the first matching config row is used. Quotas are in minutes: LeaveD
                     ' days times minutes per day, plus hours times 60, plus minutes. With HP_M
                     ' 480, 2 days 3 hours 15 minutes gives 960 + 180 + 15 = 1155.
-                    If a.Tables("TAM_Leave").Rows.Count > 0 Then
+                    If leaveSet.Tables("TAM_Leave").Rows.Count > 0 Then
                         'M ทำงาน
-                        LM(leaveType) = (Val(a.Tables("TAM_Leave").Rows(0)("LeaveD") & "") * M_Declared.LoginTime.HP_M _
-                                         + Val(a.Tables("TAM_Leave").Rows(0)("LeaveH") & "") * 60 _
-                                         + Val(a.Tables("TAM_Leave").Rows(0)("LeaveM") & ""))
+                        LM(leaveType) = (Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveD") & "") * M_Declared.LoginTime.HP_M _
+                                         + Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveH") & "") * 60 _
+                                         + Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveM") & ""))
                         'D ทำงาน
-                        LD(leaveType) = (Val(a.Tables("TAM_Leave").Rows(0)("LeaveD") & "") * M_Declared.LoginTime.HP_D _
-                                         + Val(a.Tables("TAM_Leave").Rows(0)("LeaveH") & "") * 60 _
-                                         + Val(a.Tables("TAM_Leave").Rows(0)("LeaveM") & ""))
+                        LD(leaveType) = (Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveD") & "") * M_Declared.LoginTime.HP_D _
+                                         + Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveH") & "") * 60 _
+                                         + Val(leaveSet.Tables("TAM_Leave").Rows(0)("LeaveM") & ""))
                     Else
                         ' A missing row or a failed query both record a zero quota for that type.
                         LM(leaveType) = 0
