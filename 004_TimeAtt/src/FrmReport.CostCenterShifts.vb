@@ -194,9 +194,9 @@ Partial Public Class FrmReport
     End Sub
     Public Sub keLandReport()
         ' When checked, the filter that leaves out resigned staff is used.
-        Dim dk As Boolean = CheckBox10.Checked '?hông t?nh nh?ng ng??i ngh? vi?c
+        Dim excludeResigned As Boolean = CheckBox10.Checked '?hông t?nh nh?ng ng??i ngh? vi?c
         Dim WhNoResig As String
-        If dk = True Then
+        If excludeResigned = True Then
             WhNoResig = LoginTime.L_Wh_NoResig
         Else
             WhNoResig = LoginTime.L_Wh
