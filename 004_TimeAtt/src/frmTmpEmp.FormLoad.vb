@@ -188,7 +188,7 @@ Partial Public Class frmTmpEmp
             Label82.Visible = False : VelnoRio_Food.Visible = False
         End If
         If Not M_Declared.LoginTime.TypeProcess = 53 Then Me.TabControl1.Controls.Remove(Me.TabPage10)
-        If M_Declared.LoginTime.TypeProcess = 48 Then
+        If M_Declared.LoginTime.TypeProcess = gtTypeProcess.GarvaTor Then
             Label12.Visible = False
             Label16.Visible = False
             txt_Old_Annal_D.Visible = False
