@@ -54,7 +54,7 @@ Partial Public Class frmTmpEmp
 
         ' Type 48 starts from CalSummerGarvator and then adds carried-over days/hours/minutes and
         ' the user hours/minutes. Other types use carried-over plus new entitlement.
-        If LoginTime.TypeProcess = 48 Then
+        If LoginTime.TypeProcess = gtTypeProcess.GarvaTor Then
             Lsummer = CalSummerGarvator(Val(Me.txt_New_Annal_D.Text & ""), frs.HP, tmpID, ccm_StartDate.Value.Date)
             Lsummer += Val(Me.txt_Move_Annal_D.Text & "") * frs.HP + Val(Me.txt_Move_Annal_H.Text & "") * 60 + Val(Me.txt_Move_Annal_M.Text & "")
             Lsummer += Val(Me.txt_User_Annal_H.Text & "") * 60 + Val(Me.txt_User_Annal_M.Text & "")
