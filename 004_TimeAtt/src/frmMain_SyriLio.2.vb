@@ -1,4 +1,0 @@
-Partial Class frmMain_SyriLio
-    Inherits System.Windows.Forms.Form
-
-End Class
