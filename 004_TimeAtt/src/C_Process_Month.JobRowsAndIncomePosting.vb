@@ -37,21 +37,21 @@ Partial Public Class C_Process_Month
         cExecute.sqlParameter_Value("@p17", "F", O4P)
         cExecute.sqlParameter_Value("@p18", "F", O5P)
 
-        Dim tmp As String
+        Dim hmText As String
         ' The value is shown as hours and minutes, with the remainder padded to two digits, so 135
         ' becomes "2:15". The same conversion is repeated for O2 to O5 and for WH.
-        tmp = (O1 \ 60) & ":" & Format(O1 Mod 60, "00")
-        cExecute.sqlParameter_Value("@p19", "NV", tmp)
-        tmp = (O2 \ 60) & ":" & Format(O2 Mod 60, "00")
-        cExecute.sqlParameter_Value("@p20", "NV", tmp)
-        tmp = (O3 \ 60) & ":" & Format(O3 Mod 60, "00")
-        cExecute.sqlParameter_Value("@p21", "NV", tmp)
-        tmp = (O4 \ 60) & ":" & Format(O4 Mod 60, "00")
-        cExecute.sqlParameter_Value("@p22", "NV", tmp)
-        tmp = (O5 \ 60) & ":" & Format(O5 Mod 60, "00")
-        cExecute.sqlParameter_Value("@p23", "NV", tmp)
-        tmp = (WH \ 60) & ":" & Format(WH Mod 60, "00")
-        cExecute.sqlParameter_Value("@p24", "NV", tmp)
+        hmText = (O1 \ 60) & ":" & Format(O1 Mod 60, "00")
+        cExecute.sqlParameter_Value("@p19", "NV", hmText)
+        hmText = (O2 \ 60) & ":" & Format(O2 Mod 60, "00")
+        cExecute.sqlParameter_Value("@p20", "NV", hmText)
+        hmText = (O3 \ 60) & ":" & Format(O3 Mod 60, "00")
+        cExecute.sqlParameter_Value("@p21", "NV", hmText)
+        hmText = (O4 \ 60) & ":" & Format(O4 Mod 60, "00")
+        cExecute.sqlParameter_Value("@p22", "NV", hmText)
+        hmText = (O5 \ 60) & ":" & Format(O5 Mod 60, "00")
+        cExecute.sqlParameter_Value("@p23", "NV", hmText)
+        hmText = (WH \ 60) & ":" & Format(WH Mod 60, "00")
+        cExecute.sqlParameter_Value("@p24", "NV", hmText)
         cExecute.Transaction()
         cExecute.ExecuteNonQuery()
         cExecute.Commit()
@@ -167,11 +167,11 @@ Partial Public Class C_Process_Month
         cExecute.Commit()
         '*****************  OTรวม   IN-OUT1 
         '*****************  OTรวม   IN-OUT2
-        Dim tmp1 As String = _PeriodID.TSPeriod.PadLeft(2, "0")
-        Dim tmp2 As String = _PeriodID.TSMonth.PadLeft(2, "0")
-        Dim tmp3 As String = _PeriodID.TSYear
-        insertPRT_AMount("IN-OUT1", val_tmp(1), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("IN-OUT2", val_tmp(2), TmpPersonID, tmp1, tmp2, tmp3)
+        Dim payPeriod As String = _PeriodID.TSPeriod.PadLeft(2, "0")
+        Dim payMonth As String = _PeriodID.TSMonth.PadLeft(2, "0")
+        Dim payYear As String = _PeriodID.TSYear
+        insertPRT_AMount("IN-OUT1", val_tmp(1), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("IN-OUT2", val_tmp(2), TmpPersonID, payPeriod, payMonth, payYear)
     End Sub
 
     ''' <summary>
@@ -250,17 +250,17 @@ Partial Public Class C_Process_Month
         '*****************  OTรวม   SP9
         '*****************  OTรวม   SP10
         '*****************  OTรวม   SP11
-        Dim tmp1 As String = _PeriodID.TSPeriod.PadLeft(2, "0")
-        Dim tmp2 As String = _PeriodID.TSMonth.PadLeft(2, "0")
-        Dim tmp3 As String = _PeriodID.TSYear
-        insertPRT_AMount("SP4", val_tmp(4), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP5", val_tmp(5), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP6", val_tmp(6), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP7", val_tmp(7), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP8", val_tmp(8), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP9", val_tmp(9), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP10", val_tmp(10), TmpPersonID, tmp1, tmp2, tmp3)
-        insertPRT_AMount("SP11", val_tmp(11), TmpPersonID, tmp1, tmp2, tmp3)
+        Dim payPeriod As String = _PeriodID.TSPeriod.PadLeft(2, "0")
+        Dim payMonth As String = _PeriodID.TSMonth.PadLeft(2, "0")
+        Dim payYear As String = _PeriodID.TSYear
+        insertPRT_AMount("SP4", val_tmp(4), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP5", val_tmp(5), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP6", val_tmp(6), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP7", val_tmp(7), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP8", val_tmp(8), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP9", val_tmp(9), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP10", val_tmp(10), TmpPersonID, payPeriod, payMonth, payYear)
+        insertPRT_AMount("SP11", val_tmp(11), TmpPersonID, payPeriod, payMonth, payYear)
 
     End Sub
 
@@ -314,11 +314,11 @@ Partial Public Class C_Process_Month
         cExecute.ExecuteNonQuery()
         cExecute.Commit()
 
-        Dim tmp1 As String = _PeriodID.TSPeriod.PadLeft(2, "0")
-        Dim tmp2 As String = _PeriodID.TSMonth.PadLeft(2, "0")
-        Dim tmp3 As String = _PeriodID.TSYear
+        Dim payPeriod As String = _PeriodID.TSPeriod.PadLeft(2, "0")
+        Dim payMonth As String = _PeriodID.TSMonth.PadLeft(2, "0")
+        Dim payYear As String = _PeriodID.TSYear
         ' The tmp_4 total is posted under income code CPF.
-        insertPRT_AMount("CPF", val_SP(4), TmpPersonID, tmp1, tmp2, tmp3)
+        insertPRT_AMount("CPF", val_SP(4), TmpPersonID, payPeriod, payMonth, payYear)
 
     End Sub
 
