@@ -562,18 +562,18 @@ Public Class frmram
             If dr("ck_PerHour") = True Then
                 Value_Money(1) = Val(dr("RateH") & "")
                 ' Worked time is shown as hours:minutes, so 130 gives "2:10".
-                Value_Money(2) = CLng(Value_WorkTime(1)) \ CLng(60) & ":" & Value_WorkTime(1) Mod 60
+                Value_Money(2) = CLng(Value_WorkTime(1)) \ 60 & ":" & Value_WorkTime(1) Mod 60
 
                 ' The hourly rate is cut to whole units per minute before multiplying. Example:
                 ' RateH 150 gives 150 \ 60 = 2, and 130 minutes give 260.
-                Value_WorkTime(4) = (CLng(Value_Money(1)) \ CLng(60)) * Value_WorkTime(1)
+                Value_WorkTime(4) = (CLng(Value_Money(1)) \ 60) * Value_WorkTime(1)
 
             Else
                 If dr("TypeProcessSalary") = "M" Then
                     Value_Money(1) = Val(dr("RateM") & "") + Val(dr("RateMSP") & "")
                     ' Worked time is shown as days-hours:minutes, taking LL_M minutes as one day.
                     ' Example: LL_M 480 and 1000 minutes give "2-0:40".
-                    Value_Money(2) = CLng(Value_WorkTime(1)) \ CLng(LL_M) & "-" & CLng(CLng(Value_WorkTime(1) Mod LL_M)) \ CLng(60) & ":" & Value_WorkTime(1) Mod LL_M Mod 60
+                    Value_Money(2) = CLng(Value_WorkTime(1)) \ CLng(LL_M) & "-" & CLng(Value_WorkTime(1) Mod LL_M) \ 60 & ":" & Value_WorkTime(1) Mod LL_M Mod 60
                     Value_WorkTime(4) = Value_Money(1)
                     If Val(Value_Money(3)) > 0 Then
                         ' Monthly pay is cut pro rata for each leave unit. The divisor is the
@@ -584,7 +584,7 @@ Public Class frmram
                     End If
                 Else
                     Value_Money(1) = Val(dr("RateD") & "")
-                    Value_Money(2) = CLng(Value_WorkTime(1)) \ CLng(LL_) & "-" & CLng(CLng(Value_WorkTime(1) Mod LL_)) \ CLng(60) & ":" & Value_WorkTime(1) Mod LL_ Mod 60
+                    Value_Money(2) = CLng(Value_WorkTime(1)) \ CLng(LL_) & "-" & CLng(Value_WorkTime(1) Mod LL_) \ 60 & ":" & Value_WorkTime(1) Mod LL_ Mod 60
                     ' Only whole days are paid. With LL_ 480, 1000 minutes is 2 days, so RateD 300
                     ' gives 600 and the remaining 40 minutes earn nothing.
                     Value_WorkTime(4) = CDbl(Value_Money(1)) * (CLng(Value_WorkTime(1)) \ CLng(LL_))
