@@ -476,7 +476,7 @@ Public Property DataSource() As DataSet
 					For Each dr As DataRow In dra
 						' Rows from other years are skipped, since the table holds only the
 						' current year.
-						If CType(_year, Integer) = CDate(dr(mDate)).Year Then
+						If _year = CDate(dr(mDate)).Year Then
 							dc = _yearTable.GetCell(dr(mDate))
 							If dc Is Nothing Then Continue For
 
@@ -792,7 +792,7 @@ Public Property DataSource() As DataSet
         Dim memDC As IntPtr = memGraphics.GetHdc
 
         ' Copy the pixels
-        BitBlt(memDC, 0, 0, ClientRectangle.Width, ClientRectangle.Height, frmDC, 0, 0, CInt(&HCC0020))
+        BitBlt(memDC, 0, 0, ClientRectangle.Width, ClientRectangle.Height, frmDC, 0, 0, &HCC0020)
 
         ' Release device context 
         frmGraphics.ReleaseHdc(frmDC)
