@@ -61,7 +61,7 @@ Partial Public Class FrmreportEvaINK
 
 
         For Each dr As DataRow In ds1.Tables("Cploop1").Rows
-            Dim temp2 As Double = 0
+            Dim totalPoint As Double = 0
             XtraProgressBar1.Visible = True
             GroupBox1.Visible = True
             Dim point As Double = 0
@@ -120,7 +120,7 @@ Partial Public Class FrmreportEvaINK
                     ' score.
                     radpoint1 = ds1.Tables("chkCploopComsus").Rows(0).Item("Finalpoint")
                     radlevel = radpoint1
-                    If temp2 = 0 Then
+                    If totalPoint = 0 Then
                     Else
                         radpoint1 = ds1.Tables("chkCploopComsus").Rows(0).Item("Finalpoint")
                         radlevel = radpoint1
@@ -144,7 +144,7 @@ Partial Public Class FrmreportEvaINK
                 Dim avergrade As Double = 0
                 ' radlevel keeps the unweighted other-month score, which is stored separately from
                 ' the weighted parts.
-                temp2 = radpoint1 + Finalpointyong
+                totalPoint = radpoint1 + Finalpointyong
 
 
                 ' The first matching band wins. The bounds are Integer, so each band runs up to
@@ -154,7 +154,7 @@ Partial Public Class FrmreportEvaINK
                     Dim bz, az As Integer
                     bz = dr1("gde_startpoint")
                     az = dr1("gde_endpoint")
-                    If temp2 >= bz And temp2 < az + 1 Then
+                    If totalPoint >= bz And totalPoint < az + 1 Then
                         avergrade = dr1("gde_id")
                         grade = dr1("gde_name")
                         Exit For
@@ -166,7 +166,7 @@ Partial Public Class FrmreportEvaINK
 
                     ' Quotes in the grade name are doubled so the SQL string literal stays intact.
                     SQLCMD = "Update  EVP_MainEvolution set " & _
-                        "   yongpoints1 = " & radlevel & " , FinalPointACK = " & temp2 & _
+                        "   yongpoints1 = " & radlevel & " , FinalPointACK = " & totalPoint & _
                         "     ,  GradeACK ='" & Replace(grade, "'", "''") & "' " & _
                         ",KingPoint1 = " & radpoint1 & _
                         "     ,KingPoint2 = " & Finalpointyong & _
