@@ -23,7 +23,7 @@ Partial Public Class frmImportAllowExp
 
         Dim arr(3) As Long
         Dim arrind, i, j As Integer
-        Dim AA As Boolean
+        Dim remarkWritten As Boolean
 
         Dim dc As Integer
         Dim st As String()
@@ -287,20 +287,20 @@ Partial Public Class frmImportAllowExp
                         Next
                         myrange.Cells(2, i + 1).value = st(0)
                         i1 = 1
-                        AA = False
+                        remarkWritten = False
                     ElseIf (i > 10) Then
                         ' After the first code, header columns alternate. First comes a remark
-                        ' header for the code just written, then the next code. AA records which
+                        ' header for the code just written, then the next code. remarkWritten records which
                         ' of the two is due. For example, with codes A and B starting at column K:
                         ' K = A, L = remark, M = B, N = remark.
                         If i1 <= ds_table.Tables("col").Rows.Count Then
-                            If AA = False Then
+                            If remarkWritten = False Then
                                 myrange.Cells(2, i + 1).value = "หมายเหตุ"
-                                AA = True
+                                remarkWritten = True
                             Else
                                 myrange.Cells(2, i + 1).value = st(i1)
                                 i1 = i1 + 1
-                                AA = False
+                                remarkWritten = False
                             End If
                         End If
                        
@@ -316,16 +316,16 @@ Partial Public Class frmImportAllowExp
                         myrange.Cells(2, i + 1).value = st(0)
                         i1 = 1
 
-                        AA = False
+                        remarkWritten = False
                     ElseIf (i > 2) Then
                         If i1 <= ds_table.Tables("col").Rows.Count Then
-                            If AA = False Then
+                            If remarkWritten = False Then
                                 myrange.Cells(2, i + 1).value = "หมายเหตุ"
-                                AA = True
+                                remarkWritten = True
                             Else
                                 myrange.Cells(2, i + 1).value = st(i1)
                                 i1 = i1 + 1
-                                AA = False
+                                remarkWritten = False
                             End If
                         End If
                        
@@ -658,17 +658,17 @@ Partial Public Class frmImportAllowExp
                                 If ds_table.Tables("rowHEV").Rows.Count <> 0 Then
 
                                     myrange.Cells(checkin, i + 1).value = ds_table.Tables("rowHEV").Rows(0)("dev_pointsum")
-                                    Dim hh As Integer = i
+                                    Dim savedColumn As Integer = i
                                     i = i + 1
                                     myrange.Cells(checkin, i + 1).value = ds_table.Tables("rowHEV").Rows(0)("dev_memo")
-                                    i = hh
+                                    i = savedColumn
 
                                 Else
                                     myrange.Cells(checkin, i + 1).value = ""
-                                    Dim hh As Integer = i
+                                    Dim savedColumn As Integer = i
                                     i = i + 1
                                     myrange.Cells(checkin, i + 1).value = ""
-                                    i = hh
+                                    i = savedColumn
                                 End If
 
                             End If
@@ -825,17 +825,17 @@ Partial Public Class frmImportAllowExp
                                 If ds_table.Tables("rowHEV").Rows.Count <> 0 Then
 
                                     myrange.Cells(checkin, i + 1).value = ds_table.Tables("rowHEV").Rows(0)("dev_pointsum")
-                                    Dim hh As Integer = i
+                                    Dim savedColumn As Integer = i
                                     i = i + 1
                                     myrange.Cells(checkin, i + 1).value = ds_table.Tables("rowHEV").Rows(0)("dev_memo")
-                                    i = hh
+                                    i = savedColumn
 
                                 Else
                                     myrange.Cells(checkin, i + 1).value = ""
-                                    Dim hh As Integer = i
+                                    Dim savedColumn As Integer = i
                                     i = i + 1
                                     myrange.Cells(checkin, i + 1).value = ""
-                                    i = hh
+                                    i = savedColumn
                                 End If
 
                             End If
