@@ -272,7 +272,7 @@ Partial Public Class frmImportAllowExp
                 Dim fields() As String
                 Dim delimiter As Char = ","
 
-                Dim aa As Double
+                Dim formSetID As Double
                 Dim pid As Long
                 Dim pidS As Long
                 Try
@@ -312,7 +312,7 @@ Partial Public Class frmImportAllowExp
                                 da.GetDataset(ds, sql, "setid", False)
 
                                 If ds.Tables("setid").Rows.Count <> 0 Then
-                                    aa = ds.Tables("setid").Rows(0)("set_id")
+                                    formSetID = ds.Tables("setid").Rows(0)("set_id")
                                 Else
                                     Continue Do
                                 End If
@@ -332,7 +332,7 @@ Partial Public Class frmImportAllowExp
                                 End If
                                 ' Receives the set id, person, round, year and month from the
                                 ' screen, the evaluator and fields(3) for this line.
-                                GetEVP_Header_SetEvolutionseftSUS4(aa, pid, Txtno.Text, cmbYear.Value, ccmMonth.Value, pidS, fields(3))
+                                GetEVP_Header_SetEvolutionseftSUS4(formSetID, pid, Txtno.Text, cmbYear.Value, ccmMonth.Value, pidS, fields(3))
                             Else
                                 Continue Do
                             End If
@@ -383,7 +383,7 @@ Partial Public Class frmImportAllowExp
                                 dr("ID_Company") = LoginTime.ID_Company
                                 dr("mev_ceoapprove") = 0
                                 dr("mev_managerapprove") = 0
-                                dr("Set_id") = aa
+                                dr("Set_id") = formSetID
                                 dr("mev_evl") = pidS
                                 dr("mev_code") = fields(3)
                                 dr("headname") = fields(4)
