@@ -62,8 +62,7 @@ Partial Public Class frmAfterProcessDay
 
             Text3 = ""
 
-            Dim AA As String = SumH.ToString("0.00")
-            Dim AE As String() = AA.Split(".")
+            Dim AE As String() = SumH.ToString("0.00").Split(".")
             Dim A As Integer = AE(0)
             Dim B As Integer = AE(1)
             ' TotalH is read as hours.minutes, not decimal hours: 8.30 becomes 8 * 60 + 30 = 510
