@@ -19,7 +19,7 @@ Public Class frmCalSummerProrateObririo
         Dim Counter() As Long = {0, 0, 0}
         Dim Dr As DataRow
         Dim HP As Integer
-        Dim DD As Date
+        Dim passDate As Date
         ListBox1.Items.Clear()
         XtraProgressBar1.BarValue = 0
         xgp1.Visible = True
@@ -88,7 +88,7 @@ Public Class frmCalSummerProrateObririo
                     Date1 = Date1.AddMonths(0)
                 End If
 
-                DD = Dr("PassDate")
+                passDate = Dr("PassDate")
                 If Dr("TypeProcessSalary") = "M" Then
                     HP = LoginTime.HP_M
                 Else
@@ -100,15 +100,15 @@ Public Class frmCalSummerProrateObririo
                 Dim sum As Double = DateDiff(DateInterval.Month, Date1, Date4)
                 Dr("Age_") = sum \ 12
                 Dr("MONTH_") = sum Mod 12
-                Dr("New_") = myfunc.CalSummer_LORBETOR(Dr("PersonID"), Date1, DD, Date4, Dr)
+                Dr("New_") = myfunc.CalSummer_LORBETOR(Dr("PersonID"), Date1, passDate, Date4, Dr)
                 ' The remainder is split by 60, so HP is read as minutes per day. For example, New_
                 ' 2.5 with HP 480 gives 1200, which splits into 2 days, 4 hours and 0 minutes.
-                Dim mm As Double = Dr("New_") * HP
+                Dim entitledMinutes As Double = Dr("New_") * HP
 
-                Dr("New_D") = Math.Truncate(mm / HP)
-                mm = mm Mod HP
-                Dr("New_H") = Math.Truncate(mm / 60)
-                Dr("New_M") = mm Mod 60
+                Dr("New_D") = Math.Truncate(entitledMinutes / HP)
+                entitledMinutes = entitledMinutes Mod HP
+                Dr("New_H") = Math.Truncate(entitledMinutes / 60)
+                Dr("New_M") = entitledMinutes Mod 60
                 Application.DoEvents()
             Next
         Finally
@@ -119,7 +119,7 @@ Public Class frmCalSummerProrateObririo
         xgp2.Visible = False
     End Sub
 
-    Private Sub frmCalSummerYer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCalSummerProrateObririo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ccbDate.Value = Now
         CkTran()
 
