@@ -196,20 +196,20 @@ Partial Public Class frmCalService_3
     End Sub
     ''' <summary>
     ''' Rounds to a whole number on the hundredths digit: 12.49 gives 12 and 12.50 gives 13.
-    ''' Hundredths between 49 and 50, such as 12.495 (cc = 49.5), also round up. If CLng overflows,
+    ''' Hundredths between 49 and 50, such as 12.495 (hundredths = 49.5), also round up. If CLng overflows,
     ''' the Catch leaves the result at its default, so the function returns 0.
     ''' </summary>
     Public Function Cut_0_49_0_50(ByVal caseB As Double) As Double
         Dim _Cut_0_49_0_50 As Double
-        Dim bb As Double
-        Dim cc As Double
+        Dim wholePart As Double
+        Dim hundredths As Double
         Try
-            bb = CLng(Fix(caseB * 100)) \ 100
-            cc = (caseB * 100) Mod 100
-            If cc >= 0 And cc <= 49 Then
-                _Cut_0_49_0_50 = bb
+            wholePart = CLng(Fix(caseB * 100)) \ 100
+            hundredths = (caseB * 100) Mod 100
+            If hundredths >= 0 And hundredths <= 49 Then
+                _Cut_0_49_0_50 = wholePart
             Else
-                _Cut_0_49_0_50 = bb + 1
+                _Cut_0_49_0_50 = wholePart + 1
             End If
         Catch ex As Exception
             _Cut_0_49_0_50 = _Cut_0_49_0_50
@@ -406,16 +406,16 @@ Partial Public Class frmCalService_3
             ' because the comma is the field separator. A missing file or a short line stops the
             ' load at that point, and any lines already applied stay applied.
             Do While sr.Peek > -1
-                Dim tt() As String
-                tt = Split(sr.ReadLine, ",", , CompareMethod.Binary)
-                grd_Detail.Tables(0).Columns(tt(0)).Visible = CBool(tt(1))
+                Dim parts() As String
+                parts = Split(sr.ReadLine, ",", , CompareMethod.Binary)
+                grd_Detail.Tables(0).Columns(parts(0)).Visible = CBool(parts(1))
 
-                If tt(2).Trim <> "" Then
+                If parts(2).Trim <> "" Then
                     Try
-                        If InStr(tt(2), "#") > 0 Then
-                            tt(2) = tt(2).Replace("|", ",")
+                        If InStr(parts(2), "#") > 0 Then
+                            parts(2) = parts(2).Replace("|", ",")
                         End If
-                        grd_Detail.Tables(0).Columns(tt(0)).FormatString = tt(2)
+                        grd_Detail.Tables(0).Columns(parts(0)).FormatString = parts(2)
                     Catch ex As Exception
 
                     End Try
@@ -433,16 +433,16 @@ Partial Public Class frmCalService_3
             Using fs As New System.IO.FileStream(Application.StartupPath & "\TmpFileTime\GX" & Me.Name & "_grdEmp.txt", IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(fs)
             Do While sr.Peek > -1
-                Dim tt() As String
-                tt = Split(sr.ReadLine, ",", , CompareMethod.Binary)
-                grdEmp.Tables(0).Columns(tt(0)).Visible = CBool(tt(1))
+                Dim parts() As String
+                parts = Split(sr.ReadLine, ",", , CompareMethod.Binary)
+                grdEmp.Tables(0).Columns(parts(0)).Visible = CBool(parts(1))
 
-                If tt(2).Trim <> "" Then
+                If parts(2).Trim <> "" Then
                     Try
-                        If InStr(tt(2), "#") > 0 Then
-                            tt(2) = tt(2).Replace("|", ",")
+                        If InStr(parts(2), "#") > 0 Then
+                            parts(2) = parts(2).Replace("|", ",")
                         End If
-                        grdEmp.Tables(0).Columns(tt(0)).FormatString = tt(2)
+                        grdEmp.Tables(0).Columns(parts(0)).FormatString = parts(2)
                     Catch ex As Exception
 
                     End Try
