@@ -63,7 +63,7 @@ Partial Public Class frmAfterProcessDay
         Catch ex As Exception
 
         End Try
-        If M_Declared.LoginTime.TypeProcess = 18 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
             gexTime.RootTable.Columns("S_OTH6").Caption = "เวลาคลาดเคลื่อน"
         End If
         SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, True, False, False, True, Ck_codeMenu)
@@ -88,7 +88,7 @@ Partial Public Class frmAfterProcessDay
                 gexTime.RootTable.Columns(36).Visible = True
                 gexTime.RootTable.Columns(37).Visible = True
             End If
-            If M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.Type_PayselectOT = 1 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.Type_PayselectOT = 1 Then
                 gexTime.RootTable.Columns(36).Visible = True
                 gexTime.RootTable.Columns(36).Caption = "ไม่จ่ายโอที"
             End If
@@ -170,7 +170,7 @@ Partial Public Class frmAfterProcessDay
 
             End If
         End If
-        If M_Declared.LoginTime.TypeProcess = 65 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             gexTime.Tables(0).Columns("Special1").Caption = "ค่าพาหนะ"
 
         End If
@@ -225,7 +225,7 @@ Partial Public Class frmAfterProcessDay
         ' MenuItem39 is hidden unless the value is 102. It is shown again later for 174,
         ' Ck_Costcenter = 1 and 244. The text set last stays, so Ck_Costcenter = 1 with 244 ends
         ' with the Project text.
-        If M_Declared.LoginTime.TypeProcess <> 102 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P102_Velranex Then
             MenuItem39.Visible = False
         End If
 
@@ -242,7 +242,7 @@ Partial Public Class frmAfterProcessDay
             End Try
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 120 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
             gexTime.Tables(0).Columns("Special1").Caption = "ค่าเชื่อม"
         End If
 
@@ -252,7 +252,7 @@ Partial Public Class frmAfterProcessDay
         If M_Declared.LoginTime.TypeProcess = 21 Then
             PictureBox4.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess = 153 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
             Add_Cyretix()
         End If
 
@@ -266,7 +266,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess <> 166 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P166_Welbezo Then
             MenuItem40.Visible = False
         Else
             Try
@@ -321,7 +321,7 @@ Partial Public Class frmAfterProcessDay
             gexTime.RootTable.ChildTables(0).Columns("OT5H").Caption = M_Declared.LoginTime.OT5
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 118 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P118_J8 Then
             CkworkCenter.Visible = True
             Try
                 ds_Table.Tables("TAM_GroupProduct2").Clear()
@@ -381,7 +381,7 @@ Partial Public Class frmAfterProcessDay
         End If
 
 
-        If M_Declared.LoginTime.TypeProcess = 59 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P59_Mission Then
             If M_Declared.LoginTime.S_ckMoney = True Then
                 Try
                     If gexTime.Tables(0).Columns("Pay_Shutdown").Key <> "Pay_Shutdown" Then
@@ -428,7 +428,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 202 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P202_DRAVIVIO Then
             gexTime.Tables(0).Columns("Special1").Caption = "รายการหัก"
         End If
         If M_Declared.LoginTime.TypeProcess = 198 Then
@@ -466,7 +466,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 204 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P204_Soltazo Then
             gexTime.Tables(0).Columns.Add("Day_MemoE")
             gexTime.Tables(0).Columns("Day_MemoE").Caption = "เวลาพัก"
             gexTime.Tables(0).Columns("Day_MemoE").DataMember = "Day_MemoE"
@@ -550,7 +550,7 @@ Partial Public Class frmAfterProcessDay
             MPTA1.Visible = True
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 139 Then
+        If M_Declared.LoginTime.TypeProcess = TypeProcess.Dalbeza Then
             gexTime.Tables(0).Columns("Special1").Caption = "เงินวันเสาร์"
 
 
@@ -701,7 +701,7 @@ Partial Public Class frmAfterProcessDay
             End If
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 166 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
 
             Try
                 If gexTime.Tables(0).Columns("tmp_7").Key <> "tmp_7" Then
@@ -719,7 +719,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 230 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P230_ZALRORO Then
 
             Try 'Day_MemoE
                 If gexTime.Tables(0).Columns("Day_MemoE").Key <> "Day_MemoE" Then
@@ -857,7 +857,7 @@ Partial Public Class frmAfterProcessDay
         End If
 
 
-        If M_Declared.LoginTime.TypeProcess = 118 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P118_J8 Then
             Try
                 If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                 End If
@@ -873,7 +873,7 @@ Partial Public Class frmAfterProcessDay
             End Try
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 95 Then
+        If M_Declared.LoginTime.TypeProcess = ModulBut.Company.Nito Then
             MenuItem48.Visible = True
             MenuItem48.Text = "ค่าสารเคมี"
         End If
@@ -889,7 +889,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 233 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Try
                 If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                 End If
@@ -986,7 +986,7 @@ Partial Public Class frmAfterProcessDay
                     gexTime.Tables(0).Columns("Day_MemoE").Width = 200
                     gexTime.Tables(0).Columns("Day_MemoE").CellStyle.BackColor = Color.Linen
                 End Try
-            Case 268
+            Case EmName_VB.P268_RENVIVEX_Endless
                 Try
                     If gexTime.Tables(0).Columns("Unfinish_Work").Key <> "Unfinish_Work" Then
                     End If
@@ -1029,11 +1029,11 @@ Partial Public Class frmAfterProcessDay
 
                 gexTime.RootTable.Columns("S_OTH6").Caption = ModulClass.TMsg.โอที + " " + M_Declared.LoginTime.OT2 + "-เกิน"
 
-            Case 233
+            Case EmName_VB.P233_New_work_Out
                 MenuItem48.Visible = True
                 MenuItem48.Text = "การใช้โรงอาหาร"
 
-            Case 231
+            Case EmName_VB.P231_ForEdit
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1404,7 +1404,7 @@ Partial Public Class frmAfterProcessDay
                     gexTime.Tables(0).Columns("tmp_1").CellStyle.BackColor = Color.LavenderBlush
                 End Try
 
-            Case 224
+            Case ModulBut.Company.Garvoria
                 MenuItem28.Text = "บันทึกเบิกเบี้ยเลี้ยงเเละค่าที่พัก"
                 MenuItem28.Visible = True
             Case 373
