@@ -53,11 +53,11 @@ Partial Public Class frmMain_SyriLio
         End If
         ' Item 157 is left only for 18 at this point. 49 and 51 turn it back on further down with
         ' their own captions.
-        If M_Declared.LoginTime.TypeProcess <> 18 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P18_BELMETEC Then
             CommandBarButtonItem157.Visible = False
         End If
 
-        If M_Declared.LoginTime.TypeProcess <> 18 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P18_BELMETEC Then
             CommandBarButtonItem227.Visible = False
         End If
 
@@ -91,7 +91,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem352.Visible = True
         End If
         CommandBarButtonItem125.Visible = False
-        If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = 15 _
+        If M_Declared.LoginTime.Type_CaseProgram = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA _
             Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 121 Then
             CommandBarButtonItem126.Visible = True
         Else
@@ -113,7 +113,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem150.Visible = False
 
         End If
-        If M_Declared.LoginTime.TypeProcess <> 15 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P15_CYTATRA Then
             CommandBarButtonItem158.Visible = False
 
         End If
@@ -197,7 +197,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem298.Visible = False
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 38 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P38_TORRONEX Then
             M_Declared.LoginTime.Type_ckOTNew = 1
             M_Declared.LoginTime.Type_OpenOTAutoBeforce_Holiday = 1
         End If
@@ -367,7 +367,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem338.Visible = False
             CommandBarButtonItem435.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess <> 15 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P15_CYTATRA Then
             CommandBarButtonItem320.Visible = False
             CommandBarButtonItem325.Visible = False
             CommandBarButtonItem326.Visible = False
@@ -377,12 +377,12 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem324.Visible = False
             CommandBarButtonItem336.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 65 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             CommandBarButtonItem202.Visible = True
             ToolStripMenuItem29.Visible = True
             ExportExcel_CP.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess <> 62 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P62_Financial Then
             CommandBarButtonItem337.Visible = False
         End If
         If M_Declared.LoginTime.TypeProcess = 92 Then
@@ -482,11 +482,11 @@ Partial Public Class frmMain_SyriLio
         Else
             CommandBarButtonItem389.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 85 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P85_Galmeno Then
 
             CommandBarButtonItem165.Text = "รายงานผิดปกติ  (" & M_Declared.LoginTime.Company_Name & ")"
         End If
-        If M_Declared.LoginTime.TypeProcess = 82 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
 
             CommandBarButtonItem202.Visible = True
             If M_Declared.LoginTime.S_ckMoney = False Then
@@ -514,7 +514,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem398.Visible = False
             CommandBarButtonItem410.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess <> 95 Then
+        If M_Declared.LoginTime.TypeProcess <> ModulBut.Company.Nito Then
             CommandBarButtonItem401.Visible = False
         End If
         If M_Declared.LoginTime.TypeProcess <> 92 Then
@@ -528,7 +528,7 @@ Partial Public Class frmMain_SyriLio
         If M_Declared.LoginTime.TypeProcess = 22 Or M_Declared.LoginTime.TypeProcess = 112 Then
             M_Declared.LoginTime.CaseLockprocessDM = 1
         End If
-        If M_Declared.LoginTime.TypeProcess <> 102 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P102_Velranex Then
             CommandBarButtonItem405.Visible = False
         Else
             If M_Declared.LoginTime.Type_OpenMenu = 1 Then
@@ -625,7 +625,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem422.Visible = False
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 118 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P118_J8 Then
 
             ToolStripMenuItem49.Visible = False
             If M_Declared.LoginTime.S_ckMoney Then
@@ -642,7 +642,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem216.Text = "รายงานเงินค่าตำแหน่ง"
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 86 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P86_ALLALIO Then
 
             M_Declared.LoginTime.Type_Shutdown75 = 1
             CommandBarButtonItem277.Visible = True
@@ -664,7 +664,7 @@ Partial Public Class frmMain_SyriLio
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 120 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P120_DRABEMEX Then
             CommandBarButtonItem202.Visible = True
             M_Declared.LoginTime.Type_SP = 1
         End If
@@ -684,7 +684,7 @@ Partial Public Class frmMain_SyriLio
         Else
             CommandBarButtonItem286.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess <> 113 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P113_Food_51 Then
 
             CommandBarButtonItem438.Visible = False
             CommandBarButtonItem441.Visible = False
@@ -753,7 +753,7 @@ Partial Public Class frmMain_SyriLio
             End If
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 95 Then
+        If M_Declared.LoginTime.TypeProcess = ModulBut.Company.Nito Then
             CommandBarButtonItem444.Visible = True
             CommandBarButtonItem444.Text = "คำนวนเงินพิเศษ การทำโอที"
 
@@ -769,13 +769,13 @@ Partial Public Class frmMain_SyriLio
         Else
             CommandBarButtonItem446.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 135 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
             CommandBarButtonItem202.Visible = True
 
         Else
             CommandBarButtonItem450.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess <> 133 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P133_TorroNex Then
             CommandBarButtonItem451.Visible = False
         End If
         If M_Declared.LoginTime.TypeProcess <> 128 Then
@@ -793,7 +793,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem457.Visible = False
         End If
 
-        If M_Declared.LoginTime.TypeProcess <> 137 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P137_Wing Then
             CommandBarButtonItem458.Visible = False
         End If
 
@@ -801,7 +801,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem459.Visible = False
             CommandBarButtonItem460.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 139 Then
+        If M_Declared.LoginTime.TypeProcess = TypeProcess.Dalbeza Then
             CommandBarButtonItem455.Visible = True
             CommandBarButtonItem472.Visible = True
             CommandBarButtonItem473.Visible = True
@@ -820,7 +820,7 @@ Partial Public Class frmMain_SyriLio
 
             End If
         End If
-        If M_Declared.LoginTime.TypeProcess <> 137 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P137_Wing Then
 
             CommandBarButtonItem468.Visible = False
             CommandBarButtonItem470.Visible = False
@@ -863,7 +863,7 @@ Partial Public Class frmMain_SyriLio
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess <> 137 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P137_Wing Then
             ToolStripMenuItem2.Visible = False
 
         End If
@@ -871,7 +871,7 @@ Partial Public Class frmMain_SyriLio
             ToolStripMenuItem3.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess <> 153 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P153_SelriZa Then
             ToolStripMenuItem4.Visible = False
         Else
             CommandBarButtonItem202.Visible = True
@@ -905,7 +905,7 @@ Partial Public Class frmMain_SyriLio
         Else
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 164 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             ToolStripMenuItem12.Visible = True
             ToolStripMenuItem8.Visible = True
             ToolStripMenuItem22.Visible = True
@@ -967,7 +967,7 @@ Partial Public Class frmMain_SyriLio
             menuHolidaysetyes_no.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess <> 85 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P85_Galmeno Then
             ToolStripMenuItem14.Visible = False
         End If
         If M_Declared.LoginTime.TypeProcess <> 2 Then
@@ -979,7 +979,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem259.Text = "กำหนดชั่วโมงการทำงาน/อาทิตย์"
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 166 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
             ToolStripMenuItem4.Visible = True
             ToolStripMenuItem21.Visible = True
             ToolStripMenuItem23.Visible = True
@@ -1099,13 +1099,13 @@ Partial Public Class frmMain_SyriLio
             ToolStripMenuItem12.Visible = True
             ToolStripMenuItem12.Text = "ปิดงวดการประมวลผลเงินเดือน"
         End If
-        If M_Declared.LoginTime.TypeProcess = 194 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P194_Sino Then
             CommandBarButtonItem122.Visible = True
             ToolStripMenuItem27.Visible = True
             ToolStripMenuItem28.Visible = True
             M_Declared.LoginTime.Type_OpenOTAutoBeforce_Holiday = 1
         End If
-        If M_Declared.LoginTime.TypeProcess = 198 Then
+        If M_Declared.LoginTime.TypeProcess = Type_process.DorraVel Then
             CommandBarButtonItem434.Visible = True
             CommandBarButtonItem434.Text = "Export Excel"
             CommandBarButtonItem65.Visible = True
@@ -1174,7 +1174,7 @@ Partial Public Class frmMain_SyriLio
         If M_Declared.LoginTime.Type_OpenOTHoTel = 1 Then
             MTImportOTLeave.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess = 15 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
 
             CommandBarButtonItem433.Visible = True
             CommandBarButtonItem351.Visible = True
@@ -1204,7 +1204,7 @@ Partial Public Class frmMain_SyriLio
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 202 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P202_DRAVIVIO Then
             CommandBarButtonItem283.Visible = True
             CommandBarButtonItem283.Text = "ข้อมูลการทำงาน ตามหน่วยงาน"
             ToolStripMenuItem30.Visible = True
@@ -1221,7 +1221,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem434.Visible = True
             CommandBarButtonItem434.Text = "Export Data"
         End If
-        If M_Declared.LoginTime.TypeProcess = 204 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P204_Soltazo Then
             ToolStripMenuItem36.Visible = True
 
         End If
@@ -1315,7 +1315,7 @@ Partial Public Class frmMain_SyriLio
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 20 Then
+        If M_Declared.LoginTime.TypeProcess = Type_process.Evtelor Then
             ToolStripMenuItem41.Visible = True
         End If
 
@@ -1385,7 +1385,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem202.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 230 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P230_ZALRORO Then
 
             M_Declared.LoginTime.CkTimeinout_OT = 1
             CommandBarButtonItem132.Visible = True
@@ -1436,7 +1436,7 @@ Partial Public Class frmMain_SyriLio
                 CommandBarButtonItem333.Text = "รายงานสรุปการมาทำงาน"
             End If
         End If
-        If M_Declared.LoginTime.TypeProcess = 233 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             ' For 233, item 202 follows the Ck_MENU_VADE result instead of being forced on.
             CommandBarButtonItem202.Visible = M_Declared.LoginTime.Ck_MENU_VADE("159", "V")
 
@@ -1519,7 +1519,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem233.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 95 Then
+        If M_Declared.LoginTime.TypeProcess = ModulBut.Company.Nito Then
             ToolStripMenuItem5.Visible = True
             ToolStripMenuItem5.Text = "Export Time"
         End If
@@ -1567,7 +1567,7 @@ Partial Public Class frmMain_SyriLio
             ToolStripMenuItem4.Visible = True
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 231 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             CommandBarButtonItem434.Visible = True
             CommandBarButtonItem434.Text = "เบี้ยขยัน"
         End If
@@ -1602,7 +1602,7 @@ Partial Public Class frmMain_SyriLio
             ToolStripMenuItem4.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 268 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             CommandBarButtonItem266.Text = "รายงาน พิเศษ"
             CommandBarButtonItem266.Visible = True
             CommandBarButtonItem236.Text = "รายงานชั่วโมง การทำ OT"
@@ -1639,10 +1639,10 @@ Partial Public Class frmMain_SyriLio
         End If
         ' Hidden for every type except 233, whatever ShowMenu set.
         CommandBarButtonItem205.Visible = False
-        If M_Declared.LoginTime.TypeProcess = 233 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             CommandBarButtonItem205.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess = 277 Then
+        If M_Declared.LoginTime.TypeProcess = ModulBut.Company.Valleno Then
             CommandBarButtonItem433.Visible = True
             CommandBarButtonItem433.Text = "รายงานสรุปค่าล่วงเวลา"
             ' For 277, the holiday-pay item also needs CkEditMoney.
@@ -1658,7 +1658,7 @@ Partial Public Class frmMain_SyriLio
 
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 275 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
 
             CommandBarButtonItem333.Visible = True
             CostCenterToolStripMenuItem.Text = "บันทึกโครงการ"
