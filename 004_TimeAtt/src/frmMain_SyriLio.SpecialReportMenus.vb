@@ -98,7 +98,7 @@ Partial Public Class frmMain_SyriLio
         ElseIf LoginTime.TypeProcess = 283 Then
             Dim frmNew As New frmExportSymelin
             frmNew.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 95 Then
+        ElseIf LoginTime.TypeProcess = ModulBut.Company.Nito Then
             Dim frmNew As New frmExportNito
             frmNew.ShowDialog()
         ElseIf LoginTime.TypeProcess = ProcessReport.ELE_3 Then
@@ -227,7 +227,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub ToolStripMenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem19.Click
         ' TypeProcess 275 gets its own leave-check form. Every other type uses the shared one.
         ' Both open as docked MDI children.
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Dim frmnew As New frmCkLeaveAll_NewSTO
             frmnew.MdiParent = Me
             frmnew.Dock = DockStyle.Fill
@@ -360,7 +360,7 @@ Partial Public Class frmMain_SyriLio
             ' 336 cases never reach here.
             Dim Frm As New FrmReport
             Frm.rpt_Name = "WorkCenter"
-            If LoginTime.TypeProcess = 164 Then
+            If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 Frm.rpt_Name = "WorkCenterF1"
             End If
             Frm.ShowDialog()
@@ -387,7 +387,7 @@ Partial Public Class frmMain_SyriLio
             ' 164 only. BWA_3, 252 and 336 are handled above.
             Dim Frm As New FrmReport
             Frm.rpt_Name = "WorkCenterEmp"
-            If LoginTime.TypeProcess = 164 Then
+            If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 Frm.rpt_Name = "WorkCenterEmpF2"
             End If
             Frm.ShowDialog()
@@ -452,9 +452,9 @@ Partial Public Class frmMain_SyriLio
     ''' holiday-change sync.
     ''' </summary>
     Private Sub ToolStripMenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem27.Click
-        If LoginTime.TypeProcess = 224 Then
+        If LoginTime.TypeProcess = ModulBut.Company.Garvoria Then
             CkAlert.TAP_GarvoRiaIncom(True, True)
-        ElseIf LoginTime.TypeProcess = 198 Then
+        ElseIf LoginTime.TypeProcess = Type_process.DorraVel Then
             CkAlert.CkWEBTAP_Request_Special(True)
         ElseIf LoginTime.TypeProcess = 64 Then
             CkAlert.CkWEBTAP_IncomeSpecial_YMT(True)
@@ -615,7 +615,7 @@ Partial Public Class frmMain_SyriLio
         If LoginTime.Ck_TransferCMID = 1 Then
             frm.rpt_Name = "Audit5"
         End If
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             frm.rpt_Name = "Audit4F3"
         End If
         frm.ShowDialog()
