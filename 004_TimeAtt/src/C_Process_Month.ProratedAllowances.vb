@@ -20,7 +20,7 @@ Partial Public Class C_Process_Month
         If drEmp("StartDate") >= Tdate1 And drEmp("StartDate") <= Tdate2 Then
             ' Joining inside the period counts days from the start date to Tdate2, both ends
             ' included. For example, a start on the 25th with Tdate2 on the 30th gives 6 days.
-            d = DateDiff(DateInterval.Day, drEmp("StartDate"), CDate(Tdate2).Date, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
+            d = DateDiff(DateInterval.Day, drEmp("StartDate"), Tdate2.Date, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
             Audit1 = "เข้า ระหว่างงวด = " & d
         End If
         Try
@@ -32,12 +32,12 @@ Partial Public Class C_Process_Month
         sqlStr = " Select  *  FROM  PNT_Resign  Where  ResignStatus=0 and   PersonID=" & drEmp("PersonID") & " order by Resigndate Desc "
         da_Table.GetDataset(ds_Table, sqlStr, "Resign", False)
         If ds_Table.Tables("Resign").Rows.Count > 0 Then
-            If ds_Table.Tables("Resign").Rows(0)("Resigndate") >= CDate(Tdate1).Date And ds_Table.Tables("Resign").Rows(0)("Resigndate") < CDate(Tdate2).Date Then
+            If ds_Table.Tables("Resign").Rows(0)("Resigndate") >= Tdate1.Date And ds_Table.Tables("Resign").Rows(0)("Resigndate") < Tdate2.Date Then
                 ' Leaving inside the period counts from Tdate1 up to the resign date, not counting
                 ' the resign date, so a resignation on the 10th with Tdate1 on the 1st gives 9.
                 ' This overwrites any joining count, and a resign date equal to Tdate2 is not
                 ' prorated.
-                d = DateDiff(DateInterval.Day, CDate(Tdate1).Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                d = DateDiff(DateInterval.Day, Tdate1.Date, ds_Table.Tables("Resign").Rows(0)("Resigndate"), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 Audit1 &= "ออก ระหว่างงวด = " & d
             End If
         End If
