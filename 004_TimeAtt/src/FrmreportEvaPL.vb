@@ -156,7 +156,7 @@ Public Class FrmreportEvaPL
         da.GetDataset(ds, sqlStr, "sett", False)
         Me.MultiColumnCombo5.SetDataBinding(ds, "sett")
     End Sub
-    Private Sub FrmreportEva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmreportEvaPL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.GetMasterData.GetCmb1(ds, da)
         MultiColumnCombo1.DataSource = ds.Tables("Cmb1")
@@ -240,9 +240,9 @@ Public Class FrmreportEvaPL
             Dim gde_name As String = ""
             For Each row2 As DataRow In dschk.Tables("EVM_Grade").Rows
                 gde_id = 0
-                Dim hy As Integer = row2("gde_startpoint")
-                Dim hy1 As Integer = row2("gde_endpoint")
-                If ohpos >= hy And ohpos <= hy1 Then
+                Dim bandStart As Integer = row2("gde_startpoint")
+                Dim bandEnd As Integer = row2("gde_endpoint")
+                If ohpos >= bandStart And ohpos <= bandEnd Then
 
                     gde_id = row2("gde_id")
                     gde_name = row2("gde_name")
@@ -345,9 +345,9 @@ Public Class FrmreportEvaPL
             Dim gde_id As Integer
             For Each row2 As DataRow In dschk.Tables("EVM_Grade").Rows
                 gde_id = 0
-                Dim hy As Integer = row2("gde_startpoint")
-                Dim hy1 As Integer = row2("gde_endpoint")
-                If ohpos >= hy And ohpos <= hy1 Then
+                Dim bandStart As Integer = row2("gde_startpoint")
+                Dim bandEnd As Integer = row2("gde_endpoint")
+                If ohpos >= bandStart And ohpos <= bandEnd Then
 
                     gde_id = row2("gde_id")
                     gde_name = row2("gde_name")
@@ -440,9 +440,9 @@ Public Class FrmreportEvaPL
             Dim gde_id As Integer
             For Each row2 As DataRow In dschk.Tables("EVM_Grade").Rows
                 gde_id = 0
-                Dim hy As Integer = row2("gde_startpoint")
-                Dim hy1 As Integer = row2("gde_endpoint")
-                If ohpos >= hy And ohpos <= hy1 Then
+                Dim bandStart As Integer = row2("gde_startpoint")
+                Dim bandEnd As Integer = row2("gde_endpoint")
+                If ohpos >= bandStart And ohpos <= bandEnd Then
 
                     gde_id = row2("gde_id")
                     gde_name = row2("gde_name")
@@ -530,9 +530,9 @@ Public Class FrmreportEvaPL
             Dim gde_id As Integer
             For Each row2 As DataRow In dschk.Tables("EVM_Grade").Rows
                 gde_id = 0
-                Dim hy As Integer = row2("gde_startpoint")
-                Dim hy1 As Integer = row2("gde_endpoint")
-                If ohpos >= hy And ohpos <= hy1 Then
+                Dim bandStart As Integer = row2("gde_startpoint")
+                Dim bandEnd As Integer = row2("gde_endpoint")
+                If ohpos >= bandStart And ohpos <= bandEnd Then
 
                     gde_id = row2("gde_id")
                     gde_name = row2("gde_name")
