@@ -118,12 +118,12 @@ Partial Public Class FrmreportEvaINK
                 Dim str_date As New ArrayList
                 Dim txtmothgrade1 As String = ""
                 'get grade
-                Dim c1 As Integer
-                Dim c2 As Integer
+                Dim bandEnd As Integer
+                Dim bandStart As Integer
                 For Each drgrade As DataRow In dschk.Tables("EVM_Grade").Rows
-                    c2 = drgrade!gde_startpoint
-                    c1 = drgrade!gde_endpoint
-                    If Finalpoint >= c2 And Finalpoint < c1 + 1 Then
+                    bandStart = drgrade!gde_startpoint
+                    bandEnd = drgrade!gde_endpoint
+                    If Finalpoint >= bandStart And Finalpoint < bandEnd + 1 Then
                         txtmothgrade1 = drgrade!gde_name
                         Exit For
                     End If
@@ -222,12 +222,12 @@ Partial Public Class FrmreportEvaINK
                     Dim txtmothgrade1 As String = ""
                     Dim gdev_id1 As Double = 0
                     'get grade
-                    Dim c1 As Integer
-                    Dim c2 As Integer
+                    Dim bandEnd As Integer
+                    Dim bandStart As Integer
                     For Each drgrade As DataRow In dschk.Tables("EVM_Grade").Rows
-                        c2 = drgrade!gde_startpoint
-                        c1 = drgrade!gde_endpoint
-                        If Finalpointyong >= c2 And Finalpointyong <= c1 Then
+                        bandStart = drgrade!gde_startpoint
+                        bandEnd = drgrade!gde_endpoint
+                        If Finalpointyong >= bandStart And Finalpointyong <= bandEnd Then
                             gdev_id1 = drgrade!gde_id
                             txtmothgrade1 = drgrade!gde_name
                             Exit For
@@ -303,12 +303,12 @@ Partial Public Class FrmreportEvaINK
                 Dim str_date As New ArrayList
                 Dim txtmothgrade1 As String = ""
                 'get grade
-                Dim c1 As Integer
-                Dim c2 As Integer
+                Dim bandEnd As Integer
+                Dim bandStart As Integer
                 For Each drgrade As DataRow In dschk.Tables("EVM_Grade").Rows
-                    c2 = drgrade!gde_startpoint
-                    c1 = drgrade!gde_endpoint
-                    If Finalpoint >= c2 And Finalpoint < c1 + 1 Then
+                    bandStart = drgrade!gde_startpoint
+                    bandEnd = drgrade!gde_endpoint
+                    If Finalpoint >= bandStart And Finalpoint < bandEnd + 1 Then
                         txtmothgrade1 = drgrade!gde_name
                         Exit For
                     End If
