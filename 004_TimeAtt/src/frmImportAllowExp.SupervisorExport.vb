@@ -294,12 +294,12 @@ Partial Public Class frmImportAllowExp
                                 ' instead of ending the export.
                                 Try
                                     da.GetDataset(ds_table, sql, "rowSumpoint", False)
-                                    Dim tt As Double
-                                    tt = 0
+                                    Dim scoreSum As Double
+                                    scoreSum = 0
                                     For Each Kdr As DataRow In ds_table.Tables("rowSumpoint").Rows
-                                        If Not IsDBNull(Kdr.Item("ss")) Then tt = Kdr.Item("ss") + tt
+                                        If Not IsDBNull(Kdr.Item("ss")) Then scoreSum = Kdr.Item("ss") + scoreSum
                                     Next
-                                    myrange.Cells(nn, m + 1).value = tt
+                                    myrange.Cells(nn, m + 1).value = scoreSum
                                 Catch ex As Exception
 
                                 End Try
