@@ -246,22 +246,22 @@ Partial Public Class frmTeltaRix
     ''' </summary>
     Public Sub CalWH()
         Dim Startdate As DateTime
-        Dim k As Integer = 0
+        Dim saturdayCount As Integer = 0
 
         Startdate = ccb1.Value.Date
         ' Both end dates are counted. If the start date is after the end date, the count stays 0.
         Do While Startdate.Date <= ccb2.Value.Date
-            If Startdate.DayOfWeek = DayOfWeek.Saturday Then k += 1
+            If Startdate.DayOfWeek = DayOfWeek.Saturday Then saturdayCount += 1
             Startdate = Startdate.AddDays(1)
         Loop
-        txtSatMax.Text = k
+        txtSatMax.Text = saturdayCount
 
         ' This is an inclusive day count, so the 1st to the 31st gives 31. That maps to 27 work
         ' days and 4 holidays.
-        Dim J As Long = DateDiff(DateInterval.Day, ccb1.Value.Date, ccb2.Value.Date) + 1
+        Dim dayCount As Long = DateDiff(DateInterval.Day, ccb1.Value.Date, ccb2.Value.Date) + 1
         ' Spans outside 28 to 31 days leave the work day and holiday boxes unchanged.
-        If J <= 31 And J >= 28 Then
-            Select Case J
+        If dayCount <= 31 And dayCount >= 28 Then
+            Select Case dayCount
                 Case 31
                     txtWorkDay.Text = 27
                     txtHoliday.Text = "4"
