@@ -46,7 +46,7 @@ Public Class FrmSummerCutTransfer
 
     End Sub
 
-    Private Sub FrmSummer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSummerCutTransfer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim _row As DataRow
         Dim StripeFormat As GridEXFormatCondition
         ' Rows with Status True, already transferred, are painted yellow.
@@ -461,9 +461,9 @@ Public Class FrmSummerCutTransfer
 
         For Each _row In ds_Table.Tables("Age").Rows
             Dim s As String = ""
-            Dim k As Integer
+            Dim dayMinutes As Integer
 
-            ' k is the length of one leave day in minutes and must not be 0, because the \ and Mod
+            ' dayMinutes is the length of one leave day in minutes and must not be 0, because the \ and Mod
             ' below divide by it. HperUser "H:M" gives H*60+M, so "8:00" gives 480. Without
             ' HperUser, monthly staff (TypeProcessSalary "M") use HP_M and everyone else uses
             ' HP_D. A value that Split cannot index falls into the catch and uses the same
@@ -471,18 +471,18 @@ Public Class FrmSummerCutTransfer
             Try
                 If _row("HperUser") & "" <> "" Then
                     Dim Ck_Annal As String() = Split(_row("HperUser"), ":")
-                    k = Val(Ck_Annal(0)) * 60 + Val(Ck_Annal(1))
-                    If k = 0 Then k = If(Trim(_row("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
+                    dayMinutes = Val(Ck_Annal(0)) * 60 + Val(Ck_Annal(1))
+                    If dayMinutes = 0 Then dayMinutes = If(Trim(_row("TypeProcessSalary") & "") = "M", LoginTime.HP_M, LoginTime.HP_D)
                 ElseIf Trim(_row("TypeProcessSalary") & "") = "M" Then
-                    k = LoginTime.HP_M
+                    dayMinutes = LoginTime.HP_M
                 Else
-                    k = LoginTime.HP_D
+                    dayMinutes = LoginTime.HP_D
                 End If
             Catch ex As Exception
                 If Trim(_row("TypeProcessSalary") & "") = "M" Then
-                    k = LoginTime.HP_M
+                    dayMinutes = LoginTime.HP_M
                 Else
-                    k = LoginTime.HP_D
+                    dayMinutes = LoginTime.HP_D
                 End If
             End Try
 
@@ -493,9 +493,9 @@ Public Class FrmSummerCutTransfer
             A(4) = Val(_row("Move_Annal_D") & "")
             w = Val(_row("Move_Annal_H") & "") * 60
             w = w + Val(_row("Move_Annal_M") & "")
-            ' p is the carried balance in minutes: days times k, plus hours and minutes. With k =
+            ' p is the carried balance in minutes: days times dayMinutes, plus hours and minutes. With dayMinutes =
             ' 480, a stored 5 days 2 h 30 m gives 5*480 + 150 = 2550.
-            p = w + Val(A(4) * k)
+            p = w + Val(A(4) * dayMinutes)
             A(4) = Cstring(Val(_row("Move_Annal_D") & "") & "", 2) & "-" & Cstring(Val(_row("Move_Annal_H") & "") & "", 2) & ":" & Cstring(Val(_row("Move_Annal_M") & "") & "", 2)
             ' ------------------- หักการลา
             Try
@@ -513,11 +513,11 @@ Public Class FrmSummerCutTransfer
                 A(5) = Val(ds_Table.Tables("CKLSum").Rows(0)("L1") & "") + Val(ds_Table.Tables("CKLSum").Rows(0)("D1") & "")
             End If
             ' ckSumleaveI keeps the raw leave minutes for the subtraction below, because A(5) is
-            ' turned into a "DD-HH:MM" string next. With k = 480, 1000 minutes becomes "02-00:40".
+            ' turned into a "DD-HH:MM" string next. With dayMinutes = 480, 1000 minutes becomes "02-00:40".
             ckSumleaveI = Val(A(5) & "")
             w = ckSumleaveI
-            A(5) = Val(A(5)) \ k
-            w = w Mod k
+            A(5) = Val(A(5)) \ dayMinutes
+            w = w Mod dayMinutes
             A(5) = Cstring(A(5) & "", 2) & "-" & Cstring(w \ 60, 2) & ":" & Cstring(w Mod 60, 2)
             ' ------------------------------------
             Q = 0
@@ -530,13 +530,13 @@ Public Class FrmSummerCutTransfer
                 If w < 0 Then
                     A(3) = "00-00:00"
                 Else
-                    A(3) = w \ k
-                    w = w Mod k
+                    A(3) = w \ dayMinutes
+                    w = w Mod dayMinutes
                     A(3) = Cstring(A(3) & "", 2) & "-" & Cstring(w \ 60, 2) & ":" & Cstring(w Mod 60, 2)
                 End If
                 ' Money_ is priced only when TypeProcess is 256; otherwise Q stays 0. Monthly
                 ' staff get a daily rate of (Salary + the EXP fixed amount) / D_PM, and others use
-                ' Salary itself as the daily rate. With Salary 30000, EXP 0, D_PM 30 and k 480,
+                ' Salary itself as the daily rate. With Salary 30000, EXP 0, D_PM 30 and dayMinutes 480,
                 ' 1550 minutes gives 1550 * 1000 / 480 = 3229.17 before CkDigi formatting.
                 If LoginTime.TypeProcess = 256 Then
                     If Trim(_row("TypeProcessSalary") & "") = "M" Then
@@ -545,7 +545,7 @@ Public Class FrmSummerCutTransfer
                     Else
                         Q = Val(_row("Salary") & "")
                     End If
-                    Q = Format(DD1 * (Q / k), CkDigi)
+                    Q = Format(DD1 * (Q / dayMinutes), CkDigi)
 
                 End If
             Else
