@@ -762,11 +762,11 @@ Public Class PToolBar
 			For Each Item As PToolBarItem In m_FloatingBand.Items
 				If Item.Style = PToolBarItem.ItemStyle.Container And Not Item.ChildControl Is Nothing Then
 					MyBase.Controls.Remove(Item.ChildControl)
-					CType(FloatingWindow, Control).Controls.Add(Item.ChildControl)
+					FloatingWindow.Controls.Add(Item.ChildControl)
 				End If
 			Next
 			Bands.Remove(m_FloatingBand)
-			CType(FloatingWindow, Control).Show()
+			FloatingWindow.Show()
 			Invalidate()
 		End If
 		MyBase.OnDoubleClick(e)
