@@ -95,7 +95,7 @@ Partial Public Class C_Process_Month
                 _PeriodID.Special2 = Cut_SBVelvevex(_PeriodID.Special2)
                 _PeriodID.Special3 = Cut_SBVelvevex(_PeriodID.Special3)
 
-            Case 268
+            Case EmName_VB.P268_RENVIVEX_Endless
                 ' Only monthly-paid staff are adjusted; for daily-paid staff Special1, Special3
                 ' and Special4 keep the values they came in with.
                 If drEmp("TypeProcessSalary") = "M" Then
@@ -447,7 +447,7 @@ Partial Public Class C_Process_Month
                     InComGallero()
                 End If
 
-            Case 224
+            Case ModulBut.Company.Garvoria
                 _PeriodID.Special2 = 0
                 _PeriodID.Special3 = 0
                 If _PeriodID.StatusType = "N" Then
