@@ -498,7 +498,7 @@ Partial Public Class frmAfterProcessDay
     Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
 
 
-        If M_Declared.LoginTime.TypeProcess = 224 Then
+        If M_Declared.LoginTime.TypeProcess = ModulBut.Company.Garvoria Then
             Dim S As New frmIncomGarvoria
 
             If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
