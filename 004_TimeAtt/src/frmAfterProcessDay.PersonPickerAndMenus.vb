@@ -461,15 +461,15 @@ Partial Public Class frmAfterProcessDay
             frmC.TDateTime = CDate(ds_DataLoad.Tables("DataLoad").Rows(Me.BindingContext(ds_DataLoad, "DataLoad").Position)("WorkDay"))
             frmC.NameEmp = lblName.Text
             frmC.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 280 Or LoginTime.TypeProcess = 37 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P280_Bus Or LoginTime.TypeProcess = EmName_VB.P37_Galmeno_Over_Night Then
             Dim frmC As New frmUsedFoodAldanix
             frmC.ID_Card = tmpIDCard
             frmC.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 233 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Dim frmC As New frmUsedFood
             frmC.PersonID = tmpID
             frmC.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 95 Then
+        ElseIf LoginTime.TypeProcess = ModulBut.Company.Nito Then
             Dim frm As New frmchemical
             frm.IDEmp = tmpID
             frm.NameEmp = lblName.Text
