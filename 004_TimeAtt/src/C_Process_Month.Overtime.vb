@@ -117,7 +117,7 @@ Partial Public Class C_Process_Month
         End If
         If M_Declared.LoginTime.TypeProcess = 221 Then cutMtoM = " and Type_OT=0 "
         If M_Declared.LoginTime.TypeProcess = 17 Then cutMtoM = cutMtoM & " and ckpayOT=1 "
-        If M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.Type_PayselectOT = 1 Then cutMtoM = cutMtoM & " and ckpayOT=0 "
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.Type_PayselectOT = 1 Then cutMtoM = cutMtoM & " and ckpayOT=0 "
         ' This writes into the drCutTime row itself, so the forced setting stays on that row after
         ' this call.
         If M_Declared.LoginTime.TypeProcess = 4 Or M_Declared.LoginTime.TypeProcess = 5 Or M_Declared.LoginTime.TypeProcess = 11 Or M_Declared.LoginTime.TypeProcess = 50 Then drCutTime("ck_ProcessOTAll") = True
@@ -298,7 +298,7 @@ Partial Public Class C_Process_Month
                             _PeriodID.Special2 = _PeriodID.Special2 + Val(ds_Table.Tables("TAP_OT_Old_Period").Rows(0).Item("SP2") & "")
                             _PeriodID.Special3 = _PeriodID.Special3 + Val(ds_Table.Tables("TAP_OT_Old_Period").Rows(0).Item("SP3") & "")
                             _PeriodID.Special4 = _PeriodID.Special4 + Val(ds_Table.Tables("TAP_OT_Old_Period").Rows(0).Item("SP4") & "")
-                            If M_Declared.LoginTime.TypeProcess = 65 Then
+                            If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
                                 _PeriodID.WorkD = _PeriodID.WorkD + Val(ds_Table.Tables("TAP_OT_Old_Period").Rows(0).Item("Shift_D") & "")
                                 Try
                                     Dim t() As String = Split(ds_Table.Tables("TAP_OT_Old_Period").Rows(0).Item("WorkDayHM"), ":")
