@@ -322,7 +322,7 @@ L1:
         End If
 
 
-        If M_Declared.LoginTime.TypeProcess = 65 And _PeriodID.StatusType = "N" Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera And _PeriodID.StatusType = "N" Then
             Call LateOldPeriod()
         End If
 
