@@ -189,7 +189,7 @@ Partial Public Class C_Process_Month
                     _PeriodID.WorkM = Val(drWDay("inc") & "") Mod 60
 
                 End If
-                If LoginTime.TypeProcess = 209 Then
+                If LoginTime.TypeProcess = EmName_VB.P209_FenviVik Then
                     Try
                         ' If reading Ck123_ShiftAuto fails, the exception is swallowed and the
                         ' totals are kept.
@@ -421,7 +421,7 @@ Partial Public Class C_Process_Month
                  "' and TAM_TimeDay.C_DayInc_D <= 0  " & _
                  "  GROUP BY TAM_TimeDay.WorkDay"
         ' TypeProcess 164 counts every holiday date, worked or not.
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             sqlStr = "  SELECT COUNT(WorkDay) AS WD " & _
                      " FROM TAM_TimeDay Where TAM_TimeDay.PersonID=" & TmpPersonID & _
                      " and TAM_TimeDay.TypeOT='H' " & _
@@ -521,7 +521,7 @@ Partial Public Class C_Process_Month
                  "' AND '" & ConvertDate(Tdate2) & _
                  "'  "
         End If
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             ' Hourly leave of type 13 is subtracted from LI.
             sqlStr = "  SELECT    sum(tmp_5) as tmp_5 , " & _
                    " sum(Pay_Shutdown) as Pay_Shutdown,sum(TLeaveD) as LD , " & _
@@ -630,7 +630,7 @@ Partial Public Class C_Process_Month
 
             _PeriodID.WorkB = Val(drWDay("Pay_Shutdown") & "")
             ' TypeProcess 164 adds tmp_5 to shutdown pay.
-            If LoginTime.TypeProcess = 164 Then
+            If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
                 _PeriodID.WorkB += Val(drWDay("tmp_5") & "")
 
             End If
