@@ -164,7 +164,7 @@ Partial Public Class frmAfterProcessDay
             End If
         End If
 
-        If LoginTime.TypeProcess = 102 Then
+        If LoginTime.TypeProcess = EmName_VB.P102_Velranex Then
             Try
                 If frm_CkJobWork.CkShow Then
                     frm_CkJobWork.PersonID = tmpID
