@@ -365,7 +365,7 @@ Partial Public Class frmAfterProcessDay
 
         ' tmp_1T to tmp_4T exist only for TypeProcess 164. ADD_Raldavan binds its first four grid
         ' columns to them, so the two must be used together.
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
 
 
             dt.Columns.Add(New DataColumn("tmp_1T", GetType(String)))
