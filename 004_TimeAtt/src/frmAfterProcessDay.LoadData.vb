@@ -51,7 +51,7 @@ Partial Public Class frmAfterProcessDay
             ' keep their earlier text. The empty branch below still sets them.
             If LoginTime.TypeProcess <> 21 Then
                 ' Setup 166 shows the sixth combo field in the fourth label instead of the fourth.
-                If LoginTime.TypeProcess = 166 Then
+                If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
                     T1.Text = LoginTime.L_Cmb1 & " : " & da_Navigation.DS_GetColum(Me, ds_Navigation, "Cmb1NameT", "Navigation") & ""
                     T2.Text = LoginTime.L_Cmb2 & " : " & da_Navigation.DS_GetColum(Me, ds_Navigation, "Cmb2NameT", "Navigation") & ""
                     T3.Text = LoginTime.L_Cmb3 & " : " & da_Navigation.DS_GetColum(Me, ds_Navigation, "Cmb3NameT", "Navigation") & ""
@@ -68,7 +68,7 @@ Partial Public Class frmAfterProcessDay
             lblName.Text = ""
             TextBox1.Text = ""
 
-            If LoginTime.TypeProcess = 166 Then
+            If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
                 T1.Text = LoginTime.L_Cmb1 & " : "
                 T2.Text = LoginTime.L_Cmb2 & " : "
                 T3.Text = LoginTime.L_Cmb3 & " : "
@@ -265,7 +265,7 @@ Partial Public Class frmAfterProcessDay
         If LoginTime.TypeProcess = 240 Then
             StatusBarPanel6.Text = Load_TotalTime_60(Val(tmpID))
         End If
-        If LoginTime.TypeProcess = 231 Then
+        If LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             StatusBarPanel6.Text = Load_TotalTime_100(Val(tmpID))
         End If
 
