@@ -254,7 +254,7 @@ Partial Public Class frmAfterProcessDay
 
         ' Everything above applies to every processing type. The blocks below run only for the
         ' TypeProcess value they check.
-        If M_Declared.LoginTime.TypeProcess = 164 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
 
             ' ADD_Raldavan runs before the tmp_1 to tmp_6 conditions are built, and those
             ' conditions look the columns up by key at that moment.
