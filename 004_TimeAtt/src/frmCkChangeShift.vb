@@ -45,7 +45,7 @@ Public Class frmCkChangeShift
         gexTime.ContextMenu = ContextMenu2
         
         ' TypeProcess 194 hides Column11 to Column22.
-        If M_Declared.LoginTime.TypeProcess = 194 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P194_Sino Then
             gexTime.Tables(0).Columns("Column11").Visible = False
             gexTime.Tables(0).Columns("Column12").Visible = False
             gexTime.Tables(0).Columns("Column13").Visible = False
