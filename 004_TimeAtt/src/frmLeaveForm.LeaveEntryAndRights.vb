@@ -80,14 +80,14 @@ Partial Public Class frmLeaveForm
             End If
         Else
             ' This is the only warning here that applies to every leave type, not just type 1.
-            If LoginTime.TypeProcess = 33 Then
+            If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
                 If (CkAED = "A") And (T_PassDate.Date > Now.Date) Then
                     Dim str() As String = {ModulClass.TMsg.ยังไม่ครบทดลองงานไม่มีสิทธิ์ลาทุกชนิด, Chr(13), ModulClass.TMsg.ครบทดลองงาน, "  ", Format(T_PassDate.Date, "dd/MMM/yyyy")}
                     MessageBox.Show(String.Concat(str), ModulClass.TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
 
-            If LoginTime.TypeProcess = 18 Then
+            If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                 ' DateDiff counts month boundaries, not full months: a start on the 31st and a
                 ' leave on the 1st of the next month gives 1. Here the limit is 3 months.
                 If mcc_Type_Leave.Value = 1 And CkAED = "A" And DateDiff(DateInterval.Month, TSD, ccbLeave_DateS.Value.Date) <= 3 Then MessageBox.Show(ModulClass.TMsg.ทำงานยังไม่ถึงปี_ไม่มีสิทธิ์ลาพักร้อน & Chr(13) & Format(TSD, "dd/MMM/yyyy"), ModulClass.TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
