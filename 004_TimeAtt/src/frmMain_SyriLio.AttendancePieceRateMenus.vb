@@ -28,7 +28,7 @@ Partial Public Class frmMain_SyriLio
         ' Picks the processing screen by LoginTime.TypeProcess. The values 275, 252, 256 and 186
         ' each get their own MDI child, and any other value, including an unset one, falls to
         ' FrmShiftCallFood.
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Dim fm As New frmPayroll_processSTO
             ' Assigning MdiParent throws ArgumentException unless this form is an MDI container.
             ' Dock Fill then makes the child fill the MDI client area.
@@ -423,7 +423,7 @@ Partial Public Class frmMain_SyriLio
             Dim ck As New FrmReport
             ck.rpt_Name = "VCHR2"
             ck.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 275 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Dim ck As New FrmReport2
             ck.rpt_Name = "STH"
             ck.ShowDialog()
@@ -576,7 +576,7 @@ Partial Public Class frmMain_SyriLio
             ' One FrmReport instance serves both inner branches. The TypeProcess 15 path passes no
             ' Code_Report.
             Dim ck As New FrmReport
-            If LoginTime.TypeProcess = 15 Then
+            If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
                 ck.rpt_Name = "สุรพลฟู้ด-1"
                 ck.Case_ = 2
                 ck.ShowDialog()
