@@ -18,7 +18,7 @@ Partial Public Class frmMain_SyriLio
             frm.MdiParent = Me
             frm.Dock = DockStyle.Fill
             frm.Show()
-        ElseIf LoginTime.TypeProcess = 233 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Dim frm As New frmcarsetBeltalio
             frm.MdiParent = Me
             frm.Dock = DockStyle.Fill
@@ -210,7 +210,7 @@ Partial Public Class frmMain_SyriLio
     ''' Only type 268 opens a report from this item.
     ''' </summary>
     Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             Dim fm As New FrmReport
             fm.rpt_Name = "Reaxt3"
             fm.ShowDialog()
