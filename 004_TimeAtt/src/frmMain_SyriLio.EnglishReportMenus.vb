@@ -182,7 +182,7 @@ Partial Public Class frmMain_SyriLio
 
         ' This override has to come after the default Case_ = 4 above. When TypeProcess is 82 the
         ' report gets 401; every other value keeps 4.
-        If LoginTime.TypeProcess = 82 Then
+        If LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
             f.Case_ = 401
         End If
         f.C_Name = CommandBarButtonItem109.Text
@@ -361,7 +361,7 @@ Partial Public Class frmMain_SyriLio
             f.rpt_Name = "LANTADEX1"
             f.Code_Report = "183"
             f.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 230 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P230_ZALRORO Then
             ' FrmReport2 is a different form, and only rpt_Name is set on it; it gets no
             ' Code_Report and no Case_.
             Dim f As New FrmReport2
