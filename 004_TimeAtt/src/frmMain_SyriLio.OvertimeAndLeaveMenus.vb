@@ -283,7 +283,7 @@ Partial Public Class frmMain_SyriLio
             ' case_ is set to 0 explicitly, so only type 85 gets 1 and the default does not depend
             ' on the form's initial value.
             ColData.case_ = 0
-            If LoginTime.TypeProcess = 85 Then
+            If LoginTime.TypeProcess = EmName_VB.P85_Galmeno Then
                 ColData.case_ = 1
             End If
             ColData.ShowDialog()
@@ -602,7 +602,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub CommandBarButtonItem236_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem236.Click
         ' Type 268 picks a report by literal name only. Other types get the report with code 131
         ' and Case_ 1, and button 237 mirrors this with 132 and 2.
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
 
             Dim rpt As New FrmReport
             rpt.rpt_Name = "Reaxt1"
@@ -618,7 +618,7 @@ Partial Public Class frmMain_SyriLio
 
     Private Sub CommandBarButtonItem237_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem237.Click
 
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
 
             Dim rpt As New FrmReport
             rpt.rpt_Name = "Reaxt2"
@@ -821,7 +821,7 @@ Partial Public Class frmMain_SyriLio
 
         ' Types 233, 176 and 202 open MDI children. Every other type gets frmImportVelnoRio as a
         ' modal dialog that blocks until closed.
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Dim ImportFN As New frmFood
             ImportFN.MdiParent = Me
             ImportFN.Dock = DockStyle.Fill
@@ -832,7 +832,7 @@ Partial Public Class frmMain_SyriLio
             ImportFN.MdiParent = Me
             ImportFN.Dock = DockStyle.Fill
             ImportFN.Show()
-        ElseIf LoginTime.TypeProcess = 202 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P202_DRAVIVIO Then
             Dim ImportFN As New frminputProject
             ImportFN.MdiParent = Me
             ImportFN.Dock = DockStyle.Fill
