@@ -35,7 +35,7 @@ Public Class frmOT_old
         Label9.Text = "จำนวนวัน"
         ' Type 65 shows the seven T fields and relabels SP0. Otherwise the T grid columns are
         ' hidden, GroupBox2 shrinks to 345 and GroupBox1 moves to 353, leaving an 8-pixel gap.
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             lblSp1.Text = "ค่าพาหนะ"
             gexTime.Tables(0).Columns("SP0").Caption = "ค่าพาหนะ"
             Label9.Text = "จำนวนวัน/ชม:นาที"
@@ -160,7 +160,7 @@ Public Class frmOT_old
 
         ' T1, T6 and T7 fill WorkDayHM, LateP and BeforceP, not T1–T3. Any other TypeProcess sends
         ' empty strings so all 25 parameters are still supplied.
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             cExecute.sqlParameter_Value("@p19", "NV", CkTimeString1(T1.Text))
             cExecute.sqlParameter_Value("@p20", "NV", CkTimeString1(T6.Text))
             cExecute.sqlParameter_Value("@p21", "NV", CkTimeString1(T7.Text))
@@ -187,7 +187,7 @@ Public Class frmOT_old
         ' Example log line: "2024/3/2  010:30,...". This is year/month/period, then OT1–OT5, shift
         ' and special values. It is built from control text before ClrT empties it.
         New_DaTA = CmdoldY.Value.Year & "/" & cmdOldM.Value & "/" & ccmPeriod.Text & "  " & mkeOT1.Text & "," & mkeOT2.Text & "," & mkeOT3.Text & "," & mkeOT4.Text & "," & mkeOT5.Text & "," & txtShiftB.Text & "," & txtShiftD.Text & "," & txtSp1.Text & "," & txtSp2.Text & "," & txtSp3.Text & "," & txtSp4.Text
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             New_DaTA = New_DaTA & "/" & T1.Text & "/" & T2.Text & "/" & T3.Text & "/" & T4.Text & "/" & T5.Text & "/" & T6.Text & "/" & T7.Text
         End If
 
