@@ -69,7 +69,7 @@ Public Class frmProcessMonth
         ccb_M4.IsNullDate = True
 
         ' The option checks run in sequence and a later match overrides an earlier one.
-        If LoginTime.TypeProcess <> 18 Then
+        If LoginTime.TypeProcess <> EmName_VB.P18_BELMETEC Then
             ck_processAllIncombyDateOT.Visible = False
         End If
         If LoginTime.TypeProcess = 42 Then
@@ -161,7 +161,7 @@ Public Class frmProcessMonth
             End Try
         End If
 
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             CheckBox3.Visible = True
         End If
 
@@ -664,7 +664,7 @@ Public Class frmProcessMonth
             End If
 
         End If
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Call Check_AfterProcesstoPayroll()
         End If
     End Sub
@@ -743,7 +743,7 @@ Public Class frmProcessMonth
             LoginTime.sqlForm & LoginTime.L_Wh & " " & a
         ' Type 164 with CheckBox3 ticked keeps only people whose Cmb2ID has a
         ' TAM_WorkApprove_Family row for this year and month with Complete3 = 1.
-        If LoginTime.TypeProcess = 164 And CheckBox3.Checked = True Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan And CheckBox3.Checked = True Then
             sqlStr = "Select TypeProcessSalary, PNT_Person.PersonCode + '  ' + " & _
                         " PNM_Initial.InitialT + ' ' +  PNT_Person.FnameT + ' ' +  " & _
                         "PNT_Person.LnameT AS NName,PNT_Person.PersonID" & _
