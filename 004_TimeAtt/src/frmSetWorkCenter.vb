@@ -14,7 +14,7 @@ Public Class frmSetWorkCenter
         grd_Detail.UpdateData()
         ' Log_ reads each row's Original version and the ModifiedCurrent state, so it has to run
         ' after UpdateData and before the save below.
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Call Log_()
         End If
         If LoginTime.TypeProcess = 21 Then
@@ -227,7 +227,7 @@ Public Class frmSetWorkCenter
         If e.KeyCode = Keys.Enter Or e.KeyValue = 13 Then
 
             grd_Detail.UpdateData()
-            If LoginTime.TypeProcess = 275 Then
+            If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
                 Call Log_()
             End If
             da_table.Update(ds_table, "Data")
