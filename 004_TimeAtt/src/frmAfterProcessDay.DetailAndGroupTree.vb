@@ -62,12 +62,12 @@ Partial Public Class frmAfterProcessDay
 
             Text3 = ""
 
-            Dim AE As String() = SumH.ToString("0.00").Split(".")
-            Dim A As Integer = AE(0)
-            Dim B As Integer = AE(1)
+            Dim hmParts As String() = SumH.ToString("0.00").Split(".")
+            Dim hours As Integer = hmParts(0)
+            Dim minutes As Integer = hmParts(1)
             ' TotalH is read as hours.minutes, not decimal hours: 8.30 becomes 8 * 60 + 30 = 510
             ' minutes. This puts it in the same minute units as SumTime.
-            SumH = A * 60 + B
+            SumH = hours * 60 + minutes
             ' Only one of excess or shortfall is reported. Equal times count as excess "00:00".
             If SumTime >= SumH Then
                 SumTime = SumTime - SumH
