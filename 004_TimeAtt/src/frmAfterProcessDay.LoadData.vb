@@ -276,8 +276,8 @@ Partial Public Class frmAfterProcessDay
     ''' used, even if the range crosses months.
     ''' </summary>
     Function Load_TotalTime_100(ByVal ID As Double) As String
-        Dim OT_Id_Def As Double = 0
-        Dim OT As Double = 0
+        Dim requiredMinutes As Double = 0
+        Dim workedMinutes As Double = 0
         Dim StrTotal As String = ""
         Dim strWork As String = ""
         Dim rows As DataRow
@@ -300,34 +300,34 @@ Partial Public Class frmAfterProcessDay
         If ds_Table.Tables("TAP_TimSheet_LogWorkOT").Rows.Count > 0 Then
             ' Only the first result row is read. TotalH is in hours and is converted to minutes,
             ' so 176 becomes 10560.
-            OT_Id_Def = Val(ds_Table.Tables("TAP_TimSheet_LogWorkOT").Rows(0)("TotalH") & "") * 60
+            requiredMinutes = Val(ds_Table.Tables("TAP_TimSheet_LogWorkOT").Rows(0)("TotalH") & "") * 60
         End If
 
         ' C_DayInc_D is summed as minutes over every loaded row, across all shifts and days.
         For Each rows In ds_DataLoad.Tables("DataLoad").Rows
-            OT += Val(rows("C_DayInc_D") & "")
+            workedMinutes += Val(rows("C_DayInc_D") & "")
         Next
 
         strWork = ""
         ' Minutes are formatted as hh:mm, and hours can go past 99. For example, 10560 becomes
         ' "176:00".
-        strWork = Format(OT_Id_Def \ 60, "00") & ":" & Format(OT_Id_Def Mod 60, "00")
+        strWork = Format(requiredMinutes \ 60, "00") & ":" & Format(requiredMinutes Mod 60, "00")
         StrTotal &= "ชั่วโมงการทำงานปกติที่กำหนด = " & strWork
 
-        strWork = Format(OT \ 60, "00") & ":" & Format(OT Mod 60, "00")
+        strWork = Format(workedMinutes \ 60, "00") & ":" & Format(workedMinutes Mod 60, "00")
         StrTotal &= " ชั่วโมงการทำงานรวม = " & strWork
 
         strWork = ""
         ' An exact match is reported as excess "00:00". For example, a requirement of 10560 and
         ' 10650 worked shows an excess of "01:30". A requirement of 10560 and 10470 worked shows a
         ' shortfall of "01:30".
-        If OT >= OT_Id_Def Then
-            OT = OT - OT_Id_Def
-            strWork = Format(OT \ 60, "00") & ":" & Format(OT Mod 60, "00")
+        If workedMinutes >= requiredMinutes Then
+            workedMinutes = workedMinutes - requiredMinutes
+            strWork = Format(workedMinutes \ 60, "00") & ":" & Format(workedMinutes Mod 60, "00")
             StrTotal &= "   ชั่วโมงทำงานเกินกว่าที่กำหนด = " & strWork
         Else
-            OT = OT_Id_Def - OT
-            strWork = Format(OT \ 60, "00") & ":" & Format(OT Mod 60, "00")
+            workedMinutes = requiredMinutes - workedMinutes
+            strWork = Format(workedMinutes \ 60, "00") & ":" & Format(workedMinutes Mod 60, "00")
             StrTotal &= "   ชั่วโมงทำงานขาด = " & strWork
 
         End If
