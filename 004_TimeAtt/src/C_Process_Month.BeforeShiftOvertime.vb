@@ -7,7 +7,7 @@ Partial Public Class C_Process_Month
 #Region "Cac ham cho nhom truoc ca lam viec-ngay truoc ca __Ma_Byte = 6  "
     Sub Cal_Beforce_Ris()
         Dim a, b As DateTime
-        Dim UU As Integer = 0, EarlyM As Integer = 0, OT2N As Integer = 0
+        Dim breakEarlyMinutes As Integer = 0, EarlyM As Integer = 0, OT2N As Integer = 0
         OT2N = 0
         If drEmp("ck3G2S") = True Then
             _PeriodID.SummerLeave = "OTC:"
@@ -25,9 +25,9 @@ Partial Public Class C_Process_Month
 
             da_Table.GetDataset(ds_Table, sqlStr, "Beforce_TimeOut_Break", False)
             ' SUM returns NULL when no day qualifies, and Val of an empty string gives 0.
-            UU = CInt(Val(ds_Table.Tables("Beforce_TimeOut_Break").Rows(0)("Beforce_") & ""))
-            _PeriodID.EarlyH = UU \ 60
-            _PeriodID.EarlyM = UU Mod 60
+            breakEarlyMinutes = CInt(Val(ds_Table.Tables("Beforce_TimeOut_Break").Rows(0)("Beforce_") & ""))
+            _PeriodID.EarlyH = breakEarlyMinutes \ 60
+            _PeriodID.EarlyM = breakEarlyMinutes Mod 60
         Else
             _PeriodID.SummerLeave = "OTP:"
             If _PeriodID.EarlyH > 0 Or _PeriodID.EarlyM > 0 Then
@@ -48,8 +48,8 @@ Partial Public Class C_Process_Month
             " TAM_TimeDay.WorkDay Between '" & ConvertDate(a) & "' AND '" & ConvertDate(b) & "' "
 
             da_Table.GetDataset(ds_Table, sqlStr, "Beforce_TimeOut_Break", False)
-            UU = CInt(Val(ds_Table.Tables("Beforce_TimeOut_Break").Rows(0)("Beforce_") & ""))
-            If UU > 0 Then _PeriodID.SummerLeave += " NP " & (UU \ 60) & ":" & Format(UU Mod 60, "00")
+            breakEarlyMinutes = CInt(Val(ds_Table.Tables("Beforce_TimeOut_Break").Rows(0)("Beforce_") & ""))
+            If breakEarlyMinutes > 0 Then _PeriodID.SummerLeave += " NP " & (breakEarlyMinutes \ 60) & ":" & Format(breakEarlyMinutes Mod 60, "00")
             If _PeriodID.OT2N_H > 0 Or _PeriodID.OT2N_M > 0 Then
                 ' Only the saved early leave is offset against overtime; break minutes are added
                 ' afterwards and never reduce overtime.
@@ -67,7 +67,7 @@ Partial Public Class C_Process_Month
                 End If
             End If
             ' 75 minutes gives 1 hour and 15 minutes.
-            _PeriodID.EarlyH = (EarlyM + UU) \ 60 : _PeriodID.EarlyM = (EarlyM + UU) Mod 60
+            _PeriodID.EarlyH = (EarlyM + breakEarlyMinutes) \ 60 : _PeriodID.EarlyM = (EarlyM + breakEarlyMinutes) Mod 60
         End If
     End Sub
 #End Region
