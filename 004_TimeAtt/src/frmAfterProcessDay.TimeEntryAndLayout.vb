@@ -233,7 +233,7 @@ Partial Public Class frmAfterProcessDay
 
     Private Sub gexTime_EndCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.EndCustomEditEventArgs) Handles gexTime.EndCustomEdit
         Dim parts() As String
-        Dim ma As Double
+        Dim enteredMinutes As Double
 
 
         Select Case e.Column.Key
@@ -248,8 +248,8 @@ Partial Public Class frmAfterProcessDay
                 parts = Split(mskDay.Text, ":")
                 ' Mask text "02:15" becomes 2*60+15 = 135 minutes. The minutes go into the
                 ' underlying column, not the S_ display column.
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("Late_TimeIn", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("Late_TimeIn", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_Beforce_TimeOut"
@@ -259,8 +259,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("Beforce_TimeOut", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("Beforce_TimeOut", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
 
@@ -271,8 +271,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("Late_TimeIn_Break", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("Late_TimeIn_Break", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_Beforce_TimeOut_Break"
@@ -282,8 +282,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("Beforce_TimeOut_Break", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("Beforce_TimeOut_Break", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_OTH1"
@@ -293,8 +293,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH1", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH1", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_OTH2"
@@ -303,8 +303,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH2", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH2", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_OTH3"
@@ -313,8 +313,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH3", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH3", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_OTH4"
@@ -323,8 +323,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH4", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH4", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "S_OTH5"
@@ -333,8 +333,8 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH5", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH5", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
 
@@ -344,19 +344,19 @@ Partial Public Class frmAfterProcessDay
                 End If
 
                 parts = Split(mskDay.Text, ":")
-                ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
-                Me.gexTime.SetValue("OTH6", ma)
+                enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                Me.gexTime.SetValue("OTH6", enteredMinutes)
                 mskDay.Text = ""
                 gexTime.Refresh()
             Case "C_DayInc_S"
                 Dim ra As System.Data.DataRowView
                 ra = gexTime.GetRow.DataRow
 
-                Dim ma1 As Object
+                Dim loadedMinutes As Object
                 ' Compares against the value as first loaded, not the edited one. Rows whose
                 ' loaded C_DayInc_D was not positive ignore the edit entirely.
-                ma1 = ra.Row("C_DayInc_D", DataRowVersion.Original)
-                If ma1 > 0 Then
+                loadedMinutes = ra.Row("C_DayInc_D", DataRowVersion.Original)
+                If loadedMinutes > 0 Then
 
                     ' "00:00" or blank input leaves the cell unchanged.
                     If mskDay.Text.Trim = "00:00" Or mskDay.Text.Trim = "" Then
@@ -364,12 +364,12 @@ Partial Public Class frmAfterProcessDay
                     End If
 
                     parts = Split(mskDay.Text, ":")
-                    ma = Val(parts(0) & "") * 60 + Val(parts(1) & "")
+                    enteredMinutes = Val(parts(0) & "") * 60 + Val(parts(1) & "")
                     ' Writes only a positive value that differs from the loaded one. The text goes
                     ' into C_DayInc_S, not minutes into C_DayInc_D.
-                    If ma1 > 0 _
-                        And ma <> ma1 _
-                        And ma > 0 Then
+                    If loadedMinutes > 0 _
+                        And enteredMinutes <> loadedMinutes _
+                        And enteredMinutes > 0 Then
                         Me.gexTime.SetValue("C_DayInc_S", mskDay.Text)
                     End If
                     mskDay.Text = ""
