@@ -25,10 +25,10 @@ Partial Public Class C_Process_Month
     Sub CalLateBeforce(ByVal T1 As Date, ByVal T2 As Date)
         Dim dt As DataTable = da_Table.GetDataTable("SELECT SUM(Late_TimeIn_Cut) AS L, SUM(Beforce_TimeOut_Cut) AS B FROM TAM_TimeDay " & _
                     "WHERE PersonID=@PersonID AND WorkDay BETWEEN @D1 AND @D2", "LateBeforce", PersonRange(T1, T2))
-        Dim L As Integer = Val(dt.Rows(0)("L") & "")
-        Dim B As Integer = Val(dt.Rows(0)("B") & "")
-        _PeriodID.LateH = L \ 60 : _PeriodID.LateM = L Mod 60
-        _PeriodID.EarlyH = B \ 60 : _PeriodID.EarlyM = B Mod 60
+        Dim lateMinutes As Integer = Val(dt.Rows(0)("L") & "")
+        Dim earlyMinutes As Integer = Val(dt.Rows(0)("B") & "")
+        _PeriodID.LateH = lateMinutes \ 60 : _PeriodID.LateM = lateMinutes Mod 60
+        _PeriodID.EarlyH = earlyMinutes \ 60 : _PeriodID.EarlyM = earlyMinutes Mod 60
     End Sub
 
     ''' <summary>
