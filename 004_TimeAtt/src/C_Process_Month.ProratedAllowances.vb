@@ -51,7 +51,7 @@ Partial Public Class C_Process_Month
         Audit1 = Audit1 & " ค่าอาหาร  = " & tmpSalary2
 
         Dim Rs6 As DataRow
-        Dim H As Double = 0
+        Dim cutPercent As Double = 0
         Dim MoneyCuts As Double = 0
         Dim Absent As Double = 0
         Dim L2_V, L3_V, L5_V As Decimal
@@ -102,11 +102,11 @@ Partial Public Class C_Process_Month
                 Absent = Format(Absent / Companysetup.HP_D, "#.00")
             End If
             ' One or more absent days cuts 50% of the allowance, and two or more cuts 100%.
-            If Absent >= 1 And H < 2 Then H = 50
-            If Absent >= 2 Then H = 100
-            If H > 0 Then
-                MoneyCuts = Format(tmpSalary2 * (H / 100), sFm)
-                Audit1 = Audit1 & " หักขาดงาน " & H & " % = " & Format(tmpSalary2 * (H / 100), sFm)
+            If Absent >= 1 And cutPercent < 2 Then cutPercent = 50
+            If Absent >= 2 Then cutPercent = 100
+            If cutPercent > 0 Then
+                MoneyCuts = Format(tmpSalary2 * (cutPercent / 100), sFm)
+                Audit1 = Audit1 & " หักขาดงาน " & cutPercent & " % = " & Format(tmpSalary2 * (cutPercent / 100), sFm)
             End If
 
             'ลา
