@@ -79,14 +79,14 @@ Public Class frmCalSummerProrate_Sup
             dr("New_") = rowh.CalSummer_LORBETOR(dr("PersonID"), start, dr("PassDate"), cE.Value.Date, dr("MONTH_"), dr)
 
             ' New_ is converted to days, hours and minutes, with the remainder after whole days
-            ' treated as minutes. For example, New_ = 2.5 and HP = 480 gives tm = 1200, then D =
+            ' treated as minutes. For example, New_ = 2.5 and HP = 480 gives entitledMinutes = 1200, then D =
             ' 2, H = 4 and M = 0.
-            Dim tm As Double = dr("New_") * HP
+            Dim entitledMinutes As Double = dr("New_") * HP
 
-            dr("New_D") = Math.Truncate(tm / HP)
-            tm = tm Mod HP
-            dr("New_H") = Math.Truncate(tm / 60)
-            dr("New_M") = tm Mod 60
+            dr("New_D") = Math.Truncate(entitledMinutes / HP)
+            entitledMinutes = entitledMinutes Mod HP
+            dr("New_H") = Math.Truncate(entitledMinutes / 60)
+            dr("New_M") = entitledMinutes Mod 60
         Next
 
         GridEX1.SetDataBinding(ds_, "tmp")
@@ -118,7 +118,7 @@ Public Class frmCalSummerProrate_Sup
 
         CkTran()
     End Sub
-    Private Sub frmCalSummerYer_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCalSummerProrate_Sup_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
