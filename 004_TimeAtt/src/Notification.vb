@@ -290,8 +290,7 @@ Public Class Notification
     Public Sub me_clode()
         Try
             If Me.InvokeRequired Then
-                Dim dr As New meclode(AddressOf me_clode)
-                Me.Invoke(dr)
+                Me.Invoke(New meclode(AddressOf me_clode))
             Else
                 SyncLock meObj
                     Close()
@@ -312,8 +311,7 @@ Public Class Notification
     Public Sub WriteError_To_Listbox(ByVal [text] As String, ByVal ob As Object)
         Try
             If ob.InvokeRequired Then
-                Dim dr As New CallBackWriteText_To_Listbox(AddressOf WriteError_To_Listbox)
-                Me.Invoke(dr, New Object() {[text], ob})
+                Me.Invoke(New CallBackWriteText_To_Listbox(AddressOf WriteError_To_Listbox), New Object() {[text], ob})
             Else
                 SyncLock LockObj
                     ob.Text = [text]
@@ -335,8 +333,7 @@ Public Class Notification
     Public Sub setPicture(ByVal text As Boolean, ByVal ob As Object)
         Try
             If ob.InvokeRequired Then
-                Dim dr As New CallPictureBox(AddressOf setPicture)
-                Me.Invoke(dr, New Object() {text, ob})
+                Me.Invoke(New CallPictureBox(AddressOf setPicture), New Object() {text, ob})
             Else
                 SyncLock lockpicture
                     ob.Visible = text
@@ -355,8 +352,7 @@ Public Class Notification
     Public Sub settext(ByVal text As Boolean, ByVal ob As Object)
         Try
             If ob.InvokeRequired Then
-                Dim dr As New Calltext(AddressOf settext)
-                Me.Invoke(dr, New Object() {text, ob})
+                Me.Invoke(New Calltext(AddressOf settext), New Object() {text, ob})
             Else
                 SyncLock locktext
                     ob.Enabled = text
