@@ -305,11 +305,9 @@ Partial Public Class frmMain_SyriLio
 
 
     ''' <summary>
-    ''' Despite its name, this handles GALRAVIO2.Click. The handler for ToolStripMenuItem25 is
-    ''' ToolStripMenuItem25_Click1 below. It opens the same import form as GALRAVIO1 but with case_ = 1
-    ''' instead of 0.
+    ''' Opens the same import form as GALRAVIO1 but with case_ = 1 instead of 0.
     ''' </summary>
-    Private Sub ToolStripMenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GALRAVIO2.Click
+    Private Sub GALRAVIO2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GALRAVIO2.Click
         Dim frm As New frmImportGALRAVIO
         frm.case_ = 1
         frm.ShowDialog()
@@ -323,7 +321,7 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
 
-    Private Sub ToolStripMenuItem25_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem25.Click
+    Private Sub ToolStripMenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem25.Click
         Dim Frm As New FrmReport
         Frm.rpt_Name = "รายงานสิทธิ์การลาคงเหลือใช้ไป"
         Frm.Code_Report = "2173"
