@@ -111,7 +111,7 @@ Public Class frmSetup_Cyretix
 
     End Function
 
-    Private Sub frmDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSetup_Cyretix_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Must run before LoadNavigation so positions added since the last visit get a row in the
         ' grid.
         Call Upposition()
@@ -163,7 +163,7 @@ Public Class frmSetup_Cyretix
 
     End Sub
 
-    Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles O12.TextChanged
+    Private Sub O12_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles O12.TextChanged
 
     End Sub
 End Class
