@@ -6,7 +6,7 @@ Partial Public Class FrmreportEvaINK
     ''' Adapts the screen to the client codes in TN_Icom. The lookups run in a fixed order, and
     ''' later branches override the visibility and strmal set by earlier ones.
     ''' </summary>
-    Private Sub FrmreportEva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmreportEvaINK_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         getgrade()
         ' Only for process type 143: shows the three radio buttons, fills the picker and turns
