@@ -9,7 +9,7 @@ Public Class frmAddListFoodThai
     Public Sub LoadLang()
     End Sub
 
-    Private Sub frmAddStatusInOut_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAddListFoodThai_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ccb_S1.Value = Now
         ccb_S2.Value = Now
 
