@@ -17,7 +17,7 @@ Public Class frmCKincomgarvoria
     Dim GroupBy As String
     Public F_upload As String
     Dim Path_incom As String = ""
-    Private Sub frm_ApproveOTSPWeb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCKincomgarvoria_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         MenuItem1.Text = LoginTime.L_Cmb1
         MenuItem2.Text = LoginTime.L_Cmb2
