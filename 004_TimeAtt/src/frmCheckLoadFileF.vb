@@ -22,7 +22,7 @@ Public Class frmCheckLoadFileF
         Me.Close()
     End Sub
 
-    Private Sub frmCheckLoadFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCheckLoadFileF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadData()
     End Sub
 
