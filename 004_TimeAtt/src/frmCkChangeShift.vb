@@ -29,7 +29,7 @@ Public Class frmCkChangeShift
 
     End Sub
 
-    Private Sub frm_ApproveOTSPWeb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCkChangeShift_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MenuItem1.Text = M_Declared.LoginTime.L_Cmb1
         MenuItem2.Text = M_Declared.LoginTime.L_Cmb2
 
