@@ -1,7 +1,7 @@
 Partial Public Class frmDiliEvtelor
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDiliEvtelor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
         Call LoadNavigation()
         Call CkloadData()
