@@ -174,7 +174,7 @@ Public Class frmExportDiligent
 
     End Sub
 
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
         LoadLang()
         SetToolsBar(tlbMenubar, False, False, False, False, False, False, False, False, False, False, False, False, True, "")
@@ -211,7 +211,7 @@ Public Class frmExportDiligent
                 Me.Close()
         End Select
     End Sub
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmExportDiligent_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         FMain.Text = TMsg.ระบบเวลา
 
