@@ -24,7 +24,7 @@ Public Class frmExportFentavik
     Public CkShow As Boolean = False
     Public CaseShow As Boolean = False
     Dim PgBar(2) As Long
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmExportFentavik_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         LoadLang()
         ccbDate.Value = Now
 
@@ -89,7 +89,7 @@ Public Class frmExportFentavik
         End Select
     End Sub
 
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmExportFentavik_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         FMain.Text = TMsg.ระบบเวลา
 
     End Sub
