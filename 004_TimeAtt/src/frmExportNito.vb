@@ -49,7 +49,7 @@ Public Class frmExportNito
     Public CaseShow As Boolean = False
 
 
-    Private Sub frmPayroll_process_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportNito_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
         ModuleLang.LoadLang()
         ccb2.Value = Now
@@ -59,7 +59,7 @@ Public Class frmExportNito
 
     End Sub
     '###########################################################################################
-    Private Sub frmBeforeProcess_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmExportNito_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' Restores the main window title when this screen closes.
         ModulBut.FMain.Text = TMsg.ระบบเวลา
     End Sub
