@@ -329,7 +329,7 @@ Public Class frmHoliday_Month
         SetEmp()
     End Sub
 
-    Private Sub frmDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHoliday_Month_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ckcomboEmp = False
