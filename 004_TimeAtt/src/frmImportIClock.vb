@@ -6,7 +6,7 @@ Public Class frmImportIClock
     Dim iclockAutonumber, fload As String
     Dim odbc As System.Data.Common.DbConnection
     Dim daSN, daCheckInOut As System.Data.Common.DbDataAdapter
-    Private Sub frmImportTimePagass_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImportIClock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         odbc = ModulBut.GetIClockConnection
