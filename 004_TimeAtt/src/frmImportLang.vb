@@ -101,7 +101,7 @@ Public Class frmImportLang
     
 
 
-    Private Sub frmImportShifrAero_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImportLang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
