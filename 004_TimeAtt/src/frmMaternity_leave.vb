@@ -39,7 +39,7 @@ Public Class frmMaternity_leave
 
         End If
     End Sub
-    Private Sub frmholidaybyEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMaternity_leave_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Lang_()
         AddConditionalFormatting()
         LHD()
@@ -132,7 +132,7 @@ Public Class frmMaternity_leave
         LHD()
     End Sub
 
-    Private Sub frmholidaybyEmp_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmMaternity_leave_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' CkShow is True only while the form is open.
         CkShow = False
 
