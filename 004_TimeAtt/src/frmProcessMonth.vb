@@ -46,7 +46,7 @@ Public Class frmProcessMonth
         End If
     End Sub
 
-    Private Sub frmProcessDay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProcessMonth_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
 
 
