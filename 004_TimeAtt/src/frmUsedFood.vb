@@ -16,7 +16,7 @@ Public Class frmUsedFood
         gexStatus.RootTable.FormatConditions.Add(Fc)
     End Sub
 
-    Private Sub frmAddStatusInOut_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUsedFood_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
         LoadData()
         SetDataBindings()
