@@ -307,7 +307,7 @@ Public Class frmram
         SetEmp()
     End Sub
 
-    Private Sub frmDiligent_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmram_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ckcomboEmp = False
 
         LoadNavigation()
