@@ -44,7 +44,7 @@ Public Class frmsetSpecialBranelin
         End If
     End Sub
 
-    Private Sub frmSetGroupDiligent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmsetSpecialBranelin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call LoadLang()
         Call Load_DataSelect()
         Call setOptinClick()
