@@ -45,7 +45,7 @@ Public Class frmExportExcel_Su
                 txt = ""
                 ' Typed codes are comma separated and trimmed, so "1234, 456" becomes
                 ' '1234','456' with any quote doubled.
-                Dim aStr() As String = CType(txtEmp.Text, String).Split(","c)
+                Dim aStr() As String = txtEmp.Text.Split(","c)
                 For i As Integer = 0 To aStr.Length - 1
                     If txt = "" Then
                         txt = "'" & Replace(Trim(aStr(i)), "'", "''") & "'"
