@@ -51,7 +51,7 @@ Partial Public Class frmImportWingSpan
         Dim sTime As Long()
     
         ReDim sTime(2)
-        sTime(0) = CLng(0) : sTime(1) = CLng(0) : sTime(2) = CLng(0)
+        sTime(0) = 0 : sTime(1) = 0 : sTime(2) = 0
 
         XtraProgressBar1.BarValue = 0
 
