@@ -299,7 +299,7 @@ Partial Public Class frmImportAllowExp0
                     frmPerson.StartPosition = FormStartPosition.CenterScreen
                     frmPerson.Text = "เลือกผู้ถูกประเมิน"
                     frmPerson.frm_Find = Me
-                    frmPerson.TextBox1.Text = CStr(TextBox14.Text)
+                    frmPerson.TextBox1.Text = TextBox14.Text
                     frmPerson.ShowDialog()
                     TextBox12.Text = Val(TextBox14.Text)
                     PersonID = Val(TextBox11.Text)
