@@ -173,7 +173,7 @@ Public Class frmExportBratazo
                 ' ccb_D2 range used for the sums.
                 r_IDCard("Start Date") = Format(DateExport.Value, "dd.MM.yyyy")
                 r_IDCard("End Date") = Format(DateExport.Value, "dd.MM.yyyy")
-                r_IDCard("Wage Type") = CStr(RR_NUM) & ""
+                r_IDCard("Wage Type") = RR_NUM & ""
                 r_IDCard("Wage Type Amount for Payments") = Val(ds_Table.Tables.Item("DataSumDay_Wages").Rows(0)("sumDay_Wages") & "")
                 ' The column is named Curreny Key in the Export table built in the Load handler,
                 ' and both names must stay identical.
@@ -190,7 +190,7 @@ Public Class frmExportBratazo
                 r_IDCard("Employee ID") = R_Data("PersonCode") & ""
                 r_IDCard("Start Date") = Format(DateExport.Value, "dd.MM.yyyy")
                 r_IDCard("End Date") = Format(DateExport.Value, "dd.MM.yyyy")
-                r_IDCard("Wage Type") = CStr(RR_NUM) & ""
+                r_IDCard("Wage Type") = RR_NUM & ""
                 r_IDCard("Wage Type Amount for Payments") = Val(ds_Table.Tables.Item("DataSumDay_Wages").Rows(0)("sumSpecial2") & "")
                 r_IDCard("Curreny Key") = "THB"
 
@@ -229,7 +229,7 @@ Public Class frmExportBratazo
                     r_IDCard("Employee ID") = R_Data("PersonCode") & ""
                     r_IDCard("Start Date") = Format(DateExport.Value, "dd.MM.yyyy")
                     r_IDCard("End Date") = Format(DateExport.Value, "dd.MM.yyyy")
-                    r_IDCard("Wage Type") = CStr(RR_NUM) & ""
+                    r_IDCard("Wage Type") = RR_NUM & ""
                     r_IDCard("Wage Type Amount for Payments") = Val(ds_Table.Tables.Item("DataSumSpecial2").Rows(0)("SumB_Diligent") & "")
                     r_IDCard("Curreny Key") = "THB"
 
@@ -258,7 +258,7 @@ Public Class frmExportBratazo
                 r_IDCard("Employee ID") = R_Data("PersonCode") & ""
                 r_IDCard("Start Date") = Format(DateExport.Value, "dd.MM.yyyy")
                 r_IDCard("End Date") = Format(DateExport.Value, "dd.MM.yyyy")
-                r_IDCard("Wage Type") = CStr(RR_NUM) & ""
+                r_IDCard("Wage Type") = RR_NUM & ""
                 r_IDCard("Wage Type Amount for Payments") = Val(ds_Table.Tables.Item("food").Rows(0)("sumDay_Food") & "")
                 r_IDCard("Curreny Key") = "THB"
 
