@@ -249,11 +249,11 @@ Partial Public Class FrmReport2
             Case Else
                 Exit Sub
         End Select
-        If ccb2.Value.Date > CDate(ccb1.Value.AddDays(6).Date) Then
+        If ccb2.Value.Date > ccb1.Value.AddDays(6).Date Then
             ccb2.Value = ccb1.Value.AddDays(6).Date
         End If
 
-        If ccb2.Value.Date < CDate(ccb1.Value.Date) Then
+        If ccb2.Value.Date < ccb1.Value.Date Then
             ccb1.Value = ccb2.Value.Date
         End If
     End Sub
