@@ -47,18 +47,18 @@ Partial Public Class FrmReport2
 
         '----------total Hour Shift-----------------------
         For Each R3 In ds_Table.Tables("TAM_Shift").Rows
-            Dim ss() As String
+            Dim hourMinute() As String
             Try
-                ss = R3("Total_TimeinShift").Split(":")
+                hourMinute = R3("Total_TimeinShift").Split(":")
             Catch ex As Exception
-                ss = "0:0".Split(":")
+                hourMinute = "0:0".Split(":")
             End Try
 
             Try
 
                 ' Converts the "H:M" text into minutes, e.g. "8:30" gives 8*60+30 = 510. Text that
                 ' cannot be split or read gives 0.
-                R3("ToTalH") = Val(ss(0) & "") * 60 + Val(ss(1))
+                R3("ToTalH") = Val(hourMinute(0) & "") * 60 + Val(hourMinute(1))
             Catch ex As Exception
                 R3("ToTalH") = 0
             End Try
@@ -141,7 +141,7 @@ Partial Public Class FrmReport2
         Next
         dt_Shift.PrimaryKey = {dt_Shift.Columns("personid"), dt_Shift.Columns("Time_")}
 
-        Dim tmp1 As String
+        Dim fullCode As String
         Dim TmpH() As Boolean
 
 
@@ -388,9 +388,9 @@ Partial Public Class FrmReport2
 
                         Next
 
-                        ' tmp1 keeps the full code. The copy loses "+" and any configured food
+                        ' fullCode keeps the full code. The copy loses "+" and any configured food
                         ' codes so the base shift can be looked up, e.g. "A+" becomes "A".
-                        tmp1 = R3("D1")
+                        fullCode = R3("D1")
                         R3("D1") = R3("D1").Replace("+", "")
                         If Trim(LoginTime.CodeFood(1) & "") <> "" Then
                             R3("D1") = R3("D1").Replace(LoginTime.CodeFood(1), "")
@@ -427,8 +427,8 @@ Partial Public Class FrmReport2
                         If ds_Table.Tables("S").Rows.Count > 0 Then
                             cc(1) = " - "
                             ' Shows the time range and the base code, then the stripped markers,
-                            ' e.g. tmp1 "A+" with base "A" appends "+".
-                            cc(2) = ds_Table.Tables("S").Rows(0)("TimeIn") & " - " & ds_Table.Tables("S").Rows(0)("TimeOut") & "    [" & R3("D1") & "]" & tmp1.Replace(R3("D1"), "")
+                            ' e.g. fullCode "A+" with base "A" appends "+".
+                            cc(2) = ds_Table.Tables("S").Rows(0)("TimeIn") & " - " & ds_Table.Tables("S").Rows(0)("TimeOut") & "    [" & R3("D1") & "]" & fullCode.Replace(R3("D1"), "")
                             If Val(ds_Table.Tables("S").Rows(0)("ShiftCase") & "") = 1 Then cc(1) = "[กะเช้า]"
                             If Val(ds_Table.Tables("S").Rows(0)("ShiftCase") & "") = 2 Then cc(1) = "[กะบ่าย]"
                             If Val(ds_Table.Tables("S").Rows(0)("ShiftCase") & "") = 3 Then cc(1) = "[กะดึก]"
