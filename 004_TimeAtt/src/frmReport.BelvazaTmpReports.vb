@@ -244,14 +244,14 @@ Partial Public Class FrmReport
         xgp2.Visible = False
     End Sub
     Public Function ck_NoinoutTisumit(ByVal PersonID As Double) As Integer
-        Dim mm As Integer = 0
-        Dim Tmp As String
+        Dim inOutCount As Integer = 0
+        Dim inOutWhere As String
         Try
             ds_Table.Tables("ckLeave").Clear()
         Catch ex As Exception
 
         End Try
-        Tmp = "   and   TAP_TimeInOut.StatusDel=0  " & _
+        inOutWhere = "   and   TAP_TimeInOut.StatusDel=0  " & _
               " and TAM_StatusInout.ID_SInout=6 and " & _
                "(TAP_TimeInOut.DateI between '" & M_Num.ConvertDate(ccb1.Value.Date) & "' and '" & M_Num.ConvertDate(ccb2.Value.Date) & "') "
 
@@ -259,14 +259,14 @@ Partial Public Class FrmReport
         "FROM   TAM_StatusInout " & _
         "INNER JOIN TAP_TimeInOut ON  TAM_StatusInout.ID_SInout =  TAP_TimeInOut.ID_SInOut  " & _
         " INNER JOIN   PNT_Person ON TAP_TimeInOut.ID_Card = PNT_Person.PersonCardID   " & _
-        "Where PNT_Person.Personid=" & PersonID & Tmp
+        "Where PNT_Person.Personid=" & PersonID & inOutWhere
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
 
         If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-            mm = Val(ds_Table.Tables("ckLeave").Rows(0).Item("C") & "")
+            inOutCount = Val(ds_Table.Tables("ckLeave").Rows(0).Item("C") & "")
         End If
 
-        Return mm
+        Return inOutCount
     End Function
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim Fsrc As New frmSetReport
@@ -348,7 +348,7 @@ Partial Public Class FrmReport
     End Sub
 
     Public Function AmountFix(ByVal Personid As Double) As Integer
-        Dim mm As Integer = 0
+        Dim amount As Integer = 0
         Try
             ds_Table.Tables("ckLeave").Clear()
         Catch ex As Exception
@@ -361,13 +361,13 @@ Partial Public Class FrmReport
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
 
         If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-            mm = Val(ds_Table.Tables("ckLeave").Rows(0).Item("AmountMoney") & "")
+            amount = Val(ds_Table.Tables("ckLeave").Rows(0).Item("AmountMoney") & "")
         End If
 
-        Return mm
+        Return amount
     End Function
     Public Function AmountnotFix(ByVal Personid As Double) As Integer
-        Dim mm As Integer = 0
+        Dim amount As Integer = 0
         Try
             ds_Table.Tables("ckLeave").Clear()
         Catch ex As Exception
@@ -383,10 +383,10 @@ Partial Public Class FrmReport
         da_Table.GetDataset(ds_Table, sqlStr, "ckLeave", False)
 
         If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
-            mm = Val(ds_Table.Tables("ckLeave").Rows(0).Item("AmountMoney") & "")
+            amount = Val(ds_Table.Tables("ckLeave").Rows(0).Item("AmountMoney") & "")
         End If
 
-        Return mm
+        Return amount
     End Function
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim Fsrc As New frmSetLeaveLanvebex
