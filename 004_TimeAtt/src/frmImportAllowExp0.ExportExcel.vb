@@ -107,19 +107,19 @@ Partial Public Class frmImportAllowExp0
 
             End Try
             da.GetDataset(ds_table, Sql, "Maxcol", False)
-            Dim t6 As Integer = 0
+            Dim columnCount As Integer = 0
             ' This count comes from a query without "hev_code is not null". It can be one higher
             ' than the header list read into "col" below.
-            t6 = ds_table.Tables("Maxcol").Rows.Count '/cls ย้ายข้างบน
+            columnCount = ds_table.Tables("Maxcol").Rows.Count '/cls ย้ายข้างบน
 
             'แบบให้แสดงหัว 4 หัวตลอด ไม่งั้นพังแน่
-            t6 = (t6 * 4) + 6
+            columnCount = (columnCount * 4) + 6
 
 
             ' Each header takes 4 columns (score, note, self training, supervisor training), plus
             ' 2 leading and 4 trailing columns. For example, 5 headers give 5 * 4 + 6 = 26
             ' columns.
-            Maxcol = t6
+            Maxcol = columnCount
             MaxcolValue(0) = Maxcol
 
             'บวกหัวข้อ Date________________________
@@ -483,7 +483,7 @@ Partial Public Class frmImportAllowExp0
 
                         ' Stops on the pass after the last trailing column, when Rowindex passes 4
                         ' * headers + 6.
-                        If Rowindex > t6 Then Exit For '///  ************************
+                        If Rowindex > columnCount Then Exit For '///  ************************
                     Else
 
                         Rowindex = Rowindex + 4
