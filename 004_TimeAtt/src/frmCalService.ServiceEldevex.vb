@@ -13,7 +13,7 @@ Partial Public Class frmCalService
         Dim A As String, B() As String, c() As String, d() As String, e() As String, Tlate As Integer, I As Integer, Wk As Double
 
         Dim J As System.Data.DataRow, dt As New DataTable, Ck1 As Double
-        Dim temp(2) As Long, M As Double
+        Dim progress(2) As Long, M As Double
         Try
             ds_Table.Tables("TAP_Config_servicLeave").Clear()
         Catch ex As Exception
@@ -72,20 +72,20 @@ Partial Public Class frmCalService
         M = Val(TextBox1.Text)
         Save_M(ds_Table.Tables("TAM_SETService").Rows.Count, M)
 
-        temp(0) = 0
-        temp(1) = 0
-        temp(2) = 0
+        progress(0) = 0
+        progress(1) = 0
+        progress(2) = 0
         XtraProgressBar1.BarValue = 0
-        ' temp(1) is never reset between the three passes, so the bar fills in pass one. The
+        ' progress(1) is never reset between the three passes, so the bar fills in pass one. The
         ' BarMax check then stops further updates.
-        temp(0) = ds_Table.Tables("TAM_SETService").Rows.Count
+        progress(0) = ds_Table.Tables("TAM_SETService").Rows.Count
         Del_Data()
         Wk = 0.0
         '   ------------------ ชั่วโมงทำงาน----------------------------
         For Each J In ds_Table.Tables("TAM_SETService").Rows
-            temp(1) += 1
+            progress(1) += 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                XtraProgressBar1.BarValue = Int((temp(1) / temp(0)) * 100)
+                XtraProgressBar1.BarValue = Int((progress(1) / progress(0)) * 100)
                 XtraProgressBar1.TextBegin = J("NName") & "... "
                 XtraProgressBar1.BarPerformStep(False)
             End If
@@ -134,9 +134,9 @@ Partial Public Class frmCalService
         Wk = 0.0 : M = 0.0
 
         For Each J In ds_Table.Tables("TAM_SETService").Rows
-            temp(1) += 1
+            progress(1) += 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                XtraProgressBar1.BarValue = Int((temp(1) / temp(0)) * 100)
+                XtraProgressBar1.BarValue = Int((progress(1) / progress(0)) * 100)
                 XtraProgressBar1.TextBegin = J("NName") & "... "
                 XtraProgressBar1.BarPerformStep(False)
             End If
@@ -153,9 +153,9 @@ Partial Public Class frmCalService
         Ck1 = M / Wk
 
         For Each J In ds_Table.Tables("TAM_SETService").Rows
-            temp(1) += 1
+            progress(1) += 1
             If XtraProgressBar1.BarValue < XtraProgressBar1.BarMax Then
-                XtraProgressBar1.BarValue = Int((temp(1) / temp(0)) * 100)
+                XtraProgressBar1.BarValue = Int((progress(1) / progress(0)) * 100)
                 XtraProgressBar1.TextBegin = J("NName") & "... "
                 XtraProgressBar1.BarPerformStep(False)
             End If
