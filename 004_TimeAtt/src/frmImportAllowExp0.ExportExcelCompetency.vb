@@ -108,7 +108,7 @@ Partial Public Class frmImportAllowExp0
 
             maxrowi = ds_table.Tables("col").Rows.Count
 
-            ReDim setEvo(CInt(ds_table.Tables("col").Rows.Count))
+            ReDim setEvo(ds_table.Tables("col").Rows.Count)
             Dim setEvo_nu As Integer = 0
 
             Dim rr As DataRow
