@@ -201,7 +201,7 @@ Partial Public Class frmImportAllowExp0
             ' The array has NCol + 1 slots. On the column where the topics end, the header loop
             ' reads arrRate(NCol); that extra slot is empty, and the trailing header written just
             ' after overwrites the cell.
-            Dim arrRate(CInt(ds_table.Tables("col").Rows.Count)) As String
+            Dim arrRate(ds_table.Tables("col").Rows.Count) As String
             Dim Mrate As Integer = 0
             j = 0
             '----------------------------
