@@ -153,23 +153,23 @@ Partial Public Class frmImportAllowExp0
                                     & "    and  EVP_MainEvolution.personid = " & dRow("personid") & "  order by PNT_Person.Personcode"
                                 da.GetDataset(ds_table, sql, "pointperavr", False)
                             End Try
-                            Dim cc As Double = 0
+                            Dim avgPoint As Double = 0
 
                             If ds_table.Tables("pointperavr").Rows.Count > 1 Then
 
                                 For Each dddRow As DataRow In ds_table.Tables("pointperavr").Rows
-                                    cc = dddRow("Finalpoint") + cc
+                                    avgPoint = dddRow("Finalpoint") + avgPoint
                                 Next
-                                cc = cc / ds_table.Tables("pointperavr").Rows.Count()
+                                avgPoint = avgPoint / ds_table.Tables("pointperavr").Rows.Count()
 
-                                oRange.Cells(y, j + 1).value = cc
+                                oRange.Cells(y, j + 1).value = avgPoint
                             Else
                                 Try
-                                    cc = ds_table.Tables("pointperavr").Rows(0).Item("Finalpoint")
+                                    avgPoint = ds_table.Tables("pointperavr").Rows(0).Item("Finalpoint")
                                 Catch ex As Exception
-                                    cc = 0
+                                    avgPoint = 0
                                 End Try
-                                oRange.Cells(y, j + 1).value = cc
+                                oRange.Cells(y, j + 1).value = avgPoint
                             End If
                         End If
                         If j = 3 Then
@@ -188,14 +188,14 @@ Partial Public Class frmImportAllowExp0
                             Catch ex As Exception
                             End Try
 
-                            Dim cc As Double = 0
+                            Dim avgPoint As Double = 0
 
                             If ds_table.Tables("pointperavr").Rows.Count > 1 Then
 
                                 For Each dddRow As DataRow In ds_table.Tables("pointperavr").Rows
-                                    cc = dddRow("Finalpoint") + cc
+                                    avgPoint = dddRow("Finalpoint") + avgPoint
                                 Next
-                                cc = cc / ds_table.Tables("pointperavr").Rows.Count()
+                                avgPoint = avgPoint / ds_table.Tables("pointperavr").Rows.Count()
 
                                 sql = "select * from EVM_Grade where set_id is null"
                                 Try
@@ -213,7 +213,7 @@ Partial Public Class frmImportAllowExp0
 
                                     sps = RS("gde_startpoint")
                                     spe = RS("gde_endpoint")
-                                    If cc >= sps And cc <= spe Then
+                                    If avgPoint >= sps And avgPoint <= spe Then
                                         ArrGrade.Add(RS("gde_id"))
                                         ArrGrade.Add(RS("gde_name"))
                                         oRange.Cells(y, j + 1).value = RS("gde_name")
