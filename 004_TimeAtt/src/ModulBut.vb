@@ -22,17 +22,17 @@ Module ModulBut
     Sub ClrTmpFile()
         ' GetFiles throws if the folder is missing, and the caller catches it, so TmpFileProcess
         ' is then not cleared either; files that fail to delete are skipped.
-        Dim ff As String() = Directory.GetFiles(Application.StartupPath & "\tmpExcel", "*.*")
+        Dim tmpFiles As String() = Directory.GetFiles(Application.StartupPath & "\tmpExcel", "*.*")
         Dim a As String
-        For Each a In ff
+        For Each a In tmpFiles
             Try
                 File.Delete(a)
             Catch ex As Exception
 
             End Try
         Next
-        ff = Directory.GetFiles(Application.StartupPath & "\TmpFileProcess", "*.*")
-        For Each a In ff
+        tmpFiles = Directory.GetFiles(Application.StartupPath & "\TmpFileProcess", "*.*")
+        For Each a In tmpFiles
             Try
                 File.Delete(a)
             Catch ex As Exception
