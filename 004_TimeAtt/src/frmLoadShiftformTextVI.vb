@@ -43,10 +43,10 @@ Public Class frmLoadShiftformTextVI
             Dim sw As StreamWriter = New StreamWriter(fs)
             Try
             For i = 0 To aExcelFile.Length - 1
-                Dim ff As New System.IO.StreamReader(aExcelFile(i), System.Text.Encoding.Default)
+                Dim reader As New System.IO.StreamReader(aExcelFile(i), System.Text.Encoding.Default)
                 sw.WriteLine(aExcelFile(i) & "==========================")
-                Dim strContent As String = ff.ReadToEnd
-                ff.Close()
+                Dim strContent As String = reader.ReadToEnd
+                reader.Close()
                 ' Lines are split on CR LF, CR or LF, so any of these line endings is accepted.
                 Dim strline() As String = strContent.Split(New String() {Microsoft.VisualBasic.vbCrLf, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf}, StringSplitOptions.None)
                 If strline.Length < 2 Then Continue For
