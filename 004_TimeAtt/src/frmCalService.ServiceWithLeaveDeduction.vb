@@ -300,16 +300,16 @@ Partial Public Class frmCalService
                 cExecute.sqlParameter_Value("@p2", "NV", ccmYear.Value.Year)
                 cExecute.sqlParameter_Value("@p3", "NV", (mccMonth.Value))
                 N = Val(H * Val(row_data.Item("DedecPerCen") & ""))
-                Dim ss() As String
-                ss = N.ToString("0.0000").Split(".")
+                Dim shareParts() As String
+                shareParts = N.ToString("0.0000").Split(".")
                 ' Rounds the share down to the nearest half unit using the four fractional digits,
                 ' so 123.4999 becomes 123.00 and 123.7321 becomes 123.50.
-                If Val(ss(1)) < 5000 Then
-                    ss(1) = "00"
+                If Val(shareParts(1)) < 5000 Then
+                    shareParts(1) = "00"
                 Else
-                    ss(1) = "50"
+                    shareParts(1) = "50"
                 End If
-                cExecute.sqlParameter_Value("@p4", "NM", Val(ss(0) & "." & ss(1)))
+                cExecute.sqlParameter_Value("@p4", "NM", Val(shareParts(0) & "." & shareParts(1)))
                 cExecute.sqlParameter_Value("@p5", "NV", row_data.Item("DayABS"))
                 cExecute.sqlParameter_Value("@p6", "NV", row_data.Item("LeaveD"))
                 cExecute.sqlParameter_Value("@p7", "NV", row_data.Item("Late"))
