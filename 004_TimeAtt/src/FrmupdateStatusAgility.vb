@@ -46,8 +46,8 @@ Public Class FrmupdateStatusAgility
             fsTMP = New FileStream(Application.StartupPath & "\TmpFileTime\importError.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
             Dim swTMP As New StreamWriter(fsTMP)
 
-            Dim fn As String = ""
-            Dim sk As String = ""
+            Dim cmb3Code As String = ""
+            Dim shiftCodes As String = ""
 
             Do While srd.Peek > -1
 
@@ -59,12 +59,12 @@ Public Class FrmupdateStatusAgility
                 If Trim(arr(1) & "") <> "" Or Trim(arr(0) & "") <> "" Then
                     ' Only consecutive rows are merged, so a code repeated later in the file
                     ' overwrites what its earlier rows stored.
-                    If Trim(arr(0) & "") = "" Or Trim(arr(0) & "") = fn Then
-                        sk = sk & "," & Trim(arr(1) & "")
+                    If Trim(arr(0) & "") = "" Or Trim(arr(0) & "") = cmb3Code Then
+                        shiftCodes = shiftCodes & "," & Trim(arr(1) & "")
                     Else
-                        If fn = "" Then
-                            fn = Trim(arr(0) & "")
-                            sk = Trim(arr(1) & "")
+                        If cmb3Code = "" Then
+                            cmb3Code = Trim(arr(0) & "")
+                            shiftCodes = Trim(arr(1) & "")
                         Else
                             ' to Database
                             Try
@@ -75,19 +75,19 @@ Public Class FrmupdateStatusAgility
 
                                 ' Doubling quotes keeps codes containing an apostrophe inside the
                                 ' SQL literal.
-                                cmdsqlStr = " update PNM_Cmb3 set  Shift_Web='" & Replace(sk, "'", "''") & "' where Cmb3Code= '" & Replace(fn, "'", "''") & "'"
+                                cmdsqlStr = " update PNM_Cmb3 set  Shift_Web='" & Replace(shiftCodes, "'", "''") & "' where Cmb3Code= '" & Replace(cmb3Code, "'", "''") & "'"
                                 cExecute.sqlStr = cmdsqlStr
                                 cExecute.cmdConnection()
                                 cExecute.Transaction()
                                 cExecute.ExecuteNonQuery()
                                 cExecute.Commit()
                             Catch ex As Exception
-                                swTMP.WriteLine(fn & " : " & ex.Message)
+                                swTMP.WriteLine(cmb3Code & " : " & ex.Message)
                                 bCnt += 1
                             End Try
 
-                            fn = Trim(arr(0) & "")
-                            sk = Trim(arr(1) & "")
+                            cmb3Code = Trim(arr(0) & "")
+                            shiftCodes = Trim(arr(1) & "")
                         End If
                     End If
                 End If
@@ -97,13 +97,13 @@ Public Class FrmupdateStatusAgility
 
 
             ' The last group has no following row to trigger its write.
-            If fn <> "" Then
+            If cmb3Code <> "" Then
                 ' to Database
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
 
-                    cmdsqlStr = " update PNM_Cmb3 set  Shift_Web='" & Replace(sk, "'", "''") & "' where Cmb3Code= '" & Replace(fn, "'", "''") & "'"
+                    cmdsqlStr = " update PNM_Cmb3 set  Shift_Web='" & Replace(shiftCodes, "'", "''") & "' where Cmb3Code= '" & Replace(cmb3Code, "'", "''") & "'"
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
@@ -111,7 +111,7 @@ Public Class FrmupdateStatusAgility
                     cExecute.Commit()
 
                 Catch ec As Exception
-                    swTMP.WriteLine(fn & " : " & ec.Message)
+                    swTMP.WriteLine(cmb3Code & " : " & ec.Message)
                     bCnt += 1
                 End Try
             End If
