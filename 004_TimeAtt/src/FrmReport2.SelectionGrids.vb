@@ -119,22 +119,22 @@ Partial Public Class FrmReport2
     Public Function empType() As String
 
 
-        Dim s1 As String = ""
+        Dim typeWhere As String = ""
         Dim rs As DataRow
         For Each rs In ds_.Tables("PNM_EmpType").Rows
             If rs.Item("CK") = True Then
-                If s1 = "" Then
-                    s1 = " PNT_Person.EmpTypeID= " & rs.Item("EmpTypeID")
+                If typeWhere = "" Then
+                    typeWhere = " PNT_Person.EmpTypeID= " & rs.Item("EmpTypeID")
                 Else
-                    s1 = s1 & " or PNT_Person.EmpTypeID= " & rs.Item("EmpTypeID")
+                    typeWhere = typeWhere & " or PNT_Person.EmpTypeID= " & rs.Item("EmpTypeID")
                 End If
             End If
         Next
-        If s1 <> "" Then
-            s1 = " and ( " & s1 & ") "
+        If typeWhere <> "" Then
+            typeWhere = " and ( " & typeWhere & ") "
         End If
 
-        Return s1
+        Return typeWhere
     End Function
 
     ''' <summary>
