@@ -168,7 +168,7 @@ Partial Public Class frmImportAllowExp0
 
             ' This is the index of the last header code, used later to detect the last header.
             ' With no headers it is -1.
-            tlPERSONCODE = CInt(ds_table.Tables("col").Rows.Count - 1) '/ plus 1 จากในจอจริงๆ เพราะเป็น 0 เวลาใส่ค่า
+            tlPERSONCODE = ds_table.Tables("col").Rows.Count - 1 '/ plus 1 จากในจอจริงๆ เพราะเป็น 0 เวลาใส่ค่า
 
             Col = 0
             Cal = 0
