@@ -63,11 +63,11 @@ Public Class TranferShift
         ' _Find reads CS to decide which side the chosen person fills, so it is set before the
         ' dialog opens.
         CS = False
-        Dim I As New frmSearchPerson
-        I.Case_ = "frmT1"
-        I.fMe = Me
-        I.ShowDialog()
-        I.Dispose()
+        Dim search As New frmSearchPerson
+        search.Case_ = "frmT1"
+        search.fMe = Me
+        search.ShowDialog()
+        search.Dispose()
     End Sub
     ''' <summary>
     ''' Like Load_Emp, but keyed on PersonID and also fills the code box. It does not reload the
@@ -223,11 +223,11 @@ Public Class TranferShift
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         CS = True
-        Dim I As New frmSearchPerson
-        I.Case_ = "frmT1"
-        I.fMe = Me
-        I.ShowDialog()
-        I.Dispose()
+        Dim search As New frmSearchPerson
+        search.Case_ = "frmT1"
+        search.fMe = Me
+        search.ShowDialog()
+        search.Dispose()
     End Sub
     Public Sub Load_shiftDay(ByVal Td As Date)
         Dim MyMarkSQL As String = ""
