@@ -20,7 +20,7 @@ Partial Public Class frmImportWingSpan
         XtraProgressBar1.BarValue = 0
 
         Dim ds As New DataSet
-        Dim x As New Mydata(adoConn, "", "")
+        Dim MyData As New Mydata(adoConn, "", "")
         Try
             ' On the first pass the table does not exist yet, so the exception is swallowed.
             ds.Tables("Person").Clear()
@@ -29,7 +29,7 @@ Partial Public Class frmImportWingSpan
 
         ' Only rows with ResignStatus=1 are loaded, so codes outside that set are rejected below.
         sqlStr = "SELECT PersonID,PersonCode,FnameE FROM PNT_Person Where ResignStatus=1"
-        x.GetDataset(ds, sqlStr, "Person", False)
+        MyData.GetDataset(ds, sqlStr, "Person", False)
         Dim dv1 As New DataView(ds.Tables("Person"))
 
         Dim nRow As Integer = 0
@@ -111,7 +111,7 @@ Partial Public Class frmImportWingSpan
                 ds.Tables("tam_work").Clear()
             Catch ex As Exception
             End Try
-            x.GetDataset(ds, strSql, "tam_work", False)
+            MyData.GetDataset(ds, strSql, "tam_work", False)
 
             ' Year*100+month makes one sortable key, e.g. 2024 and month 3 give 202403. Template
             ' months from the assigned month onward are loaded.
@@ -120,7 +120,7 @@ Partial Public Class frmImportWingSpan
                 ds.Tables("shift").Clear()
             Catch ex As Exception
             End Try
-            x.GetDataset(ds, strSql, "shift", False)
+            MyData.GetDataset(ds, strSql, "shift", False)
             If ds.Tables("shift").Rows.Count = 0 Then
                 sw.WriteLine("ERROR Line " & nRow & " " & ln & " ,Convert Data SCHEDASSIGN Error +-- ไม่พบ WORKSCHED " & tmpData(0) & " งวด " & tmpData(7))
                 nData = nData + 1
