@@ -52,8 +52,7 @@ Public Class FrmPositionGroup
         End If
 
         ' No is the default button.
-        Dim result_update As Integer = MessageBox.Show(TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2)
-        If result_update = DialogResult.No Then
+        If MessageBox.Show(TMsg.คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             Exit Sub
         End If
         ' Each row commits in its own transaction. If a later row fails, earlier rows stay saved.
