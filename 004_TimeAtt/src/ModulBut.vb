@@ -459,8 +459,7 @@ L1:
             frmk.LoadData()
             ' The message form opens only when CkData finds messages; errors here do not stop
             ' startup.
-            Dim ck_mag_ As Integer = frmk.CkData()
-            If ck_mag_ > 0 Then
+            If frmk.CkData() > 0 Then
                 frmk.Case_ = 2
                 frmk.Text = TMsg.ข้อความแจ้งเตือนถึงคุณ
                 frmk.ShowDialog()
