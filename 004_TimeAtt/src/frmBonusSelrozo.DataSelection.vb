@@ -454,8 +454,7 @@ Partial Public Class frmBonusSelrozo
 
             ' Always five columns per leave type, C1Leave to C5Leave.
             For i As Integer = 1 To 5
-                Dim txt As String = "C" & i & "Leave"
-                Dim StrArr() As String = Split(row2(txt), ",")
+                Dim StrArr() As String = Split(row2("C" & i & "Leave"), ",")
 
                 ' Each config row becomes five grid rows, one per C1Leave to C5Leave column. Each
                 ' column is split on commas in the order SDay, EDay, Persent, ConsiderTopic. For
