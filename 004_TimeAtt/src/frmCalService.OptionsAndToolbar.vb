@@ -53,10 +53,9 @@ Partial Public Class frmCalService
             Wh1 = ""
         End If
         If rdb_Cm1.Checked = True Then
-            Dim sN As String = Trim(mcc_SelectGroup.Value & "")
             ' With no group chosen, the grid and total are not refreshed, but the header boxes
             ' above are already filled.
-            If sN = "" Then Exit Sub
+            If Trim(mcc_SelectGroup.Value & "") = "" Then Exit Sub
             ' The column name comes from the group number, so group 2 filters on
             ' PNT_Person.Cmb2ID. Val turns an empty or non-numeric bound into 0.
             If mcc_SelectGroup.Value > 0 Then _
