@@ -424,8 +424,7 @@ Public Class frmCopyDataToNewCompany
                 If ds_Update.Tables("ckTAM_Holiday").Rows.Count = 0 Then
                     ds_Update.Tables("ckTAM_Holiday").ImportRow(dr)
                     ds_Update.Tables("ckTAM_Holiday").Rows(0).SetAdded()
-                    Dim dr_Update As DataRow = ds_Update.Tables("ckTAM_Holiday").Rows(0)
-                    dr_Update("ID_Company") = To_MccCompany
+                    ds_Update.Tables("ckTAM_Holiday").Rows(0)("ID_Company") = To_MccCompany
                     da_Update.UpdateNoTry(ds_Update, "ckTAM_Holiday")
                 Else
                     For Each R_ As DataColumn In ds_Update.Tables("ckTAM_Holiday").Columns
