@@ -485,8 +485,7 @@ Partial Public Class frmImportAllowExp0
 
             Dim dt As New DataTable
             Dim rowdata As String
-            Dim cr As DialogResult = MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If cr = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show("คุณต้องการนำข้อมูลเข้าระบบใช่หรือไม่!!!", "ยืนยัน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Return
             End If
             Name = OpenFileDialog1.FileName
