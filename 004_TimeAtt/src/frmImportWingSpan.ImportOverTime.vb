@@ -560,9 +560,8 @@ Partial Public Class frmImportWingSpan
 
                                                 If s_stime >= e_Shiftend Then
 
-                                                    Dim fTime As TimeSpan = s_stime.Subtract(e_Shiftend)
 
-                                                    If fTime.Hours < 4 Then
+                                                    If s_stime.Subtract(e_Shiftend).Hours < 4 Then
                                                         tmpData(4) = "E"
                                                         tmpdatedata = Ydate
                                                         sr.WriteLine("Pass Line=" & importAll & " ," & tmpLine & " -------------------------------------------------------" & "-[" & ds.Tables("Shift").Rows(0)("Shift") & "  " & dtv_Shift(0)("TimeIn") & "-" & dtv_Shift(0)("TimeOUT") & da & "] โอทีหลัง  " & stime & "-" & etime)
