@@ -245,13 +245,12 @@ Partial Public Class frmImportWingSpan
                                      " and  work_Month= " & tdate.Month & "  and  Work_Year=" & tdate.Year
                             clsm.GetDataset(rdata, sqlStr, "TAM_WORK", False)
 
-                            Dim dtWork As DataTable = rdata.Tables("TAM_WORK")
 
                             ' A blank month row must exist before the UPDATE below, or the UPDATE
                             ' would match no row. @p4-@p34 fill DS1-31, @p35-@p65 fill DB1-31,
                             ' @p66-@p96 fill CKH1-31 with False, and @p97-@p158 fill the 62 CKOT
                             ' columns.
-                            If dtWork.Rows.Count = 0 Then
+                            If rdata.Tables("TAM_WORK").Rows.Count = 0 Then
                                 Exec.parameter("@p1", tdate.Year)
                                 Exec.parameter("@p2", tdate.Month)
                                 Exec.parameter("@p3", Work_EmpID)
