@@ -107,10 +107,9 @@ Partial Public Class frmImportWingSpan
                             Dim TotalSeq As Integer = tmpData(8).Trim
                             ADD_Dr("TotalSeq") = TotalSeq
 
-                            Dim tsp As TimeSpan = ExpireDate.Subtract(EffectiveDate)
                             ' TotalSeq must equal the inclusive day count. For example, effective
                             ' day 1 and expiry day 7 give 6 + 1 = 7.
-                            If tsp.Days + 1 = TotalSeq Then
+                            If ExpireDate.Subtract(EffectiveDate).Days + 1 = TotalSeq Then
                                 For iTmp As Integer = 0 To 6
                                     ' Each weekday uses a triple of fields starting at index 10:
                                     ' TimeIn at 10+3k and TimeOut at 11+3k. For example, k=2 uses
