@@ -31,8 +31,7 @@ Public Class frmNito_OT
     End Sub
 
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim _Name As String = DirectCast(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo).Name
-        Select Case _Name
+        Select Case DirectCast(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo).Name
             Case "mccE_Cm1", "mccS_Cm1"
                 Me.rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
