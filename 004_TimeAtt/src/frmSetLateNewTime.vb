@@ -88,8 +88,7 @@ Public Class frmSetLateNewTime
     ''' afterwards. The removed row is written to the database at once.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim intKey As Integer = MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-        If intKey = Windows.Forms.DialogResult.No Then Exit Sub
+        If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then Exit Sub
         gexStatus.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
         gexStatus.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
         gexStatus.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
@@ -161,8 +160,7 @@ Public Class frmSetLateNewTime
     ''' Same as Button3_Click, for the clock-out table and its adapter.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Dim intKey As Integer = MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-        If intKey = Windows.Forms.DialogResult.No Then Exit Sub
+        If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then Exit Sub
         GridEX1.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
         GridEX1.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
         GridEX1.RootTable.AllowDelete = Janus.Windows.GridEX.InheritableBoolean.True
