@@ -59,12 +59,10 @@ Partial Public Class frmImportAllowExp0
             ' This lookup needs the new workbook to have a sheet with this name. If it is missing,
             ' the outer handler shows the error and nothing is exported.
             xlWorkSheet = xlWorkBook.Worksheets("sheet1")
-            Dim RowCountAll As Integer
-            RowCountAll = ds_table.Tables("Export").Rows.Count
             ' Range.Cells(row, col) counts from the range's top-left cell and may address cells
             ' past its end. Anchoring at A1 makes every row and column below a plain sheet
             ' coordinate, whatever the Export row count is.
-            xlRange = xlWorkSheet.Range("A1", "Z" & RowCountAll)
+            xlRange = xlWorkSheet.Range("A1", "Z" & ds_table.Tables("Export").Rows.Count)
             i = 0
             cmayy = 2
             endj = 1
