@@ -204,7 +204,7 @@ Public Class frmCopyShiftToNewCompany
         If dv_shift.Count > 0 Then
 
             For i = 0 To dv_shift.Count - 1
-                sqlStr = sqlStr & "  " & CInt(i + 1) & ". " & dv_shift(i).Item("Shift_Code") & "   " & dv_shift(i).Item("Shift_Name") & "   "
+                sqlStr = sqlStr & "  " & (i + 1) & ". " & dv_shift(i).Item("Shift_Code") & "   " & dv_shift(i).Item("Shift_Name") & "   "
                 ' The check runs after appending, so at most 32 shifts are listed (i = 0 to 31)
                 ' before the ellipsis.
                 If i > 30 Then
