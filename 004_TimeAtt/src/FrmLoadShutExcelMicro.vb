@@ -168,7 +168,7 @@ ContinueFor:
                         XtraProgressBar1.BarValue = CInt(d / dta_Table.Rows.Count * 100)
                     End If
                 Else
-                    XtraProgressBar1.BarValue = CInt(100)
+                    XtraProgressBar1.BarValue = 100
                 End If
 
                 Application.DoEvents()
