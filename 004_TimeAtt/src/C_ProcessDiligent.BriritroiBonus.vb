@@ -391,21 +391,21 @@ Partial Public Class C_ProcessDiligent
                 Next
                 ' The parts are separated by "/", and part k goes to BririTro(k+1). Example:
                 ' "100/50" gives BririTro(1) = 100 and BririTro(2) = 50.
-                Dim aa As String() = Split(drDiligent("CaseZalneTor"), "/")
-                BririTro(1) = aa(0) & ""
-                BririTro(2) = aa(1) & ""
-                BririTro(3) = aa(2) & ""
-                BririTro(4) = aa(3) & ""
-                BririTro(5) = aa(4) & ""
-                BririTro(6) = aa(5) & ""
-                BririTro(7) = aa(6) & ""
-                BririTro(8) = aa(7) & ""
-                BririTro(9) = aa(8) & ""
-                BririTro(10) = aa(9) & ""
-                BririTro(11) = aa(10) & ""
-                BririTro(12) = aa(11) & ""
-                BririTro(13) = aa(12) & ""
-                BririTro(14) = aa(13) & ""
+                Dim caseParts As String() = Split(drDiligent("CaseZalneTor"), "/")
+                BririTro(1) = caseParts(0) & ""
+                BririTro(2) = caseParts(1) & ""
+                BririTro(3) = caseParts(2) & ""
+                BririTro(4) = caseParts(3) & ""
+                BririTro(5) = caseParts(4) & ""
+                BririTro(6) = caseParts(5) & ""
+                BririTro(7) = caseParts(6) & ""
+                BririTro(8) = caseParts(7) & ""
+                BririTro(9) = caseParts(8) & ""
+                BririTro(10) = caseParts(9) & ""
+                BririTro(11) = caseParts(10) & ""
+                BririTro(12) = caseParts(11) & ""
+                BririTro(13) = caseParts(12) & ""
+                BririTro(14) = caseParts(13) & ""
             Catch ex As Exception
             End Try
 
