@@ -1403,19 +1403,19 @@ L:
                     ' value without a slash raises on str(1) and adds nothing.
                     If C_Diligent.Diligent_Month = 2 Or C_Diligent.Diligent_Month = 8 Then
                         If C_Diligent.B_Diligent > 0 Then
-                            Dim aa, bb As Double
-                            aa = 0
-                            bb = 0
+                            Dim extraLevel6To11, extraLevel12Up As Double
+                            extraLevel6To11 = 0
+                            extraLevel12Up = 0
                             Try
                                 Dim str() As String = Split(drDiligent("CaseZalneTor"), "/")
-                                aa = Val(str(0))
-                                bb = Val(str(1))
+                                extraLevel6To11 = Val(str(0))
+                                extraLevel12Up = Val(str(1))
                                 If C_Diligent.B_Level >= 6 And C_Diligent.B_Level <= 11 Then
-                                    C_Diligent.B_Diligent = C_Diligent.B_Diligent + aa
+                                    C_Diligent.B_Diligent = C_Diligent.B_Diligent + extraLevel6To11
                                     TmpStr = TmpStr & " (+ เงินเพิ่มพิเศษ) "
                                 End If
                                 If C_Diligent.B_Level >= 12 Then
-                                    C_Diligent.B_Diligent = C_Diligent.B_Diligent + bb
+                                    C_Diligent.B_Diligent = C_Diligent.B_Diligent + extraLevel12Up
                                     TmpStr = TmpStr & " (+ เงินเพิ่มพิเศษ) "
                                 End If
                             Catch ex As Exception
@@ -1451,17 +1451,17 @@ L:
                     End If
                 End If
             Case 354
-                Dim aa As Double
+                Dim amountForOneLeave As Double
                 Dim bb As Double
-                aa = 0
+                amountForOneLeave = 0
                 bb = 0
                 Try
                     ' A zero or missing first value skips this rule. Otherwise, the
                     ' Sum_Leave_Royal results over the listed kinds are added. A total of 0 keeps
                     ' the amount, 1 pays the first value, and more pays 0 at level 0.
                     Dim str() As String = Split(drDiligent("CaseZalneTor"), "/")
-                    aa = Val(str(0))
-                    If aa > 0 Then
+                    amountForOneLeave = Val(str(0))
+                    If amountForOneLeave > 0 Then
                         Dim n As Integer = 0
                         n = Sum_Leave_Royal(2)
                         n = n + Sum_Leave_Royal(4)
@@ -1473,7 +1473,7 @@ L:
                         Select Case n
                             Case 0
                             Case 1
-                                C_Diligent.B_Diligent = aa
+                                C_Diligent.B_Diligent = amountForOneLeave
                             Case Else
                                 C_Diligent.B_Diligent = 0
                                 C_Diligent.B_Level = 0
