@@ -10,9 +10,9 @@ Partial Public Class FrmSummer
     Public Sub MovData4()
         Dim ch As Boolean
         Dim row As DataRow
-        Dim Year, Month, Day As Integer
+        Dim days, hours, minutes As Integer
         Dim ck(2) As Long
-        Dim qq() As String
+        Dim dayAndTime() As String
         ' FileMode.Create empties the log from any earlier run. FileShare.Read lets the log be
         ' opened for reading while it is still being written.
         Dim oStream As New FileStream(Application.StartupPath & "\TmpFileTime\ErrorSummer.txt", _
@@ -66,20 +66,20 @@ Partial Public Class FrmSummer
                 XtraProgressBar1.TextBegin = row.Item("Personcode") & "    ..."
                 XtraProgressBar1.BarPerformStep(False)
             End If
-            Year = 0 : Month = 0 : Day = 0
-            ' OldSummer is read as "D-H:M". For example, "5-3:20" gives Year=5, Month=3, Day=20,
-            ' which are written to New_Annal_D, New_Annal_H and New_Annal_M in that order.
+            days = 0 : hours = 0 : minutes = 0
+            ' OldSummer is read as "D-H:M". For example, "5-3:20" gives days=5, hours=3,
+            ' minutes=20, which are written to New_Annal_D, New_Annal_H and New_Annal_M in that order.
             Try
-                qq = Split(row.Item("OldSummer"), "-")
-                Dim vv() As String = Split(qq(1), ":")
-                Year = Val(qq(0) & "")
-                Month = Val(vv(0) & "")
-                Day = Val(vv(1) & "")
+                dayAndTime = Split(row.Item("OldSummer"), "-")
+                Dim hourMinute() As String = Split(dayAndTime(1), ":")
+                days = Val(dayAndTime(0) & "")
+                hours = Val(hourMinute(0) & "")
+                minutes = Val(hourMinute(1) & "")
 
                 cmdsqlStr = ""
                 ' Single quotes in the user, date and memo text are doubled so they stay inside
                 ' the SQL string literal.
-                cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & Replace(LoginTime.L_User & "-" & Format(Now, "dd/MMM/yy") & " - " & row.Item("Memo_"), "'", "''") & "'   , New_Annal_D =" & Year & " , New_Annal_H =" & Month & " , New_Annal_M =" & Day & "    Where PersonID=" & row.Item("PersonID")
+                cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & Replace(LoginTime.L_User & "-" & Format(Now, "dd/MMM/yy") & " - " & row.Item("Memo_"), "'", "''") & "'   , New_Annal_D =" & days & " , New_Annal_H =" & hours & " , New_Annal_M =" & minutes & "    Where PersonID=" & row.Item("PersonID")
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -119,7 +119,7 @@ Partial Public Class FrmSummer
     Public Sub MovData3()
         Dim TextSearch As String
         Dim row As DataRow
-        Dim Year, Month, Day As Integer
+        Dim days, hours, minutes As Integer
         Dim vSum As Integer
 
         Try
@@ -180,46 +180,46 @@ Partial Public Class FrmSummer
                     ' remainder is split by 60, so both are treated as minutes per day.
                     If row.Item("TypeProcessSalary") = "M" Then
                         ' The fractional days become Integer minutes. For example, with NewSummer
-                        ' 2.5 and HP_D 480, vSum is 1200, giving Day 2, a remainder of 240, Month
-                        ' (hours) 4 and Year (minutes) 0.
+                        ' 2.5 and HP_D 480, vSum is 1200, giving days 2, a remainder of 240,
+                        ' hours 4 and minutes 0.
                         vSum = Val(row.Item("NewSummer") & "") * LoginTime.HP_M
-                        Day = vSum \ LoginTime.HP_M
+                        days = vSum \ LoginTime.HP_M
                         vSum = vSum Mod LoginTime.HP_M
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     Else
                         vSum = Val(row.Item("NewSummer") & "") * LoginTime.HP_D
-                        Day = vSum \ LoginTime.HP_D
+                        days = vSum \ LoginTime.HP_D
                         vSum = vSum Mod LoginTime.HP_D
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     End If
 
-                    cmdsqlStr = " Update TAP_DataTime set   New_Annal_D=" & Day & ", New_Annal_H=" & Month & ", New_Annal_M=" & Year & "  Where PersonID=" & row.Item("PersonID")
+                    cmdsqlStr = " Update TAP_DataTime set   New_Annal_D=" & days & ", New_Annal_H=" & hours & ", New_Annal_M=" & minutes & "  Where PersonID=" & row.Item("PersonID")
                 Else
                     If row.Item("TypeProcessSalary") = "M" Then
                         vSum = Val(row.Item("NewSummer") & "") * LoginTime.HP_M
-                        Day = vSum \ LoginTime.HP_M
+                        days = vSum \ LoginTime.HP_M
                         vSum = vSum Mod LoginTime.HP_M
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     Else
                         vSum = Val(row.Item("NewSummer") & "") * LoginTime.HP_D
-                        Day = vSum \ LoginTime.HP_D
+                        days = vSum \ LoginTime.HP_D
                         vSum = vSum Mod LoginTime.HP_D
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     End If
 
-                    cmdsqlStr = " Update TAP_DataTime set   New_Annal_D=" & Day & ", New_Annal_H=" & Month & ", New_Annal_M=" & Year
+                    cmdsqlStr = " Update TAP_DataTime set   New_Annal_D=" & days & ", New_Annal_H=" & hours & ", New_Annal_M=" & minutes
                     If row.Item("TypeProcessSalary") = "M" Then
                         vSum = Val(row.Item("MoveSummer") & "") * LoginTime.HP_M
-                        Day = vSum \ LoginTime.HP_M
+                        days = vSum \ LoginTime.HP_M
                         vSum = vSum Mod LoginTime.HP_M
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     Else
                         vSum = Val(row.Item("MoveSummer") & "") * LoginTime.HP_D
-                        Day = vSum \ LoginTime.HP_D
+                        days = vSum \ LoginTime.HP_D
                         vSum = vSum Mod LoginTime.HP_D
-                        Month = vSum \ 60 : Year = vSum Mod 60
+                        hours = vSum \ 60 : minutes = vSum Mod 60
                     End If
-                    cmdsqlStr = cmdsqlStr & " , Move_Annal_D=" & Day & ", Move_Annal_H=" & Month & ", Move_Annal_M=" & Year & "  Where PersonID=" & row.Item("PersonID")
+                    cmdsqlStr = cmdsqlStr & " , Move_Annal_D=" & days & ", Move_Annal_H=" & hours & ", Move_Annal_M=" & minutes & "  Where PersonID=" & row.Item("PersonID")
                 End If
 
                 cExecute.sqlStr = cmdsqlStr
@@ -248,7 +248,7 @@ Partial Public Class FrmSummer
     Public Sub MovData2()
         Dim row As DataRow
         Dim ck() As String
-        Dim qq() As String, Day, Month, Year As Integer
+        Dim dayAndTime() As String, Day, Month, Year As Integer
 
         Try
             ds_Table.Tables("S").Clear()
@@ -272,9 +272,9 @@ Partial Public Class FrmSummer
             cExecute.BeginTransaction()
             Try
                 ' TTotalMoveSummer is read as "D-H:M", and its parts go into the SQL unconverted.
-                qq = Split(row.Item("TTotalMoveSummer"), "-")
-                Dim vv() As String = Split(qq(1), ":")
-                cmdsqlStr = " Update TAP_DataTime set    Year_Annal='" & ccMStop.Value.Year & "' , Move_Annal_D=" & qq(0) & ", Move_Annal_H=" & vv(0) & ", Move_Annal_M=" & vv(1) & "  Where PersonID=" & row.Item("PersonID")
+                dayAndTime = Split(row.Item("TTotalMoveSummer"), "-")
+                Dim hourMinute() As String = Split(dayAndTime(1), ":")
+                cmdsqlStr = " Update TAP_DataTime set    Year_Annal='" & ccMStop.Value.Year & "' , Move_Annal_D=" & dayAndTime(0) & ", Move_Annal_H=" & hourMinute(0) & ", Move_Annal_M=" & hourMinute(1) & "  Where PersonID=" & row.Item("PersonID")
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.Transaction()
@@ -293,7 +293,7 @@ Partial Public Class FrmSummer
             cExecute.BeginTransaction()
             Try
                 ck = Split(row.Item("OldSummer"), "-")
-                Dim vv() As String = Split(ck(1), ":")
+                Dim hourMinute() As String = Split(ck(1), ":")
                 ' Table "Ck" does not exist before the first query, so the Clear error is ignored.
                 Try
                     ds_Table.Tables("Ck").Clear()
@@ -304,9 +304,9 @@ Partial Public Class FrmSummer
                 ' Update when a row already exists for that year and person, otherwise insert, so
                 ' running again does not add a second row.
                 If ds_Table.Tables("Ck").Rows.Count > 0 Then
-                    cmdsqlStr = "Update TAP_TmpSummer set New_Annal_D=" & Val(ck(0) & "") & ",New_Annal_H=" & Val(vv(0) & "") & ",New_Annal_M=" & Val(vv(1) & "") & "    Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
+                    cmdsqlStr = "Update TAP_TmpSummer set New_Annal_D=" & Val(ck(0) & "") & ",New_Annal_H=" & Val(hourMinute(0) & "") & ",New_Annal_M=" & Val(hourMinute(1) & "") & "    Where  Y_Summer ='" & YearSummer & "' and  PersonID=" & row.Item("Personid")
                 Else
-                    cmdsqlStr = " insert into  TAP_TmpSummer(personid,New_Annal_D,Y_Summer,New_Annal_H,New_Annal_M)  values(" & row.Item("Personid") & "," & Val(ck(0) & "") & ",'" & YearSummer & "'," & Val(vv(0) & "") & "," & Val(vv(1) & "") & " )   "
+                    cmdsqlStr = " insert into  TAP_TmpSummer(personid,New_Annal_D,Y_Summer,New_Annal_H,New_Annal_M)  values(" & row.Item("Personid") & "," & Val(ck(0) & "") & ",'" & YearSummer & "'," & Val(hourMinute(0) & "") & "," & Val(hourMinute(1) & "") & " )   "
                 End If
                 ' An error in this row is rolled back and the loop goes on to the next row.
                 cExecute.sqlStr = cmdsqlStr
