@@ -356,8 +356,7 @@ Partial Public Class frmBenefitBrilanix
         ' types. It is stored as a UTF-8 string by year, month, period and company.
         Dim mMemory As New IO.MemoryStream
         DsTmp.Tables("Data").WriteXml(mMemory, XmlWriteMode.WriteSchema)
-        Dim aa As String = System.Text.Encoding.UTF8.GetString(mMemory.ToArray)
-        SaveData_inDataBase(aa, ccmYear.Value.Year, mccMonth.Value, Val(ccmPeriod.Text.Trim), LoginTime.ID_Company)
+        SaveData_inDataBase(System.Text.Encoding.UTF8.GetString(mMemory.ToArray), ccmYear.Value.Year, mccMonth.Value, Val(ccmPeriod.Text.Trim), LoginTime.ID_Company)
 
         MessageBox.Show(TMsg.ประมวลผลวันทำงานเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
