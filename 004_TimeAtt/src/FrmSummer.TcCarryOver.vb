@@ -12,8 +12,8 @@ Partial Public Class FrmSummer
         Dim cc As String
         Dim AddarySum(2) As Long
         ' FileMode.Create empties the error log on every run, so it only lists rows from this run.
-        Dim bb As FileStream = New FileStream(Application.StartupPath & "\TmpFileTime\ErrorSummer.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
-        Dim cc1 As StreamWriter = New StreamWriter(bb)
+        Dim errorStream As FileStream = New FileStream(Application.StartupPath & "\TmpFileTime\ErrorSummer.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
+        Dim errorLog As StreamWriter = New StreamWriter(errorStream)
         Try
             ' On the first run the table does not exist yet, so the failing Clear is ignored.
             ds_Table.Tables("TAM_ConfigLeave").Clear()
@@ -38,8 +38,8 @@ Partial Public Class FrmSummer
             If mcc_SelectGroup.Text = "" Then
                 ' Leaving early here must close the writer and the stream, or the log file stays
                 ' open.
-                cc1.Close()
-                bb.Close()
+                errorLog.Close()
+                errorStream.Close()
                 Exit Sub
             End If
             If mcc_SelectGroup.Value > 0 Then
@@ -70,7 +70,7 @@ Partial Public Class FrmSummer
         da_.GetDataset(ds_Table, sqlstr, "S", False)
 
         cExecute = New connExecute("")
-        Dim bbr As DataRow
+        Dim personRow As DataRow
         AddarySum(0) = 0 : AddarySum(1) = 0 : AddarySum(2) = 0
         XtraProgressBar1.BarValue = 0
         Dim A As Boolean = False
@@ -79,23 +79,23 @@ Partial Public Class FrmSummer
         xgp1.Visible = True
         xgp2.Visible = True
 
-        For Each bbr In ds_Table.Tables("S").Rows
+        For Each personRow In ds_Table.Tables("S").Rows
             A = False
             ' A row whose Year_Annal is already at or after the chosen year is not updated again,
             ' but it still reaches the snapshot step below.
-            If Val(bbr("Year_Annal") & "") >= ccMStop.Value.Year Then
+            If Val(personRow("Year_Annal") & "") >= ccMStop.Value.Year Then
             Else
                 Dim aryE(), StrE() As String
 
                 Try
-                    If bbr("HperUser") & "" <> "" Then
-                        Dim ds_Str() As String = Split(bbr("HperUser"), ":")
+                    If personRow("HperUser") & "" <> "" Then
+                        Dim ds_Str() As String = Split(personRow("HperUser"), ":")
                         ' HperUser holds "H:M" hours per day, turned into minutes per day; for
                         ' example "8:30" gives 510.
                         l1 = Val(ds_Str(0)) * 60 + Val(ds_Str(1))
 
                     Else
-                        If Trim(bbr("TypeProcessSalary") & "") = "M" Then
+                        If Trim(personRow("TypeProcessSalary") & "") = "M" Then
                             l1 = LoginTime.HP_M
                         Else
                             l1 = LoginTime.HP_D
@@ -104,7 +104,7 @@ Partial Public Class FrmSummer
                 Catch ex As Exception
                     ' An unreadable HperUser falls back to the default per pay type, the same as
                     ' when it is empty.
-                    If Trim(bbr("TypeProcessSalary") & "") = "M" Then
+                    If Trim(personRow("TypeProcessSalary") & "") = "M" Then
                         l1 = LoginTime.HP_M
                     Else
                         l1 = LoginTime.HP_D
@@ -122,14 +122,14 @@ Partial Public Class FrmSummer
                 If (XtraProgressBar1.BarValue < XtraProgressBar1.BarMax) Then
                     ' This is the percentage done; for example row 25 of 200 gives 12.
                     XtraProgressBar1.BarValue = Int((AddarySum(1) / AddarySum(0)) * 100)
-                    XtraProgressBar1.TextBegin = bbr("Personcode") & "    ..."
+                    XtraProgressBar1.TextBegin = personRow("Personcode") & "    ..."
                     XtraProgressBar1.BarPerformStep(False)
                 End If
 
                 Try
                     ' The leave fields use the format "D-H:M". A value that cannot be split is
                     ' replaced by zeros and the row is flagged for the log.
-                    aryE = Split(bbr("MoveSummer"), "-")
+                    aryE = Split(personRow("MoveSummer"), "-")
                     StrE = Split(aryE(1), ":")
                 Catch ex As Exception
                     aryE = Split("0-0:0", "-")
@@ -138,7 +138,7 @@ Partial Public Class FrmSummer
                 End Try
                 Dim aryU(), StrU(), aryO(), StrO() As String, iPe As Integer
                 Try
-                    aryU = Split(bbr("UserSumer"), "-")
+                    aryU = Split(personRow("UserSumer"), "-")
                     StrU = Split(aryU(1), ":")
                 Catch ex As Exception
                     aryU = Split("0-0:0", "-")
@@ -146,7 +146,7 @@ Partial Public Class FrmSummer
                     A = True
                 End Try
                 Try
-                    aryO = Split(bbr("OldSummer"), "-")
+                    aryO = Split(personRow("OldSummer"), "-")
                     StrO = Split(aryO(1), ":")
                 Catch ex As Exception
                     aryO = Split("0-0:0", "-")
@@ -155,7 +155,7 @@ Partial Public Class FrmSummer
                 End Try
                 ' NewSummer is in days. For example 1.5 days at 480 minutes per day gives 720
                 ' minutes, which is 1 day, 4 hours and 0 minutes.
-                iPe = Val(bbr("NewSummer") & "") * l1
+                iPe = Val(personRow("NewSummer") & "") * l1
                 Xd = iPe \ l1
                 iPe = iPe Mod l1
                 Xh = iPe \ 60
@@ -226,7 +226,7 @@ Partial Public Class FrmSummer
                 Try
                     ' Setting Year_Annal to the chosen year is what makes a rerun skip this row at
                     ' the year check above.
-                    cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & LoginTime.L_User & "-" & (Format(Now, "dd/MMM/yy")) & "' ,  Year_Annal='" & ccMStop.Value.Year & "' ,  " & cmdsqlStr & " , New_Annal_D =" & Xd & " , New_Annal_H =" & Xh & " , New_Annal_M =" & Xm & "    Where PersonID=" & bbr("PersonID")
+                    cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & LoginTime.L_User & "-" & (Format(Now, "dd/MMM/yy")) & "' ,  Year_Annal='" & ccMStop.Value.Year & "' ,  " & cmdsqlStr & " , New_Annal_D =" & Xd & " , New_Annal_H =" & Xh & " , New_Annal_M =" & Xm & "    Where PersonID=" & personRow("PersonID")
 
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
@@ -240,7 +240,7 @@ Partial Public Class FrmSummer
                     cExecute.Rollback()
                 End Try
                 If A = True Then
-                    cc1.WriteLine(bbr("PersonCode") & "--OldSummer= " & bbr("OldSummer") & "--UserSumer= " & bbr("UserSumer") & "--MoveSummer= " & bbr("MoveSummer") & " - Error ข้อมูลมีปัญหา  โปรดตรวจสอบความถูกต้องอีกครั้ง - ")
+                    errorLog.WriteLine(personRow("PersonCode") & "--OldSummer= " & personRow("OldSummer") & "--UserSumer= " & personRow("UserSumer") & "--MoveSummer= " & personRow("MoveSummer") & " - Error ข้อมูลมีปัญหา  โปรดตรวจสอบความถูกต้องอีกครั้ง - ")
                 End If
             End If
             Dim Add() As Integer = {0, 0, 0, 0}, Y_Sum As String
@@ -250,7 +250,7 @@ Partial Public Class FrmSummer
 
             ' This takes the leave entitlement with ID_Leave 3 for the employee's leave level;
             ' with no match it stays 0.
-            dv_TC.RowFilter = "Leave_Level='" & Val(bbr("LeaveLevel") & "") & "'and ID_Leave=" & 3
+            dv_TC.RowFilter = "Leave_Level='" & Val(personRow("LeaveLevel") & "") & "'and ID_Leave=" & 3
             If dv_TC.Count > 0 Then Add(1) = Val(dv_TC(0)("LeaveD") & "") : Add(2) = Val(dv_TC(0)("LeaveH") & "") : Add(3) = Val(dv_TC(0)("LeaveM") & "")
             Try
                 ds_Table.Tables("Ck").Clear()
@@ -259,15 +259,15 @@ Partial Public Class FrmSummer
 
             ' A snapshot is written only if none exists yet for this person and year, so reruns
             ' add no duplicates.
-            sqlstr = "select * from TAP_TmpSummer Where  Y_Summer ='" & Y_Sum & "' and  PersonID=" & bbr("Personid")
+            sqlstr = "select * from TAP_TmpSummer Where  Y_Summer ='" & Y_Sum & "' and  PersonID=" & personRow("Personid")
             da_.GetDataset(ds_Table, sqlstr, "ck", False)
             If ds_Table.Tables("Ck").Rows.Count > 0 Then
             Else
                 Try
                     cExecute.BeginTransaction()
-                    ' The values in bbr were read before this row's update, so the snapshot keeps
+                    ' The values in personRow were read before this row's update, so the snapshot keeps
                     ' last year's new and moved leave.
-                    cmdsqlStr = " insert into   TAP_TmpSummer(personid,New_Annal_D,New_Annal_H,New_Annal_M,Y_Summer,L3D,L3H,L3M,Move_Annal_D,Move_Annal_H,Move_Annal_M)  values(" & bbr("Personid") & "," & Val(bbr("New_Annal_D") & "") & "," & Val(bbr("New_Annal_H") & "") & "," & Val(bbr("New_Annal_M") & "") & ",'" & Y_Sum & "'," & Add(1) & "," & Add(2) & "," & Add(3) & "," & Val(bbr("Move_Annal_D") & "") & "," & Val(bbr("Move_Annal_H") & "") & "," & Val(bbr("Move_Annal_M") & "") & " )   "
+                    cmdsqlStr = " insert into   TAP_TmpSummer(personid,New_Annal_D,New_Annal_H,New_Annal_M,Y_Summer,L3D,L3H,L3M,Move_Annal_D,Move_Annal_H,Move_Annal_M)  values(" & personRow("Personid") & "," & Val(personRow("New_Annal_D") & "") & "," & Val(personRow("New_Annal_H") & "") & "," & Val(personRow("New_Annal_M") & "") & ",'" & Y_Sum & "'," & Add(1) & "," & Add(2) & "," & Add(3) & "," & Val(personRow("Move_Annal_D") & "") & "," & Val(personRow("Move_Annal_H") & "") & "," & Val(personRow("Move_Annal_M") & "") & " )   "
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
@@ -276,7 +276,7 @@ Partial Public Class FrmSummer
 
                 Catch ex As Exception
                     cExecute.Rollback()
-                    cc1.WriteLine(bbr("PersonCode") & "--TAP_TmpSummer Y_Summer= " & Y_Sum & " - Error " & ex.Message)
+                    errorLog.WriteLine(personRow("PersonCode") & "--TAP_TmpSummer Y_Summer= " & Y_Sum & " - Error " & ex.Message)
                 End Try
             End If
             ' Lets the form repaint the progress bar during the loop.
@@ -288,8 +288,8 @@ Partial Public Class FrmSummer
         MessageBox.Show(TMsg.โอนข้อมูลเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         ' The log is closed before Notepad opens it, so every line has been written.
-        cc1.Close()
-        bb.Close()
+        errorLog.Close()
+        errorStream.Close()
         Process.Start("notepad.exe", Application.StartupPath & "\TmpFileTime\ErrorSummer.txt")
 
         Load_DataOption()
