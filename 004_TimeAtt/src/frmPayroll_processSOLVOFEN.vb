@@ -910,20 +910,20 @@ Public Class frmPayroll_processSOLVOFEN
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If ds_Table.Tables("tmpPayroll") Is Nothing Then Exit Sub
-        Dim xx As New frmExportProcess
+        Dim exportForm As New frmExportProcess
 
         ' A DataTable belongs to one DataSet at a time, so a copy is added. Changes made by the
         ' export dialog do not reach this grid's table.
-        xx.ds_.Tables.Add(ds_Table.Tables("tmpPayroll").Copy)
-        xx.gdxExport = gexTime
+        exportForm.ds_.Tables.Add(ds_Table.Tables("tmpPayroll").Copy)
+        exportForm.gdxExport = gexTime
 
-        xx.Case_ = 1
+        exportForm.Case_ = 1
 
-        xx.Old_DaTA_ = "Export Excel"
-        xx.New_DaTA_ = Me.Name
+        exportForm.Old_DaTA_ = "Export Excel"
+        exportForm.New_DaTA_ = Me.Name
 
-        xx.ShowDialog()
-        xx.Dispose()
+        exportForm.ShowDialog()
+        exportForm.Dispose()
 
 
     End Sub
