@@ -65,16 +65,16 @@ Partial Public Class FrmSummer
     End Sub
     Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Try
-            Dim ff As New frmExportProcess
+            Dim exportForm As New frmExportProcess
             ' A DataTable can belong to only one DataSet, so a copy is added instead of the form's
             ' own table.
-            ff.ds_.Tables.Add(ds_Table.Tables("Person").Copy)
-            ff.gdxExport = gexPerson
+            exportForm.ds_.Tables.Add(ds_Table.Tables("Person").Copy)
+            exportForm.gdxExport = gexPerson
             ckTE()
-            ff.Old_DaTA_ = "Export Excel"
-            ff.New_DaTA_ = Me.Name
-            ff.ShowDialog()
-            ff.Dispose()
+            exportForm.Old_DaTA_ = "Export Excel"
+            exportForm.New_DaTA_ = Me.Name
+            exportForm.ShowDialog()
+            exportForm.Dispose()
             ckTh()
         Catch ex As Exception
 
