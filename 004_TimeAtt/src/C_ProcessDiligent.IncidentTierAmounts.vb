@@ -324,15 +324,15 @@ Partial Public Class C_ProcessDiligent
                 Case 0
 
                 Case 1
-                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - CDbl(C_Diligent.B_Diligent) * (Val(tmp(0)) / 100)
+                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - C_Diligent.B_Diligent * (Val(tmp(0)) / 100)
                     T_ = T_ & "(รวม 1 ครั้ง)=" & tmp(0) & "%"
                 Case 2
                     ' Example: 1000 with 2 incidents and a second field of 30 gives 1000 − 300 =
                     ' 700.
-                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - CDbl(C_Diligent.B_Diligent) * (Val(tmp(1)) / 100)
+                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - C_Diligent.B_Diligent * (Val(tmp(1)) / 100)
                     T_ = T_ & "(รวม 2 ครั้ง)=" & tmp(1) & "%"
                 Case 3
-                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - CDbl(C_Diligent.B_Diligent) * (Val(tmp(2)) / 100)
+                    C_Diligent.B_Diligent = C_Diligent.B_Diligent - C_Diligent.B_Diligent * (Val(tmp(2)) / 100)
                     T_ = T_ & "(รวม 3 ครั้ง)=" & tmp(2) & "%"
                 ' Four or more incidents remove the whole bonus.
                 Case Else
