@@ -14,7 +14,7 @@ Partial Public Class FrmSummer
 
         '---------เพื่อ บันทึก LOG DATA
 
-        Old_DaTA = Old_Annal & CDate(ccMStop.Value).Year & ""
+        Old_DaTA = Old_Annal & ccMStop.Value.Year & ""
         New_DaTA = "" & TextBox2.Text
         ' The run is logged once, before any record is changed.
         UpdateLogfile("โอนพักร้อนสะสม", Old_DaTA, New_DaTA, "")
@@ -87,7 +87,7 @@ Partial Public Class FrmSummer
             ckError = False
             ' A person already carried into this year skips the recalculation but still goes to
             ' the archive step. This makes a rerun leave the balances untouched.
-            If Val(IR("Year_Annal") & "") >= CDate(ccMStop.Value).Year Then
+            If Val(IR("Year_Annal") & "") >= ccMStop.Value.Year Then
                 GoTo L_Leave
             End If
             Try
@@ -252,7 +252,7 @@ Partial Public Class FrmSummer
             Try
                 ' Year_Annal is set to the stop date's year, which is what the check near the top
                 ' of the loop uses to skip this person next time.
-                cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & Replace(M_Declared.LoginTime.L_User, "'", "''") & "-" & Format(Now, "dd/MMM/yy") & "' ,  Year_Annal='" & CDate(ccMStop.Value).Year & "' ,  " & cmdsqlStr _
+                cmdsqlStr = " Update TAP_DataTime set    UserObmevik='" & Replace(M_Declared.LoginTime.L_User, "'", "''") & "-" & Format(Now, "dd/MMM/yy") & "' ,  Year_Annal='" & ccMStop.Value.Year & "' ,  " & cmdsqlStr _
                     & " , New_Annal_D =" & DN _
                     & " , New_Annal_H =" & HN _
                 & " , New_Annal_M =" & MN & "    Where PersonID=" & IR("PersonID")
@@ -275,7 +275,7 @@ Partial Public Class FrmSummer
 
 L_Leave:
             'Update  Leave Day Y
-            Dim newYear As Date = CDate(ccMStop.Value).AddYears(-1)
+            Dim newYear As Date = ccMStop.Value.AddYears(-1)
             Dim newYearB As String = newYear.Year
 
             Dim L3() As Integer = {0, 0, 0, 0}
