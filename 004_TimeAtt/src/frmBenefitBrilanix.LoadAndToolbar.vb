@@ -248,10 +248,9 @@ Partial Public Class frmBenefitBrilanix
                 ' the columns and their types.
                 Dim stream As New System.IO.MemoryStream()
                 DsTmp.Tables("Data").WriteXml(stream, System.Data.XmlWriteMode.WriteSchema)
-                Dim st As String = System.Text.Encoding.UTF8.GetString(stream.ToArray())
                 ' The XML is stored under the logged-in company's ID for the chosen year, month
                 ' and period.
-                SaveData_inDataBase(st, ccmYear.Value.Year, mccMonth.Value, Val(ccmPeriod.Text.Trim()), LoginTime.ID_Company)
+                SaveData_inDataBase(System.Text.Encoding.UTF8.GetString(stream.ToArray()), ccmYear.Value.Year, mccMonth.Value, Val(ccmPeriod.Text.Trim()), LoginTime.ID_Company)
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Case 5
                 Call SetToolsBar(tlbMenubar, False, True, False, False, False, False, False, False, False, False, False, False, True, "")
