@@ -75,8 +75,7 @@ Public Class frmLoadOTPeriod
                         If Not strWork.Trim = "" Then
                             ' A True result means the code was not found. A line skipped because
                             ' its record already exists returns False and is not logged.
-                            Dim r As Boolean = Data_SaveTime(strWork)
-                            If r = True Then
+                            If Data_SaveTime(strWork) = True Then
                                 ErrStreamWriter.WriteLine(line & " " & strWork)
                             End If
                         End If
