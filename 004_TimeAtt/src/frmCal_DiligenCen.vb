@@ -217,8 +217,7 @@ Public Class frmCal_DiligenCen
                         If MessageBox.Show(TMsg.คุณต้องการที่จะลบข้อมูลใช่หรือไม่, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
-                        Dim CkID = Data_Delete(tmpID)
-                        If CkID = True Then
+                        If Data_Delete(tmpID) = True Then
                             Me.BindingContext(ds_Navigation, "Navigation").RemoveAt(Me.BindingContext(ds_Navigation, "Navigation").Position)
                             ds_Navigation.AcceptChanges()
                             CkloadData()
