@@ -275,8 +275,7 @@ Partial Public Class FrmSummer
 
 L_Leave:
             'Update  Leave Day Y
-            Dim newYear As Date = ccMStop.Value.AddYears(-1)
-            Dim newYearB As String = newYear.Year
+            Dim newYearB As String = ccMStop.Value.AddYears(-1).Year
 
             Dim L3() As Integer = {0, 0, 0, 0}
             ' This looks up the leave type 3 entitlement for the person's leave level. If no
