@@ -275,7 +275,7 @@ Partial Public Class FrmSummer
 
 L_Leave:
             'Update  Leave Day Y
-            Dim newYearB As String = ccMStop.Value.AddYears(-1).Year
+            Dim previousYear As String = ccMStop.Value.AddYears(-1).Year
 
             Dim L3() As Integer = {0, 0, 0, 0}
             ' This looks up the leave type 3 entitlement for the person's leave level. If no
@@ -293,7 +293,7 @@ L_Leave:
             Catch ex As Exception
 
             End Try
-            sqlStr = "select * from TAP_TmpSummer Where  Y_Summer ='" & newYearB & "' and  PersonID=" & IR("Personid")
+            sqlStr = "select * from TAP_TmpSummer Where  Y_Summer ='" & previousYear & "' and  PersonID=" & IR("Personid")
             da_.GetDataset(ds_Table, sqlStr, "ck", False)
             ' If an archive row already exists for this person and year, the insert is skipped, so
             ' each person gets at most one row per year. Tables("Ck") still finds the table loaded
@@ -305,7 +305,7 @@ L_Leave:
                 ' archive keeps the New_Annal and Move_Annal figures as they stood before the
                 ' carry-over.
                 cmdsqlStr = " insert into   TAP_TmpSummer(personid,New_Annal_D,New_Annal_H,New_Annal_M,Y_Summer,L3D,L3H,L3M,Move_Annal_D,Move_Annal_H,Move_Annal_M) " _
-                    & " values(" & IR("Personid") & "," & Val(IR("New_Annal_D") & "") & "," & Val(IR("New_Annal_H") & "") & "," & Val(IR("New_Annal_M") & "") & ",'" & newYearB & "'," & L3(1) & "," & L3(2) & "," & L3(3) _
+                    & " values(" & IR("Personid") & "," & Val(IR("New_Annal_D") & "") & "," & Val(IR("New_Annal_H") & "") & "," & Val(IR("New_Annal_M") & "") & ",'" & previousYear & "'," & L3(1) & "," & L3(2) & "," & L3(3) _
                     & "," & Val(IR("Move_Annal_D") & "") & "," & Val(IR("Move_Annal_H") & "") & "," & Val(IR("Move_Annal_M") & "") & " )   "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
