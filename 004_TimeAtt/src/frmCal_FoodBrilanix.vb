@@ -511,10 +511,10 @@ Public Class frmCal_FoodBrilanix
                     ' Several source companies can map to one target ID, so the count is merged
                     ' into any row already held for that ID, date, period and code. For example,
                     ' 12 and 8 scans at rate 35 give PersonCont 20 and TotalMoney 700.
-                    Dim tmp As String = "company_ID=" & newdataRow("company_ID")
-                    tmp &= " and date_=#" & SDate & "# and period=" & Dr("Period")
-                    tmp &= " and code_=" & DR_tam("Code_")
-                    Dim drup() As DataRow = ds_Table.Tables("Tmp_CalFood_Total").Select(tmp)
+                    Dim totalFilter As String = "company_ID=" & newdataRow("company_ID")
+                    totalFilter &= " and date_=#" & SDate & "# and period=" & Dr("Period")
+                    totalFilter &= " and code_=" & DR_tam("Code_")
+                    Dim drup() As DataRow = ds_Table.Tables("Tmp_CalFood_Total").Select(totalFilter)
                     If drup.Length = 0 Then
                         newdataRow("PersonCont") = Val(dr1("C_") & "")
                         newdataRow("TotalMoney") = newdataRow("PersonCont") * newdataRow("Rate_")
@@ -1053,10 +1053,10 @@ Public Class frmCal_FoodBrilanix
                     End If
                     newdataRow("Rate_") = Val(DR_tam("price") & "")
 
-                    Dim tmp As String = "company_ID=" & newdataRow("company_ID")
-                    tmp &= " and date_=#" & SDate & "# and period=" & Dr("Period")
-                    tmp &= " and code_=" & DR_tam("Code_")
-                    Dim drup() As DataRow = ds_Table.Tables("Tmp_CalFood_Total").Select(tmp)
+                    Dim totalFilter As String = "company_ID=" & newdataRow("company_ID")
+                    totalFilter &= " and date_=#" & SDate & "# and period=" & Dr("Period")
+                    totalFilter &= " and code_=" & DR_tam("Code_")
+                    Dim drup() As DataRow = ds_Table.Tables("Tmp_CalFood_Total").Select(totalFilter)
                     If drup.Length = 0 Then
                         newdataRow("PersonCont") = Val(dr1("C_") & "")
                         newdataRow("TotalMoney") = newdataRow("PersonCont") * newdataRow("Rate_")
