@@ -660,7 +660,7 @@ Here:       Application.DoEvents()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim tmp As New FrmSenTopayroll
+        Dim payrollForm As New FrmSenTopayroll
         If mccMonth.Text = "" Then
             Exit Sub
         End If
@@ -670,14 +670,14 @@ Here:       Application.DoEvents()
 
         ' Year goes as a date and month as its display text. Case_ is 22 for the Sunday path and
         ' 28 when TypeProcess is 14.
-        tmp.Y_ = ccmYear.Value
-        tmp.M_ = mccMonth.Text
-        tmp.P_ = ccmPeriod.Text
-        tmp.Case_ = 22
+        payrollForm.Y_ = ccmYear.Value
+        payrollForm.M_ = mccMonth.Text
+        payrollForm.P_ = ccmPeriod.Text
+        payrollForm.Case_ = 22
         If LoginTime.TypeProcess = 14 Then
-            tmp.Case_ = 28
+            payrollForm.Case_ = 28
         End If
-        tmp.ShowDialog()
+        payrollForm.ShowDialog()
     End Sub
 
     Private Sub ccmPeriod_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ccmPeriod.SelectedIndexChanged
