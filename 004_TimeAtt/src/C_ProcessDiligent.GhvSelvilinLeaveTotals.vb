@@ -7,35 +7,35 @@ Partial Public Class C_ProcessDiligent
     Public Function ck_Leave_GHV() As Double
         Dim rUse As DataRow
         Dim I As Integer
-        Dim Str As String
-        Dim ddv As Double = 0
+        Dim leaveFilter As String
+        Dim leaveTotal As Double = 0
         For I = 1 To ck_countLeave
             C_Diligent.ck_Leave(I) = False
-            Dim Xc As Boolean
+            Dim leaveTicked As Boolean
             Try
                 ' A missing or null ck_L column is treated as unticked.
-                Xc = drDiligent("ck_L" & I)
+                leaveTicked = drDiligent("ck_L" & I)
             Catch ex As Exception
-                Xc = False
+                leaveTicked = False
             End Try
-            If Xc = True Then
+            If leaveTicked = True Then
                 Try
                     ' The table does not exist before the first query, so Clear is allowed to
                     ' fail.
                     ds_Table.Tables("ckLeave").Clear()
                 Catch ex As Exception
                 End Try
-                Str = " and (LeaveI" & I & " > 0 or LeaveD" & I & " > 0 ) " & _
+                leaveFilter = " and (LeaveI" & I & " > 0 or LeaveD" & I & " > 0 ) " & _
                        " and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(TDate(1)) & "' and '" & M_Num.ConvertDate(TDate(2)) & "')  "
                 ModulClass.sqlStr = "SELECT  sum(LeaveI" & I & ") as L1 , sum(LeaveD" & I & ") as L2  " & _
-                                    "From TAM_TimeDay Where Personid=" & TmpPersonID & Str
+                                    "From TAM_TimeDay Where Personid=" & TmpPersonID & leaveFilter
 
                 da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)
                 If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
                     ' SUM always returns one row, so this flag is set even when the total is zero.
                     C_Diligent.ck_Leave(I) = True
                     ' Val(x & "") turns a null SUM into 0.
-                    ddv = ddv + Val(ds_Table.Tables("ckLeave").Rows(0)("L1") & "") + Val((ds_Table.Tables("ckLeave").Rows(0)("L2")) & "")
+                    leaveTotal = leaveTotal + Val(ds_Table.Tables("ckLeave").Rows(0)("L1") & "") + Val((ds_Table.Tables("ckLeave").Rows(0)("L2")) & "")
                     ' Only types with leave taken are added to the summary.
                     If Val(ds_Table.Tables("ckLeave").Rows(0)("L1") & "") + Val((ds_Table.Tables("ckLeave").Rows(0)("L2")) & "") > 0 Then
                         If drEmp("TypeProcessSalary") = "M" Then
@@ -53,9 +53,9 @@ Partial Public Class C_ProcessDiligent
         Next I
         ' The formatted text is converted back to a Double on return.
         If drEmp("TypeProcessSalary") = "M" Then
-            Return Format(ddv / M_Declared.LoginTime.HP_M, ModulClass.CkDigi)
+            Return Format(leaveTotal / M_Declared.LoginTime.HP_M, ModulClass.CkDigi)
         Else
-            Return Format(ddv / M_Declared.LoginTime.HP_D, ModulClass.CkDigi)
+            Return Format(leaveTotal / M_Declared.LoginTime.HP_D, ModulClass.CkDigi)
 
         End If
     End Function
@@ -67,24 +67,24 @@ Partial Public Class C_ProcessDiligent
         Dim rUse As DataRow
         Dim I As Integer
         Dim d1 As Date
-        Dim Str As String
+        Dim leaveFilter As String
         Dim dv1 As Integer = 0
         For I = 1 To ck_countLeave
-            Dim Xc As Boolean
+            Dim leaveTicked As Boolean
             Try
-                Xc = drDiligent("ck_L" & I)
+                leaveTicked = drDiligent("ck_L" & I)
             Catch ex As Exception
-                Xc = False
+                leaveTicked = False
             End Try
-            If Xc = True Then
+            If leaveTicked = True Then
                 Try
                     ds_Table.Tables("ckLeave").Clear()
                 Catch ex As Exception
                 End Try
-                Str = " and (LeaveI" & I & " > 0 or LeaveD" & I & " > 0 ) " & _
+                leaveFilter = " and (LeaveI" & I & " > 0 or LeaveD" & I & " > 0 ) " & _
                        " and  (TAM_TimeDay.WorkDay between '" & M_Num.ConvertDate(TDate(1)) & "' and '" & M_Num.ConvertDate(TDate(2)) & "')  order by WorkDay"
                 ModulClass.sqlStr = "SELECT  WorkDay    ,LeaveI" & I & ",LeaveD" & I & "  " & _
-                                    "From TAM_TimeDay Where Personid=" & TmpPersonID & Str
+                                    "From TAM_TimeDay Where Personid=" & TmpPersonID & leaveFilter
 
                 da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "ckLeave", False)
                 If ds_Table.Tables("ckLeave").Rows.Count > 0 Then
