@@ -73,14 +73,14 @@ Partial Public Class FrmSummer
         Dim personRow As DataRow
         AddarySum(0) = 0 : AddarySum(1) = 0 : AddarySum(2) = 0
         XtraProgressBar1.BarValue = 0
-        Dim A As Boolean = False
+        Dim ckError As Boolean = False
         Dim l1 As Integer
         AddarySum(0) = ds_Table.Tables("S").Rows.Count
         xgp1.Visible = True
         xgp2.Visible = True
 
         For Each personRow In ds_Table.Tables("S").Rows
-            A = False
+            ckError = False
             ' A row whose Year_Annal is already at or after the chosen year is not updated again,
             ' but it still reaches the snapshot step below.
             If Val(personRow("Year_Annal") & "") >= ccMStop.Value.Year Then
@@ -134,7 +134,7 @@ Partial Public Class FrmSummer
                 Catch ex As Exception
                     aryE = Split("0-0:0", "-")
                     StrE = Split(aryE(1), ":")
-                    A = True
+                    ckError = True
                 End Try
                 Dim aryU(), StrU(), aryO(), StrO() As String, iPe As Integer
                 Try
@@ -143,7 +143,7 @@ Partial Public Class FrmSummer
                 Catch ex As Exception
                     aryU = Split("0-0:0", "-")
                     StrU = Split(aryU(1), ":")
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     aryO = Split(personRow("OldSummer"), "-")
@@ -151,7 +151,7 @@ Partial Public Class FrmSummer
                 Catch ex As Exception
                     aryO = Split("0-0:0", "-")
                     StrO = Split(aryO(1), ":")
-                    A = True
+                    ckError = True
                 End Try
                 ' NewSummer is in days. For example 1.5 days at 480 minutes per day gives 720
                 ' minutes, which is 1 day, 4 hours and 0 minutes.
@@ -170,58 +170,58 @@ Partial Public Class FrmSummer
                     cmdsqlStr = "  Old_Annal_D=" & Val(aryO(0) & "")
                 Catch ex As Exception
                     cmdsqlStr = "  Old_Annal_D=0"
-                    A = True
+                    ckError = True
                 End Try
 
                 Try
                     cmdsqlStr &= " ,Old_Annal_H=" & Val(StrO(0) & "")
                 Catch ex As Exception
                     cmdsqlStr &= " ,Old_Annal_H=0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     cmdsqlStr &= " ,Old_Annal_M=" & Val(StrO(1) & "")
                 Catch ex As Exception
                     cmdsqlStr &= " ,Old_Annal_M=0"
-                    A = True
+                    ckError = True
                 End Try
 
                 Try
                     cmdsqlStr &= " ,User_Annal_D=" & NumText(aryU(0))
                 Catch ex As Exception
                     cmdsqlStr &= " ,User_Annal_D=0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     cmdsqlStr &= " ,User_Annal_H =" & NumText(StrU(0))
                 Catch ex As Exception
                     cmdsqlStr &= " ,User_Annal_H =0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     cmdsqlStr &= " ,User_Annal_M=" & NumText(StrU(1))
                 Catch ex As Exception
                     cmdsqlStr &= " ,User_Annal_M=0"
-                    A = True
+                    ckError = True
                 End Try
 
                 Try
                     cmdsqlStr &= " ,Move_Annal_D=" & NumText(aryE(0))
                 Catch ex As Exception
                     cmdsqlStr &= " ,Move_Annal_D=0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     cmdsqlStr &= ", Move_Annal_H=" & NumText(StrE(0))
                 Catch ex As Exception
                     cmdsqlStr &= ", Move_Annal_H=0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     cmdsqlStr &= ", Move_Annal_M=" & NumText(StrE(1))
                 Catch ex As Exception
                     cmdsqlStr &= ", Move_Annal_M=0"
-                    A = True
+                    ckError = True
                 End Try
                 Try
                     ' Setting Year_Annal to the chosen year is what makes a rerun skip this row at
@@ -235,23 +235,23 @@ Partial Public Class FrmSummer
                     cExecute.Commit()
 
                 Catch ex As Exception
-                    A = True
+                    ckError = True
                     ' A failed update is rolled back and the row is still written to the log.
                     cExecute.Rollback()
                 End Try
-                If A = True Then
+                If ckError = True Then
                     errorLog.WriteLine(personRow("PersonCode") & "--OldSummer= " & personRow("OldSummer") & "--UserSumer= " & personRow("UserSumer") & "--MoveSummer= " & personRow("MoveSummer") & " - Error ข้อมูลมีปัญหา  โปรดตรวจสอบความถูกต้องอีกครั้ง - ")
                 End If
             End If
-            Dim Add() As Integer = {0, 0, 0, 0}, Y_Sum As String
+            Dim L3() As Integer = {0, 0, 0, 0}, Y_Sum As String
             ' The snapshot is keyed by the year before the chosen year.
             Y_Sum = ccMStop.Value.AddYears(-1).Year
-            Add(1) = 0 : Add(2) = 0 : Add(3) = 0
+            L3(1) = 0 : L3(2) = 0 : L3(3) = 0
 
             ' This takes the leave entitlement with ID_Leave 3 for the employee's leave level;
             ' with no match it stays 0.
             dv_TC.RowFilter = "Leave_Level='" & Val(personRow("LeaveLevel") & "") & "'and ID_Leave=" & 3
-            If dv_TC.Count > 0 Then Add(1) = Val(dv_TC(0)("LeaveD") & "") : Add(2) = Val(dv_TC(0)("LeaveH") & "") : Add(3) = Val(dv_TC(0)("LeaveM") & "")
+            If dv_TC.Count > 0 Then L3(1) = Val(dv_TC(0)("LeaveD") & "") : L3(2) = Val(dv_TC(0)("LeaveH") & "") : L3(3) = Val(dv_TC(0)("LeaveM") & "")
             Try
                 ds_Table.Tables("Ck").Clear()
             Catch ex As Exception
@@ -267,7 +267,7 @@ Partial Public Class FrmSummer
                     cExecute.BeginTransaction()
                     ' The values in personRow were read before this row's update, so the snapshot keeps
                     ' last year's new and moved leave.
-                    cmdsqlStr = " insert into   TAP_TmpSummer(personid,New_Annal_D,New_Annal_H,New_Annal_M,Y_Summer,L3D,L3H,L3M,Move_Annal_D,Move_Annal_H,Move_Annal_M)  values(" & personRow("Personid") & "," & Val(personRow("New_Annal_D") & "") & "," & Val(personRow("New_Annal_H") & "") & "," & Val(personRow("New_Annal_M") & "") & ",'" & Y_Sum & "'," & Add(1) & "," & Add(2) & "," & Add(3) & "," & Val(personRow("Move_Annal_D") & "") & "," & Val(personRow("Move_Annal_H") & "") & "," & Val(personRow("Move_Annal_M") & "") & " )   "
+                    cmdsqlStr = " insert into   TAP_TmpSummer(personid,New_Annal_D,New_Annal_H,New_Annal_M,Y_Summer,L3D,L3H,L3M,Move_Annal_D,Move_Annal_H,Move_Annal_M)  values(" & personRow("Personid") & "," & Val(personRow("New_Annal_D") & "") & "," & Val(personRow("New_Annal_H") & "") & "," & Val(personRow("New_Annal_M") & "") & ",'" & Y_Sum & "'," & L3(1) & "," & L3(2) & "," & L3(3) & "," & Val(personRow("Move_Annal_D") & "") & "," & Val(personRow("Move_Annal_H") & "") & "," & Val(personRow("Move_Annal_M") & "") & " )   "
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
