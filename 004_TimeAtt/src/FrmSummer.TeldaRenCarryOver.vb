@@ -15,7 +15,7 @@ Partial Public Class FrmSummer
         Dim objMove(), objUser(), objOld(), objHYear(), NewYear(), OldYear() As String
         Dim Hp, NewCount_D, NewCount_h, NewCount_m, co As Integer
         Dim Count_List As Long() = New Long(2) {}
-        Dim Max() As String
+        Dim oldHourMinute() As String
         ' FileMode.Create empties the error file on each run. FileShare.Read lets it be viewed
         ' while it is being written.
         Dim fs As FileStream = New FileStream(Application.StartupPath & "\TmpFileTime\ErrorSummer.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
@@ -145,10 +145,10 @@ Partial Public Class FrmSummer
                 End Try
                 Try
                     objOld = Split(row.Item("OldSummer"), "-")
-                    Max = Split(objOld(1), ":")
+                    oldHourMinute = Split(objOld(1), ":")
                 Catch ex As Exception
                     objOld = Split("0-0:0", "-")
-                    Max = Split(objOld(1), ":")
+                    oldHourMinute = Split(objOld(1), ":")
                     bfs = True
                 End Try
                 ' NewSummer is in days. It is converted to minutes through Hp and split back into
@@ -168,13 +168,13 @@ Partial Public Class FrmSummer
                     bfs = True
                 End Try
                 Try
-                    cmdsqlStr &= " ,Old_Annal_H=" & Val(Max(0) & "")
+                    cmdsqlStr &= " ,Old_Annal_H=" & Val(oldHourMinute(0) & "")
                 Catch ex As Exception
                     cmdsqlStr &= " ,Old_Annal_H=0"
                     bfs = True
                 End Try
                 Try
-                    cmdsqlStr &= " ,Old_Annal_M=" & Val(Max(1) & "")
+                    cmdsqlStr &= " ,Old_Annal_M=" & Val(oldHourMinute(1) & "")
                 Catch ex As Exception
                     cmdsqlStr &= " ,Old_Annal_M=0"
                     bfs = True
