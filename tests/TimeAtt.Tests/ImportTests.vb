@@ -158,7 +158,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub A_scan_from_the_file_is_added_once()
-        ' -101: the FingerScult reader's customer, whose time import screen shows the file import (frmImportTime.3.vb).
+        ' -101: the FingerScult reader's customer, whose time import screen shows the file import (frmImportTime.MachineFileImport.vb).
         Assert.Equal("2 / 2", ImportFrom(Of frmImportTime, frmImportTimeJalvodor)(-101, "CommandBarButtonItem19", "Button3",
             "card,date,time,machine" & vbCrLf & "C010,2026-12-01,07.55,M1" & vbCrLf & "C010,2026-12-01,07:55,M1"))
         Assert.Equal(1, CInt(SqlServerFixture.Scalar("select count(*) from TAP_TimeInOut where ID_Card = 'C010' and DateInOut = '2026-12-01 07:55'")))
