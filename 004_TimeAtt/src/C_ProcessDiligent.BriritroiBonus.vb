@@ -239,7 +239,7 @@ Partial Public Class C_ProcessDiligent
             ' With TypeProcess 82, missing clock-ins and missing clock-outs count together against
             ' NoIN_B, and NoOut_B is not used. Example: with NoIN_B 2, one missing clock-in and
             ' one missing clock-out cancel the bonus.
-            If LoginTime.TypeProcess = 82 Then
+            If LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
                 If drDiligent("cK_NoIN") = True And C_Diligent.ck_NoIn = True Then
                     If Val(drDiligent("NoIN_B") & "") > 0 Then
                         If C_Diligent.c_NoIn + C_Diligent.C_NoOut >= Val(drDiligent("NoIN_B") & "") Then B_DiligentJ = 0
