@@ -116,7 +116,7 @@ Partial Public Class C_ProcessDiligent
                     CK_Level = CK_Level + Val(ds_Table.Tables("ckLeave").Rows(0).Item("B_Level") & "")
                     ' For these process types the cap is always 12. Otherwise levels 13 to 24 are
                     ' reachable only when Diligent_B21 is positive.
-                    If M_Declared.LoginTime.TypeProcess = 59 Or M_Declared.LoginTime.TypeProcess = 28 Or M_Declared.LoginTime.TypeProcess = 95 Then 'หยุด  3  วัน
+                    If M_Declared.LoginTime.TypeProcess = EmName_VB.P59_Mission Or M_Declared.LoginTime.TypeProcess = 28 Or M_Declared.LoginTime.TypeProcess = 95 Then 'หยุด  3  วัน
                         If CK_Level > 12 Then CK_Level = 12
                     Else
                         If Val(drDiligent("Diligent_B21") & "") <= 0 Then
