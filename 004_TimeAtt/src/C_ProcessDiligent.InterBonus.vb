@@ -103,7 +103,7 @@ Partial Public Class C_ProcessDiligent
                     ' For these three process types the cap is 12 whatever Diligent_B21 holds.
                     ' Otherwise a scheme with Diligent_B21 set can climb to 24. For example, a
                     ' stored level of 12 gives 13, which pays Diligent_B21.
-                    If LoginTime.TypeProcess = 59 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
+                    If LoginTime.TypeProcess = EmName_VB.P59_Mission Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
                         If C_Day > 12 Then C_Day = 12
                     Else
                         If Val(drDiligent("Diligent_B21") & "") <= 0 Then
