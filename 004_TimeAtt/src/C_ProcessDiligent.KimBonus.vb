@@ -78,7 +78,7 @@ Partial Public Class C_ProcessDiligent
                     ' For TypeProcess 59, 28 or 95 the cap is always 12. Otherwise the cap is 24
                     ' only when Diligent_B21 is above 0, so levels 13-24 pay Diligent_B21 through
                     ' Diligent_B212.
-                    If LoginTime.TypeProcess = 59 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
+                    If LoginTime.TypeProcess = EmName_VB.P59_Mission Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
                         If iLL > 12 Then iLL = 12
                     Else
                         If Val(drDiligent("Diligent_B21") & "") <= 0 Then
