@@ -208,7 +208,7 @@ Partial Public Class C_ProcessDiligent
                         ' With Diligent_B21 blank or zero the ladder stops at 12; otherwise it
                         ' stops at 24, and levels 13 to 24 read Diligent_B21 to Diligent_B212.
                         ' TypeProcess 59, 28 and 95 always stop at 12.
-                        If M_Declared.LoginTime.TypeProcess = 59 Or M_Declared.LoginTime.TypeProcess = 28 Or M_Declared.LoginTime.TypeProcess = 95 Then
+                        If M_Declared.LoginTime.TypeProcess = EmName_VB.P59_Mission Or M_Declared.LoginTime.TypeProcess = 28 Or M_Declared.LoginTime.TypeProcess = 95 Then
                             'เพิ่มหน้าเริ่ม กุญเเจ
                             If tmp > 12 Then tmp = 12
                         Else
@@ -795,7 +795,7 @@ Partial Public Class C_ProcessDiligent
 
             ' For this TypeProcess, missing in-scans and out-scans share the NoIN_B limit, only
             ' when the in-scan check is on. NoOut_B is not read.
-            If M_Declared.LoginTime.TypeProcess = 82 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
                 If drDiligent("cK_NoIN") = True And C_Diligent.ck_NoIn = True Then
                     If Val(drDiligent("NoIN_B") & "") > 0 Then
                         If (C_Diligent.c_NoIn + C_Diligent.C_NoOut) >= Val(drDiligent("NoIN_B") & "") Then tmpDbl = 0
@@ -898,7 +898,7 @@ Partial Public Class C_ProcessDiligent
                 If Val(drDiligent("Late_B") & "") > 0 Then
                     If C_Diligent.S_Late >= Val(drDiligent("Late_B") & "") Then
                         tmpDbl = 0
-                    ElseIf M_Declared.LoginTime.TypeProcess = 18 Or M_Declared.LoginTime.TypeProcess = 30 Then
+                    ElseIf M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or M_Declared.LoginTime.TypeProcess = 30 Then
                         If ck_LateSelmeDor() Then tmpDbl = 0
                     End If
                 Else
@@ -1097,7 +1097,7 @@ L:
         End If
 
         ' This also zeroes a negative Ck_CountDay; the general rule further down only tests for 0.
-        If M_Declared.LoginTime.TypeProcess = 65 Then ' ไม่ได้ขยัน ถ้าลาไม่ครบตามงวด
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then ' ไม่ได้ขยัน ถ้าลาไม่ครบตามงวด
             If C_Diligent.Ck_CountDay <= 0 Then
                 C_Diligent.B_Diligent = 0
                 C_Diligent.B_Level = 0
@@ -1107,7 +1107,7 @@ L:
         ' kind's limit zeroes the allowance, and a zero limit skips that kind. Within the limits,
         ' any use of kind 2 or 3 pays Diligent_B21 at level 0. TmpStr is replaced here, not
         ' appended to.
-        If M_Declared.LoginTime.TypeProcess = 59 And C_Diligent.B_Diligent > 0 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P59_Mission And C_Diligent.B_Diligent > 0 Then
             Dim tmpLeave(4) As Double
             If Val(drDiligent("L1_B") & "") > 0 Then
                 Try
@@ -1302,7 +1302,7 @@ L:
         End If
 
         ' Sp1 always gets workage; Sp2 is filled only when an allowance is paid.
-        If M_Declared.LoginTime.TypeProcess = 15 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
             ElnoZo_Sp1 = Val(drEmp("workage") & "")
             If C_Diligent.B_Diligent > 0 Then ElnoZo_Sp2 = Val(drDiligent("Diligent_AddMoney") & "")
         End If
@@ -1319,7 +1319,7 @@ L:
         End If
 
         ' Any error, such as a missing CK_NoOT, is ignored and the amount is kept.
-        If M_Declared.LoginTime.TypeProcess = 149 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P149_GardaDex Then
             Try
                 If drDiligent("CK_NoOT") = True Then
                     If ck_RequestOT() Then
@@ -1332,7 +1332,7 @@ L:
         End If
 
         ' When the extra is added, TmpStr is replaced by the note.
-        If M_Declared.LoginTime.TypeProcess = 233 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             If C_Diligent.B_Diligent > 0 And Val(drDiligent("Diligent_AddMoney") & "") > 0 Then
                 If ckSummer() = False Then
                     TmpStr = " ไม่มีการลาพักร้อน/พักร้อนฉุกเฉิน  เบี้ยขยัน  " & C_Diligent.B_Diligent & " บาท + เงินเพิ่มพิเศษ  " & Val(drDiligent("Diligent_AddMoney") & "") & " บาท"
@@ -1385,13 +1385,13 @@ L:
         End If
 
         Select Case M_Declared.LoginTime.TypeProcess
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 If C_Diligent.B_Diligent > 0 Then Cal_AutoCop()
             Case 325
                 If C_Diligent.B_Diligent > 0 Then CalLateBeforceCheckIn()
             Case 327
                 If C_Diligent.B_Diligent > 0 Then CheckPNM_BehaveType()
-            Case 311
+            Case EmName_VB.P311_TorneRel
                 ' Caps the allowance at Diligent_AddMoney when that is set. For example, 800 with
                 ' a cap of 500 stores 500, and 400 stays.
                 If C_Diligent.B_Diligent > 0 And Val(drDiligent("Diligent_AddMoney") & "") > 0 And C_Diligent.B_Diligent >= Val(drDiligent("Diligent_AddMoney") & "") Then C_Diligent.B_Diligent = Val(drDiligent("Diligent_AddMoney") & "")
@@ -1484,7 +1484,7 @@ L:
                 Catch ex As Exception
 
                 End Try
-            Case 373
+            Case EmName_VB.P373_CYNENOR
                 If C_Diligent.B_Diligent > 0 And drDiligent("CK_reduceLevel") = True Then
                     CkLateBeforceStartWork()
                 End If
