@@ -133,7 +133,7 @@ Partial Public Class C_ProcessDiligent
                     tmp_level = tmp_level + Val(ds_Table.Tables("ckLeave").Rows(0)("B_Level") & "")
                     ' These TypeProcess values always cap the level at 12. Otherwise the cap is 24
                     ' only when B21 is above zero.
-                    If LoginTime.TypeProcess = 59 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
+                    If LoginTime.TypeProcess = EmName_VB.P59_Mission Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
                         If tmp_level > 12 Then
                             tmp_level = 12
                         End If
