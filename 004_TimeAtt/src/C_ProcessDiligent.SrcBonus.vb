@@ -114,7 +114,7 @@ Partial Public Class C_ProcessDiligent
                         ' only when Diligent_B21 is positive, because levels 13 to 24 are read
                         ' from the B21 to B212 columns. These caps only apply when a previous
                         ' record exists; without one the level is already 1.
-                        If LoginTime.TypeProcess = 59 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
+                        If LoginTime.TypeProcess = EmName_VB.P59_Mission Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 95 Then
                             If LevelBC > 12 Then
                                 LevelBC = 12
                             End If
