@@ -64,7 +64,7 @@ Partial Public Class C_ProcessDiligent
                     "PNT_Person.PersonCardID ,PNT_Person.Salary  ,PNT_Person.numProof, TAP_DataTime.*,PNT_Person.TypeProcessSalary "
         End If
 
-        If LoginTime.TypeProcess = 15 Then
+        If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
             ' WorkAge is measured up to the day before the period starts.
             sqlStr = sqlStr & ",dbo.date2(PNT_Person.StartDate,'" & ConvertDate(TDate(1).AddDays(-1)) & "') as WorkAge "
         End If
@@ -112,7 +112,7 @@ Partial Public Class C_ProcessDiligent
                 LoginTime.ID_Company
 
         da_Table.GetDataset(ds_Table, sqlStr, "TAM_SETDiligent", False)
-        If LoginTime.TypeProcess = 33 Then
+        If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             Try
 
                 ds_Table.Tables("TAP_Delinew").Clear()
@@ -123,7 +123,7 @@ Partial Public Class C_ProcessDiligent
             sqlStr = "SELECT    TAP_Delinew.* FROM  TAP_Delinew  Where  ID_Company = " & LoginTime.ID_Company
             da_Table.GetDataset(ds_Table, sqlStr, "TAP_Delinew", False)
         End If
-        If LoginTime.TypeProcess = 242 Then '''ดึงข้อมูลวันหยุดพิเศษ
+        If LoginTime.TypeProcess = EmName_VB.P242_BinBin Then '''ดึงข้อมูลวันหยุดพิเศษ
             Try
                 ds_Table.Tables("TAM_Holiday").Clear()
             Catch ex As Exception
@@ -336,7 +336,7 @@ Partial Public Class C_ProcessDiligent
 
         ' The special bonus is only worked out for TypeProcess 33, the only case in which
         ' TAP_Delinew is loaded.
-        If Val(drEmp("ElnoZo_Sp1") & "") > 0 And LoginTime.TypeProcess = 33 Then
+        If Val(drEmp("ElnoZo_Sp1") & "") > 0 And LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             Call ck_Late()
             ElnoZo_Sp1 = Val(drEmp("ElnoZo_Sp1") & "")
             Try
