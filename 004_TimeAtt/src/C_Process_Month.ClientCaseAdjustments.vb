@@ -312,9 +312,9 @@ Partial Public Class C_Process_Month
                     SELVILIN_OTSTR()
                 End If
 
-            Case 176
+            Case EmName_VB.P176_dranobex
                 _PeriodID.Special3 = 0
-            Case 311 'ค่าเบี้ยเลี้ยง
+            Case EmName_VB.P311_TorneRel 'ค่าเบี้ยเลี้ยง
                 _PeriodID.Special1 = 0
                 If _PeriodID.StatusType = "N" Then
                     ' With SF_travel at 0 or below, Special1 stays 0.
@@ -345,12 +345,12 @@ Partial Public Class C_Process_Month
                     End If
                 End If
 
-            Case 313
+            Case EmName_VB.P313_ALDELIA
                 _PeriodID.Special1 = 0
                 If _PeriodID.StatusType = "N" Then
                     InComZalviTor()
                 End If
-            Case 316
+            Case EmName_VB.P316_ZalmeVo
                 _PeriodID.Special2 = 0
                 If _PeriodID.StatusType = "N" Then
                     Dim SDate, EDate As Date
@@ -468,7 +468,7 @@ Partial Public Class C_Process_Month
                 ckgarvoria_Max()
                 ckgarvoria_Old23()
 
-            Case 370
+            Case EmName_VB.P370_Allerio
                 If _PeriodID.StatusType = "N" Then
                     If drEmp("TypeProcessSalary") & "" = "M" Then
                         Cal_Sp234pelritro_จำกัด_370(DateM(1), DateM(2))
@@ -476,7 +476,7 @@ Partial Public Class C_Process_Month
                         Cal_Sp234pelritro_จำกัด_370(DateD(1), DateD(2))
                     End If
                 End If
-            Case 378
+            Case EmName_VB.P378_Zenmetra
                 If _PeriodID.StatusType = "N" Then
                     If drEmp("TypeProcessSalary") & "" = "M" Then
                         Cal_Sp234บริษัท_valvizo_จำกัด_378(DateM(1), DateM(2))
@@ -484,7 +484,7 @@ Partial Public Class C_Process_Month
                         Cal_Sp234บริษัท_valvizo_จำกัด_378(DateD(1), DateD(2))
                     End If
                 End If
-            Case 379
+            Case EmName_VB.P379_BRARITIX
                 If _PeriodID.StatusType = "N" Then
                     If drEmp("TypeProcessSalary") & "" = "M" Then
                         Cal_Sp234บริษัท_wellania_จำกัด_379(DateM(1), DateM(2))
