@@ -15,7 +15,7 @@ Partial Public Class C_Process_Month
         _PeriodID.EDateOT = Tdate2
         ' These run before the CkPayOT exit below, so they run even when this call totals no OT.
         If ck_processAllIncombyDateOT = True Then
-            If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = 18 Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
+            If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
                 processAllIncombyDateOT(Tdate1, Tdate2)
             Else
                 processAllIncombyDateOT_NotABSEN_Leave(Tdate1, Tdate2)
@@ -266,7 +266,7 @@ Partial Public Class C_Process_Month
             ' TypeProcess 176 reads OT2 from tmp_1 and OT6B from Day_Special, and returns 0 for Dy
             ' and the other rates. Special1 therefore gains nothing from this query.
             Select Case M_Declared.LoginTime.TypeProcess
-                Case 176
+                Case EmName_VB.P176_dranobex
                     sqlStr = "  SELECT  0 as Dy , 0 as OT1, sum(tmp_1) as OT2, 0 as OT3, 0 as OT4, 0 as OT5, 0 as OT6, Sum(OTHB) OTB, Sum(Day_Special) as OT6B " _
                    & ", Sum(OTP1) as OTP1B , Sum(OTP2) as OTP2B, Sum(OTP3) as OTP3B  , Sum(OTP4) as OTP4B , Sum(OTP5) as OTP5B " _
                    & "  FROM TAM_TimeDay Where TAM_TimeDay.PersonID=" & TmpPersonID & " " & SqlH(1) _
@@ -403,7 +403,7 @@ Partial Public Class C_Process_Month
                 End If
                 ' Each rate has its own cap in hours, and a cap of 0 or blank means no cap. These
                 ' caps apply after the carry-over and before rounding.
-                If M_Declared.LoginTime.TypeProcess = 11 Or M_Declared.LoginTime.TypeProcess = 50 Or M_Declared.LoginTime.TypeProcess = 194 Then
+                If M_Declared.LoginTime.TypeProcess = 11 Or M_Declared.LoginTime.TypeProcess = 50 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P194_Sino Then
                     limitotMTmp(0) = Val(drEmp("LimitOT1") & "") * 60
                     limitotMTmp(1) = Val(dr.Item("OT1") & "")
                     If limitotMTmp(1) > limitotMTmp(0) And limitotMTmp(0) > 0 Then dr.Item("OT1") = limitotMTmp(0)
@@ -608,7 +608,7 @@ Partial Public Class C_Process_Month
             ' above is replaced.
             If M_Declared.LoginTime.TypeProcess = 48 Then _PeriodID.FoodN = Val(dr.Item("DF") & "")
             ' TypeProcess 176 moves the WOT sum out of ShifOT and into FoodN.
-            If M_Declared.LoginTime.TypeProcess = 176 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 _PeriodID.ShifOT = 0
                 _PeriodID.FoodN = _PeriodID.FoodN + Val(dr.Item("WOT") & "")
             End If
@@ -645,7 +645,7 @@ Partial Public Class C_Process_Month
         ' The tmp_1..tmp_5 sums are kept in OTxNH/OTxNM and also subtracted from the OTxN totals,
         ' which are already capped and rounded. The result can go negative. VB's \ and Mod
         ' truncate toward zero, so -90 minutes gives H = -1 and M = -30.
-        If M_Declared.LoginTime.TypeProcess = 126 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
             Dim num As Integer = 0
             Try
                 ds_Table.Tables("OTS").Clear()
@@ -705,7 +705,7 @@ Partial Public Class C_Process_Month
                     _PeriodID.OT5N_M = num Mod 60
                 End If
             End If
-        ElseIf M_Declared.LoginTime.TypeProcess = 370 Then
+        ElseIf M_Declared.LoginTime.TypeProcess = EmName_VB.P370_Allerio Then
             Dim num As Integer = 0
             Try
                 ds_Table.Tables("OTS").Clear()
@@ -765,7 +765,7 @@ Partial Public Class C_Process_Month
                     _PeriodID.OT5N_M = num Mod 60
                 End If
             End If
-        ElseIf M_Declared.LoginTime.TypeProcess = 378 Then
+        ElseIf M_Declared.LoginTime.TypeProcess = EmName_VB.P378_Zenmetra Then
             Dim num As Integer = 0
             Try
                 ds_Table.Tables("OTS").Clear()
@@ -825,7 +825,7 @@ Partial Public Class C_Process_Month
                     _PeriodID.OT5N_M = num Mod 60
                 End If
             End If
-        ElseIf M_Declared.LoginTime.TypeProcess = 379 Then
+        ElseIf M_Declared.LoginTime.TypeProcess = EmName_VB.P379_BRARITIX Then
             Dim num As Integer = 0
             Try
                 ds_Table.Tables("OTS").Clear()
