@@ -279,7 +279,7 @@ L1:
             End If
         End If
         If ck_processAllIncombyDateOT Then
-            If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = 18 Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
+            If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
                 ' CKSumLateBeforcePeriod picks which part carries the late/early totals: "N" the
                 ' first part, "P" the second. An unsplit period always carries them in the first
                 ' part.
@@ -351,7 +351,7 @@ L1:
                 _CalOT(T2(3), T2(4), tD1, T2(1))
             End If
             If ck_processAllIncombyDateOT Then
-                If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = 18 Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
+                If M_Declared.LoginTime.TypeProcess = 211 Or M_Declared.LoginTime.TypeProcess = 93 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or M_Declared.LoginTime.TypeProcess = 55 Or M_Declared.LoginTime.TypeProcess = 56 Or M_Declared.LoginTime.TypeProcess = 53 Then
                     If PayPeriod_Loop(1) <> Nothing And drCompanySetup("CKSumLateBeforcePeriod") = "P" Then
                         Call CalLateBeforce(PayPeriod_Loop(1), PayPeriod_Loop(2))
                     Else
