@@ -508,7 +508,7 @@ Partial Public Class C_Process_Month
                    "' AND '" & ConvertDate(Tdate2) & _
                    "'  "
         End If
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             ' Leave types 4 and 5 are kept out of LD and LI here and summed into AT_AN, which the
             ' quota check below assigns to one of them. This query has no tmp_5 column.
             sqlStr = "  SELECT  sum(Pay_Shutdown) as Pay_Shutdown,sum(LeaveD1+LeaveD2+LeaveD3+LeaveD6+LeaveD8+LeaveD9+LeaveD10+LeaveD11+LeaveD12+LeaveD13+LeaveD14+LeaveD15+LeaveD16+LeaveD17+LeaveD18+LeaveD19+LeaveD20) as LD ,sum(LeaveI1+LeaveI2+LeaveI3+LeaveI6+LeaveI8+LeaveI9+LeaveI10+LeaveI11+LeaveI12+LeaveI13+LeaveI14+LeaveI15+LeaveI16+LeaveI17+LeaveI18+LeaveI19+LeaveI20) as LI ,sum(Special1) as  s1, sum(Special2) as s2, sum(Special3) as s3, sum(Special4) as s4," &
@@ -552,7 +552,7 @@ Partial Public Class C_Process_Month
         If ds_Table.Tables("SumL").Rows.Count > 0 Then
             drWDay = ds_Table.Tables("SumL").Rows(0)
             '-->> AT - AN
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Try
                     ds_Table.Tables("L").Clear()
                 Catch ex As Exception
