@@ -356,7 +356,7 @@ Partial Public Class DB_UpdateDB
 
         ' Only TypeProcess 21 gets the two Brilanix tables. These statements have no adoConn check
         ' and are always sent in SQL Server syntax.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -530,7 +530,7 @@ Partial Public Class DB_UpdateDB
 
         ' These four columns go onto TAM_BrilanixServiceConfig, which Nov2006 creates only for
         ' TypeProcess 21. Elsewhere these ALTERs fail and are rolled back.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -601,7 +601,7 @@ Partial Public Class DB_UpdateDB
     Sub update2()
 
         ' Uses the same TypeProcess 21 condition as the table this column is added to.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
