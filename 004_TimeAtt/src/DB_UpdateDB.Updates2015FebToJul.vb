@@ -236,7 +236,7 @@ Partial Public Class DB_UpdateDB
         ' Everything in this block is applied only when LoginTime.TypeProcess matches one of the
         ' values tested below. Other installations skip it.
         If Module_Telrovik.ckLase_UpdateinDataBase <= 251 Then
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 ' Both loops apply the same width change to DS1 to DS31 and to DB1 to DB31 in
                 ' TAM_Work. Each column is altered separately, so a failure on one day does not
                 ' stop the others.
