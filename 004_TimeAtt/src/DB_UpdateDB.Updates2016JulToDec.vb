@@ -164,7 +164,7 @@ Partial Public Class DB_UpdateDB
     ''' installs keep the old column.
     ''' </summary>
     Public Sub Update2016_11()
-        If ckLase_UpdateinDataBase <= 287 AndAlso (LoginTime.TypeProcess = 204 Or LoginTime.EWH) Then
+        If ckLase_UpdateinDataBase <= 287 AndAlso (LoginTime.TypeProcess = EmName_VB.P204_Soltazo Or LoginTime.EWH) Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
