@@ -72,7 +72,7 @@ Partial Public Class DB_UpdateDB
     End If
 
     If Module_Telrovik.ckLase_UpdateinDataBase <= 418 Then
-      If LoginTime.TypeProcess = 313 Then
+      If LoginTime.TypeProcess = EmName_VB.P313_ALDELIA Then
         Try
           cExecute = New connExecute("")
           cExecute.BeginTransaction()
@@ -252,7 +252,7 @@ Partial Public Class DB_UpdateDB
   ''' </summary>
   Public Sub Update2021_03()
     If Module_Telrovik.ckLase_UpdateinDataBase <= 416 Then
-      If LoginTime.TypeProcess = 176 Then
+      If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
         Try
           cExecute = New connExecute("")
           cExecute.BeginTransaction()
@@ -278,7 +278,7 @@ Partial Public Class DB_UpdateDB
     End If
 
     ' Any other TypeProcess never gets this program entry.
-    If LoginTime.TypeProcess <> 21 Then
+    If LoginTime.TypeProcess <> EmName_VB.P21_Brilanix_Food_Product Then
       Exit Sub
     End If
 
@@ -317,7 +317,7 @@ Partial Public Class DB_UpdateDB
   Public Sub Update2020_12()
     If Module_Telrovik.ckLase_UpdateinDataBase <= 413 Then
 
-      If LoginTime.TypeProcess = 21 Then
+      If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
 
         ' TAP_Service_Branch holds one row per company, person, GroupID, Y_, M_ and CMBID. B1 to
         ' B31 and D1 to D31 are 31 nullable float columns each.
