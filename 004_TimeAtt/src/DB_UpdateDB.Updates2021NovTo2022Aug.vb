@@ -383,7 +383,7 @@ Partial Public Class DB_UpdateDB
         End If
 
         If ckLase_UpdateinDataBase <= 428 Then
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
