@@ -190,7 +190,7 @@ Partial Public Class DB_UpdateDB
     ''' </summary>
     Public Sub Update2022_11()
         If Module_Telrovik.ckLase_UpdateinDataBase <= 441 Then
-            If M_Declared.LoginTime.TypeProcess = 176 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
