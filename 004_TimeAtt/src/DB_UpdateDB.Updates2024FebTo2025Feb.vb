@@ -345,7 +345,7 @@ Partial Public Class DB_UpdateDB
 
     Public Sub Update2024_06()
         If ckLase_UpdateinDataBase <= 462 Then
-            If LoginTime.TypeProcess = 373 Then
+            If LoginTime.TypeProcess = EmName_VB.P373_CYNENOR Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
