@@ -114,7 +114,7 @@ Public Class FrmLoadLeaveExcel
                         If ds_Table.Tables("ckleave").Rows.Count <= 0 Then
                             ' The overlap check runs only when TypeProcess is 166. Otherwise only
                             ' exact duplicates are rejected.
-                            If LoginTime.TypeProcess = 166 Then
+                            If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
                                 Try
                                     dtb.Tables("tmp").Clear()
                                 Catch ex As Exception
