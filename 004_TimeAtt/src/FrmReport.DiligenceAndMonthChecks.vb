@@ -230,16 +230,16 @@ Partial Public Class FrmReport
         V._ReportFile = New ReportClass
         ' Only 126, 370, 378 and 379 load a layout. For any other TypeProcess value, no report
         ' file is loaded before Refresh.
-        If M_Declared.LoginTime.TypeProcess = 126 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\alritia\rptTimeProcessDayOT.rpt")
         End If
-        If M_Declared.LoginTime.TypeProcess = 370 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P370_Allerio Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\pelritro\rptTimeProcessDayOT.rpt")
         End If
-        If M_Declared.LoginTime.TypeProcess = 378 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P378_Zenmetra Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\valvizo\rptTimeProcessDayOT.rpt")
         End If
-        If M_Declared.LoginTime.TypeProcess = 379 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P379_BRARITIX Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\wellania\rptTimeProcessDayOT.rpt")
         End If
         V._ReportFile.Refresh()
@@ -309,10 +309,10 @@ Partial Public Class FrmReport
         ' The pelritro layout is the default. 378 and 379 load their own file over it, and every
         ' other TypeProcess keeps this one.
         V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\pelritro\rptTimeProcessDayOTEMp.rpt")
-        If M_Declared.LoginTime.TypeProcess = 378 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P378_Zenmetra Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\valvizo\rptTimeProcessDayOTEMp.rpt")
         End If
-        If M_Declared.LoginTime.TypeProcess = 379 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P379_BRARITIX Then
             V._ReportFile.Load(Application.StartupPath & "\Reports\ReportTime\ByCustomer\wellania\rptTimeProcessDayOTEMp.rpt")
         End If
         V._ReportFile.Refresh()
