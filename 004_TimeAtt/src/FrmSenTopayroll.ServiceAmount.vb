@@ -43,7 +43,7 @@ Partial Public Class FrmSenTopayroll
         ' For process type 21, CFU = 1 takes only positive amounts and any other CFU takes only
         ' negative ones. Zero amounts are left out in both cases. Other process types take every
         ' amount, zero included.
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             If CFU = 1 Then
                 ModulClass.sqlStr = M_Declared.LoginTime.sqlPersonName & ",Money_Service  " & M_Declared.LoginTime.sqlForm & _
                  "  INNER JOIN  PRT_DataPay ON " & _
