@@ -46,7 +46,7 @@ Partial Public Class FrmSenTopayroll
             Case 3  'ส่งจ่ายค่าแรงลาบไม่เป็นศูนย์
                 ' Only for process type 21: CFU = 1 shows only incomes, and any other CFU value
                 ' shows only deductions.
-                If LoginTime.TypeProcess = 21 Then
+                If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                     If CFU = 1 Then
                         gexDec.Visible = False
                     Else
