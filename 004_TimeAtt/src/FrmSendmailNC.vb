@@ -117,7 +117,7 @@ Partial Public Class FrmSendmailNC
         Me.GetMasterData.GetCmb2(ds, da)
         MultiColumnCombo3.DataSource = ds.Tables("Cmb2")
         ' Process type 65 hides these extra options.
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             CheckBox2.Visible = False
             CheckBox3.Visible = False
             CheckBox4.Visible = False
