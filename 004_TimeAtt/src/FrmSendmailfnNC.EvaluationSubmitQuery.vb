@@ -68,7 +68,7 @@ Partial Public Class FrmSendmailfnNC
             Else
                 ' This branch keeps the same join as the one below, but also requires both people
                 ' to have ResignStatus = 1 and the evaluated person to have a PersonCode.
-                If M_Declared.LoginTime.TypeProcess = 65 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
                     sqlStr = "SELECT DISTINCT  " _
                               & " PNT_PersonDetail.Email, PNT_Person.PersonCode, PNT_Person_1.PersonCode  as PersonCodeEMP , PNT_Person_1.FnameT + '  ' + PNT_Person_1.LnameT AS FnameTP1, EVM_SetEvolution.set_name, " _
                                & " PNT_Person.PersonCode + '  ' + PNT_Person.FnameT + '  ' + PNT_Person.LnameT AS autoid, PNM_Cmb2.Cmb2NameT, " _
