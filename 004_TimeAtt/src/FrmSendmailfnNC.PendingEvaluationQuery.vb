@@ -113,7 +113,7 @@ Partial Public Class FrmSendmailfnNC
 
             Else
                 GridEX4.RootTable.Columns(5).Caption = colCaption5
-                If M_Declared.LoginTime.TypeProcess = 65 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
                     ' This query runs only when TypeProcess is 65. Unlike the other branches, any
                     ' EVP_MainEvolution row for the month, year and round counts as done, and no
                     ' score or flag column is checked. Email here comes from PNT_PersonDetail
