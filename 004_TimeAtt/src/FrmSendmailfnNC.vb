@@ -94,7 +94,7 @@ Partial Public Class FrmSendmailfnNC
         Me.MultiColumnCombo3.DataSource = ds.Tables("Cmb2")
 
         ' For TypeProcess 65 these options are hidden.
-        If M_Declared.LoginTime.TypeProcess = 65 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             CheckBox2.Visible = False
             CheckBox3.Visible = False
             CheckBox4.Visible = False
