@@ -358,7 +358,7 @@ Partial Public Class FrmSummer
 
         ' This default hide must stay ahead of the mode blocks below. Those blocks show Button3,
         ' Column10 and Column11 again for modes 25, 82, 128 and 233 and in the Case Else branch.
-        If M_Declared.LoginTime.TypeProcess <> 18 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P18_BELMETEC Then
             TextBox1.Visible = False
             Label8.Visible = False
             Button3.Visible = False
@@ -383,7 +383,7 @@ Partial Public Class FrmSummer
             TabControl1.Controls.Add(TabPage2)
 
         End If
-        If LoginTime.TypeProcess = 62 Then
+        If LoginTime.TypeProcess = EmName_VB.P62_Financial Then
             Label19.Visible = True
         End If
         ' Button4 is hidden for every mode except 72. Mode 128 with edit rights shows it again
@@ -398,7 +398,7 @@ Partial Public Class FrmSummer
             gexPerson.Tables(0).Columns("Column7").Visible = False
             gexPerson.Tables(0).Columns("Column4").Caption = "สิทธิ์ประจำปี"
         End If
-        If CkEditMoney() And LoginTime.TypeProcess = 82 Then
+        If CkEditMoney() And LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
             TextBox1.Visible = False
             Label8.Visible = False
             Button3.Visible = True
@@ -413,7 +413,7 @@ Partial Public Class FrmSummer
             txt_DFood.Visible = False
             Label14.Visible = False
         End If
-        If LoginTime.TypeProcess = 128 Then
+        If LoginTime.TypeProcess = EmName_VB.P128_Apex Then
             gexPerson.Tables(0).Columns("TmpData1").Visible = True
             gexPerson.Tables(0).Columns("TmpData2").Visible = True
             If CkEditMoney() Then
@@ -557,7 +557,7 @@ Partial Public Class FrmSummer
         If LoginTime.TypeProcess = 215 Then
             gexPerson.Tables(0).Columns("New_Annal_AVG").Visible = True
         End If
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Label13.Visible = False
             txt_MFood.Visible = False
             Label12.Visible = False
@@ -587,8 +587,8 @@ Partial Public Class FrmSummer
         ' Modes 18, 91, 235, 236 and 108 keep what was set above.
         If LoginTime.Oper_Function_2565_09_21 Then
             Select Case LoginTime.TypeProcess
-                Case 18
-                Case 82, 25, 128, 233, 91, 235, 236, 108
+                Case EmName_VB.P18_BELMETEC
+                Case EmName_VB.P82_Telnenex, 25, EmName_VB.P128_Apex, EmName_VB.P233_New_work_Out, 91, 235, 236, 108
                 Case Else
                     TabControl1.Controls.Add(TabPage3)
                     GroupBox5.Visible = False
