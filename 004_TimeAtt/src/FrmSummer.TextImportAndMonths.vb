@@ -218,7 +218,7 @@ Partial Public Class FrmSummer
         Dim Total_Sal As Integer
         ' TypeProcess 128 turns this button into the refund-file import. Otherwise it transfers
         ' remaining vacation days into next year's records.
-        If LoginTime.TypeProcess = 128 Then
+        If LoginTime.TypeProcess = EmName_VB.P128_Apex Then
             If MessageBox.Show("คุณต้องการ ที่จะ Import ไฟล์ เงินคืนพักร้อน ปี " & ccMStop.Value.Year & " ใช่หรือไม่ ", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
