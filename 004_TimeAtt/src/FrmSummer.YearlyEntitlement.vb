@@ -235,7 +235,7 @@ Partial Public Class FrmSummer
                 If (row.Item("StartDate") & "") = "" Then
                     GoTo JumpEmp
                 End If
-                If LoginTime.TypeProcess = 62 Then
+                If LoginTime.TypeProcess = EmName_VB.P62_Financial Then
                     If row.Item("StartDate").date >= (ccMStop.Value.AddDays(1)) Then
                         GoTo JumpEmp
                     End If
@@ -364,7 +364,7 @@ Partial Public Class FrmSummer
                 N = 1
                 Tan1(3) = 0
                 ' Type 128 always looks up NewData with month 1.
-                If LoginTime.TypeProcess = 128 Then
+                If LoginTime.TypeProcess = EmName_VB.P128_Apex Then
                     Tan1(1) = 1
                 End If
                 ' Service bands are checked in order from 1 to 12, and the first match wins. Each
@@ -423,7 +423,7 @@ Partial Public Class FrmSummer
 
             ' For type 128, when the employee started in the previous calendar year, the helper's
             ' minutes plus moved-in leave replace the carry. New_Annal is then left out.
-            If LoginTime.TypeProcess = 128 Then
+            If LoginTime.TypeProcess = EmName_VB.P128_Apex Then
                 Dim tmpyear_start As Date = row.Item("StartDate")
                 '-----เพราะผู้ร้องอยากคำนวณปีที่เกิดขั้นตอนอายุทันที
                 If tmpyear_start.Year = ccMStop.Value.Year - 1 Then
@@ -601,7 +601,7 @@ Partial Public Class FrmSummer
             If L1 < 0 Or Dcul = 0 Then
                 CkV(0) = 0
                 CkV(1) = 0
-                If LoginTime.TypeProcess = 18 Then 'จำกัดวันสิทธิพัก
+                If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then 'จำกัดวันสิทธิพัก
 
                     ' TextBox1 is the required days of leave. If taken leave reached it, all of L1
                     ' is paid. Otherwise the unused part is held back. With a limit of 6 days at
@@ -619,7 +619,7 @@ Partial Public Class FrmSummer
                     End If
                 End If
 
-                If LoginTime.TypeProcess = 82 Then 'เงินเดือน/30*สิทธิ์พัก
+                If LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then 'เงินเดือน/30*สิทธิ์พัก
                     CkV(0) = 0
                     CkV(1) = L1
                     If L1 > 0 Then
@@ -667,7 +667,7 @@ Partial Public Class FrmSummer
             Xy = Xy Mod HPer
             Tan1(6) = Tan1(6) & "-" & Xy \ 60 & ":" & Xy Mod 60
 
-            If LoginTime.TypeProcess = 18 Then
+            If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Then
                 If CkV(1) > 0 Then
                     If Trim(row.Item("TypeProcessSalary") & "") = "M" Then
                         ' This is a per-minute rate from CalIncomeOT. A monthly amount is first
@@ -681,7 +681,7 @@ Partial Public Class FrmSummer
                 End If
             End If
 
-            If LoginTime.TypeProcess = 128 Then '--ซัมเมอร์
+            If LoginTime.TypeProcess = EmName_VB.P128_Apex Then '--ซัมเมอร์
                 Cule = 0
                 If L1 > 0 Then
                     Try
@@ -730,7 +730,7 @@ Partial Public Class FrmSummer
                 End If
             End If
 
-            If LoginTime.TypeProcess = 233 Then
+            If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
                 CdDoy = ""
                 ' Each year over Beltalio_1 adds Beltalio_2 days, capped at Beltalio_3. With 8 years,
                 ' Beltalio_1 5, Beltalio_2 1 and a base of 10, the total is 13.
@@ -793,12 +793,12 @@ Partial Public Class FrmSummer
             ' The types listed keep the payout worked out above. Type 351 also drops the new
             ' entitlement.
             Select Case LoginTime.TypeProcess
-                Case 18
+                Case EmName_VB.P18_BELMETEC
                     '----ลดเงินเดือน และ ลงโอทีได้
-                Case 82 '---ลดเงินเดือน และ ลงโอทีไม่ได้
+                Case EmName_VB.P82_Telnenex '---ลดเงินเดือน และ ลงโอทีไม่ได้
                 Case 25
-                Case 128
-                Case 233
+                Case EmName_VB.P128_Apex
+                Case EmName_VB.P233_New_work_Out
                 Case 91, 235, 108
                 Case 351 '--ไม่ปัดวันลา บันทึกความง่วงอย่างเดียว 18/11/2558
                     Tan1(3) = 0
