@@ -471,7 +471,7 @@ L1:
 
         ' And binds tighter than Or, so this means (adoConn = 1 And Type_LeavesummerAuto = 1) Or
         ' TypeProcess = 28 Or TypeProcess = 62.
-        If (ModulClass.adoConn = 1 And LoginTime.Type_LeavesummerAuto = 1 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 62) Then
+        If (ModulClass.adoConn = 1 And LoginTime.Type_LeavesummerAuto = 1 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = EmName_VB.P62_Financial) Then
 
             Try
                 Dim Frm As frmSummerAuto
