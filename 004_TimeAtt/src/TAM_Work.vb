@@ -101,7 +101,7 @@ Public Class TAM_Work
 
                 dayShift = b(i).Trim
 
-                If LoginTime.TypeProcess = 137 Then  '<<<<< KIEM TRA IMPORT EXCEL HEAD OFF >>>>'
+                If LoginTime.TypeProcess = EmName_VB.P137_Wing Then  '<<<<< KIEM TRA IMPORT EXCEL HEAD OFF >>>>'
 
                     ' A "*" flags the day (ckh) and is stripped. Such a day never inherits a
                     ' shift.
