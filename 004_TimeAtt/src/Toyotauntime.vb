@@ -9,7 +9,7 @@ Public Class Toyotauntime
             Dim obj As New frmImportAllowExp
             obj.ShowDialog()
             Exit Sub
-        ElseIf LoginTime.TypeProcess = 65 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             If LoginTime.ID_Company = 1 Or LoginTime.ID_Company = 3 Or LoginTime.ID_Company = 4 Or LoginTime.ID_Company = 9 _
              Or LoginTime.ID_Company = 10 Or LoginTime.ID_Company = 24 Then
                 Dim obj As New frmImportAllowExpBELLAVIK
