@@ -66,7 +66,7 @@ Public Class frmAddStatusInOut
             End If
 
         End If
-        If LoginTime.TypeProcess = 37 Then
+        If LoginTime.TypeProcess = EmName_VB.P37_Galmeno_Over_Night Then
             Try
                 ' Accessing a missing column throws, so the Catch is the "column not found" branch
                 ' and adds CkService only once.
