@@ -57,7 +57,7 @@ Public Class frmAddTimePerson
         ' The table and column names are built from iCm_Cost. Name_ must match the DisplayMember
         ' and ValueMember set on Mcc_Cm.
         sqlStr = "SELECT  *, Cmb" & LoginTime.iCm_Cost & "Code as Code ,Cmb" & LoginTime.iCm_Cost & "NameT as Name_   FROM PNM_Cmb" & LoginTime.iCm_Cost & " Order by Cmb" & LoginTime.iCm_Cost & "Code  "
-        If LoginTime.TypeProcess = 336 Then
+        If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             ' For process 336, rows whose Show_STI is set to a non-zero value are left out.
             sqlStr = "SELECT  *, Cmb" & LoginTime.iCm_Cost & "Code as Code ,Cmb" & LoginTime.iCm_Cost & "NameT as Name_   FROM PNM_Cmb" & LoginTime.iCm_Cost & "   Where Show_STI is null or Show_STI=0     Order by Cmb" & LoginTime.iCm_Cost & "Code  "
         End If
@@ -70,10 +70,10 @@ Public Class frmAddTimePerson
     Sub frmAddTimePerson_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The MachineNo combo is loaded only for process 275 or 336; otherwise the column keeps
         ' its normal editor.
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             LoadCm()
         End If
-        If LoginTime.TypeProcess = 336 Then
+        If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             LoadCm()
         End If
         LoadLang()
@@ -105,7 +105,7 @@ Public Class frmAddTimePerson
             gexTimeCard.Tables(0).Columns("Memo_").Visible = True
             gexTimeCard.Tables(0).Columns("Memo_").Caption = "Vender code"
         End If
-        If LoginTime.TypeProcess = 336 Then
+        If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             gexTimeCard.Tables(0).Columns("MachineNo").Caption = "โครงการ"
         End If
     End Sub
@@ -277,7 +277,7 @@ Public Class frmAddTimePerson
     Private Sub gexTimeCard_EndCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.EndCustomEditEventArgs) Handles gexTimeCard.EndCustomEdit
         Select Case e.Column.Key
             Case "MachineNo"
-                If LoginTime.TypeProcess = 275 Then
+                If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
                     ' An empty combo leaves the cell unchanged.
                     If Mcc_Cm.Text.Trim = "" Then
                         Exit Sub
@@ -300,7 +300,7 @@ Public Class frmAddTimePerson
                     ' Cleared so the next edit starts blank.
                     Mcc_Cm.Text = ""
                 End If
-                If LoginTime.TypeProcess = 336 Then
+                If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
                     If Mcc_Cm.Text.Trim = "" Then
                         Exit Sub
                     End If
@@ -336,11 +336,11 @@ Public Class frmAddTimePerson
     Private Sub gexTimeCard_InitCustomEdit(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.InitCustomEditEventArgs) Handles gexTimeCard.InitCustomEdit
         Select Case e.Column.Key
             Case "MachineNo"
-                If LoginTime.TypeProcess = 275 Then
+                If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
                     Mcc_Cm.Visible = True
                     e.EditControl = Mcc_Cm
                 End If
-                If LoginTime.TypeProcess = 336 Then
+                If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
                     Mcc_Cm.Visible = True
                     e.EditControl = Mcc_Cm
                 End If
