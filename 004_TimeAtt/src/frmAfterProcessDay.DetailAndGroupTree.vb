@@ -88,7 +88,7 @@ Partial Public Class frmAfterProcessDay
 
     Public Sub CkLoadCost(ByVal ID As Double)
         ' Cost detail loads only for process types 118, 241 and 244.
-        If LoginTime.TypeProcess = 118 Or LoginTime.TypeProcess = 241 Or LoginTime.TypeProcess = 244 Then
+        If LoginTime.TypeProcess = EmName_VB.P118_J8 Or LoginTime.TypeProcess = EmName_VB.P241_Jobbyproject Or LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             Try
                 ds_DataLoad.Tables("TAP_TimeMachine").Clear()
             Catch ex As Exception
@@ -176,7 +176,7 @@ Partial Public Class frmAfterProcessDay
         End If
 
 
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 ds_Table.Tables("CkT").Rows.Clear()
             Catch
@@ -360,7 +360,7 @@ Partial Public Class frmAfterProcessDay
 
                 ' For process type 126, these three columns are editable only between the Add and
                 ' Cancel buttons.
-                If LoginTime.TypeProcess = 126 Then
+                If LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
                     gexTime.Tables(0).Columns("Ck_payHoliday").EditType = Janus.Windows.GridEX.EditType.Combo
                     gexTime.Tables(0).Columns("Ck_TypeOT").EditType = Janus.Windows.GridEX.EditType.Combo
                     gexTime.Tables(0).Columns("C_DayInc_S").EditType = Janus.Windows.GridEX.EditType.NumericEdit
@@ -382,7 +382,7 @@ Partial Public Class frmAfterProcessDay
             Case 5  'ยกเลิก
                 ModuleToolBar.SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, True, False, False, True, Ck_codeMenu)
 
-                If LoginTime.TypeProcess = 126 Then
+                If LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
                     gexTime.Tables(0).Columns("Ck_payHoliday").EditType = Janus.Windows.GridEX.EditType.NoEdit
                     gexTime.Tables(0).Columns("Ck_TypeOT").EditType = Janus.Windows.GridEX.EditType.NoEdit
                     gexTime.Tables(0).Columns("C_DayInc_S").EditType = Janus.Windows.GridEX.EditType.NoEdit
