@@ -67,7 +67,7 @@ Partial Public Class frmAfterProcessDay
             gexTime.RootTable.Columns("S_OTH6").Caption = "เวลาคลาดเคลื่อน"
         End If
         SetToolsBar(tlbMenubar, False, True, False, False, False, True, True, True, True, True, False, False, True, Ck_codeMenu)
-        If M_Declared.LoginTime.TypeProcess <> 21 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P21_Brilanix_Food_Product Then
             MenuItem28.Visible = False
         End If
         ' GroupBy is set whether or not SetGroup runs.
@@ -249,7 +249,7 @@ Partial Public Class frmAfterProcessDay
         If M_Declared.LoginTime.TypeProcess = 138 Then
             gexTime.Tables(0).Columns("Day_Wages").Caption = "ค่ารถ"
         End If
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             PictureBox4.Visible = True
         End If
         If M_Declared.LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
@@ -293,7 +293,7 @@ Partial Public Class frmAfterProcessDay
         CheckShow()
         LoadLang()
         gexTime.Hierarchical = False
-        If M_Declared.LoginTime.Ck_Costcenter = 1 Or M_Declared.LoginTime.TypeProcess = 252 Then
+        If M_Declared.LoginTime.Ck_Costcenter = 1 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             CkworkCenter.Visible = True
 
             Try
@@ -350,7 +350,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 241 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P241_Jobbyproject Then
             CkworkCenter.Visible = True
             Try
                 ds_Table.Tables("TAM_GroupProduct2").Clear()
@@ -404,7 +404,7 @@ Partial Public Class frmAfterProcessDay
         If M_Declared.LoginTime.TypeProcess = 198 Then
             MenuItem42.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             gexTime.Tables(0).Columns("Special1").Caption = "เงินจูงใจพนักงาน"
             gexTime.Tables(0).Columns("Day_Special").Caption = "เงินพิเศษ (2)"
             gexTime.Tables(0).Columns("Machine_In").Visible = False
@@ -819,7 +819,7 @@ Partial Public Class frmAfterProcessDay
             MenuItem14.Visible = False
             MenuItem23.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 244 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             CkworkCenter.Visible = True
             Try
                 ds_Table.Tables("TAM_GroupProduct1").Clear()
@@ -1062,7 +1062,7 @@ Partial Public Class frmAfterProcessDay
                 gexTime.Tables(0).Columns("Day_FoodOverOT").Caption = "ค่าอาหารโอที"
                 MenuItem51.Visible = True
 
-            Case 37, 280
+            Case EmName_VB.P37_Galmeno_Over_Night, EmName_VB.P280_Bus
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1091,11 +1091,11 @@ Partial Public Class frmAfterProcessDay
                 MenuItem48.Visible = True
                 MenuItem48.Text = "การใช้โรงอาหาร"
 
-            Case 281
+            Case EmName_VB.P281_NORLETOR
                 MenuItem41.Visible = True
                 MenuItem41.Text = "บันทึกการทำงานตาม Project"
 
-            Case 37, 275
+            Case EmName_VB.P37_Galmeno_Over_Night, EmName_VB.P275_LANLENEX_OTON
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1132,7 +1132,7 @@ Partial Public Class frmAfterProcessDay
                     gexTime.Tables(0).Columns("Unfinish_Work").CellStyle.BackColor = Color.Linen
                 End Try
 
-            Case 290
+            Case EmName_VB.P290_Food_ZendeZa
                 Try
                     If gexTime.Tables(0).Columns("CM2_User").Key <> "CM2_User" Then
                     End If
@@ -1167,7 +1167,7 @@ Partial Public Class frmAfterProcessDay
                 End Try
             ' For 21 the child table shows only S1 and S2 with new captions, and every hour, leave
             ' and income column is hidden.
-            Case 21
+            Case EmName_VB.P21_Brilanix_Food_Product
                 gexTime.RootTable.ChildTables(0).Columns("WorkH").Visible = False
                 gexTime.RootTable.ChildTables(0).Columns("OT1H").Visible = False
                 gexTime.RootTable.ChildTables(0).Columns("OT2H").Visible = False
@@ -1190,7 +1190,7 @@ Partial Public Class frmAfterProcessDay
                 gexTime.Tables(0).Columns("OTH6B").Caption = "OT ฐาน 8"
                 gexTime.Tables(0).Columns("Special1").Caption = "OT ฐาน 7"
 
-            Case 311
+            Case EmName_VB.P311_TorneRel
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1225,7 +1225,7 @@ Partial Public Class frmAfterProcessDay
                     gexTime.Tables(0).Columns("tmp_3").CellStyle.BackColor = Color.MediumBlue
                 End Try
 
-            Case 313
+            Case EmName_VB.P313_ALDELIA
                 Try
                     gexTime.Tables(0).Columns.Remove(gexTime.Tables(0).Columns("Special1"))
                 Catch ex As Exception
@@ -1270,7 +1270,7 @@ Partial Public Class frmAfterProcessDay
 
 
                 Next
-            Case 316
+            Case EmName_VB.P316_ZalmeVo
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1286,7 +1286,7 @@ Partial Public Class frmAfterProcessDay
 
             Case 319
                 gexTime.Tables(0).Columns("Column1").Visible = True
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
@@ -1407,7 +1407,7 @@ Partial Public Class frmAfterProcessDay
             Case ModulBut.Company.Garvoria
                 MenuItem28.Text = "บันทึกเบิกเบี้ยเลี้ยงเเละค่าที่พัก"
                 MenuItem28.Visible = True
-            Case 373
+            Case EmName_VB.P373_CYNENOR
                 Try
                     If gexTime.Tables(0).Columns("tmp_1").Key <> "tmp_1" Then
                     End If
