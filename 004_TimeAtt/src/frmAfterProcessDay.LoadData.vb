@@ -49,7 +49,7 @@ Partial Public Class frmAfterProcessDay
 
             ' For TypeProcess 21 the four labels are not updated when a person is shown, so they
             ' keep their earlier text. The empty branch below still sets them.
-            If LoginTime.TypeProcess <> 21 Then
+            If LoginTime.TypeProcess <> EmName_VB.P21_Brilanix_Food_Product Then
                 ' Setup 166 shows the sixth combo field in the fourth label instead of the fourth.
                 If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
                     T1.Text = LoginTime.L_Cmb1 & " : " & da_Navigation.DS_GetColum(Me, ds_Navigation, "Cmb1NameT", "Navigation") & ""
@@ -97,7 +97,7 @@ Partial Public Class frmAfterProcessDay
         ' The query choices below are plain assignments, so the last one that matches wins.
         ' Ck_TransferCMID = 1 replaces the 116/14/130 queries. Any of those replaces the base
         ' query and drops the 176/213 extra columns.
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             ' Turns a minute count into hh:mm by adding it to day zero and keeping the time part.
             ' For example, 90 becomes "01:30". Only the time of day survives, so 1500 minutes
             ' shows "01:00". Zero or negative values show as blank.
@@ -160,7 +160,7 @@ Partial Public Class frmAfterProcessDay
               "order by  TAM_TimeDay.WorkDay ,TAM_TimeDay.No_ofShift"
         End If
 
-        If LoginTime.TypeProcess = 290 Then
+        If LoginTime.TypeProcess = EmName_VB.P290_Food_ZendeZa Then
             sqlStr = "SELECT TAM_TimeDay.* , TAM_TimeDay_tmp.CM2_User " &
                ", CASE WHEN TypeOT='H' or TypeOT='HD'  THEN cast(1 as bit) ELSE cast(0 as bit) END AS Ck_TypeOT " &
               ", CASE WHEN TAP_Person_NotPayHoliday.Date_NotPayHoliday IS NULL THEN CAST(0 AS bit) ELSE CAST(1 AS bit) END AS Ck_payHoliday   " &
@@ -188,7 +188,7 @@ Partial Public Class frmAfterProcessDay
         ' The old child rows and the relation are removed before the refill. The relation must be
         ' gone before the child table is rebuilt. Each step is wrapped in Try because neither
         ' exists on the first load.
-        If LoginTime.Ck_Costcenter = 1 Or LoginTime.TypeProcess = 252 Then
+        If LoginTime.Ck_Costcenter = 1 Or LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Try
                 ds_DataLoad.Tables("TAP_TimeMachine").Clear()
             Catch ex As Exception
