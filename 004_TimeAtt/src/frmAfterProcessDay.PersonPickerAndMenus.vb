@@ -197,7 +197,7 @@ Partial Public Class frmAfterProcessDay
     Private Sub PictureBox4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         ' LoginTime.TypeProcess picks which dialog this button opens; other menu handlers branch
         ' on it the same way.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             If frmCkBrilanix_ Is Nothing Then
                 frmCkBrilanix_ = New frmCkBrilanix
             ElseIf frmCkBrilanix_.IsDisposed Then
@@ -244,12 +244,12 @@ Partial Public Class frmAfterProcessDay
 
     Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         'ใบงาน
-        If LoginTime.TypeProcess = 244 Then
+        If LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             Dim fr As New frmWorkProjectFenvabex
             fr.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
             fr.personID = tmpID
             fr.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 198 Or LoginTime.TypeProcess = 176 Or LoginTime.TypeProcess = 199 Then
+        ElseIf LoginTime.TypeProcess = 198 Or LoginTime.TypeProcess = EmName_VB.P176_dranobex Or LoginTime.TypeProcess = 199 Then
             Dim fr As New frmRequest_CostCenter
             fr.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
             fr.PersonID = tmpID
@@ -294,7 +294,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
     Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
-        If LoginTime.TypeProcess = 281 Then
+        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
             Dim frm As New frmCostbyUser
             frm.TextBox1.Text = lblName.Text
             If ds_DataLoad.Tables("DataLoad").Rows.Count > 0 Then
@@ -355,7 +355,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
     Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Dim fr As New frmRequest_Special1
             fr.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
             fr.PersonID = tmpID
@@ -451,7 +451,7 @@ Partial Public Class frmAfterProcessDay
     End Sub
 
     Private Sub MenuItem48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Dim frmC As New frmAddTimePersonBus
             ' This branch needs a WorkDay from the selected row, so nothing opens when the list is
             ' empty.
