@@ -296,7 +296,7 @@ Partial Public Class frmAfterProcessDay
 
         End If
         '------------------------------------
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             ' Rows whose ShiftCode is "ERR" are struck through in red across the whole row.
             FormatCondLess = New Janus.Windows.GridEX.GridEXFormatCondition(gexTime.RootTable.Columns("ShiftCode"), ConditionOperator.Equal, "ERR")
             FormatCondLess.FormatStyle.FontStrikeout = Janus.Windows.GridEX.TriState.True
@@ -304,7 +304,7 @@ Partial Public Class frmAfterProcessDay
             gexTime.RootTable.FormatConditions.Add(FormatCondLess)
         End If
         '---------------------------------
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             ' These adds run with no existence check, unlike the guarded adds further down, so
             ' this block expects tmp_1 to tmp_3 and the Machine_ columns to be absent.
             gexTime.Tables(0).Columns.Add("tmp_1")
@@ -670,7 +670,7 @@ Partial Public Class frmAfterProcessDay
 
                 End Try
             ' Unfinish_Work carries a different caption here than for type 176.
-            Case 24
+            Case EmName_VB.P24_Brilanix_Zenranix
                 Try
                     If gexTime.Tables(0).Columns("Unfinish_Work").Key <> "Unfinish_Work" Then
 
