@@ -21,7 +21,7 @@ Public Class frmBeltanixCutoT
     Private Sub frmBeltanixCutoT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Types 27 and 121 also match the next check, which replaces this title but keeps these
         ' label texts.
-        If M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 121 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 121 Then
             Me.Text = "ปัดเศษเวลาการทำงาน "
             Label7.Text = "ปัดเวลาวันปกติ"
             Label8.Text = "ปัดเวลาวันหยุด"
