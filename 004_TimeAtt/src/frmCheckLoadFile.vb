@@ -21,7 +21,7 @@ Public Class frmCheckLoadFile
         LoadData()
         ' This branch relabels the same log by column position 0 to 4, so the layout column order
         ' must not change.
-        If LoginTime.TypeProcess = 166 Then
+        If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
             Me.Text = "ตรวจสอบการประมวลผลเมื่ออนุมัติใบลา"
             gexStatus.Tables(0).Columns(0).Caption = "วันที่เวลา"
             gexStatus.Tables(0).Columns(1).Caption = "รายละเอียด"
