@@ -49,7 +49,7 @@ Public Class frmCkChangeHolidayWeb_Global
             gexTime.Tables(0).Columns("DateToObmevik").Caption = "วันที่หยุดเดิม"
         End If
 
-        If LoginTime.TypeProcess = 194 Then
+        If LoginTime.TypeProcess = EmName_VB.P194_Sino Then
             gexTime.Tables(0).Columns("FnameT2").Visible = False
             gexTime.Tables(0).Columns("PersonCode2").Visible = False
 
@@ -225,7 +225,7 @@ Public Class frmCkChangeHolidayWeb_Global
 
                             cExecute.cmdTxt()
                             cExecute.ExecuteNonQuery()
-                            If LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 17 Or LoginTime.TypeProcess = 194 Or LoginTime.TypeProcess = 91 Or LoginTime.TypeProcess = 306 Then
+                            If LoginTime.E_Tiger.E_TigerTypeCase_ForDatabase = 17 Or LoginTime.TypeProcess = EmName_VB.P194_Sino Or LoginTime.TypeProcess = 91 Or LoginTime.TypeProcess = 306 Then
 
                             Else
 
