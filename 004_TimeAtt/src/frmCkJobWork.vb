@@ -6,7 +6,7 @@ Public Class frmCkJobWork
     Public CkShow As Boolean = False
     Sub loadData()
         ' With any other TypeProcess the grid is left unchanged.
-        If LoginTime.TypeProcess <> 102 Then Exit Sub
+        If LoginTime.TypeProcess <> EmName_VB.P102_Velranex Then Exit Sub
 
         Try
             ' On the first call no DataLoad table exists yet, so this throws and the empty Catch
