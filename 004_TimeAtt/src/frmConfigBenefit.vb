@@ -48,7 +48,7 @@ Public Class frmConfigBenefit
 
         '688	82	หยุดกะ + ค่ายกของ 'เพิ่ม เป็น "หยุดกะ + ได้ค่ายกของ" "หยุดกะ + ไม่ได้ค่ายกของ"
 
-        If LoginTime.TypeProcess = 82 Then
+        If LoginTime.TypeProcess = EmName_VB.P82_Telnenex Then
             ' Each branch that replaces the list clears it first, so numbering restarts at 1. When
             ' several conditions hold, the last matching block wins.
             Me.Text = "กะที่ได้ค่ายกของ"
@@ -97,7 +97,7 @@ Public Class frmConfigBenefit
 
         ' Both columns are rebound to the break-time fields Nchow1 and Nchow2. ShiftCase is then
         ' edited as plain text.
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Me.Text = "ตั้งช่วงเวลาพัก Audit"
             Me.GridEX1.Tables(0).Columns("ValviNiaShift").Visible = True
             Me.GridEX1.Tables(0).Columns("ValviNiaShift").DataMember = "Nchow2"
@@ -111,7 +111,7 @@ Public Class frmConfigBenefit
         End If
 
         ' Case_ is read only here in Load. A caller must set it before the form is shown.
-        If LoginTime.TypeProcess = 313 And Case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P313_ALDELIA And Case_ = 1 Then
             Me.Text = "กำหนดเวลาหลังเลิกงานที่จะได้รับเงิน"
             Me.GridEX1.Tables(0).Columns("ShiftCase").Caption = "เวลาเข้าออก"
             Me.GridEX1.Tables(0).Columns("ShiftCase").DataMember = "Tinout"
