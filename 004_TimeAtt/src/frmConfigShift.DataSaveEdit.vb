@@ -55,7 +55,7 @@ Partial Public Class frmConfigShift
         If M_Declared.LoginTime.Type_CaseProgram = 1 Then
             cmdsqlStr = " ,ShiftCase=? ,CK_ViCountShift=? "
         End If
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             cmdsqlStr = " ,ShiftCase=? "
         End If
         If M_Declared.LoginTime.TypeProcess = 256 Then
@@ -237,7 +237,7 @@ Partial Public Class frmConfigShift
             cExecute.parameter("@p52", Val(CK_LimilOTLowB.Text & ""))
         End If
         cExecute.sqlParameter_Value("@p53", "NV", TShiftRam.Text)
-        If M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = 311 Then
+        If M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P311_TorneRel Then
             ' For 304 and 311, txtPrineno becomes the first field, which moves TShiftRam to the
             ' second comma-separated field.
             cExecute.parameter("@p53", txtPrineno.Text & "," & TShiftRam.Text)
@@ -247,7 +247,7 @@ Partial Public Class frmConfigShift
         cExecute.sqlParameter_Value("@p56", "B", CanNotRequestOT.Checked)
         cExecute.sqlParameter_Value("@p57", "B", cksplitShift.Checked)
         cExecute.sqlParameter_Value("@p58", "B", ckShiftkiTo.Checked)
-        If M_Declared.LoginTime.TypeProcess = 109 Or M_Declared.LoginTime.TypeProcess = 268 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Or M_Declared.LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             cExecute.sqlParameter_Value("@p59", "NV", LamtanOT1.Text & "," & LamtanOT2.Text & "," & Val(LamtanOT3.Text) & "," & LamtanOT4.Text & "," & LamtanOT5.Text & "," & Val(LamtanOT6.Text) & "," & Val(LamtanOT7.Text) & "," & Val(LamtanOT8.Text) & "")
         Else
             ' Seven commas give eight empty fields, the same count the LamtanOT1 to LamtanOT8
@@ -265,7 +265,7 @@ Partial Public Class frmConfigShift
         ' may set it again, and the number of fields depends on the process: 16 for 245 and 295, 3
         ' for 256, 2 for 138 and 321, and 1 for 325 and 64. ",,,,," still carries six empty fields
         ' to match Compart1 to Compart6.
-        If M_Declared.LoginTime.TypeProcess = 26 Or M_Declared.LoginTime.TypeProcess = 322 Or M_Declared.LoginTime.TypeProcess = 219 Or M_Declared.LoginTime.TypeProcess = 231 Then
+        If M_Declared.LoginTime.TypeProcess = 26 Or M_Declared.LoginTime.TypeProcess = 322 Or M_Declared.LoginTime.TypeProcess = 219 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             cExecute.sqlParameter_Value("@p67", "NV", Compart1.Text.Trim & "," & Compart2.Text.Trim & "," & Compart3.Text.Trim & "," & Compart4.Text.Trim & "," & Compart5.Text.Trim & "," & Compart6.Text.Trim)
         Else
             cExecute.sqlParameter_Value("@p67", "NV", ",,,,,")
@@ -287,7 +287,7 @@ Partial Public Class frmConfigShift
 
             Case 138
                 cExecute.parameter("@p67", Bcar1.Text.Trim & "," & Bcar2.Text.Trim)
-            Case 176
+            Case EmName_VB.P176_dranobex
                 cExecute.parameter("@p67", Mcar1.Text.Trim & "," & Mcar2.Text.Trim & "," & Mcar3.Text.Trim & "," & Mcar4.Text.Trim & "," & Mcar5.Text.Trim & "," & Mcar6.Text.Trim)
             Case 276
                 cExecute.parameter("@p67", txtV1.Text.Trim & "," & txtV2.Text.Trim & "," & txtV3.Text.Trim & "," & txtV4.Text.Trim)
@@ -307,7 +307,7 @@ Partial Public Class frmConfigShift
         cExecute.sqlParameter_Value("@p70", "NV", Val(BreakOT.Text & ""))
         ' @p71 and @p72 are added after @p70 because their markers come last in the statement.
         ' They line up only with the fragment chosen for the same setting above.
-        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> 176 AndAlso M_Declared.LoginTime.TypeProcess <> 256 Then
+        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> EmName_VB.P176_dranobex AndAlso M_Declared.LoginTime.TypeProcess <> 256 Then
 
             ' If the day/night box is blank, 1 is saved.
             If mccDayorNight.Text.Trim = "" Then
@@ -317,7 +317,7 @@ Partial Public Class frmConfigShift
             End If
             cExecute.sqlParameter_Value("@p72", "B", CK_ViCountShift.Checked)
         End If
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
 
             If mccDayorNight.Text.Trim = "" Then
                 cExecute.sqlParameter_Value("@p71", "I", 1)
@@ -333,7 +333,7 @@ Partial Public Class frmConfigShift
 
         End If
         Select Case M_Declared.LoginTime.TypeProcess
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 cExecute.parameter("@p67", Auto_1.Text.Trim & "," & Auto_2.Text.Trim)
             Case 325
                 cExecute.parameter("@p67", Auto_1.Text.Trim)
