@@ -253,7 +253,7 @@ Partial Public Class frmConfigShift
             Case 4
                 ' These checks apply only when TypeProcess is 109. Boxes 1, 2, 4 and 5 are
                 ' checked. An empty box, or one holding only ":", is skipped.
-                If M_Declared.LoginTime.TypeProcess = 109 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Then
                     Dim dTime As DateTime
                     If LamtanOT1.Text <> "" And LamtanOT1.Text <> ":" Then
                         Try
@@ -425,7 +425,7 @@ GG:
             Case 12
                 ' When TypeProcess is 209, this button opens frmGalveVex instead and returns
                 ' without showing frmConfigBenefit.
-                If M_Declared.LoginTime.TypeProcess = 209 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P209_FenviVik Then
                     Dim frm As New frmGalveVex
                     frm.ShowDialog()
                     Exit Sub
