@@ -404,16 +404,16 @@ Partial Public Class frmConfigShift
                 GroupBox29.Visible = True
             Case 138
                 GroupBox31.Visible = True
-            Case 321, 325, 64
+            Case EmName_VB.P321_Nortalor, 325, 64
                 GroupBox32.Visible = True
-            Case 176
+            Case EmName_VB.P176_dranobex
                 GroupBox33.Visible = True
             Case 338
                 GroupBox34.Visible = True
             Case 276
                 GroupBox35.Visible = True
         End Select
-        txtFurukawa.Visible = (M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = 311)
+        txtFurukawa.Visible = (M_Declared.LoginTime.TypeProcess = 304 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P311_TorneRel)
         CkAED = ""
         GroupBox2.Enabled = False
         GroupBox10.Enabled = False
