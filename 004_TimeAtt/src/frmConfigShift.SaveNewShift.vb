@@ -240,7 +240,7 @@ Partial Public Class frmConfigShift
         ModulClass.cExecute.parameter("@p56", CanNotRequestOT.Checked)
         ModulClass.cExecute.parameter("@p57", cksplitShift.Checked)
         ModulClass.cExecute.parameter("@p58", ckShiftkiTo.Checked)
-        If (M_Declared.LoginTime.TypeProcess = 109 Or M_Declared.LoginTime.TypeProcess = 268) Then
+        If (M_Declared.LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Or M_Declared.LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless) Then
             ' Eight comma fields. LamtanOT3, 6, 7 and 8 pass through Val; the rest are stored as
             ' typed.
             ModulClass.cExecute.parameter("@p59", LamtanOT1.Text & "," & LamtanOT2.Text & "," & Val(LamtanOT3.Text) & "," & LamtanOT4.Text & "," & LamtanOT5.Text & "," & Val(LamtanOT6.Text) & "," & Val(LamtanOT7.Text) & "," & Val(LamtanOT8.Text) & "")
@@ -256,7 +256,7 @@ Partial Public Class frmConfigShift
         ModulClass.cExecute.parameter("@p65", Val("" & LateDelinewBD2.Text & ""))
         ModulClass.cExecute.parameter("@p66", Val("" & LateDelinew3.Text & ""))
 
-        If M_Declared.LoginTime.TypeProcess = 26 Or M_Declared.LoginTime.TypeProcess = 322 Or M_Declared.LoginTime.TypeProcess = 219 Or M_Declared.LoginTime.TypeProcess = 231 Then
+        If M_Declared.LoginTime.TypeProcess = 26 Or M_Declared.LoginTime.TypeProcess = 322 Or M_Declared.LoginTime.TypeProcess = 219 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             ModulClass.cExecute.parameter("@p67", Compart1.Text.Trim & "," & Compart2.Text.Trim & "," & Compart3.Text.Trim & "," & Compart4.Text.Trim & "," & Compart5.Text.Trim & "," & Compart6.Text.Trim)
         Else
             ' Five commas give six empty fields, matching the six Compart values.
@@ -286,11 +286,11 @@ Partial Public Class frmConfigShift
                                           TFN10.Text.Trim)
             Case 138
                 ModulClass.cExecute.parameter("@p67", Bcar1.Text.Trim & "," & Bcar2.Text.Trim)
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 ModulClass.cExecute.parameter("@p67", Auto_1.Text.Trim & "," & Auto_2.Text.Trim)
             Case 325
                 ModulClass.cExecute.parameter("@p67", Auto_1.Text.Trim)
-            Case 176
+            Case EmName_VB.P176_dranobex
                 ModulClass.cExecute.parameter("@p67", Mcar1.Text.Trim & "," & Mcar2.Text.Trim & "," & Mcar3.Text.Trim & "," & Mcar4.Text.Trim & "," & _
                                                       Mcar5.Text.Trim & "," & Mcar6.Text.Trim)
             Case 338
@@ -327,7 +327,7 @@ Partial Public Class frmConfigShift
         End If
         ' Profile 176 takes ShiftCase from the selection even when Type_CaseProgram is not 1, with
         ' the same default of 1.
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             If CType(mccDayorNight, Control).Text.Trim = "" Then
                 ModulClass.cExecute.parameter("@p71", 1)
             Else
