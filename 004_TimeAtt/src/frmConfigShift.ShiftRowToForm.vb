@@ -858,7 +858,7 @@ Partial Public Class frmConfigShift
             txtckMoveBeforce2.Text = ""
             txtCkMoveLate.Text = ""
             txtckMoveBeforce.Text = ""
-            If LoginTime.TypeProcess = 41 Or LoginTime.TypeProcess = 105 Or LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = 41 Or LoginTime.TypeProcess = 105 Or LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 txtCkMoveLate2.Text = dr("CkMoveLate") & ""
                 txtckMoveBeforce2.Text = dr("CkMoveBeforce") & ""
             Else
@@ -938,7 +938,7 @@ Partial Public Class frmConfigShift
         ' TShiftRam is overwritten, so these two steps must stay in this order. Example: "8,2"
         ' gives txtFurukawa "8" and TShiftRam "2". A value with no comma blanks both boxes, even
         ' though the plain load had filled TShiftRam.
-        If LoginTime.TypeProcess = 304 Or LoginTime.TypeProcess = 311 Then
+        If LoginTime.TypeProcess = 304 Or LoginTime.TypeProcess = EmName_VB.P311_TorneRel Then
             Try
                 Dim OTS1() As String
                 OTS1 = Split(dr("TShiftRam"), ",")
@@ -980,7 +980,7 @@ Partial Public Class frmConfigShift
         ' Eight fields are needed. On failure boxes 1, 2, 4 and 5 get ":" and the rest are
         ' blanked. A failed read therefore does not leave the same text as an all-empty stored
         ' value.
-        If LoginTime.TypeProcess = 109 Or LoginTime.TypeProcess = 268 Then '21/11/2017
+        If LoginTime.TypeProcess = EmName_VB.P109_DORLEBEX Or LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then '21/11/2017
             Try
                 Dim OTLamtanOT() As String
                 OTLamtanOT = Split(dr("LamtanOT"), ",")
@@ -1005,7 +1005,7 @@ Partial Public Class frmConfigShift
             End Try
         End If
         ' TypeProcess 233 below and 319 in the Select load FoodMMthD and FoodMMthM the same way.
-        If LoginTime.TypeProcess = 113 Then
+        If LoginTime.TypeProcess = EmName_VB.P113_Food_51 Then
             Try
                 FoodMMthD.Text = dr("FoodMMthD") & ""
                 FoodMMthM.Text = dr("FoodMMthM") & ""
@@ -1014,7 +1014,7 @@ Partial Public Class frmConfigShift
                 FoodMMthM.Text = ""
             End Try
         End If
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             Try
                 FoodMMthD.Text = dr("FoodMMthD") & ""
                 FoodMMthM.Text = dr("FoodMMthM") & ""
@@ -1054,7 +1054,7 @@ Partial Public Class frmConfigShift
         ' 295. It holds two for 138 and 321, ten for 338, four for 276 and six for 176, and 325
         ' and 64 take the whole text. A value written under one TypeProcess does not fit the
         ' controls of another. On failure Compart1 gets ":" and the other five get "0".
-        If LoginTime.TypeProcess = 26 Or LoginTime.TypeProcess = 219 Or LoginTime.TypeProcess = 231 Then
+        If LoginTime.TypeProcess = 26 Or LoginTime.TypeProcess = 219 Or LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             Try
                 Dim OTA() As String
                 OTA = Split(dr("CompatrOTBreakToMoney"), ",")
@@ -1267,7 +1267,7 @@ Partial Public Class frmConfigShift
                     FoodMMthD.Text = ""
                     FoodMMthM.Text = ""
                 End Try
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 Try
                     Dim OTS1() As String
                     OTS1 = Split(dr("CompatrOTBreakToMoney"), ",")
@@ -1284,7 +1284,7 @@ Partial Public Class frmConfigShift
                     Auto_1.Text = ""
                 End Try
             ' For 176, ShiftCase is read whatever Type_CaseProgram is.
-            Case 176
+            Case EmName_VB.P176_dranobex
                 Try
                     Dim OTS1() As String
                     OTS1 = Split(dr("CompatrOTBreakToMoney"), ",")
