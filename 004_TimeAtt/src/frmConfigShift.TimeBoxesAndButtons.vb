@@ -87,7 +87,7 @@ Partial Public Class frmConfigShift
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Only process type 33 passes this shift's code, times and the two shift text boxes to the
         ' dialog. Other types open frmSetLateUp60 with no shift context.
-        If M_Declared.LoginTime.TypeProcess = 33 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             With New FrmSetDelenew
                 .Label2.Text = "กะ= " + Me.txt_Shift_Code.Text + "   " + Me.msk_TimeIn.Text + " - " + Me.msk_TimeOut.Text
                 .TextBox5.Text = Me.txtShiftD.Text
