@@ -143,7 +143,7 @@ Public Class frmCopyShiftToNewCompany
 
         ' The service tables and their checkbox exist only for TypeProcess 21. Otherwise CheckBox6
         ' is hidden and the Old service tables stay unloaded.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 ds_conFig.Tables("TAM_BrilanixServiceOld").Clear()
             Catch ex As Exception
@@ -421,7 +421,7 @@ Public Class frmCopyShiftToNewCompany
 
                 ' The service source tables are loaded only when TypeProcess is 21. This guard
                 ' keeps the loop from reading a table that was never filled.
-                If LoginTime.TypeProcess = 21 Then
+                If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                     If CheckBox6.Checked And TmpID <> dv_CompanyTo(j).Item("ID_Company") Then
 
                         For Each rr In ds_conFig.Tables("TAM_BrilanixServiceOld").Rows
@@ -452,7 +452,7 @@ Public Class frmCopyShiftToNewCompany
                         Next
                     End If
                 End If
-                If LoginTime.TypeProcess = 21 And CheckBox6.Checked Then
+                If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product And CheckBox6.Checked Then
 
                     ' Like the company setup, only the first source config row is copied and it
                     ' replaces the target's first row.
