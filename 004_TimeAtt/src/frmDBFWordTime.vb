@@ -235,13 +235,13 @@ Public Class frmDBFWordTime
 
             ' TypeProcess 176 writes dates as dd-MM-yyyy in CITH; every other value goes through
             ' ConvertDate.
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 str = Totalcm & "," & DST.ToString("dd-MM-yyyy", CITH)
             Else
                 str = Totalcm & "," & ConvertDate(DST)
             End If
             Totalcm = str
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 str = Totalcm & "," & DPT.ToString("dd-MM-yyyy", CITH)
             Else
                 str = Totalcm & "," & ConvertDate(DPT)
