@@ -328,7 +328,7 @@ Public Class frmDBF_WordTime
             Tabel(3) = Tabel(4) Mod 60
             ck_Late = ck_Late & "," & Format(Tabel(1), "00") & "-" & Format(Tabel(2), "00") & ":" & Format(Tabel(3), "00")
             '-------------------------------------------------------
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 ck_Late = ck_Late & "," & DST.ToString("dd-MM-yyyy", CITH)
 
                 ck_Late = ck_Late & "," & DPT.ToString("dd-MM-yyyy", CITH)
