@@ -350,7 +350,7 @@ Partial Public Class frmDiligent
         fm.P_ = ccmPeriod.Text
         fm.Case_ = 11
         ' TypeProcess 15 replaces Case_ 11 with 23.
-        If LoginTime.TypeProcess = 15 Then
+        If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
             fm.Case_ = 23
         End If
         fm.Wh = WH_()
