@@ -266,7 +266,7 @@ Partial Public Class frmDiligent
             cmdsqlStr = "Update  TAM_SETConFig_Elnozo  Set  N1='" & J1.Text.Replace("'", "''") & "'  ,  N2='" & J2.Text.Replace("'", "''") & "' ,  N3='" & J3.Text.Replace("'", "''") & "'   , N4='" & J4.Text.Replace("'", "''") & "'  Where  ID_Company =" & LoginTime.ID_Company
             ' When TypeProcess is 194, N1 to N4 are taken from Tj1 to Tj4 instead of J1 to J4.
             ' Both branches write the same columns for the same company.
-            If LoginTime.TypeProcess = 194 Then
+            If LoginTime.TypeProcess = EmName_VB.P194_Sino Then
                 cmdsqlStr = "Update  TAM_SETConFig_Elnozo  Set  N1='" & Tj1.Text.Replace("'", "''") & "'  ,  N2='" & Tj2.Text.Replace("'", "''") & "' ,  N3='" & Tj3.Text.Replace("'", "''") & "' , N4='" & Tj4.Text.Replace("'", "''") & "'   Where  ID_Company =" & LoginTime.ID_Company
             End If
             cExecute.sqlStr = cmdsqlStr
