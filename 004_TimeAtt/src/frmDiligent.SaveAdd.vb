@@ -224,7 +224,7 @@ Partial Public Class frmDiligent
         Select Case LoginTime.TypeProcess
             Case 138
                 cExecute.sqlParameter_Value("@p106", "NV", txtGarriVex1.Text & "/" & txtGarriVex2.Text & "/" & txtGarriVex3.Text)
-            Case 242
+            Case EmName_VB.P242_BinBin
                 cExecute.sqlParameter_Value("@p106", "NV", su1.Text & "/" & su2.Text & "/" & su3.Text & "/" & su4.Text & "/" & su5.Text & "/" & su6.Text & "/" & su7.Text & "/" & su8.Text & "/" & SU9.Text & "/" & su10.Text & "/" & su11.Text & "/" & Su12.Text & "/" & Su13.Text & "/" & Su14.Text)
             Case 282
                 cExecute.sqlParameter_Value("@p106", "NV", txt_J1.Text & "/" & txt_J2.Text & "/" & txt_J3.Text & "/" & txt_J4.Text & "/" & txt_J5.Text)
@@ -234,7 +234,7 @@ Partial Public Class frmDiligent
                 cExecute.sqlParameter_Value("@p106", "NV", txtGarriVex1.Text & "")
             Case 256
                 cExecute.sqlParameter_Value("@p106", "NV", txt_J3.Text & "/" & txt_J4.Text & "/" & txt_J5.Text)
-            Case 321
+            Case EmName_VB.P321_Nortalor
                 cExecute.sqlParameter_Value("@p106", "NV", txtAuto1.Text & "/" & txtAuto2.Text & "/" & txtAuto3.Text & "/" & txtAuto4.Text)
             Case 327
                 ' This one and site 337 end with a trailing slash, so "3" and "4" are stored as
