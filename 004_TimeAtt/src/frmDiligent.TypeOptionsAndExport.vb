@@ -20,7 +20,7 @@ Partial Public Class frmDiligent
     ''' </summary>
     Private Sub rdb5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdb1.CheckedChanged, rdb2.CheckedChanged, rdb3.CheckedChanged, rdb4.CheckedChanged
         If rdb5.Checked = True Then
-            If LoginTime.TypeProcess = 15 Then
+            If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
                 Label15.Text = "ไม่เกิน"
                 Label16.Text = "เกิน"
                 grpNisire.Visible = True
@@ -28,7 +28,7 @@ Partial Public Class frmDiligent
             End If
         Else
             ' Types 59, 28 and 81 keep Label15 and Label16 as they are.
-            If LoginTime.TypeProcess = 59 Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 81 Then
+            If LoginTime.TypeProcess = EmName_VB.P59_Mission Or LoginTime.TypeProcess = 28 Or LoginTime.TypeProcess = 81 Then
             ElseIf Lang = "E" Then
                 Label15.Text = "1-12 Lv."
                 Label16.Text = "13-24 Lv."
@@ -62,14 +62,14 @@ Partial Public Class frmDiligent
             rdb5.Visible = True
             rdb5.Text = "อัตราตามขั้น(แรง)"
         End If
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             grpNisire.Visible = True
         End If
         If LoginTime.TypeProcess = 277 Then
             Label15.Text = "0-11 ครั้ง"
             Label16.Text = "12-23 ครั้ง"
         End If
-        If LoginTime.TypeProcess = 311 Then
+        If LoginTime.TypeProcess = EmName_VB.P311_TorneRel Then
             grpNisire.Visible = True
         End If
         If LoginTime.TypeProcess = 343 Then
@@ -165,7 +165,7 @@ Partial Public Class frmDiligent
 
     Private Sub CK_reduceLevel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_reduceLevel.CheckedChanged
         ' Only type 242 swaps the groups. Other types ignore this check box.
-        If LoginTime.TypeProcess = 242 Then
+        If LoginTime.TypeProcess = EmName_VB.P242_BinBin Then
             LoadSukichi()
         End If
     End Sub
