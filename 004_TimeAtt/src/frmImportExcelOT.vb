@@ -205,7 +205,7 @@ Public Class frmImportExcelOT
 
                     If CheckBox1.Checked = True Then
 
-                        If LoginTime.TypeProcess = 135 Then
+                        If LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
                             Old_DaTA = "" & txtStr & ""
                             New_DaTA = "Update"
                             Call UpdateLogfile("Import OT", Old_DaTA, New_DaTA, strLine(0))
@@ -290,7 +290,7 @@ Public Class frmImportExcelOT
                 End If
 
                 ' insert 
-                If LoginTime.TypeProcess = 135 Then
+                If LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
                     Old_DaTA = "" & txtStr & ""
                     New_DaTA = "Insert"
                     Call UpdateLogfile("Import OT", Old_DaTA, New_DaTA, strLine(0))
@@ -519,7 +519,7 @@ Public Class frmImportExcelOT
                 Exit Try
             End If
 
-            If LoginTime.TypeProcess = 135 Then
+            If LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then
                 Old_DaTA = "" & txtStr & ""
                 New_DaTA = " Insert"
                 Call UpdateLogfile("Import OT", Old_DaTA, New_DaTA, strLine(0))
