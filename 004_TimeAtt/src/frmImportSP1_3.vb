@@ -184,7 +184,7 @@ ErrLine:
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The same TypeProcess value also switches the labels on load and the sample file, so all
         ' three must change together.
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             Import2()
         Else
             Import()
@@ -192,7 +192,7 @@ ErrLine:
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             ' Opens the sample sheet that matches the layout the button will import.
             System.Diagnostics.Process.Start(Application.StartupPath & "\Reports\ReportTime\ByCustomer\aldenia\" & "Test.xlsx")
         Else
@@ -341,7 +341,7 @@ ErrLine:
     ''' the designer text.
     ''' </summary>
     Private Sub frmImportSP1_3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If LoginTime.TypeProcess = 268 Then
+        If LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             Me.Label1.Text = "รหัสพนักงาน , ค่าชำนาญการ (รายวัน) ,ค่าชำนาญการ (รายเดือน)"
             Me.Label2.Text = "บรรทัด 1    PersonCode , Shift_SP1 , Shift_SP2"
             Me.Label3.Text = "บรรทัด 2   10004 , 0 , 20"
