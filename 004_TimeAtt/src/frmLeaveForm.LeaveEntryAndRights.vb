@@ -72,7 +72,7 @@ Partial Public Class frmLeaveForm
 
         If mcc_Type_Leave.Value = 1 And LoginTime.TypeProcess = 83 Then '83 ฝ่ายไอที
 
-        ElseIf mcc_Type_Leave.Value = 1 And (LoginTime.TypeProcess = 215 Or LoginTime.TypeProcess = 235 Or LoginTime.TypeProcess = 236 Or LoginTime.TypeProcess = 233 Or LoginTime.TypeProcess = 359) Then
+        ElseIf mcc_Type_Leave.Value = 1 And (LoginTime.TypeProcess = 215 Or LoginTime.TypeProcess = 235 Or LoginTime.TypeProcess = 236 Or LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Or LoginTime.TypeProcess = 359) Then
             ' Probation is compared with today, not with the leave start date.
             If (CkAED = "A") And (T_PassDate.Date > Now.Date) Then
                 Dim str() As String = {ModulClass.TMsg.ยังไม่ครบทดลองงาน, " " & Chr(13), ModulClass.TMsg.ครบทดลองงาน, "  ", Format(T_PassDate.Date, "dd/MMM/yyyy")}
@@ -91,7 +91,7 @@ Partial Public Class frmLeaveForm
                 ' DateDiff counts month boundaries, not full months: a start on the 31st and a
                 ' leave on the 1st of the next month gives 1. Here the limit is 3 months.
                 If mcc_Type_Leave.Value = 1 And CkAED = "A" And DateDiff(DateInterval.Month, TSD, ccbLeave_DateS.Value.Date) <= 3 Then MessageBox.Show(ModulClass.TMsg.ทำงานยังไม่ถึงปี_ไม่มีสิทธิ์ลาพักร้อน & Chr(13) & Format(TSD, "dd/MMM/yyyy"), ModulClass.TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf LoginTime.TypeProcess = 48 Or LoginTime.TypeProcess = 41 Or LoginTime.TypeProcess = 128 Then
+            ElseIf LoginTime.TypeProcess = 48 Or LoginTime.TypeProcess = 41 Or LoginTime.TypeProcess = EmName_VB.P128_Apex Then
                 If mcc_Type_Leave.Value = 1 And CkAED = "A" And T_PassDate.Date > Now.Date Then MessageBox.Show("ยังไม่ครบทดลองงานไม่มีสิทธิ์ลาพักร้อน" & Chr(13) & ModulClass.TMsg.ครบทดลองงาน & "  " & Format(T_PassDate.Date, "dd/MMM/yyyy"), ModulClass.TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             ElseIf mcc_Type_Leave.Value = 1 And CkAED = "A" And DateDiff(DateInterval.Month, TSD, ccbLeave_DateS.Value.Date) <= 12 Then '  ๑๒เดือน
                 If LoginTime.TypeProcess = 61 Or LoginTime.TypeProcess = 138 Then  ' ไม่ต้องเตือน กรณีไม่ถึง 12 เดือน
@@ -125,7 +125,7 @@ Partial Public Class frmLeaveForm
                     If LoginTime.LeaveMsg(mcc_Type_Leave.Value) = True Then
                         ' This combination is the only one that skips the message LeaveMsg asks
                         ' for.
-                        If LoginTime.TypeProcess = 128 And mcc_Type_Leave.Value = 1 And ckApece_caseleave_1 = True Then
+                        If LoginTime.TypeProcess = EmName_VB.P128_Apex And mcc_Type_Leave.Value = 1 And ckApece_caseleave_1 = True Then
                         Else
                             MessageBox.Show("ลาเกินสิทธิ์ กรุณาตรวจสอบข้อมูลก่อน", ModulClass.TMsg.ข้อความ, MessageBoxButtons.OK)
                         End If
