@@ -15,7 +15,7 @@ Partial Public Class frmMainTelrovik
         ' The two machine-name checks are exact opposites, so exactly one of them runs. The update
         ' check goes to the thread pool so the form can keep loading while it runs.
         If My.Computer.Name = "20240329-4859" Then
-            LoginTime.TypeProcess = 21
+            LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product
         End If
         If My.Computer.Name <> "20240329-4859" Then
             ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf CkUpdateprom))
