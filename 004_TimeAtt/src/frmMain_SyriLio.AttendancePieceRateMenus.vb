@@ -35,7 +35,7 @@ Partial Public Class frmMain_SyriLio
             fm.MdiParent = Me
             fm.Show()
             fm.Dock = DockStyle.Fill
-        ElseIf LoginTime.TypeProcess = 252 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Dim fm As New frmPayroll_processSOLVOFEN
             fm.MdiParent = Me
             fm.Show()
@@ -751,7 +751,7 @@ Partial Public Class frmMain_SyriLio
             Dim ck As New FrmReport2
             ck.rpt_Name = "VSTCS"
             ck.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 21 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Dim ck As New FrmReport
             ck.rpt_Name = Report_Name.รายงานข้อมูลดิบ
             ' Code_Report is a string, and this configuration passes "TANA" instead of a number,
