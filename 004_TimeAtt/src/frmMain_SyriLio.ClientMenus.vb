@@ -88,10 +88,10 @@ Partial Public Class frmMain_SyriLio
     ''' project-group form, and all other types use the Teltezo variant.
     ''' </summary>
     Private Sub CostProjectName_Click(sender As Object, e As EventArgs)
-        If LoginTime.TypeProcess = 281 Then
+        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
             Dim fm As New frmNumberMachine
             fm.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 241 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P241_Jobbyproject Then
             Dim fm As New frmWorkProject
             fm.ShowDialog()
         Else
@@ -372,7 +372,7 @@ Partial Public Class frmMain_SyriLio
     ''' rptTotalMonthCh.
     ''' </summary>
     Private Sub mnuCh1_Click(sender As Object, e As EventArgs) Handles mnuCh1.Click
-        If LoginTime.TypeProcess = 370 Or LoginTime.TypeProcess = 378 Or LoginTime.TypeProcess = 379 Then
+        If LoginTime.TypeProcess = EmName_VB.P370_Allerio Or LoginTime.TypeProcess = EmName_VB.P378_Zenmetra Or LoginTime.TypeProcess = EmName_VB.P379_BRARITIX Then
             Dim frm As New FrmReport
             frm.rpt_Name = "rptTotalMonthChOTEmp"
             frm.ShowDialog()
