@@ -336,7 +336,7 @@ Partial Public Class frmMain_SyriLio
         If LoginTime.TypeProcess = 354 Then
             Dim f As New frmDBF_Royal
             f.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 128 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P128_Apex Then
             Dim f As New frmExport_ExcelTime
             f.ShowDialog()
         Else
@@ -507,7 +507,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub CommandBarButtonItem150_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem150.Click
         ' Only TypeProcess 21 selects frmCalService_3. Both branches open a non-modal MDI child,
         ' so repeated clicks open more windows.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Dim f As New frmCalService_3
             f.MdiParent = Me
             ' Dock is set after Show here, so the child first appears at its own size and is then
