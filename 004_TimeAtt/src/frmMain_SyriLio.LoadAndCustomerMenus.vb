@@ -119,7 +119,7 @@ Partial Public Class frmMain_SyriLio
         End If
         ' Renames item 126 only for these three types. Type_CaseProgram = 1 on its own keeps the
         ' default caption.
-        If M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 121 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 121 Then
             CommandBarButtonItem126.Text = "ปัดเศษเวลาการทำงาน "
         End If
         If M_Declared.LoginTime.Type_LeavesummerAuto = 0 Then
@@ -219,7 +219,7 @@ Partial Public Class frmMain_SyriLio
 
         Else
         End If
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             CommandBarButtonItem375.Visible = True
             CommandBarButtonItem243.Visible = True
             CommandBarButtonItem243.Text = "การคำนวนโบนัส ทนาอาหาร"
@@ -238,7 +238,7 @@ Partial Public Class frmMain_SyriLio
         Else
             CommandBarButtonItem268.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 24 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P24_Brilanix_Zenranix Then
             CommandBarButtonItem269.Visible = True
         Else
             CommandBarButtonItem269.Visible = False
@@ -458,7 +458,7 @@ Partial Public Class frmMain_SyriLio
         ' Decides item 375 for every type and overwrites the 21 block above. The item stays only
         ' for 27, 15 and 121. TypeProcess 21 gets it back through Case 0 of the offset Select, and
         ' TypeProcess 216 through Case 195.
-        If M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = 15 Or M_Declared.LoginTime.TypeProcess = 121 Then
+        If M_Declared.LoginTime.TypeProcess = 27 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Or M_Declared.LoginTime.TypeProcess = 121 Then
             CommandBarButtonItem375.Visible = True
         Else
             CommandBarButtonItem375.Visible = False
@@ -602,7 +602,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem340.Visible = False
         End If
 
-        If M_Declared.LoginTime.TypeProcess <> 109 And M_Declared.LoginTime.TypeProcess <> 131 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P109_DORLEBEX And M_Declared.LoginTime.TypeProcess <> 131 Then
 
 
             CommandBarButtonItem416.Visible = False
@@ -668,7 +668,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem202.Visible = True
             M_Declared.LoginTime.Type_SP = 1
         End If
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
 
 
         Else
@@ -778,7 +778,7 @@ Partial Public Class frmMain_SyriLio
         If M_Declared.LoginTime.TypeProcess <> EmName_VB.P133_TorroNex Then
             CommandBarButtonItem451.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess <> 128 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P128_Apex Then
             CommandBarButtonItem452.Visible = False
         End If
 
@@ -838,7 +838,7 @@ Partial Public Class frmMain_SyriLio
 
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 128 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P128_Apex Then
 
             CommandBarButtonItem455.Visible = True
 
@@ -900,7 +900,7 @@ Partial Public Class frmMain_SyriLio
             ToolStripMenuItem5.Visible = True
             ToolStripMenuItem5.Text = "Export Text File"
         End If
-        If M_Declared.LoginTime.TypeProcess <> 24 Then
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P24_Brilanix_Zenranix Then
             ToolStripMenuItem7.Visible = False
         Else
 
@@ -1141,7 +1141,7 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem395.Text = "Excel สรุปวันลา"
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 176 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             M_Declared.LoginTime.Ck_Costcenter = 1
             M_Declared.LoginTime.iCm_Cost = 4
             MTWorkcenter1.Visible = True
@@ -1473,11 +1473,11 @@ Partial Public Class frmMain_SyriLio
             CommandBarButtonItem455.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 241 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P241_Jobbyproject Then
             CostProjectName.Visible = True
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 244 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P244_TELTEZO Then
             Dim dsum As New DataSet
             Dim sql As New Mydata(ModulClass.adoConn, "", "")
 
@@ -1533,7 +1533,7 @@ Partial Public Class frmMain_SyriLio
             MJ4.Visible = True
             MJ5.Visible = True
         End If
-        If M_Declared.LoginTime.TypeProcess = 252 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             CostCenterToolStripMenuItem.Text = "กำหนดเลขเครื่องตาม Project"
             CostCenterToolStripMenuItem.Visible = True
             M_Declared.LoginTime.iCm_Cost = 3
@@ -1676,7 +1676,7 @@ Partial Public Class frmMain_SyriLio
 
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 281 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
             M_Declared.LoginTime.Ck_Costcenter = 1
             M_Declared.LoginTime.iCm_Cost = 4
             MTWorkcenter1.Visible = True
