@@ -110,7 +110,7 @@ Partial Public Class frmMain_SyriLio
             Me.CommandBarButtonItem315.Visible = LoginTime.Ck_MENU_VADE("178", "V") 'Nhận code và chấm công tay
             ' When TypeProcess is not 21, CommandBarButtonItem394 is not assigned here and keeps
             ' its earlier visibility.
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 ' This uses menu code 150, the same code as CommandBarButtonItem150 above, so the
                 ' two items appear and disappear together.
                 Me.CommandBarButtonItem394.Visible = LoginTime.Ck_MENU_VADE("150", "V") 'Nhập và cấp quyền
