@@ -347,7 +347,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub CommandBarButtonItem243_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandBarButtonItem243.Click
         ' Type 21 gets frmBenefitBrilanix, and every other type gets frmBonusSelrozo. Both open as
         ' MDI children.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Dim rpt As New frmBenefitBrilanix
             rpt.MdiParent = Me
             rpt.Show()
@@ -696,7 +696,7 @@ Partial Public Class frmMain_SyriLio
             dili.MdiParent = Me
             dili.Show()
             dili.Dock = DockStyle.Fill
-        ElseIf LoginTime.TypeProcess = 21 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Dim tat As New frmExportExcel_TA
             tat.MdiParent = Me
             tat.Show()
@@ -827,7 +827,7 @@ Partial Public Class frmMain_SyriLio
             ImportFN.Dock = DockStyle.Fill
             ImportFN.Show()
 
-        ElseIf LoginTime.TypeProcess = 176 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Dim ImportFN As New frmTranferCost
             ImportFN.MdiParent = Me
             ImportFN.Dock = DockStyle.Fill
