@@ -344,11 +344,11 @@ Partial Public Class frmMain_SyriLio
     End Sub
 
     Private Sub MTWorkcenter2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MTWorkcenter2.Click
-        If LoginTime.TypeProcess = 252 Then
+        If LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterByProject"
             frm.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 336 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterByProject_9"
             frm.ShowDialog()
@@ -371,11 +371,11 @@ Partial Public Class frmMain_SyriLio
             Dim frm As New FrmReport2
             frm.rpt_Name = "STI"
             frm.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 252 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterProjectByEmp"
             frm.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 336 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterProjectByEmp_9"
             frm.ShowDialog()
@@ -470,11 +470,11 @@ Partial Public Class frmMain_SyriLio
     Private Sub MTWorkcenter4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MTWorkcenter4.Click
         ' Branch order matters only between 336 and 252. The fallback passes Case_ = 2 to
         ' "WorkCenterEmp", unlike MTWorkcenter3's fallback, which passes no Case_.
-        If LoginTime.TypeProcess = 336 Then
+        If LoginTime.TypeProcess = EmName_VB.P336_LandScap Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterProjectByEmp_9P"
             frm.ShowDialog()
-        ElseIf LoginTime.TypeProcess = 252 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P252_SYRILIN Then
             Dim frm As New FrmReport
             frm.rpt_Name = "WorkCenterByDay"
             frm.ShowDialog()
@@ -509,7 +509,7 @@ Partial Public Class frmMain_SyriLio
     Private Sub MT_Audit3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MT_Audit3.Click
         ' All three branches open the same report with Code_Report "196". They differ only in
         ' Case_: 101 for TypeProcess 126, 2 for kiT, and 100 otherwise.
-        If LoginTime.TypeProcess = 126 Then
+        If LoginTime.TypeProcess = EmName_VB.P126_IXLEDOR Then
             Dim frm As New FrmReport
             frm.rpt_Name = ModulBut.Report_Name.รายงานข้อมูลหลังการประมวลผลส่งระบบเงินเดือนตามเดือน
             frm.Code_Report = "196"
