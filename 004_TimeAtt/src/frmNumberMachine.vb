@@ -31,7 +31,7 @@ Public Class frmNumberMachine
                 Next
             End If
         End If
-        If LoginTime.TypeProcess = 281 Then
+        If LoginTime.TypeProcess = EmName_VB.P281_NORLETOR Then
             ' ColumnButtonClick can only fire when this ellipsis button is shown.
             gexStatus.Tables(0).Columns("N_NameMachine").ButtonStyle = Janus.Windows.GridEX.ButtonStyle.Ellipsis
         End If
