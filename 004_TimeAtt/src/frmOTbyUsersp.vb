@@ -52,7 +52,7 @@ Public Class frmOTbyUsersp
 
     Private Sub frmOTbyUser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadLang()
-        If LoginTime.TypeProcess = 15 Then
+        If LoginTime.TypeProcess = EmName_VB.P15_CYTATRA Then
             ' OT1 to OT5 accept three hour digits in this mode. OT6 keeps its two-digit mask.
             mkeOT1.Mask = "###:##"
             mkeOT2.Mask = "###:##"
