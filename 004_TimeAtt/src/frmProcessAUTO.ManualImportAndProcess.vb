@@ -139,7 +139,7 @@ Partial Public Class frmProcessAUTO
 
 
             ListBox1.Items.Add("Time Start " & (Now))
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Call Autoload_DorvoVel()
             End If
         End If
