@@ -69,9 +69,9 @@ Partial Public Class frmProcessAUTO
         Timer1.Start()
         StatusBarPanel1.Text = Format(Now, "HH:mm:ss")
         CKp = False
-        If M_Declared.LoginTime.TypeProcess = 49 Or M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = 49 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Call loadBT()
-            If M_Declared.LoginTime.TypeProcess = 21 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Label7.Text = "ConnectionStrig"
                 Button7.Visible = True
                 CheckBox1.Visible = True
@@ -128,7 +128,7 @@ Partial Public Class frmProcessAUTO
             Button8.Visible = True
             Button8.Text = "Import Shift"
         End If
-        If M_Declared.LoginTime.TypeProcess = 275 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             M_Declared.LoginTime.iCm_Cost = 3
             M_Declared.LoginTime.Ck_Costcenter = 1
         End If
