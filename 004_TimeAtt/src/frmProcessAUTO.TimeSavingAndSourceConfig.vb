@@ -91,7 +91,7 @@ Partial Public Class frmProcessAUTO
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             Call LoadTime_AutoRaldavan()
         Else
             Call LoadTime_Auto()
@@ -104,7 +104,7 @@ Partial Public Class frmProcessAUTO
     Sub loadBT()
         Try
             Dim file As FileStream
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
 
 
                 file = New FileStream(Application.StartupPath & "\ConfigFu.txt", FileMode.Open, FileAccess.Read)
@@ -155,7 +155,7 @@ Partial Public Class frmProcessAUTO
 
             file = New FileStream(Application.StartupPath & "\ConfigSAP.txt", FileMode.Create, FileAccess.Write, FileShare.Read)
         End If
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
 
 
             Try
