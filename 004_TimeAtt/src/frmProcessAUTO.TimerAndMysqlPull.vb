@@ -170,7 +170,7 @@ Partial Public Class frmProcessAUTO
             ListBox1.Items.Clear()
         End If
         StatusBarPanel1.Text = Format(x, "HH:mm:ss")
-        If LoginTime.TypeProcess = 137 Then
+        If LoginTime.TypeProcess = EmName_VB.P137_Wing Then
             If ck1.Checked = True Then 'Import
                 ' Import runs when at least Wingspan minutes have passed since the last import,
                 ' rather than at listed times.
@@ -218,7 +218,7 @@ Partial Public Class frmProcessAUTO
                     CKp = False
                 End If
             End If
-        ElseIf LoginTime.TypeProcess = 164 Then
+        ElseIf LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             If ck2.Checked = True Or ck1.Checked = True Then
                 If InStr(TextBox1.Text, Format(x, "HH:mm")) > 0 Then
                     If Not CKp Then
