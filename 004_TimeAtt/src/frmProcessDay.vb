@@ -690,7 +690,7 @@ CkProcessDay:
                 Try
                     ckConnTA.TimeIn_Out(dEv(1))
                 Catch ex As Exception
-                    If M_Declared.LoginTime.TypeProcess = 166 And CkApproveLeaveWeb = 1 Then
+                    If M_Declared.LoginTime.TypeProcess = EmName_VB.P166_Welbezo And CkApproveLeaveWeb = 1 Then
                         Dim cn2 As New SqlClient.SqlConnection(sqlcon)
                         cn2.Open()
                         sqlStr = "INSERT into TMP_LoadFileAuto(File_) Values(@File_) "
