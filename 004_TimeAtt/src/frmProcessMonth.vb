@@ -474,7 +474,7 @@ Public Class frmProcessMonth
 
         ' Leave-summary start values come from the company setup. When the setup has no row, both
         ' fall back to the date part of ccb_D1.
-        If LoginTime.TypeProcess = 23 Or CheckBox2.Checked = True Or LoginTime.TypeProcess = 154 Or LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = 23 Or CheckBox2.Checked = True Or LoginTime.TypeProcess = 154 Or LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Try
                 ds_Table.Tables("L").Clear()
                 Reset()
@@ -499,7 +499,7 @@ Public Class frmProcessMonth
         ' The checkbox is honoured only for the listed process types or E_Tiger case 38. For any
         ' other type it is ignored even when visible.
         c.ck_processAllIncombyDateOT = False
-        If LoginTime.TypeProcess = 18 Or LoginTime.TypeProcess = 55 Or LoginTime.TypeProcess = 56 Or LoginTime.TypeProcess = 53 Then
+        If LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or LoginTime.TypeProcess = 55 Or LoginTime.TypeProcess = 56 Or LoginTime.TypeProcess = 53 Then
             c.ck_processAllIncombyDateOT = ck_processAllIncombyDateOT.Checked
         End If
 
