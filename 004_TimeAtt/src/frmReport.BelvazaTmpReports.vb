@@ -394,7 +394,7 @@ Partial Public Class FrmReport
         Fsrc.ShowDialog()
     End Sub
     Private Sub S1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles S1.CheckedChanged
-        If M_Declared.LoginTime.TypeProcess = 209 And Case_ = 5 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P209_FenviVik And Case_ = 5 Then
         ElseIf rpt_Name = "Mposition" Then
             CheckBox5.Visible = False
             If S1.Checked = True Then
