@@ -179,7 +179,7 @@ Public Class frmSetGroupDiligent
             MultiColumnCombo1.Visible = True
 
         End If
-        If LoginTime.TypeProcess = 33 Then
+        If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             ShowLabel(1) = "เงินค่าคุณภาพงาน"
             gexPerson.Tables(0).Columns("ElnoZo_Sp1").Visible = True
             gexPerson.Tables(0).Columns("ElnoZo_Sp1").Caption = "เงินค่าคุณภาพงาน"
@@ -195,7 +195,7 @@ Public Class frmSetGroupDiligent
             TextBox4.Visible = True
             MultiColumnCombo1.Visible = True
         End If
-        If (LoginTime.TypeProcess = 86) And case_ = 1 Then
+        If (LoginTime.TypeProcess = EmName_VB.P86_ALLALIO) And case_ = 1 Then
             gexPerson.Tables(0).Columns("GroBol_D1").Caption = "ค่าทักษะ"
             gexPerson.Tables(0).Columns("GroBol_D1").Visible = True
             gexPerson.Tables(0).Columns("Column1").Visible = False
@@ -210,7 +210,7 @@ Public Class frmSetGroupDiligent
             Button7.Left = Me.Width - 40
             Label1.Left = Me.Width - 220
         End If
-        If (LoginTime.TypeProcess = 135) And case_ = 1 Then
+        If (LoginTime.TypeProcess = EmName_VB.P135_Selnovia) And case_ = 1 Then
             GroupBox1.Visible = True
             ShowLabel(1) = "เงินพิเศษ ข้อ 1"
             ShowLabel(2) = "เงินพิเศษ ข้อ 2"
@@ -266,7 +266,7 @@ Public Class frmSetGroupDiligent
     ''' thresholds. A failed update is shown and returns False, which keeps the form open.
     ''' </summary>
     Function saveComRalrabex() As Boolean
-        If LoginTime.TypeProcess = 135 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P135_Selnovia And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = " Update  " & _
@@ -552,7 +552,7 @@ Public Class frmSetGroupDiligent
         ' UpdateData commits the cell being edited into the DataTable. Without it, the last edit
         ' would not be in Modified state when the save runs.
         gexPerson.UpdateData()
-        If (LoginTime.TypeProcess = 86) And case_ = 1 Then
+        If (LoginTime.TypeProcess = EmName_VB.P86_ALLALIO) And case_ = 1 Then
             Call SaveEditData2()
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
@@ -750,7 +750,7 @@ Public Class frmSetGroupDiligent
         Dim tRow As DataRow
 
         ' In this mode, the value always goes to GroBol_D1 and MultiColumnCombo1 is ignored.
-        If LoginTime.TypeProcess = 86 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P86_ALLALIO And case_ = 1 Then
             If System.Windows.Forms.MessageBox.Show("คุณต้องการใส่ ทักษะใช่หรือไม่", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
