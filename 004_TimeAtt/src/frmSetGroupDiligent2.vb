@@ -184,7 +184,7 @@ Public Class frmSetGroupDiligent2
             TextBox4.Visible = True
             MultiColumnCombo1.Visible = True
         End If
-        If LoginTime.TypeProcess = 33 Then
+        If LoginTime.TypeProcess = EmName_VB.P33_Pigeon Then
             ShowLabel(1) = "เงินค่าคุณภาพงาน"
             gexPerson.Tables(0).Columns("ElnoZo_Sp1").Visible = True
             gexPerson.Tables(0).Columns("ElnoZo_Sp1").Caption = "เงินค่าคุณภาพงาน"
@@ -201,7 +201,7 @@ Public Class frmSetGroupDiligent2
             MultiColumnCombo1.Visible = True
         End If
 
-        If LoginTime.TypeProcess = 86 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P86_ALLALIO And case_ = 1 Then
             gexPerson.Tables(0).Columns("GroBol_D1").Caption = "ค่าทักษะ"
             gexPerson.Tables(0).Columns("GroBol_D1").Visible = True
             gexPerson.Tables(0).Columns("Column1").Visible = False
@@ -217,7 +217,7 @@ Public Class frmSetGroupDiligent2
         ' This layout shows the three overtime-threshold boxes and loads their stored values.
         ' saveComRalrabex writes them back when the form is closed with Button2, not when Button1
         ' saves.
-        If LoginTime.TypeProcess = 135 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P135_Selnovia And case_ = 1 Then
             GroupBox1.Visible = True
             ShowLabel(1) = "เงินพิเศษ ข้อ 1"
             ShowLabel(2) = "เงินพิเศษ ข้อ 2"
@@ -263,7 +263,7 @@ Public Class frmSetGroupDiligent2
     Public Function saveComRalrabex() As Boolean
         ' This runs for TypeProcess 135 with case_ 1 only. ID_Company limits the update to the logged-in
         ' company's row. A failed update is shown and returns False.
-        If LoginTime.TypeProcess = 135 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P135_Selnovia And case_ = 1 Then
             Try
                 cExecute = New connExecute("")
                 cmdsqlStr = " Update  TAM_SETUPCompany set DORDEVO_OTN1=" & Val(DORDEVO_OTN1.Text) & ",DORDEVO_OTH1=" & Val(DORDEVO_OTH1.Text) & ",DORDEVO_OTH2=" & Val(DORDEVO_OTH2.Text) & "  Where  ID_Company=" & LoginTime.ID_Company
@@ -557,7 +557,7 @@ Public Class frmSetGroupDiligent2
         gexPerson.UpdateData()
         ' For TypeProcess 86 with case_ 1, only GroBol_D1 is written. Every other layout writes
         ' all eight columns.
-        If LoginTime.TypeProcess = 86 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P86_ALLALIO And case_ = 1 Then
             SaveEditData2()
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
@@ -706,7 +706,7 @@ Public Class frmSetGroupDiligent2
         Dim R_Tam As DataRow
         ' In this layout the value always goes to GroBol_D1, and MultiColumnCombo1 is not
         ' consulted.
-        If LoginTime.TypeProcess = 86 And case_ = 1 Then
+        If LoginTime.TypeProcess = EmName_VB.P86_ALLALIO And case_ = 1 Then
             If MessageBox.Show("คุณต้องการใส่ ทักษะใช่หรือไม่", TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
                 Exit Sub
             End If
