@@ -45,7 +45,7 @@ Public Class frmSetOT
 
         ' These process types change only the title and caption, and the same LeaveType '00' rows
         ' are still loaded.
-        If LoginTime.TypeProcess = 166 Then
+        If LoginTime.TypeProcess = EmName_VB.P166_Welbezo Then
             Me.Text = "ตั้งค่า โอทีเหมาจ่าย  เฉพาะรายเดือน "
         End If
         If LoginTime.TypeProcess = 213 Then
