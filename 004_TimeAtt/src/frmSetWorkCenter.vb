@@ -17,7 +17,7 @@ Public Class frmSetWorkCenter
         If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             Call Log_()
         End If
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             For Each ROW_data As DataRow In ds_table.Tables("Data").Rows
                 ' Blank cells count as 0. Any single branch over 100 stops the whole save, so
                 ' valid rows are not written either. For example, 60 + 50 = 110 blocks the save,
@@ -33,7 +33,7 @@ Public Class frmSetWorkCenter
         da_table.Update(ds_table, "Data")
 
 
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -65,7 +65,7 @@ Public Class frmSetWorkCenter
             Call loaddata_Cm(4)
             Case_ = 2
         Else
-            If LoginTime.TypeProcess = 176 Then
+            If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 Label1.Visible = True
                 TextBox1.Visible = True
                 Try
@@ -219,7 +219,7 @@ Public Class frmSetWorkCenter
     Private Sub grd_Detail_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd_Detail.KeyUp
         ' In branch mode, Enter does not save. The only way to save is the save button, where the
         ' 100% check runs.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Exit Sub
         End If
         ' Enter saves at once, reloads the current mode's data and moves to the first row, so the
