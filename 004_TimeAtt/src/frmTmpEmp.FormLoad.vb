@@ -14,7 +14,7 @@ Partial Public Class frmTmpEmp
         ' In a single-line If, every colon-joined statement after Then belongs to the Then part
         ' and every one after Else to the Else part. All three controls therefore show or hide
         ' together. Mode 371 shows them again in the Select Case at the end.
-        If M_Declared.LoginTime.TypeProcess = 18 Or M_Declared.LoginTime.TypeProcess = 97 Or M_Declared.LoginTime.TypeProcess = 233 Then rdOT1.Visible = True : rdOT2.Visible = True : GroupBox3.Visible = True Else rdOT1.Visible = False : rdOT2.Visible = False : GroupBox3.Visible = False
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P18_BELMETEC Or M_Declared.LoginTime.TypeProcess = 97 Or M_Declared.LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then rdOT1.Visible = True : rdOT2.Visible = True : GroupBox3.Visible = True Else rdOT1.Visible = False : rdOT2.Visible = False : GroupBox3.Visible = False
         If M_Declared.LoginTime.TypeProcess = 20 Then Label40.Text = "%"
 
         ' All pages are taken out and added back in a fixed order, so the order of the tab strip
@@ -164,7 +164,7 @@ Partial Public Class frmTmpEmp
         If M_Declared.LoginTime.Type_LeavesummerAuto = 0 Then ck_SummerAuto.Visible = False
         If M_Declared.LoginTime.TypeProcess <> 34 Then ck_CK_RAM_Saturday.Visible = False : txt_CK_RAM_Saturday_HperMonth.Visible = False
         da_Navigation.DS_MoveFirst(Me, ds_Navigation, "Navigation")
-        If M_Declared.LoginTime.TypeProcess <> 33 Then CKDeliNewH.Visible = False : CKDeliNewHD.Visible = False
+        If M_Declared.LoginTime.TypeProcess <> EmName_VB.P33_Pigeon Then CKDeliNewH.Visible = False : CKDeliNewHD.Visible = False
         ' Mode 36 shows again the controls hidden above for every mode but 8, with its own texts.
         ' The Select Case near the end adds more layout for mode 36.
         If M_Declared.LoginTime.TypeProcess = 36 Then Label41.Text = "ตัวคูณ โอที พิเศษ" : Label37.Text = "แรง" : txt_OT6perHD.Visible = True : Label37.Visible = True : Label41.Visible = True
@@ -207,7 +207,7 @@ Partial Public Class frmTmpEmp
         ' Index 0 is always TabPage1, which is never removed after it is added back, and later
         ' Adds only append. The form therefore opens on that page.
         Me.TabControl1.SelectedIndex = 0
-        If M_Declared.LoginTime.TypeProcess = 65 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             Label31.Text = "ค่าพาหนะ"
             Label32.Left = Label38.Left
             txt_S_Shift1.Visible = False
@@ -241,7 +241,7 @@ Partial Public Class frmTmpEmp
         Else
             Ck_CutOTAgility.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 86 Then Label38.Text = "%" : Label39.Text = "กรณีที่ไม่ได้รับค่าอายุงานให้ใส่ -1 ในช่องนี้"
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P86_ALLALIO Then Label38.Text = "%" : Label39.Text = "กรณีที่ไม่ได้รับค่าอายุงานให้ใส่ -1 ในช่องนี้"
         If M_Declared.LoginTime.TypeProcess = 61 Then
             GroupBox7.Visible = True
             Label93.Text = "สิทธิ์ชดเชย"
@@ -266,15 +266,15 @@ Partial Public Class frmTmpEmp
             ck3G2S.Visible = True : ck3G2S.Text = "ได้ค่าน้ำมัน(กะ)" : ck3G2S.Left -= 15
             Ck_CutOTAgility.Visible = True : Ck_CutOTAgility.Text = "ได้รับเงินพิเศษ ทำโอที5-6วัน/สัปดาห์"
         End If
-        If M_Declared.LoginTime.TypeProcess = 135 Then lblSP_3.Text = "หักค่าอาหาร/วัน"
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P135_Selnovia Then lblSP_3.Text = "หักค่าอาหาร/วัน"
         If M_Declared.LoginTime.TypeProcess = 122 Then ck3G2S.Visible = True : ck3G2S.Text = "ได้ค่าทำงานวันหยุด" : ck3G2S.Left -= 30
         If M_Declared.LoginTime.TypeProcess = 138 Then lblSP_3.Visible = False : Txt_Special3.Visible = False : Label40.Visible = False : ck3G2S.Visible = True : ck3G2S.Text = "ได้เบี้ยเลี้ยงหัวหน้างาน" : ck3G2S.Left = ck_SummerAuto.Left : ck3G2S.Top = ck_SummerAuto.Top
         If M_Declared.LoginTime.TypeProcess = 28 Then txt_OT6perHD.Visible = True : Label41.Visible = True : Label41.Text = "(โอที6)ชมละ วันหยุด "
         ' The Else belongs to the inner If. These statements run only when Type_CalToPayrollHour
         ' is 1 and TypeProcess is not 164; in mode 164 nothing on this line changes.
-        If M_Declared.LoginTime.Type_CalToPayrollHour = 1 Then If M_Declared.LoginTime.TypeProcess = 164 Then Else ck3G2S.Visible = True : ck3G2S.Text = "นับฐานชม(รายวัน)" : ck3G2S.Left -= 20 : ToolTip1.SetToolTip(ck3G2S, "เป็นการนับฐาน ชม/วัน (กรณีไม่ได้เลือกจะเป็น เป็นวัน ส่งระบบเงินเดือน / กรณีเลือกจะเป็นฐาน ชม ส่งระบบเงินเดือน) มีเฉพาะรายวันเท่านั้น ")
-        If M_Declared.LoginTime.TypeProcess = 137 Then ck3G2S.Visible = True : ck3G2S.Text = "โอที1=2"
-        If M_Declared.LoginTime.TypeProcess = 164 Then
+        If M_Declared.LoginTime.Type_CalToPayrollHour = 1 Then If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then Else ck3G2S.Visible = True : ck3G2S.Text = "นับฐานชม(รายวัน)" : ck3G2S.Left -= 20 : ToolTip1.SetToolTip(ck3G2S, "เป็นการนับฐาน ชม/วัน (กรณีไม่ได้เลือกจะเป็น เป็นวัน ส่งระบบเงินเดือน / กรณีเลือกจะเป็นฐาน ชม ส่งระบบเงินเดือน) มีเฉพาะรายวันเท่านั้น ")
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P137_Wing Then ck3G2S.Visible = True : ck3G2S.Text = "โอที1=2"
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             Me.TabControl1.Controls.Add(Me.TabPage9) : TabPage9.Text = "ตั้งค่าเงินต่อ /ชม  part Time" : OT_per_Month.Width = HourOT_PerMonth.Width : OT_per_Month.Left = HourOT_PerMonth.Left : Label80.Text = "บาท" : Label92.Visible = False : HperUser.Visible = False : Label101.Visible = False : Label79.Text = "ช่วงเวลา 06:00-23:00" : Label81.Text = "ช่วงเวลา 23:00-06:00"
         End If
         If M_Declared.LoginTime.TypeProcess = 165 Then Label41.Visible = True : txt_OT6perHD.Visible = True : Label37.Visible = True
@@ -287,9 +287,9 @@ Partial Public Class frmTmpEmp
         End If
         If M_Declared.LoginTime.TypeProcess = 167 Then Label106.Visible = False : Shift_OTBPlus.Visible = False : S_OTBPlus.Visible = False : Label107.Visible = False
 
-        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> 21 Then Me.TabControl1.Controls.Add(Me.TabPage11)
+        If M_Declared.LoginTime.Type_CaseProgram = 1 AndAlso M_Declared.LoginTime.TypeProcess <> EmName_VB.P21_Brilanix_Food_Product Then Me.TabControl1.Controls.Add(Me.TabPage11)
         ' Mode 21 gets TabPage11 whatever Type_CaseProgram is, with its own title and label texts.
-        If M_Declared.LoginTime.TypeProcess = 21 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Me.TabControl1.Controls.Add(Me.TabPage11) : TabPage11.Text = "ตั้งค่าเงิน ต่อ ชม รายเหมา / โอทีหลังเลิกงานแต่ละคน"
             ShiftRatOT6_SP1.Visible = False : ShiftRatOT6_SP2.Visible = False : ShiftRatOT6_SP3.Visible = False
             Shift_OTBPlus.Visible = False
@@ -300,7 +300,7 @@ Partial Public Class frmTmpEmp
             Label106.Text = "กำหนดอัตรา โอที/ ชม (กรณีหลังเลิกงาน เฉพาะวันปกติ)"
             Label107.Text = "แรง"
         End If
-        If M_Declared.LoginTime.TypeProcess = 153 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
             ' This is the same layout as mode 115, but it lines up with Txt_Special1 instead of
             ' Txt_Special3.
             Label82.Visible = True : VelnoRio_Food.Visible = True : VelnoRio_Food.Top = Txt_Special1.Top : Label82.Top = Txt_Special1.Top : Label82.Text = "เหมาต่องวด" : Label82.AutoSize = True : Label82.Left = txt_S_Money.Left - 20 : VelnoRio_Food.Left = Label82.Left + Label82.Width + 5 : VelnoRio_Food.Width = 50 : lblSP_1.Text = M_Declared.LoginTime.Name_Special1 & "[หัก/วัน]"
@@ -315,7 +315,7 @@ Partial Public Class frmTmpEmp
             Label80.Visible = False
             TabPage9.Text = TMsg.ตั้งค่าฐานวันทำงาน
         End If
-        If M_Declared.LoginTime.TypeProcess = 202 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P202_DRAVIVIO Then
             Label35.Text = "หักบาท/วัน"
         End If
         If M_Declared.LoginTime.TypeProcess = 195 Then
@@ -391,7 +391,7 @@ Partial Public Class frmTmpEmp
             Label112.Visible = False
             txt_OTSum_Year.Visible = False
         End If
-        If M_Declared.LoginTime.TypeProcess = 230 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P230_ZALRORO Then
             Me.TabControl1.Controls.Add(Me.TabPage9)
             Label79.Visible = False
             OT_per_Month.Visible = False
@@ -442,7 +442,7 @@ Partial Public Class frmTmpEmp
             Label32.Visible = True
 
         End If
-        If M_Declared.LoginTime.TypeProcess = 242 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P242_BinBin Then
             Label31.Visible = True
             Label31.Text = "ค่าอาหารเหมาจ่าย/งวด"
             Label31.ForeColor = Color.Red
@@ -532,7 +532,7 @@ Partial Public Class frmTmpEmp
             Label80.Visible = False
             TabPage9.Text = TMsg.ตั้งค่าฐานวันทำงาน
         End If
-        If M_Declared.LoginTime.TypeProcess = 264 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P264_RENRAVEL Then
             ck3G2S.Text = "ไม่เช็คเวลาพัก"
             ck3G2S.ForeColor = Color.Red
             ck3G2S.Visible = True
@@ -549,7 +549,7 @@ Partial Public Class frmTmpEmp
             Label80.Visible = False
             TabPage9.Text = TMsg.ตั้งค่าฐานวันทำงาน
         End If
-        If M_Declared.LoginTime.TypeProcess = 268 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P268_RENVIVEX_Endless Then
             ck3G2S.Text = "ได้รับค่าข้าว"
             ck3G2S.Visible = True
             ck3G2S.ForeColor = Color.Blue
@@ -579,7 +579,7 @@ Partial Public Class frmTmpEmp
             Label123.Text = M_Declared.LoginTime.Leave(15)
         End If
 
-        If M_Declared.LoginTime.TypeProcess = 275 Then
+        If M_Declared.LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             ck3G2S.Text = "ใช้ TimeSheet"
             ck3G2S.Visible = True
             ck3G2S.ForeColor = Color.Blue
@@ -623,7 +623,7 @@ Partial Public Class frmTmpEmp
                 Label78.Visible = False
                 Label80.Visible = False
                 TabPage9.Text = TMsg.ตั้งค่าฐานวันทำงาน
-            Case 176
+            Case EmName_VB.P176_dranobex
                 ck3G2S.Visible = True
                 ck3G2S.ForeColor = Color.Blue
                 ck3G2S.Text = "Make Time"
