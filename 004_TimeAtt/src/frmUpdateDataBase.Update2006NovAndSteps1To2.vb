@@ -311,7 +311,7 @@ Partial Public Class frmUpdateDataBase
 
         ' The TAM_Brilanix tables are created only for TypeProcess 21. update1 and update2 add
         ' columns to TAM_BrilanixServiceConfig under the same test.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -455,7 +455,7 @@ Partial Public Class frmUpdateDataBase
         cExecute.Close()
         ' TAM_BrilanixServiceConfig exists only where Nov2006 ran with TypeProcess 21. The guard
         ' keeps these ALTERs to the same customers.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
@@ -521,7 +521,7 @@ Partial Public Class frmUpdateDataBase
     Public Sub update2()
         ' This has the same TypeProcess 21 guard as update1, because the target table is created
         ' only for that setup.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
