@@ -460,7 +460,7 @@ Partial Public Class frmUpdateDataBase
         End If
         ' This is gated by TypeProcess, not by the update counter, so it is tried on every run for
         ' that process type. Once the table exists, the CREATE fails and is rolled back.
-        If LoginTime.TypeProcess = 153 Then
+        If LoginTime.TypeProcess = EmName_VB.P153_SelriZa Then
             Try
                 cExecute = New connExecute
                 cExecute.BeginTransaction()
