@@ -67,7 +67,7 @@ Partial Public Class frmUpdateDataBase
         ' above also passes here.
         If Module_Telrovik.ckLase_UpdateinDataBase <= 251 Then
             ' Only installation type 21 gets the TAM_Work widening. Other types skip both loops.
-            If M_Declared.LoginTime.TypeProcess = 21 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 ' Each of DS1 to DS31 is altered in its own transaction. A column that is missing
                 ' or cannot be converted fails alone, and the remaining columns are still altered.
                 For I As Integer = 1 To 31
