@@ -203,7 +203,7 @@ Partial Public Class frmUpdateDataBase
         If ckLase_UpdateinDataBase > 287 Then Exit Sub
 
         ' The ShiftCode change is made only for this process type.
-        If LoginTime.TypeProcess = 204 Then
+        If LoginTime.TypeProcess = EmName_VB.P204_Soltazo Then
             Try
                 cExecute = New connExecute("")
                 Call cExecute.BeginTransaction()
