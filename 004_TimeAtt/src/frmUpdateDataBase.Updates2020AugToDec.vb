@@ -14,7 +14,7 @@ Partial Public Class frmUpdateDataBase
         ' an error, the catch rolls back, and the existing table keeps its current definition.
         If ckLase_UpdateinDataBase <= 413 Then
 
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Try
                     ' Every step builds a new connExecute and calls BeginTransaction, sets sqlStr,
                     ' then calls cmdConnection, Transaction, ExecuteNonQuery and Commit, in that
@@ -349,7 +349,7 @@ Partial Public Class frmUpdateDataBase
 
 
         If ckLase_UpdateinDataBase <= 411 Then
-            If LoginTime.TypeProcess = 21 Then
+            If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
@@ -572,7 +572,7 @@ Partial Public Class frmUpdateDataBase
             End Try
         End If
         If ckLase_UpdateinDataBase <= 409 Then
-            If LoginTime.TypeProcess = 275 Then
+            If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
