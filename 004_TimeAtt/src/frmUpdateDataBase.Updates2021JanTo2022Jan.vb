@@ -195,7 +195,7 @@ Partial Public Class frmUpdateDataBase
         If Module_Telrovik.ckLase_UpdateinDataBase <= 418 Then
             ' TypeProcess 313 at version 418 or lower gets the lookup table, its seed rows and
             ' the limit table.
-            If M_Declared.LoginTime.TypeProcess = 313 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P313_ALDELIA Then
                 Try
 
                     cExecute = New connExecute("")
@@ -371,7 +371,7 @@ Partial Public Class frmUpdateDataBase
     Sub Update2021_03()
         If Module_Telrovik.ckLase_UpdateinDataBase <= 416 Then
             ' TypeProcess 176 only. transferCompany holds at most 10 characters.
-            If M_Declared.LoginTime.TypeProcess = 176 Then ' BRILANIX
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then ' BRILANIX
 
                 Try
                     cExecute = New connExecute("")
@@ -392,7 +392,7 @@ Partial Public Class frmUpdateDataBase
     Sub Update2021_01()
         If Module_Telrovik.ckLase_UpdateinDataBase <= 415 Then
             '--------BRILANIX----------- 
-            If M_Declared.LoginTime.TypeProcess = 21 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
                 Dim dsData As New DataSet
                 Dim db As Mydata = New Mydata(ModulClass.adoConn, "", "")
                 sqlStr = "SELECT ADM_Program.* FROM ADM_Program   WHERE ProCode = 'BrilanixCalService'"
