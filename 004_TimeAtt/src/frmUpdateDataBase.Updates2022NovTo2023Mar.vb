@@ -231,7 +231,7 @@ Partial Public Class frmUpdateDataBase
     Public Sub Update2022_11()
         '0. Add Field TimeDay  tmpCar1 , tmpCar2
         If Module_Telrovik.ckLase_UpdateinDataBase <= 441 Then
-            If M_Declared.LoginTime.TypeProcess = 176 Then
+            If M_Declared.LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
