@@ -82,7 +82,7 @@ Partial Public Class frmWelnovioOTLeave
 
                 ' The sixth line has no trailing Chr(13). With TypeProcess 133 its column does not
                 ' depend on Lang.
-                If M_Declared.LoginTime.TypeProcess = 133 Then
+                If M_Declared.LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                     sqlwhere &= คนอนุมัติที่6 & dr.Item("MNameT") & ""
                 Else
                     sqlwhere &= คนอนุมัติที่6 & dr.Item(If(Lang = "T", "P6NameT", "P6NameE"))
