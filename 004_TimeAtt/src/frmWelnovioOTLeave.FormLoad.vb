@@ -359,7 +359,7 @@ Partial Public Class frmWelnovioOTLeave
             Case 51
                 CheckBox8.Visible = True ''สายการบิน
                 TabControl1.Controls.Add(TabPage8) '===สายการบิน
-            Case 313
+            Case EmName_VB.P313_ALDELIA
                 CheckBox9.Visible = True
                 CheckBox9.Checked = True
                 TabControl1.Controls.Add(TabPage9)
