@@ -67,7 +67,7 @@ Partial Public Class frmWelnovioOTLeave
                                 ", isnull(p6.FnameE,'') + '  ' + isnull(p6.LnameE,'') as p6NameE "
             ' These columns must be appended here, before the FROM text is added. The m join they
             ' read is added further down.
-            If LoginTime.TypeProcess = 133 Then
+            If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                 strsqlUserApp = strsqlUserApp & ",m.FnameT + '  ' + m.LnameT as MNameT " & _
                                 ", isnull(m.FnameE,'') + '  ' + isnull(m.LnameE,'') as MNameE "
             End If
@@ -85,7 +85,7 @@ Partial Public Class frmWelnovioOTLeave
                                     " left outer join TAM_ApproveCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveCmb.cmbid "
                 LStrApp = String.Format(LStrApp, ApproveGrop)
             End If
-            If LoginTime.TypeProcess = 133 Then
+            If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                 ' This join has to sit after the combination joins and before the WHERE that
                 ' TxtApp appends.
                 LStrApp = LStrApp & " Left join PNT_Person as m on tap_otnormal.managerid = m.PersonID "
@@ -129,7 +129,7 @@ Partial Public Class frmWelnovioOTLeave
                     End If
                     ' With TypeProcess 133 the sixth line shows the request's manager in place of
                     ' group approver 6.
-                    If LoginTime.TypeProcess = 133 Then
+                    If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                         TxtApp = TxtApp & คนอนุมัติที่6 & .Item(If(Lang = "T", "MNameT", "MNameE")) & ""
                     Else
                         TxtApp = TxtApp & คนอนุมัติที่6 & .Item(If(Lang = "T", "P6NameT", "P6NameE"))
@@ -156,7 +156,7 @@ Partial Public Class frmWelnovioOTLeave
                             Case 6
                                 ' This mirrors the message box: slot 6 is the manager under
                                 ' TypeProcess 133.
-                                If LoginTime.TypeProcess = 133 Then
+                                If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                                     TAP_OTNormalByIdOTNormal = .Item("MNameT") & ""
                                 Else
                                     TAP_OTNormalByIdOTNormal = .Item("P6NameT") & ""
@@ -176,7 +176,7 @@ Partial Public Class frmWelnovioOTLeave
                             Case 5
                                 TAP_OTNormalByIdOTNormal = .Item("P5NameE") & ""
                             Case 6
-                                If LoginTime.TypeProcess = 133 Then
+                                If LoginTime.TypeProcess = EmName_VB.P133_TorroNex Then
                                     TAP_OTNormalByIdOTNormal = .Item("MNameE") & ""
                                 Else
                                     TAP_OTNormalByIdOTNormal = .Item("p6NameE") & ""
