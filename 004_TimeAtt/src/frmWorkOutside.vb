@@ -150,7 +150,7 @@ Public Class frmWorkOutside
         If mkeOT_TimeS.Text.Trim = ":" And mkeOT_TimeE.Text.Trim = ":" Then Exit Sub
         If mcc_StatusInout.Text = "" Then Exit Sub
         If Not TimeTextOk(mkeOT_TimeS.Text) Or Not TimeTextOk(mkeOT_TimeE.Text) Then Exit Sub
-        If LoginTime.TypeProcess = 233 Then
+        If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
             ' The date comes from the calendar and the time from the clock at saving. For example,
             ' 09/04/2004 saved at 14:05:33 gives 09/04/2004 14:05:33.
             Dim inputTime As DateTime = New DateTime(ccbDate.Value.Year, ccbDate.Value.Month, ccbDate.Value.Day, Now.Hour, Now.Minute, Now.Second)
@@ -312,7 +312,7 @@ Public Class frmWorkOutside
         Try
             cExecute = New connExecute("")
             cExecute.BeginTransaction()
-            If LoginTime.TypeProcess = 233 Then
+            If LoginTime.TypeProcess = EmName_VB.P233_New_work_Out Then
                 ' Under TypeProcess 233, DateInput holds the date plus the time of saving, so this
                 ' matches one entry to the second. Otherwise it removes every TAP_TimeInput row
                 ' for this person on that date. Keep this in step with the two branches in
