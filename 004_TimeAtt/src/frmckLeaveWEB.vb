@@ -133,13 +133,13 @@ Partial Public Class frmckLeaveWEB
         ds_Table = LoadTableMaster.TAM_Leave(ds_Table, da_Table)
         CType(grd_Detail.DropDowns(0), Janus.Windows.GridEX.GridEX).SetDataBinding(ds_Table, "TAM_Leave")
         TextBox1.Focus()
-        If LoginTime.TypeProcess = 62 Then
+        If LoginTime.TypeProcess = EmName_VB.P62_Financial Then
             grd_Detail.RootTable.Columns("Column4").EditType = Janus.Windows.GridEX.EditType.CalendarCombo
         End If
 
         ' The ckUser6 and User6 columns are shown only for TypeProcess 65, which is also the only
         ' case in which load_Data fills them.
-        If LoginTime.TypeProcess <> 65 Then
+        If LoginTime.TypeProcess <> EmName_VB.P65_Nortera Then
             grd_Detail.RootTable.Columns("ckUser6").Visible = False
             grd_Detail.RootTable.Columns("User6").Visible = False
             Button4.Visible = False
@@ -360,7 +360,7 @@ Partial Public Class frmckLeaveWEB
             Catch ex As Exception
 
             End Try
-            If LoginTime.TypeProcess = 65 Then
+            If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
                 DR5("ckUser6") = 0
                 DR5("User6") = TAP_LeaveFormByIdLeave(dr("ID_LeaveForm"), 6)
             End If
