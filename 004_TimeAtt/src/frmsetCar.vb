@@ -16,7 +16,7 @@ Public Class frmsetCar
         If LoginTime.TypeProcess = 302 Then
             Me.gexStatus.Tables(0).Columns("NoCar").Visible = False
         End If
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Me.gexStatus.Tables(0).Columns("NoCar2").Caption = "รหัสพนักงานขับรถ"
             Me.gexStatus.Tables(0).Columns("NoCar").Caption = "เงินเหมา/เที่ยว (รับ/ส่ง)"
 
@@ -62,7 +62,7 @@ Public Class frmsetCar
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' If Save throws, the serial number is not written and the form stays open.
         Call Save()
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             Try
                 cExecute = New connExecute("")
                 cExecute.BeginTransaction()
