@@ -180,7 +180,7 @@ Public Class frmsetOTSelect
 
         End If
 
-        If LoginTime.TypeProcess = 37 Then
+        If LoginTime.TypeProcess = EmName_VB.P37_Galmeno_Over_Night Then
             If Case_ = 1 Then
                 GroupBox1.Visible = False
                 GroupBox1.Left = 5
