@@ -135,7 +135,7 @@ Public Class frmsetSpecial
 
         End If
 
-        If LoginTime.TypeProcess = 231 Then
+        If LoginTime.TypeProcess = EmName_VB.P231_ForEdit Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             dr("ID") = icount
             dr("P_Name") = "กลุ่มพนักงานเบี้ยขยัน RN/PN/PA"
@@ -146,7 +146,7 @@ Public Class frmsetSpecial
                 Exit Sub
             End If
         End If
-        If LoginTime.TypeProcess = 176 Then
+        If LoginTime.TypeProcess = EmName_VB.P176_dranobex Then
             If case_AddData = 4 Then
                 rdb_All.Checked = True
                 dr = ds_Table.Tables("TypeClolum").NewRow
@@ -651,7 +651,7 @@ Public Class frmsetSpecial
             dr("P_type") = "B"
             ds_Table.Tables("TypeClolum").Rows.Add(dr)
         End If
-        If LoginTime.TypeProcess = 137 Then
+        If LoginTime.TypeProcess = EmName_VB.P137_Wing Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             icount += 1
             dr("ID") = icount
@@ -669,7 +669,7 @@ Public Class frmsetSpecial
             dr("P_type") = "B"
             ds_Table.Tables("TypeClolum").Rows.Add(dr)
         End If
-        If LoginTime.TypeProcess = 164 Then
+        If LoginTime.TypeProcess = EmName_VB.P164_RaldaVan Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             icount += 1
             dr("ID") = icount
@@ -688,7 +688,7 @@ Public Class frmsetSpecial
         End If
         ' RatOT6_SP1 to RatOT6_SP3 and S_OTBPlus are also added below when Type_CaseProgram is 1.
         ' They are typed N there and S here, so both rows can share a P_Col.
-        If LoginTime.TypeProcess = 21 Then
+        If LoginTime.TypeProcess = EmName_VB.P21_Brilanix_Food_Product Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             icount += 1
             dr("ID") = icount
@@ -763,7 +763,7 @@ Public Class frmsetSpecial
         dr("P_type") = "B"
         ds_Table.Tables("TypeClolum").Rows.Add(dr)
 
-        If LoginTime.TypeProcess = 65 Then
+        If LoginTime.TypeProcess = EmName_VB.P65_Nortera Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             icount += 1
             dr("ID") = icount
@@ -772,7 +772,7 @@ Public Class frmsetSpecial
             dr("P_type") = "N"
             ds_Table.Tables("TypeClolum").Rows.Add(dr)
         End If
-        If LoginTime.TypeProcess = 275 Then
+        If LoginTime.TypeProcess = EmName_VB.P275_LANLENEX_OTON Then
             dr = ds_Table.Tables("TypeClolum").NewRow
             icount += 1
             dr("ID") = icount
@@ -898,7 +898,7 @@ Public Class frmsetSpecial
             MultiColumnCombo1_CloseUp(Nothing, Nothing)
             Label3.Text = "ได้รับเบี้ยประจำปี (0= ไม่ได้/1 = ได้รับ)"
         End If
-        If LoginTime.TypeProcess = 231 And case_AddData = 3 Then
+        If LoginTime.TypeProcess = EmName_VB.P231_ForEdit And case_AddData = 3 Then
             MultiColumnCombo1.Visible = False
             MultiColumnCombo1.Value = ds_Table.Tables("TypeClolum").Rows.Item(0).Item("P_Col")
             MultiColumnCombo1_CloseUp(Nothing, Nothing)
@@ -1052,7 +1052,7 @@ Public Class frmsetSpecial
         End If
 
         ' Outside this mode sqlWhPosition stays Nothing and adds nothing.
-        If LoginTime.TypeProcess = 231 And case_AddData = 3 Then
+        If LoginTime.TypeProcess = EmName_VB.P231_ForEdit And case_AddData = 3 Then
             If Not mccposition.Text.Trim = "" Then
                 sqlWhPosition = " and (PNT_Person.PositionID  = " & Val(mccposition.Value & "") & ") "
             Else
