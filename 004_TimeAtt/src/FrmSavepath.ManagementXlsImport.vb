@@ -255,7 +255,7 @@ Partial Public Class FrmSavepath
 
                             dr("hev_Target") = 3
                         Else
-                            dr("hev_Target") = If(TypeOf ro(7) Is String, CStr(ro(7)).Replace("""", " "), ro(7)) ' RFC170907 จะแปลงเครื่องหมาย '' แปลว่าขนาดเพิ่มเข้าไป
+                            dr("hev_Target") = If(TypeOf ro(7) Is String, CStr(ro(7)).Replace("""", " "), ro(7)) ' จะแปลงเครื่องหมาย '' แปลว่าขนาดเพิ่มเข้าไป
                         End If
 
                         dr("mev_sumpoint") = ro(8)
