@@ -168,6 +168,8 @@ Public Module Ui
             AddHandler timer.Tick, Sub()
                                        Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                        If f Is Nothing Then Return
+                                       ' a message box its Load shows is answered (and the Load ends) before the work
+                                       If Application.OpenForms.Cast(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm") Then Return
                                        timer.Stop()
                                        workOn(f)
                                        If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
