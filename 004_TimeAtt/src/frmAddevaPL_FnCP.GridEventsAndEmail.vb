@@ -113,9 +113,9 @@ End Sub
                     End If
 
                 Else
-                    If ServicePointManager.SecurityProtocol = (System.Net.SecurityProtocolType.Ssl3 Or System.Net.SecurityProtocolType.Tls) Then
+                    If ServicePointManager.SecurityProtocol = ((System.Net.SecurityProtocolType.Tls Or System.Net.SecurityProtocolType.Tls11) Or System.Net.SecurityProtocolType.Tls12) Then
                     Else
-                        ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Ssl3 Or System.Net.SecurityProtocolType.Tls
+                        ServicePointManager.SecurityProtocol = ((System.Net.SecurityProtocolType.Tls Or System.Net.SecurityProtocolType.Tls11) Or System.Net.SecurityProtocolType.Tls12)
                     End If
                 End If
             Catch ex As Exception
