@@ -17,7 +17,7 @@ Public Class frmAddevaPL_FnCPTests
         SqlServerFixture.Run("update TN_Icom set icom = 'CP' where icom = ''",
             "insert into PNT_Person (PersonCode, FnameT, LnameT, CompanyID, ResignStatus, chkDeletePerson) values ('AE01', N'สมชาย', N'ใจดี', " & company & ", 1, 1)",
             "insert into PNT_Person (PersonCode, FnameT, LnameT, CompanyID, ResignStatus, chkDeletePerson) values ('AE02', N'สมศักดิ์', N'ใจงาม', " & company & ", 1, 1)",
-            "insert into EVM_SetEvolution (set_name) values (N'AE set')")
+            "insert into EVM_SetEvolution (set_name) values (N'AE set')", "update TAM_SETUPCompany set Ck_webService = 0 where ID_Company = " & company)
         SqlServerFixture.Run(
             "insert into EVM_GroupDetail (grd_id, PersonID, set_id) select 9901, " & Ui.Id("AE02") & ", set_id from EVM_SetEvolution where set_name = N'AE set'",
             "insert into EVM_PersonEvaluation (PersonID, grd_id) values (" & Ui.Id("AE01") & ", 9901)",
@@ -33,9 +33,11 @@ Public Class frmAddevaPL_FnCPTests
                             frm.CheckBox6.Checked = True
                             frm.Button1.PerformClick()
                             Assert.Equal(1, frm.GridEX4.RowCount)
+                            Assert.Equal(0, CInt(Net.ServicePointManager.SecurityProtocol And Net.SecurityProtocolType.Ssl3))
                         End Sub)))
         Finally
-            SqlServerFixture.Run("update TN_Icom set icom = '' where icom = 'CP'", "delete from EVP_MainEvolution where mev_code = 'AE-1'",
+            Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.SystemDefault
+            SqlServerFixture.Run("update TN_Icom set icom = '' where icom = 'CP'", "update TAM_SETUPCompany set Ck_webService = null where ID_Company = " & company, "delete from EVP_MainEvolution where mev_code = 'AE-1'",
                 "delete from EVM_PersonEvaluation where grd_id = 9901", "delete from EVM_GroupDetail where grd_id = 9901",
                 "delete from EVM_SetEvolution where set_name = N'AE set'", "delete from PNT_Person where PersonCode in ('AE01', 'AE02')")
         End Try
