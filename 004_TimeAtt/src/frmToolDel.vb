@@ -38,7 +38,7 @@ Public Class frmToolDel
         F.ShowDialog()
         ' Any input other than the expected password exits. Empty input (or closing the prompt)
         ' exits silently; anything else shows the wrong-password message first.
-        If F.txtInput.Text <> "YOUR_ADMIN_PASSWORD" Then
+        If F.txtInput.Text <> My.Settings.ToolDelPassword Then
             If String.Concat(F.txtInput.Text, "") = "" Then
             Else
                 MessageBox.Show(TMsg.รหัสผ่านไม่ถูกต้อง, TMsg.คำเตือน, MessageBoxButtons.YesNo, MessageBoxIcon.Error)
@@ -540,7 +540,7 @@ Public Class frmToolDel
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' InputBox returns an empty string on Cancel, so Cancel never opens the database check.
-        If InputBox(TMsg.ป้อนรหัส + ".......", TMsg.รหัสผ่าน + ".......") = "YOUR_ADMIN_PASSWORD" Then
+        If InputBox(TMsg.ป้อนรหัส + ".......", TMsg.รหัสผ่าน + ".......") = My.Settings.ToolDelPassword Then
             Dim f As New frmCheackDataSQL
             f.ShowDialog()
         End If
