@@ -123,7 +123,7 @@ Partial Public Class frmUpdateDataBase
             frm1.Text = TMsg.รหัสผ่าน & "......."
             frm1.lblDefal.Text = TMsg.ป้อนรหัส & "......."
             frm1.ShowDialog()
-            If frm1.txtInput.Text <> "setupadmin" Then
+            If frm1.txtInput.Text <> My.Settings.UpdateDataBasePassword Then
                 Exit Sub
             Else
                 Create()
@@ -145,7 +145,7 @@ Partial Public Class frmUpdateDataBase
             frm1.Text = TMsg.รหัสผ่าน & "......."
             frm1.lblDefal.Text = TMsg.ป้อนรหัส & "......."
             frm1.ShowDialog()
-            If frm1.txtInput.Text <> "1234" Then
+            If frm1.txtInput.Text <> My.Settings.ClearTimeDataPassword Then
                 Exit Sub
             Else
                 ClearGALRAVIO()
@@ -162,7 +162,7 @@ Partial Public Class frmUpdateDataBase
             frm1.Text = TMsg.รหัสผ่าน & "......."
             frm1.lblDefal.Text = TMsg.ป้อนรหัส & "......."
             frm1.ShowDialog()
-            If frm1.txtInput.Text <> "setupadmin" Then
+            If frm1.txtInput.Text <> My.Settings.UpdateDataBasePassword Then
                 Exit Sub
             End If
 
@@ -233,7 +233,7 @@ Partial Public Class frmUpdateDataBase
         frm.Text = TMsg.รหัสผ่าน & "......."
         frm.lblDefal.Text = TMsg.ป้อนรหัส & "......."
         frm.ShowDialog()
-        If frm.txtInput.Text <> "setupadmin" Then
+        If frm.txtInput.Text <> My.Settings.UpdateDataBasePassword Then
             Exit Sub
         End If
         cExecute = New connExecute("")
