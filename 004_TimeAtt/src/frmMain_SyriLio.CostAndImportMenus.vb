@@ -692,7 +692,7 @@ Partial Public Class frmMain_SyriLio
         frm_ck.Text = ModulClass.TMsg.รหัสผ่าน & "......."
         frm_ck.lblDefal.Text = ModulClass.TMsg.ป้อนรหัส & "......."
         frm_ck.ShowDialog()
-        If frm_ck.txtInput.Text = "cybertime" Then
+        If frm_ck.txtInput.Text = My.Settings.DeleteIClockPassword Then
             Dim Frm As New frmDeleteIClock
             Frm.ShowDialog()
         Else
