@@ -269,7 +269,7 @@ Partial Public Class frmImportAllowExp
     Private Sub TextBox4_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox4.TextChanged
         ' Button13 and Button15 are enabled only by this exact text. Editing the text afterwards
         ' does not disable them again.
-        If TextBox4.Text = "tiger" Then
+        If TextBox4.Text = My.Settings.AllowExpUnlockText Then
             Button13.Enabled = True
             Button15.Enabled = True
         Else
