@@ -381,13 +381,14 @@ Partial Public Class FrmReport
                         ' Those rows stay readable after the database delete.
                         dest = Trim(ds_wp.Tables("chkDelSND").Rows(0)("RPT_PathAttach"))
                         dest = dest.Replace("rptwz/", "")
-                        dest = dest.Replace("http://", "ftp://FTP_USER:FTP_PASSWORD@")
+                        dest = dest.Replace("http://", "ftp://")
                         strFTP = dest
                         Try
                             requestFTP = DirectCast(WebRequest.Create(strFTP), FtpWebRequest)
                             ' FtpWebRequest through an HTTP proxy supports only downloads and
                             ' directory listings, so DELE needs a direct connection.
                             requestFTP.Proxy = Nothing
+                            requestFTP.Credentials = New NetworkCredential(My.Settings.FtpUser, My.Settings.FtpPassword)
                             requestFTP.Method = "DELE"
                             responseFTP = DirectCast(requestFTP.GetResponse, FtpWebResponse)
                             responseFTP.Close()
