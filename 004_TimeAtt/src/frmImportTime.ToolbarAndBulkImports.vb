@@ -529,9 +529,10 @@ Partial Public Class frmImportTime
                 ' duplicate check decrypts the stored DateInOut and compares it as text with the
                 ' staged value. Only a new ID_Card and DateInOut pair is inserted.
                 mySqlCmd.CommandText = " INSERT into TAP_TimeINOut_spa(ID_Card,DateInOut,ID_SInOut,MachineNo,AddMemo,StatusDel,DateI) " & _
-  "SELECT ID_Card,cast(encryptByPassPhrase('LanvaVia',cast(DateInout as nvarchar(100))) as varbinary(4000)),1,MachineNo,AddMemo,0, cast(encryptByPassPhrase('LanvaVia',cast(DateI as nvarchar(100))) as varbinary(4000))  FROM TAP_TimeINOutTmp_spa " & _
-   "WHERE not exists (select * from TAP_TimeINOut_spa where TAP_TimeINOutTmp_spa.ID_Card=TAP_TimeINOut_spa.ID_Card and   TAP_TimeINOutTmp_spa.DateInOut  =  cast(DecryptByPassPhrase('LanvaVia',TAP_TimeINOut_spa.DateInOut )  as nvarchar(100))  ) "
+  "SELECT ID_Card,cast(encryptByPassPhrase(@PassPhrase,cast(DateInout as nvarchar(100))) as varbinary(4000)),1,MachineNo,AddMemo,0, cast(encryptByPassPhrase(@PassPhrase,cast(DateI as nvarchar(100))) as varbinary(4000))  FROM TAP_TimeINOutTmp_spa " & _
+   "WHERE not exists (select * from TAP_TimeINOut_spa where TAP_TimeINOutTmp_spa.ID_Card=TAP_TimeINOut_spa.ID_Card and   TAP_TimeINOutTmp_spa.DateInOut  =  cast(DecryptByPassPhrase(@PassPhrase,TAP_TimeINOut_spa.DateInOut )  as nvarchar(100))  ) "
 
+                mySqlCmd.Parameters.Add("@PassPhrase", SqlDbType.VarChar).Value = My.Settings.TimeRecordPassPhrase
                 mySqlCmd.ExecuteNonQuery()
                 ' Truncating again after the copy leaves the staging table empty between imports.
                 mySqlCmd.CommandText = "truncate table TAP_TimeINOutTmp_spa"
