@@ -321,10 +321,10 @@ Module ModulBut
             LoginTime.company_Obmevik = 1
             If Ck_TypeProgram_Telrovik = 1 Then
                 fLogin.txtId_emp.Text = rkye.GetValue("user") & ""
-                fLogin.txtPass.Text = rkye.GetValue("PWD") & ""
+                fLogin.txtPass.Text = System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(rkye.GetValue("PWD"), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
             Else
                 fLogin.txtId_emp.Text = rkye.GetValue("user") & ""
-                fLogin.txtPass.Text = rkye.GetValue("PWD") & ""
+                fLogin.txtPass.Text = System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(rkye.GetValue("PWD"), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
             End If
 
             rkye.Close()
@@ -348,6 +348,8 @@ Module ModulBut
             Exit Sub
         Catch ex As Exception
             LoginTime.company_Obmevik = 0
+            ' A ReLogin key that cannot be read (a password an older version left unprotected) is not kept.
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKey("Software\Tiger\ReLogin", False)
         End Try
         '====== End relogin ============= 
 
@@ -369,10 +371,10 @@ Module ModulBut
 
                     If Ck_TypeProgram_Telrovik = 1 Then
                         fLogin.txtId_emp.Text = "admin"
-                        fLogin.txtPass.Text = "<auto-login-password>"
+                        fLogin.txtPass.Text = My.Settings.AutoLoginPassword
                     Else
                         fLogin.txtId_emp.Text = "admin"
-                        fLogin.txtPass.Text = "<auto-login-password>"
+                        fLogin.txtPass.Text = My.Settings.AutoLoginPassword
                     End If
 
                     fLogin.Load_()
@@ -501,7 +503,7 @@ L1:
             ' Any scanner value other than the three iclock types returns Nothing.
             If ckCodeFingerSacanner.ToLower = "iclock(mysql)" Then
 
-                cs = New System.Data.Odbc.OdbcConnection("dsn=adms_db;uid=root;pwd=<password>;")
+                cs = New System.Data.Odbc.OdbcConnection(My.Settings.IClockMySqlConnection)
 
             ElseIf ckCodeFingerSacanner.ToLower = "iclock(sqlserver)" OrElse ckCodeFingerSacanner.ToLower = "iclock(tiger)" Then
                 If _GetIClockConnection.Trim() = "" Then

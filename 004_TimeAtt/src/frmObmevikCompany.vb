@@ -45,7 +45,7 @@ Public Class frmObmevikCompany
 
         key.SetValue("IDcompany", da_conCompany.DS_GetColum(Me, ds_conCompany, "ID_Company", "COM_Company"))
         key.SetValue("user", LoginTime.L_User)
-        key.SetValue("PWD", LoginTime.L_Pwd)
+        key.SetValue("PWD", System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(LoginTime.L_Pwd & ""), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
 
         Application.Restart()
     End Sub
