@@ -321,9 +321,11 @@ Partial Public Class C_ProcessDiligent
 
         ' The leave count replaces B with a fixed amount and does not scale it. Example: with
         ' "1/0/300/200/100/2/3", 1 day pays 300, 2 days pay 200, 3 days pay 100, and 4 or more pay
-        ' 0. A count of 0 keeps B. Counts above tmp(0) need all seven parts.
+        ' 0. A count of 0 keeps B. A part the rule lacks (a null or empty rule lacks them all) reads
+        ' as an empty box, 0.
         If B > 0 Then
-            tmp = Split(drDiligent("CaseZalneTor"), "/")
+            tmp = Split(drDiligent("CaseZalneTor") & "", "/")
+            ReDim Preserve tmp(6)
             tmpI = ck_Leave_SELVILIN()
             If tmpI > 0 Then
                 If tmpI <= Val(tmp(0) & "") Then
