@@ -110,6 +110,14 @@ Partial Public Class DB_UpdateDB
                                 " ([PersonID],[Date_Deduc] )  ON [PRIMARY] " & _
                                 ") ON [PRIMARY]"
             End If
+            If adoConn = 2 Then
+                cmdsqlStr = " CREATE TABLE DBA.TAP_BrilanixDeducService (" & vbTab & _
+                            "PersonID numeric(18,0) NOT NULL," & vbTab & _
+                            "Date_Deduc timestamp NOT NULL," & vbTab & _
+                            "Money_Deduc float NULL," & _
+                            "Memo_ varchar(250) NULL," & _
+                            "PRIMARY KEY ( PersonID, Date_Deduc ));"
+            End If
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.Transaction()
