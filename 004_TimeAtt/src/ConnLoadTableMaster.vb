@@ -1178,6 +1178,7 @@ Public Class ConnLoadTableMaster
             ' throws and ends the call.
             Group1Text = MyRow("Group1")
             Group_ = Split(Group1Text, ",")
+            Group_All(0) = ""
             Group_All(1) = ""
             For j = 0 To Group_.Length - 1
 
