@@ -249,6 +249,25 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub A_report_grouping_by_an_unnamed_level_shows_no_summary_of_the_grouping_before_it()
+        ' The company names its first level only; the grouping by the second level comes after the one by the
+        ' first that a new database ships with.
+        Dim keep As String() = {LoginTime.L_Cmb1, LoginTime.L_Cmb2}
+        LoginTime.L_Cmb1 = "Line" : LoginTime.L_Cmb2 = ""
+        SqlServerFixture.Run("insert into TAM_GroupReport (ID_Company, Group1, Group2, Group3) values (" & LoginTime.ID_Company & ", '2', '', '')")
+        Try
+            Dim names As String() = Nothing
+            Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, "CommandBarButtonItem38"),
+                                        Sub(f) names = CType(f.mcc_GroupReport.DataSource, DataSet).Tables("TAM_GroupReport").Rows.Cast(Of DataRow)() _
+                                                           .Select(Function(r) CStr(r("P_Name") & "")).ToArray())
+            Assert.Equal({"1. Line", ""}, names)
+        Finally
+            LoginTime.L_Cmb1 = keep(0) : LoginTime.L_Cmb2 = keep(1)
+            SqlServerFixture.Run("delete from TAM_GroupReport where Group1 = '2' and Group2 = '' and Group3 = ''")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Adding_from_an_empty_list_adds_nobody()
         Dim lanvavia As String = Path.GetFullPath("c:/Lanvavia")
         Dim madeFolder As Boolean = Not Directory.Exists(lanvavia)
