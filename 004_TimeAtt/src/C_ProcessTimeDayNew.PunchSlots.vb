@@ -49,13 +49,11 @@ Partial Public Class C_ProcessTimeDayNew
             Else
                 Dv_Check = New DataView(draTime.CopyToDataTable())
             End If
-            If Shift_in_Day1.Shift_Type = True Then
-                Dv_Check.Sort = "DateInOuT ASC"
-                Dv_Check.RowFilter = " ID_SInOut >0 and " & " DateInOuT> " & _
-                ConvertDateTimeRowFilter(Process_in_Day.Time_in) & _
-                "   and " & " DateInOuT< " & ConvertDateTimeRowFilter(Process_in_Day.TimebreakE) & _
-                " "
-            End If
+            Dv_Check.Sort = "DateInOuT ASC"
+            Dv_Check.RowFilter = " ID_SInOut >0 and " & " DateInOuT> " & _
+            ConvertDateTimeRowFilter(Process_in_Day.Time_in) & _
+            "   and " & " DateInOuT< " & ConvertDateTimeRowFilter(Process_in_Day.TimebreakE) & _
+            " "
 
             If Dv_Check.Count > 0 Then
                 Process_in_Day.TimebreakS = Dv_Check(0)("DateInOut")
