@@ -69,4 +69,22 @@ Public Class ProcessTimeDayTests
         p.Cal_Chicken()
         Assert.Equal(180, p.Process_in_Day.C_inc)
     End Sub
+
+    <Fact>
+    Public Sub A_day_with_only_the_break_end_punched_takes_the_punch_after_the_clock_in_as_break_start()
+        ' A shift without fixed times (Shift_Type False); punches 08:00, 12:00, 13:00 (break end) and 17:00 (clock-out).
+        Dim day As Date = #3/2/2026#
+        Dim work As New Process_Shift With {.TimebreakE = day.AddHours(13), .Time_Out = day.AddHours(17)}
+        work.STimeinout(4) = "3" : work.STimeinout(2) = "4"
+        Dim p As C_ProcessTimeDayNew = OnShift(day, work)
+        Dim punches As New DataTable("TAP_TimeInOut")
+        punches.Columns.Add("ID_SInOut", GetType(Integer)) : punches.Columns.Add("DateInOut", GetType(Date))
+        For Each h As Integer In {8, 12, 13, 17}
+            punches.Rows.Add(punches.Rows.Count + 1, day.AddHours(h))
+        Next
+        GetType(C_ProcessTimeDayNew).GetField("draTime", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(p, punches.Select("", "DateInOut"))
+        p.MoveTime()
+        Assert.Equal({day.AddHours(8), day.AddHours(12)}, {p.Process_in_Day.Time_in, p.Process_in_Day.TimebreakS})
+        Assert.Equal({"1", "2"}, {p.Process_in_Day.STimeinout(1) & "", p.Process_in_Day.STimeinout(3) & ""})
+    End Sub
 End Class
