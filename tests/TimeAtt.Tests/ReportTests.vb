@@ -63,14 +63,15 @@ Public Class ReportTests
         If others <> "" Then SqlServerFixture.Run("update TAM_TimeDay set " & others & " where PersonID = " & Id(code) & " and WorkDay = '" & workDay & "'")
     End Sub
 
-    ''' <summary>Clicks the report menu item, picks 3 to 7 March 2025 and Preview; gives back the report window.</summary>
-    Private Function Preview(ByVal item As String) As Form
+    ''' <summary>Clicks the report menu item, picks 3 to 7 March 2025 (and what choose picks) and Preview; gives back the report window.</summary>
+    Private Function Preview(ByVal item As String, Optional ByVal choose As Action(Of FrmReport) = Nothing) As Form
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Ui.Messages.Clear()
         Ui.WhileShown(Of FrmReport)(Sub() Ui.Click(db.Main, item),
                                     Sub(f)
                                         f.ccb1.Value = #3/3/2025#
                                         f.ccb2.Value = #3/7/2025#
+                                        If choose IsNot Nothing Then choose(f)
                                         f.Button1.PerformClick()
                                     End Sub)
         Dim v As Form = Application.OpenForms.OfType(Of FrmReportView)().LastOrDefault(Function(x) Not before.Contains(x))
@@ -103,6 +104,21 @@ Public Class ReportTests
         v.Close()
         ' R002 (line A) before R001 (line B), each person's days in order.
         Assert.Equal({"2025-03-03", "2025-03-03", "2025-03-04", "2025-03-05", "2025-03-06", "2025-03-07"}, days.Select(Function(r) CDate(r("WorkDay")).ToString("yyyy-MM-dd")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Daily_report_of_the_people_whose_position_is_like_a_pattern_shows_their_days()
+        ' A row of the selection grid: position (column 9) like R%, the operator typed as a word.
+        Dim v As Form = Preview("CommandBarButtonItem41", Sub(f)
+                                                              Dim r As DataRow = f.ds_.Tables("TmpSelect").NewRow()
+                                                              r("Col") = 9
+                                                              r("Select2") = "like"
+                                                              r("Begin") = "R%"
+                                                              f.ds_.Tables("TmpSelect").Rows.Add(r)
+                                                          End Sub)
+        Dim days As List(Of DataRow) = Rows(v, "TAM_TimeDay")
+        v.Close()
+        Assert.Equal(6, days.Count)
     End Sub
 
     <Fact>
