@@ -116,7 +116,7 @@ Partial Public Class FrmReport
         ElseIf dr("Select2") & "" = "" Then
             Ckcol = " = " & QuoteValue(dr, "Begin")
         Else
-            Ckcol = " " & SqlWord(dr, "Select2", "=", "<>", "!=", "<", ">", "<=", ">=", "!<", "!>", "LIKE", "NOT LIKE") & " " & QuoteValue(dr, "Begin")
+            Ckcol = " " & SqlWord(dr, "Select2", SqlOperators) & " " & QuoteValue(dr, "Begin")
         End If
         If dr("Col") = 8 Then
             Ckcol = Ckcol.Replace("True", "1")
@@ -128,22 +128,10 @@ Partial Public Class FrmReport
         Dim v As String = dr(field) & ""
         If q = "'" Then
             v = v.Replace("'", "''")
-        ElseIf v <> "True" And v <> "False" Then
-            ' An unquoted column takes a number (True and False Ckcol writes as 1 and 0); other text is an error.
-            v = CDbl(v).ToString(Globalization.CultureInfo.InvariantCulture)
+        Else
+            v = SqlUnquoted(v)
         End If
         Return q & v & q
-    End Function
-    ''' <summary>
-    ''' A grid cell that goes into the SQL as a word of it (Select1 joins two rows, Select2 compares a
-    ''' column with its value), upper-cased with single spaces: "" for a blank cell, else one of allowed;
-    ''' any other text is an error.
-    ''' </summary>
-    Private Function SqlWord(ByVal dr As DataRow, ByVal field As String, ByVal ParamArray allowed() As String) As String
-        Dim w As String = dr(field) & ""
-        w = String.Join(" ", w.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)).ToUpperInvariant()
-        If w <> "" And Array.IndexOf(allowed, w) < 0 Then Throw New ArgumentException(field & ": " & dr(field))
-        Return w
     End Function
 
     ''' <summary>

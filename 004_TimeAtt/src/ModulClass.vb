@@ -131,6 +131,28 @@ Module ModulClass
         P379_BRARITIX = 379
     End Enum
 
+    ''' <summary>The comparison operators a selection grid's Select2 may hold (SqlWord).</summary>
+    Public ReadOnly SqlOperators() As String = {"=", "<>", "!=", "<", ">", "<=", ">=", "!<", "!>", "LIKE", "NOT LIKE"}
+    ''' <summary>
+    ''' A selection grid's cell that goes into the SQL as a word of it (Select1 joins two rows, Select2 compares a
+    ''' column with its value), upper-cased with single spaces: "" for a blank cell, else one of allowed;
+    ''' any other text is an error.
+    ''' </summary>
+    Public Function SqlWord(ByVal dr As DataRow, ByVal field As String, ByVal ParamArray allowed() As String) As String
+        Dim w As String = dr(field) & ""
+        w = String.Join(" ", w.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)).ToUpperInvariant()
+        If w <> "" And Array.IndexOf(allowed, w) < 0 Then Throw New ArgumentException(field & ": " & dr(field))
+        Return w
+    End Function
+    ''' <summary>
+    ''' A selection grid's value for an unquoted (numeric) column, written as a number: "" and the True and
+    ''' False that Ckcol writes as 1 and 0 stay as they are; other text is an error.
+    ''' </summary>
+    Public Function SqlUnquoted(ByVal v As String) As String
+        If v = "" Or v = "True" Or v = "False" Then Return v
+        Return CDbl(v).ToString(Globalization.CultureInfo.InvariantCulture)
+    End Function
+
     ''' <summary>
     ''' Whether this is the 32-bit program on 64-bit Windows, which sees its settings under Wow6432Node
     ''' (one key with Software\Tiger\HR there; a 64-bit process such as Mono's has no such view).
