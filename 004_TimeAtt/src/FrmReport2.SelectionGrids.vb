@@ -22,7 +22,7 @@ Partial Public Class FrmReport2
             If SelRow("P_ID") = 1 Then '(+) select
                 Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    txt = SelRow("Select1") & ""
+                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -31,7 +31,7 @@ Partial Public Class FrmReport2
                 If Wh_ = "" Then
                     Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
 
-                    txt = SelRow("Select1") & ""
+                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -40,7 +40,7 @@ Partial Public Class FrmReport2
                         Wh_ = Wh_ & " " & txt & "  " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
                     Else
                         Wh_ = Wh_ & " " & txt & " " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
-                        txt = SelRow("Select1") & ""
+                        txt = SqlWord(SelRow, "Select1", "AND", "OR")
                         If txt.Trim = "" Then
                             txt = " OR "
                         End If
@@ -60,7 +60,7 @@ Partial Public Class FrmReport2
         ElseIf dr("Select2") & "" = "" Then
             Ckcol = " = " & QuoteValue(dr, "Begin")
         Else
-            Ckcol = dr("Select2") & " " & QuoteValue(dr, "Begin")
+            Ckcol = " " & SqlWord(dr, "Select2", SqlOperators) & " " & QuoteValue(dr, "Begin")
         End If
         If dr("Col") = 8 Then
             Ckcol = Ckcol.Replace("True", "1")
@@ -73,6 +73,8 @@ Partial Public Class FrmReport2
         Dim v As String = dr(field) & ""
         If q = "'" Then
             v = v.Replace("'", "''")
+        Else
+            v = SqlUnquoted(v)
         End If
         Return q & v & q
     End Function
