@@ -920,7 +920,7 @@ CkProcessDay:
             If dr("P_ID") = 1 Then
                 sw1 = S_W(dr("col"), 0) & Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    w = dr("Select1") & ""
+                    w = SqlWord(dr, "Select1", "AND", "OR")
                     If w.Trim = "" Then
                         w = " OR "
                     End If
@@ -928,7 +928,7 @@ CkProcessDay:
             Else
                 If sw1 = "" Then
                     sw1 = S_W(dr("col"), 0) & Ckcol(dr)
-                    w = dr("Select1") & ""
+                    w = SqlWord(dr, "Select1", "AND", "OR")
                     If w.Trim = "" Then
                         w = " OR "
                     End If
@@ -937,7 +937,7 @@ CkProcessDay:
                         sw1 = sw1 & " " & w & "  " & S_W(dr("col"), 0) & Ckcol(dr)
                     Else
                         sw1 = sw1 & " " & w & " " & S_W(dr("col"), 0) & Ckcol(dr)
-                        w = dr("Select1") & ""
+                        w = SqlWord(dr, "Select1", "AND", "OR")
                         If w.Trim = "" Then
                             w = " OR "
                         End If
@@ -958,7 +958,7 @@ CkProcessDay:
         ElseIf dr("Select2") & "" = "" Then
             Ckcol = " = " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
         Else
-            Ckcol = dr("Select2") & " " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
+            Ckcol = " " & SqlWord(dr, "Select2", SqlOperators) & " " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
         End If
         If dr("Col") = 8 Then
             Ckcol = Ckcol.Replace("True", "1")
