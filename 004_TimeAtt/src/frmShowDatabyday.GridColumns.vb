@@ -263,13 +263,14 @@ Partial Public Class frmShowDatabyday
     Function Ckcol(ByVal dr As DataRow) As String
         Dim sBegin As String = CStr(dr("Begin") & "").Replace("'", "''")
         Dim sEnd As String = CStr(dr("End") & "").Replace("'", "''")
+        If S_W(dr("col"), 2) & "" = "" Then sBegin = SqlUnquoted(sBegin) : sEnd = SqlUnquoted(sEnd)
 
         If dr("Begin") & "" <> "" And dr("End") & "" <> "" Then
             Ckcol = " Between " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2) & " And  " & S_W(dr("col"), 2) & sEnd & S_W(dr("col"), 2)
         ElseIf dr("Select2") & "" = "" Then
             Ckcol = " = " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
         Else
-            Ckcol = dr("Select2") & " " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
+            Ckcol = " " & SqlWord(dr, "Select2", SqlOperators) & " " & S_W(dr("col"), 2) & sBegin & S_W(dr("col"), 2)
         End If
         If dr("Col") = 8 Then
             Ckcol = Ckcol.Replace("True", "1")
@@ -287,19 +288,19 @@ Partial Public Class frmShowDatabyday
             If dr("P_ID") = 1 Then
                 wh = S_W(dr("col"), 0) & Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    tmp = dr("Select1") & ""
+                    tmp = SqlWord(dr, "Select1", "AND", "OR")
                     If tmp.Trim = "" Then tmp = " OR "
                 End If
             ElseIf wh = "" Then
                 wh = S_W(dr("col"), 0) & Ckcol(dr)
-                tmp = dr("Select1") & ""
+                tmp = SqlWord(dr, "Select1", "AND", "OR")
                 If tmp.Trim = "" Then tmp = " OR "
             Else
                 If dr("Select1") & "" = "" Then
                     wh = wh & " " & tmp & "  " & S_W(dr("col"), 0) & Ckcol(dr)
                 Else
                     wh = wh & " " & tmp & " " & S_W(dr("col"), 0) & Ckcol(dr)
-                    tmp = dr("Select1") & ""
+                    tmp = SqlWord(dr, "Select1", "AND", "OR")
                     If tmp.Trim = "" Then tmp = " OR "
                 End If
             End If
