@@ -79,7 +79,7 @@ Partial Public Class FrmReport
             If SelRow("P_ID") = 1 Then '(+) select
                 Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                    txt = SqlWord(SelRow, "Select1", SqlConnectors)
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -88,7 +88,7 @@ Partial Public Class FrmReport
                 If Wh_ = "" Then
                     Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
 
-                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                    txt = SqlWord(SelRow, "Select1", SqlConnectors)
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -97,7 +97,7 @@ Partial Public Class FrmReport
                         Wh_ = Wh_ & " " & txt & "  " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
                     Else
                         Wh_ = Wh_ & " " & txt & " " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
-                        txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                        txt = SqlWord(SelRow, "Select1", SqlConnectors)
                         If txt.Trim = "" Then
                             txt = " OR "
                         End If

@@ -22,7 +22,7 @@ Partial Public Class FrmReport2
             If SelRow("P_ID") = 1 Then '(+) select
                 Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                    txt = SqlWord(SelRow, "Select1", SqlConnectors)
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -31,7 +31,7 @@ Partial Public Class FrmReport2
                 If Wh_ = "" Then
                     Wh_ = S_W(SelRow("col"), 0) & Ckcol(SelRow)
 
-                    txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                    txt = SqlWord(SelRow, "Select1", SqlConnectors)
                     If txt.Trim = "" Then
                         txt = " OR "
                     End If
@@ -40,7 +40,7 @@ Partial Public Class FrmReport2
                         Wh_ = Wh_ & " " & txt & "  " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
                     Else
                         Wh_ = Wh_ & " " & txt & " " & S_W(SelRow("col"), 0) & Ckcol(SelRow)
-                        txt = SqlWord(SelRow, "Select1", "AND", "OR")
+                        txt = SqlWord(SelRow, "Select1", SqlConnectors)
                         If txt.Trim = "" Then
                             txt = " OR "
                         End If

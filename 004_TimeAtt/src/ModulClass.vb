@@ -131,6 +131,8 @@ Module ModulClass
         P379_BRARITIX = 379
     End Enum
 
+    ''' <summary>The connectors a selection grid's Select1 may hold between two rows (SqlWord).</summary>
+    Public ReadOnly SqlConnectors() As String = {"AND", "OR", "AND NOT", "OR NOT"}
     ''' <summary>The comparison operators a selection grid's Select2 may hold (SqlWord).</summary>
     Public ReadOnly SqlOperators() As String = {"=", "<>", "!=", "<", ">", "<=", ">=", "!<", "!>", "LIKE", "NOT LIKE"}
     ''' <summary>

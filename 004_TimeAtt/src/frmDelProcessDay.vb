@@ -462,7 +462,7 @@ Public Class frmDelProcessDay
             If dr("P_ID") = 1 Then
                 S_W1 = S_W(dr("col"), 0) + Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    s = SqlWord(dr, "Select1", "AND", "OR")
+                    s = SqlWord(dr, "Select1", SqlConnectors)
                     If s.Trim = "" Then
                         s = " OR "
                     End If
@@ -470,7 +470,7 @@ Public Class frmDelProcessDay
             Else
                 If S_W1 = "" Then
                     S_W1 = S_W(dr("col"), 0) + Ckcol(dr)
-                    s = SqlWord(dr, "Select1", "AND", "OR")
+                    s = SqlWord(dr, "Select1", SqlConnectors)
                     If s.Trim = "" Then
                         s = " OR "
                     End If
@@ -479,7 +479,7 @@ Public Class frmDelProcessDay
                         S_W1 = S_W1 + " " + s + "  " + S_W(dr("col"), 0) + Ckcol(dr)
                     Else
                         S_W1 = S_W1 + " " + s + " " + S_W(dr("col"), 0) + Ckcol(dr)
-                        s = SqlWord(dr, "Select1", "AND", "OR")
+                        s = SqlWord(dr, "Select1", SqlConnectors)
                         If s.Trim = "" Then
                             s = " OR "
                         End If

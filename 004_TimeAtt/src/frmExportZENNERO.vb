@@ -623,18 +623,18 @@ Public Class frmExportZENNERO
             If dr("P_ID") = 1 Then
                 swh = S_W(dr("col"), 0) & Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    sSELECT = SqlWord(dr, "Select1", "AND", "OR")
+                    sSELECT = SqlWord(dr, "Select1", SqlConnectors)
                     If sSELECT.Trim = "" Then sSELECT = " OR "
                 End If
             ElseIf swh = "" Then
                 swh = S_W(dr("col"), 0) & Ckcol(dr)
-                sSELECT = SqlWord(dr, "Select1", "AND", "OR")
+                sSELECT = SqlWord(dr, "Select1", SqlConnectors)
                 If sSELECT.Trim = "" Then sSELECT = " OR "
             ElseIf dr("Select1") & "" = "" Then
                 swh = swh & " " & sSELECT & "  " & S_W(dr("col"), 0) & Ckcol(dr)
             Else
                 swh = swh & " " & sSELECT & " " & S_W(dr("col"), 0) & Ckcol(dr)
-                sSELECT = SqlWord(dr, "Select1", "AND", "OR")
+                sSELECT = SqlWord(dr, "Select1", SqlConnectors)
                 If sSELECT.Trim = "" Then sSELECT = " OR "
             End If
         Next

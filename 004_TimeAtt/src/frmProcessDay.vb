@@ -920,7 +920,7 @@ CkProcessDay:
             If dr("P_ID") = 1 Then
                 sw1 = S_W(dr("col"), 0) & Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    w = SqlWord(dr, "Select1", "AND", "OR")
+                    w = SqlWord(dr, "Select1", SqlConnectors)
                     If w.Trim = "" Then
                         w = " OR "
                     End If
@@ -928,7 +928,7 @@ CkProcessDay:
             Else
                 If sw1 = "" Then
                     sw1 = S_W(dr("col"), 0) & Ckcol(dr)
-                    w = SqlWord(dr, "Select1", "AND", "OR")
+                    w = SqlWord(dr, "Select1", SqlConnectors)
                     If w.Trim = "" Then
                         w = " OR "
                     End If
@@ -937,7 +937,7 @@ CkProcessDay:
                         sw1 = sw1 & " " & w & "  " & S_W(dr("col"), 0) & Ckcol(dr)
                     Else
                         sw1 = sw1 & " " & w & " " & S_W(dr("col"), 0) & Ckcol(dr)
-                        w = SqlWord(dr, "Select1", "AND", "OR")
+                        w = SqlWord(dr, "Select1", SqlConnectors)
                         If w.Trim = "" Then
                             w = " OR "
                         End If

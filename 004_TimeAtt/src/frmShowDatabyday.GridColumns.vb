@@ -288,19 +288,19 @@ Partial Public Class frmShowDatabyday
             If dr("P_ID") = 1 Then
                 wh = S_W(dr("col"), 0) & Ckcol(dr)
                 If ds_.Tables("TmpSelect").Rows.Count > 1 Then
-                    tmp = SqlWord(dr, "Select1", "AND", "OR")
+                    tmp = SqlWord(dr, "Select1", SqlConnectors)
                     If tmp.Trim = "" Then tmp = " OR "
                 End If
             ElseIf wh = "" Then
                 wh = S_W(dr("col"), 0) & Ckcol(dr)
-                tmp = SqlWord(dr, "Select1", "AND", "OR")
+                tmp = SqlWord(dr, "Select1", SqlConnectors)
                 If tmp.Trim = "" Then tmp = " OR "
             Else
                 If dr("Select1") & "" = "" Then
                     wh = wh & " " & tmp & "  " & S_W(dr("col"), 0) & Ckcol(dr)
                 Else
                     wh = wh & " " & tmp & " " & S_W(dr("col"), 0) & Ckcol(dr)
-                    tmp = SqlWord(dr, "Select1", "AND", "OR")
+                    tmp = SqlWord(dr, "Select1", SqlConnectors)
                     If tmp.Trim = "" Then tmp = " OR "
                 End If
             End If
