@@ -603,12 +603,8 @@ Public Class frmExportZENNERO
     ''' </summary>
     Private Function CompareOperator(ByVal op As String) As String
         Dim norm As String = String.Join(" ", op.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)).ToUpperInvariant()
-        Select Case norm
-            Case "=", "<>", "!=", "<", ">", "<=", ">=", "!<", "!>", "LIKE", "NOT LIKE"
-                Return " " & norm
-            Case Else
-                Return " = "
-        End Select
+        If Array.IndexOf(SqlOperators, norm) >= 0 Then Return " " & norm
+        Return " = "
     End Function
     ''' <summary>
     ''' Joins the criteria rows into one bracketed clause that is ANDed onto the person query. The
