@@ -42,16 +42,19 @@ Partial Public Class FrmreportEvaQUAVITIX
         'chck progressbar
         XtraProgressBar1.Visible = True
 
-        ' Before anything is read, this deletes every row in EVP_MainEvolutionBySeftFarmpo whose
-        ' mev_code is MAN001 through MAN007. There is no month, year or round filter, so it hits
-        ' all periods. Those codes then never reach the MAN% part of the export. 'MAN00' & s only
+        ' Before anything is read, this deletes the rows in EVP_MainEvolutionBySeftFarmpo of the
+        ' chosen month, year and round whose mev_code is MAN001 through MAN007; other periods keep
+        ' theirs. Those codes then never reach the MAN% part of the export. 'MAN00' & s only
         ' gives three-digit codes while s stays at or below 9; s = 10 would give MAN0010. A failed
         ' delete is swallowed and the loop goes on to the next code.
         For s = 1 To 7
             Try
-                strSql = "delete  EVP_MainEvolutionBySeftFarmpo where mev_code = 'MAN00" & s & "'"
+                strSql = "delete  EVP_MainEvolutionBySeftFarmpo where mon_id = ? and yea_id = ? and mev_no = ? and mev_code = 'MAN00" & s & "'"
                 cExecute.sqlStr = strSql
                 cExecute.cmdConnection()
+                cExecute.sqlParameter_Value("@p1", "NM", ccmMonth.Value)
+                cExecute.sqlParameter_Value("@p2", "NM", cmbYear.Value)
+                cExecute.sqlParameter_Value("@p3", "NV", Txtno.Text)
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
                 cExecute.Commit()
