@@ -32,7 +32,7 @@ Partial Public Class FrmSenTopayroll
         sqlStr = LoginTime.sqlPersonName & ",B_diligent  as  BackPay  " & LoginTime.sqlForm & _
                        "  INNER JOIN  PRT_DataPay ON  PNT_Person.PersonID =  PRT_DataPay.PersonID  "
         sqlStr += " INNER JOIN  TAP_DiligentEvtelor  ON (PNT_Person.PersonID =  TAP_DiligentEvtelor.PersonID and  TAP_DiligentEvtelor.Y_ ='" & _
-        ccmYear.Value.Year & "' and  TAP_DiligentEvtelor.M_='" & mccMonth.Value & "' And TAP_DiligentEvtelor.P_ = '" & Replace(ccmPeriod1.Text, "'", "''") & "'  and " & _
+        ccmYear.Value.Year & "' and  TAP_DiligentEvtelor.M_='" & mccMonth.Value & "' And TAP_DiligentEvtelor.P_ = '" & Replace(ccmPeriod.Text, "'", "''") & "'  and " & _
             "TAP_DiligentEvtelor.B_diligent >0     )" & LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
 
 

@@ -252,6 +252,38 @@ Public Class MonthRunTests
         Assert.Equal("MR001 700|MR002 251", Amounts())
     End Sub
 
+    ''' <summary>Evtelor's diligence screen (CommandBarButtonItem72, frmDiliEvtelor Button3): period 1's diligence sent to payroll period 2 is read from period 1.</summary>
+    <Fact>
+    Public Sub The_Evtelor_diligence_of_period_1_goes_to_payroll_period_2()
+        People()
+        SqlServerFixture.Run("INSERT INTO PR_ConfigIncome (IncomeAuto, IncomeCode, ID_Company, IncomeShow, IncomeCodeFix, IncomeType, IncomeNameT) VALUES ('MRV', 'MRV', 1, 1, '1', 'A', 'Evtelor diligence')",
+            "INSERT INTO TAP_DiligentEvtelor (PersonID, Y_, M_, P_, B_diligent) SELECT PersonID, 2025, 11, 1, 300 FROM PNT_Person WHERE PersonCode = 'MR001'")
+        Dim keep As Integer = LoginTime.TypeProcess
+        Dim f As frmDiliEvtelor = Nothing
+        Try
+            LoginTime.TypeProcess = 20
+            f = Ui.Open(Of frmDiliEvtelor)(db.Main, "CommandBarButtonItem72")
+            f.ccmYear.Value = New Date(2025, 11, 1)
+            f.mccMonth.Value = 11
+            f.ccmPeriod.Text = "1"
+            Ui.WhileShown(Of FrmSenTopayroll)(Sub() f.Button3.PerformClick(),
+                Sub(d)
+                    d.ds_Table.Tables("Incom").Select("IncomeAuto = 'MRV'")(0)("ck") = True
+                    d.ccmYear1.Value = New Date(2025, 11, 1)
+                    d.mccMonth1.Value = 11
+                    d.ccmPeriod1.Text = "2"
+                    d.ckTypeClr.Checked = True
+                    d.Button1.PerformClick()
+                End Sub)
+            Assert.Equal("MR001 300", String.Join("|", SqlServerFixture.Table("SELECT PNT_Person.PersonCode, Amountmoney FROM PRT_AMount INNER JOIN PNT_Person ON PRT_AMount.PersonID = PNT_Person.PersonID " &
+                "WHERE AmountYear = 2025 AND AmountMonth = 11 AND AmountPeriod = 2 AND IncomeAuto = 'MRV'").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1)))))
+        Finally
+            LoginTime.TypeProcess = keep
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM PRT_AMount WHERE IncomeAuto = 'MRV'", "DELETE FROM PR_ConfigIncome WHERE IncomeAuto = 'MRV'", "DELETE FROM TAP_DiligentEvtelor WHERE Y_ = 2025 AND M_ = 11")
+        End Try
+    End Sub
+
     ''' <summary>The leave pay screen (CommandBarButtonItem151, frmSumIncom): an amount edited and saved after the year box moved on goes to the month shown.</summary>
     <Fact>
     Public Sub An_edited_leave_pay_is_saved_to_the_month_shown()
