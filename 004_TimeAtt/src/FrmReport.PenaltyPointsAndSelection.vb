@@ -162,7 +162,7 @@ Partial Public Class FrmReport
             Catch ex As Exception
             End Try
             sqlStr = "SELECT   Sum (LeaveI1 +  LeaveD1 ) as   C1   From TAM_TimeDay Where Personid=" & Tempdr("PersonID") & _
-                              " and  (TAM_TimeDay.WorkDay between '" & ConvertDate(CalendarCombo2.Value) & "' and '" & ConvertDate(CalendarCombo1.Value) & "')  "
+                              " and  (TAM_TimeDay.WorkDay between '" & ConvertDate(BeginDateReport) & "' and '" & ConvertDate(EndDateReport) & "')  "
             Da_P.GetDataset(dsH, sqlStr, "ckLeave", False)
             ck = dsH.Tables("ckLeave").Rows.Count > 0
             If ck Then
