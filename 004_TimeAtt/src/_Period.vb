@@ -67,7 +67,7 @@ Public Class _Period
     Public OT3WH_B As Double
     Public OT4WH_H As Integer
     Public OT4WH_M As Integer
-    Public OT4WH_B As Integer
+    Public OT4WH_B As Double
     Public OT5WH_H As Integer
     Public OT5WH_M As Integer
     Public OT5WH_B As Double
