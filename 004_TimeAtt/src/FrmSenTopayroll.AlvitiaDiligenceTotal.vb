@@ -32,7 +32,7 @@ Partial Public Class FrmSenTopayroll
         ' negative amount never creates or changes an entry. The source year and month come from
         ' ccmYear and mccMonth, while the target entry uses ccmYear1 and mccMonth1.
         sqlStr = LoginTime.sqlPersonName & ",Total  as  BackPay  " & LoginTime.sqlForm & "  INNER JOIN  PRT_DataPay ON  PNT_Person.PersonID =  PRT_DataPay.PersonID  "
-        sqlStr += " INNER JOIN  tmpDiligenInterubble  ON (PNT_Person.PersonID =  tmpDiligenInterubble.PersonID and  tmpDiligenInterubble.Y_ ='" & ccmYear.Value.Year & "' and  tmpDiligenInterubble.M_='" & SqlText(mccMonth.Value) & "' And tmpDiligenInterubble.P_ = '" & SqlText(ccmPeriod1.Text) & "'  and tmpDiligenInterubble.Total >0    )" & LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
+        sqlStr += " INNER JOIN  tmpDiligenInterubble  ON (PNT_Person.PersonID =  tmpDiligenInterubble.PersonID and  tmpDiligenInterubble.Y_ ='" & ccmYear.Value.Year & "' and  tmpDiligenInterubble.M_='" & SqlText(mccMonth.Value) & "' And tmpDiligenInterubble.P_ = '" & SqlText(ccmPeriod.Text) & "'  and tmpDiligenInterubble.Total >0    )" & LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
 
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
 

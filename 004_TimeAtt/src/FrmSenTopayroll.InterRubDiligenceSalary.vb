@@ -40,10 +40,10 @@ Partial Public Class FrmSenTopayroll
         End If
         sqlStr = M_Declared.LoginTime.sqlPersonName + ",totalSalary  as  BackPay  " + M_Declared.LoginTime.sqlForm _
         + "  INNER JOIN  PRT_DataPay ON  PNT_Person.PersonID =  PRT_DataPay.PersonID  "
-        ' Source rows come from ccmYear and mccMonth, but writes go to ccmYear1 and mccMonth1.
-        ' ccmPeriod1 is used for both. Only totalSalary > 0 joins, so people with zero or negative
+        ' Source rows come from ccmYear, mccMonth and ccmPeriod, but writes go to ccmYear1,
+        ' mccMonth1 and ccmPeriod1. Only totalSalary > 0 joins, so people with zero or negative
         ' amounts get nothing written.
-        sqlStr += " INNER JOIN  tmpDiligenInterubble  ON (PNT_Person.PersonID =  tmpDiligenInterubble.PersonID and  tmpDiligenInterubble.Y_ ='" + ccmYear.Value.Year.ToString + "' and  tmpDiligenInterubble.M_='" & QuoteLiteral(mccMonth.Value) & "' And tmpDiligenInterubble.P_ = '" & QuoteLiteral(ccmPeriod1.Text) & "'  and tmpDiligenInterubble.totalSalary >0    )" _
+        sqlStr += " INNER JOIN  tmpDiligenInterubble  ON (PNT_Person.PersonID =  tmpDiligenInterubble.PersonID and  tmpDiligenInterubble.Y_ ='" + ccmYear.Value.Year.ToString + "' and  tmpDiligenInterubble.M_='" & QuoteLiteral(mccMonth.Value) & "' And tmpDiligenInterubble.P_ = '" & QuoteLiteral(ccmPeriod.Text) & "'  and tmpDiligenInterubble.totalSalary >0    )" _
          & M_Declared.LoginTime.L_Wh & " " & " " & Wh & " Order by PNT_Person.PersonCode"
         da_Table.GetDataset(ds_Table, sqlStr, "Person", False)
         ' Period and month are padded to two characters for PRT_Amount, e.g. period "3" becomes
