@@ -32,8 +32,9 @@ Public Class frmCostByDay
 
 
     Private Sub frmCostByDay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' This first load runs before the pickers are set to today, so it uses their designer
-        ' dates.
+        ' The pickers are set to today first, so this first load uses the dates they show.
+        ccbStart.Value = Now
+        ccbEnd.Value = Now
         Call Load_DataOption()
 
         grd_Detail.Tables(0).Columns("OT1").Caption = LoginTime.OT1
@@ -41,9 +42,6 @@ Public Class frmCostByDay
         grd_Detail.Tables(0).Columns("OT3").Caption = LoginTime.OT3
         grd_Detail.Tables(0).Columns("OT4").Caption = LoginTime.OT4
         grd_Detail.Tables(0).Columns("OT5").Caption = LoginTime.OT5
-
-        ccbStart.Value = Now
-        ccbEnd.Value = Now
     End Sub
 
     Private Sub ccbStart_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles ccbStart.CloseUp

@@ -52,18 +52,37 @@ Public Class SqlStubTests
         SqlServerFixture.Run("INSERT INTO PNM_Initial (InitialT, InitialE) VALUES (N'Mr.', 'Mr.')",
                              "INSERT INTO PNM_Cmb2 (Cmb2Code, Cmb2NameT) VALUES ('CC9', N'Cost nine')")
         Dim person As Object = AddPerson("Q901", "Somchai", "Jaidee", "NULL")
-        SqlServerFixture.Run("INSERT INTO TAP_CostCenter (WorkDate, personID, CMDID, WorkH) VALUES ('" & Now.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "', " &
+        SqlServerFixture.Run("INSERT INTO TAP_CostCenter (WorkDate, personID, CMDID, WorkH) VALUES ('" & Now.AddDays(-1).ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "', " &
                              person & ", (SELECT max(Cmb2ID) FROM PNM_Cmb2 WHERE Cmb2Code = 'CC9'), 8)")
-        ' Load fills the list for the designer's dates (no rows) and then sets both dates to today;
-        ' choosing a date loads today's rows into the same table
+        ' Load fills the list for today (no rows); choosing yesterday loads its rows into the same table
         Ui.WhileShown(Of frmCostByDay)(Sub() Ui.Click(db.Main, "CommandBarButtonItem335"),
                                        Sub(f)
+                                           f.ccbStart.Value = Now.AddDays(-1)
+                                           f.ccbEnd.Value = Now.AddDays(-1)
                                            f.Load_DataOption()
                                            Dim t As DataTable = CType(f.grd_Detail.DataSource, DataSet).Tables(f.grd_Detail.DataMember)
                                            Dim row As DataRow = t.Select("PersonCode = 'Q901'").Single()
                                            Assert.Equal("Q901  Mr. Somchai Jaidee", row("NName"))
                                            Assert.Equal("Cost nine", row("CostcenterName"))
                                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Cost_by_day_opens_with_the_rows_of_the_dates_it_shows()
+        SqlServerFixture.Run("INSERT INTO PNM_Initial (InitialT, InitialE) VALUES (N'Mr.', 'Mr.')",
+                             "INSERT INTO PNM_Cmb2 (Cmb2Code, Cmb2NameT) VALUES ('CC8', N'Cost eight')")
+        Dim person As Object = AddPerson("Q902", "Anong", "Jaidee", "NULL")
+        SqlServerFixture.Run("INSERT INTO TAP_CostCenter (WorkDate, personID, CMDID, WorkH) VALUES ('" & Now.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture) & "', " &
+                             person & ", (SELECT max(Cmb2ID) FROM PNM_Cmb2 WHERE Cmb2Code = 'CC8'), 8)")
+        Try
+            ' both dates show today when the form opens, and so does the list
+            Ui.WhileShown(Of frmCostByDay)(Sub() Ui.Click(db.Main, "CommandBarButtonItem335"),
+                                           Sub(f)
+                                               Assert.Single(CType(f.grd_Detail.DataSource, DataSet).Tables(f.grd_Detail.DataMember).Select("PersonCode = 'Q902'"))
+                                           End Sub)
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAP_CostCenter WHERE personID = " & person)
+        End Try
     End Sub
 
     <Fact>
