@@ -318,8 +318,8 @@ Partial Public Class frmConfigShift
                     If Module_Telrovik.Ck_TypeProgram_Telrovik_Hotel = 3 Then
                         If Ck_Count() >= EplusCountShift Then
                             ' When the shift limit is reached, control jumps into the Cancel
-                            ' branch at GG. This skips the completion message and the steps above
-                            ' GG, so the form leaves add mode and reloads at once.
+                            ' branch at GG. This skips the completion message, so the form leaves
+                            ' add mode and reloads at once.
                             GoTo GG
                         End If
                     End If
@@ -333,6 +333,9 @@ Partial Public Class frmConfigShift
                 End If
                 MessageBox.Show(TMsg.เสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Case 5
+' GG is reached both by Cancel and by the jump from Save in add mode. The save prompt does not
+' show in add mode, and the shift limit below sets the toolbar again.
+GG:
                 GroupBox5.Enabled = False
                 GroupBox11.Enabled = False
 
@@ -352,9 +355,6 @@ Partial Public Class frmConfigShift
                 End If
 
                 SetToolsBar(tlbMenubar, True, True, True, False, False, True, True, True, True, True, False, False, True, "1561")
-' GG is reached both by falling through Cancel and by the jump from Save in add mode. On the jump
-' path the group-box disabling, the save prompt and the default SetToolsBar above it do not run.
-GG:
                 ToolBarButton12.Enabled = True
                 ' After an add was saved, the navigation list is reloaded so the new record is
                 ' included.
