@@ -123,13 +123,13 @@ Public Class FrmSummerCutTransfer
     Private Sub mcc_CloseUp(ByVal sender As Object, ByVal e As EventArgs)
         Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo
         mcc = CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo)
-        Load_DataOption()
         Select Case mcc.Name
             Case "mccE_Cm1", "mccS_Cm1"
                 rdb_Cm1.Checked = True
             Case "mccE_Emp", "mccS_Emp"
                 rdb_IDEmp.Checked = True
         End Select
+        Load_DataOption()
     End Sub
     Private Sub rdb_Click(ByVal sender As Object, ByVal e As EventArgs)
         Load_DataOption()

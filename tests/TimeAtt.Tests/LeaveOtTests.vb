@@ -663,6 +663,29 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Vacation_cut_list_shows_the_code_range_closed_while_no_option_is_chosen()
+        Dim one As Integer = AddPerson("LO41")
+        Dim two As Integer = AddPerson("LO42")
+        SqlServerFixture.Run("INSERT INTO PNM_Level (LevelT, LevelCode, LevelNameT) VALUES ('E', 'LOL4', N'ระดับ 4')")
+        takeOut.Add("DELETE FROM Tmp_SummerCutMove WHERE PersonID IN (" & one & ", " & two & ")")
+        takeOut.Add("DELETE FROM PNM_Level WHERE LevelCode = 'LOL4'")
+        Dim today As String = Now.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
+        SqlServerFixture.Run("UPDATE PNT_Person SET LevelID = (SELECT MAX(LevelID) FROM PNM_Level) WHERE PersonID IN (" & one & ", " & two & ")",
+                             "INSERT INTO Tmp_SummerCutMove (PersonID, Date_cut) VALUES (" & one & ", '" & today & "')",
+                             "INSERT INTO Tmp_SummerCutMove (PersonID, Date_cut) VALUES (" & two & ", '" & today & "')")
+        Dim f As FrmSummerCutTransfer = Ui.Open(Of FrmSummerCutTransfer)(db.Main, "CommandBarButtonItem455")
+        Try
+            f.mccS_Emp.Text = "LO41" : f.mccE_Emp.Text = "LO41"
+            Ui.Raise(f.mccE_Emp, "OnDropDownClosed", EventArgs.Empty)
+            Assert.True(f.rdb_IDEmp.Checked)
+            Assert.Equal(1, f.gexPerson.RowCount)
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Special_OT_approval_keeps_its_list_when_only_the_start_date_is_picked()
         Dim f As New frm_ApproveOTSPWeb
         f.ds_Table.Tables.Add("OTwebsp").Columns.Add("ID_OTSpecial")
