@@ -175,7 +175,7 @@ Partial Public Class frmImportAllowExp0
             ''Start new
             xltempl.Cells(1, 1).value = StrToHeadFile
 
-            ' Each header yields its code, then note, self training and supervisor training.
+            ' Each header yields its code, then note, supervisor training and self training.
             ' TotalTrain cycles 0, 1, 2 and Ootemp marks that the next column takes the next code.
             For i = 0 To Maxcol - 1
 
@@ -203,12 +203,12 @@ Partial Public Class frmImportAllowExp0
                         If Ootemp = False Then '/Check เพื่อไล่ค่าออก
 
                             If TotalTrain = 2 Then
-                                xlsheet.Cells(2, i + 1).value = "หัวข้ออบรมหัวหน้าประเมิน"
+                                xlsheet.Cells(2, i + 1).value = "หัวข้ออบรมประเมินตัวเอง"
                                 TotalTrain = 0
                                 Ootemp = True
 
                             ElseIf TotalTrain = 1 Then
-                                xlsheet.Cells(2, i + 1).value = "หัวข้ออบรมประเมินตัวเอง"
+                                xlsheet.Cells(2, i + 1).value = "หัวข้ออบรมหัวหน้าประเมิน"
                                 TotalTrain = 2
 
                             ElseIf TotalTrain = 0 Then '/new

@@ -179,11 +179,11 @@ Partial Public Class frmImportAllowExpBELLAVIK
           If px2 <= ds_table.Tables("col").Rows.Count Then
             If SwallFirstLoop = False Then
               If CurColEvl = 2 Then
-                colsource.Cells(2, j + 1).value = "หัวข้ออบรมหัวหน้าประเมิน"
+                colsource.Cells(2, j + 1).value = "หัวข้ออบรมประเมินตัวเอง"
                 CurColEvl = 0
                 SwallFirstLoop = True
               ElseIf CurColEvl = 1 Then
-                colsource.Cells(2, j + 1).value = "หัวข้ออบรมประเมินตัวเอง"
+                colsource.Cells(2, j + 1).value = "หัวข้ออบรมหัวหน้าประเมิน"
                 CurColEvl = 2
               ElseIf CurColEvl = 0 Then
                 colsource.Cells(2, j + 1).value = "หมายเหตุ"
