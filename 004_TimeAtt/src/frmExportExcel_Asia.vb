@@ -31,8 +31,15 @@ Public Class frmExportExcel_Asia
             ' With no group chosen (value 0), this option adds no filter.
             If Me.mcc_SelectGroup.Value > 0 Then
                 ' The group number is part of the table and column name: value 3 gives
-                ' PNM_Cmb3.Cmb3Code. Equal start and end text uses '=' instead of BETWEEN.
-                If Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
+                ' PNM_Cmb3.Cmb3Code; value 101 is the position, PNM_Position.PositionCode. Equal
+                ' start and end text uses '=' instead of BETWEEN.
+                If Me.mcc_SelectGroup.Value = 101 Then
+                    If Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
+                        sqlStr = " and (PNM_Position.PositionCode  =  '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "'   ) "
+                    Else
+                        sqlStr = " and (PNM_Position.PositionCode   between '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "' and '" & Me.mccE_Cm1.DropDownList.GetValue("cmCode") & "" & "') "
+                    End If
+                ElseIf Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
                     sqlStr = " and (PNM_Cmb" & Me.mcc_SelectGroup.Value & ".Cmb" & Me.mcc_SelectGroup.Value & "Code    =  '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "'   ) "
                 Else
                     sqlStr = " and (PNM_Cmb" & Me.mcc_SelectGroup.Value & ".Cmb" & Me.mcc_SelectGroup.Value & "Code    between '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "' and '" & Me.mccE_Cm1.DropDownList.GetValue("cmCode") & "" & "') "
