@@ -29,10 +29,17 @@ Public Class frmExportExcel_MET
 
         If rdb_Cm1.Checked = True Then
 
-            ' The group value picks the Cmb table, e.g. 3 filters on PNM_Cmb3.Cmb3Code. When start
-            ' and end show the same text, an equality test is used instead of BETWEEN.
+            ' The group value picks the Cmb table, e.g. 3 filters on PNM_Cmb3.Cmb3Code; 101 is the
+            ' position, PNM_Position.PositionCode. When start and end show the same text, an
+            ' equality test is used instead of BETWEEN.
             If mcc_SelectGroup.Value > 0 Then
-                If mccS_Cm1.Text = mccE_Cm1.Text Then
+                If mcc_SelectGroup.Value = 101 Then
+                    If mccS_Cm1.Text = mccE_Cm1.Text Then
+                        Where_Str = " and (PNM_Position.PositionCode  =  '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "'   ) "
+                    Else
+                        Where_Str = " and (PNM_Position.PositionCode   between '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "' and '" & Replace(CType(mccE_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "') "
+                    End If
+                ElseIf mccS_Cm1.Text = mccE_Cm1.Text Then
                     Where_Str = " and (PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code    =  '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "'   ) "
                 Else
                     Where_Str = " and (PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code    between '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "' and '" & Replace(CType(mccE_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "') "
