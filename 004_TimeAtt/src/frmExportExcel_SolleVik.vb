@@ -81,6 +81,7 @@ Public Class frmExportExcel_SolleVik
         " PNM_Cmb4 WITH (nolock) ON PNT_Person.Cmb4ID = PNM_Cmb4.Cmb4ID LEFT OUTER JOIN   PNM_Cmb5 WITH (nolock) ON PNT_Person.Cmb5ID = PNM_Cmb5.Cmb5ID LEFT OUTER JOIN  " & _
          "PNM_Cmb6   WITH (nolock) ON PNT_Person.cmb6ID = PNM_Cmb6.cmb6ID LEFT OUTER JOIN    " & _
          "PNM_Initial WITH (nolock) ON PNT_Person.InitialID = PNM_Initial.InitialID " & _
+         " LEFT OUTER JOIN PNM_Position WITH (nolock) ON PNT_Person.PositionID = PNM_Position.PositionID " & _
         LoginTime.L_Wh & " and PNT_Person.companyid = " & LoginTime.ID_Company & w_ & "  order by PersonID asc"
         da_Table.GetDataset(ds_Table, sqlStr, "Diligent", False)
 
