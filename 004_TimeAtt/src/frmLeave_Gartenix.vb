@@ -95,6 +95,7 @@ Public Class frmLeave_Gartenix
                         " Left JOIN PNM_Cmb5 with(nolock) ON PNT_Person.Cmb5ID = PNM_Cmb5.Cmb5ID" & _
                         " Left JOIN PNM_Cmb6 with(nolock) ON PNT_Person.cmb6ID =PNM_Cmb6.cmb6ID " & _
                         " Left JOIN PNM_Initial with(nolock) ON PNT_Person.InitialID = PNM_Initial.InitialID " & _
+                        " Left JOIN PNM_Position with(nolock) ON PNT_Person.PositionID = PNM_Position.PositionID " & _
                         LoginTime.L_Wh & "" & _
                         " and TAP_LeaveForm.StatusDel=0" & _
                         " and PNT_Person.companyid = " & LoginTime.ID_Company & "" & _
