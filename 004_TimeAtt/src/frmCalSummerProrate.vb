@@ -48,10 +48,10 @@ Public Class frmCalSummerProrate
         For Each ro As DataRow In ds_.Tables("tmp").Rows
             If ro("PassDate") >= cS.Value.Date And ro("PassDate") <= cE.Value.Date Then
                 sDay_Start = ro("StartDate")
-                ' Counts months inclusively from the start month to the month of cE, using month
-                ' numbers only, so both dates must fall in the same year. A March start with cE in
-                ' June gives 4.
-                ro("MONTH_") = (cE.Value.Month - sDay_Start.Month) + 1
+                ' Counts months inclusively from the start month to the month of cE, across a year
+                ' end too. A March start with cE in June gives 4, a November start with cE in March
+                ' of the next year 5.
+                ro("MONTH_") = DateDiff(DateInterval.Month, sDay_Start, cE.Value.Date) + 1
             Else
 
                 ro("MONTH_") = 0
@@ -60,7 +60,7 @@ Public Class frmCalSummerProrate
                 If cS.Value.AddDays(-1).Month = cE.Value.Month Then
                     If ro("PassDate") > cE.Value.Date Then
                         sDay_Start = ro("StartDate")
-                        ro("MONTH_") = (cE.Value.Month - sDay_Start.Month) + 1
+                        ro("MONTH_") = DateDiff(DateInterval.Month, sDay_Start, cE.Value.Date) + 1
                     End If
                 End If
             End If

@@ -686,6 +686,31 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Prorated_leave_counts_the_months_from_a_start_before_the_year_end()
+        Dim id As Integer = AddPerson("LO21")
+        SqlServerFixture.Run("UPDATE PNT_Person SET StartDate = '2025-11-10', PassDate = '2026-02-10' WHERE PersonID = " & id)
+        Dim title As String = TMsg.ระบบเวลา
+        ' this main window's Load also turns on the leave-OT options for the whole program
+        Dim leaveOT() As Integer = {LoginTime.CkLeaveOTSTD, LoginTime.Type_LeaveOT}
+        Dim months As Object = Nothing
+        Using main As New frmMainTelrovik
+            main.Show()
+            ' a leave year from April to March: November to March are 5 months
+            Ui.WhileShown(Of frmCalSummerProrate)(Sub() Ui.Click(main, "TA4_4_5"),
+                                                  Sub(f)
+                                                      f.cS.Value = #4/1/2025#
+                                                      f.cE.Value = #3/31/2026#
+                                                      f.Button2.PerformClick()
+                                                      months = CType(f.GridEX1.DataSource, DataSet).Tables("tmp").Select("PersonID = " & id)(0)("MONTH_")
+                                                  End Sub)
+        End Using
+        TMsg.ระบบเวลา = title
+        LoginTime.CkLeaveOTSTD = leaveOT(0) : LoginTime.Type_LeaveOT = leaveOT(1)
+        Assert.Equal(5, CInt(months))
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Special_OT_approval_keeps_its_list_when_only_the_start_date_is_picked()
         Dim f As New frm_ApproveOTSPWeb
         f.ds_Table.Tables.Add("OTwebsp").Columns.Add("ID_OTSpecial")
