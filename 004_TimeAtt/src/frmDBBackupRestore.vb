@@ -1,8 +1,9 @@
 Imports System.IO
 
 Public Class frmDBBackupRestore
-    Dim strDbName As String
-    Dim strCon As String
+    ' The connected database, quoted as in Button1_Click, and its connection string, for the restore.
+    Dim strDbName As String = "[" & Replace(TDBName, "]", "]]") & "]"
+    Dim strCon As String = sqlcon
     Sub TorE()
         If (Lang = "E") Then
             Button2.Text = "Close"
