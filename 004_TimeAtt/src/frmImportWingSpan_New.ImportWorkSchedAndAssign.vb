@@ -357,12 +357,11 @@ Partial Public Class frmImportWingSpan_New
                                             If (StartDate <= endDate) Then '' กรณีวนที่ เท่ากับวันที่สิ้นสุด
                                                 Dim totalSeq As Integer = rowworks(0)("TotalSeq") & ""
                                                 If totalSeq > 0 Then
-                                                    ' The pattern is picked by the length of its shift
-                                                    ' list, not by the tmpData(0) key. Exactly one
-                                                    ' lstWork entry may have that length. For example,
-                                                    ' two patterns of 14 days each make every such line
-                                                    ' fail here.
-                                                    Dim myfind = From c In lstWork Where c.Value.ShiftList.Count = totalSeq Select c
+                                                    ' The pattern is picked by its tmpData(0) key, the
+                                                    ' line's id and date, as the WORKSCHED lines were
+                                                    ' keyed, so patterns of the same length stay apart;
+                                                    ' its shift list must still be TotalSeq long.
+                                                    Dim myfind = From c In lstWork Where c.Key = tmpData(0) AndAlso c.Value.ShiftList.Count = totalSeq Select c
 
                                                     If (myfind.Count = 1) Then
 
