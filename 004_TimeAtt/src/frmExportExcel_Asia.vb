@@ -33,16 +33,12 @@ Public Class frmExportExcel_Asia
                 ' The group number is part of the table and column name: value 3 gives
                 ' PNM_Cmb3.Cmb3Code; value 101 is the position, PNM_Position.PositionCode. Equal
                 ' start and end text uses '=' instead of BETWEEN.
-                If Me.mcc_SelectGroup.Value = 101 Then
-                    If Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
-                        sqlStr = " and (PNM_Position.PositionCode  =  '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "'   ) "
-                    Else
-                        sqlStr = " and (PNM_Position.PositionCode   between '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "' and '" & Me.mccE_Cm1.DropDownList.GetValue("cmCode") & "" & "') "
-                    End If
-                ElseIf Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
-                    sqlStr = " and (PNM_Cmb" & Me.mcc_SelectGroup.Value & ".Cmb" & Me.mcc_SelectGroup.Value & "Code    =  '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "'   ) "
+                Dim col As String = "PNM_Cmb" & Me.mcc_SelectGroup.Value & ".Cmb" & Me.mcc_SelectGroup.Value & "Code"
+                If Me.mcc_SelectGroup.Value = 101 Then col = "PNM_Position.PositionCode"
+                If Me.mccS_Cm1.Text = Me.mccE_Cm1.Text Then
+                    sqlStr = " and (" & col & "    =  '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "'   ) "
                 Else
-                    sqlStr = " and (PNM_Cmb" & Me.mcc_SelectGroup.Value & ".Cmb" & Me.mcc_SelectGroup.Value & "Code    between '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "' and '" & Me.mccE_Cm1.DropDownList.GetValue("cmCode") & "" & "') "
+                    sqlStr = " and (" & col & "    between '" & Me.mccS_Cm1.DropDownList.GetValue("cmCode") & "" & "' and '" & Me.mccE_Cm1.DropDownList.GetValue("cmCode") & "" & "') "
                 End If
             End If
         End If

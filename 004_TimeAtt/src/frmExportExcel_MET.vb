@@ -33,16 +33,12 @@ Public Class frmExportExcel_MET
             ' position, PNM_Position.PositionCode. When start and end show the same text, an
             ' equality test is used instead of BETWEEN.
             If mcc_SelectGroup.Value > 0 Then
-                If mcc_SelectGroup.Value = 101 Then
-                    If mccS_Cm1.Text = mccE_Cm1.Text Then
-                        Where_Str = " and (PNM_Position.PositionCode  =  '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "'   ) "
-                    Else
-                        Where_Str = " and (PNM_Position.PositionCode   between '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "' and '" & Replace(CType(mccE_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "') "
-                    End If
-                ElseIf mccS_Cm1.Text = mccE_Cm1.Text Then
-                    Where_Str = " and (PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code    =  '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "'   ) "
+                Dim col As String = "PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code"
+                If mcc_SelectGroup.Value = 101 Then col = "PNM_Position.PositionCode"
+                If mccS_Cm1.Text = mccE_Cm1.Text Then
+                    Where_Str = " and (" & col & "    =  '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "'   ) "
                 Else
-                    Where_Str = " and (PNM_Cmb" & mcc_SelectGroup.Value & ".Cmb" & mcc_SelectGroup.Value & "Code    between '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "' and '" & Replace(CType(mccE_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "') "
+                    Where_Str = " and (" & col & "    between '" & Replace(CType(mccS_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "' and '" & Replace(CType(mccE_Cm1.DropDownList, Janus.Windows.GridEX.GridEX).GetValue("cmCode") & "", "'", "''") & "') "
                 End If
 
             End If
