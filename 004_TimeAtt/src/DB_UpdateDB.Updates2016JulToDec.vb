@@ -275,7 +275,8 @@ Partial Public Class DB_UpdateDB
                 cExecute.BeginTransaction()
                 ' Drop, alter and add must run in this order. A table holds one primary key, so
                 ' the old key goes before the new one. A column must be NOT NULL before it can
-                ' join a key. If the drop fails, the later steps also fail and are skipped.
+                ' join a key. If the drop fails, the later steps also fail and are skipped. If
+                ' the new key cannot be added, the old key is put back.
                 cmdsqlStr = "ALTER TABLE TAP_TmpSpecial DROP CONSTRAINT PK_TAP_TmpSpecial "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
@@ -316,6 +317,7 @@ Partial Public Class DB_UpdateDB
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Try : cExecute.ExecuteNonQuery("ALTER TABLE TAP_TmpSpecial ADD CONSTRAINT PK_TAP_TmpSpecial PRIMARY KEY CLUSTERED (PersonID,Date_OTSpecial)") : Catch ex2 As Exception : End Try
             End Try
             cExecute.Close()
         End If

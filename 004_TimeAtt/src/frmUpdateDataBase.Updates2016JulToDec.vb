@@ -310,10 +310,10 @@ Partial Public Class frmUpdateDataBase
                 cExecute = New connExecute("")
                 Call cExecute.BeginTransaction()
                 ' Dropping the old key must come before the next two steps. Each step has its own
-                ' transaction, so a failure does not stop the ones after it. On a rerun, this drop
-                ' fails because the key now has a different name, and the add below fails because
-                ' a primary key already exists. Both are rolled back, so the table is left as it
-                ' was.
+                ' transaction, so a failure does not stop the ones after it. If the new key below
+                ' cannot be added, the old key is put back. On a rerun, this drop fails because the
+                ' key now has a different name, and the add below fails because a primary key
+                ' already exists. Both are rolled back, so the table is left as it was.
                 cmdsqlStr = "ALTER TABLE TAP_TmpSpecial DROP CONSTRAINT PK_TAP_TmpSpecial "
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
@@ -357,6 +357,7 @@ Partial Public Class frmUpdateDataBase
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                Try : cExecute.ExecuteNonQuery("ALTER TABLE TAP_TmpSpecial ADD CONSTRAINT PK_TAP_TmpSpecial PRIMARY KEY CLUSTERED (PersonID,Date_OTSpecial)") : Catch ex2 As Exception : End Try
             End Try
             cExecute.Close()
 
