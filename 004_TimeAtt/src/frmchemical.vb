@@ -89,12 +89,13 @@ Public Class frmchemical
                 Try
                     cExecute = New connExecute("")
                     cExecute.BeginTransaction()
-                    ' This removes every row for this person dated the same as the selected row,
-                    ' not just that one row.
-                    cmdsqlStr = " Delete TAP_Bio_Torvevex  Where  PersonID ='" & Replace(IDEmp, "'", "''") & "' and TAP_Bio_Torvevex.DateS ='" & ConvertDate(gexTimeCard.GetValue("DateS")) & "'"
+                    ' This removes the selected row only: the key also holds statusdel, so a person
+                    ' can have a deleted and a live row for the same date.
+                    cmdsqlStr = " Delete TAP_Bio_Torvevex  Where  PersonID ='" & Replace(IDEmp, "'", "''") & "' and TAP_Bio_Torvevex.DateS ='" & ConvertDate(gexTimeCard.GetValue("DateS")) & "' and statusdel=?"
                     cExecute.sqlStr = cmdsqlStr
                     cExecute.cmdConnection()
                     cExecute.Transaction()
+                    cExecute.sqlParameter_Value("@p1", "B", gexTimeCard.GetValue("statusdel"))
                     cExecute.ExecuteNonQuery()
                     cExecute.Commit()
                 Catch ex As Exception
