@@ -118,9 +118,11 @@ Public Class lorbetor_Summer
 		Try
 			SMS = Fix(caseB * 100) \ 100
 			Dim SMSb As Double = caseB * 100 Mod 100
-			' The hundredths decide: 3.008 gives 3.5 and 3.6 gives 4. A whole number still gains
-			' 0.5.
-			If SMSb >= 0 And SMSb < 50 Then
+			' The hundredths decide: 3.008 gives 3.5 and 3.6 gives 4. A whole number, 0 included,
+			' stays as it is.
+			If SMSb = 0 Then
+				Cut_0_49_0_50 = SMS
+			ElseIf SMSb > 0 And SMSb < 50 Then
 				Cut_0_49_0_50 = SMS + 0.5
 			Else
 				Cut_0_49_0_50 = SMS + 1

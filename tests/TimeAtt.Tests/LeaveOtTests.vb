@@ -663,6 +663,12 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Summer_leave_of_no_band_is_no_days_not_half_a_day()
+        ' A first year of service falls in no band: nothing to round up to half a day.
+        Assert.Equal(0.0, GroupBandDays(0, Function(r) New lorbetor_Summer().CalSummer_LORBETOR("", #1/1/2026#, #1/1/2026#, #12/31/2026#, 0, r), "1,2,12", "2,99,24"))
+    End Sub
+
+    <Fact>
     Public Sub Vacation_cut_list_shows_the_code_range_closed_while_no_option_is_chosen()
         Dim one As Integer = AddPerson("LO41")
         Dim two As Integer = AddPerson("LO42")
