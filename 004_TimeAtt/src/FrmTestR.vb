@@ -66,19 +66,27 @@ Public Class FrmTestR
                 If ds_Table.Tables("CkEmp").Rows.Count = 1 Then
                     ListBox1.Items.Add("" & dr("PersonCode") & "   ลบข้อมูล ")
                     Dim Personid As Double = ds_Table.Tables("CkEmp").Rows(0).Item("PersonID")
-                    For Each dr1 As DataRow In ds_Table.Tables("Ckday").Rows
+                    Try
+                        For Each dr1 As DataRow In ds_Table.Tables("Ckday").Rows
 
-                        ' Only the resigned PersonID's row for that day is deleted, so the other
-                        ' record's row remains.
-                        cmdsqlStr = "Delete TAM_TimeDay Where  TAM_TimeDay.WorkDay ='" & M_Num.ConvertDate(CDate(dr1.Item("WorkDay"))) & "' and Personid=" & Personid
+                            ' Only the resigned PersonID's row for that day is deleted, so the other
+                            ' record's row remains.
+                            cmdsqlStr = "Delete TAM_TimeDay Where  TAM_TimeDay.WorkDay ='" & M_Num.ConvertDate(CDate(dr1.Item("WorkDay"))) & "' and Personid=" & Personid
 
-                        cExecute.sqlStr = cmdsqlStr
-                        cExecute.cmdConnection()
-                        cExecute.Transaction()
-                        cExecute.ExecuteNonQuery()
-                    Next
-                    cExecute.Commit()
+                            cExecute.sqlStr = cmdsqlStr
+                            cExecute.cmdConnection()
+                            cExecute.Transaction()
+                            cExecute.ExecuteNonQuery()
+                        Next
+                        cExecute.Commit()
+                    Catch ex As Exception
+                        cExecute.Rollback()
+                        MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End Try
                 Else
+                    ' Nothing is deleted: the transaction is let go and the connection closed.
+                    cExecute.Rollback()
                     ListBox1.Items.Add("" & dr("PersonCode") & "    ไม่สามารถลบได้ มีจำนวนไม่ตรงเงื่อนไข  " & ds_Table.Tables("CkEmp").Rows.Count)
                 End If
 

@@ -298,4 +298,26 @@ Public Class AfterProcessDayTests
             DropDepartment()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Duplicate_code_check_that_deletes_nothing_leaves_no_connection_open()
+        ' Two working records share code DU01 and each has 5 March: none resigned, nothing to delete.
+        Dim mine As String = " IN (SELECT PersonID FROM PNT_Person WHERE PersonCode = 'DU01')"
+        Dim f As New FrmTestR
+        Try
+            SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, CompanyID, chkDeletePerson, ResignStatus) VALUES ('DU01', 1, 1, 1)",
+                                 "INSERT INTO PNT_Person (PersonCode, CompanyID, chkDeletePerson, ResignStatus) VALUES ('DU01', 1, 1, 1)",
+                                 "INSERT INTO TAM_TimeDay (PersonID, WorkDay, No_ofShift, ShiftCode, TypeOT, OTH1, C_DayInc_D) SELECT PersonID, '2024-03-05', '1', 'D1', 'N', 0, 0 FROM PNT_Person WHERE PersonID" & mine)
+            f.Show()
+            f.ccb1.Value = #3/5/2024# : f.ccb2.Value = #3/5/2024#
+            f.TextBox1.Text = ">= 2"
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            Assert.Equal(ConnectionState.Closed, ModulClass.cExecute.Connection.State)
+            Assert.Equal(2, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM TAM_TimeDay WHERE PersonID" & mine)))
+        Finally
+            f.Dispose()
+            SqlServerFixture.Run("DELETE FROM TAM_TimeDay WHERE PersonID" & mine, "DELETE FROM PNT_Person WHERE PersonCode = 'DU01'")
+        End Try
+    End Sub
 End Class
