@@ -756,6 +756,7 @@ Partial Public Class C_ProcessTimeDayNew
 
             Dim Temp As Double = 0
             Dim str2 As String = ""
+            Dim insertError As Exception = Nothing
 
             ''Them du lieu vao TAP_WorkPigeon
             ModulClass.cExecute = New connExecute(adoConn)
@@ -851,8 +852,9 @@ Partial Public Class C_ProcessTimeDayNew
                 ModulClass.cExecute.Commit()
             Catch ex As Exception
                 ' One transaction covers all rows of the day. Any failing row rolls back every
-                ' insert, and the error is swallowed.
+                ' insert, and the error is raised once the connection is closed.
                 ModulClass.cExecute.Rollback()
+                insertError = ex
             End Try
             ModulClass.cExecute.Close()
             ModulClass.cExecute = Nothing
@@ -860,6 +862,9 @@ Partial Public Class C_ProcessTimeDayNew
             ' This clears the OTP fields so nothing from the last segment is left on
             ' Process_in_Day.
             Process_in_Day.OTP1 = 0 : Process_in_Day.OTP2 = 0 : Process_in_Day.OTP3 = 0 : Process_in_Day.OTP4 = 0 : Process_in_Day.OTP5 = 0
+            If insertError IsNot Nothing Then
+                Throw insertError
+            End If
 
 
         End If
