@@ -50,12 +50,12 @@ Partial Public Class FrmReport
         Else
             whCondition = M_Declared.LoginTime.L_Wh
         End If
+        ModulClass.sqlStr = "SELECT * FROM TAM_Shift Where ID_Company = " & M_Declared.LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "TAM_Shift", False)
         Try
             ds_Table.Tables("TAM_Shift").Columns.Add(New DataColumn("ToTalH", GetType(Double)))
         Catch ex As Exception
         End Try
-        ModulClass.sqlStr = "SELECT * FROM TAM_Shift Where ID_Company = " & M_Declared.LoginTime.ID_Company
-        da_Table.GetDataset(ds_Table, ModulClass.sqlStr, "TAM_Shift", False)
         tmpCount = New Integer(2) {}
         For Each dr In ds_Table.Tables("TAM_Shift").Rows
             Try

@@ -42,6 +42,8 @@ Partial Public Class FrmReport
             S = LoginTime.L_Wh
         End If
 
+        sqlStr = "SELECT * FROM TAM_Shift Where ID_Company = " & LoginTime.ID_Company
+        da_Table.GetDataset(ds_Table, sqlStr, "TAM_Shift", False)
         Try
             ' Adding a column that already exists throws, so on later runs the column from the
             ' earlier run is kept and the error is ignored. Lookups below spell it "TotalH". That
@@ -51,8 +53,6 @@ Partial Public Class FrmReport
         Catch ex As Exception
 
         End Try
-        sqlStr = "SELECT * FROM TAM_Shift Where ID_Company = " & LoginTime.ID_Company
-        da_Table.GetDataset(ds_Table, sqlStr, "TAM_Shift", False)
         ReDim aryTmp1(2)
         For Each iRow In ds_Table.Tables("TAM_Shift").Rows
             ' Total_TimeinShift is read as "hours:minutes" and stored in minutes, e.g. "8:30"
