@@ -236,7 +236,7 @@ Partial Public Class C_ProcessTimeDayNew
                         If draMN.Count > 0 And OldMacchineNo <> "" Then
                             draNew("TAM_GroupProduct1ID") = draMN(0)("ID")
                         ElseIf Val(OldMacchineNo & "") > 0 Then
-                            draNew("TAM_GroupProduct1ID") = OldMacchineID
+                            draNew("TAM_GroupProduct1ID") = Val(OldMacchineNo & "")
                         ElseIf Val(OldMacchineNo.Replace("R", "") & "") > 0 Then
                             draNew("TAM_GroupProduct1ID") = Val(OldMacchineNo.Replace("R", "") & "")
                         Else
@@ -270,7 +270,7 @@ Partial Public Class C_ProcessTimeDayNew
                         If draMN.Count > 0 And OldMacchineNo <> "" Then
                             draNew("TAM_GroupProduct1ID") = draMN(0)("ID")
                         ElseIf Val(OldMacchineNo & "") > 0 Then
-                            draNew("TAM_GroupProduct1ID") = OldMacchineID
+                            draNew("TAM_GroupProduct1ID") = Val(OldMacchineNo & "")
                         ElseIf Val(OldMacchineNo.Replace("R", "") & "") > 0 Then
                             draNew("TAM_GroupProduct1ID") = Val(OldMacchineNo.Replace("R", "") & "")
                         Else

@@ -87,4 +87,24 @@ Public Class ProcessTimeDayTests
         Assert.Equal({day.AddHours(8), day.AddHours(12)}, {p.Process_in_Day.Time_in, p.Process_in_Day.TimebreakS})
         Assert.Equal({"1", "2"}, {p.Process_in_Day.STimeinout(1) & "", p.Process_in_Day.STimeinout(3) & ""})
     End Sub
+
+    <Fact>
+    Public Sub A_segment_on_a_numeric_machine_of_no_work_center_is_charged_to_that_machine_number()
+        ' Punches 08:00 and 12:00 on machine 7, which no work center lists.
+        Dim day As Date = #3/2/2026#
+        Dim p As C_ProcessTimeDayNew = OnShift(day, New Process_Shift With {.PersonID = 901, .WorkDay = day, .Time_in = day.AddHours(8), .Time_Out = day.AddHours(12)})
+        Dim f = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim punches As DataTable = CType(GetType(C_ProcessTimeDayNew).GetField("ds_ck", f).GetValue(p), DataSet).Tables.Add("TAP_TimeInOut")
+        punches.Columns.Add("DateI", GetType(Date)) : punches.Columns.Add("DateInOut", GetType(Date)) : punches.Columns.Add("MachineNo")
+        punches.Rows.Add(day, day.AddHours(8), "7") : punches.Rows.Add(day, day.AddHours(12), "7")
+        Dim ds As DataSet = GetType(C_ProcessTimeDayNew).GetField("ds_Table", f).GetValue(p)
+        Dim centers As DataTable = ds.Tables.Add("ManchineNoforWorkCenter")
+        centers.Columns.Add("ID", GetType(Integer)) : centers.Columns.Add("ManchineNoforWorkCenter") : centers.Columns.Add("StartDate_ELLEDOR", GetType(Date))
+        Dim segments As DataTable = ds.Tables.Add("TAP_WorkPigeon")
+        For Each c As String In {"PersonID", "work_Date", "Work_TimeS", "Work_TimeE", "TimeReal_In", "TimeReal_Out", "TAM_GroupProduct1ID", "TAM_GroupProduct2ID"}
+            segments.Columns.Add(c)
+        Next
+        p.CostByMachineELLEDOR()
+        Assert.Equal("7", Assert.Single(segments.Rows)("TAM_GroupProduct1ID") & "")
+    End Sub
 End Class
