@@ -472,4 +472,17 @@ Public Class frmDBF_Word
     Private Sub mcc_SelectGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_SelectGroup.Click
 
     End Sub
+    Private Sub mcc_SelectGroup_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcc_SelectGroup.CloseUp
+        ' The range combos list the chosen group's table (CM1 to CM6), whose IDs the filter
+        ' compares with that group's column.
+        If Trim("" & mcc_SelectGroup.Text & "") = "" Then Exit Sub
+        If mcc_SelectGroup.Value > 0 Then
+            mccS_Cm1.Text = ""
+            mccE_Cm1.Text = ""
+            mccS_Cm1.DataBindings.Clear()
+            mccE_Cm1.DataBindings.Clear()
+            mccS_Cm1.SetDataBinding(ds_Table, "CM" & mcc_SelectGroup.Value)
+            mccE_Cm1.SetDataBinding(ds_Table, "CM" & mcc_SelectGroup.Value)
+        End If
+    End Sub
 End Class
