@@ -273,7 +273,7 @@ Partial Public Class C_ProcessDiligent
 
 
         'ขอลาสาย+ออก่อน  12"
-        If numDW >= Val(drDiligent("Diligent_B12") & "") Then
+        If numDW > 0 And numDW >= Val(drDiligent("Diligent_B12") & "") Then
             TmpStr = TmpStr & ",[1.4]" & " ขอลาสาย+ออก่อน  " & numDW
             MaxL = 0
             GoTo SkipProcess
