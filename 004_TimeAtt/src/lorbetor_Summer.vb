@@ -119,8 +119,8 @@ Public Class lorbetor_Summer
 			SMS = Fix(caseB * 100) \ 100
 			Dim SMSb As Double = caseB * 100 Mod 100
 			' The hundredths decide: 3.008 gives 3.5 and 3.6 gives 4. A whole number, 0 included,
-			' stays as it is.
-			If SMSb = 0 Then
+			' stays as it is, also when the division leaves it a hair above (29 / 365 * 365).
+			If Math.Round(SMSb, 6) = 0 Then
 				Cut_0_49_0_50 = SMS
 			ElseIf SMSb > 0 And SMSb < 50 Then
 				Cut_0_49_0_50 = SMS + 0.5

@@ -663,9 +663,11 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
-    Public Sub Summer_leave_of_no_band_is_no_days_not_half_a_day()
-        ' A first year of service falls in no band: nothing to round up to half a day.
+    Public Sub Summer_leave_of_a_whole_number_of_days_gains_no_half_day()
+        ' A first year of service in no band: 0 days, not half a day.
         Assert.Equal(0.0, GroupBandDays(0, Function(r) New lorbetor_Summer().CalSummer_LORBETOR("", #1/1/2026#, #1/1/2026#, #12/31/2026#, 0, r), "1,2,12", "2,99,24"))
+        ' 29 days for the whole year is 29 / 365 * 365, a hair above 29: still 29.
+        Assert.Equal(29.0, GroupBandDays(0, Function(r) New lorbetor_Summer().CalSummer_LORBETOR("", #1/1/2026#, #1/1/2026#, #12/31/2026#, 0, r), "0,2,29", "2,99,30"))
     End Sub
 
     <Fact>
