@@ -2,6 +2,7 @@ Public Class frmSumIncom
     Dim ds_Table As New DataSet
     Dim da_Table As New Mydata(adoConn, "", "")
     Dim LoadTableMaster As New ConnLoadTableMaster
+    Dim SaveErr As String
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim dr As DataRow
@@ -41,6 +42,7 @@ Public Class frmSumIncom
         ' All stored rows for the chosen year and month are deleted before inserting. A rerun
         ' therefore replaces the month rather than duplicating it. The delete uses ccmYear and
         ' mccMonth, not the leave date range.
+        SaveErr = ""
         Del_Data()
 
         If ds_Table.Tables("T").Rows.Count > 0 Then
@@ -74,7 +76,7 @@ Public Class frmSumIncom
                 End If
 
                 ' Each person is inserted in a separate transaction. A failed insert is rolled
-                ' back silently, so that person is simply missing.
+                ' back and listed at the end instead of the done message.
                 Save_Data(dr("PersonID"), dr("L1") * SSum, ABS)
 
                 '----------------------------------
@@ -83,7 +85,11 @@ Public Class frmSumIncom
         End If
 
         LoadData()
-        MessageBox.Show(TMsg.เสร็จเรียบร้อย)
+        If SaveErr <> "" Then
+            MessageBox.Show(SaveErr, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show(TMsg.เสร็จเรียบร้อย)
+        End If
 
         xgp1.Visible = False
         xgp2.Visible = False
@@ -135,6 +141,7 @@ Public Class frmSumIncom
 
         Catch ex As Exception
             cExecute.Rollback()
+            SaveErr &= PersonID & " : " & ex.Message & vbCrLf
         End Try
     End Sub
 
@@ -154,6 +161,7 @@ Public Class frmSumIncom
 
         Catch ex As Exception
             cExecute.Rollback()
+            SaveErr &= ex.Message & vbCrLf
         End Try
     End Sub
 
