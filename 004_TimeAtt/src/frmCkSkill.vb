@@ -87,6 +87,9 @@ Public Class frmCkSkill
             cExecute.ExecuteNonQuery()
             cExecute.Commit()
         Catch ex As Exception
+            cExecute.Rollback()
+            MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         MsgBox("บันทึกเรียบร้อย", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Success")

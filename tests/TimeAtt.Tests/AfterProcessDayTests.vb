@@ -267,6 +267,33 @@ Public Class AfterProcessDayTests
         End Try
     End Sub
 
+    ''' <summary>The days grid's MenuItem37 (frmCkSkill): a skill range added again for the same dates is refused and not reported saved.</summary>
+    <Fact>
+    Public Sub A_skill_range_added_again_for_its_dates_is_not_reported_saved()
+        Dim f As frmAfterProcessDay = Nothing
+        Dim id As Decimal = PutEmployee("SK01", "สมชาย", "2024-03-04|08:00|17:00|0|0")
+        Try
+            f = Days(db.Main, id, #3/4/2024#, #3/4/2024#)
+            Ui.Messages.Clear()
+            Ui.WhileShown(Of frmCkSkill)(Sub() f.MenuItem37.PerformClick(),
+                Sub(s)
+                    For n As Integer = 1 To 2
+                        s.Button4.PerformClick()
+                        s.ccb_S1.Value = #3/1/2024# : s.ccb_S2.Value = #3/31/2024#
+                        s.Button1.PerformClick()
+                    Next
+                End Sub)
+            Assert.Equal(2, Ui.Messages.Count)
+            Assert.Equal("บันทึกเรียบร้อย", Ui.Messages(0))
+            Assert.NotEqual("บันทึกเรียบร้อย", Ui.Messages(1))
+            Assert.Equal(1, CInt(SqlServerFixture.Scalar("SELECT COUNT(*) FROM Tmp_SkillMelveNia WHERE PersonID = " & id)))
+        Finally
+            If f IsNot Nothing Then f.Close()
+            SqlServerFixture.Run("DELETE FROM Tmp_SkillMelveNia WHERE PersonID = " & id, "DELETE FROM TAM_TimeDay WHERE PersonID = " & id,
+                                 "DELETE FROM PNT_Person WHERE PersonCode = 'SK01'")
+        End Try
+    End Sub
+
     ''' <summary>Type 281's work-time entry (the days grid's MenuItem41, frmCostbyUser): saving the same day and start again warns of the duplicate and does not report a save.</summary>
     <Fact>
     Public Sub A_work_time_saved_again_for_its_day_is_refused_as_a_duplicate()
