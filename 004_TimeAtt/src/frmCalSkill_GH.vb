@@ -286,6 +286,7 @@ Public Class frmCalSkill_GH
                                 cExecute.Commit()
                             Catch ex As Exception
                                 cExecute.Rollback()
+                                Writer.WriteLine(" " & S_Code & " - " & ex.Message)
                             End Try
                         Else
                             Try
@@ -301,6 +302,7 @@ Public Class frmCalSkill_GH
                                 cExecute.Commit()
                             Catch ex As Exception
                                 cExecute.Rollback()
+                                Writer.WriteLine(" " & S_Code & " - " & ex.Message)
                             End Try
                         End If
                     End If
@@ -309,7 +311,7 @@ NextRow:
                     Application.DoEvents()
                 Next
             Catch ex As Exception
-
+                Writer.WriteLine(ex.Message)
             End Try
             Writer.Close()
             FS.Close()
@@ -352,6 +354,8 @@ NextRow:
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
         Else
             Try
@@ -367,6 +371,8 @@ NextRow:
                 cExecute.Commit()
             Catch ex As Exception
                 cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
         End If
 
