@@ -99,7 +99,6 @@ Public Class frmAddTimePersonBus
             ' contents.
             Old_DaTA = gexTimeCard.GetValue("TimeInout") & ""
             New_DaTA = gexTimeCard.GetValue("WorkCode") & ""
-            UpdateLogfile("ลบเวลารถรับส่ง", Old_DaTA, New_DaTA, IDcard)
 
             Try
                 cExecute = New connExecute("")
@@ -115,8 +114,11 @@ Public Class frmAddTimePersonBus
                 cExecute.ExecuteNonQuery()
 
                 cExecute.Commit()
+                UpdateLogfile("ลบเวลารถรับส่ง", Old_DaTA, New_DaTA, IDcard)
             Catch ex As Exception
-
+                cExecute.Rollback()
+                MessageBox.Show(ex.Message, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
 
             LoadData()
