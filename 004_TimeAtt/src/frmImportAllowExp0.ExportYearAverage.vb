@@ -186,6 +186,8 @@ Partial Public Class frmImportAllowExp0
                             Try
                                 da.GetDataset(ds_table, sql, "pointperavr", False)
                             Catch ex As Exception
+                                sql = Replace(sql, "   and (EVM_SetEvolution.everMonth <> 1  or EVM_SetEvolution.everMonth is null )", "")
+                                da.GetDataset(ds_table, sql, "pointperavr", False)
                             End Try
 
                             Dim avgPoint As Double = 0
