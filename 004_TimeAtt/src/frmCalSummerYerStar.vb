@@ -253,7 +253,8 @@ Public Class frmCalSummerYerStar
     ''' <summary>
     ''' This posts the rows from the last Calculate run. Each person's update and log row commits on
     ''' its own, so a failed statement rolls back only that statement and the loop goes on; failed
-    ''' updates and log rows are listed at the end instead of the success message.
+    ''' updates and log rows are listed at the end instead of the success message. The month marker is
+    ''' written all the same: a second post would meet the detail rows' key for everyone already posted.
     ''' </summary>
     Sub MovData()
         Dim ValueLen(2) As Long '0 -> Total , 1-> Loop , 2 -> Old 
@@ -299,24 +300,22 @@ Public Class frmCalSummerYerStar
             Application.DoEvents()
         Next
 
-        ' The month marker is written last, after every person has been tried, and only when all
-        ' of them succeeded, so a month with failures can be posted again.
-        If errMsg = "" Then
-            Try
-                cExecute = New connExecute("")
-                cExecute.BeginTransaction()
-                cmdsqlStr = "Insert into Tmp_SummerObririo(IDcomnpany,Year,Month,UserTranfer,Date_)  values(" & LoginTime.ID_Company & "," & ccbDate.Value.Year & "," & ccbDate.Value.Month & ",'" & Replace(LoginTime.L_User, "'", "''") & "',getdate()) "
-                cExecute.sqlStr = cmdsqlStr
-                cExecute.cmdConnection()
-                cExecute.Transaction()
-                cExecute.ExecuteNonQuery()
+        ' The month marker is written last, after every person has been tried, whatever their
+        ' results.
+        Try
+            cExecute = New connExecute("")
+            cExecute.BeginTransaction()
+            cmdsqlStr = "Insert into Tmp_SummerObririo(IDcomnpany,Year,Month,UserTranfer,Date_)  values(" & LoginTime.ID_Company & "," & ccbDate.Value.Year & "," & ccbDate.Value.Month & ",'" & Replace(LoginTime.L_User, "'", "''") & "',getdate()) "
+            cExecute.sqlStr = cmdsqlStr
+            cExecute.cmdConnection()
+            cExecute.Transaction()
+            cExecute.ExecuteNonQuery()
 
-                cExecute.Commit()
-            Catch ex As Exception
-                cExecute.Rollback()
-                errMsg &= ex.Message & vbCrLf
-            End Try
-        End If
+            cExecute.Commit()
+        Catch ex As Exception
+            cExecute.Rollback()
+            errMsg &= ex.Message & vbCrLf
+        End Try
         If errMsg <> "" Then
             MessageBox.Show(errMsg, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
