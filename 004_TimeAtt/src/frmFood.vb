@@ -440,66 +440,69 @@ Partial Public Class frmFood
         If MessageBox.Show("คุณต้องการบันทุกข้อมูลการสั่งข้าว Over Time ใช่หรือไม่", "คำเตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        ' Saving replaces the whole list for the date: the old rows are deleted first and then
-        ' every grid row is inserted. Saving twice therefore does not duplicate rows.
-        cExecute = New connExecute("")
-        cmdsqlStr = "Delete tmp_FoodElteZo Where  IDcompany =1 and Date_ ='" & _
-        ConvertDate(ccbDate.Value.Date) & "'"
-        cExecute.BeginTransaction()
-        cExecute.sqlStr = cmdsqlStr
-        cExecute.cmdConnection()
-        cExecute.Transaction()
-        cExecute.ExecuteNonQuery()
-        cExecute.Commit()
-        ' Each row is inserted and committed in its own transaction, separate from the delete
-        ' above.
-        For Each dr In ds.Tables("tmp_FoodElteZo").Rows
+        Try
+            ' Saving replaces the whole list for the date: the old rows are deleted first and then
+            ' every grid row is inserted. Saving twice therefore does not duplicate rows.
             cExecute = New connExecute("")
-            ' The ? placeholders are unnamed, so the sqlParameter_Value calls below must stay
-            ' in the same order as this column list. Adding a column means adding a call at
-            ' the matching position.
-            cmdsqlStr = "Insert into tmp_FoodElteZo (IDcompany, Date_, PersonCode_,   CM1, CM2, CM3, CM4, CM5,CM6,F1, F2 , F3 ,Shift_ ,Tin,Time_OT ,PersonID  ,Food1,Food2,Food3  )  values(?,?,?,? ,?,?,?,?,? ,?,?,?,?,?,?,? ,?,?,?) "
+            cmdsqlStr = "Delete tmp_FoodElteZo Where  IDcompany =1 and Date_ ='" & _
+            ConvertDate(ccbDate.Value.Date) & "'"
             cExecute.BeginTransaction()
             cExecute.sqlStr = cmdsqlStr
             cExecute.cmdConnection()
             cExecute.Transaction()
-            cExecute.sqlParameter_Value("@p1", "NM", 1)
-            ' The date comes from the picker, not from the row. This matches Date_, since
-            ' sumTotal_ only loads rows for that picker date.
-            cExecute.sqlParameter_Value("@p2", "DT", ccbDate.Value.Date)
-            cExecute.sqlParameter_Value("@p3", "NV", dr.Item("PersonCode_") & "")
-            cExecute.sqlParameter_Value("@p4", "NV", dr.Item("CM1") & "")
-            cExecute.sqlParameter_Value("@p5", "NV", dr.Item("CM2") & "")
-            cExecute.sqlParameter_Value("@p6", "NV", dr.Item("CM3") & "")
-            cExecute.sqlParameter_Value("@p7", "NV", dr.Item("CM4") & "")
-            cExecute.sqlParameter_Value("@p8", "NV", dr.Item("CM5") & "")
-            cExecute.sqlParameter_Value("@p9", "NV", dr.Item("CM6") & "")
-            ' A non-numeric or missing flag is written as 0 instead of stopping the save.
-            Try
-                cExecute.sqlParameter_Value("@p10", "I", Val(dr.Item("F1") & ""))
-            Catch ex As Exception
-                cExecute.sqlParameter_Value("@p10", "I", 0)
-            End Try
-            Try
-                cExecute.sqlParameter_Value("@p11", "I", Val(dr.Item("F2") & ""))
-            Catch ex As Exception
-                cExecute.sqlParameter_Value("@p11", "I", 0)
-            End Try
-            Try
-                cExecute.sqlParameter_Value("@p12", "I", Val(dr.Item("F3") & ""))
-            Catch ex As Exception
-                cExecute.sqlParameter_Value("@p12", "I", 0)
-            End Try
-            cExecute.sqlParameter_Value("@p13", "NV", dr.Item("Shift_") & "")
-            cExecute.sqlParameter_Value("@p14", "NV", dr.Item("Tin") & "")
-            cExecute.sqlParameter_Value("@p15", "NV", dr.Item("Time_OT") & "")
-            cExecute.sqlParameter_Value("@p16", "NM", dr.Item("PersonID"))
-            cExecute.sqlParameter_Value("@p17", "NV", dr.Item("Food1") & "")
-            cExecute.sqlParameter_Value("@p18", "NV", dr.Item("Food2") & "")
-            cExecute.sqlParameter_Value("@p19", "NV", dr.Item("Food3") & "")
             cExecute.ExecuteNonQuery()
+            ' The delete and every insert share one transaction, committed after the last row, so a
+            ' failed row leaves the old list as it was.
+            For Each dr In ds.Tables("tmp_FoodElteZo").Rows
+                ' The ? placeholders are unnamed, so the sqlParameter_Value calls below must stay
+                ' in the same order as this column list. Adding a column means adding a call at
+                ' the matching position.
+                cmdsqlStr = "Insert into tmp_FoodElteZo (IDcompany, Date_, PersonCode_,   CM1, CM2, CM3, CM4, CM5,CM6,F1, F2 , F3 ,Shift_ ,Tin,Time_OT ,PersonID  ,Food1,Food2,Food3  )  values(?,?,?,? ,?,?,?,?,? ,?,?,?,?,?,?,? ,?,?,?) "
+                cExecute.sqlStr = cmdsqlStr
+                cExecute.cmdConnection()
+                cExecute.Transaction()
+                cExecute.sqlParameter_Value("@p1", "NM", 1)
+                ' The date comes from the picker, not from the row. This matches Date_, since
+                ' sumTotal_ only loads rows for that picker date.
+                cExecute.sqlParameter_Value("@p2", "DT", ccbDate.Value.Date)
+                cExecute.sqlParameter_Value("@p3", "NV", dr.Item("PersonCode_") & "")
+                cExecute.sqlParameter_Value("@p4", "NV", dr.Item("CM1") & "")
+                cExecute.sqlParameter_Value("@p5", "NV", dr.Item("CM2") & "")
+                cExecute.sqlParameter_Value("@p6", "NV", dr.Item("CM3") & "")
+                cExecute.sqlParameter_Value("@p7", "NV", dr.Item("CM4") & "")
+                cExecute.sqlParameter_Value("@p8", "NV", dr.Item("CM5") & "")
+                cExecute.sqlParameter_Value("@p9", "NV", dr.Item("CM6") & "")
+                ' A non-numeric or missing flag is written as 0 instead of stopping the save.
+                Try
+                    cExecute.sqlParameter_Value("@p10", "I", Val(dr.Item("F1") & ""))
+                Catch ex As Exception
+                    cExecute.sqlParameter_Value("@p10", "I", 0)
+                End Try
+                Try
+                    cExecute.sqlParameter_Value("@p11", "I", Val(dr.Item("F2") & ""))
+                Catch ex As Exception
+                    cExecute.sqlParameter_Value("@p11", "I", 0)
+                End Try
+                Try
+                    cExecute.sqlParameter_Value("@p12", "I", Val(dr.Item("F3") & ""))
+                Catch ex As Exception
+                    cExecute.sqlParameter_Value("@p12", "I", 0)
+                End Try
+                cExecute.sqlParameter_Value("@p13", "NV", dr.Item("Shift_") & "")
+                cExecute.sqlParameter_Value("@p14", "NV", dr.Item("Tin") & "")
+                cExecute.sqlParameter_Value("@p15", "NV", dr.Item("Time_OT") & "")
+                cExecute.sqlParameter_Value("@p16", "NM", dr.Item("PersonID"))
+                cExecute.sqlParameter_Value("@p17", "NV", dr.Item("Food1") & "")
+                cExecute.sqlParameter_Value("@p18", "NV", dr.Item("Food2") & "")
+                cExecute.sqlParameter_Value("@p19", "NV", dr.Item("Food3") & "")
+                cExecute.ExecuteNonQuery()
+            Next
             cExecute.Commit()
-        Next
+        Catch ex As Exception
+            cExecute.Rollback()
+            MessageBox.Show(ex.Message, "คำเตือน", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
         ' This matches the state LoadNavigation sets when saved rows exist. The list must be
         ' deleted before it can be recalculated or saved again.
         Button1.Enabled = False
