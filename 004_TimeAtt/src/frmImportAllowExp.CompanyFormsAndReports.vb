@@ -172,14 +172,17 @@ Partial Public Class frmImportAllowExp
             End If
 
             ' Existing group rows for the set are removed before they are re-inserted from the
-            ' person list. A failing delete stops the update before any insert runs.
+            ' person list, in the one transaction the inserts below share. A failing delete stops
+            ' the update before any insert runs.
             cExecute = New connExecute(adoConn)
             Try
                 cmdsqlStr = " delete    FROM EVM_GroupDetail where set_id = " & Str_set_id & ""
+                cExecute.BeginTransaction()
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 cExecute.ExecuteNonQuery()
             Catch ex As Exception
+                cExecute.Rollback()
                 MsgBox(ex.Message)
                 Me.Label14.Visible = False
                 Exit Sub
@@ -194,16 +197,14 @@ Partial Public Class frmImportAllowExp
             End Try
             da.GetDataset(ds, sql, "bossbackdown", False)
 
-            ' Each person gets a separate transaction that is committed before the next one
-            ' starts. A failed insert rolls back only that row and exits, so the rows committed
-            ' earlier stay in EVM_GroupDetail and the success message is never shown.
+            ' Every person is inserted in the delete's transaction, committed after the last one.
+            ' A failed insert rolls back the delete and all the rows before it and exits, so the
+            ' group keeps its old rows and the success message is never shown.
             For Each _ds1 As DataRow In ds.Tables("bossbackdown").Rows
 
                 i = _ds1("personid")
 
                 cmdsqlStr = "INSERT INTO  EVM_GroupDetail(PersonID,set_id,grd_no)Values(?,?,?)"
-                cExecute = New connExecute(adoConn)
-                cExecute.BeginTransaction()
                 cExecute.sqlStr = cmdsqlStr
                 cExecute.cmdConnection()
                 Try
@@ -217,10 +218,12 @@ Partial Public Class frmImportAllowExp
                     cExecute.ExecuteNonQuery()
                 Catch ex As Exception
                     cExecute.Rollback()
+                    MsgBox(ex.Message)
+                    Me.Label14.Visible = False
                     Exit Sub
                 End Try
-                cExecute.Commit()
             Next
+            cExecute.Commit()
             MsgBox("จัดการข้อมูลเรียบร้อย")
         End If
         Me.Label14.Visible = False
