@@ -193,11 +193,12 @@ Public Class FrmLimitOTTDK
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
             Next
-            ' Commit is reached only when every update has run. Any exception goes to the error
-            ' message instead.
+            ' Commit is reached only when every update has run. Any exception rolls them all back
+            ' and goes to the error message instead.
             cExecute.Commit()
             MessageBox.Show(TMsg.บันทึกเสร็จเรียบร้อย, TMsg.ข้อความ, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            cExecute.Rollback()
             MessageBox.Show(TMsg.ไม่สามารถบันทึกได้, TMsg.คำเตือน, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
