@@ -138,6 +138,9 @@ Partial Public Class frmDiligent
                 cExecute.sqlParameter_Value("@p11", "F", Val(view.Item(i).Item("ElnoZo_Sp2") & ""))
                 cExecute.Transaction()
                 cExecute.ExecuteNonQuery()
+                ' The database numbers the new row's ID_DiligentCal, which the update above keys on;
+                ' the four ? marks take the first four parameters: person, year, month and period.
+                view.Item(i).Item("ID_DiligentCal") = cExecute.ExecuteScalar("SELECT ID_DiligentCal FROM TAP_Diligent WHERE PersonID=? and Diligent_Year=? and Diligent_Month=? and Diligent_Period=?")
                 cExecute.Commit()
                 cExecute = Nothing
                 ' Marks the row as saved so a later save in this session updates it instead of

@@ -124,6 +124,29 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>A diligence amount typed into frmDiligent's list and saved (Button4), then changed and saved again in the same session, updates the row the first save inserted.</summary>
+    <Fact>
+    Public Sub A_diligence_amount_saved_twice_updates_the_row_it_inserted()
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate) VALUES ('DS001', 'Name', 'DS001', 1, 1, 1, 'D', 400, '2020-01-01')",
+            "INSERT INTO TAP_DataTime (PersonID, ID_Diligent) SELECT PersonID, 0 FROM PNT_Person WHERE PersonCode = 'DS001'")
+        Dim f As frmDiligent = Ui.Open(Of frmDiligent)(db.Main, "CommandBarButtonItem72")
+        Try
+            f.ccmYear.Value = New Date(2025, 11, 1) : f.mccMonth.Value = 11 : f.ccmPeriod.Text = "3"
+            f.Load_DataOption()
+            Dim row As DataRow = CType(f.gexPerson.DataSource, DataSet).Tables("Person").Select("PersonCode = 'DS001'")(0)
+            For Each amount As Integer In {100, 150}
+                row("B_Diligent") = amount
+                Ui.Messages.Clear()
+                f.Button4.PerformClick()
+                Assert.Equal(TMsg.บันทึกเสร็จเรียบร้อย, Ui.Messages.Last())
+            Next
+            Assert.Equal(150.0, CDbl(SqlServerFixture.Scalar("SELECT B_Diligent FROM TAP_Diligent WHERE Diligent_Year = 2025 AND Diligent_Month = 11 AND Diligent_Period = 3 AND PersonID = " & Ui.Id("DS001"))))
+        Finally
+            f.Close()
+            SqlServerFixture.Run("DELETE FROM TAP_Diligent WHERE PersonID = " & Ui.Id("DS001"), "DELETE FROM TAP_DataTime WHERE PersonID = " & Ui.Id("DS001"), "DELETE FROM PNT_Person WHERE PersonCode = 'DS001'")
+        End Try
+    End Sub
+
     ''' <summary>Case 79's own rate: a monthly employee's fixed-plus-percent rule pays Diligent_B2 percent of a day's pay (30000 / 30 * 20%).</summary>
     <Fact>
     Public Sub Case_79_pays_a_monthly_employee_the_rules_percent_of_a_days_pay()

@@ -2937,7 +2937,7 @@ CREATE TABLE [dbo].[TAP_Diligent] (
 	[B_Level] [float] NULL,
 	[Note1] [nvarchar](250) NULL,
 	[Note2] [nvarchar](250) NULL,
-	[ID_DiligentCal] [numeric](18, 0) NULL,
+	[ID_DiligentCal] [numeric](18, 0) IDENTITY (1, 1) NOT NULL,
 	[L] [float] NULL,
 	[LB] [float] NULL,
 	[C1] [float] NULL,
