@@ -634,6 +634,7 @@ Partial Public Class C_ProcessTimeDayNew
 
             Dim ON_Break As Double = 0
             Dim ON_Break_Process As String = ""
+            Dim insertError As Exception = Nothing
             cExecute = New connExecute(adoConn)
             Try
                 cExecute.BeginTransaction()
@@ -726,10 +727,12 @@ Partial Public Class C_ProcessTimeDayNew
 
             Next
             ' All rows of the day are committed together. A failure on any row rolls back every
-            ' insert, but not the earlier delete.
+            ' insert, but not the earlier delete, and the error is raised once the connection is
+            ' closed.
             cExecute.Commit()
         Catch ex As Exception
             cExecute.Rollback()
+            insertError = ex
         End Try
         cExecute.Close()
         cExecute = Nothing
@@ -739,6 +742,7 @@ Partial Public Class C_ProcessTimeDayNew
         Process_in_Day.OTP3 = 0
         Process_in_Day.OTP4 = 0
         Process_in_Day.OTP5 = 0
+        If insertError IsNot Nothing Then Throw insertError
 
     End Sub
 
