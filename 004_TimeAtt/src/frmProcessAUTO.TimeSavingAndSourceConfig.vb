@@ -291,7 +291,9 @@ Partial Public Class frmProcessAUTO
 
                     ' With no tracking row, one is inserted; otherwise the flags are updated. A
                     ' flag stays False only when that time was blank and not yet sent, so a later
-                    ' run still exports it once it is filled.
+                    ' run still exports it once it is filled. The lines are flushed first, so a
+                    ' write error stops the export before it marks this row as sent.
+                    swFile.Flush()
                     If IsDBNull(dr("tmpID")) Then
                         Try
                             cExecute = New connExecute
@@ -358,10 +360,11 @@ Partial Public Class frmProcessAUTO
 
 
         Catch ex As Exception
+            ListBox1.Items.Add("Error Export SAP = " & ex.Message)
             If file IsNot Nothing Then file.Close()
         End Try
-        ' The Catch above only closes the file, so the panels are hidden after both a finished
-        ' and a failed export.
+        ' The Catch above lists the error and closes the file, so the panels are hidden after
+        ' both a finished and a failed export.
         Me.xgp1.Visible = False
         Me.xgp2.Visible = False
     End Sub
