@@ -31,7 +31,7 @@ Public Module System
                       Red = NewValue
                       Green = NewValue
                       Blue = NewValue
-                      Image8bit.SetPixel(x, y, Color.FromArgb(NewValue, Red, Blue))
+                      Image8bit.SetPixel(x, y, Color.FromArgb(Image8bit.GetPixel(x, y).A, Red, Green, Blue))
                   Catch ex As Exception
                       ' If any pixel fails, the whole draw is abandoned and nothing is painted.
                       Exit Sub

@@ -28,4 +28,22 @@ Public Class GrayImageTests
         Assert.Equal(Color.FromArgb(200, 100, 50).ToArgb, source.GetPixel(0, 0).ToArgb)
     End Sub
 
+    <Fact>
+    Public Sub SemiTransparentPixelsKeepTheirTransparency()
+        Dim source As New Bitmap(16, 16)
+        Using g As Graphics = Graphics.FromImage(source)
+            g.Clear(Color.FromArgb(128, 255, 255, 255))
+        End Using
+        Dim target As New Bitmap(20, 20)
+        Using g As Graphics = Graphics.FromImage(target)
+            g.Clear(Color.Red)
+            PandaBar.Global.System.DrawGrayImage(g, source, 2, 2)
+        End Using
+
+        ' Half-transparent white over red gives pink, not white.
+        Dim c As Color = target.GetPixel(10, 10)
+        Assert.Equal(255, CInt(c.R))
+        Assert.InRange(CInt(c.G), 120, 135)
+    End Sub
+
 End Class
