@@ -92,7 +92,7 @@ Public Class frmCalSummerYerStar
                     XtraProgressBar1.BarPerformStep(False)
                 End If
                 Start_ = row("StartDate")
-                Pass_ = row("PassDate")
+                If row("PassDate") & "" <> "" Then Pass_ = row("PassDate") Else Pass_ = Nothing
                 Dim New_H As Integer
                 ' Any TypeProcessSalary other than "M" uses the daily value.
                 If row("TypeProcessSalary") = "M" Then

@@ -719,6 +719,20 @@ Public Class LeaveOtTests
     End Sub
 
     <Fact>
+    Public Sub Monthly_leave_by_years_of_service_takes_an_employee_without_a_pass_date()
+        Dim id As Integer = AddPerson("LO51")
+        Dim rows() As DataRow = Nothing
+        Ui.WhileShown(Of frmCalSummerYerStar)(Sub() Call New frmCalSummerYerStar().ShowDialog(),
+                                              Sub(f)
+                                                  f.TextBox1.Text = "LO51"
+                                                  f.Button2.PerformClick()
+                                                  rows = CType(f.GridEX1.DataSource, DataSet).Tables("tmp").Select("PersonID = " & id)
+                                              End Sub)
+        Assert.Single(rows)
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub Special_OT_approval_keeps_its_list_when_only_the_start_date_is_picked()
         Dim f As New frm_ApproveOTSPWeb
         f.ds_Table.Tables.Add("OTwebsp").Columns.Add("ID_OTSpecial")
