@@ -217,7 +217,7 @@ Public Class TAM_Work
             End Try
         Else
             ' Placeholder order here is DS, CKH, DB, unlike the INSERT, so @p i+31 is boolean and
-            ' @p i+62 is text.
+            ' @p i+62 is text; the CKOTDS and CKOTDB flags follow, as in the INSERT.
             sqlStr = " Update TAM_Work set DS1=?, DS2=?, DS3=?, DS4=?, DS5=?, DS6=?, DS7=?, DS8=?, DS9=?, DS10=?, DS11=?, " & _
 "DS12=?, DS13=?, DS14=?, DS15=?, DS16=?, DS17=?, DS18=?, DS19=?, DS20=?, DS21=?, DS22=?, DS23=?, " & _
 "DS24=?,DS25=?, DS26=?, DS27=?, DS28=?, DS29=?, DS30=?, DS31=?   ," & _
@@ -229,6 +229,8 @@ Public Class TAM_Work
 "DB12=?, DB13=?, DB14=?, DB15=?, DB16=?, DB17=?, DB18=?, DB19=?, DB20=?, DB21=?, " & _
 "DB22=?, DB23=?, DB24=?," & _
 "DB25=?, DB26=?, DB27=?, DB28=?, DB29=?, DB30=?, DB31=?  " & _
+",CKOTDS1=?, CKOTDS2=?, CKOTDS3=?, CKOTDS4=?, CKOTDS5=?, CKOTDS6=?, CKOTDS7=?, CKOTDS8=?, CKOTDS9=?, CKOTDS10=?, CKOTDS11=?, CKOTDS12=?, CKOTDS13=?, CKOTDS14=?, CKOTDS15=?, CKOTDS16=?, CKOTDS17=?, CKOTDS18=?, CKOTDS19=?, CKOTDS20=?, CKOTDS21=?, CKOTDS22=?, CKOTDS23=?, CKOTDS24=?, CKOTDS25=?, CKOTDS26=?, CKOTDS27=?, CKOTDS28=?, CKOTDS29=?, CKOTDS30=?, CKOTDS31=?  " & _
+",CKOTDB1=?, CKOTDB2=?, CKOTDB3=?, CKOTDB4=?, CKOTDB5=?, CKOTDB6=?, CKOTDB7=?, CKOTDB8=?, CKOTDB9=?, CKOTDB10=?, CKOTDB11=?, CKOTDB12=?, CKOTDB13=?, CKOTDB14=?, CKOTDB15=?, CKOTDB16=?, CKOTDB17=?, CKOTDB18=?, CKOTDB19=?, CKOTDB20=?, CKOTDB21=?, CKOTDB22=?, CKOTDB23=?, CKOTDB24=?, CKOTDB25=?, CKOTDB26=?, CKOTDB27=?, CKOTDB28=?, CKOTDB29=?, CKOTDB30=?, CKOTDB31=?  " & _
  "Where  Work_Year=" & Val(TYear) & " and work_Month=" & Val(TMonth) & " and PersonID=" & PerID
 
             cmdsqlStr = sqlStr
@@ -243,6 +245,12 @@ Public Class TAM_Work
             Next
             For i As Integer = 1 To 31
                 exe.sqlParameter_Value("@p" & i + 62, "NV", dr("DB" & i) & "")
+            Next
+            For i As Integer = 1 To 31
+                exe.sqlParameter_Value("@p" & i + 93, "B", dr("CKOTDS" & i) & "")
+            Next
+            For i As Integer = 1 To 31
+                exe.sqlParameter_Value("@p" & i + 124, "B", dr("CKOTDB" & i) & "")
             Next
 
             Try

@@ -345,4 +345,17 @@ Public Class ImportTests
             SqlServerFixture.Run("delete from TAM_Work where PersonID = " & Ui.Id("WS013"), "delete from PNT_Person where PersonCode = 'WS013'")
         End Try
     End Sub
+    <Fact>
+    Public Sub Saving_a_blank_month_over_a_work_row_clears_its_overtime_flags()
+        SqlServerFixture.Run("insert into PNT_Person (PersonCode, FnameE, CompanyID, ResignStatus, chkDeletePerson) values ('WS014', 'Wing', " & LoginTime.ID_Company & ", 1, 1)",
+            "insert into TAM_Work (Work_Year, work_Month, PersonID, DS1, CKOTDS1, CKOTDB1) values (2026, 11, " & Ui.Id("WS014") & ", 'A1', 1, 1)")
+        Try
+            Dim work As New TAM_Work("2026", "11") With {.xIsBlank = True}
+            Assert.False(work.Data_SaveTime("WS014" & New String(","c, 31), ""), work.TEmpSt)
+            Dim row As DataRow = SqlServerFixture.Table("select CKOTDS1, CKOTDB1 from TAM_Work where Work_Year = 2026 and work_Month = 11 and PersonID = " & Ui.Id("WS014")).Rows(0)
+            Assert.Equal("False False", row(0) & " " & row(1))
+        Finally
+            SqlServerFixture.Run("delete from TAM_Work where PersonID = " & Ui.Id("WS014"), "delete from PNT_Person where PersonCode = 'WS014'")
+        End Try
+    End Sub
 End Class
