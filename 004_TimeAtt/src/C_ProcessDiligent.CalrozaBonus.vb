@@ -165,7 +165,7 @@ Partial Public Class C_ProcessDiligent
             TmpStr = TmpStr & ",สาย+ออกก่อน >=60 นาที  " & ds_Table.Tables("ckLeave").Rows.Count & " วัน "
             C_Diligent.B_Level = 0
             ' Exactly one such day pays the reduced Diligent_B21, and more than one pays nothing.
-            ' The day-total checks below can still replace this value.
+            ' The day-total check below can still cut this to nothing, but does not raise it.
             If ds_Table.Tables("ckLeave").Rows.Count = 1 Then
                 TmpSalary = Val(drDiligent("Diligent_B21") & "")
             Else
@@ -178,6 +178,7 @@ Partial Public Class C_ProcessDiligent
         Dim dr As DataRow
 
         Lv = 0
+        Dim LateDays As Integer = ds_Table.Tables("ckLeave").Rows.Count
 
 
         ' This must run before the leave loop clears "ckLeave". At this point the table still
@@ -243,7 +244,7 @@ Partial Public Class C_ProcessDiligent
         If Lv > 0 And Lv <= 1 Then
 
             C_Diligent.B_Level = 0
-            TmpSalary = Val(drDiligent("Diligent_B21") & "")
+            If LateDays <= 1 Then TmpSalary = Val(drDiligent("Diligent_B21") & "")
             TmpStr = TmpStr & "/ลา+ขาดงาน+(สาย+ออกก่อน วันที่เกิน 1 ชม) <= 1 วัน "
         End If
         If Lv > 1 Then

@@ -147,6 +147,29 @@ Public Class MonthRunTests
         End Try
     End Sub
 
+    ''' <summary>Two days more than an hour late, together under a day, pay no bonus rather than the one-day rate Diligent_B21.</summary>
+    <Fact>
+    Public Sub Two_days_over_an_hour_late_pay_no_calroza_bonus_though_under_a_day_in_all()
+        SqlServerFixture.Run("INSERT INTO PNT_Person (PersonCode, FnameT, LnameT, CompanyID, chkDeletePerson, ResignStatus, TypeProcessSalary, Salary, StartDate) VALUES ('MC001', 'Name', 'MC001', 1, 1, 1, 'M', 30000, '2020-01-01')",
+            "INSERT INTO TAM_SetDiligent (ID_Company, Diligent_Name, Diligent_Type, Diligent_B1, Diligent_B21, ck_Absent, ck_NoIN, Ck_NoInBreak, Ck_NoOut, Ck_NoOutBreak) VALUES (1, 'MC late', 'F', 500, 300, 0, 0, 0, 0, 0)",
+            "INSERT INTO TAP_DataTime (PersonID, ID_Diligent) SELECT PersonID, (SELECT ID_Diligent FROM TAM_SetDiligent WHERE Diligent_Name = 'MC late') FROM PNT_Person WHERE PersonCode = 'MC001'",
+            DayRow("MC001", New Date(2025, 11, 3), "480", "70", "0", "0", "0"), DayRow("MC001", New Date(2025, 11, 4), "480", "70", "0", "0", "0"))
+        Try
+            Dim c As New C_ProcessDiligent
+            c.TDate(1) = New Date(2025, 11, 1) : c.TDate(2) = New Date(2025, 11, 15)
+            c.LoadTAM_SETDiligent()
+            c._Year(2) = 2025 : c._Month(2) = 11 : c._Period(2) = 1
+            c._Year(1) = 2025 : c._Month(1) = 10 : c._Period(1) = 1
+            c.TmpPersonID = CInt(SqlServerFixture.Scalar("SELECT PersonID FROM PNT_Person WHERE PersonCode = 'MC001'"))
+            c.LoadDataTime()
+            c.C_Cal_calroza()
+            Assert.Equal(0.0, CDbl(SqlServerFixture.Scalar("SELECT B_Diligent FROM TAP_Diligent WHERE Diligent_Year = 2025 AND Diligent_Month = 11 AND Diligent_Period = 1 AND PersonID = " & Ui.Id("MC001"))))
+        Finally
+            SqlServerFixture.Run("DELETE FROM TAP_Diligent WHERE PersonID = " & Ui.Id("MC001"), "DELETE FROM TAP_DataTime WHERE PersonID = " & Ui.Id("MC001"), "DELETE FROM TAM_TimeDay WHERE PersonID = " & Ui.Id("MC001"),
+                "DELETE FROM PNT_Person WHERE PersonCode = 'MC001'", "DELETE FROM TAM_SetDiligent WHERE Diligent_Name = 'MC late'")
+        End Try
+    End Sub
+
     ''' <summary>Case 79's own rate: a monthly employee's fixed-plus-percent rule pays Diligent_B2 percent of a day's pay (30000 / 30 * 20%).</summary>
     <Fact>
     Public Sub Case_79_pays_a_monthly_employee_the_rules_percent_of_a_days_pay()
