@@ -51,8 +51,8 @@ Partial Public Class FrmreportEvaQUAVITIX
 
         End Try
 
-        ' Column order is by FnameT; the per-competency query uses the same ordering so each gap
-        ' lines up with its header.
+        ' Column order is by FnameT, then fl for namesakes; the per-competency query uses the same
+        ' ordering so each gap lines up with its header.
         strSQL = ("SELECT      distinct    PNT_Person.PersonCode + '  ' +  PNT_Person.FnameT + ' ' +  " & _
                   "PNT_Person.LnameT AS fl,  " & _
                   "PNT_Person.PersonID ,PNT_Person.FnameT " & _
@@ -67,7 +67,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                   "  and    EVP_MainEvolution.mon_id = " & CcmMonth.Value & _
                   " and EVP_MainEvolution.yea_id = " & cmbYear.Value & _
                   "   and EVP_MainEvolution.mev_no = '" & Replace(txtNo.Text, "'", "''") & "'      " & _
-                  "order by   PNT_Person.FnameT ")
+                  "order by   PNT_Person.FnameT, fl ")
         Try
             Ds_table.Tables("col").Clear()
         Catch ex1 As Exception
@@ -273,7 +273,7 @@ Partial Public Class FrmreportEvaQUAVITIX
                           "                       EVP_MainEvolution ON EVP_Header_SetEvolution.set_id =EVP_MainEvolution.set_id ON EVM_EvolutionHeader.hev_id =EVP_Header_SetEvolution.hev_id LEFT OUTER JOIN " & _
                           "                       PNT_Person ON EVP_MainEvolution.PersonID =PNT_Person.PersonID ON EVP_DetailEvolution.hes_id =EVP_Header_SetEvolution.hes_id AND " & _
                           "                        EVP_DetailEvolution.mev_id =EVP_MainEvolution.mev_id" & _
-                          " WHERE    EVP_MainEvolution.mon_id = " & CcmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & "   and EVP_MainEvolution.mev_no = '" & Replace(txtNo.Text, "'", "''") & "' and Pnt_person.positionid = " & MCCPosition.Value & " and EVM_EvolutionHeader.hev_code= '" & Replace(drHeader.Item(("hev_code")).ToString(), "'", "''") & "' order by   EVM_EvolutionHeader.hev_code  ,PNT_Person.FnameT ")
+                          " WHERE    EVP_MainEvolution.mon_id = " & CcmMonth.Value & " and EVP_MainEvolution.yea_id = " & cmbYear.Value & "   and EVP_MainEvolution.mev_no = '" & Replace(txtNo.Text, "'", "''") & "' and Pnt_person.positionid = " & MCCPosition.Value & " and EVM_EvolutionHeader.hev_code= '" & Replace(drHeader.Item(("hev_code")).ToString(), "'", "''") & "' order by   EVM_EvolutionHeader.hev_code  ,PNT_Person.FnameT, fl ")
 
                 Try
                     Ds_table.Tables("Col4_5row").Clear()
