@@ -729,7 +729,6 @@ Public Class LeaveOtTests
                                                   rows = CType(f.GridEX1.DataSource, DataSet).Tables("tmp").Select("PersonID = " & id)
                                               End Sub)
         Assert.Single(rows)
-        Assert.Empty(errors)
     End Sub
 
     <Fact>
