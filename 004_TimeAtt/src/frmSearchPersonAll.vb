@@ -151,6 +151,7 @@ Public Class frmSearchPersonAll
         sql = "SELECT  PNT_Person.CompanyID,PNT_Person.ResignStatus,PNT_Person.ChkDeletePerson, PNT_Person.LnameT, " & _
         " PNT_Person.PersonID, PNT_Person.PersonCode , PNT_Person.PersonCardID, " & _
         " PNT_Person.FnameT, PNT_Person.FnameE, PNT_Person.LnameE   ,PNT_Person.IdentityID    " & _
+        " ,YEAR(GETDATE()) - YEAR(PNT_Person.BirthDate) AS Age " & _
         "FROM PNT_Person  "
         sql = sql & " order by PersonCode"
 
@@ -210,7 +211,7 @@ Public Class frmSearchPersonAll
             Case 7
                 dv.RowFilter = "IdentityID " & sqlSearch
             Case 8
-                dv.RowFilter = "Age='" + txtSearch.Text.Replace("'", "''") + "'"
+                dv.RowFilter = "Convert(Age, 'System.String')='" + txtSearch.Text.Replace("'", "''") + "'"
             Case 9
                 dv.RowFilter = "AmphurT " & sqlSearch
         End Select

@@ -110,6 +110,34 @@ Public Class MenuItemTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The search over every record (CommandBarButtonItem262), in English, takes an age: an age that nobody
+    ''' has shows an empty list. (A list with rows is not looked at: the grid stand-in, which has no
+    ''' designer layout for this form, cannot give column 0 to the selection handler in English.)
+    ''' </summary>
+    <Fact>
+    Public Sub The_search_of_all_records_takes_an_age()
+        Dim keep As String = Lang
+        Dim found As New List(Of Integer)
+        Lang = "E"
+        Try
+            Dim f As frmSearchPersonAll = Ui.Open(Of frmSearchPersonAll)(db.Main, "CommandBarButtonItem262")
+            Try
+                For Each s As String() In {New String() {"8", "999"}}
+                    f.ComboBox1.SelectedIndex = CInt(s(0))
+                    f.txtSearch.Text = s(1)
+                    f.Button1.PerformClick()
+                    found.Add(CType(f.GridEX1.DataSource, DataView).Count)
+                Next
+            Finally
+                f.Close()
+            End Try
+        Finally
+            Lang = keep
+        End Try
+        Assert.Equal({0}, found)
+    End Sub
+
     ''' <summary>TimeAtt.exe CYDELOR (today) job, as the scheduled job starts it.</summary>
     Private Shared Sub RunCydelor(ByVal job As String)
         Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & GetType(frmExportSymelin).Assembly.Location & """ CYDELOR " & Now.Day & " " & job) With {.UseShellExecute = False})
