@@ -151,8 +151,8 @@ Public Class frmSearchPersonAll
         sql = "SELECT  PNT_Person.CompanyID,PNT_Person.ResignStatus,PNT_Person.ChkDeletePerson, PNT_Person.LnameT, " & _
         " PNT_Person.PersonID, PNT_Person.PersonCode , PNT_Person.PersonCardID, " & _
         " PNT_Person.FnameT, PNT_Person.FnameE, PNT_Person.LnameE   ,PNT_Person.IdentityID    " & _
-        " ,YEAR(GETDATE()) - YEAR(PNT_Person.BirthDate) AS Age " & _
-        "FROM PNT_Person  "
+        " ,YEAR(GETDATE()) - YEAR(PNT_Person.BirthDate) AS Age, PNM_Amphur.AmphurT " & _
+        "FROM PNT_Person LEFT OUTER JOIN   PNM_Amphur ON PNT_Person.CurrentAmphur = PNM_Amphur.AmphurID "
         sql = sql & " order by PersonCode"
 
         da.GetDataset(ds, sql, "Person", False)

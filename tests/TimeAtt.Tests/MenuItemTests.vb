@@ -111,19 +111,19 @@ Public Class MenuItemTests
     End Sub
 
     ''' <summary>
-    ''' The search over every record (CommandBarButtonItem262), in English, takes an age: an age that nobody
-    ''' has shows an empty list. (A list with rows is not looked at: the grid stand-in, which has no
+    ''' The search over every record (CommandBarButtonItem262), in English, takes an age and an address: an age or
+    ''' place that nobody has shows an empty list. (A list with rows is not looked at: the grid stand-in, which has no
     ''' designer layout for this form, cannot give column 0 to the selection handler in English.)
     ''' </summary>
     <Fact>
-    Public Sub The_search_of_all_records_takes_an_age()
+    Public Sub The_search_of_all_records_takes_an_age_and_an_address()
         Dim keep As String = Lang
         Dim found As New List(Of Integer)
         Lang = "E"
         Try
             Dim f As frmSearchPersonAll = Ui.Open(Of frmSearchPersonAll)(db.Main, "CommandBarButtonItem262")
             Try
-                For Each s As String() In {New String() {"8", "999"}}
+                For Each s As String() In {New String() {"8", "999"}, New String() {"9", "Nowhere"}}
                     f.ComboBox1.SelectedIndex = CInt(s(0))
                     f.txtSearch.Text = s(1)
                     f.Button1.PerformClick()
@@ -135,7 +135,7 @@ Public Class MenuItemTests
         Finally
             Lang = keep
         End Try
-        Assert.Equal({0}, found)
+        Assert.Equal({0, 0}, found)
     End Sub
 
     ''' <summary>TimeAtt.exe CYDELOR (today) job, as the scheduled job starts it.</summary>
