@@ -101,15 +101,16 @@ Public Class frmSearchPerson
             ds.Tables("Person").Rows.Clear()
         Catch ex As Exception
         End Try
-        ' The inner joins leave out anyone without matching Cmb1, Cmb2 and Cmb3 rows. This result
-        ' has no PersonCardID, IdentityID, Age or AmphurT, so only the code and name filters in
-        ' F_find find their columns.
-        sql = "SELECT  PNT_Person.LnameT,   PNT_Person.PersonID, PNT_Person.PersonCode ,   " & _
-                "PNT_Person.FnameT, PNT_Person.FnameE, PNT_Person.LnameE ," & _
+        ' The inner joins leave out anyone without matching Cmb1, Cmb2 and Cmb3 rows. The card,
+        ' ID card, age and address columns are those GetPerson loads, so every filter in F_find
+        ' finds its values.
+        sql = "SELECT  PNT_Person.LnameT, YEAR(GETDATE()) - YEAR(PNT_Person.BirthDate) AS Age, PNT_Person.PersonID, PNT_Person.PersonCode ,   " & _
+                "PNT_Person.PersonCardID, PNM_Amphur.AmphurT, PNT_Person.FnameT, PNT_Person.FnameE, PNT_Person.LnameE ,PNT_Person.IdentityID ," & _
            "PNM_Cmb1.Cmb1NameE ,PNM_Cmb2.Cmb2NameE ,PNM_Cmb3.Cmb3NameE    From PNT_Person   " & _
            " INNER JOIN PNM_Cmb1 ON  PNT_Person.Cmb1ID =  PNM_Cmb1.Cmb1ID   " & _
            " INNER JOIN PNM_Cmb2 ON  PNT_Person.Cmb2ID =  PNM_Cmb2.Cmb2ID " & _
-           " INNER JOIN PNM_Cmb3 ON  PNT_Person.Cmb3ID =  PNM_Cmb3.Cmb3ID "
+           " INNER JOIN PNM_Cmb3 ON  PNT_Person.Cmb3ID =  PNM_Cmb3.Cmb3ID " & _
+           " LEFT OUTER JOIN   PNM_Amphur ON PNT_Person.CurrentAmphur = PNM_Amphur.AmphurID "
         sql = sql & " Where  PNT_Person.ResignStatus=1 and  PNT_Person.ChkDeletePerson=1 " & _
         "and PNT_Person.CompanyID = " & LoginTime.ID_Company
         sql = sql & " order by PersonCode"
