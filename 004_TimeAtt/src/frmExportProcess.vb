@@ -198,7 +198,7 @@ Public Class frmExportProcess
 
                     rg.Cell(1, 78 + (ttt)).SetValue("" & (gdxExport.RootTable.ColumnSets.Item("Late-3").Caption & ""))
 
-                    rg.Cell(1, 89 + (ttt)).SetValue("" & (gdxExport.RootTable.ColumnSets.Item("Late-4").Caption & ""))
+                    rg.Cell(1, 79 + (ttt)).SetValue("" & (gdxExport.RootTable.ColumnSets.Item("Late-4").Caption & ""))
 
                     rg.Cell(1, 80 + (ttt)).SetValue("" & (gdxExport.RootTable.ColumnSets.Item("LateTotal").Caption & ""))
 
