@@ -193,15 +193,14 @@ Partial Public Class frmTeltaRix
                 TotalDayWork = 0
                 TotalDayLeave = 0
 
-                ' Case ranges are inclusive tests on a Double. A fractional count that lies
-                ' between two ranges, such as 0.5 or 17.5, goes to Case Else. For 1 to 23 days
-                ' worked, leave is 30 minus the days, so 20 days gives 10.
+                ' For fewer than 24 days worked, leave is 30 minus the days, so 20 days gives 10
+                ' and 22.5 days gives 7.5.
                 Select Case Day_Work
 
                     Case 0
                         TotalDayLeave = 30
 
-                    Case 1 To 23
+                    Case Is < 24
                         TotalDayLeave = 30 - Day_Work
 
                     Case Else
@@ -223,16 +222,16 @@ Partial Public Class frmTeltaRix
                 End Select
                 TotalDayWork = 0
 
-                ' Roughly one extra day for every six days worked. The upper counts depend on how
+                ' Roughly one extra day for every six whole days worked. The upper counts depend on how
                 ' long the period is.
                 Select Case Day_Work
-                    Case 1 To 5
+                    Case Is < 6
                         TotalDayWork = 0
-                    Case 6 To 11
+                    Case Is < 12
                         TotalDayWork = 1
-                    Case 12 To 17
+                    Case Is < 18
                         TotalDayWork = 2
-                    Case 18 To 23
+                    Case Is < 24
                         TotalDayWork = 3
                     Case Else
                         Select Case DateDiff(DateInterval.Day, ccb1.Value.Date, ccb2.Value.Date) + 1
